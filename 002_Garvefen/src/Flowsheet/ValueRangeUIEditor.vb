@@ -1,0 +1,34 @@
+Imports System.Drawing.Design
+Imports System.ComponentModel
+Imports Garvefen.NNM
+
+Namespace Flowsheet
+''' <summary>
+''' Paints a colour swatch next to each value-range property in the grid.
+''' </summary>
+Public Class ValueRangeUIEditor
+    Inherits UITypeEditor
+
+    Public Overrides Function GetPaintValueSupported(ByVal context As System.ComponentModel.ITypeDescriptorContext) As Boolean
+        Return True
+    End Function
+
+    Public Overrides Sub PaintValue(ByVal e As System.Drawing.Design.PaintValueEventArgs)
+        Dim valueOnCloudType As ValueRangeEnum = ValueRangeEnum.None
+        ' The range kind is found by matching the property name against the ValueRangeEnum
+        ' descriptions, so property names have to equal those descriptions.
+        valueOnCloudType = modFlowsheetEnums.EnumExtensions.GetValueFromDescriptionISO(Of ValueRangeEnum)(e.Context.PropertyDescriptor.Name)
+
+        If valueOnCloudType = ValueRangeEnum.AbsoluteLowerLimit OrElse valueOnCloudType = ValueRangeEnum.AbsoluteUpperLimit Then
+            ' Absolute limits get no swatch: their bounds are excluded from the clip region, so
+            ' nothing is painted there.
+            e.Graphics.ExcludeClip(e.Bounds)
+        Else
+            Dim rangeColor As System.Drawing.Color
+            rangeColor = NNM.NNMDataRangeChecking.GetValueRangeColor(valueOnCloudType)
+            e.Graphics.FillRectangle(New System.Drawing.SolidBrush(rangeColor), e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
+        End If
+    End Sub
+
+End Class
+End Namespace

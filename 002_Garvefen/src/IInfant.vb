@@ -1,0 +1,13 @@
+''' <summary>
+''' Infant record shared across the applications.
+''' </summary>
+Public Interface IInfant
+
+        ReadOnly Property PatientID() As Integer
+
+        ''' <summary>
+        ''' Nullable, so callers must handle a missing birth time.
+        ''' </summary>
+        ReadOnly Property BirthDateTime() As Date?
+
+End Interface

@@ -1,0 +1,6 @@
+Namespace NNM
+Partial Class frmMain
+    Inherits frmNNMCfgBase
+
+End Class
+End Namespace

@@ -1,0 +1,6 @@
+Namespace NNM
+Partial Class frmMain
+    Inherits Garvefen.NNM.frmNNMCfgBase
+
+End Class
+End Namespace

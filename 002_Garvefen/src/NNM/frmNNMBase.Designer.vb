@@ -1,0 +1,8 @@
+Namespace NNM
+
+Partial Class frmNNMBase
+    Inherits System.Windows.Forms.Form
+
+End Class
+
+End Namespace

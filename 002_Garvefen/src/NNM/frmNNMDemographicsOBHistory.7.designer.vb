@@ -1,0 +1,72 @@
+Namespace NNM
+Partial Class frmNNMDemographicsOBHistory
+    Inherits Garvefen.NNM.frmNNMPtBase
+
+    Friend WithEvents tcMain As Garvefen.ISOTabControl
+    Friend WithEvents tpKey As Garvefen.ISOTabPage
+    Friend WithEvents tpInfant As Garvefen.ISOTabPage
+    Friend WithEvents tpMother As Garvefen.ISOTabPage
+    Friend WithEvents txtLastName As Garvefen.ISOTextBox
+    Friend WithEvents IsoLabel10 As Garvefen.ISOLabel
+    Friend WithEvents tpPerinatal As C1.Win.C1Command.C1DockingTabPage
+    Friend WithEvents tpDemog As C1.Win.C1Command.C1DockingTabPage
+    Friend WithEvents tpVerify As C1.Win.C1Command.C1DockingTabPage
+    Public WithEvents gbName As System.Windows.Forms.GroupBox
+    Public WithEvents tmBirthTime As Garvefen.ISOTimeEdit
+    Public WithEvents dtBirthDate As Garvefen.ISODateEdit
+    Public WithEvents Label2 As Garvefen.ISOLabel
+    Public WithEvents Label3 As Garvefen.ISOLabel
+    Public WithEvents lblUpdatedOn As ISOLabel
+    Public WithEvents lblUpdatedBy As ISOLabel
+    Public WithEvents lblUpdatedOnLbl As ISOLabel
+    Public WithEvents lblUpdatedByLbl As ISOLabel
+    Public WithEvents cmdFindPrimaryOB As ISOButton
+    Public WithEvents lblPrimaryOB As ISOLabel
+    Public WithEvents IsoLabel4 As ISOLabel
+    Public WithEvents txtPrimaryOBID As ISOTextBox
+    Public WithEvents cmdSave As ISOButton
+    Public WithEvents cmdClose As ISOButton
+    Public WithEvents cmdSaveAndClose As ISOButton
+    Public WithEvents cmdHelp As ISOButton
+    Public WithEvents cmdNext As ISOButton
+    Public WithEvents cmdNext2 As ISOButton
+    Public WithEvents cmdNext3 As ISOButton
+    Public WithEvents cmdNext4 As ISOButton
+    Public WithEvents cmdNext5 As ISOButton
+    Public WithEvents IsoButton5 As ISOButton
+    Friend WithEvents txtMiddleName As ISOTextBox
+    Friend WithEvents IsoLabel1 As ISOLabel
+    Public WithEvents IsoLabel2 As ISOLabel
+    Public WithEvents txtFirstName As ISOComboBox
+    Public WithEvents Label5 As ISOLabel
+    Friend WithEvents txtAlsKnownAs As ISOTextBox
+    Friend WithEvents IsoLabel3 As ISOLabel
+    Public WithEvents Label10 As ISOLabel
+    Public WithEvents cmbDBGender As ISOComboBox
+    Public WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents IsoLabel6 As ISOLabel
+    Friend WithEvents lblAlternateID As ISOLabel
+    Friend WithEvents txtAlternateID As ISOTextBox
+    Friend WithEvents txtBandNumber As ISOTextBox
+    Friend WithEvents lblBandNumber As ISOLabel
+    Friend WithEvents txtMedicalRecordNumber As ISOTextBox
+    Friend WithEvents IsoLabel8 As ISOLabel
+    Public WithEvents cmbBloodRh As ISOComboBox
+    Public WithEvents IsoLabel12 As ISOLabel
+    Public WithEvents IsoLabel11 As ISOLabel
+    Public WithEvents cmbBloodType As ISOComboBox
+    Public WithEvents IsoLabel9 As ISOLabel
+    Public WithEvents IsoLabel14 As ISOLabel
+    Public WithEvents cmbDBLanguage As ISOComboBox
+    Public WithEvents IsoLabel13 As ISOLabel
+    Public WithEvents cmbDBEthnicity As ISOComboBox
+    Public WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents txtFatherFirstName As ISOTextBox
+    Public WithEvents IsoLabel16 As ISOLabel
+    Friend WithEvents txtFatherLastName As ISOTextBox
+    Friend WithEvents IsoLabel18 As ISOLabel
+    Public WithEvents txtOutOfTotalBirths As ISONumericTextBox
+    Public WithEvents IsoLabel17 As ISOLabel
+    Public WithEvents IsoLabel15 As ISOLabel
+End Class
+End Namespace

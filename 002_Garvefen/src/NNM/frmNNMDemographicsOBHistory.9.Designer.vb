@@ -1,0 +1,77 @@
+Namespace NNM
+Partial Class frmNNMDemographicsOBHistory
+    Inherits frmNNMPtBase
+
+    Friend WithEvents IsoLabel37 As ISOLabel
+    Public WithEvents IsoLabel38 As ISOLabel
+    Friend WithEvents txtMotherMiddleName As ISOTextBox
+    Friend WithEvents IsoLabel39 As ISOLabel
+    Friend WithEvents txtMotherLastName As ISOTextBox
+    Friend WithEvents IsoLabel40 As ISOLabel
+    Public WithEvents dtMotherBirthDate As ISODateEdit
+    Public WithEvents IsoLabel41 As ISOLabel
+    Friend WithEvents IsoLabel42 As ISOLabel
+    Friend WithEvents txtMotherMRN As ISOTextBox
+    Friend WithEvents IsoLabel43 As ISOLabel
+    Public WithEvents cmbMotherBloodRh As ISOComboBox
+    Public WithEvents IsoLabel44 As ISOLabel
+    Public WithEvents IsoLabel45 As ISOLabel
+    Public WithEvents cmbMotherBloodType As ISOComboBox
+    Public WithEvents IsoLabel46 As ISOLabel
+    Friend WithEvents IsoLabel47 As ISOLabel
+    Public WithEvents txtPrematures As Garvefen.NNM.ISONumericTextBox
+    Friend WithEvents IsoLabel48 As ISOLabel
+    Public WithEvents txtFullTerms As Garvefen.NNM.ISONumericTextBox
+    Friend WithEvents IsoLabel49 As ISOLabel
+    Public WithEvents txtGravida As Garvefen.NNM.ISONumericTextBox
+    Friend WithEvents IsoLabel51 As ISOLabel
+    Public WithEvents txtLiving As Garvefen.NNM.ISONumericTextBox
+    Friend WithEvents IsoLabel52 As ISOLabel
+    Public WithEvents txtAbortions As Garvefen.NNM.ISONumericTextBox
+    Friend WithEvents IsoLabel50 As ISOLabel
+    Public WithEvents IsoLabel54 As ISOLabel
+    Public WithEvents txtMotherAgeAtDelivery As Garvefen.NNM.ISONumericTextBox
+    Public WithEvents dtLMP As ISODateEdit
+    Public WithEvents IsoLabel53 As ISOLabel
+    Friend WithEvents IsoLabel56 As ISOLabel
+    Friend WithEvents IsoLabel55 As ISOLabel
+    Public WithEvents tmLaborOnsetTime As ISOTimeEdit
+    Public WithEvents dtLaborOnsetDate As ISODateEdit
+    Public WithEvents chkVBACattempted As ISOCheckbox
+    Public WithEvents chkPriorCsection As ISOCheckbox
+    Public WithEvents chkPrenatalCare As ISOCheckbox
+    Public WithEvents IsoLabel57 As ISOLabel
+    Public WithEvents cmbDBMaritalStatus As ISOComboBox
+    Public WithEvents IsoLabel58 As ISOLabel
+    Public WithEvents cmbDBMotherTransportedFrom As ISOComboBox
+    Public WithEvents IsoLabel59 As ISOLabel
+    Public WithEvents cmbDBFeedingPreference As ISOComboBox
+    Friend WithEvents IsoLabel61 As ISOLabel
+    Public WithEvents tmFirstBreastPump As ISOTimeEdit
+    Public WithEvents dtFirstBreastPump As ISODateEdit
+    Public WithEvents GroupBox10 As System.Windows.Forms.GroupBox
+    Friend WithEvents lblCalcEDC As ISOLabel
+    Public WithEvents cmbAssignedEDCBasedOn As ISOComboBox
+    Public WithEvents dtAssignedEDC As ISODateEdit
+    Friend WithEvents IsoLabel62 As ISOLabel
+    Friend WithEvents IsoLabel63 As ISOLabel
+    Friend WithEvents IsoLabel64 As ISOLabel
+    Public WithEvents cmdTextTemplate As ISOButton
+    Friend WithEvents txtPregnancyComments As ISOTextBox
+    Friend WithEvents IsoLabel60 As ISOLabel
+    Public WithEvents GroupBox12 As System.Windows.Forms.GroupBox
+    Friend WithEvents IsoLabel69 As ISOLabel
+    Friend WithEvents IsoLabel68 As ISOLabel
+    Friend WithEvents txtWebSite As ISOTextBox
+    Friend WithEvents txtEmail As ISOTextBox
+    Friend WithEvents txtCellPhone As ISOTextBox
+    Friend WithEvents txtFax As ISOTextBox
+    Friend WithEvents txtHomePhone As ISOTextBox
+    Public WithEvents IsoLabel66 As ISOLabel
+    Friend WithEvents txtAltPhone As ISOTextBox
+    Friend WithEvents IsoLabel67 As ISOLabel
+    Public WithEvents GroupBox11 As System.Windows.Forms.GroupBox
+    Friend WithEvents txtZip5 As ISOTextBox
+    Friend WithEvents txtCity As ISOTextBox
+End Class
+End Namespace

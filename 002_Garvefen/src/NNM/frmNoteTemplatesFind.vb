@@ -1,0 +1,121 @@
+Namespace NNM
+Public Class frmNoteTemplatesFind
+
+    Private DoingForAll As Boolean
+    Private TemplateApplyEnabled As Boolean
+
+    ''' <summary>
+    ''' DoingForAll sets both the privilege name passed to the base form and which templates are
+    ''' listed. TemplateApplyEnabled defaults to False, which hides the Apply button.
+    ''' </summary>
+    Sub New(DoingForAll As Boolean, Optional TemplateApplyEnabled As Boolean = False)
+
+        ' This call is required by the designer.
+        MyBase.New(GetFormPrivilegeName(DoingForAll))
+        InitializeComponent()
+
+        ' Add any initialization after the InitializeComponent() call.
+        Me.DoingForAll = DoingForAll
+        Me.TemplateApplyEnabled = TemplateApplyEnabled
+
+    End Sub
+
+    ''' <summary>
+    ''' This must be Shared because it is called in the MyBase.New argument, before any instance
+    ''' field is set.
+    ''' </summary>
+    Private Shared Function GetFormPrivilegeName(DoingForAll As Boolean) As String
+        If DoingForAll Then
+            Return "NoteTemplatesAll"
+        Else
+            Return "NoteTemplatesMe"
+        End If
+    End Function
+
+    Private Sub frmNoteTemplatesFind_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+
+
+        If DoingForAll Then
+            Me.Text = " Note Templates Available to All Users"
+        Else
+            Me.Text = " Note Templates Owned by " & CurrentUser.FullName
+        End If
+
+        cmdApply.Visible = TemplateApplyEnabled
+
+        ' Only Full security may delete, create, copy or import. Edit and Export stay enabled
+        ' below Full.
+        If SecurityLevel < NNMGlobals.SecurityLevelUseTypes.Full Then
+            Me.cmdDelete.Enabled = False
+            Me.cmdNew.Enabled = False
+            Me.cmdCopy.Enabled = False
+            Me.cmdImport.Enabled = False
+        End If
+
+        RefreshCombo()
+
+    End Sub
+
+    Private Sub RefreshCombo()
+        Dim sql As String
+        If DoingForAll Then
+            ' Shared templates are those with nonzero AllUsers. The personal list also requires
+            ' AllUsers = 0, so a shared template never shows there.
+            sql = "Select * from NoteTemplateHeaders where AllUsers <> 0 order by TemplateDescription"
+        Else
+            sql = "Select * from NoteTemplateHeaders where userid  = " & SQLStr(CurrentUser.MedicalStaffID) & " and AllUsers = 0 order by TemplateDescription"
+        End If
+
+        Dim dt As DataTable = Nothing
+        CreateAndFillDt(sql, dt, Nothing)
+
+        ' The combo shows TemplateDescription and takes TemplateID as its value, as set in the
+        ' designer.
+        cmbTemplateName.ItemsDataSource = dt.DefaultView
+
+    End Sub
+
+    Private Sub cmdHelp_Click(sender As Object, e As EventArgs) Handles cmdHelp.Click
+        ShowNNMHelp(Me, "Template_Selection_Screen.htm")
+    End Sub
+
+    Private Sub cmdNew_Click(sender As Object, e As EventArgs) Handles cmdNew.Click
+
+    End Sub
+
+    Private Sub cmdEdit_Click(sender As Object, e As EventArgs) Handles cmdEdit.Click
+
+    End Sub
+
+    Private Sub cmdCopy_Click(sender As Object, e As EventArgs) Handles cmdCopy.Click
+        ' With no item selected, the combo's value is DBNull.
+        If cmbTemplateName.ValueIsDbNull Then
+            MsgBox("Please select a template from the drop down menu.", MsgBoxStyle.OkOnly, "Error Message")
+        End If
+    End Sub
+
+    Private Sub cmdDelete_Click(sender As Object, e As EventArgs) Handles cmdDelete.Click
+        If cmbTemplateName.ValueIsDbNull Then
+            MsgBox("Select a template to delete.", MsgBoxStyle.OkOnly, "Error Message")
+        Else
+            MsgBox("Are you sure you want to delete the " & Me.cmbTemplateName.Text & " template?", MsgBoxStyle.YesNo, "Status Message")
+        End If
+    End Sub
+
+    Private Sub cmdExport_Click(sender As Object, e As EventArgs) Handles cmdExport.Click
+        If cmbTemplateName.ValueIsDbNull Then
+            MsgBox("Please select a template to export.", MsgBoxStyle.OkOnly, "Error Message")
+        End If
+    End Sub
+
+    Private Sub cmdImport_Click(sender As Object, e As EventArgs) Handles cmdImport.Click
+
+    End Sub
+
+    Private Sub cmdClose_Click(sender As Object, e As EventArgs) Handles cmdClose.Click
+        Me.Close()
+    End Sub
+
+End Class
+
+End Namespace

@@ -1,0 +1,18 @@
+Imports Garvefen.NNM.FormWrapperOnly
+
+Namespace NNM
+Public Class wrapRptInfantProblems
+    Public Sub New()
+        MyBase.New()
+    End Sub
+
+    Public Sub ShowFrm()
+        Try
+            ' Errors from building or showing the report are shown, not rethrown.
+            modFormWrapper.ShowDialog(New rptInfantProblems)
+        Catch err As Exception
+            GenericErrorPrompt(err)
+        End Try
+    End Sub
+End Class
+End Namespace
