@@ -13,7 +13,7 @@ Namespace NNM
 
 #Region "Menu Items"
 
-        Private Sub MedicationsToolStripMenuItem_Click(sender As Object, e As EventArgs)
+        Private Sub MedicationsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MedicationsToolStripMenuItem.Click
 
         End Sub
 
@@ -21,56 +21,56 @@ Namespace NNM
         ''' There is no Handles clause. This handler, and the others here without one, fire only
         ''' when attached with AddHandler.
         ''' </summary>
-        Private Sub mnuSpecialExam_Click(sender As Object, e As EventArgs)
+        Private Sub mnuSpecialExam_Click(sender As Object, e As EventArgs) Handles mnuSpecialExam.Click
             Dim f As New frmSpecialExamCodeEnterID()
             f.ShowDialog()
         End Sub
 
-        Private Sub mnuToxicologyScreenCodes_Click(sender As Object, e As EventArgs)
+        Private Sub mnuToxicologyScreenCodes_Click(sender As Object, e As EventArgs) Handles mnuToxicologyScreenCodes.Click
             Dim f As New frmToxScreenEnterID()
             f.ShowDialog()
         End Sub
 
-        Private Sub mnuBloodDrawnReason_Click(sender As Object, e As EventArgs)
+        Private Sub mnuBloodDrawnReason_Click(sender As Object, e As EventArgs) Handles mnuBloodDrawnReason.Click
             ' The third argument names the list to edit as a plain string, so a misspelling fails
             ' only at run time. Keep each string exactly as written.
             Dim f As New frmNNMListCfg(ICLADO.GetConnection(), GarvefenAppsEnum.appNNM, "BloodDrawnCodes")
             f.ShowDialog()
         End Sub
 
-        Private Sub mnuBloodScreenCodes_Click(sender As Object, e As EventArgs)
+        Private Sub mnuBloodScreenCodes_Click(sender As Object, e As EventArgs) Handles mnuBloodScreenCodes.Click
             Dim f As New frmNNMListCfg(ICLADO.GetConnection(), GarvefenAppsEnum.appNNM, "BloodScreenCodes")
             f.ShowDialog()
         End Sub
 
-        Private Sub mnuPathogenCodes_Click(sender As Object, e As EventArgs)
+        Private Sub mnuPathogenCodes_Click(sender As Object, e As EventArgs) Handles mnuPathogenCodes.Click
             Dim f As New frmPathogenEnterID()
             f.ShowDialog()
         End Sub
 
-        Private Sub mnuBiliRiskCodes_Click(sender As Object, e As EventArgs)
+        Private Sub mnuBiliRiskCodes_Click(sender As Object, e As EventArgs) Handles mnuBiliRiskCodes.Click
             Dim f As New frmNNMListCfg(ICLADO.GetConnection(), GarvefenAppsEnum.appNNM, "BiliRiskCodes")
             f.ShowDialog()
         End Sub
 
-        Private Sub mnuImmunizationCodes_Click(sender As Object, e As EventArgs)
+        Private Sub mnuImmunizationCodes_Click(sender As Object, e As EventArgs) Handles mnuImmunizationCodes.Click
             Dim f As New frmNNMListCfg(ICLADO.GetConnection(), GarvefenAppsEnum.appNNM, "ImmunizationCodes")
             f.ShowDialog()
         End Sub
 
-        Private Sub mnuO2DeliveryModesProd__Click(sender As Object, e As EventArgs)
+        Private Sub mnuO2DeliveryModesProd__Click(sender As Object, e As EventArgs) Handles mnuO2DeliveryModesProd_.Click
             ' False here and True under Settings open the same O2 delivery modes form in its two
             ' modes.
             Dim f As New Flowsheet.frmO2DeliveryModes(False)
             f.ShowDialog()
         End Sub
 
-        Private Sub mnuFormulas_Click(sender As Object, e As EventArgs)
+        Private Sub mnuFormulas_Click(sender As Object, e As EventArgs) Handles FormulasToolStripMenuItem.Click
             Dim f As New frmFormulaEnterID()
             f.ShowDialog()
         End Sub
 
-        Private Sub mnuFeedingMethods_Click(sender As Object, e As EventArgs)
+        Private Sub mnuFeedingMethods_Click(sender As Object, e As EventArgs) Handles FeedingMethodsToolStripMenuItem.Click
             Dim f As New frmFeedingMethodEnterID()
             f.ShowDialog()
         End Sub
@@ -80,7 +80,7 @@ Namespace NNM
             f.ShowDialog()
         End Sub
 
-        Private Sub mnuCodeClassifiers_Click(sender As Object, e As EventArgs)
+        Private Sub mnuCodeClassifiers_Click(sender As Object, e As EventArgs) Handles mnuCodeClassifiers.Click
             Dim f As New frmCodeClassifierEnterID()
             f.ShowDialog()
         End Sub
@@ -257,7 +257,7 @@ Namespace NNM
             f.ShowDialog()
         End Sub
 
-        Private Sub mnuResuscitationProcs_Click(sender As Object, e As EventArgs)
+        Private Sub mnuResuscitationProcs_Click(sender As Object, e As EventArgs) Handles mnuResuscitationProcs.Click
             Dim f As New frmResuscitationProcedureEnterID()
             f.ShowDialog()
         End Sub
@@ -427,20 +427,20 @@ Namespace NNM
             f.ShowDialog()
         End Sub
 
-        Private Sub mnuUserPreferences_Click(sender As Object, e As EventArgs)
+        Private Sub mnuUserPreferences_Click(sender As Object, e As EventArgs) Handles mnuUserPreferences.Click
             ' Acts on the logged-in user. MedicalStaffID is read at the moment of the click, not
             ' when the form was built.
             Dim f As New frmUserPreferences(CurrentUser.MedicalStaffID)
             f.ShowDialog()
         End Sub
 
-        Private Sub mnuCopyUserSelections_Click(sender As Object, e As EventArgs)
+        Private Sub mnuCopyUserSelections_Click(sender As Object, e As EventArgs) Handles mnuCopyUserSelections.Click
             ' Copies from the logged-in user, read at the moment of the click.
             Dim f As New frmCopyUserSelections(CurrentUser.MedicalStaffID)
             f.ShowDialog()
         End Sub
 
-        Private Sub mnuReminders_Click(sender As Object, e As EventArgs)
+        Private Sub mnuReminders_Click(sender As Object, e As EventArgs) Handles RemindersToolStripMenuItem.Click
             ' Passing .Date drops the time of day, so the form gets the server's date alone.
             Dim f As New frmReminders(Nothing, "", SQLServerDateTime.Date)
             f.ShowDialog()

@@ -37,19 +37,19 @@ Partial Public Class frmMain
         frm.ShowDialog()
     End Sub
 
-    Private Sub mnuPrintSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuPrintSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPrintSetup.Click
 
     End Sub
 
-    Private Sub mnuDatabaseConnect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuDatabaseConnect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDatabaseConnect.Click
 
     End Sub
 
-    Private Sub mnuDatabaseConfigurationSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuDatabaseConfigurationSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDatabaseConfigurationSettings.Click
 
     End Sub
 
-    Private Sub mnuLogin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuLogin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLogin.Click
         LoginProcess()
     End Sub
 

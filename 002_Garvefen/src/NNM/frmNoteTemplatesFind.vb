@@ -112,6 +112,24 @@ Public Class frmNoteTemplatesFind
 
     End Sub
 
+    ''' <summary>
+    ''' The TemplateID value member of the chosen row. The caller reads it after OK and applies the
+    ''' template to its current note (clsCreateNoteHelper.ApplyTemplate).
+    ''' </summary>
+    Public ReadOnly Property TemplateID As Integer
+        Get
+            Return DbInt(cmbTemplateName.Value)
+        End Get
+    End Property
+
+    Private Sub cmdApply_Click(sender As Object, e As EventArgs) Handles cmdApply.Click
+        If cmbTemplateName.ValueIsDbNull Then
+            MsgBox("Please select a template from the drop down menu.", MsgBoxStyle.OkOnly, "Error Message")
+            Exit Sub
+        End If
+        Me.DialogResult = DialogResult.OK
+    End Sub
+
     Private Sub cmdClose_Click(sender As Object, e As EventArgs) Handles cmdClose.Click
         Me.Close()
     End Sub
