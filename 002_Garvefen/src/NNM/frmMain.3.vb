@@ -17,10 +17,6 @@ Namespace NNM
 
         End Sub
 
-        ''' <summary>
-        ''' There is no Handles clause. This handler, and the others here without one, fire only
-        ''' when attached with AddHandler.
-        ''' </summary>
         Private Sub mnuSpecialExam_Click(sender As Object, e As EventArgs) Handles mnuSpecialExam.Click
             Dim f As New frmSpecialExamCodeEnterID()
             f.ShowDialog()
