@@ -244,6 +244,8 @@ Namespace C1.Win.C1Command
 
         Private _tabVisible As Boolean = True
 
+        Public Property CaptionText As String
+
         Public Property TabVisible As Boolean
             Get
                 Return _tabVisible

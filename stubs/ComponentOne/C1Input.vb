@@ -264,6 +264,8 @@ Namespace C1.Win.C1Input
         Public Property FormatType As FormatTypeEnum
         Public Property CustomFormat As String = ""
         Public Property EditMask As String = ""
+        Public Property TrimEnd As Boolean = True
+        Public Property BorderColor As Color
         Public Property DateTimeInput As Boolean = True
         Public Property InitialSelection As InitialSelectionEnum
         Public ReadOnly Property DisplayFormat As New FormatInfo
@@ -574,6 +576,7 @@ Namespace C1.Win.C1Input
         Public Property VisualStyleBaseStyle As VisualStyle
         Public Property CurrentCulture As CultureInfo
         Public Property ShowClearButton As Boolean
+        Public Property ShowTodayButton As Boolean
         Public Property TitleFont As Font
         Public Property DayNamesFont As Font
         Public Sub New()
@@ -618,6 +621,7 @@ Namespace C1.Win.C1Input
         Inherits C1DropDownControl
 
         Public Property Increment As Object = 1
+        Public Property FormatNumber As String = ""
 
         Public Sub New()
             DataType = GetType(Double)
@@ -765,6 +769,13 @@ Namespace C1.Win.C1Input
         Public Property CustomFormat As String = ""
         Public Property NullText As String = ""
         Public Property TextDetached As Boolean
+        Public Property UserCultureOverride As Boolean
+
+        Public ReadOnly Property ValueIsDbNull As Boolean
+            Get
+                Return IsDBNull(_value)
+            End Get
+        End Property
 
         Public Property Value As Object
             Get
@@ -826,12 +837,28 @@ Namespace C1.Win.C1Input
         End Sub
     End Class
 
+    ''' <summary>A check box whose Value is True, False or DBNull (indeterminate).</summary>
     Public Class C1CheckBox
         Inherits CheckBox
         Implements ISupportInitialize
 
         Public Property VisualStyle As VisualStyle
         Public Property VisualStyleBaseStyle As VisualStyle
+        Public Property BorderStyle As BorderStyle
+        Public Property BorderColor As Color
+
+        Public Property Value As Object
+            Get
+                Return If(CheckState = CheckState.Indeterminate, DBNull.Value, CObj(Checked))
+            End Get
+            Set(value As Object)
+                If value Is Nothing OrElse IsDBNull(value) Then
+                    CheckState = If(ThreeState, CheckState.Indeterminate, CheckState.Unchecked)
+                Else
+                    Checked = CBool(value)
+                End If
+            End Set
+        End Property
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
