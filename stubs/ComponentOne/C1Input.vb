@@ -424,6 +424,11 @@ Namespace C1.Win.C1Input
             If MyBase.Text <> s Then MyBase.Text = s
         End Sub
 
+        Protected Overrides Sub OnCreateControl()
+            MyBase.OnCreateControl()
+            ShowValueText()
+        End Sub
+
         Protected Overridable Sub ProcessKeyPress(e As KeyPressEventArgs)
             If e.KeyChar = ChrW(13) AndAlso Not Multiline AndAlso Not TextDetached Then
                 If UpdateValueWithCurrentText() Then ShowValueText()

@@ -81,7 +81,7 @@ Namespace C1.Win.C1SplitContainer
         End Sub
 
         Private Function PanelList() As List(Of C1SplitterPanel)
-            Return Controls.OfType(Of C1SplitterPanel)().Reverse().ToList()
+            Return Controls.OfType(Of C1SplitterPanel)().ToList()
         End Function
 
         Protected Overrides Sub OnLayout(e As LayoutEventArgs)
