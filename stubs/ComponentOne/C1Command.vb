@@ -37,10 +37,6 @@ Namespace C1.Win.C1Command
 
     Public Class ClickEventArgs
         Inherits EventArgs
-        Public Sub New(command As C1Command)
-            Me.Command = command
-        End Sub
-        Public ReadOnly Property Command As C1Command
     End Class
 
     Public Delegate Sub ClickEventHandler(sender As Object, e As ClickEventArgs)
@@ -56,10 +52,9 @@ Namespace C1.Win.C1Command
         Public Property ShortcutText As String = ""
         Public Property Image As Image
         Public Property Visible As Boolean = True
-        Public Property Enabled As Boolean = True
 
         Public Sub Invoke()
-            If Enabled Then OnClick(New ClickEventArgs(Me))
+            OnClick(New ClickEventArgs())
         End Sub
 
         Protected Overridable Sub OnClick(e As ClickEventArgs)
@@ -141,10 +136,6 @@ Namespace C1.Win.C1Command
 
     Public Class SelectedIndexChangingEventArgs
         Inherits CancelEventArgs
-        Public Sub New(newIndex As Integer)
-            Me.NewIndex = newIndex
-        End Sub
-        Public ReadOnly Property NewIndex As Integer
     End Class
 
     Public Delegate Sub SelectedIndexChangingEventHandler(sender As Object, e As SelectedIndexChangingEventArgs)
@@ -226,7 +217,7 @@ Namespace C1.Win.C1Command
         End Sub
 
         Protected Overrides Sub OnSelecting(e As TabControlCancelEventArgs)
-            Dim args As New SelectedIndexChangingEventArgs(e.TabPageIndex)
+            Dim args As New SelectedIndexChangingEventArgs()
             RaiseEvent SelectedIndexChanging(Me, args)
             If args.Cancel Then e.Cancel = True
             MyBase.OnSelecting(e)

@@ -145,16 +145,11 @@ Namespace C1.Win.C1Input
         Public Property ShowErrorMessage As Boolean = True
         Public Property ErrorMessage As String = ""
         Public Property ErrorMessageCaption As String = ""
-        Public Property ValueOnError As Object = DBNull.Value
     End Class
 
     Public Class CustomPlaceholder
         Public Sub New(placeholder As Char, optional_ As Boolean, allowedChars As String, caseSensitive As Boolean, exclude As Boolean)
-            Me.Placeholder = placeholder
-            Me.AllowedChars = allowedChars
         End Sub
-        Public Property Placeholder As Char
-        Public Property AllowedChars As String
     End Class
 
     Public Class MaskInfo
@@ -220,19 +215,12 @@ Namespace C1.Win.C1Input
             Me.Delta = delta
         End Sub
         Public ReadOnly Property Delta As Integer
-        Public Property Done As Boolean
     End Class
 
     Public Delegate Sub UpDownButtonClickEventHandler(sender As Object, e As UpDownButtonClickEventArgs)
 
     Public Class ValidationErrorEventArgs
         Inherits EventArgs
-        Public Sub New(reason As ErrorReasonEnum, errorInfo As ErrorInfo)
-            Me.Reason = reason
-            Me.ErrorInfo = errorInfo
-        End Sub
-        Public ReadOnly Property Reason As ErrorReasonEnum
-        Public ReadOnly Property ErrorInfo As ErrorInfo
     End Class
 
     Public Delegate Sub ValidationErrorEventHandler(sender As Object, e As ValidationErrorEventArgs)
@@ -406,13 +394,13 @@ Namespace C1.Win.C1Input
                 Value = v
                 Return True
             End If
-            RaiseEvent ValidationError(Me, New ValidationErrorEventArgs(reason, ErrorInfo))
+            RaiseEvent ValidationError(Me, New ValidationErrorEventArgs())
             If ErrorInfo.ShowErrorMessage Then
                 MessageBox.Show(If(ErrorInfo.ErrorMessage = "", "The value is not valid.", ErrorInfo.ErrorMessage), ErrorInfo.ErrorMessageCaption)
             End If
             Select Case ErrorInfo.ErrorAction
                 Case ErrorActionEnum.ResetValue, ErrorActionEnum.RevertValue : ShowValueText()
-                Case ErrorActionEnum.SetValueOnError : Value = ErrorInfo.ValueOnError : _lastParseFailed = False
+                Case ErrorActionEnum.SetValueOnError : Value = DBNull.Value : _lastParseFailed = False
             End Select
             Return False
         End Function
@@ -615,7 +603,6 @@ Namespace C1.Win.C1Input
 
         Protected Overrides Sub OnUpDownButtonClick(e As UpDownButtonClickEventArgs)
             MyBase.OnUpDownButtonClick(e)
-            If e.Done Then Return
             UpdateValueWithCurrentText()
             Value = If(TypeOf Value Is Date, CDate(Value).AddDays(e.Delta), Date.Today)
         End Sub
@@ -625,7 +612,6 @@ Namespace C1.Win.C1Input
     Public Class C1NumericEdit
         Inherits C1DropDownControl
 
-        Public Property Increment As Object = 1
         Public Property FormatNumber As String = ""
 
         Public Sub New()
@@ -635,9 +621,8 @@ Namespace C1.Win.C1Input
 
         Protected Overrides Sub OnUpDownButtonClick(e As UpDownButtonClickEventArgs)
             MyBase.OnUpDownButtonClick(e)
-            If e.Done Then Return
             Dim current = If(IsDBNull(Value), 0.0, CDbl(Value))
-            Dim stepped = current + CDbl(Increment) * e.Delta
+            Dim stepped = current + e.Delta
             If PostValidation.ValidateValuesAndIntervals(CoerceValue(stepped), ErrorInfo) Then Value = stepped
         End Sub
     End Class
@@ -658,7 +643,6 @@ Namespace C1.Win.C1Input
         Public Property ItemsDataSource As Object
         Public Property ItemsDisplayMember As String = ""
         Public Property ItemsValueMember As String = ""
-        Public Property MaxDropDownItems As Integer = 8
 
         Public Sub New()
             DataType = GetType(Object)
@@ -721,12 +705,6 @@ Namespace C1.Win.C1Input
             End Get
         End Property
 
-        Public ReadOnly Property SelectedValue As Object
-            Get
-                Return _selectedValue
-            End Get
-        End Property
-
         Protected Overridable Sub OnSelectedIndexChanged()
             RaiseEvent SelectedIndexChanged(Me, EventArgs.Empty)
         End Sub
@@ -742,7 +720,7 @@ Namespace C1.Win.C1Input
                 _list.Items.Add(ItemText(i))
             Next
             If _selectedIndex < _list.Items.Count Then _list.SelectedIndex = _selectedIndex
-            DropDownForm.ClientSize = New Size(Width, Math.Max(1, Math.Min(_list.Items.Count, MaxDropDownItems)) * _list.ItemHeight + 4)
+            DropDownForm.ClientSize = New Size(Width, Math.Max(1, Math.Min(_list.Items.Count, 8)) * _list.ItemHeight + 4)
             MyBase.OpenDropDown()
             _list.Focus()
         End Sub
@@ -757,7 +735,7 @@ Namespace C1.Win.C1Input
         Protected Overrides Sub OnUpDownButtonClick(e As UpDownButtonClickEventArgs)
             MyBase.OnUpDownButtonClick(e)
             Dim i = _selectedIndex - e.Delta
-            If Not e.Done AndAlso i >= 0 AndAlso i < SourceList().Count Then SelectedIndex = i
+            If i >= 0 AndAlso i < SourceList().Count Then SelectedIndex = i
         End Sub
     End Class
 

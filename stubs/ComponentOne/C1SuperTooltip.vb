@@ -8,10 +8,6 @@ Namespace C1.Win.C1SuperTooltip
 
     Public Class PopupEventArgs
         Inherits CancelEventArgs
-        Public Sub New(control As Control)
-            Me.Control = control
-        End Sub
-        Public ReadOnly Property Control As Control
     End Class
 
     Public Delegate Sub PopupEventHandler(sender As Object, e As PopupEventArgs)
@@ -34,7 +30,7 @@ Namespace C1.Win.C1SuperTooltip
         End Sub
 
         Private Sub BasePopup(sender As Object, e As System.Windows.Forms.PopupEventArgs)
-            Dim args As New PopupEventArgs(TryCast(e.AssociatedControl, Control))
+            Dim args As New PopupEventArgs()
             RaiseEvent Popup(Me, args)
             e.Cancel = args.Cancel
             If Not e.Cancel Then _shownOn = e.AssociatedWindow

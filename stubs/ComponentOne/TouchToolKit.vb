@@ -5,22 +5,22 @@ Namespace C1.Win.TouchToolKit
     Public Class ZoomBoundsInfo
         Public Sub New(currentBounds As Rectangle, factor As Single)
             Me.CurrentBounds = currentBounds
-            Me.Factor = factor
+            _factor = factor
         End Sub
+        Private ReadOnly _factor As Single
         Public ReadOnly Property CurrentBounds As Rectangle
-        Public ReadOnly Property Factor As Single
         Public Function Zoom(bounds As Rectangle) As Rectangle
-            Return New Rectangle(CInt(bounds.X * Factor), CInt(bounds.Y * Factor), CInt(bounds.Width * Factor), CInt(bounds.Height * Factor))
+            Return New Rectangle(CInt(bounds.X * _factor), CInt(bounds.Y * _factor), CInt(bounds.Width * _factor), CInt(bounds.Height * _factor))
         End Function
     End Class
 
     Public Class ZoomFontInfo
         Public Sub New(factor As Single)
-            Me.Factor = factor
+            _factor = factor
         End Sub
-        Public ReadOnly Property Factor As Single
+        Private ReadOnly _factor As Single
         Public Function Zoom(font As Font) As Font
-            Return New Font(font.FontFamily, font.Size * Factor, font.Style, font.Unit)
+            Return New Font(font.FontFamily, font.Size * _factor, font.Style, font.Unit)
         End Function
     End Class
 
