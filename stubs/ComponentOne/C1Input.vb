@@ -149,7 +149,9 @@ Namespace C1.Win.C1Input
 
     Public Class CustomPlaceholder
         Public Sub New(placeholder As Char, optional_ As Boolean, allowedChars As String, caseSensitive As Boolean, exclude As Boolean)
+            Me.Placeholder = placeholder
         End Sub
+        Friend ReadOnly Placeholder As Char
     End Class
 
     Public Class MaskInfo
@@ -421,8 +423,34 @@ Namespace C1.Win.C1Input
             If e.KeyChar = ChrW(13) AndAlso Not Multiline AndAlso Not TextDetached Then
                 If UpdateValueWithCurrentText() Then ShowValueText()
                 e.Handled = True
+            ElseIf EditMask <> "" AndAlso Not Char.IsControl(e.KeyChar) AndAlso Not [ReadOnly] Then
+                TypeMasked(e)
             End If
         End Sub
+
+        ''' <summary>Typing in a masked box overwrites the character under the caret and adds the mask's literals
+        ''' (such as "/" or ":") itself.</summary>
+        Private Sub TypeMasked(e As KeyPressEventArgs)
+            Dim t = MyBase.Text
+            Dim pos = SelectionStart
+            Dim literalKey = Not IsMaskPlaceholder(e.KeyChar) AndAlso EditMask.IndexOf(e.KeyChar) >= 0
+            e.Handled = True
+            Do While pos < EditMask.Length AndAlso Not IsMaskPlaceholder(EditMask(pos))
+                If pos >= t.Length Then t &= EditMask(pos)
+                pos += 1
+                If literalKey AndAlso e.KeyChar = EditMask(pos - 1) Then Exit Do
+            Loop
+            If pos < EditMask.Length AndAlso Not literalKey Then
+                t = If(pos < t.Length, t.Remove(pos, 1).Insert(pos, e.KeyChar), t & e.KeyChar)
+                pos += 1
+            End If
+            MyBase.Text = t
+            SelectionStart = pos
+        End Sub
+
+        Private Function IsMaskPlaceholder(c As Char) As Boolean
+            Return "09#L?Aa&C".IndexOf(c) >= 0 OrElse MaskInfo.CustomPlaceholders.Any(Function(p) p.Placeholder = c)
+        End Function
 
         Protected Overridable Sub ProcessKeyDown(e As KeyEventArgs)
         End Sub
