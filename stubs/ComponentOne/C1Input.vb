@@ -570,7 +570,9 @@ Namespace C1.Win.C1Input
         Protected Overrides Sub ProcessKeyDown(e As KeyEventArgs)
             MyBase.ProcessKeyDown(e)
             If e.Handled OrElse [ReadOnly] Then Return
-            If e.KeyCode = Keys.F4 OrElse (e.Alt AndAlso e.KeyCode = Keys.Down) Then
+            If DropDownStyle = DropDownStyle.DropDownList AndAlso e.KeyCode = Keys.Delete Then
+                e.Handled = True
+            ElseIf e.KeyCode = Keys.F4 OrElse (e.Alt AndAlso e.KeyCode = Keys.Down) Then
                 If DroppedDown Then CloseDropDown() Else OpenDropDown()
                 e.Handled = True
             ElseIf InterceptArrowKeys AndAlso (e.KeyCode = Keys.Up OrElse e.KeyCode = Keys.Down) Then
@@ -580,7 +582,7 @@ Namespace C1.Win.C1Input
         End Sub
 
         Protected Overrides Sub ProcessKeyPress(e As KeyPressEventArgs)
-            If DropDownStyle = DropDownStyle.DropDownList AndAlso Not Char.IsControl(e.KeyChar) Then e.Handled = True : Return
+            If DropDownStyle = DropDownStyle.DropDownList AndAlso e.KeyChar <> ChrW(13) Then e.Handled = True : Return
             MyBase.ProcessKeyPress(e)
         End Sub
 
