@@ -504,7 +504,7 @@ Namespace C1.Win.C1Input
 
         Public Event UpDownButtonClick As UpDownButtonClickEventHandler
 
-        Public ReadOnly Property DropDownForm As New Form With {.FormBorderStyle = FormBorderStyle.None, .ShowInTaskbar = False, .StartPosition = FormStartPosition.Manual, .KeyPreview = True}
+        Public ReadOnly Property DropDownForm As New Form With {.FormBorderStyle = FormBorderStyle.None, .ShowInTaskbar = False, .StartPosition = FormStartPosition.Manual, .KeyPreview = True, .TopMost = True}
         Public ReadOnly Property DroppedDown As Boolean
         Public Property DropDownStyle As DropDownStyle
         Public Property MouseClickPassThrough As Boolean
@@ -549,7 +549,7 @@ Namespace C1.Win.C1Input
         Public Overridable Sub OpenDropDown()
             If DroppedDown OrElse [ReadOnly] OrElse Not Enabled Then Return
             DropDownForm.Location = PointToScreen(New Point(0, Height))
-            DropDownForm.Show(FindForm())
+            DropDownForm.Show()
             _DroppedDown = True
         End Sub
 
@@ -565,6 +565,11 @@ Namespace C1.Win.C1Input
 
         Protected Overridable Sub OnUpDownButtonClick(e As UpDownButtonClickEventArgs)
             RaiseEvent UpDownButtonClick(Me, e)
+        End Sub
+
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            If disposing Then DropDownForm.Dispose()
+            MyBase.Dispose(disposing)
         End Sub
 
         Protected Overrides Sub ProcessKeyDown(e As KeyEventArgs)
