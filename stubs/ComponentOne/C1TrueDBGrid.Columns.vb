@@ -24,6 +24,7 @@ Namespace C1.Win.C1TrueDBGrid
         Public Property FilterText As String = ""
         Public Property FooterText As String = ""
         Public Property Level As Integer
+        Public Property Editor As Control
 
         Public Sub New()
         End Sub
@@ -444,6 +445,7 @@ Namespace C1.Win.C1TrueDBGrid
         Public Property AllowRowSelect As Boolean = True
         Public Property AllowRowSizing As RowSizingEnum
         Public Property AllowHorizontalSizing As Boolean = True
+        Public Property AllowVerticalSizing As Boolean = True
         Public Property AlternatingRowStyle As Boolean
         Public Property ExtendRightColumn As Boolean
         Public Property FetchRowStyles As Boolean

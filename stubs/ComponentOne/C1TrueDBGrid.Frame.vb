@@ -50,6 +50,7 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
 
 #Region "Look (plain settings)"
         Public Property AllowColMove As Boolean = True
+        Public Property AllowDrag As Boolean
         Public Property AllowColSelect As Boolean = True
         Public Property AllowFilter As Boolean = True
         Public Property AllowRowSelect As Boolean = True
@@ -213,7 +214,8 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
             If IsCurrentCellInEditMode Then CancelEdit()
             _ds = dataSource : _dm = newDisplayMember.BindingMember
             If _ds IsNot Nothing Then
-                Dim props = ListBindingHelper.GetListItemProperties(_ds, _dm, Nothing)
+                Dim l = BoundList()
+                Dim props = If(TypeOf l Is ITypedList, DirectCast(l, ITypedList).GetItemProperties(Nothing), ListBindingHelper.GetListItemProperties(l))
                 Dim names = props.Cast(Of PropertyDescriptor)().Select(Function(p) p.Name).ToList()
                 Dim same = names.SequenceEqual(Columns.Cast(Of C1DataColumn)().Select(Function(c) c.DataField))
                 If Not _holdFields OrElse Columns.Count = 0 OrElse (Not UserColumns AndAlso Not same) Then
@@ -234,6 +236,7 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
                 Layouting = False
             End Try
             LayoutNow()
+            _lastRow = CurrentCellAddress.Y : _lastCol = CurrentColIndex()
         End Sub
 
         ''' <summary>Binds again to the same list.</summary>
@@ -358,12 +361,7 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
 
         Private Function MakeColumn(sp As Split, dc As C1DisplayColumn) As DataGridViewColumn
             Dim col = dc.DataColumn
-            Dim gc As DataGridViewColumn
-            If col.ValueItems.Presentation = PresentationEnum.CheckBox Then
-                gc = New DataGridViewCheckBoxColumn()
-            Else
-                gc = New DataGridViewTextBoxColumn()
-            End If
+            Dim gc As New DataGridViewTextBoxColumn()
             gc.Tag = dc
             gc.Name = col.DataField
             gc.DataPropertyName = col.DataField
@@ -534,6 +532,10 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
             Return rowAt >= 0 AndAlso colAt >= 0
         End Function
 
+        Public Function PointAt(p As Point) As PointAtEnum
+            Return PointAt(p.X, p.Y)
+        End Function
+
         Public Function PointAt(x As Integer, y As Integer) As PointAtEnum
             Dim h = HitTest(x, y)
             Select Case h.Type
@@ -571,6 +573,36 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
 
         Public Sub UpdateData()
             Update()
+        End Sub
+
+        ''' <summary>The control editing the current cell, or Nothing.</summary>
+        Public ReadOnly Property Editor As Control
+            Get
+                Return EditingControl
+            End Get
+        End Property
+
+        Public Property SelectionLength As Integer
+            Get
+                Dim t = TryCast(EditingControl, TextBoxBase)
+                Return If(t Is Nothing, 0, t.SelectionLength)
+            End Get
+            Set(value As Integer)
+                Dim t = TryCast(EditingControl, TextBoxBase)
+                If t IsNot Nothing Then t.SelectionLength = value
+            End Set
+        End Property
+
+        Public ReadOnly Property CurrentDataBoundItem As Object
+            Get
+                Return RowItem(Row)
+            End Get
+        End Property
+
+        ''' <summary>Makes a cell current: row, and display column of the current split.</summary>
+        Public Sub SetActiveCell(row As Integer, col As Integer)
+            Me.Row = row
+            Me.Col = col
         End Sub
 
         Public Property EditActive As Boolean
@@ -624,16 +656,16 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
             e.ThrowException = False
         End Sub
 
-        ''' <summary>Display text through the column's value items, translation and number format; check boxes get a Boolean.</summary>
+        Friend Shared Function IsCheckBox(dc As C1DisplayColumn) As Boolean
+            Return dc IsNot Nothing AndAlso dc.DataColumn.ValueItems.Presentation = PresentationEnum.CheckBox
+        End Function
+
+        ''' <summary>Display text through the column's value items, translation and number format (none for check boxes, which are drawn).</summary>
         Protected Overrides Sub OnCellFormatting(e As DataGridViewCellFormattingEventArgs)
             MyBase.OnCellFormatting(e)
             Dim dc = DisplayColumnAt(e.ColumnIndex)
             If dc Is Nothing OrElse e.RowIndex < 0 Then Return
-            If TypeOf MyBase.Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn Then
-                e.Value = dc.DataColumn.ValueItems.IsChecked(e.Value)
-            Else
-                e.Value = dc.DataColumn.FormatValue(e.Value, e.RowIndex)
-            End If
+            e.Value = If(IsCheckBox(dc), "", dc.DataColumn.FormatValue(e.Value, e.RowIndex))
             e.FormattingApplied = True
             CellLook(dc, e.RowIndex, e.CellStyle)
         End Sub
@@ -643,7 +675,7 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
             If AlternatingRows Then st.ApplyTo(cs)
         End Sub
 
-        ''' <summary>Typed text back to the column's value (value item translation); check boxes to the value item for that state.</summary>
+        ''' <summary>Typed text back to the column's value (value item and drop-down translation).</summary>
         Protected Overrides Sub OnCellParsing(e As DataGridViewCellParsingEventArgs)
             MyBase.OnCellParsing(e)
             Dim dc = DisplayColumnAt(e.ColumnIndex)
@@ -651,11 +683,7 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
             Dim col = dc.DataColumn
             Dim t = If(e.DesiredType, GetType(Object))
             Try
-                If TypeOf e.Value Is Boolean AndAlso TypeOf MyBase.Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn Then
-                    e.Value = ToFieldType(col.ValueItems.CheckedValue(CBool(e.Value), t), t)
-                Else
-                    e.Value = ToFieldType(col.ParseText(Convert.ToString(e.Value)), t)
-                End If
+                e.Value = ToFieldType(col.ParseText(Convert.ToString(e.Value)), t)
                 e.ParsingApplied = True
             Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
             End Try

@@ -103,6 +103,7 @@ Namespace C1.Win.C1TrueDBGrid
             MyBase.OnCellBeginEdit(e)
             Dim dc = DisplayColumnAt(e.ColumnIndex)
             If e.Cancel OrElse dc Is Nothing Then Return
+            If IsCheckBox(dc) Then e.Cancel = True : Return
             Dim be As New BeforeColEditEventArgs(DisplayIndex(dc), dc, Nothing)
             OnBeforeColEdit(be)
             e.Cancel = be.Cancel
@@ -111,7 +112,9 @@ Namespace C1.Win.C1TrueDBGrid
         Protected Overrides Sub OnCellEndEdit(e As DataGridViewCellEventArgs)
             MyBase.OnCellEndEdit(e)
             Dim dc = DisplayColumnAt(e.ColumnIndex)
-            If dc IsNot Nothing AndAlso Not Layouting Then RaiseEvent AfterColEdit(Me, New ColEventArgs(DisplayIndex(dc), dc))
+            If dc Is Nothing OrElse Layouting Then Return
+            If _committed Then _committed = False : RaiseEvent AfterColUpdate(Me, New ColEventArgs(DisplayIndex(dc), dc))
+            RaiseEvent AfterColEdit(Me, New ColEventArgs(DisplayIndex(dc), dc))
         End Sub
 
         ''' <summary>Raises BeforeColUpdate for a new value of a cell; False when a handler cancelled it.</summary>
@@ -129,7 +132,6 @@ Namespace C1.Win.C1TrueDBGrid
         End Function
 
         Private Function EditedValue(dc As C1DisplayColumn, formatted As Object) As Object
-            If TypeOf formatted Is Boolean Then Return dc.DataColumn.ValueItems.CheckedValue(CBool(formatted), dc.DataColumn.DataType)
             Return dc.DataColumn.ParseText(Convert.ToString(formatted))
         End Function
 
@@ -142,7 +144,8 @@ Namespace C1.Win.C1TrueDBGrid
             If Layouting OrElse e.Cancel Then Return
             Dim dc = DisplayColumnAt(e.ColumnIndex)
             If dc Is Nothing Then Return
-            If IsCurrentCellDirty Then
+            Dim col = dc.DataColumn
+            If IsCurrentCellInEditMode AndAlso Convert.ToString(e.FormattedValue) <> col.FormatValue(col.CellValue(e.RowIndex), e.RowIndex) Then
                 Dim replaced As Boolean
                 If Not BeforeUpdate(dc, e.RowIndex, EditedValue(dc, e.FormattedValue), replaced) Then
                     CancelEdit() : e.Cancel = True : Return
@@ -168,26 +171,12 @@ Namespace C1.Win.C1TrueDBGrid
             If ce.Cancel Then e.Cancel = True
         End Sub
 
-        Protected Overrides Sub OnCellValueChanged(e As DataGridViewCellEventArgs)
-            MyBase.OnCellValueChanged(e)
-            If Not _committed Then Return
-            _committed = False
-            Dim dc = DisplayColumnAt(e.ColumnIndex)
-            If dc IsNot Nothing Then RaiseEvent AfterColUpdate(Me, New ColEventArgs(DisplayIndex(dc), dc))
-        End Sub
 
-        ''' <summary>A check box is committed as soon as it is clicked.</summary>
-        Protected Overrides Sub OnCurrentCellDirtyStateChanged(e As EventArgs)
-            MyBase.OnCurrentCellDirtyStateChanged(e)
-            If Not IsCurrentCellDirty OrElse Not TypeOf CurrentCell Is DataGridViewCheckBoxCell Then Return
-            Dim dc = CurrentDisplayColumn(), replaced As Boolean
-            If BeforeUpdate(dc, CurrentCell.RowIndex, EditedValue(dc, CurrentCell.EditedFormattedValue), replaced) AndAlso Not replaced Then
-                _committed = True
-                CommitEdit(DataGridViewDataErrorContexts.Commit)
-            Else
-                CancelEdit()
-                If replaced Then SetCellValue(CurrentCell.RowIndex, dc.DataColumn, PendingValue)
-            End If
+        ''' <summary>Check box cells toggle on click or Space, through BeforeColUpdate/AfterColUpdate.</summary>
+        Private Sub ToggleCheck(dc As C1DisplayColumn)
+            If dc.Locked OrElse dc.DataColumn.ReadOnly OrElse Not AllowUpdate OrElse MyBase.ReadOnly Then Return
+            Dim vi = dc.DataColumn.ValueItems
+            ChooseValue(dc, vi.CheckedValue(Not vi.IsChecked(dc.DataColumn.Value), dc.DataColumn.DataType))
         End Sub
 
         Protected Overrides Function ProcessDataGridViewKey(e As KeyEventArgs) As Boolean
@@ -200,6 +189,7 @@ Namespace C1.Win.C1TrueDBGrid
             End Select
             Try
                 Dim dc = CurrentDisplayColumn()
+                If e.KeyCode = Keys.Space AndAlso IsCheckBox(dc) AndAlso Not IsCurrentCellInEditMode Then ToggleCheck(dc) : Return True
                 If e.KeyCode = Keys.F4 OrElse (e.Alt AndAlso e.KeyCode = Keys.Down) Then
                     If dc IsNot Nothing AndAlso dc.DataColumn.DropDown IsNot Nothing Then OpenDropDown(dc) : Return True
                 End If
@@ -263,6 +253,14 @@ Namespace C1.Win.C1TrueDBGrid
         Protected Overrides Sub OnCellPainting(e As DataGridViewCellPaintingEventArgs)
             MyBase.OnCellPainting(e)
             Dim dc = DisplayColumnAt(e.ColumnIndex)
+            If e.RowIndex >= 0 AndAlso IsCheckBox(dc) Then
+                e.Paint(e.CellBounds, DataGridViewPaintParts.All And Not DataGridViewPaintParts.ContentForeground)
+                Dim box As New Rectangle(e.CellBounds.Left + (e.CellBounds.Width - 13) \ 2, e.CellBounds.Top + (e.CellBounds.Height - 13) \ 2, 13, 13)
+                Dim isOn = dc.DataColumn.ValueItems.IsChecked(dc.DataColumn.CellValue(e.RowIndex))
+                ControlPaint.DrawCheckBox(e.Graphics, box, If(isOn, ButtonState.Checked, ButtonState.Normal) Or ButtonState.Flat)
+                e.Handled = True
+                Return
+            End If
             If e.RowIndex < 0 OrElse Not HasButton(dc) OrElse Not (dc.ButtonAlways OrElse CurrentCellAddress = New Point(e.ColumnIndex, e.RowIndex)) Then Return
             e.Paint(e.CellBounds, DataGridViewPaintParts.All)
             Dim b As New Rectangle(e.CellBounds.Right - 17, e.CellBounds.Top + 1, 16, e.CellBounds.Height - 3)
@@ -289,6 +287,8 @@ Namespace C1.Win.C1TrueDBGrid
             Dim dc = DisplayColumnAt(e.ColumnIndex)
             If e.ColumnIndex < 0 Then
                 RowSelectorClick(e.RowIndex)
+            ElseIf IsCheckBox(dc) Then
+                ToggleCheck(dc)
             ElseIf HasButton(dc) AndAlso (_buttonWasCurrent OrElse dc.ButtonAlways) AndAlso ButtonRect(e.ColumnIndex, e.RowIndex).Contains(PointToClient(MousePosition)) Then
                 If dc.DataColumn.DropDown IsNot Nothing Then OpenDropDown(dc) Else RaiseEvent ButtonClick(Me, New ColEventArgs(DisplayIndex(dc), dc))
             ElseIf dc IsNot Nothing AndAlso dc.AutoDropDown AndAlso dc.DataColumn.DropDown IsNot Nothing AndAlso Not dc.Locked Then
