@@ -8,7 +8,7 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
     Public Class Frame
         Inherits DataGridView
 
-        Private _ds As Object, _dm As String = ""
+        Private _ds As Object, _dm As String = "", _list As IList
         Private _layoutDirty As Boolean, _layoutPosted As Boolean
         Private _allowUpdate As Boolean = True, _allowAddNew As Boolean, _allowDelete As Boolean
         Private _rowHeight As Integer
@@ -213,8 +213,9 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
         Protected Overridable Sub SetDataSource(dataSource As Object, newDisplayMember As BindingMemberInfo, force As Boolean)
             If IsCurrentCellInEditMode Then CancelEdit()
             _ds = dataSource : _dm = newDisplayMember.BindingMember
-            If _ds IsNot Nothing Then
-                Dim l = BoundList()
+            _list = If(_ds Is Nothing, Nothing, TryCast(ListBindingHelper.GetList(_ds, _dm), IList))
+            If _list IsNot Nothing Then
+                Dim l = _list
                 Dim props = If(TypeOf l Is ITypedList, DirectCast(l, ITypedList).GetItemProperties(Nothing), ListBindingHelper.GetListItemProperties(l))
                 Dim names = props.Cast(Of PropertyDescriptor)().Select(Function(p) p.Name).ToList()
                 Dim same = names.SequenceEqual(Columns.Cast(Of C1DataColumn)().Select(Function(c) c.DataField))
@@ -230,8 +231,7 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
             Layouting = True
             Try
                 MyBase.DataSource = Nothing
-                MyBase.DataMember = _dm
-                MyBase.DataSource = _ds
+                MyBase.DataSource = _list
             Finally
                 Layouting = False
             End Try
@@ -258,9 +258,9 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
             Return Nothing
         End Function
 
+        ''' <summary>The list the rows show (a table's DefaultView, the DataSet member's view ...); the Windows Forms grid is bound to it.</summary>
         Friend Function BoundList() As IList
-            If _ds Is Nothing Then Return Nothing
-            Return TryCast(ListBindingHelper.GetList(_ds, _dm), IList)
+            Return _list
         End Function
 
         ''' <summary>Number of data rows (the add-new row not counted).</summary>
@@ -567,7 +567,7 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
             If IsCurrentCellInEditMode Then EndEdit()
             Dim item = TryCast(RowItem(Row), IEditableObject)
             If item IsNot Nothing Then item.EndEdit()
-            Dim cm = If(BindingContext Is Nothing OrElse _ds Is Nothing, Nothing, TryCast(BindingContext(_ds, _dm), CurrencyManager))
+            Dim cm = If(BindingContext Is Nothing OrElse _list Is Nothing, Nothing, TryCast(BindingContext(_list), CurrencyManager))
             If cm IsNot Nothing Then cm.EndCurrentEdit()
         End Sub
 
