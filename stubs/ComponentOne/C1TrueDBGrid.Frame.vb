@@ -14,6 +14,8 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
         Private _rowHeight As Integer
         ''' <summary>Set while the view is rebuilt or sized by code, so no user events are raised.</summary>
         Friend Layouting As Boolean
+        ''' <summary>Set while code moves the current cell (no BeforeRowColChange then).</summary>
+        Friend Moving As Boolean
         ''' <summary>Columns were added by code (kept on rebinding), not made from the bound list.</summary>
         Friend UserColumns As Boolean
         ''' <summary>The column being committed in BeforeColUpdate and its typed value.</summary>
@@ -215,8 +217,7 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
             _ds = dataSource : _dm = newDisplayMember.BindingMember
             _list = If(_ds Is Nothing, Nothing, TryCast(ListBindingHelper.GetList(_ds, _dm), IList))
             If _list IsNot Nothing Then
-                Dim l = _list
-                Dim props = If(TypeOf l Is ITypedList, DirectCast(l, ITypedList).GetItemProperties(Nothing), ListBindingHelper.GetListItemProperties(l))
+                Dim props = ListProperties()
                 Dim names = props.Cast(Of PropertyDescriptor)().Select(Function(p) p.Name).ToList()
                 Dim same = names.SequenceEqual(Columns.Cast(Of C1DataColumn)().Select(Function(c) c.DataField))
                 If Not _holdFields OrElse Columns.Count = 0 OrElse (Not UserColumns AndAlso Not same) Then
@@ -246,6 +247,11 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
         Public Sub Rebind(holdFields As Boolean)
             SetDataBinding(_ds, _dm, holdFields)
         End Sub
+
+        Private Function ListProperties() As PropertyDescriptorCollection
+            If TypeOf _list Is ITypedList Then Return DirectCast(_list, ITypedList).GetItemProperties(Nothing)
+            Return ListBindingHelper.GetListItemProperties(_list)
+        End Function
 
         ''' <summary>The item shown at a row: a DataRowView for tables and views.</summary>
         Friend Function RowItem(row As Integer) As Object
@@ -364,7 +370,7 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
             Dim gc As New DataGridViewTextBoxColumn()
             gc.Tag = dc
             gc.Name = col.DataField
-            gc.DataPropertyName = col.DataField
+            If _list IsNot Nothing AndAlso ListProperties().Find(col.DataField, True) IsNot Nothing Then gc.DataPropertyName = col.DataField
             gc.HeaderText = col.Caption
             gc.Width = Math.Max(dc.Width, gc.MinimumWidth)
             gc.ReadOnly = dc.Locked OrElse col.ReadOnly OrElse sp.Locked OrElse Not _allowUpdate
@@ -474,9 +480,12 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
             If row < 0 OrElse row >= MyBase.Rows.Count OrElse MyBase.Columns.Count = 0 Then Return
             If gridCol < 0 Then gridCol = If(CurrentCell IsNot Nothing, CurrentCell.ColumnIndex, FirstVisibleGridColumn())
             If gridCol < 0 Then Return
+            Moving = True
             Try
                 CurrentCell = MyBase.Rows(row).Cells(gridCol)
             Catch ex As InvalidOperationException
+            Finally
+                Moving = False
             End Try
         End Sub
 

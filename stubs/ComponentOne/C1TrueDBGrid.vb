@@ -157,7 +157,7 @@ Namespace C1.Win.C1TrueDBGrid
                     _committed = True
                 End If
             End If
-            If _leaving Then Return
+            If _leaving OrElse Moving Then Return
             DestinationRow = e.RowIndex : DestinationCol = DisplayIndex(dc)
             If _keyDest >= 0 Then
                 DestinationRow = _keyDest
