@@ -253,6 +253,12 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
             Return ListBindingHelper.GetListItemProperties(_list)
         End Function
 
+        ''' <summary>Type of a field of the bound list (Object when unknown).</summary>
+        Friend Function FieldType(field As String) As Type
+            Dim p = If(_list Is Nothing OrElse field = "", Nothing, ListProperties().Find(field, True))
+            Return If(p Is Nothing, GetType(Object), p.PropertyType)
+        End Function
+
         ''' <summary>The item shown at a row: a DataRowView for tables and views.</summary>
         Friend Function RowItem(row As Integer) As Object
             If row >= 0 AndAlso row < MyBase.Rows.Count AndAlso Not MyBase.Rows(row).IsNewRow Then

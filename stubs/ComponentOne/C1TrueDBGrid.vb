@@ -37,7 +37,7 @@ Namespace C1.Win.C1TrueDBGrid
         Public Property DestinationRow As Integer
         Public Property DestinationCol As Integer
 
-        Private _leaving As Boolean, _keyDest As Integer = -1, _committed As Boolean
+        Private _committed As Boolean
         Private _moveDc As C1DisplayColumn, _buttonWasCurrent As Boolean
 
         Public Sub New()
@@ -132,13 +132,15 @@ Namespace C1.Win.C1TrueDBGrid
         End Function
 
         Private Function EditedValue(dc As C1DisplayColumn, formatted As Object) As Object
-            Return dc.DataColumn.ParseText(Convert.ToString(formatted))
+            Dim v = dc.DataColumn.ParseText(Convert.ToString(formatted))
+            Try
+                Return ToFieldType(v, FieldType(dc.DataColumn.DataField))
+            Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
+                Return v
+            End Try
         End Function
 
-        ''' <summary>
-        ''' Leaving a cell: BeforeColUpdate for an edited value (cancel puts the old value back and keeps
-        ''' the cell), then BeforeRowColChange unless the focus is leaving the grid.
-        ''' </summary>
+        ''' <summary>Leaving an edited cell: BeforeColUpdate (cancel puts the old value back and keeps the cell).</summary>
         Protected Overrides Sub OnCellValidating(e As DataGridViewCellValidatingEventArgs)
             MyBase.OnCellValidating(e)
             If Layouting OrElse e.Cancel Then Return
@@ -157,18 +159,6 @@ Namespace C1.Win.C1TrueDBGrid
                     _committed = True
                 End If
             End If
-            If _leaving OrElse Moving Then Return
-            DestinationRow = e.RowIndex : DestinationCol = DisplayIndex(dc)
-            If _keyDest >= 0 Then
-                DestinationRow = _keyDest
-            ElseIf MouseButtons <> MouseButtons.None Then
-                Dim h = HitTest(PointToClient(MousePosition).X, PointToClient(MousePosition).Y)
-                If h.RowIndex >= 0 Then DestinationRow = h.RowIndex
-                If h.ColumnIndex >= 0 Then DestinationCol = DisplayIndex(DisplayColumnAt(h.ColumnIndex))
-            End If
-            Dim ce As New CancelEventArgs
-            RaiseEvent BeforeRowColChange(Me, ce)
-            If ce.Cancel Then e.Cancel = True
         End Sub
 
 
@@ -179,43 +169,46 @@ Namespace C1.Win.C1TrueDBGrid
             ChooseValue(dc, vi.CheckedValue(Not vi.IsChecked(dc.DataColumn.Value), dc.DataColumn.DataType))
         End Sub
 
-        Protected Overrides Function ProcessDataGridViewKey(e As KeyEventArgs) As Boolean
-            Select Case e.KeyCode
-                Case Keys.Down, Keys.Enter : _keyDest = Row + 1
-                Case Keys.Up : _keyDest = Math.Max(Row - 1, 0)
-                Case Keys.PageDown : _keyDest = Math.Min(Row + VisibleRows, DataRowCount - 1)
-                Case Keys.PageUp : _keyDest = Math.Max(Row - VisibleRows, 0)
-                Case Else : _keyDest = Row
-            End Select
-            Try
-                Dim dc = CurrentDisplayColumn()
-                If e.KeyCode = Keys.Space AndAlso IsCheckBox(dc) AndAlso Not IsCurrentCellInEditMode Then ToggleCheck(dc) : Return True
-                If e.KeyCode = Keys.F4 OrElse (e.Alt AndAlso e.KeyCode = Keys.Down) Then
-                    If dc IsNot Nothing AndAlso dc.DataColumn.DropDown IsNot Nothing Then OpenDropDown(dc) : Return True
-                End If
-                Return MyBase.ProcessDataGridViewKey(e)
-            Finally
-                _keyDest = -1
-            End Try
+        ''' <summary>
+        ''' Before the user moves to another cell: the edited cell is committed first, then
+        ''' BeforeRowColChange (with DestinationRow/DestinationCol) may cancel the move.
+        ''' </summary>
+        Private Function AllowMove(destRow As Integer, destGridCol As Integer) As Boolean
+            If CurrentCell Is Nothing OrElse (destRow = CurrentCellAddress.Y AndAlso destGridCol = CurrentCellAddress.X) Then Return True
+            If IsCurrentCellInEditMode AndAlso Not EndEdit() Then Return False
+            DestinationRow = destRow : DestinationCol = DisplayIndex(DisplayColumnAt(destGridCol))
+            Dim ce As New CancelEventArgs
+            RaiseEvent BeforeRowColChange(Me, ce)
+            Return Not ce.Cancel
         End Function
 
-        Protected Overrides Sub OnLeave(e As EventArgs)
-            _leaving = True
-            Try
-                MyBase.OnLeave(e)
-            Finally
-                _leaving = False
-            End Try
+        Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+            Dim h = HitTest(e.X, e.Y)
+            If h.Type = DataGridViewHitTestType.Cell AndAlso Not AllowMove(h.RowIndex, h.ColumnIndex) Then Return
+            MyBase.OnMouseDown(e)
         End Sub
 
-        Protected Overrides Sub OnValidating(e As System.ComponentModel.CancelEventArgs)
-            _leaving = True
-            Try
-                MyBase.OnValidating(e)
-            Finally
-                _leaving = False
-            End Try
-        End Sub
+        Protected Overrides Function ProcessDataGridViewKey(e As KeyEventArgs) As Boolean
+            Dim dc = CurrentDisplayColumn()
+            If e.KeyCode = Keys.Space AndAlso IsCheckBox(dc) AndAlso Not IsCurrentCellInEditMode Then ToggleCheck(dc) : Return True
+            If (e.KeyCode = Keys.F4 OrElse (e.Alt AndAlso e.KeyCode = Keys.Down)) AndAlso dc IsNot Nothing AndAlso dc.DataColumn.DropDown IsNot Nothing Then OpenDropDown(dc) : Return True
+            If CurrentCell IsNot Nothing Then
+                Dim r = CurrentCellAddress.Y, c = CurrentCellAddress.X, last = DataRowCount - 1
+                Select Case e.KeyCode
+                    Case Keys.Down, Keys.Enter : r = Math.Min(r + 1, last)
+                    Case Keys.Up : r = Math.Max(r - 1, 0)
+                    Case Keys.PageDown : r = Math.Min(r + VisibleRows, last)
+                    Case Keys.PageUp : r = Math.Max(r - VisibleRows, 0)
+                    Case Keys.Right : c = Math.Min(c + 1, ColumnCount - 1)
+                    Case Keys.Left : c = Math.Max(c - 1, 0)
+                    Case Keys.Tab : If Not StandardTab Then c = If(e.Shift, c - 1, c + 1)
+                End Select
+                If c < 0 Then c = ColumnCount - 1 : r = Math.Max(r - 1, 0)
+                If c >= ColumnCount Then c = 0 : r = Math.Min(r + 1, last)
+                If Not AllowMove(r, c) Then Return True
+            End If
+            Return MyBase.ProcessDataGridViewKey(e)
+        End Function
 #End Region
 
 #Region "Look of cells"
