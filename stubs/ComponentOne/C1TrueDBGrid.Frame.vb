@@ -30,6 +30,7 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
             SelectionMode = DataGridViewSelectionMode.CellSelect
             RowHeadersWidth = 20
             StandardTab = True
+            SetStyle(ControlStyles.StandardClick Or ControlStyles.StandardDoubleClick, True)
             BackgroundColor = SystemColors.Window
             Columns = New C1DataColumnCollection(Me)
             Splits = New SplitCollection()
