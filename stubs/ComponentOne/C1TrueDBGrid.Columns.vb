@@ -128,10 +128,8 @@ Namespace C1.Win.C1TrueDBGrid
                 Case "FormatText Event"
                     Dim c = TryCast(Grid, C1TrueDBGrid)
                     If c IsNot Nothing Then s = c.RaiseFormatText(Me, row, s)
-                Case "Short Date", "Long Date", "Short Time", "Long Time", "General Date", "Medium Date", "Medium Time"
-                    If TypeOf v Is Date OrElse IsDate(v) Then s = Format(CDate(v), _numberFormat)
                 Case Else
-                    If TypeOf v Is IFormattable Then s = DirectCast(v, IFormattable).ToString(_numberFormat, Nothing)
+                    If TypeOf v Is IFormattable Then s = Format(v, _numberFormat)
             End Select
             Return s
         End Function
