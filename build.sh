@@ -4,6 +4,7 @@ set -euo pipefail
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
 PROJECTS=(
+  stubs/SqlServer/SqlServer.vbproj
   002_Garvefen/src/Garvefen.vbproj
   001_InterfaceManager/src/InterfaceManager.vbproj
   tests/Tests.vbproj
