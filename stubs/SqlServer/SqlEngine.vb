@@ -54,6 +54,8 @@ Public Class SqlEngine
     Private ReadOnly cn As SqliteConnection
     Private ReadOnly dbName As String
     Public NoCount As Boolean
+    ' SQLSTANDIN_LOG=1 prints each statement as it is handed to SQLite.
+    Private Shared ReadOnly LogSql As Boolean = Environment.GetEnvironmentVariable("SQLSTANDIN_LOG") = "1"
     Private fmtOnly As Boolean
     Private browse As Boolean
     Private tranDepth As Integer
@@ -61,6 +63,8 @@ Public Class SqlEngine
     Private schemaVersion As Long = -1
     ' Column name -> declared type, over all tables (for '+' between strings).
     Private stringColumns As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
+    ' "table.column" -> declared type.
+    Private declaredTypes As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
 
     Public Sub New(database As String, allowCreate As Boolean)
         dbName = database
@@ -149,10 +153,12 @@ Public Class SqlEngine
         If v = schemaVersion Then Return
         schemaVersion = v
         stringColumns.Clear()
-        Using cmd As New SqliteCommand("SELECT p.name, p.type FROM main.sqlite_master m JOIN pragma_table_info(m.name) p WHERE m.type = 'table'", cn)
+        declaredTypes.Clear()
+        Using cmd As New SqliteCommand("SELECT p.name, p.type, m.name FROM main.sqlite_master m JOIN pragma_table_info(m.name) p WHERE m.type = 'table'", cn)
             Using r = cmd.ExecuteReader()
                 While r.Read()
                     Dim ty = r.GetString(1).ToLowerInvariant()
+                    declaredTypes(r.GetString(2) & "." & r.GetString(0)) = ty
                     If ty.Contains("char") OrElse ty.Contains("text") OrElse ty.Contains("uniqueidentifier") OrElse ty.Contains("xml") OrElse ty.Contains("sysname") Then stringColumns.Add(r.GetString(0))
                 End While
             End Using
@@ -192,6 +198,7 @@ Public Class SqlEngine
             If Not params.ContainsKey(name) Then Throw New SqlError(137, "Must declare the scalar variable """ & name & """.")
             cmd.Parameters.Add(New SqliteParameter(name, ToSqlite(params(name))))
         Next
+        If LogSql Then Console.WriteLine(cmd.CommandText & String.Concat(cmd.Parameters.Cast(Of SqliteParameter)().Select(Function(p) " " & p.ParameterName & "=" & System.Convert.ToString(p.Value, Inv))))
         Return cmd
     End Function
 
@@ -351,7 +358,9 @@ Public Class SqlEngine
                     c.Table = baseTab : c.BaseColumn = baseCol
                     c.IsKey = Not TypeOf row("IsKey") Is DBNull AndAlso CBool(row("IsKey"))
                     c.IsIdentity = Not TypeOf row("IsAutoIncrement") Is DBNull AndAlso CBool(row("IsAutoIncrement"))
-                    declared.Add(If(TypeOf row("DataTypeName") Is DBNull, "", CStr(row("DataTypeName"))))
+                    Dim ty As String = Nothing
+                    If Not declaredTypes.TryGetValue(baseTab & "." & baseCol, ty) Then ty = If(TypeOf row("DataTypeName") Is DBNull, "", CStr(row("DataTypeName")))
+                    declared.Add(ty)
                 Else
                     declared.Add("")
                 End If
