@@ -14,6 +14,15 @@ for p in "${PROJECTS[@]}"; do
 done
 if [ "${1:-}" = "test" ]; then
   runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+  # The SQL Server stand-in, on a free port, with a database created from the schema script.
+  sqldata=$(mktemp -d)
+  mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe --data "$sqldata" --init Garvefen 002_Garvefen/src/Database/Schema.sql
+  export SQLSTANDIN_PORT=$(python3 -c 'import socket; s=socket.socket(); s.bind(("127.0.0.1", 0)); print(s.getsockname()[1])')
+  export SQLSTANDIN_DATABASE=Garvefen
+  mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe --port "$SQLSTANDIN_PORT" --data "$sqldata" > "$sqldata/server.log" 2>&1 &
+  sqlpid=$!
+  trap 'kill $sqlpid 2>/dev/null; rm -rf "$sqldata"' EXIT
+  for _ in $(seq 50); do (exec 3<>/dev/tcp/127.0.0.1/$SQLSTANDIN_PORT) 2>/dev/null && break; sleep 0.2; done
   set +e
   xvfb-run -a mono "$runner" tests/bin/Debug/net48/GarvefenTests.dll -parallel none -noshadow | tee /tmp/xunit.out
   rc=${PIPESTATUS[0]}
