@@ -38,6 +38,8 @@ Public Class ColInfo
     Public BaseColumn As String = ""
     Public IsKey As Boolean
     Public IsIdentity As Boolean
+    Public IsComputed As Boolean
+    Public NotNull As Boolean
 End Class
 
 Public Class StmtResult
@@ -65,6 +67,12 @@ Public Class SqlEngine
     Private stringColumns As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
     ' "table.column" -> declared type.
     Private declaredTypes As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+    ' "table.column" of computed columns.
+    Private computedColumns As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
+    ' "table.column" of primary key columns.
+    Private keyColumns As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
+    ' "table.column" of NOT NULL and key columns.
+    Private notNullColumns As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
 
     Public Sub New(database As String, allowCreate As Boolean)
         dbName = database
@@ -83,17 +91,17 @@ Public Class SqlEngine
     End Sub
 
     Private Shared ReadOnly CatalogViews As String() = {
-        "CREATE TEMP VIEW sysobjects AS SELECT name, rowid AS id, CASE type WHEN 'table' THEN 'U' WHEN 'view' THEN 'V' ELSE 'K' END AS xtype, CASE type WHEN 'table' THEN 'U' WHEN 'view' THEN 'V' ELSE 'K' END AS type, 0 AS parent_obj, 1 AS uid FROM main.sqlite_master WHERE name NOT LIKE 'sqlite_%'",
-        "CREATE TEMP VIEW syscolumns AS SELECT m.rowid AS id, p.name AS name, p.cid + 1 AS colid, p.type AS type FROM main.sqlite_master m JOIN pragma_table_info(m.name) p WHERE m.type IN ('table','view')",
-        "CREATE TEMP VIEW sys_objects AS SELECT name, rowid AS object_id, CASE type WHEN 'table' THEN 'U' WHEN 'view' THEN 'V' ELSE 'K' END AS type, CASE type WHEN 'table' THEN 'USER_TABLE' WHEN 'view' THEN 'VIEW' ELSE 'INDEX' END AS type_desc, 1 AS schema_id, 0 AS parent_object_id FROM main.sqlite_master WHERE name NOT LIKE 'sqlite_%'",
-        "CREATE TEMP VIEW sys_tables AS SELECT name, rowid AS object_id, 1 AS schema_id, 'U' AS type FROM main.sqlite_master WHERE type = 'table' AND name NOT LIKE 'sqlite_%'",
+        "CREATE TEMP VIEW sysobjects AS SELECT name COLLATE NOCASE AS name, rowid AS id, CASE type WHEN 'table' THEN 'U' WHEN 'view' THEN 'V' ELSE 'K' END AS xtype, CASE type WHEN 'table' THEN 'U' WHEN 'view' THEN 'V' ELSE 'K' END AS type, 0 AS parent_obj, 1 AS uid FROM main.sqlite_master WHERE name NOT LIKE 'sqlite_%'",
+        "CREATE TEMP VIEW syscolumns AS SELECT m.rowid AS id, p.name COLLATE NOCASE AS name, p.cid + 1 AS colid, p.type AS type FROM main.sqlite_master m JOIN pragma_table_info(m.name) p WHERE m.type IN ('table','view')",
+        "CREATE TEMP VIEW sys_objects AS SELECT name COLLATE NOCASE AS name, rowid AS object_id, CASE type WHEN 'table' THEN 'U' WHEN 'view' THEN 'V' ELSE 'K' END AS type, CASE type WHEN 'table' THEN 'USER_TABLE' WHEN 'view' THEN 'VIEW' ELSE 'INDEX' END AS type_desc, 1 AS schema_id, 0 AS parent_object_id FROM main.sqlite_master WHERE name NOT LIKE 'sqlite_%'",
+        "CREATE TEMP VIEW sys_tables AS SELECT name COLLATE NOCASE AS name, rowid AS object_id, 1 AS schema_id, 'U' AS type FROM main.sqlite_master WHERE type = 'table' AND name NOT LIKE 'sqlite_%'",
         "CREATE TEMP VIEW sys_views AS SELECT name, rowid AS object_id, 1 AS schema_id FROM main.sqlite_master WHERE type = 'view'",
-        "CREATE TEMP VIEW sys_columns AS SELECT m.rowid AS object_id, p.name AS name, p.cid + 1 AS column_id, p.type AS type_name, CASE WHEN p.pk > 0 AND lower(p.type) = 'integer' THEN 1 ELSE 0 END AS is_identity, 1 - p.""notnull"" AS is_nullable FROM main.sqlite_master m JOIN pragma_table_info(m.name) p WHERE m.type IN ('table','view')",
+        "CREATE TEMP VIEW sys_columns AS SELECT m.rowid AS object_id, p.name COLLATE NOCASE AS name, p.cid + 1 AS column_id, p.type AS type_name, CASE WHEN p.pk > 0 AND lower(p.type) = 'integer' THEN 1 ELSE 0 END AS is_identity, 1 - p.""notnull"" AS is_nullable FROM main.sqlite_master m JOIN pragma_table_info(m.name) p WHERE m.type IN ('table','view')",
         "CREATE TEMP VIEW sys_indexes AS SELECT m.name AS name, t.rowid AS object_id, m.rowid AS index_id FROM main.sqlite_master m JOIN main.sqlite_master t ON t.name = m.tbl_name AND t.type = 'table' WHERE m.type = 'index'",
-        "CREATE TEMP VIEW information_schema_tables AS SELECT 'db' AS TABLE_CATALOG, 'dbo' AS TABLE_SCHEMA, name AS TABLE_NAME, CASE type WHEN 'view' THEN 'VIEW' ELSE 'BASE TABLE' END AS TABLE_TYPE FROM main.sqlite_master WHERE type IN ('table','view') AND name NOT LIKE 'sqlite_%'",
-        "CREATE TEMP VIEW information_schema_views AS SELECT 'db' AS TABLE_CATALOG, 'dbo' AS TABLE_SCHEMA, name AS TABLE_NAME, sql AS VIEW_DEFINITION FROM main.sqlite_master WHERE type = 'view'",
+        "CREATE TEMP VIEW information_schema_tables AS SELECT 'db' AS TABLE_CATALOG, 'dbo' AS TABLE_SCHEMA, name COLLATE NOCASE AS TABLE_NAME, CASE type WHEN 'view' THEN 'VIEW' ELSE 'BASE TABLE' END AS TABLE_TYPE FROM main.sqlite_master WHERE type IN ('table','view') AND name NOT LIKE 'sqlite_%'",
+        "CREATE TEMP VIEW information_schema_views AS SELECT 'db' AS TABLE_CATALOG, 'dbo' AS TABLE_SCHEMA, name COLLATE NOCASE AS TABLE_NAME, sql AS VIEW_DEFINITION FROM main.sqlite_master WHERE type = 'view'",
         "CREATE TEMP VIEW information_schema_routines AS SELECT 'isogetdate' AS ROUTINE_NAME, 'dbo' AS ROUTINE_SCHEMA, 'FUNCTION' AS ROUTINE_TYPE UNION ALL SELECT 'ISOGetDate', 'dbo', 'FUNCTION'",
-        "CREATE TEMP VIEW information_schema_columns AS SELECT 'db' AS TABLE_CATALOG, 'dbo' AS TABLE_SCHEMA, m.name AS TABLE_NAME, p.name AS COLUMN_NAME, p.cid + 1 AS ORDINAL_POSITION, p.dflt_value AS COLUMN_DEFAULT, CASE p.""notnull"" WHEN 1 THEN 'NO' ELSE 'YES' END AS IS_NULLABLE, lower(CASE WHEN instr(p.type, '(') > 0 THEN substr(p.type, 1, instr(p.type, '(') - 1) ELSE p.type END) AS DATA_TYPE, CASE WHEN instr(p.type, '(') > 0 AND lower(p.type) LIKE '%char%' THEN CAST(substr(p.type, instr(p.type, '(') + 1) AS INTEGER) WHEN lower(p.type) LIKE '%text%' THEN 2147483647 ELSE NULL END AS CHARACTER_MAXIMUM_LENGTH FROM main.sqlite_master m JOIN pragma_table_info(m.name) p WHERE m.type IN ('table','view') AND m.name NOT LIKE 'sqlite_%'"}
+        "CREATE TEMP VIEW information_schema_columns AS SELECT 'db' AS TABLE_CATALOG, 'dbo' AS TABLE_SCHEMA, m.name COLLATE NOCASE AS TABLE_NAME, p.name COLLATE NOCASE AS COLUMN_NAME, p.cid + 1 AS ORDINAL_POSITION, p.dflt_value AS COLUMN_DEFAULT, CASE p.""notnull"" WHEN 1 THEN 'NO' ELSE 'YES' END AS IS_NULLABLE, lower(CASE WHEN instr(p.type, '(') > 0 THEN substr(p.type, 1, instr(p.type, '(') - 1) ELSE p.type END) AS DATA_TYPE, CASE WHEN instr(p.type, '(') > 0 AND lower(p.type) LIKE '%char%' THEN CAST(substr(p.type, instr(p.type, '(') + 1) AS INTEGER) WHEN lower(p.type) LIKE '%text%' THEN 2147483647 ELSE NULL END AS CHARACTER_MAXIMUM_LENGTH FROM main.sqlite_master m JOIN pragma_table_info(m.name) p WHERE m.type IN ('table','view') AND m.name NOT LIKE 'sqlite_%'"}
 
     Public Sub Close()
         cn.Close()
@@ -154,11 +162,17 @@ Public Class SqlEngine
         schemaVersion = v
         stringColumns.Clear()
         declaredTypes.Clear()
-        Using cmd As New SqliteCommand("SELECT p.name, p.type, m.name FROM main.sqlite_master m JOIN pragma_table_info(m.name) p WHERE m.type = 'table'", cn)
+        computedColumns.Clear()
+        keyColumns.Clear()
+        notNullColumns.Clear()
+        Using cmd As New SqliteCommand("SELECT p.name, p.type, m.name, p.hidden, p.pk, p.""notnull"" FROM main.sqlite_master m JOIN pragma_table_xinfo(m.name) p WHERE m.type = 'table'", cn)
             Using r = cmd.ExecuteReader()
                 While r.Read()
                     Dim ty = r.GetString(1).ToLowerInvariant()
                     declaredTypes(r.GetString(2) & "." & r.GetString(0)) = ty
+                    If r.GetInt64(3) >= 2 Then computedColumns.Add(r.GetString(2) & "." & r.GetString(0))
+                    If r.GetInt64(4) > 0 Then keyColumns.Add(r.GetString(2) & "." & r.GetString(0))
+                    If r.GetInt64(4) > 0 OrElse r.GetInt64(5) > 0 Then notNullColumns.Add(r.GetString(2) & "." & r.GetString(0))
                     If ty.Contains("char") OrElse ty.Contains("text") OrElse ty.Contains("uniqueidentifier") OrElse ty.Contains("xml") OrElse ty.Contains("sysname") Then stringColumns.Add(r.GetString(0))
                 End While
             End Using
@@ -356,8 +370,10 @@ Public Class SqlEngine
                 Dim baseTab = If(TypeOf row("BaseTableName") Is DBNull, "", CStr(row("BaseTableName")))
                 If baseCol <> "" AndAlso baseTab <> "" Then
                     c.Table = baseTab : c.BaseColumn = baseCol
-                    c.IsKey = Not TypeOf row("IsKey") Is DBNull AndAlso CBool(row("IsKey"))
+                    c.IsKey = keyColumns.Contains(baseTab & "." & baseCol)
                     c.IsIdentity = Not TypeOf row("IsAutoIncrement") Is DBNull AndAlso CBool(row("IsAutoIncrement"))
+                    c.IsComputed = computedColumns.Contains(baseTab & "." & baseCol)
+                    c.NotNull = notNullColumns.Contains(baseTab & "." & baseCol)
                     Dim ty As String = Nothing
                     If Not declaredTypes.TryGetValue(baseTab & "." & baseCol, ty) Then ty = If(TypeOf row("DataTypeName") Is DBNull, "", CStr(row("DataTypeName")))
                     declared.Add(ty)

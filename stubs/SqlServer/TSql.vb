@@ -323,6 +323,7 @@ Public Module TSql
                 Select Case name
                     Case "DATEADD", "DATEDIFF", "DATEPART", "DATENAME"
                         If t(k + 2).IsName Then t(k + 2) = New Tok(TK.Str, t(k + 2).Text.ToLowerInvariant())
+                        t(k) = New Tok(TK.Word, Renames(name))
                     Case "CONVERT", "TRY_CONVERT"
                         ' CONVERT(type, expr [, style]) -> tsql_convert('type', expr, style)
                         Dim comma = k + 3
@@ -569,7 +570,8 @@ Public Module TSql
         While k < p.Count
             Dim c = p(k)
             If c.IsWord("CLUSTERED", "NONCLUSTERED", "ROWGUIDCOL", "ASC", "DESC") AndAlso Not isConstraint Then k += 1 : Continue While
-            If c.IsWord("CLUSTERED", "NONCLUSTERED") Then k += 1 : Continue While
+            If c.IsWord("CLUSTERED", "NONCLUSTERED", "PERSISTED") Then k += 1 : Continue While
+            If k = 1 AndAlso c.Kind = TK.Ident Then c = New Tok(TK.Word, c.Text)
             If c.IsWord("NOT") AndAlso k + 2 < p.Count AndAlso p(k + 1).IsWord("FOR") Then k += 3 : Continue While
             If c.IsWord("WITH") AndAlso k + 1 < p.Count AndAlso p(k + 1).IsOp("(") Then k = MatchParen(p, k + 1) + 1 : Continue While
             If c.IsWord("ON") AndAlso k + 1 < p.Count AndAlso p(k + 1).IsName AndAlso Not p(k + 1).IsWord("DELETE", "UPDATE") Then k += 2 : Continue While

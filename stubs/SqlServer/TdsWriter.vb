@@ -107,7 +107,7 @@ Public Class TdsWriter
         Byte1(&H81) : UInt16(cols.Count)
         For Each c In cols
             Int32(0)
-            Dim flags = &H1 Or &H8
+            Dim flags = If(c.IsComputed, &H20, &H8) Or If(c.NotNull, 0, &H1)
             If c.IsIdentity Then flags = flags Or &H10
             UInt16(flags)
             TypeInfo(c)
@@ -129,7 +129,7 @@ Public Class TdsWriter
         For k = 0 To cols.Count - 1
             Dim c = cols(k)
             ci.Byte1(k + 1)
-            If c.Table = "" Then
+            If c.Table = "" OrElse c.IsComputed Then
                 ci.Byte1(0) : ci.Byte1(&H4)
             Else
                 ci.Byte1(tables.IndexOf(c.Table) + 1)
