@@ -403,6 +403,7 @@ Public Class SqlEngine
                 End If
                 For Each row In res.Rows
                     row(i) = ToKind(cols(i), row(i))
+                    If IsNull(row(i)) Then cols(i).NotNull = False
                 Next
             Next
             res.Columns = cols

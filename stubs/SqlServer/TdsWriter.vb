@@ -141,7 +141,25 @@ Public Class TdsWriter
         Token(&HA5, ci)
     End Sub
 
+    ' NOT NULL columns of fixed-length types go as SQL Server sends them: INT4, BIT, FLT8 ... without a length.
+    Private Shared Function FixedType(c As ColInfo) As Integer
+        If Not c.NotNull Then Return 0
+        Select Case c.Kind
+            Case ColKind.Int : Return &H38
+            Case ColKind.BigInt : Return &H7F
+            Case ColKind.SmallInt : Return &H34
+            Case ColKind.TinyInt : Return &H30
+            Case ColKind.Bit : Return &H32
+            Case ColKind.Float : Return &H3E
+            Case ColKind.Real : Return &H3B
+            Case ColKind.Money : Return &H3C
+            Case ColKind.DateTime : Return &H3D
+            Case Else : Return 0
+        End Select
+    End Function
+
     Private Sub TypeInfo(c As ColInfo)
+        If FixedType(c) <> 0 Then Byte1(FixedType(c)) : Return
         Select Case c.Kind
             Case ColKind.Int : Byte1(&H26) : Byte1(4)
             Case ColKind.BigInt : Byte1(&H26) : Byte1(8)
@@ -161,6 +179,13 @@ Public Class TdsWriter
 
     Private Sub Value(c As ColInfo, v As Object)
         Dim isNull = v Is Nothing OrElse TypeOf v Is DBNull
+        If FixedType(c) <> 0 Then
+            Dim m As New TdsWriter()
+            m.Value(New ColInfo With {.Kind = c.Kind, .Name = c.Name}, v)
+            Dim b = m.ToArray()
+            ms.Write(b, 1, b.Length - 1)
+            Return
+        End If
         Select Case c.Kind
             Case ColKind.Int, ColKind.BigInt, ColKind.SmallInt, ColKind.TinyInt
                 If isNull Then Byte1(0) : Return
