@@ -101,7 +101,7 @@ Public Class SqlEngine
         "CREATE TEMP VIEW information_schema_tables AS SELECT 'db' AS TABLE_CATALOG, 'dbo' AS TABLE_SCHEMA, name COLLATE NOCASE AS TABLE_NAME, CASE type WHEN 'view' THEN 'VIEW' ELSE 'BASE TABLE' END AS TABLE_TYPE FROM main.sqlite_master WHERE type IN ('table','view') AND name NOT LIKE 'sqlite_%'",
         "CREATE TEMP VIEW information_schema_views AS SELECT 'db' AS TABLE_CATALOG, 'dbo' AS TABLE_SCHEMA, name COLLATE NOCASE AS TABLE_NAME, sql AS VIEW_DEFINITION FROM main.sqlite_master WHERE type = 'view'",
         "CREATE TEMP VIEW information_schema_routines AS SELECT 'isogetdate' AS ROUTINE_NAME, 'dbo' AS ROUTINE_SCHEMA, 'FUNCTION' AS ROUTINE_TYPE UNION ALL SELECT 'ISOGetDate', 'dbo', 'FUNCTION'",
-        "CREATE TEMP VIEW information_schema_columns AS SELECT 'db' AS TABLE_CATALOG, 'dbo' AS TABLE_SCHEMA, m.name COLLATE NOCASE AS TABLE_NAME, p.name COLLATE NOCASE AS COLUMN_NAME, p.cid + 1 AS ORDINAL_POSITION, p.dflt_value AS COLUMN_DEFAULT, CASE p.""notnull"" WHEN 1 THEN 'NO' ELSE 'YES' END AS IS_NULLABLE, lower(CASE WHEN instr(p.type, '(') > 0 THEN substr(p.type, 1, instr(p.type, '(') - 1) ELSE p.type END) AS DATA_TYPE, CASE WHEN instr(p.type, '(') > 0 AND lower(p.type) LIKE '%char%' THEN CAST(substr(p.type, instr(p.type, '(') + 1) AS INTEGER) WHEN lower(p.type) LIKE '%text%' THEN 2147483647 ELSE NULL END AS CHARACTER_MAXIMUM_LENGTH FROM main.sqlite_master m JOIN pragma_table_info(m.name) p WHERE m.type IN ('table','view') AND m.name NOT LIKE 'sqlite_%'"}
+        "CREATE TEMP VIEW information_schema_columns AS SELECT 'db' AS TABLE_CATALOG, 'dbo' AS TABLE_SCHEMA, m.name COLLATE NOCASE AS TABLE_NAME, p.name COLLATE NOCASE AS COLUMN_NAME, p.cid + 1 AS ORDINAL_POSITION, p.dflt_value AS COLUMN_DEFAULT, CASE p.""notnull"" WHEN 1 THEN 'NO' ELSE 'YES' END AS IS_NULLABLE, lower(trim(CASE WHEN instr(p.type, '(') > 0 THEN substr(p.type, 1, instr(p.type, '(') - 1) ELSE p.type END)) AS DATA_TYPE, CASE WHEN instr(p.type, '(') > 0 AND lower(p.type) LIKE '%char%' THEN CAST(substr(p.type, instr(p.type, '(') + 1) AS INTEGER) WHEN lower(p.type) LIKE '%text%' THEN 2147483647 ELSE NULL END AS CHARACTER_MAXIMUM_LENGTH FROM main.sqlite_master m JOIN pragma_table_info(m.name) p WHERE m.type IN ('table','view') AND m.name NOT LIKE 'sqlite_%'"}
 
     Public Sub Close()
         cn.Close()
@@ -365,7 +365,9 @@ Public Class SqlEngine
             Dim declared As New List(Of String)
             For i = 0 To r.FieldCount - 1
                 Dim row = schema.Rows(i)
+                ' An expression without an alias has no name in SQL Server.
                 Dim c As New ColInfo With {.Name = r.GetName(i)}
+                If c.Name.Contains("(") Then c.Name = ""
                 Dim baseCol = If(TypeOf row("BaseColumnName") Is DBNull, "", CStr(row("BaseColumnName")))
                 Dim baseTab = If(TypeOf row("BaseTableName") Is DBNull, "", CStr(row("BaseTableName")))
                 If baseCol <> "" AndAlso baseTab <> "" Then
