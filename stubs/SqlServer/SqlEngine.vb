@@ -277,7 +277,7 @@ Public Class SqlEngine
         Using cmd = Command(sqlToks, params)
             Try
                 If first = "SELECT" OrElse first = "WITH" OrElse first = "(" Then
-                    emit(Query(cmd))
+                    emit(Query(cmd, TSql.SelectTypeHints(sqlToks)))
                 ElseIf fmtOnly Then
                     emit(New StmtResult())
                 Else
@@ -357,7 +357,7 @@ Public Class SqlEngine
         End Select
     End Sub
 
-    Private Function Query(cmd As SqliteCommand) As StmtResult
+    Private Function Query(cmd As SqliteCommand, Optional hints As List(Of String) = Nothing) As StmtResult
         Dim res As New StmtResult With {.CurCmd = &HC1, .Counted = True, .Browse = browse}
         Using r = cmd.ExecuteReader()
             Dim schema = r.GetSchemaTable()
@@ -367,7 +367,7 @@ Public Class SqlEngine
                 Dim row = schema.Rows(i)
                 ' An expression without an alias has no name in SQL Server.
                 Dim c As New ColInfo With {.Name = r.GetName(i)}
-                If c.Name.Contains("(") Then c.Name = ""
+                If c.Name.IndexOfAny("('+-*/|".ToCharArray()) >= 0 OrElse (c.Name <> "" AndAlso Char.IsDigit(c.Name(0))) Then c.Name = ""
                 Dim baseCol = If(TypeOf row("BaseColumnName") Is DBNull, "", CStr(row("BaseColumnName")))
                 Dim baseTab = If(TypeOf row("BaseTableName") Is DBNull, "", CStr(row("BaseTableName")))
                 If baseCol <> "" AndAlso baseTab <> "" Then
@@ -398,6 +398,7 @@ Public Class SqlEngine
                 End While
             End If
             For i = 0 To cols.Count - 1
+                If declared(i) = "" AndAlso hints IsNot Nothing AndAlso i < hints.Count AndAlso hints(i) IsNot Nothing Then declared(i) = hints(i)
                 If declared(i) <> "" Then
                     SetKind(cols(i), declared(i))
                 Else
@@ -468,6 +469,8 @@ Public Class SqlEngine
             c.Kind = ColKind.Float
         ElseIf vals.All(Function(v) TypeOf v Is Byte()) Then
             c.Kind = ColKind.VarBinary : c.MaxLen = -1
+        ElseIf vals.All(Function(v) TypeOf v Is String AndAlso Regex.IsMatch(CStr(v), "^[0-9A-F]{8}-[0-9A-F]{4}-[0-9A-F]{4}-[0-9A-F]{4}-[0-9A-F]{12}$")) Then
+            c.Kind = ColKind.Guid
         ElseIf vals.All(Function(v) IsDateText(v)) Then
             c.Kind = ColKind.DateTime
         ElseIf vals.All(Function(v) TypeOf v Is Boolean) Then

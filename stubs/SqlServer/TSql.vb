@@ -507,6 +507,33 @@ Public Module TSql
         Return False
     End Function
 
+    ' The types of the SELECT list items that are a CONVERT/CAST, by position (Nothing where unknown).
+    Public Function SelectTypeHints(t As List(Of Tok)) As List(Of String)
+        Dim hints As New List(Of String)
+        If t.Count = 0 OrElse Not t(0).IsWord("SELECT") Then Return hints
+        Dim k = 1
+        If k < t.Count AndAlso t(k).IsWord("DISTINCT", "ALL") Then k += 1
+        Dim start = k, d = 0
+        While k <= t.Count
+            Dim atEnd = k = t.Count OrElse (d = 0 AndAlso (t(k).IsOp(",") OrElse t(k).IsWord("FROM", "LIMIT", "UNION", "WHERE", "ORDER", "INTO")))
+            If atEnd Then
+                Dim hint As String = Nothing
+                If k - start >= 4 AndAlso t(start).IsWord("tsql_convert") AndAlso t(start + 2).Kind = TK.Str Then
+                    Dim close = MatchParen(t, start + 1)
+                    If close = k - 1 OrElse (close < k - 1 AndAlso (t(close + 1).IsWord("AS") OrElse close + 2 = k)) Then hint = t(start + 2).Text
+                End If
+                hints.Add(hint)
+                If k = t.Count OrElse Not t(k).IsOp(",") Then Exit While
+                start = k + 1
+            Else
+                If t(k).IsOp("(") Then d += 1
+                If t(k).IsOp(")") Then d -= 1
+            End If
+            k += 1
+        End While
+        Return hints
+    End Function
+
     Public Function CanonicalDate(s As String) As String
         Dim m = DateLiteral.Match(s)
         If Not m.Success Then Return s
