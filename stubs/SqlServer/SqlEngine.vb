@@ -83,7 +83,6 @@ Public Class SqlEngine
         cn = New SqliteConnection("Data Source=" & file & ";Version=3;")
         cn.Open()
         Exec("PRAGMA busy_timeout = 15000")
-        Exec("PRAGMA journal_mode = WAL")
         Exec("PRAGMA case_sensitive_like = 0")
         For Each v In CatalogViews
             Exec(v)
@@ -118,6 +117,12 @@ Public Class SqlEngine
     End Function
 
 #Region " Transactions "
+
+    ' A pooled connection handed out again: session options off, an open transaction rolled back.
+    Public Sub ResetSession()
+        NoCount = False : fmtOnly = False : browse = False
+        If tranDepth > 0 Then RollbackTran()
+    End Sub
 
     Public Sub BeginTran()
         If tranDepth = 0 Then
@@ -539,7 +544,7 @@ Public Class SqlEngine
         m = Regex.Match(msg, "no such function: (\w+)")
         If m.Success Then Return New SqlError(195, "'" & m.Groups(1).Value & "' is not a recognized built-in function name.")
         If msg.Contains("FOREIGN KEY") Then Return New SqlError(547, "The statement conflicted with a FOREIGN KEY constraint.")
-        If msg.Contains("database is locked") OrElse msg.Contains("busy") Then Return New SqlError(1222, "Lock request time out period exceeded.")
+        If msg.Contains("database is locked") OrElse msg.Contains("busy") Then Return New SqlError(1205, "Transaction was deadlocked on lock resources with another process and has been chosen as the deadlock victim. Rerun the transaction.")
         m = Regex.Match(msg, "near ""([^""]*)"": syntax error")
         If m.Success Then Return New SqlError(102, "Incorrect syntax near '" & m.Groups(1).Value & "'.")
         Return New SqlError(50000, msg.Replace(vbLf, " "))

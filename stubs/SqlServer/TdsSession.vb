@@ -21,6 +21,7 @@ Public Class TdsSession
                 Dim status As Byte
                 Dim data = ReadMessage(type, status)
                 If data Is Nothing Then Exit Do
+                If (status And &H8) <> 0 AndAlso engine IsNot Nothing Then engine.ResetSession()
                 Select Case type
                     Case &H12 : PreLogin()
                     Case &H10 : Login(data)
