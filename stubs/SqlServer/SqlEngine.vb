@@ -65,6 +65,7 @@ Public Class SqlEngine
     Private schemaVersion As Long = -1
     ' Column name -> declared type, over all tables (for '+' between strings).
     Private stringColumns As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
+    Private dateColumns As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
     ' "table.column" -> declared type.
     Private declaredTypes As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
     ' "table.column" of computed columns.
@@ -166,6 +167,7 @@ Public Class SqlEngine
         If v = schemaVersion Then Return
         schemaVersion = v
         stringColumns.Clear()
+        dateColumns.Clear()
         declaredTypes.Clear()
         computedColumns.Clear()
         keyColumns.Clear()
@@ -178,6 +180,7 @@ Public Class SqlEngine
                     If r.GetInt64(3) >= 2 Then computedColumns.Add(r.GetString(2) & "." & r.GetString(0))
                     If r.GetInt64(4) > 0 Then keyColumns.Add(r.GetString(2) & "." & r.GetString(0))
                     If r.GetInt64(4) > 0 OrElse r.GetInt64(5) > 0 Then notNullColumns.Add(r.GetString(2) & "." & r.GetString(0))
+                    If ty.Contains("date") OrElse ty.StartsWith("time") Then dateColumns.Add(r.GetString(0))
                     If ty.Contains("char") OrElse ty.Contains("text") OrElse ty.Contains("uniqueidentifier") OrElse ty.Contains("xml") OrElse ty.Contains("sysname") Then stringColumns.Add(r.GetString(0))
                 End While
             End Using
@@ -208,7 +211,8 @@ Public Class SqlEngine
     End Sub
 
     Private Function Rewrite(t As List(Of Tok), params As Dictionary(Of String, Object)) As List(Of Tok)
-        Return TSql.Rewrite(t, Function(x) If(x.Kind = TK.Var, params.ContainsKey(x.Text) AndAlso TypeOf params(x.Text) Is String, stringColumns.Contains(x.Text)))
+        Return TSql.Rewrite(t, Function(x) If(x.Kind = TK.Var, params.ContainsKey(x.Text) AndAlso TypeOf params(x.Text) Is String, stringColumns.Contains(x.Text)),
+                            Function(x) If(x.Kind = TK.Var, params.ContainsKey(x.Text) AndAlso TypeOf params(x.Text) Is Date, dateColumns.Contains(x.Text)))
     End Function
 
     Private Function Command(t As List(Of Tok), params As Dictionary(Of String, Object)) As SqliteCommand

@@ -90,6 +90,11 @@ Public Module SqlFunctions
         End Select
     End Function
 
+    ' Days since 1900-01-01, the number SQL Server adds and subtracts datetimes by.
+    Public Function Days(d As Date) As Double
+        Return (d - New Date(1900, 1, 1)).TotalDays
+    End Function
+
     Public Function IsDateText(v As Object) As Boolean
         Return TypeOf v Is Date OrElse (TypeOf v Is String AndAlso System.Text.RegularExpressions.Regex.IsMatch(CStr(v), "^\d{4}-\d\d-\d\d \d\d:\d\d:\d\d\.\d{3}$"))
     End Function
@@ -137,6 +142,7 @@ Public Module SqlFunctions
                 If len > 0 AndAlso s.Length > len Then s = s.Substring(0, len)
                 Return s
             Case "int", "integer", "bigint", "smallint", "tinyint"
+                If IsDateText(v) Then Return CLng(Math.Round(Days(ToDate(v)), MidpointRounding.AwayFromZero))
                 If TypeOf v Is String Then
                     Dim s = CStr(v).Trim()
                     Dim l As Long
@@ -421,5 +427,29 @@ Public Class FnObjName : Inherits SqliteFunction
     Public Overrides Function Invoke(a As Object()) As Object
         If IsNull(a(0)) Then Return DBNull.Value
         Return CStr(a(0)).Split("."c).Last().Trim("["c, "]"c, """"c)
+    End Function
+End Class
+
+' datetime + datetime / datetime + n days (DataDate + DataTime).
+<SqliteFunction(Name:="tsql_dtadd", Arguments:=2, FuncType:=FunctionType.Scalar)>
+Public Class FnDtAdd : Inherits SqliteFunction
+    Public Overrides Function Invoke(a As Object()) As Object
+        If IsNull(a(0)) OrElse IsNull(a(1)) Then Return DBNull.Value
+        Return DateStr(New Date(1900, 1, 1).AddDays(DayNumber(a(0)) + DayNumber(a(1))))
+    End Function
+    Public Shared Function DayNumber(v As Object) As Double
+        If TypeOf v Is Long OrElse TypeOf v Is Double Then Return System.Convert.ToDouble(v, Inv)
+        Dim n As Double
+        If TypeOf v Is String AndAlso Double.TryParse(CStr(v), NumberStyles.Float, Inv, n) Then Return n
+        Return Days(ToDate(v))
+    End Function
+End Class
+
+' datetime - datetime / datetime - n days.
+<SqliteFunction(Name:="tsql_dtsub", Arguments:=2, FuncType:=FunctionType.Scalar)>
+Public Class FnDtSub : Inherits SqliteFunction
+    Public Overrides Function Invoke(a As Object()) As Object
+        If IsNull(a(0)) OrElse IsNull(a(1)) Then Return DBNull.Value
+        Return DateStr(New Date(1900, 1, 1).AddDays(FnDtAdd.DayNumber(a(0)) - FnDtAdd.DayNumber(a(1))))
     End Function
 End Class

@@ -278,7 +278,8 @@ Public Module TSql
     Private ReadOnly DateLiteral As New Regex("^(\d{4})-(\d{1,2})-(\d{1,2})(?:[ T](\d{1,2}):(\d{2})(?::(\d{2})(?:\.(\d{1,3}))?)?)?$")
 
     ' Rewrites the tokens of one plain statement. isString tells whether a column name or @parameter holds text.
-    Public Function Rewrite(src As List(Of Tok), isString As Func(Of Tok, Boolean)) As List(Of Tok)
+    Public Function Rewrite(src As List(Of Tok), isString As Func(Of Tok, Boolean), Optional isDate As Func(Of Tok, Boolean) = Nothing) As List(Of Tok)
+        If isDate Is Nothing Then isDate = Function(x) False
         Dim t As New List(Of Tok)(src)
         Dim k = 0
         ' Names: dbo. prefixes, catalog views, date literals, @@ variables, table hints.
@@ -411,6 +412,37 @@ Public Module TSql
         If t.Count > 1 AndAlso t(0).IsWord("DELETE") AndAlso Not t(1).IsWord("FROM") Then t.Insert(1, New Tok(TK.Word, "FROM"))
         If t.Count > 1 AndAlso t(0).IsWord("INSERT") AndAlso Not t(1).IsWord("INTO") Then t.Insert(1, New Tok(TK.Word, "INTO"))
 
+        ' Datetime arithmetic: d + n, d - n (days), DataDate + DataTime -> tsql_dtadd / tsql_dtsub.
+        k = 1
+        While k < t.Count - 1
+            If (t(k).IsOp("+") OrElse t(k).IsOp("-")) AndAlso IsOperandEnd(t(k - 1)) Then
+                Dim lStart = OperandStart(t, k - 1), rEnd = OperandEnd(t, k + 1)
+                If IsDateOperand(t, lStart, k - 1, isDate) OrElse (t(k).IsOp("+") AndAlso IsDateOperand(t, k + 1, rEnd, isDate)) Then
+                    Dim fn As New List(Of Tok) From {New Tok(TK.Word, If(t(k).IsOp("+"), "tsql_dtadd", "tsql_dtsub")), New Tok(TK.Op, "(")}
+                    fn.AddRange(t.GetRange(lStart, k - lStart))
+                    fn.Add(New Tok(TK.Op, ","))
+                    fn.AddRange(t.GetRange(k + 1, rEnd - k))
+                    fn.Add(New Tok(TK.Op, ")"))
+                    t.RemoveRange(lStart, rEnd - lStart + 1)
+                    t.InsertRange(lStart, fn)
+                    k = lStart + 1
+                    Continue While
+                End If
+            End If
+            k += 1
+        End While
+
+        ' A date written another way, compared with a datetime column: SQL Server converts it to datetime.
+        For k = 1 To t.Count - 1
+            If t(k).Kind = TK.Str AndAlso Not DateLiteral.IsMatch(t(k).Text) AndAlso (t(k - 1).Kind = TK.Op OrElse t(k - 1).IsWord("BETWEEN", "AND")) AndAlso
+                Enumerable.Range(Math.Max(0, k - 4), Math.Min(4, k)).Any(Function(j) t(j).IsName AndAlso isDate(t(j))) Then
+                Try
+                    t(k) = New Tok(TK.Str, DateStr(ToDate(t(k).Text)))
+                Catch ex As SqlError
+                End Try
+            End If
+        Next
+
         ' '+' between strings -> '||'.
         Dim changed = True
         Dim stringy As New HashSet(Of Integer)
@@ -477,6 +509,23 @@ Public Module TSql
     Private ReadOnly StringFunctions As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {
         "ltrim", "rtrim", "trim", "upper", "lower", "substr", "tsql_substring", "replace", "tsql_left", "tsql_right", "tsql_space",
         "tsql_replicate", "char", "tsql_str", "tsql_datename", "tsql_newid"}
+
+    Private ReadOnly DateFunctions As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {
+        "isogetdate", "tsql_getutcdate", "tsql_dateadd", "tsql_dtadd", "tsql_dtsub"}
+
+    Private Function IsDateOperand(t As List(Of Tok), s As Integer, e As Integer, isDate As Func(Of Tok, Boolean)) As Boolean
+        If s < 0 OrElse e >= t.Count OrElse s > e Then Return False
+        Dim f = t(s)
+        If f.Kind = TK.Var Then Return isDate(f)
+        If IsCall(t, s) Then
+            If DateFunctions.Contains(f.Text) Then Return True
+            If f.IsWord("tsql_convert") AndAlso t(s + 2).Kind = TK.Str Then Return t(s + 2).Text.ToLowerInvariant().Contains("date")
+            Return False
+        End If
+        If f.IsOp("(") Then Return IsDateOperand(t, s + 1, OperandEnd(t, s + 1), isDate)
+        If t(e).IsName AndAlso Not IsCall(t, e) Then Return isDate(t(e))
+        Return False
+    End Function
 
     Private Function IsStringOperand(t As List(Of Tok), s As Integer, e As Integer, isString As Func(Of Tok, Boolean)) As Boolean
         If s < 0 OrElse e >= t.Count OrElse s > e Then Return False
