@@ -443,6 +443,30 @@ Public Module TSql
             End If
         Next
 
+        ' INSERT INTO t (cols) VALUES ('...'): a date written another way, into a datetime column, is stored as a datetime.
+        If t.Count > 4 AndAlso t(0).IsWord("INSERT") Then
+            Dim open = t.FindIndex(Function(x) x.IsOp("("))
+            Dim vals = t.FindIndex(Function(x) x.IsWord("VALUES"))
+            If open > 0 AndAlso vals > open AndAlso vals + 1 < t.Count AndAlso t(vals + 1).IsOp("(") Then
+                Dim cols = t.GetRange(open + 1, MatchParen(t, open) - open - 1).Where(Function(x) Not x.IsOp(",")).ToList()
+                Dim col = 0, d = 0
+                For j = vals + 2 To t.Count - 1
+                    If t(j).IsOp("(") Then d += 1
+                    If t(j).IsOp(")") Then
+                        If d = 0 Then Exit For
+                        d -= 1
+                    End If
+                    If d = 0 AndAlso t(j).IsOp(",") Then col += 1
+                    If d = 0 AndAlso t(j).Kind = TK.Str AndAlso col < cols.Count AndAlso isDate(cols(col)) AndAlso Not DateLiteral.IsMatch(t(j).Text) Then
+                        Try
+                            t(j) = New Tok(TK.Str, DateStr(ToDate(t(j).Text)))
+                        Catch ex As SqlError
+                        End Try
+                    End If
+                Next
+            End If
+        End If
+
         ' '+' between strings -> '||'.
         Dim changed = True
         Dim stringy As New HashSet(Of Integer)
