@@ -210,7 +210,19 @@ Public Class SqlEngine
         End Select
     End Sub
 
+    ' The client's workstation name (from its login) and the session's SET CONTEXT_INFO value.
+    Public HostName As String = ""
+    Private contextInfo As String = "NULL"
+
     Private Function Rewrite(t As List(Of Tok), params As Dictionary(Of String, Object)) As List(Of Tok)
+        t = New List(Of Tok)(t)
+        For k = t.Count - 3 To 0 Step -1
+            If t(k).IsWord("HOST_NAME", "CONTEXT_INFO") AndAlso t(k + 1).IsOp("(") AndAlso t(k + 2).IsOp(")") Then
+                Dim v = If(t(k).IsWord("HOST_NAME"), New Tok(TK.Str, HostName), New Tok(TK.Num, contextInfo))
+                t.RemoveRange(k, 3)
+                t.Insert(k, v)
+            End If
+        Next
         Return TSql.Rewrite(t, Function(x) If(x.Kind = TK.Var, params.ContainsKey(x.Text) AndAlso TypeOf params(x.Text) Is String, stringColumns.Contains(x.Text)),
                             Function(x) If(x.Kind = TK.Var, params.ContainsKey(x.Text) AndAlso TypeOf params(x.Text) Is Date, dateColumns.Contains(x.Text)))
     End Function
@@ -245,6 +257,7 @@ Public Class SqlEngine
                     Case "NOCOUNT" : NoCount = isOn
                     Case "FMTONLY" : fmtOnly = isOn
                     Case "NO_BROWSETABLE" : browse = isOn
+                    Case "CONTEXT_INFO" : If t.Count > 2 AndAlso t(2).Kind = TK.Num Then contextInfo = t(2).Text
                 End Select
                 emit(New StmtResult())
                 Return

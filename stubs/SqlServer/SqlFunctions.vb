@@ -134,7 +134,7 @@ Public Module SqlFunctions
                 ElseIf TypeOf v Is Double Then
                     s = CDbl(v).ToString("0.######", Inv)
                 ElseIf TypeOf v Is Byte() Then
-                    s = Encoding.Unicode.GetString(DirectCast(v, Byte()))
+                    s = If(t.StartsWith("n"), Encoding.Unicode, Encoding.GetEncoding(1252)).GetString(DirectCast(v, Byte()))
                 Else
                     s = System.Convert.ToString(v, Inv)
                 End If

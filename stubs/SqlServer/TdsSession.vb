@@ -118,7 +118,7 @@ Public Class TdsSession
         If database = "" Then database = "master"
         Dim w As New TdsWriter()
         Try
-            engine = New SqlEngine(database, database.ToLowerInvariant() = "master")
+            engine = New SqlEngine(database, database.ToLowerInvariant() = "master") With {.HostName = LoginString(d, 36)}
         Catch ex As SqlError
             w.ErrorToken(ex.Number, ex.Message, 11, 1)
             w.Done(2, 0, 0, False)
