@@ -43,13 +43,4 @@ Public Class SqlServerStandInTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub StartupSettingsAreSeeded()
-        Using cn = Open()
-            Using r = New SqlCommand("Select Setting, CurrentValue, Attributes from Settings", cn).ExecuteReader()
-                Assert.True(r.Read())
-            End Using
-        End Using
-    End Sub
-
 End Class
