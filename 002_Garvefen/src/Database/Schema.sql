@@ -174,6 +174,94 @@ CREATE TABLE ClinicalDataMenu (
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
 )
+
+-- Flowsheet grid definitions and column descriptions that LoadCache reads (empty here; the flowsheet jobs fill them).
+CREATE TABLE GridDefinitions (
+    GridID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    TabID int NULL,
+    OrderWithinTab int NULL,
+    TableName nvarchar(100) NULL,
+    GridTable nvarchar(100) NULL,
+    Caption nvarchar(100) NULL,
+    SplitID int NULL,
+    MinWidth int NULL,
+    MaxWidth int NULL,
+    Proportion float NULL,
+    ActiveDateHistory nvarchar(max) NULL
+)
+
+CREATE TABLE GridSplitDefinitions (
+    SplitID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    GridID int NOT NULL,
+    SortOrder int NULL,
+    Caption nvarchar(100) NULL,
+    GridTable nvarchar(100) NULL,
+    ActiveDateHistory nvarchar(max) NULL
+)
+
+CREATE TABLE GridColumnDefinitions (
+    GridColumnID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    GridID int NOT NULL,
+    SplitID int NOT NULL DEFAULT -1,
+    SplitIndex int NULL,
+    SortOrder int NULL,
+    GridTable nvarchar(100) NULL,
+    DBTableName nvarchar(100) NULL,
+    DBColumnName nvarchar(100) NULL,
+    Caption nvarchar(100) NULL,
+    MinWidth int NULL,
+    MaxWidth int NULL,
+    Proportion float NULL,
+    CopyForward bit NOT NULL DEFAULT 0,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    UserConfigurable bit NOT NULL DEFAULT 1
+)
+
+CREATE TABLE GridDefinitionsDRAFT (
+    GridID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    TabID int NULL,
+    OrderWithinTab int NULL,
+    TableName nvarchar(100) NULL,
+    GridTable nvarchar(100) NULL,
+    Caption nvarchar(100) NULL,
+    SplitID int NULL,
+    MinWidth int NULL,
+    MaxWidth int NULL,
+    Proportion float NULL,
+    ActiveDateHistory nvarchar(max) NULL
+)
+
+CREATE TABLE NNMColumnDescriptions (
+    OrgID nvarchar(20) NOT NULL,
+    NNMTableName nvarchar(100) NOT NULL,
+    NNMColumnName nvarchar(100) NOT NULL,
+    ShortDescription nvarchar(100) NULL,
+    PrintLabel nvarchar(100) NULL,
+    Type int NULL,
+    SpecialType int NULL,
+    SpecialTypeModifier nvarchar(100) NULL,
+    FlowsheetListCode nvarchar(50) NULL,
+    MaxTextLength int NULL,
+    NumDecimalPlaces int NULL,
+    UOM nvarchar(50) NULL,
+    PRIMARY KEY (OrgID, NNMTableName, NNMColumnName)
+)
+
+CREATE TABLE NNMColumnDescriptionsDRAFT (
+    OrgID nvarchar(20) NOT NULL,
+    NNMTableName nvarchar(100) NOT NULL,
+    NNMColumnName nvarchar(100) NOT NULL,
+    ShortDescription nvarchar(100) NULL,
+    PrintLabel nvarchar(100) NULL,
+    Type int NULL,
+    SpecialType int NULL,
+    SpecialTypeModifier nvarchar(100) NULL,
+    FlowsheetListCode nvarchar(50) NULL,
+    MaxTextLength int NULL,
+    NumDecimalPlaces int NULL,
+    UOM nvarchar(50) NULL,
+    PRIMARY KEY (OrgID, NNMTableName, NNMColumnName)
+)
 GO
 
 -- Seed
