@@ -1,6 +1,8 @@
 ' Stand-in for Microsoft SQL Server: runs one connection's T-SQL batches on a SQLite database file.
 Imports System.Data
 Imports System.Text.RegularExpressions
+Imports System.Reflection
+Imports System.Runtime.InteropServices
 Imports Mono.Data.Sqlite
 
 Public Class SqlError
@@ -72,6 +74,7 @@ Public Class SqlEngine
     Private computedColumns As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
     ' "table.column" of primary key columns.
     Private keyColumns As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
+    Private identityColumns As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
     ' "table.column" of NOT NULL and key columns.
     Private notNullColumns As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
 
@@ -171,14 +174,16 @@ Public Class SqlEngine
         declaredTypes.Clear()
         computedColumns.Clear()
         keyColumns.Clear()
+        identityColumns.Clear()
         notNullColumns.Clear()
-        Using cmd As New SqliteCommand("SELECT p.name, p.type, m.name, p.hidden, p.pk, p.""notnull"" FROM main.sqlite_master m JOIN pragma_table_xinfo(m.name) p WHERE m.type = 'table'", cn)
+        Using cmd As New SqliteCommand("SELECT p.name, p.type, m.name, p.hidden, p.pk, p.""notnull"", m.sql LIKE '%AUTOINCREMENT%' FROM main.sqlite_master m JOIN pragma_table_xinfo(m.name) p WHERE m.type = 'table'", cn)
             Using r = cmd.ExecuteReader()
                 While r.Read()
                     Dim ty = r.GetString(1).ToLowerInvariant()
                     declaredTypes(r.GetString(2) & "." & r.GetString(0)) = ty
                     If r.GetInt64(3) >= 2 Then computedColumns.Add(r.GetString(2) & "." & r.GetString(0))
                     If r.GetInt64(4) > 0 Then keyColumns.Add(r.GetString(2) & "." & r.GetString(0))
+                    If r.GetInt64(4) > 0 AndAlso r.GetInt64(6) = 1 AndAlso ty = "integer" Then identityColumns.Add(r.GetString(2) & "." & r.GetString(0))
                     If r.GetInt64(4) > 0 OrElse r.GetInt64(5) > 0 Then notNullColumns.Add(r.GetString(2) & "." & r.GetString(0))
                     If ty.Contains("date") OrElse ty.StartsWith("time") Then dateColumns.Add(r.GetString(0))
                     If ty.Contains("char") OrElse ty.Contains("text") OrElse ty.Contains("uniqueidentifier") OrElse ty.Contains("xml") OrElse ty.Contains("sysname") Then stringColumns.Add(r.GetString(0))
@@ -382,24 +387,23 @@ Public Class SqlEngine
     Private Function Query(cmd As SqliteCommand, Optional hints As List(Of String) = Nothing) As StmtResult
         Dim res As New StmtResult With {.CurCmd = &HC1, .Counted = True, .Browse = browse}
         Using r = cmd.ExecuteReader()
-            Dim schema = r.GetSchemaTable()
             Dim cols As New List(Of ColInfo)
             Dim declared As New List(Of String)
+            Dim stmt = StatementHandle(r)
             For i = 0 To r.FieldCount - 1
-                Dim row = schema.Rows(i)
                 ' An expression without an alias has no name in SQL Server.
                 Dim c As New ColInfo With {.Name = r.GetName(i)}
                 If c.Name.IndexOfAny("('+-*/|".ToCharArray()) >= 0 OrElse (c.Name <> "" AndAlso Char.IsDigit(c.Name(0))) Then c.Name = ""
-                Dim baseCol = If(TypeOf row("BaseColumnName") Is DBNull, "", CStr(row("BaseColumnName")))
-                Dim baseTab = If(TypeOf row("BaseTableName") Is DBNull, "", CStr(row("BaseTableName")))
-                If baseCol <> "" AndAlso baseTab <> "" Then
+                Dim baseTab = Marshal.PtrToStringUni(ColumnTableName(stmt, i))
+                Dim baseCol = Marshal.PtrToStringUni(ColumnOriginName(stmt, i))
+                Dim key = baseTab & "." & baseCol
+                Dim ty As String = Nothing
+                If baseTab <> "" AndAlso baseCol <> "" AndAlso declaredTypes.TryGetValue(key, ty) Then
                     c.Table = baseTab : c.BaseColumn = baseCol
-                    c.IsKey = keyColumns.Contains(baseTab & "." & baseCol)
-                    c.IsIdentity = Not TypeOf row("IsAutoIncrement") Is DBNull AndAlso CBool(row("IsAutoIncrement"))
-                    c.IsComputed = computedColumns.Contains(baseTab & "." & baseCol)
-                    c.NotNull = notNullColumns.Contains(baseTab & "." & baseCol)
-                    Dim ty As String = Nothing
-                    If Not declaredTypes.TryGetValue(baseTab & "." & baseCol, ty) Then ty = If(TypeOf row("DataTypeName") Is DBNull, "", CStr(row("DataTypeName")))
+                    c.IsKey = keyColumns.Contains(key)
+                    c.IsIdentity = identityColumns.Contains(key)
+                    c.IsComputed = computedColumns.Contains(key)
+                    c.NotNull = notNullColumns.Contains(key)
                     declared.Add(ty)
                 Else
                     declared.Add("")
@@ -435,6 +439,23 @@ Public Class SqlEngine
         End Using
         res.RowCount = res.Rows.Count
         Return res
+    End Function
+
+    ' Where each result column comes from, asked of SQLite for the reader's statement.
+    <DllImport("sqlite3", EntryPoint:="sqlite3_column_table_name16")>
+    Private Shared Function ColumnTableName(stmt As IntPtr, i As Integer) As IntPtr
+    End Function
+    <DllImport("sqlite3", EntryPoint:="sqlite3_column_origin_name16")>
+    Private Shared Function ColumnOriginName(stmt As IntPtr, i As Integer) As IntPtr
+    End Function
+
+    Private Shared ReadOnly ActiveStatement As FieldInfo = GetType(SqliteDataReader).GetField("_activeStatement", BindingFlags.NonPublic Or BindingFlags.Instance)
+    Private Shared ReadOnly HandleField As FieldInfo = GetType(CriticalHandle).GetField("handle", BindingFlags.NonPublic Or BindingFlags.Instance)
+
+    Private Shared Function StatementHandle(r As SqliteDataReader) As IntPtr
+        Dim st = ActiveStatement.GetValue(r)
+        Dim h = st.GetType().GetField("_sqlite_stmt", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(st)
+        Return DirectCast(HandleField.GetValue(h), IntPtr)
     End Function
 
     Private Shared Function RawValue(r As SqliteDataReader, i As Integer) As Object
