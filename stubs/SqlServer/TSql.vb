@@ -223,6 +223,7 @@ Public Module TSql
                         Case "EXEC", "EXECUTE"
                             keep = first = "INSERT"
                     End Select
+                    If first = "WITH" AndAlso Not seenValues Then keep = True : seenValues = True
                     If Not keep Then Exit While
                 End If
                 If c.IsWord("VALUES") Then seenValues = True
