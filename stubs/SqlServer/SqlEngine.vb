@@ -81,6 +81,9 @@ Public Class SqlEngine
     Public Sub New(database As String, allowCreate As Boolean)
         dbName = database
         Dim file = Path.Combine(DataFolder, database & ".db")
+        ' Database names compare without case, as SQL Server's do.
+        Dim existing = Directory.GetFiles(DataFolder, "*.db").FirstOrDefault(Function(f) String.Equals(Path.GetFileName(f), database & ".db", StringComparison.OrdinalIgnoreCase))
+        If existing IsNot Nothing Then file = existing
         If Not IO.File.Exists(file) AndAlso Not allowCreate Then
             Throw New SqlError(4060, "Cannot open database """ & database & """ requested by the login. The login failed.")
         End If
