@@ -195,7 +195,12 @@ Public Class TdsSession
         Dim w As New TdsWriter()
         Dim err As SqlError = Nothing
         Try
-            engine.Execute(sql, params, Sub(res) w.Result(res, engine.NoCount, isRpc))
+            ' Each statement's tokens are built whole first, so a failure leaves no half-written token.
+            engine.Execute(sql, params, Sub(res)
+                                            Dim one As New TdsWriter()
+                                            one.Result(res, engine.NoCount, isRpc)
+                                            w.Bytes(one.ToArray())
+                                        End Sub)
         Catch ex As SqlError
             err = ex
         Catch ex As Exception
