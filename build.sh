@@ -24,12 +24,12 @@ if [ "${1:-}" = "test" ]; then
   trap 'kill $sqlpid 2>/dev/null; rm -rf "$sqldata"' EXIT
   for _ in $(seq 50); do (exec 3<>/dev/tcp/127.0.0.1/$SQLSTANDIN_PORT) 2>/dev/null && break; sleep 0.2; done
   set +e
-  xvfb-run -a mono "$runner" tests/bin/Debug/net48/GarvefenTests.dll -parallel none -noshadow | tee /tmp/xunit.out
+  xvfb-run -a mono "$runner" tests/bin/Debug/net48/GarvefenTests.dll -parallel none -noshadow | tee "$sqldata/xunit.out"
   rc=${PIPESTATUS[0]}
   set -e
-  total=$(grep -o 'Total: [0-9]*' /tmp/xunit.out | awk '{s+=$2} END {print s+0}')
-  failed=$(grep -o 'Failed: [0-9]*' /tmp/xunit.out | awk '{s+=$2} END {print s+0}')
-  errors=$(grep -o 'Errors: [0-9]*' /tmp/xunit.out | awk '{s+=$2} END {print s+0}')
+  total=$(grep -o 'Total: [0-9]*' "$sqldata/xunit.out" | awk '{s+=$2} END {print s+0}')
+  failed=$(grep -o 'Failed: [0-9]*' "$sqldata/xunit.out" | awk '{s+=$2} END {print s+0}')
+  errors=$(grep -o 'Errors: [0-9]*' "$sqldata/xunit.out" | awk '{s+=$2} END {print s+0}')
   echo "$((total - failed)) passed, $((failed + errors)) failed"
   exit $rc
 fi
