@@ -734,10 +734,13 @@ Namespace C1.Win.C1Input
             End Set
         End Property
 
-        Public ReadOnly Property SelectedItem As Object
+        Public Property SelectedItem As Object
             Get
                 Return If(_selectedIndex >= 0 AndAlso _selectedIndex < SourceList().Count, SourceList()(_selectedIndex), Nothing)
             End Get
+            Set(value As Object)
+                SelectedIndex = If(value Is Nothing, -1, SourceList().IndexOf(value))
+            End Set
         End Property
 
         Protected Overridable Sub OnSelectedIndexChanged()

@@ -20,40 +20,6 @@ Partial Public Class FrmTask
 
 #End Region
 
-#Region "Controls"
-    Friend WithEvents PnlScoreTree As System.Windows.Forms.Panel
-    Friend WithEvents PnlChecklistTree As System.Windows.Forms.Panel
-    Friend WithEvents txtCheckTime As ISOTextBox
-    Friend WithEvents txtCheckUserID As ISOTextBox
-    Friend WithEvents txtCheckComments As ISOTextBox
-    Friend WithEvents PnlStart As System.Windows.Forms.Panel
-    Friend WithEvents txtStartTime As ISOTextBox
-    Friend WithEvents PnlCompletionDate As System.Windows.Forms.Panel
-    Friend WithEvents txtCompletionTime As ISOTextBox
-    Friend WithEvents cmdNext As ISOButton
-    Friend WithEvents cmdPrevious As ISOButton
-    Friend WithEvents PnlPerformedBy As System.Windows.Forms.Panel
-    Friend WithEvents txtCompletedUserID As ISOTextBox
-    Friend WithEvents PnlSingleTask As Panel
-    Friend WithEvents cmdSave As ISOButton
-    Friend WithEvents cmdNew As ISOButton
-    Friend WithEvents cmdEdit As ISOButton
-    Friend WithEvents cmdDelete As ISOButton
-    Friend WithEvents cmdCancel As ISOButton
-    Friend WithEvents txtTaskComments As ISOTextBox
-    Friend WithEvents chkResults As CheckedListBox
-    Friend WithEvents dtStartDate As ISODateEdit
-    Friend WithEvents dtDoneDate As ISODateEdit
-    Friend WithEvents dtCheckDate As ISODateEdit
-    Friend WithEvents cmdSaveAndClose As ISOButton
-    Friend WithEvents cmdClose As ISOButton
-    Friend WithEvents lblUpdatedOn As ISOLabel
-    Friend WithEvents lblUpdatedBy As ISOLabel
-    Friend WithEvents lblPerformedByName As ISOLabel
-    Friend WithEvents lblCheckUserName As ISOLabel
-    Friend WithEvents cmdHelp As ISOButton
-    Friend WithEvents cmdNow As ISOButton
-#End Region
 
 #Region "Current Task Screen"
 

@@ -9,7 +9,6 @@ Namespace NNM.ChecklistTool
 Partial Public Class FrmTask
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents cmbTaskName As ISOComboBox
     Friend WithEvents txtTaskCommentsScore As ISOTextBox
     Friend WithEvents tvScore As Infragistics.Win.UltraWinTree.UltraTree
     Friend WithEvents tvChecklist As Infragistics.Win.UltraWinTree.UltraTree

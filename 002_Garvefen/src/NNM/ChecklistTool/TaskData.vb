@@ -385,7 +385,7 @@ Public Class TaskData
             m_ResultsSummary = ""
 
             Select Case TaskType
-                Case TaskSettings.TypeEnum.ChecklistItem
+                Case TaskSettings.TypeEnum.ChecklistTree
                     For Each Node As TaskNodeData In Nodes
                         If Node.Checked Then
                             If m_ResultsSummary <> "" Then m_ResultsSummary &= ", "
@@ -482,7 +482,7 @@ Public Class TaskData
             Dim SortOrder As Integer = 0
             Try
                 For Each Node As TaskNodeData In Nodes
-                    Dim DbError As ModTask.DbErrorEnum = Node.WriteToDatabase(Infant.OrgID, m_TaskID, DaResults, DvResults, SortOrder, , Infant.PatientID)
+                    Dim DbError As ModTask.DbErrorEnum = Node.WriteToDatabase(Infant.OrgID, m_TaskID, DaResults, DvResults, SortOrder, 0, Infant.PatientID)
                     If DbError <> ModTask.DbErrorEnum.OK Then
                         Call ModTask.SetDataAdapterTransaction(DaResults, Nothing)
                         If Trans IsNot Nothing Then
@@ -534,7 +534,7 @@ Public Class TaskData
             Trans.Commit()
 
             'update UI
-            RowIndex = DvTasks.IndexOf(DrvTasks)
+            RowIndex = DirectCast(DvTasks, IList).IndexOf(DrvTasks)
 
             'set original data in this object in case writing failed because of concurrency problem so user can select
             'newly added node(s) in UI

@@ -926,6 +926,10 @@ Namespace NNM.ChecklistTool
         Off = 0
         Checked = 1
         NA = 2
+        ''' <summary>Off as the form's tree code names it.</summary>
+        Unchecked = 0
+        ''' <summary>Image index of a multi-action node in the tree; never stored.</summary>
+        MultiAction = 3
     End Enum
 
 End Class

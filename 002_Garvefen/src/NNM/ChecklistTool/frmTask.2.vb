@@ -652,10 +652,6 @@ Partial Public Class FrmTask
 
 #End Region
 
-    Friend WithEvents lblHeader As ISOLabel
-    Friend WithEvents lblEntryExpected As ISOLabel
-    Friend WithEvents lblUpdatedOnLbl As ISOLabel
-    Friend WithEvents lblUpdatedByLbl As ISOLabel
 
 End Class
 End Namespace

@@ -24,7 +24,6 @@ Partial Public Class FrmTask
     Dim m_DefaultTime As String = ""
 
     Const RetriesExceededMessage As String = "Your changes were not made." & ControlChars.CrLf & ControlChars.CrLf & "Over 1000 attempts were made to update the database without success"
-    Const ConcurrencyIssueMessage As String = "Your changes were not made." & ControlChars.CrLf & ControlChars.CrLf & "Someone else has made changes to the same information; requiring your changes to be cancelled." & ControlChars.CrLf & ControlChars.CrLf & "When you press OK you will exit from the screen.  Come back to this screen to see the most current information."
 
     Dim m_DefaultTaskCode As String = ""
     Dim m_IsCalledFromViewTasks As Boolean = False
@@ -44,7 +43,7 @@ Partial Public Class FrmTask
             ' a valid type and a completion date; Date.MinValue counts as no date.
             If m_TaskWasNewOrUnfinished And (Not m_CurrentTask.TaskType = TaskSettings.TypeEnum.Invalid) And m_CurrentTask.CompletionDate <> Date.MinValue Then
                 ' see if there is a matching free-standing reminder
-                reminder = ReminderFulfillment.ShowFulfillmentPrompt(Me.Infant, "General task", UCase(Me.cmbTaskName.Text), m_CurrentTask.TaskCodeID, 0)
+                reminder = ReminderFulfillment.ShowFulfillmentPrompt(DirectCast(Me.Infant, NNMInfant), "General task", UCase(Me.cmbTaskName.Text), m_CurrentTask.TaskCodeID, 0)
             End If
 
             ' newTaskIndex is read from DvTasks right after this call. If it is still -1 there,
@@ -129,7 +128,7 @@ Partial Public Class FrmTask
             Dim reminder As mdlReminder = Nothing
             If m_TaskWasNewOrUnfinished And (Not m_CurrentTask.TaskType = TaskSettings.TypeEnum.Invalid) And m_CurrentTask.CompletionDate <> Date.MinValue Then
                 ' see if there is a matching free-standing reminder
-                reminder = ReminderFulfillment.ShowFulfillmentPrompt(Me.Infant, "General task", UCase(Me.cmbTaskName.Text), m_CurrentTask.TaskCodeID, 0)
+                reminder = ReminderFulfillment.ShowFulfillmentPrompt(DirectCast(Me.Infant, NNMInfant), "General task", UCase(Me.cmbTaskName.Text), m_CurrentTask.TaskCodeID, 0)
             End If
 
             ' The form closes after this Select whatever the result, including exceeded retries.
@@ -545,6 +544,8 @@ Partial Public Class FrmTask
     Public Sub Init()
         Me.Width = 950
     End Sub
+
+    Private components As System.ComponentModel.IContainer
 
     Public Sub New()
         InitializeComponent()
