@@ -293,10 +293,13 @@ Namespace C1.Win.C1Input
             End Set
         End Property
 
-        Public ReadOnly Property ValueIsDbNull As Boolean
+        Public Property ValueIsDbNull As Boolean
             Get
                 Return IsDBNull(_value)
             End Get
+            Set(value As Boolean)
+                If value Then Me.Value = DBNull.Value
+            End Set
         End Property
 
         Public Overrides Property Text As String
@@ -792,10 +795,13 @@ Namespace C1.Win.C1Input
         Public Property TextDetached As Boolean
         Public Property UserCultureOverride As Boolean
 
-        Public ReadOnly Property ValueIsDbNull As Boolean
+        Public Property ValueIsDbNull As Boolean
             Get
                 Return IsDBNull(_value)
             End Get
+            Set(value As Boolean)
+                If value Then Me.Value = DBNull.Value
+            End Set
         End Property
 
         Public Property Value As Object

@@ -412,7 +412,7 @@ Public Class frmEventGridDesigner
         PropDetails.SelectedObject = myColumn.Definition.PropertySettings
         ' The property grid shows only the properties allowed by this column's attribute settings.
         ' ClearSelected sets BrowsableAttributes back to Nothing.
-        PropDetails.BrowsableAttributes = New AttributeCollection(New Attribute() {New isoPropertyGridFilterAttribute(myColumn.Definition.MyPropertyAttributeSettings)})
+        PropDetails.BrowsableAttributes = New System.ComponentModel.AttributeCollection(New Attribute() {New isoPropertyGridFilterAttribute(myColumn.Definition.MyPropertyAttributeSettings)})
 
         CurrentlySelectedObject = myColumn.Definition
     End Sub
@@ -519,7 +519,7 @@ Public Class frmEventGridDesigner
                 Exit Sub
             End If
 
-            If currentGridDef.Splits.Count = 3 AndAlso currentGridDef.Splits(currentGrid.SplitIndex).Columns.Count = 1 Then
+            If currentGridDef.Splits.Count = 3 AndAlso DirectCast(currentGridDef.Splits(currentGrid.SplitIndex), mdlGridSplitDefinition).Columns.Count = 1 Then
                 MsgBox("You must have at least one column.", vbOKOnly, "Not Allowed")
                 Exit Sub
             End If

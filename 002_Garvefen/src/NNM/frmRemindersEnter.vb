@@ -78,7 +78,7 @@ Public Class frmRemindersEnter
                 txtTaskQual.Clear()
                 lblTaskQual.Value = ""
                 lblTaskQualDesc.Value = ""
-                txtFlashHours.ClearValue()
+                txtFlashHours.Value = DBNull.Value
                 chkForDischargePlanning.Checked = False
                 cmbStaffType.Clear()
                 rbEveryone.Checked = True
@@ -422,6 +422,11 @@ Public Class frmRemindersEnter
             rbStaffType.Enabled = True
             rbJustMe.Enabled = True
             cmbStaffType.ReadOnly = False
+        End Sub
+
+        ''' <summary>Marks a branch that cannot be reached: fails in a debug build.</summary>
+        Private Sub ASSERT_NO_ENTRY()
+            Debug.Fail("Unreachable branch reached.")
         End Sub
     End Class
 

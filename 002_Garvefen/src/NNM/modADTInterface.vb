@@ -1,6 +1,16 @@
 Namespace NNM
 Public Module modADTInterface
 
+    ''' <summary>
+    ''' ADTData.Reviewed: the receiver stages a row as Pending (1); admitting it, from the ADT list or through
+    ''' Quick Admit, marks it transferred (2, as HL7 ReviewedEnum.revTransferred).
+    ''' </summary>
+    Public Enum ADTDataReviewedState
+        Pending = 1
+        Admitted = 2
+        QuickAdmitSaved = 2
+    End Enum
+
     Public Interface IInterfaceDataObject
         Inherits IIsoDataObject
         ReadOnly Property IsNewInfant As Boolean
@@ -212,7 +222,7 @@ Public Module modADTInterface
                 If Me._isDate Then
                     v = ICLADO.SQLServerDateTime().Date
                 Else
-                    v = ICLADO.SQLServerDateTime().TimeOnly().ToStrISOTimeWSecondsFmt()
+                    v = NDDateTime.TimeOnly(ICLADO.SQLServerDateTime()).ToStrISOTimeWSecondsFmt()
                 End If
             Else
                 ' IIf evaluates both arguments, so AdmissionDate and AdmissionTime are both
@@ -609,7 +619,7 @@ Public Module modADTInterface
         Dim Output As New QuickAdmitData(infant)
         ' Configured defaults are set only for a brand new infant, so an existing patient's record
         ' is not reset.
-        If infant.EditMode = Garvefen.NNM.BaseADOEditMode.stNew Then Output.SetDefaultValues()
+        If infant.EditMode = NNMInfant.InfantEditMode.AddMode Then Output.SetDefaultValues()
 
         Return InitalizeQuickAdmitData(New InterfaceEnvData(Output, drADTData, ShowingQuickAdmitForm, UseTodayAsAdmit))
     End Function

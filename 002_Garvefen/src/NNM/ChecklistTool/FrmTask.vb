@@ -113,7 +113,7 @@ Partial Public Class FrmTask
         Get
             ' Nothing converts to False, so a missing infant counts as not discharged.
             If Infant Is Nothing Then Return Nothing
-            Return Infant.ActiveAdmission.IsDischarged
+            Return DirectCast(Infant, NNMInfant).ActiveAdmission.IsDischarged
         End Get
     End Property
 

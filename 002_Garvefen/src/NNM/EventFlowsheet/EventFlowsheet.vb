@@ -276,19 +276,19 @@ Module EventFlowsheetFunctions
         ICLADO.CreateDaAndFillDs(
             daGrids,
             "SELECT * FROM GridDefinitions" & IIf(isDraft, "DRAFT", "").ToString & " WHERE GridID = -999",
-            GenericADO.DaCommands.dacNoCommand, dsMustHaveData:=False, Trans:=trans)
+            GenericADO.DaCommands.dacNone, False, Nothing, trans)
         ICLADO.CreateDaAndFillDs(
             daSplits,
             "SELECT * FROM GridSplitDefinitions" & IIf(isDraft, "DRAFT", "").ToString & " WHERE GridID = -999",
-            GenericADO.DaCommands.dacNoCommand, dsMustHaveData:=False, Trans:=trans)
+            GenericADO.DaCommands.dacNone, False, Nothing, trans)
         ICLADO.CreateDaAndFillDs(
             daColumns,
             "SELECT * FROM GridColumnDefinitions" & IIf(isDraft, "DRAFT", "").ToString & " WHERE GridID = -999",
-            GenericADO.DaCommands.dacNoCommand, dsMustHaveData:=False, Trans:=trans)
+            GenericADO.DaCommands.dacNone, False, Nothing, trans)
         ICLADO.CreateDaAndFillDs(
             daColumnOrders,
             "SELECT * FROM GridColumnOrders" & IIf(isDraft, "DRAFT", "").ToString & " WHERE GridTable = 'xx'",
-            GenericADO.DaCommands.dacNoCommand, dsMustHaveData:=False, Trans:=trans)
+            GenericADO.DaCommands.dacNone, False, Nothing, trans)
 
         newTable = New mstGridDefinition(daGrids, isDraft).NewEntry()
         newTable.Splits = New mstGridSplitDefinition(daSplits, isDraft) 'don't new, so we can copy ids and things later.

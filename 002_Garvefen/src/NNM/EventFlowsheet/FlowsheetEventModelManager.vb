@@ -790,11 +790,11 @@ Namespace NNM.EventFlowsheet
                     If columnName.ToLower = "nrsivs_continuedfromid" Then
                         Return GenericADO.DbStr(data)
                     Else
-                        Return ToStrISODecimalPlaces(GenericADO.DbDbl(data), 5)
+                        Return ToStrISODecimalPlaces(GenericADO.DbDbl(data), 5, Nothing, Nothing)
                     End If
 
                 Case GridColumnType.Number
-                    Return ToStrISODecimalPlaces(GenericADO.DbDbl(data), 5)
+                    Return ToStrISODecimalPlaces(GenericADO.DbDbl(data), 5, Nothing, Nothing)
 
                 Case GridColumnType.Date
                     Return ToStrISODateFmt(GenericADO.DbDate(data))
@@ -816,7 +816,7 @@ Namespace NNM.EventFlowsheet
                     Select Case colDef.DBColDef.SpecialType
                         Case GridSpecialColumnType.ScoreTree
                             If GenericADO.DbStr(data) <> "" Then
-                                Return ToStrISODecimalPlaces(GenericADO.DbDbl(data), 5)
+                                Return ToStrISODecimalPlaces(GenericADO.DbDbl(data), 5, Nothing, Nothing)
                             End If
                         Case GridSpecialColumnType.Checklist
                             Return NursingFlowsheetCodes.GetEntriesSTRINGFromFlowsheetCodeIDList(GenericADO.DbStr(dr("Internal" & columnName)))

@@ -264,7 +264,7 @@ Public Class frmEventFlowsheet
 
                         Dim flowsheetDateTime As DateTime = modelMgr.CurrentModelCollection("NrsVitals").FieldDateTime("DataDate", "DataTime")
 
-                        Using f = New frmO2Therapy(Infant, o2Mdl, uiGrid.DEMode, FlowsheetEndDateTime, flowsheetDateTime)
+                        Using f = New frmO2Therapy(Infant, o2Mdl, uiGrid.DEMode, FlowsheetEndDateTime, flowsheetDateTime, True)
                             If o2Mdl.FieldDouble("O2Percent") <> 0 Then f.txtO2Perc.Text = o2Mdl.FieldDouble("O2Percent").ToString
                             f.SetupForEventFlowsheet()
                             f.ShowDialog()
@@ -330,7 +330,7 @@ Public Class frmEventFlowsheet
                         End If
                         If DEMode <> FormModeEnum.DisplayMode Then modelMgr.SetDateOnModels(DbDateTime(uiGrid.Data(uiGrid.Row)("DataTime")))
                         Dim flowsheetDateTime As DateTime = modelMgr.CurrentModelCollection("NrsVitals").FieldDateTime("DataDate", "DataTime")
-                        Using f = New frmO2Therapy(Infant, o2Mdl, uiGrid.DEMode, FlowsheetEndDateTime, flowsheetDateTime)
+                        Using f = New frmO2Therapy(Infant, o2Mdl, uiGrid.DEMode, FlowsheetEndDateTime, flowsheetDateTime, True)
                             If o2Mdl.FieldDouble("O2Percent") <> 0 Then f.txtO2Perc.Text = o2Mdl.FieldDouble("O2Percent").ToString
                             f.SetupForEventFlowsheet()
                             f.ShowDialog()
@@ -564,7 +564,7 @@ Public Class frmEventFlowsheet
             If modelMgr.dtEventFlowsheet.Columns.Contains("TempEnvID") Then
                 Dim mdl As mdlFlowsheetVitals1 = modelMgr.CurrentModelCollection("NrsVitals1")
                 If DbStr(ICLADO.ExecScalar("SELECT TOP 1 InternalTempEnvID FROM NrsVitals1 WHERE OrgID=" & SQLStr(Infant.OrgID) & " AND PatientID = " & SQLInt(Infant.PatientID) & " AND Revised = 0 " & _
-                                        " AND DataDate + DataTime <= " & SQLDateTime(mdl.FieldDate("DataDateTime")) & " AND InternalTempEnvID IS NOT NULL AND InternalTempEnvID <> '' " & _
+                                        " AND DataDate + DataTime <= " & SQLDateTime(mdl.FieldDate("DataDateTime"), True) & " AND InternalTempEnvID IS NOT NULL AND InternalTempEnvID <> '' " & _
                                         "ORDER BY DataDate DESC, DataTime DESC")) <> mdl.FieldStr("InternalTempEnvID") Then
                     mdl.EnvChangeTriggerNeedsRun = True
                 Else

@@ -269,7 +269,7 @@ Public Class frmEventsReport
             ICLADO.ExecScalar("Delete from EventFlowsheetReportRecords where CreatedByUserID = " + GenericADO.SQLStr(NNMGlobals.CurrentUser.MedicalStaffID), Nothing, False)
 
             '' Create DataAdapter and dtEventFlowsheetReportRecords Datatable
-            ICLADO.CreateDaAndFillDs(Me.daEventFlowsheetReportRecords, "SELECT TOP 1 * FROM EventFlowsheetReportRecords WHERE OrgID='xxx'", GenericADO.DaCommands.SelectCommand, True, Me.dtEventFlowsheetReportRecords, Nothing, False)
+            ICLADO.CreateDaAndFillDs(Me.daEventFlowsheetReportRecords, "SELECT TOP 1 * FROM EventFlowsheetReportRecords WHERE OrgID='xxx'", GenericADO.DaCommands.dacNone, True, Me.dtEventFlowsheetReportRecords, Nothing, False)
 
             ' Built from the displayed text, so seconds are dropped, e.g. "03/14/24" + " " +
             ' "08:30" gives 03/14/24 08:30:00.

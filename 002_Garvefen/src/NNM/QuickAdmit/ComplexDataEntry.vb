@@ -127,7 +127,7 @@ Public Class FieldDef
     End Get
   End Property
 
-  Public Sub New(Description As String, FieldName As String, NNMTableName As String, NNMColumnName As String, DefaultCtlValue As Object, IsRequired As Boolean, CtlStrategyFactory As IComplexDataEntry)
+  Public Sub New(Description As String, FieldName As String, Optional NNMTableName As String = Nothing, Optional NNMColumnName As String = Nothing, Optional DefaultCtlValue As Object = Nothing, Optional IsRequired As Boolean = False, Optional CtlStrategyFactory As IComplexDataEntry = Nothing)
     ' A field with no custom strategy is bound straight to a column, so it must name both a table
     ' and a column.
     If CtlStrategyFactory Is Nothing And (NNMTableName Is Nothing Or NNMColumnName Is Nothing) Then
@@ -151,7 +151,7 @@ Public Class FieldDef
     End If
   End Sub
 
-  Public Sub New(Description As String, FieldName As String, NNMTableName As String, NNMColumnName As String, DefaultCtlValue As Object, ComplexIsRequired As IComplexIsRequired, CtlStrategyFactory As IComplexDataEntry)
+  Public Sub New(Description As String, FieldName As String, NNMTableName As String, NNMColumnName As String, DefaultCtlValue As Object, ComplexIsRequired As IComplexIsRequired, Optional CtlStrategyFactory As IComplexDataEntry = Nothing)
     If CtlStrategyFactory Is Nothing And (NNMTableName Is Nothing Or NNMColumnName Is Nothing) Then
       Throw New InvalidOperationException("NNMTableName or NNMColumnName can not be nothing if CtlStrategyFactory is also nothing. FieldName: " & FieldName)
     End If

@@ -64,7 +64,7 @@ Namespace NNM.QuickAdmit
                     ' The code type is cached once it is found. While Entity is still Nothing it
                     ' stays empty, and the lookup is retried on the next read.
                     If _codeType = "" AndAlso Not Entity Is Nothing Then
-                        Dim dr As mdlColumnDescriptions.ColumnDefinition = mdlColumnDescriptions.GetColumnDescription(FieldDef.NNMTableName, FieldDef.NNMColumnName)
+                        Dim dr As mdlColumnDescriptions = ColumnDescriptions.GetColumnDescription(FieldDef.NNMTableName, FieldDef.NNMColumnName)
                         _codeType = dr.FieldStr("FlowsheetListCode")
                     End If
 

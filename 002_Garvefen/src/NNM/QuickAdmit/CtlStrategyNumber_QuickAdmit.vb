@@ -100,7 +100,7 @@ Public Class CtlStrategyNumber_QuickAdmit
         ' A value with no range result, a non-numeric value, or no entity resets the colour.
         If Not Entity Is Nothing AndAlso IsNumeric(CtlValue) Then
             Dim enuValueRange As ValueRangeEnum = NNMDataRangeChecking.GetValueRange(_fieldDef.NNMTableName, _fieldDef.NNMColumnName, CtlValue)
-            If enuValueRange <> ValueRangeEnum.None Then
+            If enuValueRange <> ValueRangeEnum.Normal Then
                 SetBackColor(NNMDataRangeChecking.GetValueRangeColor(enuValueRange), False)
             Else
                 ResetBackColor()

@@ -119,24 +119,24 @@ Public Class FieldDefinitions
         'Admit
         Add(New FieldDef("Service Admit DateTime", "AmDT", "InfantAdmits", Nothing, Nothing, True, New ComplexDataEntry_DateTime("AdmitDate", "AdmitTime", True)))
         Add(New FieldDef(NNMConfigItem("DeptLabel"), "DeptID", "InfantDepartmentStays", "DepartmentID", , True))
-        Add(New FieldDef(StrIfEmpty(NNMConfigItem("Location1Label"), "Location1"), "Loc1WriteOnly", "LocationsHistory", "CurrentLocation1ID", , New ComplexIsRequired_FromConfig("Location1Required")))
+        Add(New FieldDef(StrIfEmpty(NNMConfigItem("Location1Label"), "Location1"), "Loc1WriteOnly", "LocationsHistory", "CurrentLocation1ID", Nothing, New ComplexIsRequired_FromConfig("Location1Required")))
         ' This lookup only works after the Add above it. The field is disallowed when the
         ' Location1Label config item has no value, while the label itself falls back to
         ' "Location1".
         ItemByFieldName("Loc1WriteOnly").ComplexIsDisallowed = New ComplexIsDisallowed_ConfigHasNoValue("Location1Label", "Location1 Label")
-        Add(New FieldDef(StrIfEmpty(NNMConfigItem("Location2Label"), "Location2"), "Loc2WriteOnly", "LocationsHistory", "CurrentLocation2ID", , New ComplexIsRequired_FromConfig("Location2Required")))
+        Add(New FieldDef(StrIfEmpty(NNMConfigItem("Location2Label"), "Location2"), "Loc2WriteOnly", "LocationsHistory", "CurrentLocation2ID", Nothing, New ComplexIsRequired_FromConfig("Location2Required")))
         ItemByFieldName("Loc2WriteOnly").ComplexIsDisallowed = New ComplexIsDisallowed_ConfigHasNoValue("Location2Label", "Location2 Label")
         Add(New FieldDef("Admit Attending", "AdmitDocID", "InfantAdmits", "DoctorIDAdmit", , True))
-        Add(New FieldDef("Primary Attending", "DoctorIDPrimary", "InfantAdmits", "DoctorIDPrimary", , New ComplexIsRequired_FromConfig("RequirePrimaryID")))
+        Add(New FieldDef("Primary Attending", "DoctorIDPrimary", "InfantAdmits", "DoctorIDPrimary", Nothing, New ComplexIsRequired_FromConfig("RequirePrimaryID")))
         Add(New FieldDef("Primary Resident/NNP", "ResidentID", "InfantAdmits", "ResidentID"))
         Add(New FieldDef("Infant Hospital Transported From", "HospTransFrom", "InfantAdmits", "HospitalIDTransferedFrom"))
-        Add(New FieldDef("Account Number", "AccountNumber", "InfantAdmits", "AccountNumber", , New ComplexIsRequired_FromConfig("RequireAccountNumber")))
+        Add(New FieldDef("Account Number", "AccountNumber", "InfantAdmits", "AccountNumber", Nothing, New ComplexIsRequired_FromConfig("RequireAccountNumber")))
         Add(New FieldDef("Admission Actual Weight", "AdmitWeight", "InfantAdmits", "Weight", , True))
         Add(New FieldDef("Admission Working Weight", "AdmitWorkingWeight", "InfantAdmits", "WorkingWeight", , True))
         Add(New FieldDef("Pediatrician ID", "Pedia", "InfantAdmits", "DoctorIDPediatrician", , True, New ComplexDataEntry_PhysicianPicker("DoctorIDPediatrician", frmNNMMedStaffFindID.MedStaffFindSettings.def_Pediatricians)))
         Add(New FieldDef("Referred By", "InfantReferredByAdmit", "InfantAdmits", "ReferredBy", , True))
         ' Admission Type is required only when the usevonmodule config item is set.
-        Add(New FieldDef("Admission Type", "AdmitTypeID", "InfantAdmits", "AdmitTypeID", , New ComplexIsRequired_FromConfig("usevonmodule")))
+        Add(New FieldDef("Admission Type", "AdmitTypeID", "InfantAdmits", "AdmitTypeID", Nothing, New ComplexIsRequired_FromConfig("usevonmodule")))
 
         'Nursing - admit section
         If NNMConfigItem("NursingFlowsheetEnabled") Then

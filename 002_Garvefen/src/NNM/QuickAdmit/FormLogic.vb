@@ -25,8 +25,8 @@ Namespace NNM.QuickAdmit
             If Not Entity Is value Then
                 If Not Entity Is Nothing Then Throw New System.InvalidOperationException("Entity can not be set more than once.")
                 Entity = value
-                Vitals1 = Entity.Model("NrsVitals1")
-                Assess2 = Entity.Model("NrsAssessments")
+                Vitals1 = Entity.ModelForTable("NrsVitals1")
+                Assess2 = Entity.ModelForTable("NrsAssessments")
             End If
         End Sub
 
@@ -51,7 +51,7 @@ Namespace NNM.QuickAdmit
         ''' offending control, shows its message and returns False.
         ''' </summary>
         Public Function Validate_Admission() As Boolean
-            Dim adl As AdmissionData.AuxilaryDataObj = Entity.Model("InfantDepartmentStays")
+            Dim adl As AdmissionData.AuxilaryDataObj = Entity.ModelForTable("InfantDepartmentStays")
 
             If Not Entity.AdmissionData.Admission_ValidateForCommit(adl) Then
                 CtlManager.FocusCtl(Entity.AdmissionData.Err.TableAndFieldName)
@@ -204,7 +204,7 @@ Namespace NNM.QuickAdmit
             For Each fld As FieldDef In FieldDefinitions.Items
                 ' Only non-null VarChar values with a positive MaxTextLength are checked. A length
                 ' equal to the maximum passes.
-                If fld.ColumnDescription Is Nothing OrElse fld.ColumnDescription.Type <> NCI.ColumnType.VarChar OrElse Entity.FieldIsNull(fld.TableColumnName) Then Continue For
+                If fld.ColumnDescription Is Nothing OrElse fld.ColumnDescription.Type <> modFlowsheetEnums.GridColumnType.Text OrElse Entity.FieldIsNull(fld.TableColumnName) Then Continue For
                 Dim maxLen As Integer = fld.ColumnDescription.FieldInt("MaxTextLength")
                 If maxLen <= 0 Then Continue For
                 Dim s As String = Entity.FieldStr(fld.TableColumnName)
@@ -320,7 +320,7 @@ Namespace NNM.QuickAdmit
                 If Entity.ADTDataID > 0 Then
                     ' This marks the ADT record as saved by quick admission. It runs inside the
                     ' transaction, so a later failure undoes it.
-                    ExecNonQuery("Update ADTData set Reviewed = " & ADTReviewed.QuickAdmitSaved & ", UpdatedBy = " & SQLStr(NNMGlobals.CurrentUser.MedicalStaffID) & ", UpdatedOn = dbo.ISOGetDate() where ADTDataID = " & Entity.ADTDataID, Trans, "")
+                    ExecNonQuery("Update ADTData set Reviewed = " & ADTDataReviewedState.QuickAdmitSaved & ", UpdatedBy = " & SQLStr(NNMGlobals.CurrentUser.MedicalStaffID) & ", UpdatedOn = dbo.ISOGetDate() where ADTDataID = " & Entity.ADTDataID, Trans, "")
                 End If
 
                 If Not Entity.InfantData.Commit Then
@@ -375,9 +375,9 @@ Namespace NNM.QuickAdmit
         End Function
 
         Private Sub SetFlowsheetCommonValues(mdl As mdlFlowsheet)
-            mdl.Model("OrgID") = Entity.InfantData.OrgID
-            mdl.Model("PatientID") = Entity.InfantData.PatientID
-            mdl.Model("AdmitID") = Entity.InfantData.ActiveAdmission.AdmitID
+            mdl.Field("OrgID") = Entity.InfantData.OrgID
+            mdl.Field("PatientID") = Entity.InfantData.PatientID
+            mdl.Field("AdmitID") = Entity.InfantData.ActiveAdmission.AdmitID
         End Sub
 
     End Class

@@ -22,7 +22,7 @@ Public Module ReminderFulfillment
             ' than falling back to the task code.
             If TaskDescription = "" Then Throw New Exception("Task Description in the model can not be empty. Task Description Field Name was " & TaskDescFN)
         End If
-        Return ShowFulfillmentPrompt(PtData.Infant, TaskCode, TaskDescription, taskCodeQualifier, ReminderIDGenerated)
+        Return ShowFulfillmentPrompt(DirectCast(PtData.Infant, NNMInfant), TaskCode, TaskDescription, taskCodeQualifier, ReminderIDGenerated)
     End Function
 
     Public Function ShowFulfillmentPrompt(Infant As NNMInfant, TaskCode As String, TaskDesc As String, TaskCodeQualifierValue As String, GeneratedReminderID As Integer) As mdlReminder
@@ -82,7 +82,7 @@ Public Module ReminderFulfillment
 
             ' The target date and ReminderTime are joined before formatting. For example, a target
             ' date in March with a time of 08:30 shows as "03/05/24 08:30".
-            Select Case MsgBox("There was one open " & UCase(TaskDescription) & " reminder found.    It has a target date/time of " & CDate(CDate(ReminderSet.First("TargetDate")) & " " & DbStr(ReminderSet.First("ReminderTime"))).ToString("MM/dd/yy HH:mm") & ".  Can this reminder be marked as complete?",
+            Select Case MsgBox("There was one open " & UCase(TaskDescription) & " reminder found.    It has a target date/time of " & CDate(CDate(ReminderSet.First()("TargetDate")) & " " & DbStr(ReminderSet.First()("ReminderTime"))).ToString("MM/dd/yy HH:mm") & ".  Can this reminder be marked as complete?",
                      MsgBoxStyle.YesNo, "Reminder Check")
                 Case MsgBoxResult.Yes
                     WhichReminder = ReminderSet.First.FieldInt("ReminderID")
@@ -113,10 +113,10 @@ Public Module ReminderFulfillment
         Dim CompletionDate = PtData.FieldDate(CompletionDateFN)
         Dim CompletionTime As DateTime
         If Not String.IsNullOrEmpty(CompletionTimeFN) Then
-            CompletionTime = PtData.FieldDate(CompletionTimeFN).TimeOnly()
+            CompletionTime = NDDateTime.TimeOnly(PtData.FieldDate(CompletionTimeFN))
         Else
             ' Without a separate time field, the time part of the completion date is used.
-            CompletionTime = CompletionDate.TimeOnly()
+            CompletionTime = NDDateTime.TimeOnly(CompletionDate)
         End If
 
         If Not FulfillReminder(ReminderToFulfill, CompletedBy, CompletionDate, CompletionTime, PtData.TableName) Then
@@ -172,9 +172,9 @@ Public Module ReminderFulfillment
     Private Function FulfillReminder(Reminder As mdlReminder, CompletedByID As String, CompletionDate As Date, CompletionTime As Date, RelTableName As String) As Boolean
         Reminder.FieldStr("CompletedByID") = CompletedByID
         ' Only the date part is stored here, because the time is kept in its own field.
-        Reminder.FieldDate("CompletionDate") = CompletionDate.DateOnly
+        Reminder.FieldDate("CompletionDate") = NDDateTime.DateOnly(CompletionDate)
         ' Seconds are dropped, so 14:37:52 is stored as "14:37:00".
-        Reminder.FieldStr("CompletionTime") = CompletionTime.TimeOnly.ToString("HH:mm") & ":00"
+        Reminder.FieldStr("CompletionTime") = NDDateTime.TimeOnly(CompletionTime).ToString("HH:mm") & ":00"
         Reminder.FieldStr("RelTableName") = RelTableName
 
         If Reminder.ValidateEntryForCommit() Then

@@ -139,9 +139,9 @@ Namespace NNM.Reminders
                     If Not String.IsNullOrEmpty(_primaryKeyValueFieldName) Then
                         tempID = _PTData.FieldStr(_primaryKeyValueFieldName)
                     End If
-                    Process_Event(_PTData.Infant, _taskCode, tempDate, tempID)
+                    NNMMisc.Process_Event(DirectCast(_PTData.Infant, NNMInfant), _taskCode, tempDate, tempID)
                 Else
-                    Process_Event(_PTData.Infant, _taskCode)
+                    NNMMisc.Process_Event(DirectCast(_PTData.Infant, NNMInfant), _taskCode)
                 End If
 
             End If

@@ -109,11 +109,11 @@ Public Module RulesProcessor
                 mReminder.FieldDate("TargetDate") = DateAdd(DateInterval.Day, GenericADO.DbInt(drRulesForEvent.Item("ReminderTargetDays")), EventDate.Date)
             Case "days of life"
                 'Born same day is 1 day of life.  Therefore add the number of days of life (ie 3 days of life is day of birth + 2 days and day of birth is day of life 1).
-                mReminder.FieldDate("TargetDate") = DateAdd(DateInterval.Day, GenericADO.DbInt(drRulesForEvent.Item("ReminderTargetDays")) - 1, RuleInfant.BirthDate)
+                mReminder.FieldDate("TargetDate") = DateAdd(DateInterval.Day, GenericADO.DbInt(drRulesForEvent.Item("ReminderTargetDays")) - 1, RuleInfant.BirthDate.Value)
             Case "weeks postmenstrual age" 'add enough days to meet the first day of the next cycle (of 7) after the subject point in time specified: weeks minus postmentstrual age days after 
                 Dim DaysOlderToAdd As Integer = (GenericADO.DbInt(drRulesForEvent.Item("ReminderTargetDays")) * 7) - RuleInfant.GestationalAgeTotalDays
                 If DaysOlderToAdd < 0 Then DaysOlderToAdd = 0
-                mReminder.FieldDate("TargetDate") = DateAdd(DateInterval.Day, DaysOlderToAdd, RuleInfant.BirthDate)
+                mReminder.FieldDate("TargetDate") = DateAdd(DateInterval.Day, DaysOlderToAdd, RuleInfant.BirthDate.Value)
         End Select
 
 
