@@ -39,7 +39,7 @@ Imports System.Text
     ''' <summary>
     ''' Every member is Shared, so the constructor is private to prevent instances.
     ''' </summary>
-    Private Sub New()
+    Protected Sub New()
     End Sub
 
     ''' <summary>
@@ -606,10 +606,10 @@ Imports System.Text
     Public Shared Sub CreateDaAndFillDs(ByRef da As Data.Common.DbDataAdapter, _
                                         ByRef Cn As IDbConnection, _
                                         ByVal SQL As String, _
-                                        ByVal dac As DaCommands, _
-                                        ByVal AddWithKey As Boolean, _
-                                        ByRef ds As DataSet, _
-                                        ByVal TName As String, _
+                                        Optional ByVal dac As DaCommands = DaCommands.dacAll, _
+                                        Optional ByVal AddWithKey As Boolean = False, _
+                                        Optional ByRef ds As DataSet = Nothing, _
+                                        Optional ByVal TName As String = Nothing, _
                                         Optional ByVal trans As IDbTransaction = Nothing, _
                                         Optional ByVal ReThrowEx As Boolean = False)
 
@@ -638,9 +638,9 @@ Imports System.Text
     Public Shared Function CreateDaAndFillDs(ByRef da As Data.Common.DbDataAdapter, _
                                              ByRef Cn As IDbConnection, _
                                              ByVal SQL As String, _
-                                             ByVal dac As DaCommands, _
-                                             ByVal AddWithKey As Boolean, _
-                                             ByRef Dt As DataTable, _
+                                             Optional ByVal dac As DaCommands = DaCommands.dacAll, _
+                                             Optional ByVal AddWithKey As Boolean = False, _
+                                             Optional ByRef Dt As DataTable = Nothing, _
                                              Optional ByVal Trans As IDbTransaction = Nothing, _
                                              Optional ByVal ReThrowEx As Boolean = False) As Boolean
 
@@ -689,7 +689,7 @@ Imports System.Text
                      ByVal SQL As String, _
                      ByRef Dt As DataTable, _
                      ByVal AddWithKey As Boolean, _
-                     Optional ByVal Trans As IDbTransaction = Nothing, _
+                     ByVal Trans As IDbTransaction, _
                      Optional ByVal ReThrowEx As Boolean = False) As Boolean
 
         ' Any table the caller passed in is discarded, not appended to. FillDataSet then creates a

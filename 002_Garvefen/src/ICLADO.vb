@@ -1,6 +1,7 @@
 ''' <summary>ADO delegate - handles all internal database calls for the application.</summary>
 <System.Runtime.InteropServices.ComVisible(False)>
 Public Class ICLADO
+    Inherits GenericADO
 
     ''' <summary>
     ''' There is one connection for the whole process. Every member passes it to GenericADO, so
@@ -26,87 +27,87 @@ Public Class ICLADO
     Public Shared Function GetConnection() As IDbConnection
         Return GlobalDbConnection
     End Function
-    Public Shared Function IsCnOpen() As Boolean
+    Public Shared Overloads Function IsCnOpen() As Boolean
         'Returns True if the backend connection is considered open.
         Return GenericADO.IsCnOpen(GlobalDbConnection)
     End Function
-    Public Shared Function EnsureCnOpen() As Boolean
+    Public Shared Overloads Function EnsureCnOpen() As Boolean
         'Returns True if it connection is/can be opened/re-opened.
         Return GenericADO.EnsureCnOpen(GlobalDbConnection, False)
     End Function
-    Public Shared Function CnGetTransaction() As IDbTransaction
+    Public Shared Overloads Function CnGetTransaction() As IDbTransaction
         'Returns a Transaction reference if ongoing transaction in backend.
         'Otherwise it return undefined/null/nothing...
         Return GenericADO.CnGetTransaction(GlobalDbConnection)
     End Function
-    Public Shared Sub CnClose()
+    Public Shared Overloads Sub CnClose()
         'Commits any ongoing transaction at the backend and disposes of the open connection.
         'To restart again, call CNCreateAndOpen.
         GenericADO.CnClose(GlobalDbConnection)
     End Sub
-    Public Shared Sub CnCloseAndDispose()
+    Public Shared Overloads Sub CnCloseAndDispose()
         GenericADO.CnCloseAndDispose(GlobalDbConnection)
     End Sub
-    Public Shared Function CnCreateAndOpen(ByRef ConnectionString As String, ByVal IsSQL As Boolean, ByRef ErrorMessage As String) As Boolean
+    Public Shared Overloads Function CnCreateAndOpen(ByRef ConnectionString As String, ByVal IsSQL As Boolean, ByRef ErrorMessage As String) As Boolean
         ' Settings are parsed before the open is attempted, so they are replaced even when the
         ' open fails. The builder throws if the string has keywords that SqlClient does not
         ' recognise.
         _connectionSettings = New SQLConnectionSettings(ConnectionString)
         Return GenericADO.CnCreateAndOpen(GlobalDbConnection, ConnectionString, IsSQL, ErrorMessage, False)
     End Function
-    Public Shared Sub CreateDaAndFillDs(ByRef Da As System.Data.Common.DbDataAdapter, ByVal SQL As String, ByVal Dac As GenericADO.DaCommands, ByVal AddWithKey As Boolean, ByRef Ds As DataSet, ByVal TName As String, Optional ByVal Trans As IDbTransaction = Nothing)
+    Public Shared Overloads Sub CreateDaAndFillDs(ByRef Da As System.Data.Common.DbDataAdapter, ByVal SQL As String, ByVal Dac As GenericADO.DaCommands, ByVal AddWithKey As Boolean, ByRef Ds As DataSet, ByVal TName As String, Optional ByVal Trans As IDbTransaction = Nothing)
         GenericADO.CreateDaAndFillDs(Da, GlobalDbConnection, SQL, Dac, AddWithKey, Ds, TName, Trans, False)
     End Sub
-    Public Shared Function CreateDaAndFillDs(ByRef Da As System.Data.Common.DbDataAdapter, ByVal SQL As String, ByVal Dac As GenericADO.DaCommands, ByVal AddWithKey As Boolean, ByRef Dt As DataTable, Optional ByVal Trans As IDbTransaction = Nothing, Optional ByVal ReThrowEx As Boolean = False) As Boolean
+    Public Shared Overloads Function CreateDaAndFillDs(ByRef Da As System.Data.Common.DbDataAdapter, ByVal SQL As String, ByVal Dac As GenericADO.DaCommands, ByVal AddWithKey As Boolean, ByRef Dt As DataTable, Optional ByVal Trans As IDbTransaction = Nothing, Optional ByVal ReThrowEx As Boolean = False) As Boolean
         Return GenericADO.CreateDaAndFillDs(Da, GlobalDbConnection, SQL, Dac, AddWithKey, Dt, Trans, ReThrowEx)
     End Function
-    Public Shared Function CreateAndFillDt(ByVal SQL As String, ByRef Dt As DataTable, Optional ByVal Trans As IDbTransaction = Nothing) As Boolean
+    Public Shared Overloads Function CreateAndFillDt(ByVal SQL As String, ByRef Dt As DataTable, Optional ByVal Trans As IDbTransaction = Nothing) As Boolean
         Return GenericADO.CreateAndFillDt(GlobalDbConnection, SQL, Dt, Trans)
     End Function
-    Public Shared Function CreateAndFillDt(ByVal SQL As String, ByRef Dt As DataTable, ByVal AddWithKey As Boolean, Optional ByVal Trans As IDbTransaction = Nothing) As Boolean
+    Public Shared Overloads Function CreateAndFillDt(ByVal SQL As String, ByRef Dt As DataTable, ByVal AddWithKey As Boolean, ByVal Trans As IDbTransaction) As Boolean
         Return GenericADO.CreateAndFillDt(GlobalDbConnection, SQL, Dt, AddWithKey, Trans, False)
     End Function
-    Public Shared Function ExecNonQuery(ByVal SQL As String, ByVal Trans As IDbTransaction, ByVal ReThrowException As Boolean, ByRef RecordsAffected As Integer) As Boolean
+    Public Shared Overloads Function ExecNonQuery(ByVal SQL As String, ByVal Trans As IDbTransaction, ByVal ReThrowException As Boolean, ByRef RecordsAffected As Integer) As Boolean
         ' No message text is passed with this overload.
         Return GenericADO.ExecNonQuery(GlobalDbConnection, Trans, SQL, ReThrowException, RecordsAffected, "")
     End Function
-    Public Shared Function ExecNonQuery(ByVal SQL As String, ByVal Trans As IDbTransaction, ByVal ReThrowException As Boolean, Optional ByVal msg As String = "") As Boolean
+    Public Shared Overloads Function ExecNonQuery(ByVal SQL As String, ByVal Trans As IDbTransaction, ByVal ReThrowException As Boolean, Optional ByVal msg As String = "") As Boolean
         Return GenericADO.ExecNonQuery(GlobalDbConnection, Trans, SQL, ReThrowException, msg)
     End Function
-    Public Shared Function ExecNonQuery(ByVal SQL As String, ByVal Trans As IDbTransaction, Optional ByVal msg As String = "") As Boolean
+    Public Shared Overloads Function ExecNonQuery(ByVal SQL As String, ByVal Trans As IDbTransaction, Optional ByVal msg As String = "") As Boolean
         Return GenericADO.ExecNonQuery(GlobalDbConnection, Trans, SQL, False, msg)
     End Function
-    Public Shared Function ExecNonQuery(ByVal SQL As String, Optional msg As String = "") As Boolean
+    Public Shared Overloads Function ExecNonQuery(ByVal SQL As String, Optional msg As String = "") As Boolean
         Return GenericADO.ExecNonQuery(GlobalDbConnection, Nothing, SQL, False, msg)
     End Function
-    Public Shared Function ExecNonQuery(ByVal SQL As String, ByVal ReThrowException As Boolean, Optional msg As String = "") As Boolean
+    Public Shared Overloads Function ExecNonQuery(ByVal SQL As String, ByVal ReThrowException As Boolean, Optional msg As String = "") As Boolean
         Return GenericADO.ExecNonQuery(GlobalDbConnection, Nothing, SQL, ReThrowException, msg)
     End Function
     ''' <summary>
     ''' Unlike the other ExecNonQuery overloads, this one always passes True for rethrowing.
     ''' Failures therefore surface as exceptions and not only as a False result.
     ''' </summary>
-    Public Shared Function ExecNonQuery(ByVal SQL As String, ByVal trans As IDbTransaction, ByVal CommandTimeout As Integer, ByVal Msg As String) As Boolean
+    Public Shared Overloads Function ExecNonQuery(ByVal SQL As String, ByVal trans As IDbTransaction, ByVal CommandTimeout As Integer, ByVal Msg As String) As Boolean
         Return GenericADO.ExecNonQuery(GlobalDbConnection, trans, SQL, True, 0, CommandTimeout, Msg)
     End Function
-    Public Shared Function ExecScalar(ByVal SQL As String, Optional ByVal Trans As IDbTransaction = Nothing, Optional ByVal ReThrowException As Boolean = False) As Object
+    Public Shared Overloads Function ExecScalar(ByVal SQL As String, Optional ByVal Trans As IDbTransaction = Nothing, Optional ByVal ReThrowException As Boolean = False) As Object
         Return GenericADO.ExecScalar(GlobalDbConnection, SQL, Trans, ReThrowException, 30)
     End Function
-    Public Shared Function TableExist(ByVal TableName As String, ByVal isSqlProvider As Boolean) As Boolean
+    Public Shared Overloads Function TableExist(ByVal TableName As String, ByVal isSqlProvider As Boolean) As Boolean
         Return GenericADO.TableExist(TableName, GlobalDbConnection, isSqlProvider)
     End Function
-    Public Shared Function SQLServerDateTime() As DateTime
+    Public Shared Overloads Function SQLServerDateTime() As DateTime
         Return GenericADO.SQLServerDateTime(GlobalDbConnection)
     End Function
     ''' <summary>
     ''' The transaction is started on the shared connection. Commands must then be given this
     ''' transaction, otherwise SqlClient rejects them.
     ''' </summary>
-    Public Shared Function CnBeginTransaction() As IDbTransaction
+    Public Shared Overloads Function CnBeginTransaction() As IDbTransaction
         Dim Con As IDbConnection = GetConnection()
         Return GenericADO.CnBeginTransaction(Con)
     End Function
-    Public Shared Sub CnRollbackTransaction()
+    Public Shared Overloads Sub CnRollbackTransaction()
         Dim Con As IDbConnection = GetConnection()
         GenericADO.CnRollbackTransaction(Con)
     End Sub
@@ -150,13 +151,13 @@ Public Class ICLADO
             Trans.Rollback()
         End If
     End Sub
-    Public Shared Sub SetDataAdapterTransaction(ByVal Da As System.Data.Common.DbDataAdapter, trans As IDbTransaction)
+    Public Shared Overloads Sub SetDataAdapterTransaction(ByVal Da As System.Data.Common.DbDataAdapter, trans As IDbTransaction)
         GenericADO.SetDataAdapterTransaction(Da, trans)
     End Sub
-    Public Shared Function UpdateVersionMatrix(ByVal appName As String, ByVal NewRevision As Integer, Optional ByVal AdditionalFieldUpdates As String = "") As Boolean
+    Public Shared Overloads Function UpdateVersionMatrix(ByVal appName As String, ByVal NewRevision As Integer, Optional ByVal AdditionalFieldUpdates As String = "") As Boolean
         Return GenericADO.UpdateVersionMatrix(GlobalDbConnection, appName, NewRevision, AdditionalFieldUpdates)
     End Function
-    Public Shared Function GetDBRevision(ByVal appName As String, ByRef DBRevisionNum As Integer) As Boolean
+    Public Shared Overloads Function GetDBRevision(ByVal appName As String, ByRef DBRevisionNum As Integer) As Boolean
         Return GenericADO.GetDBRevision(GlobalDbConnection, appName, DBRevisionNum)
     End Function
 

@@ -971,7 +971,7 @@ Public MustInherit Class mdlBase : Implements IIsoDataObject
             If AdditionalWhereClause.Length > 0 Then SQL &= " " & AdditionalWhereClause
             'Fill Dataset with Fields if active
             Dim Dt As DataTable = Nothing
-            CreateDaAndFillDs(Nothing, Connection, SQL, DaCommands.None, False, Dt, CnGetTransaction(Connection), False)
+            CreateDaAndFillDs(Nothing, Connection, SQL, DaCommands.dacNone, False, Dt, CnGetTransaction(Connection), False)
             'Validate that only 1 field was passed.  If more than 1 fields are passed then Flag Error
             If Dt.Rows.Count > 0 Then
                 If Not DbBool(Dt(0)("Active")) Then
@@ -1008,7 +1008,7 @@ Public MustInherit Class mdlBase : Implements IIsoDataObject
             Dim ActiveDt As DataTable = Nothing
             ' All codes are loaded once and matched in memory with DataTable.Select, rather than
             ' one query per selected row.
-            CreateDaAndFillDs(Nothing, Connection, SQL, DaCommands.None, False, ActiveDt, CnGetTransaction(Connection), False)
+            CreateDaAndFillDs(Nothing, Connection, SQL, DaCommands.dacNone, False, ActiveDt, CnGetTransaction(Connection), False)
 
             'Loop through every value selected in the datatable and compare against the active datatable
             For Each ModifiedDr As DataRow In ModifiedDt.Rows
@@ -1558,14 +1558,14 @@ Public MustInherit Class mdlBase : Implements IIsoDataObject
         Dim Dt As DataTable = Nothing
         ' The adapter is built with prepared commands so the child table can be written back. The
         ' fill joins the connection's current transaction.
-        CreateDaAndFillDs(Da, Connection, SQL, DaCommands.Prepared, True, Dt, CnGetTransaction(Connection), False)
+        CreateDaAndFillDs(Da, Connection, SQL, DaCommands.dacAll, True, Dt, CnGetTransaction(Connection), False)
         Dim NewCF As New CustomFieldMultiSelect(Dt, Da)
         Return AddCustomField(FieldName, NewCF)
     End Function
     Protected Function AddCustomField_DataTable(FieldName As String, SQL As String) As CustomFieldDataTable
         Dim Da As Common.DbDataAdapter = Nothing
         Dim Dt As DataTable = Nothing
-        CreateDaAndFillDs(Da, Connection, SQL, DaCommands.Prepared, True, Dt, CnGetTransaction(Connection), False)
+        CreateDaAndFillDs(Da, Connection, SQL, DaCommands.dacAll, True, Dt, CnGetTransaction(Connection), False)
         Dim NewCF As New CustomFieldDataTable(Dt, Da)
         Return AddCustomField(FieldName, NewCF)
     End Function
