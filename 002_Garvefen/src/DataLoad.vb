@@ -29,4 +29,12 @@ Partial Public Class DataLoad
         Return ret
     End Function
 
+    ''' <summary>
+    ''' Every point of the hyperbilirubin chart, which the function above filters. The chart's values
+    ''' are not in this repository, so the collection starts empty and every GA gets no thresholds.
+    ''' </summary>
+    Public Shared Function HyperBiliThresholds() As isoCollection(Of HyperBiliDataPoint)
+        Return New isoCollection(Of HyperBiliDataPoint)
+    End Function
+
 End Class

@@ -10,4 +10,10 @@ Public Interface IInfant
         ''' </summary>
         ReadOnly Property BirthDateTime() As Date?
 
+        ReadOnly Property OrgID() As String
+
+        ReadOnly Property FullName() As String
+
+        ReadOnly Property ActiveAdmission() As IAdmit
+
 End Interface

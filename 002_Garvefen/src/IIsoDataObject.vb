@@ -25,4 +25,10 @@ Public Interface IIsoDataObject
 
     Property [FieldInt](ByVal FieldName As String) As Integer
 
+    ReadOnly Property TableName As String
+
+    ReadOnly Property IsNewAndUncommited As Boolean
+
+    ReadOnly Property FieldExists(ByVal FieldName As String) As Boolean
+
 End Interface

@@ -53,7 +53,7 @@ Public MustInherit Class mdlBase : Implements IIsoDataObject
             Return _applicationDb
         End Get
     End Property
-    Public Overridable ReadOnly Property TableName As String
+    Public Overridable ReadOnly Property TableName As String Implements IIsoDataObject.TableName
         Get
             Return DrEntry.Table.TableName
         End Get
@@ -153,6 +153,30 @@ Public MustInherit Class mdlBase : Implements IIsoDataObject
                 DrEntry(FieldName) = value
             End If
         End Set
+    End Property
+    ''' <summary>
+    ''' Item and Fields are other names for the default Field, so overrides of Field apply to them too.
+    ''' </summary>
+    Public Property Item(ByVal FieldName As String) As Object
+        Get
+            Return Me(FieldName)
+        End Get
+        Set(value As Object)
+            Me(FieldName) = value
+        End Set
+    End Property
+    Public Property Fields(ByVal FieldName As String) As Object
+        Get
+            Return Me(FieldName)
+        End Get
+        Set(value As Object)
+            Me(FieldName) = value
+        End Set
+    End Property
+    Public ReadOnly Property FieldObj(ByVal FieldName As String) As Object
+        Get
+            Return Me(FieldName)
+        End Get
     End Property
     Public ReadOnly Property FieldIsNull(FieldName As String) As Boolean Implements IIsoDataObject.FieldIsNull
         Get
@@ -272,7 +296,7 @@ Public MustInherit Class mdlBase : Implements IIsoDataObject
             Return DbDbl(OriginalFieldValue(FieldName))
         End Get
     End Property
-    Public Overridable ReadOnly Property FieldExists(ByVal FieldName As String) As Boolean
+    Public Overridable ReadOnly Property FieldExists(ByVal FieldName As String) As Boolean Implements IIsoDataObject.FieldExists
         Get
             ' The computed "updatedbyfullname" is not reported as existing even though the indexer
             ' can read it.
@@ -311,7 +335,7 @@ Public MustInherit Class mdlBase : Implements IIsoDataObject
             Return PkValue.ToArray()
         End Get
     End Property
-    Public Overridable ReadOnly Property IsNewAndUncommited As Boolean
+    Public Overridable ReadOnly Property IsNewAndUncommited As Boolean Implements IIsoDataObject.IsNewAndUncommited
         Get
             If IsDeleted Then Return False
             ' A deleted entry never counts as new, even though its row may once have been Added.
@@ -974,8 +998,8 @@ Public MustInherit Class mdlBase : Implements IIsoDataObject
             CreateDaAndFillDs(Nothing, Connection, SQL, DaCommands.dacNone, False, Dt, CnGetTransaction(Connection), False)
             'Validate that only 1 field was passed.  If more than 1 fields are passed then Flag Error
             If Dt.Rows.Count > 0 Then
-                If Not DbBool(Dt(0)("Active")) Then
-                    SetError(CodeTypeDesc & " Inactive", "The " & CodeTypeDesc & " '" & DbStr(Dt(0)(DescColName)) & "' is not currently active and cannot be used.")
+                If Not DbBool(Dt.Rows(0)("Active")) Then
+                    SetError(CodeTypeDesc & " Inactive", "The " & CodeTypeDesc & " '" & DbStr(Dt.Rows(0)(DescColName)) & "' is not currently active and cannot be used.")
                     Err.FieldName = FieldName
                     Return False
                 Else

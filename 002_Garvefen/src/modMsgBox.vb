@@ -38,4 +38,12 @@ Friend Class MessageBox
         Return System.Windows.Forms.MessageBox.Show(text, caption, buttons)
     End Function
 
+    Public Overloads Shared Function Show(text As String, caption As String, buttons As MessageBoxButtons, icon As MessageBoxIcon) As DialogResult
+        Return System.Windows.Forms.MessageBox.Show(text, caption, buttons, icon)
+    End Function
+
+    Public Overloads Shared Function Show(owner As IWin32Window, text As String, caption As String, buttons As MessageBoxButtons) As DialogResult
+        Return System.Windows.Forms.MessageBox.Show(owner, text, caption, buttons)
+    End Function
+
 End Class

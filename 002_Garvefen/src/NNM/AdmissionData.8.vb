@@ -3,7 +3,7 @@ Imports Garvefen.NNM
 
 Namespace NNM
 Partial Public Class AdmissionData
-    Implements Global.Garvefen.NNM.IAdmit
+    Implements Global.Garvefen.IAdmit
 
     Public Class mdlDischargeInformation
         Inherits mdlPTDataBase
@@ -97,7 +97,7 @@ Partial Public Class AdmissionData
     ''' <remarks></remarks>
     '''#############################################################################
     Public Class AuxilaryDataObj
-        Implements Global.Garvefen.NNM.IIsoDataObject
+        Implements Global.Garvefen.IIsoDataObject
 
 
         ''' <summary>
@@ -107,9 +107,9 @@ Partial Public Class AdmissionData
         Private _fields As New Dictionary(Of String, Object)
         Private _orgFields As New Dictionary(Of String, Object)
 
-        Public Property IsNewAndUncommited As Boolean
+        Public Property IsNewAndUncommited As Boolean Implements IIsoDataObject.IsNewAndUncommited
 
-        Public Property TableName As String
+        Public Property TableName As String Implements IIsoDataObject.TableName
 
         Public ReadOnly Property FieldMaxLen(FieldName As String) As Integer Implements IIsoDataObject.FieldMaxLen
             Get
@@ -118,7 +118,7 @@ Partial Public Class AdmissionData
             End Get
         End Property
 
-        Public ReadOnly Property FieldExists(FieldName As String) As Boolean
+        Public ReadOnly Property FieldExists(FieldName As String) As Boolean Implements IIsoDataObject.FieldExists
             Get
                 Return _fields.ContainsKey(FieldName)
             End Get

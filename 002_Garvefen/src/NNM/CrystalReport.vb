@@ -659,7 +659,7 @@ Public Class CrystalReport
         ' None needs a non-empty description.
         If AuditingType = CrystalReportAuditTypeEnum.SingleInfant And Infant Is Nothing Then Throw New ArgumentException("An infant must be specified if SingleInfant auditing is to be used.")
         If Not (AuditingType = CrystalReportAuditTypeEnum.SingleInfant) And Infant IsNot Nothing Then Throw New ArgumentException("An infant cannot be specified if SingleInfant auditing is not used.")
-        If AuditingType <> CrystalReportAuditTypeEnum.None And (Description Is Nothing OrElse String.IsNullOrEmpty(Description)) Then Throw New ArgumentException("Description cannot be nothing or empty if SingleInfant or MultiInfant auditing is to be used.")
+        If AuditingType <> CrystalReportAuditTypeEnum.NoAuditing And (Description Is Nothing OrElse String.IsNullOrEmpty(Description)) Then Throw New ArgumentException("Description cannot be nothing or empty if SingleInfant or MultiInfant auditing is to be used.")
         _auditType = AuditingType
         _auditInfant = Infant
         _auditDesc = Description
@@ -668,7 +668,7 @@ Public Class CrystalReport
     Public Sub CreateAuditRecord(ByVal ActionType As CrystalReportAuditActionEnum)
         If Not [Enum].IsDefined(GetType(CrystalReportAuditTypeEnum), _auditType) Then Throw New Exception("SetAuditingParams was not called before using the report.")
         ' None is a valid setting that writes no audit record.
-        If _auditType = CrystalReportAuditTypeEnum.None Then Return
+        If _auditType = CrystalReportAuditTypeEnum.NoAuditing Then Return
 
         Select Case ActionType
             Case CrystalReportAuditActionEnum.Copy

@@ -10,5 +10,9 @@ Public Enum CrystalReportAuditTypeEnum
     NoAuditing
     SingleInfant
     MultipleInfants
+    ''' <summary>
+    ''' The name the grid printing uses for NoAuditing.
+    ''' </summary>
+    SkipAudit = NoAuditing
 End Enum
 End Namespace

@@ -7,6 +7,36 @@ Imports System.Runtime.InteropServices
 Namespace NNM
 Partial Public Class NNMUpdate
 
+    ''' <summary>
+    ''' Brings the database up to the code's revision (the "NNM" row of VersionMatrix) and records the run
+    ''' in DatabaseUpdateHistory. A database newer than the code, or a failed step, sets UpdateProblem
+    ''' and returns False, and the program quits.
+    ''' </summary>
+    Public Shared Function CheckUpdateDB(ByVal currentCodeVersion As Integer) As Boolean
+        Const AppName As String = "NNM"
+        Try
+            Dim DBRevision As Integer
+            If Not ICLADO.GetDBRevision(AppName, DBRevision) Then Throw New Exception("Could not read the NNM revision from the VersionMatrix table.")
+            If DBRevision > currentCodeVersion Then
+                MsgBox("This version of NNM is older than the database it connects to (revision " & DBRevision & ").  Please upgrade NNM to the newest version.", MsgBoxStyle.OkOnly, "Database Upgrade")
+                UpdateProblem = True
+                Return False
+            End If
+            If DBRevision = currentCodeVersion Then Return True
+
+            Dim UpdateID As Integer = GenericADO.DbUpdateHistoryStart(ICLADO.GetConnection, AppName, DBRevision, DBNull.Value, DBNull.Value, DBNull.Value)
+            ' The clinical data menu items are created once, while the table is still empty.
+            If DbInt(ICLADO.ExecScalar("SELECT COUNT(*) FROM ClinicalDataMenu", Nothing, True)) = 0 Then PopulateClinicalDataMenuItems()
+            ICLADO.UpdateVersionMatrix(AppName, currentCodeVersion)
+            If UpdateID > 0 Then GenericADO.DbUpdateHistoryLogCase(ICLADO.GetConnection, UpdateID, currentCodeVersion)
+            Return True
+        Catch ex As Exception
+            UpdateProblem = True
+            GenericErrorPrompt(ex, "The database upgrade did not finish.", False)
+            Return False
+        End Try
+    End Function
+
     Private Shared Sub ConvertNumericFieldToDecimal(ByVal TableName As String, ByVal FieldName As String, ByVal Caption As String)
 
         Dim Success As Boolean = False
@@ -188,7 +218,7 @@ Public Class NNMConfigDefinition
 
             Dim dt As DataTable = Nothing
             GenericADO.CreateAndFillDt(Connection, "SELECT COUNT(*) as numEntries from MedicationCodes WHERE GenericName IS NULL OR GenericName = ''", dt, Nothing)
-            If DbInt(dt(0)(0)) > 0 Then
+            If DbInt(dt.Rows(0)(0)) > 0 Then
                 failMsg = "There are medications on the system without generic names.  You can find these medications by opening the Find Medication Screen and clicking the checkbox ""No Generic Name.""  To switch to using generic names ALL medications must first have a generic name entered for them."
                 Return False
             End If
@@ -242,7 +272,7 @@ Public Class NNMConfigDefinition
                     frm.CtlManager.FocusCtl(configItem.SettingName)
                 End If
             Else
-                Dim dr As DataRow = dt(0)
+                Dim dr As DataRow = dt.Rows(0)
                 Dim MiddleName As String = DbStr(dr("MiddleName"))
                 ' This keeps exactly one space between the parts: "First" + "" + "Last" gives
                 ' "First Last", and with middle name "M" it gives "First M Last".

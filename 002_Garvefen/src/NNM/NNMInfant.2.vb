@@ -221,7 +221,7 @@ Partial Public Class NNMInfant
     ''' Nothing when there is no infant model; the lazy getters read the model field directly
     ''' instead.
     ''' </summary>
-    Public ReadOnly Property OrgID() As String
+    Public ReadOnly Property OrgID() As String Implements IInfant.OrgID
         Get
             If Me.InfantModel Is Nothing = False Then
                 Return Me.InfantModel.FieldStr("OrgID")
@@ -312,7 +312,7 @@ Partial Public Class NNMInfant
             Return Trim(Me.FirstName) & mnstr & " " & Trim(Me.LastName)
         End Get
     End Property
-    Public ReadOnly Property FullName() As String
+    Public ReadOnly Property FullName() As String Implements IInfant.FullName
         Get
             Return CCM(Trim(LastName), CC(Trim(FirstName), Trim(MiddleName)), ", ")
         End Get

@@ -13,7 +13,7 @@ Public Class NNMWorkstationConfigFile
     Private Const fileName As String = "nnmworkstationconfig.txt"
     Public Const SETTING_VB6DebugMode = "VB6DebugMode"
 
-    Public Property ConfigItem(ByVal settingName As String) As String
+    Default Public Property ConfigItem(ByVal settingName As String) As String
         Get
             'Search through list looking for required setting
             For Each settingI As isoListItem In settings

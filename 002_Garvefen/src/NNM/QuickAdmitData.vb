@@ -79,13 +79,13 @@ Public Class QuickAdmitData
     ''' <summary>
     ''' Always True, and TableName is always Nothing, because the composite has no table of its own.
     ''' </summary>
-    Public ReadOnly Property IsNewAndUncommited As Boolean
+    Public ReadOnly Property IsNewAndUncommited As Boolean Implements IIsoDataObject.IsNewAndUncommited
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property TableName As String
+    Public ReadOnly Property TableName As String Implements IIsoDataObject.TableName
         Get
             Return Nothing
         End Get
@@ -109,7 +109,7 @@ Public Class QuickAdmitData
         End Set
     End Property
 
-    Public ReadOnly Property FieldExists(FieldName As String) As Boolean
+    Public ReadOnly Property FieldExists(FieldName As String) As Boolean Implements IIsoDataObject.FieldExists
         Get
             If InStr(FieldName, ".") <= 0 Then Throw New InvalidOperationException("FieldName must be formatted as TableName.ColumnName." & vbCrLf & "Field In error: " & FieldName)
             Dim tablename As String = FieldName.ToLower.Split(CChar("."))(0)

@@ -31,16 +31,25 @@ Public Class NDInfant
         End Get
     End Property
 
-    Public ReadOnly Property FullName As String
+    Public ReadOnly Property FullName As String Implements IInfant.FullName
         Get
             Return CCM(DbStr(_drPatient.Item("LastName")), DbStr(_drPatient.Item("FirstName")), ", ")
         End Get
     End Property
 
-    Public ReadOnly Property OrgID As String
+    Public ReadOnly Property OrgID As String Implements IInfant.OrgID
         Get
             ' Always empty for this implementation.
             Return String.Empty
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' NeoData keeps no admissions for the patient, so there is none to give.
+    ''' </summary>
+    Private ReadOnly Property ActiveAdmission As IAdmit Implements IInfant.ActiveAdmission
+        Get
+            Return Nothing
         End Get
     End Property
 

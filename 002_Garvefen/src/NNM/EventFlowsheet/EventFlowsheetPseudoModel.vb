@@ -25,14 +25,14 @@ Friend Class EventFlowsheetPseudoModel
         Me.EventFlowsheetGridDef = eventFlowsheetGridDef
         Me.modelMgr = mm
     End Sub
-    Public ReadOnly Property IsNewAndUncommited As Boolean
+    Public ReadOnly Property IsNewAndUncommited As Boolean Implements IIsoDataObject.IsNewAndUncommited
         Get
             ' This object only ever stands for a row that has not been committed.
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property FieldExists(FieldName As String) As Boolean
+    Public ReadOnly Property FieldExists(FieldName As String) As Boolean Implements IIsoDataObject.FieldExists
         Get
             Return If(DrEntry.Table.Columns.Contains(FieldName), True, False)
         End Get
@@ -124,7 +124,7 @@ Friend Class EventFlowsheetPseudoModel
         End Get
     End Property
 
-    Public ReadOnly Property TableName As String
+    Public ReadOnly Property TableName As String Implements IIsoDataObject.TableName
         Get
             Return "EventsGrid"
         End Get
