@@ -717,7 +717,7 @@ Imports System.Text
                                              ByRef Cn As IDbConnection, _
                                              ByRef Tr As IDbTransaction, _
                                              ByVal SQL As String, _
-                                             ByVal Dac As DaCommands, _
+                                             Optional ByVal Dac As DaCommands = DaCommands.dacAll, _
                                              Optional ByVal ReThrowEx As Boolean = False) As Boolean
 
         'Provides a generic way of creating all needed commands, 
@@ -929,7 +929,7 @@ Imports System.Text
     Public Shared Function ExecNonQuery(ByRef Cn As IDbConnection, _
                                         ByVal Trans As IDbTransaction, _
                                         ByVal SQL As String, _
-                                        ByVal ReThrowException As Boolean, _
+                                        Optional ByVal ReThrowException As Boolean = False, _
                                         Optional ByVal msg As String = "") As Boolean
 
         ' The row count is discarded. Overloads without a timeout argument use the command's
@@ -1310,7 +1310,7 @@ Imports System.Text
     ''' CInt(True) is -1 in Visual Basic, so True becomes 1 for SQL Server and -1 for Access,
     ''' matching how each stores true. DBNull makes CBool throw.
     ''' </summary>
-    Public Shared Function SQLBool(ByVal TItem As Object, ByVal isSQlProvider As Boolean) As String
+    Public Shared Function SQLBool(ByVal TItem As Object, Optional ByVal isSQlProvider As Boolean = True) As String
 
         If isSQlProvider Then
             Return SQLInt(Math.Abs(CInt(CBool(TItem))))

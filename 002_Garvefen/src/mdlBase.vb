@@ -173,10 +173,13 @@ Public MustInherit Class mdlBase : Implements IIsoDataObject
             Me(FieldName) = value
         End Set
     End Property
-    Public ReadOnly Property FieldObj(ByVal FieldName As String) As Object
+    Public Property FieldObj(ByVal FieldName As String) As Object
         Get
             Return Me(FieldName)
         End Get
+        Set(value As Object)
+            Me(FieldName) = value
+        End Set
     End Property
     Public ReadOnly Property FieldIsNull(FieldName As String) As Boolean Implements IIsoDataObject.FieldIsNull
         Get

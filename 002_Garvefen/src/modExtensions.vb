@@ -62,19 +62,19 @@ Public Module modExtensions
     '           negative integer value.  ([maxNumberDigitsAfterDecimal] set to value equal to -1 can be used to force
     '           the use of the database value.)
     '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-    <Runtime.CompilerServices.Extension()> Public Function ToStrISODecimalPlaces(ByVal num As Single, ByVal maxNumberDigitsAfterDecimal As Integer, _
-    tableName As String, columnName As String) As String
+    <Runtime.CompilerServices.Extension()> Public Function ToStrISODecimalPlaces(ByVal num As Single, Optional ByVal maxNumberDigitsAfterDecimal As Integer = 5, _
+    Optional tableName As String = Nothing, Optional columnName As String = Nothing) As String
         ' All three overloads share the same format rules; see GetDecimalPlacesFormat.
         Return num.ToString(GetDecimalPlacesFormat(maxNumberDigitsAfterDecimal, tableName, columnName))
     End Function
 
-    <Runtime.CompilerServices.Extension()> Public Function ToStrISODecimalPlaces(ByVal num As Double, ByVal maxNumberDigitsAfterDecimal As Integer, _
-    tableName As String, columnName As String) As String
+    <Runtime.CompilerServices.Extension()> Public Function ToStrISODecimalPlaces(ByVal num As Double, Optional ByVal maxNumberDigitsAfterDecimal As Integer = 5, _
+    Optional tableName As String = Nothing, Optional columnName As String = Nothing) As String
         Return num.ToString(GetDecimalPlacesFormat(maxNumberDigitsAfterDecimal, tableName, columnName))
     End Function
 
-    <Runtime.CompilerServices.Extension()> Public Function ToStrISODecimalPlaces(ByVal num As Decimal, ByVal maxNumberDigitsAfterDecimal As Integer, _
-            tableName As String, columnName As String) As String
+    <Runtime.CompilerServices.Extension()> Public Function ToStrISODecimalPlaces(ByVal num As Decimal, Optional ByVal maxNumberDigitsAfterDecimal As Integer = 5, _
+            Optional tableName As String = Nothing, Optional columnName As String = Nothing) As String
         Return num.ToString(GetDecimalPlacesFormat(maxNumberDigitsAfterDecimal, tableName, columnName))
     End Function
 
@@ -159,21 +159,4 @@ Public Module modExtensions
         Return value.ToString(ISO_TIME_WSECONDS_FORMAT)
     End Function
 
-#Region "C1 Components Flowsheet Extensions"
-
-    <Runtime.CompilerServices.Extension()> _
-    Public Function Definition(col As C1.Win.C1TrueDBGrid.C1DataColumn) As mdlGridColumnDefinition
-        ' The column Tag must hold an mdlGridColumnDefinition. An empty Tag returns Nothing;
-        ' any other type throws InvalidCastException.
-        Return DirectCast(col.Tag, mdlGridColumnDefinition)
-    End Function
-
-    <Runtime.CompilerServices.Extension()> _
-    Public Function Definition(col As C1.Win.C1TrueDBGrid.C1DisplayColumn) As mdlGridColumnDefinition
-        ' Display columns carry no definition of their own, so it is read from the underlying
-        ' data column.
-        Return DirectCast(col.DataColumn.Tag, mdlGridColumnDefinition)
-    End Function
-
-#End Region
 End Module

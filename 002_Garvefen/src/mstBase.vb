@@ -204,6 +204,15 @@ Public MustInherit Class mstBase
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
+    ''' <summary>
+    ''' Another name for the default Entry.
+    ''' </summary>
+    Public ReadOnly Property Item(ByVal Index As Integer) As mdlBase
+        Get
+            Return Me(Index)
+        End Get
+    End Property
+
     Default Public Overridable ReadOnly Property Entry(ByVal Index As Integer) As mdlBase
         Get
             ' Index counts DataTable.Rows in table order, not the sorted or filtered DataView.

@@ -35,7 +35,7 @@ Namespace Flowsheet
                 ' The RespiratoryTherapy grid reads the NrsVitals table, so it also shares
                 ' NrsVitals column orders and gets the O2Grid and copy-forward checks that
                 ' NrsVitals gets.
-                If get_FieldStr("TableName") = "RespiratoryTherapy" Then
+                If FieldStr("TableName") = "RespiratoryTherapy" Then
                     Return "NrsVitals"
                 Else
                     Return CStr(Me("TableName"))
@@ -73,7 +73,7 @@ Namespace Flowsheet
                 For i As Integer = 0 To cDefs.Count - 1
                     ' A split appears once and in the order of its first active column. Splits
                     ' with no active column on asOfDate are left out.
-                    Dim split As mdlGridSplitDefinition = Splits.FindByKeys(cDefs(i).get_FieldInt("SplitID"))
+                    Dim split As mdlGridSplitDefinition = Splits.FindByKeys(cDefs(i).FieldInt("SplitID"))
                     If splitColl.Contains(split) = False Then splitColl.Add(split)
                 Next
 
@@ -81,7 +81,7 @@ Namespace Flowsheet
                 ' disposed, so this check can build the control as a side effect. Use
                 ' GridIsNothing to test without creating one.
                 If Grid.InDesignMode = False Then
-                    Dim tableName As String = get_FieldStr("TableName")
+                    Dim tableName As String = FieldStr("TableName")
                     ' These tables never get the hidden-column split.
                     If tableName <> "QuickView" AndAlso tableName <> "IntakeTotals" AndAlso tableName <> "O2View" Then
                         If ColumnDefinitionsCurrentlyInactive IsNot Nothing AndAlso ColumnDefinitionsCurrentlyInactive.Count > 0 Then
@@ -194,7 +194,7 @@ Namespace Flowsheet
                 ' This returns only those currently inactive columns whose ActiveDateHistory shows
                 ' them active on asOfDate. Those columns fill the hidden-column split for past
                 ' dates.
-                If FlowsheetFunctions.FlowsheetFunctions.IsActive(cDef.get_FieldStr("ActiveDateHistory"), asOfDate) Then
+                If FlowsheetFunctions.FlowsheetFunctions.IsActive(cDef.FieldStr("ActiveDateHistory"), asOfDate) Then
                     cDefs.Add(cDef)
                 End If
             Next
@@ -291,13 +291,13 @@ Namespace Flowsheet
             Get
                 ' GridID and TableName are joined with no separator. For example, GridID 12 and
                 ' NrsVitals give "12NrsVitals".
-                Return Me.get_FieldStr("GridID") & Me.get_FieldStr("TableName")
+                Return Me.FieldStr("GridID") & Me.FieldStr("TableName")
             End Get
         End Property
 
         Public Overrides ReadOnly Property AuditTableKeyLiteralsOverride() As String
             Get
-                Return "GridID: " & Me.get_FieldStr("GridID") & " Table: " & Me.get_FieldStr("TableName")
+                Return "GridID: " & Me.FieldStr("GridID") & " Table: " & Me.FieldStr("TableName")
             End Get
         End Property
 
@@ -305,12 +305,12 @@ Namespace Flowsheet
 
         Public ReadOnly Property Caption() As String
             Get
-                Return get_FieldStr("Caption")
+                Return FieldStr("Caption")
             End Get
         End Property
 
         Public Overrides Function ToString() As String
-            Return get_FieldStr("Caption")
+            Return FieldStr("Caption")
         End Function
 
         Public Sub New(ByVal dr As DataRow, ByVal da As System.Data.Common.DbDataAdapter, ByVal isDraft As Boolean)
@@ -340,13 +340,13 @@ Namespace Flowsheet
                 ' Splits load in SortOrder, and SplitsForGridRendering keeps that order. Splits
                 ' must be loaded before any member that walks Splits, since For Each over Nothing
                 ' throws.
-                _Splits = New mstGridSplitDefinition("SELECT * FROM GridSplitDefinitions" & IfStr(IsDraft, "DRAFT") & " WHERE GridID = " & get_FieldInt("GridID") & " ORDER BY SortOrder", IsDraft)
+                _Splits = New mstGridSplitDefinition("SELECT * FROM GridSplitDefinitions" & IfStr(IsDraft, "DRAFT") & " WHERE GridID = " & FieldInt("GridID") & " ORDER BY SortOrder", IsDraft)
                 For Each gSplit As mdlGridSplitDefinition In Splits
                     gSplit.LoadGridColumnDefinitionsFromDatabase()
                 Next
                 ' SplitID -1 holds columns that belong to no split. These are kept apart from the
                 ' split columns and searched last by FindColumn.
-                Dim sqlQ As String = "SELECT * FROM GridColumnDefinitions" & IfStr(IsDraft, "DRAFT") & " WHERE GridID = " & get_FieldInt("GridID") & " AND SplitID = -1 ORDER BY SortOrder"
+                Dim sqlQ As String = "SELECT * FROM GridColumnDefinitions" & IfStr(IsDraft, "DRAFT") & " WHERE GridID = " & FieldInt("GridID") & " AND SplitID = -1 ORDER BY SortOrder"
                 ColumnDefinitionsCurrentlyInactive = New mstGridColumnDefinition(sqlQ, IsDraft)
             Else
                 Throw New modError.ExceptionDBUnavailable(ICLADO.GetConnection)
@@ -418,8 +418,8 @@ Namespace Flowsheet
                 For Each gSplit As mdlGridSplitDefinition In Splits
                     ' Splits flagged for deletion are not saved.
                     If gSplit.DeleteFlagForMoveToProduction = False Then
-                        gSplit.set_FieldInt("GridID", get_FieldInt("GridID"))
-                        gSplit.set_FieldStr("GridTable", get_FieldStr("TableName"))
+                        gSplit.FieldInt("GridID") = FieldInt("GridID")
+                        gSplit.FieldStr("GridTable") = FieldStr("TableName")
                         If Not gSplit.Commit Then
                             If ownTransaction Then t.Rollback()
                             Return False
@@ -430,8 +430,8 @@ Namespace Flowsheet
                 For Each cd As mdlGridColumnDefinition In ColumnsToBeDeactivatedDuringMerge
                     'in DRAFT mode, we delete (not copy) the columns for quickview and O2View tables
                     'also for modules since we don't render those columns in draft mode we simply delete instead of disabling
-                    If cd.get_FieldStr("GridTable") = "QuickView" OrElse cd.get_FieldStr("GridTable") = "O2View" OrElse _
-                        cd.get_FieldStr("GridTable").StartsWith("EventsGrid") Then
+                    If cd.FieldStr("GridTable") = "QuickView" OrElse cd.FieldStr("GridTable") = "O2View" OrElse _
+                        cd.FieldStr("GridTable").StartsWith("EventsGrid") Then
                         cd.Delete()
                     Else
                         cd.Commit()
@@ -461,14 +461,14 @@ Namespace Flowsheet
         Public Sub EstimateWidths(ByVal fsStartDateTime As Date, ByVal currentZoom As Single, ByVal grid As FlowsheetGrid, ByRef min As Integer, ByRef max As Integer, ByRef requested As Integer)
 
             For Each cdef In ColumnDefinitionsActiveAsOf(fsStartDateTime)
-                requested += CInt(cdef.get_FieldInt("Proportion") * currentZoom)
-                min += CInt(cdef.get_FieldInt("MinWidth") * currentZoom)
-                max += CInt(cdef.get_FieldInt("MaxWidth") * currentZoom)
+                requested += CInt(cdef.FieldInt("Proportion") * currentZoom)
+                min += CInt(cdef.FieldInt("MinWidth") * currentZoom)
+                max += CInt(cdef.FieldInt("MaxWidth") * currentZoom)
             Next
             For Each cdef In ColumnDefinitionsInactiveAsOf(fsStartDateTime)
-                requested += CInt(cdef.get_FieldInt("Proportion") * currentZoom)
-                min += CInt(cdef.get_FieldInt("MinWidth") * currentZoom)
-                max += CInt(cdef.get_FieldInt("MaxWidth") * currentZoom)
+                requested += CInt(cdef.FieldInt("Proportion") * currentZoom)
+                min += CInt(cdef.FieldInt("MinWidth") * currentZoom)
+                max += CInt(cdef.FieldInt("MaxWidth") * currentZoom)
             Next
 
             Dim iNonColumnWidth As Integer = 0
@@ -549,8 +549,8 @@ Namespace Flowsheet
             NewGrid("TabID") = 0
             NewGrid("TableName") = TableName
             NewGrid("IDColumnName") = IDCol
-            NewGrid.set_FieldStr("Caption", GridCaption)
-            NewGrid.set_FieldInt("OrderWithinTab", 1)
+            NewGrid.FieldStr("Caption") = GridCaption
+            NewGrid.FieldInt("OrderWithinTab") = 1
             NewGrid.IsDefaultGrid = True
             Return NewGrid
 
@@ -563,7 +563,7 @@ Namespace Flowsheet
                 For Each g As mdlGridDefinition In Me
                     ' This is an exact, case-sensitive match on the stored TableName rather than
                     ' DBTableName. When several grids view one table, the first one wins.
-                    If g.get_FieldStr("TableName") = gridTableName Then Return g
+                    If g.FieldStr("TableName") = gridTableName Then Return g
                 Next
                 Return Nothing
             End Get

@@ -135,6 +135,15 @@ Partial Public Class AdmissionData
             End Set
         End Property
 
+        Public Property Item(ByVal FieldName As String) As Object
+            Get
+                Return Me(FieldName)
+            End Get
+            Set(value As Object)
+                Me(FieldName) = value
+            End Set
+        End Property
+
         Public Property FieldStr(ByVal FieldName As String) As String Implements IIsoDataObject.FieldStr
             Get
                 Return GenericADO.DbStr(Me(FieldName))

@@ -98,6 +98,18 @@ Public Class mstAdmissionDataForDate : Inherits mstPTDataBase
     ''' <summary>
     ''' This is the earliest entry that could have been possible entered in order 
     ''' </summary>
+    ''' <summary>
+    ''' The entry whose DataDate is the given day, or Nothing.
+    ''' </summary>
+    Public Overloads ReadOnly Property Item(ByVal ForDate As Date) As mdlAdmissionDataForDate
+        Get
+            For Each entry As mdlAdmissionDataForDate In Me
+                If entry.FieldDate("DataDate").Date = ForDate.Date Then Return entry
+            Next
+            Return Nothing
+        End Get
+    End Property
+
     Public ReadOnly Property FirstAdmissionDataForDate() As mdlAdmissionDataForDate
         Get
             If Me.Count > 0 Then

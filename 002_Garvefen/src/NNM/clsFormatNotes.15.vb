@@ -40,7 +40,7 @@ Partial Public Class clsFormatNotes
             PrintLine = GeneralComments
             Call Print_Line(PrintLine, 3, LineTypeEnum.DataLine)
             Dim admitdata As mdlAdmitHistoryText = mdlAdmitHistoryText.CreateAdmitData(Infant)
-            admitdata.set_FieldStr("GeneralComments", GeneralComments)
+            admitdata.FieldStr("GeneralComments") = GeneralComments
             admitdata.Commit()
         End If
     End Sub

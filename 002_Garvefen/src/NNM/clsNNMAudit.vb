@@ -410,7 +410,7 @@ Public Class clsNNMAudit
     ''' <summary>
     ''' Audits every row of dt under dt.TableName, using the primary key as the audit key.
     ''' </summary>
-    Public Shared Sub AuditNNMDataTable(ByVal cn As IDbConnection, ByVal User As String, ByVal PatientID As Integer, ByVal dt As DataTable)
+    Public Shared Sub AuditNNMDataTable(ByVal cn As IDbConnection, ByVal User As String, Optional ByVal PatientID As Integer = 0, Optional ByVal dt As DataTable = Nothing)
         AuditNNMDataTable(cn, GenericADO.CnGetTransaction(cn), User, PatientID, dt, Nothing, Nothing, Nothing, Nothing)
     End Sub
 

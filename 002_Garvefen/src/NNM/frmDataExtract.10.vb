@@ -1,7 +1,7 @@
-Imports ICLClassLibrary2.ICLADO
+Imports Garvefen.ICLADO
 Imports CrystalDecisions.Shared
-Imports ElroVo.modGrowthChart
-Imports ElroVo.NNMMisc
+Imports Garvefen.NNM.modGrowthChart
+Imports Garvefen.NNM.NNMMisc
 
 Namespace NNM
 Partial Public Class frmDataExtract

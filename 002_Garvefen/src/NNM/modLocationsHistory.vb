@@ -102,7 +102,7 @@ Public Class mdlLocationsHistory : Inherits mdlPTDataBase
 
     Public Overrides Function ValidateEntryForCommit() As Boolean
         If Not MyBase.ValidateEntryForCommit() Then Return False
-        Dim PInf As GarveFenNNM.NNMInfant = Me.Infant
+        Dim PInf As NNMInfant = Me.Infant
         ' The discharge check runs before any field check, so a discharged admission fails with
         ' this message only. SkipDischargeCheck bypasses it.
         If Not Me._SkipDischargeCheck AndAlso PInf.ActiveAdmission.IsDischarged Then
@@ -176,7 +176,7 @@ Public Class mdlLocationsHistory : Inherits mdlPTDataBase
     End Function
 
     Public Overrides Function ValidateEntryForDelete() As Boolean
-        Dim PInf As GarveFenNNM.NNMInfant = Me.Infant
+        Dim PInf As NNMInfant = Me.Infant
 
         If Not MyBase.ValidateEntryForDelete() Then Return False
 

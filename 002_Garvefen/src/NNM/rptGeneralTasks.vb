@@ -62,7 +62,7 @@ Public Class rptGeneralTasks
 
     End Sub
 
-    Public Sub New(ByVal infant As ICLBusObj.NNMInfant, ByVal workingDate As Date)
+    Public Sub New(ByVal infant As NNMInfant, ByVal workingDate As Date)
         MyBase.New(infant, _
                    UserRoles.PermissLevelName.frmTaskView)
 
