@@ -4,6 +4,7 @@ set -euo pipefail
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
 PROJECTS=(
+  stubs/SqlServer/SqlServer.vbproj
   002_Garvefen/src/Garvefen.vbproj
   001_InterfaceManager/src/InterfaceManager.vbproj
   tests/Tests.vbproj
@@ -13,13 +14,22 @@ for p in "${PROJECTS[@]}"; do
 done
 if [ "${1:-}" = "test" ]; then
   runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+  # The SQL Server stand-in, on a free port, with a database created from the schema script.
+  sqldata=$(mktemp -d)
+  mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe --data "$sqldata" --init Garvefen 002_Garvefen/src/Database/Schema.sql
+  export SQLSTANDIN_PORT=$(python3 -c 'import socket; s=socket.socket(); s.bind(("127.0.0.1", 0)); print(s.getsockname()[1])')
+  export SQLSTANDIN_DATABASE=Garvefen
+  mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe --port "$SQLSTANDIN_PORT" --data "$sqldata" > "$sqldata/server.log" 2>&1 &
+  sqlpid=$!
+  trap 'kill $sqlpid 2>/dev/null; rm -rf "$sqldata"' EXIT
+  for _ in $(seq 50); do (exec 3<>/dev/tcp/127.0.0.1/$SQLSTANDIN_PORT) 2>/dev/null && break; sleep 0.2; done
   set +e
-  xvfb-run -a mono "$runner" tests/bin/Debug/net48/GarvefenTests.dll -parallel none -noshadow | tee /tmp/xunit.out
+  xvfb-run -a mono "$runner" tests/bin/Debug/net48/GarvefenTests.dll -parallel none -noshadow | tee "$sqldata/xunit.out"
   rc=${PIPESTATUS[0]}
   set -e
-  total=$(grep -o 'Total: [0-9]*' /tmp/xunit.out | awk '{s+=$2} END {print s+0}')
-  failed=$(grep -o 'Failed: [0-9]*' /tmp/xunit.out | awk '{s+=$2} END {print s+0}')
-  errors=$(grep -o 'Errors: [0-9]*' /tmp/xunit.out | awk '{s+=$2} END {print s+0}')
+  total=$(grep -o 'Total: [0-9]*' "$sqldata/xunit.out" | awk '{s+=$2} END {print s+0}')
+  failed=$(grep -o 'Failed: [0-9]*' "$sqldata/xunit.out" | awk '{s+=$2} END {print s+0}')
+  errors=$(grep -o 'Errors: [0-9]*' "$sqldata/xunit.out" | awk '{s+=$2} END {print s+0}')
   echo "$((total - failed)) passed, $((failed + errors)) failed"
   exit $rc
 fi
