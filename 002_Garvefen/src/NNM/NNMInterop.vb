@@ -45,7 +45,7 @@ Public Class NNMInterop
             Dim ErrorMessage As String = ""
             ' The timeout is 15 seconds, and DBMSSOCN selects the TCP/IP network library for SQL
             ' Server.
-            Dim ConnectionString As String = GenericADO.BuildConnectionStringSQL(ServerInstance, Database, UserID, Password, Connection_Timeout:=15, Security:="DBMSSOCN")
+            Dim ConnectionString As String = GenericADO.BuildConnectionStringSQL(ServerInstance, Database, UserID, Password, TimeOut:=15, NetLibrary:="DBMSSOCN")
             if ICLADO.CnCreateAndOpen(ConnectionString, true, ErrorMessage) then
                 'At this point, there should be a valid connection available.  Ensure that it is OPEN.
                 if not GenericADO.EnsureCnOpen(ICLADO.GetConnection) Then
