@@ -10,10 +10,10 @@ Imports System.Data.SqlClient
 Imports Microsoft.Win32
 Imports System.Linq.Expressions
 
-Imports Garvefen.CYRITRA
+Imports Garvefen.NNM
 Imports Garvefen.Flowsheet
 
-Namespace CYRITRA
+Namespace NNM
 ''' <summary>
 ''' Shows the user name from the field. A tooltip adds the full name when one is found.
 ''' </summary>
@@ -31,7 +31,7 @@ Public Class CtlStrategyUpdatedBy
         ' previous record.
         ToolTip.RemoveAll()
         If Entity.FieldStr(FieldName).Length > 0 Then
-            Dim fullName = CYRITRAMisc.GetUserFullName(Entity.FieldStr(FieldName))
+            Dim fullName = NNMMisc.GetUserFullName(Entity.FieldStr(FieldName))
             If fullName.Length > 0 Then ToolTip.SetToolTip(Ctl, Entity.FieldStr(FieldName) + ": " + fullName)
         End If
     End Sub
@@ -60,7 +60,7 @@ Public Class CtlStrategyTargetDate
     End Sub
 
     Private Sub UpdateTargetDate(ByVal sender As Object, ByVal e As EventArgs)
-        Dim nextDate = CYRITRAMisc.NextExamDate(ctlNextExamIn.Value, ctlNextExamUOM.Value, CType(ctlDataDate, C1.Win.C1Input.C1TextBox).Value)
+        Dim nextDate = NNMMisc.NextExamDate(ctlNextExamIn.Value, ctlNextExamUOM.Value, CType(ctlDataDate, C1.Win.C1Input.C1TextBox).Value)
         ' A result not after Date.MinValue counts as no date and clears the label.
         If nextDate > Date.MinValue Then
             Ctl.Value = "Target Date: " + nextDate.ToStrISODateFmt

@@ -13,7 +13,7 @@ Imports System.Drawing.Bitmap
 Imports System.Reflection.Missing
 Imports System.Runtime.Remoting
 Imports Garvefen.FlowSheet
-Namespace CYRITRA
+Namespace NNM
 ''' <summary>
 ''' Binds a Boolean field to a check box.
 ''' </summary>

@@ -13,9 +13,9 @@ Imports System.Drawing.Bitmap
 Imports System.Reflection.Missing
 Imports System.Runtime.Remoting
 Imports Garvefen.FlowSheet
-Imports Garvefen.CYRITRA
+Imports Garvefen.NNM
 
-Namespace CYRITRA
+Namespace NNM
 ''' <summary>
 ''' Like the multi-select adapter, with text in FieldName and selected values in "Internal" +
 ''' FieldName. Here the entity must be an mdlFlowsheet, or the casts throw InvalidCastException.

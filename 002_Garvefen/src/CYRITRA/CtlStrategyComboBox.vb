@@ -13,9 +13,9 @@ Imports System.Drawing.Bitmap
 Imports System.Reflection.Missing
 Imports System.Runtime.Remoting
 Imports Garvefen.FlowSheet
-Imports Garvefen.CYRITRA
+Imports Garvefen.NNM
 
-Namespace CYRITRA
+Namespace NNM
 ''' <summary>
 ''' Binds one record field to an ISOComboBox. When FillTable is set, the list is filled lazily on
 ''' the first ClearScreenValue and refilled whenever NeedFill is set again.
@@ -75,7 +75,7 @@ Public Class CtlStrategyComboBox
         ' NeedFill limits this to a single fill per cycle, so repeated clears keep the list that
         ' is already loaded.
         If FillTable IsNot Nothing And NeedFill Then
-            modCYRITRAForms.FillComboBox(Ctl, FillTable, DisplayMember, ValueMember)
+            modNNMForms.FillComboBox(Ctl, FillTable, DisplayMember, ValueMember)
             NeedFill = False
         End If
         Ctl.Clear()
@@ -102,7 +102,7 @@ Public Class CtlStrategyComboBox
                 fillTab = True
             End If
             If Not fillTab Then
-                modCYRITRAForms.FillComboBox(Ctl, FillTable, DisplayMember, ValueMember, Entity.Field(FieldName))
+                modNNMForms.FillComboBox(Ctl, FillTable, DisplayMember, ValueMember, Entity.Field(FieldName))
                 ' Setting NeedFill makes the next ClearScreenValue refill from FillTable again.
                 NeedFill = True
             End If
@@ -128,10 +128,10 @@ Public Class CtlStrategyComboBox
     ''' </summary>
     Public Sub FillComboBox()
         If Entity Is Nothing OrElse Entity.FieldIsNull(FieldName) Then
-            modCYRITRAForms.FillComboBox(Ctl, FillTable, DisplayMember, ValueMember)
+            modNNMForms.FillComboBox(Ctl, FillTable, DisplayMember, ValueMember)
             NeedFill = False
         Else
-            modCYRITRAForms.FillComboBox(Ctl, FillTable, DisplayMember, ValueMember, Entity.Field(FieldName))
+            modNNMForms.FillComboBox(Ctl, FillTable, DisplayMember, ValueMember, Entity.Field(FieldName))
             NeedFill = True
             Try
                 Ctl.Value = Entity.Field(FieldName)

@@ -14,7 +14,7 @@ Imports System.Reflection.Missing
 Imports System.Runtime.Remoting
 Imports Garvefen.FlowSheet
 
-Namespace CYRITRA
+Namespace NNM
 ''' <summary>
 ''' Drop-down over flowsheet list codes. The list value is stored in the Internal field, and the
 ''' code text from the selected row is stored in FieldName.
@@ -58,7 +58,7 @@ Public Class CtlStrategyComboBoxFlowsheet
     Public Overrides Sub ClearScreenValue()
         ' With no CodeType the list is left unfilled.
         If NeedFill And CodeType <> "" Then
-            modCYRITRAForms.FillComboBoxFlowsheetCodes(Ctl, CodeType, "")
+            modNNMForms.FillComboBoxFlowsheetCodes(Ctl, CodeType, "")
             NeedFill = False
         End If
         Ctl.Clear()
@@ -80,7 +80,7 @@ Public Class CtlStrategyComboBoxFlowsheet
             ' NeedFill then makes the next clear refill without it.
             If Ctl.ItemIndexOfValue(Entity.Field(InternalFieldName)) <= 0 Then
                 If CodeType <> "" Then
-                    modCYRITRAForms.FillComboBoxFlowsheetCodes(Ctl, CodeType, Entity.FieldStr(InternalFieldName))
+                    modNNMForms.FillComboBoxFlowsheetCodes(Ctl, CodeType, Entity.FieldStr(InternalFieldName))
                     NeedFill = True
                 End If
             End If

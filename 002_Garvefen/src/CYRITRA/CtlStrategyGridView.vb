@@ -1,6 +1,6 @@
 Imports C1.Win.C1TrueDBGrid
 
-Namespace CYRITRA
+Namespace NNM
 ''' <summary>
 ''' Binds a field that holds the grid's data source. Clearing unbinds it.
 ''' </summary>

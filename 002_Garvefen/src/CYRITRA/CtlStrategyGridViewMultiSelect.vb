@@ -15,7 +15,7 @@ Imports System.Reflection.Missing
 Imports System.Runtime.Remoting
 Imports Garvefen.FlowSheet
 
-Namespace CYRITRA
+Namespace NNM
 ''' <summary>
 ''' Shows a code list as a grid with an Active column per code. The selected codes are rows of a
 ''' DataTable field, matched on CodeIDColumnName.

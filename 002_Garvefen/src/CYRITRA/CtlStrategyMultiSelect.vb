@@ -13,9 +13,9 @@ Imports System.Drawing.Bitmap
 Imports System.Reflection.Missing
 Imports System.Runtime.Remoting
 Imports Garvefen.FlowSheet
-Imports Garvefen.CYRITRA
+Imports Garvefen.NNM
 
-Namespace CYRITRA
+Namespace NNM
 ''' <summary>
 ''' Stores the display text in FieldName and the selected values in "Internal" + FieldName.
 ''' </summary>
@@ -26,7 +26,7 @@ Public Class CtlStrategyMultiSelect
         Ctl.Caption = gridColDef.FieldStr("Caption")
         Ctl.FlowsheetListCodes = gridColDef.DBColDef.FieldStr("FlowsheetListCode")
     End Sub
-    Sub New(ByVal FieldName As String, ByVal Ctl As Flowsheet.ISOMultiSelectBox, ByVal Infant As CYRITRAInfant)
+    Sub New(ByVal FieldName As String, ByVal Ctl As Flowsheet.ISOMultiSelectBox, ByVal Infant As NNMInfant)
         MyBase.New(FieldName, Ctl)
         Ctl.Infant = Infant
     End Sub

@@ -1,7 +1,7 @@
 Imports C1.Win.C1TrueDBGrid
 Imports System.Windows.Forms
 
-Namespace CYRITRA
+Namespace NNM
 ''' <summary>
 ''' Read-only label showing who entered the record and when. It binds no field, so GetScreenValue,
 ''' DisableInput and EnableInput do nothing.

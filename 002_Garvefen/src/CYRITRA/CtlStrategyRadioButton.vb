@@ -14,7 +14,7 @@ Imports System.Reflection.Missing
 Imports System.Runtime.Remoting
 Imports Garvefen.FlowSheet
 
-Namespace CYRITRA
+Namespace NNM
 ''' <summary>
 ''' Each instance is one option, holding its own Value for the field and a flag saying whether it is
 ''' the default choice.
@@ -80,7 +80,7 @@ Public Class CtlStrategyRadioButton
             ' The types must match exactly before comparing. For example, a stored Long 1 does not
             ' check an option whose Value is Integer 1.
             If Entity.Field(FieldName).GetType Is Value.GetType Then
-                If CYRITRAMisc.CompareSystemTypeObjects(Entity.Field(FieldName), Value) = 0 Then
+                If NNMMisc.CompareSystemTypeObjects(Entity.Field(FieldName), Value) = 0 Then
                     Ctl.Checked = True
                 Else
                     Ctl.Checked = False

@@ -5,7 +5,7 @@ Imports C1.Win.C1Input
 Imports C1.Win.C1TrueDBGrid
 Imports System.Web
 
-Namespace CYRITRA
+Namespace NNM
 Public Class ISOComboBox
 	Inherits Global.C1.Win.C1Input.C1ComboBox
 

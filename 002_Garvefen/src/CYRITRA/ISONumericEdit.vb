@@ -1,12 +1,12 @@
 Imports C1.Win.C1Input
-Imports Garvefen.CYRITRA
+Imports Garvefen.NNM
 Imports System.Globalization
 Imports System.Windows.Forms
 Imports System.Drawing
 Imports System.Reflection
 Imports System.ComponentModel
 
-Namespace CYRITRA
+Namespace NNM
 
     Public Class ISONumericEdit
         Inherits C1NumericEdit

@@ -1,7 +1,7 @@
-Namespace CYRITRA
+Namespace NNM
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
- Partial Class frmCYRITRADiagnosisEnterID
-    Inherits Garvefen.frmCYRITRACfgBase
+ Partial Class frmNNMDiagnosisEnterID
+    Inherits Garvefen.NNM.frmNNMCfgBase
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
@@ -134,7 +134,7 @@ Namespace CYRITRA
         '
         Me.FormToolTip.Font = New System.Drawing.Font("Tahoma", 8.0!)
         '
-        'frmCYRITRADiagnosisEnterID
+        'frmNNMDiagnosisEnterID
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -146,7 +146,7 @@ Namespace CYRITRA
         Me.Controls.Add(Me.txtDiagnosisID)
         Me.Controls.Add(Me.lblMedicationID)
         Me.Controls.Add(Me.lblDescription)
-        Me.Name = "frmCYRITRADiagnosisEnterID"
+        Me.Name = "frmNNMDiagnosisEnterID"
         Me.Text = "Enter Diagnosis ID"
         CType(Me.cmdDiagnosisFind, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.cmdClose, System.ComponentModel.ISupportInitialize).EndInit()

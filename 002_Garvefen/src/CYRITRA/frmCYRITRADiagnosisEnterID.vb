@@ -1,8 +1,8 @@
 Imports System.Data.SqlClient
 Imports C1.Win.C1TrueDBGrid
 
-Namespace CYRITRA
-Public Class frmCYRITRADiagnosisEnterID
+Namespace NNM
+Public Class frmNNMDiagnosisEnterID
 
 #Region "Preset method Code - Do not alter"
     Public Sub New()
@@ -27,8 +27,8 @@ Public Class frmCYRITRADiagnosisEnterID
             Else
                 If Me.ValidateInput = True Then
                     ' Pass the trimmed ID, the same value ValidateInput matched.
-                    Dim frmCYRITRADiagnosis As New frmCYRITRADiagnosis(txtDiagnosisID.Text.Trim)
-                    frmCYRITRADiagnosis.ShowDialog()
+                    Dim frmNNMDiagnosis As New frmNNMDiagnosis(txtDiagnosisID.Text.Trim)
+                    frmNNMDiagnosis.ShowDialog()
                 Else
                     MsgBox("Diagnosis ID " + txtDiagnosisID.Text.Trim() + " was not found.", MsgBoxStyle.OkOnly, "Error Message")
                 End If
@@ -43,8 +43,8 @@ Public Class frmCYRITRADiagnosisEnterID
     End Function
 
     Private Sub cmdNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNew.Click
-        Dim frmCYRITRADiagnosis As New frmCYRITRADiagnosis()
-        frmCYRITRADiagnosis.ShowDialog()
+        Dim frmNNMDiagnosis As New frmNNMDiagnosis()
+        frmNNMDiagnosis.ShowDialog()
     End Sub
 
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
@@ -53,9 +53,9 @@ Public Class frmCYRITRADiagnosisEnterID
 
     Private Sub cmdDiagnosisFindId_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDiagnosisFind.Click
         'Launch the diagnosis search form
-        Dim frmCYRITRADiagnosisFindId As New frmCYRITRADiagnosisFindID(True)
+        Dim frmNNMDiagnosisFindId As New frmNNMDiagnosisFindID(True)
 
-        frmCYRITRADiagnosisFindId.ShowDialog()
+        frmNNMDiagnosisFindId.ShowDialog()
     End Sub
 End Class
 End Namespace

@@ -1,7 +1,7 @@
 Option Strict On
 Option Explicit On
 
-Namespace CYRITRA
+Namespace NNM
 
     ''' <summary>
     ''' AutoDual lets COM clients bind ShowFrm early or late.

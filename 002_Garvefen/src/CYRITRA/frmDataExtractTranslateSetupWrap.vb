@@ -1,4 +1,4 @@
-Namespace CYRITRA
+Namespace NNM
 <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.AutoDual)>
 Public Class frmDataExtractTranslateSetupWrap
 

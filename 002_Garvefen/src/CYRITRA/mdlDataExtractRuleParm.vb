@@ -1,6 +1,6 @@
-Imports Garvefen.CYRITRA.mdlSetupBase
+Imports Garvefen.mdlSetupBase
 
-Namespace CYRITRA
+Namespace NNM
 Public Class mdlDataExtractRuleParm
     Inherits mdlSetupBase
 

@@ -1,7 +1,7 @@
 Imports System.Collections.Specialized
 
 
-Namespace CYRITRA
+Namespace NNM
     Public Class mdlUserRoleDefinition
         Inherits mdlSetupBase
 
@@ -131,7 +131,7 @@ Namespace CYRITRA
             End If
 
             'p. 209 - validate access levels for the given tab - FA, RO, NA
-            Dim myPermission As CYRITRAPrivilegeDefinition = CYRITRAPrivilegeCollection.Privileges(FieldStr("PermissionID").ToLower)
+            Dim myPermission As NNMPrivilegeDefinition = NNMPrivilegeCollection.Privileges(FieldStr("PermissionID").ToLower)
 
             ' Levels checked are 4 = Full Access, 1 = Read-only, 0 = No Access; any other value
             ' passes this check.

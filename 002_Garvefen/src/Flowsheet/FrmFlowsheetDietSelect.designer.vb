@@ -24,12 +24,12 @@ Partial Class FrmFlowsheetDietSelect
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FrmFlowsheetDietSelect))
-        Me.cmdOK = New Garvefen.UserInterface.Base.ISOButton()
-        Me.cmdCancel = New Garvefen.UserInterface.Base.ISOButton()
-        Me.grd = New Garvefen.UserInterface.Base.ISOGrid()
-        Me.lblHeader = New Garvefen.UserInterface.Base.ISOLabel()
-        Me.CmdHelp = New Garvefen.UserInterface.Base.ISOButton()
-        Me.cmdDetails = New Garvefen.UserInterface.Base.ISOButton()
+        Me.cmdOK = New Garvefen.ISOButton()
+        Me.cmdCancel = New Garvefen.ISOButton()
+        Me.grd = New Garvefen.ISOGrid()
+        Me.lblHeader = New Garvefen.ISOLabel()
+        Me.CmdHelp = New Garvefen.ISOButton()
+        Me.cmdDetails = New Garvefen.ISOButton()
         CType(Me.cmdOK, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.cmdCancel, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.grd, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -162,11 +162,11 @@ Partial Class FrmFlowsheetDietSelect
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents grd As Garvefen.UserInterface.Base.ISOGrid
-    Protected WithEvents lblHeader As Garvefen.UserInterface.Base.ISOLabel
-    Friend WithEvents cmdOK As Garvefen.UserInterface.Base.ISOButton
-    Friend WithEvents cmdCancel As Garvefen.UserInterface.Base.ISOButton
-    Public WithEvents CmdHelp As Garvefen.UserInterface.Base.ISOButton
-    Friend WithEvents cmdDetails As Garvefen.UserInterface.Base.ISOButton
+    Friend WithEvents grd As Garvefen.ISOGrid
+    Protected WithEvents lblHeader As Garvefen.ISOLabel
+    Friend WithEvents cmdOK As Garvefen.ISOButton
+    Friend WithEvents cmdCancel As Garvefen.ISOButton
+    Public WithEvents CmdHelp As Garvefen.ISOButton
+    Friend WithEvents cmdDetails As Garvefen.ISOButton
 End Class
 End Namespace

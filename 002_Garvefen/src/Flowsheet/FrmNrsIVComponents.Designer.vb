@@ -26,26 +26,26 @@ Partial Class FrmNrsIVComponents
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FrmNrsIVComponents))
         Me.gbSolutions = New System.Windows.Forms.GroupBox()
         Me.CmdQuickEntry = New Garvefen.ISOButton()
-        Me.TxtMedConc = New Garvefen.ISONumericTextBox()
+        Me.TxtMedConc = New Garvefen.NNM.ISONumericTextBox()
         Me.CmbMedConc = New Garvefen.NNM.ISOComboBox()
         Me.LblMedConc = New Garvefen.ISOLabel()
-        Me.TxtNaAcetate = New Garvefen.ISONumericTextBox()
+        Me.TxtNaAcetate = New Garvefen.NNM.ISONumericTextBox()
         Me.CmbNaAcetate = New Garvefen.NNM.ISOComboBox()
         Me.LblNaAcetate = New Garvefen.ISOLabel()
-        Me.TxtKAcetate = New Garvefen.ISONumericTextBox()
+        Me.TxtKAcetate = New Garvefen.NNM.ISONumericTextBox()
         Me.CmbKAcetate = New Garvefen.NNM.ISOComboBox()
         Me.LblKAcetate = New Garvefen.ISOLabel()
-        Me.TxtCaGluc = New Garvefen.ISONumericTextBox()
+        Me.TxtCaGluc = New Garvefen.NNM.ISONumericTextBox()
         Me.CmbCaGluc = New Garvefen.NNM.ISOComboBox()
         Me.LblCaGluc = New Garvefen.ISOLabel()
         Me.LblUnitsml = New Garvefen.ISOLabel()
-        Me.TxtKCL = New Garvefen.ISONumericTextBox()
+        Me.TxtKCL = New Garvefen.NNM.ISONumericTextBox()
         Me.CmbKCL = New Garvefen.NNM.ISOComboBox()
         Me.LblKCL = New Garvefen.ISOLabel()
-        Me.txtNaCL = New Garvefen.ISONumericTextBox()
+        Me.txtNaCL = New Garvefen.NNM.ISONumericTextBox()
         Me.LblPercent = New Garvefen.ISOLabel()
-        Me.txtLHeparin = New Garvefen.ISONumericTextBox()
-        Me.txtDextrose = New Garvefen.ISONumericTextBox()
+        Me.txtLHeparin = New Garvefen.NNM.ISONumericTextBox()
+        Me.txtDextrose = New Garvefen.NNM.ISONumericTextBox()
         Me.LblHeparin = New Garvefen.ISOLabel()
         Me.LblDextrose = New Garvefen.ISOLabel()
         Me.cmbNorSaline = New Garvefen.NNM.ISOComboBox()
@@ -58,12 +58,12 @@ Partial Class FrmNrsIVComponents
         Me.TxtBagNum = New Garvefen.ISOTextBox()
         Me.LblPerctHyp = New Garvefen.ISOLabel()
         Me.LblunitsHyp = New Garvefen.ISOLabel()
-        Me.TxtProtein = New Garvefen.ISONumericTextBox()
+        Me.TxtProtein = New Garvefen.NNM.ISONumericTextBox()
         Me.LblProtein = New Garvefen.ISOLabel()
-        Me.TxtDexHyp = New Garvefen.ISONumericTextBox()
+        Me.TxtDexHyp = New Garvefen.NNM.ISONumericTextBox()
         Me.Lblml = New Garvefen.ISOLabel()
-        Me.TxtHepHyp = New Garvefen.ISONumericTextBox()
-        Me.TxtBagVol = New Garvefen.ISONumericTextBox()
+        Me.TxtHepHyp = New Garvefen.NNM.ISONumericTextBox()
+        Me.TxtBagVol = New Garvefen.NNM.ISONumericTextBox()
         Me.LblHepHyp = New Garvefen.ISOLabel()
         Me.LblBagVol = New Garvefen.ISOLabel()
         Me.LblBagNum = New Garvefen.ISOLabel()
@@ -77,7 +77,7 @@ Partial Class FrmNrsIVComponents
         Me.LblBloodProd = New Garvefen.ISOLabel()
         Me.TxtUnitNum = New Garvefen.ISOTextBox()
         Me.LblPercAlb = New Garvefen.ISOLabel()
-        Me.TxtAlbumin = New Garvefen.ISONumericTextBox()
+        Me.TxtAlbumin = New Garvefen.NNM.ISONumericTextBox()
         Me.LblUnitNum = New Garvefen.ISOLabel()
         Me.LblAlbumin = New Garvefen.ISOLabel()
         Me.GbLactated = New System.Windows.Forms.GroupBox()
@@ -1395,8 +1395,8 @@ Partial Class FrmNrsIVComponents
 
     End Sub
     Public WithEvents gbSolutions As System.Windows.Forms.GroupBox
-    Public WithEvents txtLHeparin As Garvefen.ISONumericTextBox
-    Public WithEvents txtDextrose As Garvefen.ISONumericTextBox
+    Public WithEvents txtLHeparin As Garvefen.NNM.ISONumericTextBox
+    Public WithEvents txtDextrose As Garvefen.NNM.ISONumericTextBox
     Public WithEvents LblHeparin As Garvefen.ISOLabel
     Public WithEvents LblDextrose As Garvefen.ISOLabel
     Public WithEvents cmbNorSaline As Garvefen.NNM.ISOComboBox
@@ -1404,33 +1404,33 @@ Partial Class FrmNrsIVComponents
     Public WithEvents cmbNaCL As Garvefen.NNM.ISOComboBox
     Public WithEvents LblNaCL As Garvefen.ISOLabel
     Public WithEvents LblPercent As Garvefen.ISOLabel
-    Public WithEvents TxtMedConc As Garvefen.ISONumericTextBox
+    Public WithEvents TxtMedConc As Garvefen.NNM.ISONumericTextBox
     Public WithEvents CmbMedConc As Garvefen.NNM.ISOComboBox
     Public WithEvents LblMedConc As Garvefen.ISOLabel
-    Public WithEvents TxtNaAcetate As Garvefen.ISONumericTextBox
+    Public WithEvents TxtNaAcetate As Garvefen.NNM.ISONumericTextBox
     Public WithEvents CmbNaAcetate As Garvefen.NNM.ISOComboBox
     Public WithEvents LblNaAcetate As Garvefen.ISOLabel
-    Public WithEvents TxtKAcetate As Garvefen.ISONumericTextBox
+    Public WithEvents TxtKAcetate As Garvefen.NNM.ISONumericTextBox
     Public WithEvents CmbKAcetate As Garvefen.NNM.ISOComboBox
     Public WithEvents LblKAcetate As Garvefen.ISOLabel
-    Public WithEvents TxtCaGluc As Garvefen.ISONumericTextBox
+    Public WithEvents TxtCaGluc As Garvefen.NNM.ISONumericTextBox
     Public WithEvents CmbCaGluc As Garvefen.NNM.ISOComboBox
     Public WithEvents LblCaGluc As Garvefen.ISOLabel
     Public WithEvents LblUnitsml As Garvefen.ISOLabel
-    Public WithEvents TxtKCL As Garvefen.ISONumericTextBox
+    Public WithEvents TxtKCL As Garvefen.NNM.ISONumericTextBox
     Public WithEvents CmbKCL As Garvefen.NNM.ISOComboBox
     Public WithEvents LblKCL As Garvefen.ISOLabel
-    Public WithEvents txtNaCL As Garvefen.ISONumericTextBox
+    Public WithEvents txtNaCL As Garvefen.NNM.ISONumericTextBox
     Public WithEvents CmdQuickEntry As Garvefen.ISOButton
-    Public WithEvents TxtDexHyp As Garvefen.ISONumericTextBox
-    Public WithEvents TxtProtein As Garvefen.ISONumericTextBox
+    Public WithEvents TxtDexHyp As Garvefen.NNM.ISONumericTextBox
+    Public WithEvents TxtProtein As Garvefen.NNM.ISONumericTextBox
     Public WithEvents GbHyperal As System.Windows.Forms.GroupBox
     Public WithEvents LblPerctHyp As Garvefen.ISOLabel
     Public WithEvents LblunitsHyp As Garvefen.ISOLabel
     Public WithEvents LblProtein As Garvefen.ISOLabel
     Public WithEvents Lblml As Garvefen.ISOLabel
-    Public WithEvents TxtHepHyp As Garvefen.ISONumericTextBox
-    Public WithEvents TxtBagVol As Garvefen.ISONumericTextBox
+    Public WithEvents TxtHepHyp As Garvefen.NNM.ISONumericTextBox
+    Public WithEvents TxtBagVol As Garvefen.NNM.ISONumericTextBox
     Public WithEvents LblHepHyp As Garvefen.ISOLabel
     Public WithEvents LblBagVol As Garvefen.ISOLabel
     Public WithEvents LblBagNum As Garvefen.ISOLabel
@@ -1446,7 +1446,7 @@ Partial Class FrmNrsIVComponents
     Public WithEvents LblBloodProd As Garvefen.ISOLabel
     Friend WithEvents TxtUnitNum As Garvefen.ISOTextBox
     Public WithEvents LblPercAlb As Garvefen.ISOLabel
-    Public WithEvents TxtAlbumin As Garvefen.ISONumericTextBox
+    Public WithEvents TxtAlbumin As Garvefen.NNM.ISONumericTextBox
     Public WithEvents LblUnitNum As Garvefen.ISOLabel
     Public WithEvents LblAlbumin As Garvefen.ISOLabel
     Public WithEvents GbLactated As System.Windows.Forms.GroupBox

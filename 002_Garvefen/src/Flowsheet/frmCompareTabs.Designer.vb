@@ -25,11 +25,11 @@ Partial Class frmCompareTabs
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmCompareTabs))
         Me.grdComments = New C1.Win.C1TrueDBGrid.C1TrueDBGrid()
-        Me.IsoLabel5 = New Garvefen.Flowsheet.ISOLabel()
-        Me.cmdProceed = New Garvefen.Flowsheet.ISOButton()
-        Me.txtChangeReport = New Garvefen.Flowsheet.ISOTextBox()
-        Me.cmdCancel = New Garvefen.Flowsheet.ISOButton()
-        Me.Label8 = New Garvefen.Flowsheet.ISOLabel()
+        Me.IsoLabel5 = New Garvefen.ISOLabel()
+        Me.cmdProceed = New Garvefen.ISOButton()
+        Me.txtChangeReport = New Garvefen.ISOTextBox()
+        Me.cmdCancel = New Garvefen.ISOButton()
+        Me.Label8 = New Garvefen.ISOLabel()
         CType(Me.grdComments, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.IsoLabel5, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.cmdProceed, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -160,10 +160,10 @@ Partial Class frmCompareTabs
 
     End Sub
     Friend WithEvents grdComments As C1.Win.C1TrueDBGrid.C1TrueDBGrid
-    Public WithEvents IsoLabel5 As Garvefen.Flowsheet.ISOLabel
-    Public WithEvents cmdProceed As Garvefen.Flowsheet.ISOButton
-    Friend WithEvents txtChangeReport As Garvefen.Flowsheet.ISOTextBox
-    Public WithEvents cmdCancel As Garvefen.Flowsheet.ISOButton
-    Friend WithEvents Label8 As Garvefen.Flowsheet.ISOLabel
+    Public WithEvents IsoLabel5 As Garvefen.ISOLabel
+    Public WithEvents cmdProceed As Garvefen.ISOButton
+    Friend WithEvents txtChangeReport As Garvefen.ISOTextBox
+    Public WithEvents cmdCancel As Garvefen.ISOButton
+    Friend WithEvents Label8 As Garvefen.ISOLabel
 End Class
 End Namespace

@@ -24,7 +24,7 @@ Partial Class frmEnterCalories
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.lblDescription = New Garvefen.ISOLabel()
-        Me.txtCaloriesPerOunce = New Garvefen.ISONumericTextBox()
+        Me.txtCaloriesPerOunce = New Garvefen.NNM.ISONumericTextBox()
         Me.Label1 = New Garvefen.ISOLabel()
         Me.cmdSaveAndClose = New Garvefen.ISOButton()
         CType(Me.lblDescription, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -112,7 +112,7 @@ Partial Class frmEnterCalories
 
     End Sub
     Public WithEvents lblDescription As Garvefen.ISOLabel
-    Public WithEvents txtCaloriesPerOunce As Garvefen.ISONumericTextBox
+    Public WithEvents txtCaloriesPerOunce As Garvefen.NNM.ISONumericTextBox
     Public WithEvents Label1 As Garvefen.ISOLabel
     Public WithEvents cmdSaveAndClose As Garvefen.ISOButton
 End Class

@@ -9,21 +9,21 @@ Partial Class frmFlowsheet
     Friend WithEvents cmdNewNrsABs As Garvefen.Flowsheet.ISOFSButton
     Friend WithEvents cmdShowRevisedNrsABs As Garvefen.Flowsheet.ISOFSButton
     Friend WithEvents cmdViewCommentsNrsABs As Garvefen.Flowsheet.ISOFSButton
-    Friend WithEvents lblPatientName As Garvefen.Flowsheet.ISOLabel
-    Friend WithEvents lblMRN As Garvefen.Flowsheet.ISOLabel
-    Friend WithEvents Label1 As Garvefen.Flowsheet.ISOLabel
-    Friend WithEvents Label2 As Garvefen.Flowsheet.ISOLabel
-    Friend WithEvents lblNrsVitalsComments As Garvefen.Flowsheet.ISOLabel
-    Friend WithEvents lblNrsMonitorsComments As Garvefen.Flowsheet.ISOLabel
-    Friend WithEvents lblNrsIntakesComments As Garvefen.Flowsheet.ISOLabel
-    Friend WithEvents lblNrsOutputsComments As Garvefen.Flowsheet.ISOLabel
-    Friend WithEvents lblNrsAssessCVRespsComments As Garvefen.Flowsheet.ISOLabel
-    Friend WithEvents lblNrsAssessmentsComments As Garvefen.Flowsheet.ISOLabel
-    Friend WithEvents lblNrsWounds1Comments As Garvefen.Flowsheet.ISOLabel
-    Friend WithEvents lblNrsNursingCaresComments As Garvefen.Flowsheet.ISOLabel
-    Friend WithEvents lblNrsEnvironmentsComments As Garvefen.Flowsheet.ISOLabel
-    Friend WithEvents lblNrsParentInteractionsComments As Garvefen.Flowsheet.ISOLabel
-    Friend WithEvents lblNrsABsComments As Garvefen.Flowsheet.ISOLabel
+    Friend WithEvents lblPatientName As Garvefen.ISOLabel
+    Friend WithEvents lblMRN As Garvefen.ISOLabel
+    Friend WithEvents Label1 As Garvefen.ISOLabel
+    Friend WithEvents Label2 As Garvefen.ISOLabel
+    Friend WithEvents lblNrsVitalsComments As Garvefen.ISOLabel
+    Friend WithEvents lblNrsMonitorsComments As Garvefen.ISOLabel
+    Friend WithEvents lblNrsIntakesComments As Garvefen.ISOLabel
+    Friend WithEvents lblNrsOutputsComments As Garvefen.ISOLabel
+    Friend WithEvents lblNrsAssessCVRespsComments As Garvefen.ISOLabel
+    Friend WithEvents lblNrsAssessmentsComments As Garvefen.ISOLabel
+    Friend WithEvents lblNrsWounds1Comments As Garvefen.ISOLabel
+    Friend WithEvents lblNrsNursingCaresComments As Garvefen.ISOLabel
+    Friend WithEvents lblNrsEnvironmentsComments As Garvefen.ISOLabel
+    Friend WithEvents lblNrsParentInteractionsComments As Garvefen.ISOLabel
+    Friend WithEvents lblNrsABsComments As Garvefen.ISOLabel
     Friend WithEvents C1StatusBar1 As C1.Win.C1Ribbon.C1StatusBar
     Friend WithEvents fsDatePicker As C1.Win.C1Ribbon.RibbonDatePicker
     Friend WithEvents zoomBar As C1.Win.C1Ribbon.RibbonTrackBar

@@ -25,9 +25,9 @@ Partial Class frmFlowsheetSummaryView
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.cmdOK = New Garvefen.NNM.ISOButton()
+        Me.cmdOK = New Garvefen.ISOButton()
         Me.rtbDisplay = New System.Windows.Forms.RichTextBox()
-        Me.lblHeader = New Garvefen.NNM.ISOLabel()
+        Me.lblHeader = New Garvefen.ISOLabel()
         CType(Me.cmdOK, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.lblHeader, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()

@@ -24,7 +24,7 @@ Partial Class frmGridPreview
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.cmbResolution = New Garvefen.NNM.ISOComboBox
-        Me.cmdClose = New Garvefen.NNM.ISOButton
+        Me.cmdClose = New Garvefen.ISOButton
         Me.C1StatusBar1 = New C1.Win.C1Ribbon.C1StatusBar
         Me.fsDatePicker = New C1.Win.C1Ribbon.RibbonDatePicker
         Me.RibbonMenu1 = New C1.Win.C1Ribbon.RibbonMenu
@@ -195,7 +195,7 @@ Partial Class frmGridPreview
 
     End Sub
     Friend WithEvents cmbResolution As Garvefen.NNM.ISOComboBox
-    Friend WithEvents cmdClose As Garvefen.NNM.ISOButton
+    Friend WithEvents cmdClose As Garvefen.ISOButton
     Friend WithEvents C1StatusBar1 As C1.Win.C1Ribbon.C1StatusBar
     Friend WithEvents fsDatePicker As C1.Win.C1Ribbon.RibbonDatePicker
     Friend WithEvents RibbonMenu1 As C1.Win.C1Ribbon.RibbonMenu

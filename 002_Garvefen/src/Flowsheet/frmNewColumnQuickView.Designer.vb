@@ -37,11 +37,11 @@ Partial Class frmNewColumnQuickView
         Me.IsoLabel4 = New Garvefen.ISOLabel()
         Me.txtCaption = New Garvefen.ISOTextBox()
         Me.IsoLabel3 = New Garvefen.ISOLabel()
-        Me.txtDefaultWidth = New Garvefen.ISONumericTextBox()
+        Me.txtDefaultWidth = New Garvefen.NNM.ISONumericTextBox()
         Me.IsoLabel15 = New Garvefen.ISOLabel()
-        Me.txtMinWidth = New Garvefen.ISONumericTextBox()
+        Me.txtMinWidth = New Garvefen.NNM.ISONumericTextBox()
         Me.IsoLabel13 = New Garvefen.ISOLabel()
-        Me.txtMaxWidth = New Garvefen.ISONumericTextBox()
+        Me.txtMaxWidth = New Garvefen.NNM.ISONumericTextBox()
         Me.IsoLabel14 = New Garvefen.ISOLabel()
         Me.tip = New C1.Win.C1SuperTooltip.C1SuperTooltip(Me.components)
         CType(Me.cmdCancel, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -417,11 +417,11 @@ Partial Class frmNewColumnQuickView
     Friend WithEvents IsoLabel4 As Garvefen.ISOLabel
     Friend WithEvents txtCaption As Garvefen.ISOTextBox
     Friend WithEvents IsoLabel3 As Garvefen.ISOLabel
-    Friend WithEvents txtDefaultWidth As Garvefen.ISONumericTextBox
+    Friend WithEvents txtDefaultWidth As Garvefen.NNM.ISONumericTextBox
     Friend WithEvents IsoLabel15 As Garvefen.ISOLabel
-    Friend WithEvents txtMinWidth As Garvefen.ISONumericTextBox
+    Friend WithEvents txtMinWidth As Garvefen.NNM.ISONumericTextBox
     Friend WithEvents IsoLabel13 As Garvefen.ISOLabel
-    Friend WithEvents txtMaxWidth As Garvefen.ISONumericTextBox
+    Friend WithEvents txtMaxWidth As Garvefen.NNM.ISONumericTextBox
     Friend WithEvents IsoLabel14 As Garvefen.ISOLabel
     Friend WithEvents tip As C1.Win.C1SuperTooltip.C1SuperTooltip
 End Class

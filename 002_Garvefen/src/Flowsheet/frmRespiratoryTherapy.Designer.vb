@@ -25,12 +25,12 @@ Partial Class frmRespiratoryTherapy
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.CmdClose = New Garvefen.Flowsheet.ISOButton()
+        Me.CmdClose = New Garvefen.ISOButton()
         Me.grpRespiratoryTherapy = New System.Windows.Forms.Panel()
-        Me.IsoLabel1 = New Garvefen.Flowsheet.ISOLabel()
-        Me.lblPatientName = New Garvefen.Flowsheet.ISOLabel()
-        Me.Label2 = New Garvefen.Flowsheet.ISOLabel()
-        Me.lblTimeframe = New Garvefen.Flowsheet.ISOLabel()
+        Me.IsoLabel1 = New Garvefen.ISOLabel()
+        Me.lblPatientName = New Garvefen.ISOLabel()
+        Me.Label2 = New Garvefen.ISOLabel()
+        Me.lblTimeframe = New Garvefen.ISOLabel()
         Me.cmdCancel = New Garvefen.Flowsheet.ISOFSButton()
         Me.cmdSave = New Garvefen.Flowsheet.ISOFSButton()
         Me.cmdRevise = New Garvefen.Flowsheet.ISOFSButton()

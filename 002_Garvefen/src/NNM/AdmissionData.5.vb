@@ -1,14 +1,14 @@
 Imports System.Data.SqlClient
 Imports Garvefen.NNM
-Imports ElroVo.GenericADO
-Imports ElroVo.ICLADO
-Imports ElroVo.ICLNNM
+Imports Garvefen.GenericADO
+Imports Garvefen.ICLADO
+Imports Garvefen.ICLNNM
 Imports C1.Win.C1TrueDBGrid
 Imports System.Data.OleDb
 Imports CrystalDecisions.CrystalReports.Engine
 Imports System.Data
 Imports CrystalDecisions.Shared
-Imports ElroVo
+Imports Garvefen
 Imports System.Drawing.Design
 
 

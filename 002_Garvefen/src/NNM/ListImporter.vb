@@ -1,6 +1,6 @@
 Option Explicit On
 Option Strict On
-Imports ElroVo
+Imports Garvefen
 Namespace NNM
 <System.Runtime.InteropServices.ComVisible(False)> Public Class ListImporter
 

@@ -37,11 +37,11 @@ Partial Public Class frmAssignmentHistory
     <System.Diagnostics.DebuggerStepThrough()> _
    Private Sub InitializeComponent()
         Dim resources As ComponentModel.ComponentResourceManager = New ComponentModel.ComponentResourceManager(GetType(frmAssignmentHistory))
-        Me.cmdHelp = New Garvefen.NNM.ISOButton
-        Me.cmdClose = New Garvefen.NNM.ISOButton
-        Me.cmdEdit = New Garvefen.NNM.ISOButton
-        Me.grdADFD = New Garvefen.NNM.ISOGrid
-        Me.lblHeader = New Garvefen.NNM.ISOLabel
+        Me.cmdHelp = New Garvefen.ISOButton
+        Me.cmdClose = New Garvefen.ISOButton
+        Me.cmdEdit = New Garvefen.ISOButton
+        Me.grdADFD = New Garvefen.ISOGrid
+        Me.lblHeader = New Garvefen.ISOLabel
         CType(Me.cmdHelp, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.cmdClose, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.cmdEdit, System.ComponentModel.ISupportInitialize).BeginInit()

@@ -24,13 +24,13 @@ Partial Class frmBloodDraws
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmBloodDraws))
-        Me.txtComments = New Garvefen.NNM.ISOTextBox
+        Me.txtComments = New Garvefen.ISOTextBox
         Me.txtBloodTaken = New Garvefen.NNM.ISONumericTextBox
-        Me.IsoLabel13 = New Garvefen.NNM.ISOLabel
-        Me.Label7 = New Garvefen.NNM.ISOLabel
-        Me.lblToDeptLabel = New Garvefen.NNM.ISOLabel
+        Me.IsoLabel13 = New Garvefen.ISOLabel
+        Me.Label7 = New Garvefen.ISOLabel
+        Me.lblToDeptLabel = New Garvefen.ISOLabel
         Me.cmbDrawnFor = New Garvefen.NNM.ISOComboBox
-        Me.IsoLabel1 = New Garvefen.NNM.ISOLabel
+        Me.IsoLabel1 = New Garvefen.ISOLabel
         CType(Me.cmdEdit, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.cmdDelete, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.cmdSave, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -372,12 +372,12 @@ Partial Class frmBloodDraws
         Me.PerformLayout()
 
     End Sub
-    Public WithEvents txtComments As Garvefen.NNM.ISOTextBox
+    Public WithEvents txtComments As Garvefen.ISOTextBox
     Public WithEvents txtBloodTaken As Garvefen.NNM.ISONumericTextBox
-    Public WithEvents IsoLabel13 As Garvefen.NNM.ISOLabel
-    Public WithEvents Label7 As Garvefen.NNM.ISOLabel
-    Public WithEvents lblToDeptLabel As Garvefen.NNM.ISOLabel
+    Public WithEvents IsoLabel13 As Garvefen.ISOLabel
+    Public WithEvents Label7 As Garvefen.ISOLabel
+    Public WithEvents lblToDeptLabel As Garvefen.ISOLabel
     Public WithEvents cmbDrawnFor As Garvefen.NNM.ISOComboBox
-    Public WithEvents IsoLabel1 As Garvefen.NNM.ISOLabel
+    Public WithEvents IsoLabel1 As Garvefen.ISOLabel
 End Class
 End Namespace

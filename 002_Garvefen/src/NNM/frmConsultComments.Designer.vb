@@ -26,7 +26,7 @@ Partial Class frmConsultComments
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmConsultComments))
         Me.IsoLabel1 = New Garvefen.ISOLabel()
         Me.Label10 = New Garvefen.ISOLabel()
-        Me.cmbConsultType = New Garvefen.ISOComboBox()
+        Me.cmbConsultType = New Garvefen.NNM.ISOComboBox()
         Me.gbAmendmentRequest = New System.Windows.Forms.GroupBox()
         Me.cmdView = New Garvefen.ISOButton()
         Me.cmdBrowse = New Garvefen.ISOButton()
@@ -468,7 +468,7 @@ Partial Class frmConsultComments
 
     Public WithEvents IsoLabel1 As Garvefen.ISOLabel
     Public WithEvents Label10 As Garvefen.ISOLabel
-    Public WithEvents cmbConsultType As Garvefen.ISOComboBox
+    Public WithEvents cmbConsultType As Garvefen.NNM.ISOComboBox
     Public WithEvents gbAmendmentRequest As System.Windows.Forms.GroupBox
     Friend WithEvents txtRelatedImageFilePath As Garvefen.ISOTextBox
     Friend WithEvents txtConsultPerformedBy As Garvefen.ISOTextBox

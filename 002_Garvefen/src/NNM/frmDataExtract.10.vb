@@ -1,7 +1,7 @@
 Imports ICLClassLibrary2.ICLADO
 Imports CrystalDecisions.Shared
-Imports ElroVo.modGrowthChart
-Imports ElroVo.NNMMisc
+Imports Garvefen.modGrowthChart
+Imports Garvefen.NNMMisc
 
 Namespace NNM
 Partial Public Class frmDataExtract

@@ -7,10 +7,10 @@ Imports C1.Win.C1TrueDBGrid
 Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinToolbars
 Imports Infragistics.Win.UltraWinEditors
-Imports ElroVo
+Imports Garvefen
 Imports Garvefen.ICL
-Imports ElroVo.ICL
-Imports ElroVo.ICL.Windows.Forms
+Imports Garvefen.ICL
+Imports Garvefen.ICL.Windows.Forms
 
 
 Namespace NNM

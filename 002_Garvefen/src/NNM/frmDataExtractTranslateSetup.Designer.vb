@@ -217,14 +217,14 @@ Partial Class frmDataExtractTranslateSetup
         Me.PerformLayout()
 
     End Sub
-    Public WithEvents cmdClose As Garvefen.NNM.ISOButton
-    Public WithEvents cmdSaveAndClose As Garvefen.NNM.ISOButton
-    Public WithEvents cmdHelp As Garvefen.NNM.ISOButton
-    Public WithEvents lblUpdatedOn As Garvefen.NNM.ISOLabel
-    Public WithEvents lblUpdatedBy As Garvefen.NNM.ISOLabel
-    Public WithEvents lblUpdatedOnLbl As Garvefen.NNM.ISOLabel
-    Public WithEvents lblUpdatedByLbl As Garvefen.NNM.ISOLabel
-    Public WithEvents grdTranslation As Garvefen.NNM.ISOGrid
-    Friend WithEvents lblHeader As Garvefen.NNM.ISOLabel
+    Public WithEvents cmdClose As Garvefen.ISOButton
+    Public WithEvents cmdSaveAndClose As Garvefen.ISOButton
+    Public WithEvents cmdHelp As Garvefen.ISOButton
+    Public WithEvents lblUpdatedOn As Garvefen.ISOLabel
+    Public WithEvents lblUpdatedBy As Garvefen.ISOLabel
+    Public WithEvents lblUpdatedOnLbl As Garvefen.ISOLabel
+    Public WithEvents lblUpdatedByLbl As Garvefen.ISOLabel
+    Public WithEvents grdTranslation As Garvefen.ISOGrid
+    Friend WithEvents lblHeader As Garvefen.ISOLabel
 End Class
 End Namespace

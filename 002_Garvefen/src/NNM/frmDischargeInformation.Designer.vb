@@ -37,7 +37,7 @@ Partial Class frmDischargeInformation
         Me.lblRN = New Garvefen.ISOLabel()
         Me.IsoLabel4 = New Garvefen.ISOLabel()
         Me.txtRNID = New Garvefen.ISOTextBox()
-        Me.txtEstDischargeDate = New Garvefen.ISODateEdit()
+        Me.txtEstDischargeDate = New Garvefen.NNM.ISODateEdit()
         Me.IsoLabel3 = New Garvefen.ISOLabel()
         Me.cmdFindRN = New Garvefen.ISOButton()
         Me.cmdSaveAndClose = New Garvefen.ISOButton()
@@ -51,7 +51,7 @@ Partial Class frmDischargeInformation
         Me.GroupBox8 = New System.Windows.Forms.GroupBox()
         Me.IsoLabel7 = New Garvefen.ISOLabel()
         Me.IsoLabel6 = New Garvefen.ISOLabel()
-        Me.txtAmount = New Garvefen.ISONumericTextBox()
+        Me.txtAmount = New Garvefen.NNM.ISONumericTextBox()
         Me.txtFrequency = New Garvefen.ISOTextBox()
         Me.IsoLabel5 = New Garvefen.ISOLabel()
         Me.txtFormula = New Garvefen.ISOTextBox()
@@ -66,7 +66,7 @@ Partial Class frmDischargeInformation
         Me.cmdPediatrician = New Garvefen.ISOButton()
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
         Me.lblDepartment = New Garvefen.ISOLabel()
-        Me.cmbLHNAgency = New Garvefen.ISOComboBox()
+        Me.cmbLHNAgency = New Garvefen.NNM.ISOComboBox()
         Me.chkFamilyInformed = New Garvefen.ISOCheckbox()
         Me.GroupBox2 = New System.Windows.Forms.GroupBox()
         Me.txtZip4 = New Garvefen.ISOTextBox()
@@ -75,9 +75,9 @@ Partial Class frmDischargeInformation
         Me.txtPhone = New Garvefen.ISOTextBox()
         Me.IsoLabel15 = New Garvefen.ISOLabel()
         Me.IsoLabel14 = New Garvefen.ISOLabel()
-        Me.cmbState = New Garvefen.ISOComboBox()
+        Me.cmbState = New Garvefen.NNM.ISOComboBox()
         Me.IsoLabel13 = New Garvefen.ISOLabel()
-        Me.cmbRelationship = New Garvefen.ISOComboBox()
+        Me.cmbRelationship = New Garvefen.NNM.ISOComboBox()
         Me.txtCity = New Garvefen.ISOTextBox()
         Me.IsoLabel12 = New Garvefen.ISOLabel()
         Me.txtAddressLine2 = New Garvefen.ISOTextBox()
@@ -1316,7 +1316,7 @@ Partial Class frmDischargeInformation
     Public WithEvents lblRN As Garvefen.ISOLabel
     Public WithEvents IsoLabel4 As Garvefen.ISOLabel
     Public WithEvents txtRNID As Garvefen.ISOTextBox
-    Public WithEvents txtEstDischargeDate As Garvefen.ISODateEdit
+    Public WithEvents txtEstDischargeDate As Garvefen.NNM.ISODateEdit
     Public WithEvents IsoLabel3 As Garvefen.ISOLabel
     Public WithEvents cmdSaveAndClose As Garvefen.ISOButton
     Public WithEvents cmdHelp As Garvefen.ISOButton
@@ -1333,7 +1333,7 @@ Partial Class frmDischargeInformation
     Public WithEvents IsoLabel1 As Garvefen.ISOLabel
     Friend WithEvents IsoLabel7 As Garvefen.ISOLabel
     Friend WithEvents IsoLabel6 As Garvefen.ISOLabel
-    Public WithEvents txtAmount As Garvefen.ISONumericTextBox
+    Public WithEvents txtAmount As Garvefen.NNM.ISONumericTextBox
     Friend WithEvents txtFrequency As Garvefen.ISOTextBox
     Friend WithEvents IsoLabel5 As Garvefen.ISOLabel
     Friend WithEvents txtFormula As Garvefen.ISOTextBox
@@ -1344,7 +1344,7 @@ Partial Class frmDischargeInformation
     Public WithEvents cmdPediatrician As Garvefen.ISOButton
     Public WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Public WithEvents lblDepartment As Garvefen.ISOLabel
-    Public WithEvents cmbLHNAgency As Garvefen.ISOComboBox
+    Public WithEvents cmbLHNAgency As Garvefen.NNM.ISOComboBox
     Public WithEvents chkFamilyInformed As Garvefen.ISOCheckbox
     Public WithEvents GroupBox2 As System.Windows.Forms.GroupBox
     Friend WithEvents txtZip4 As Garvefen.ISOTextBox
@@ -1353,9 +1353,9 @@ Partial Class frmDischargeInformation
     Friend WithEvents txtPhone As Garvefen.ISOTextBox
     Friend WithEvents IsoLabel15 As Garvefen.ISOLabel
     Public WithEvents IsoLabel14 As Garvefen.ISOLabel
-    Public WithEvents cmbState As Garvefen.ISOComboBox
+    Public WithEvents cmbState As Garvefen.NNM.ISOComboBox
     Public WithEvents IsoLabel13 As Garvefen.ISOLabel
-    Public WithEvents cmbRelationship As Garvefen.ISOComboBox
+    Public WithEvents cmbRelationship As Garvefen.NNM.ISOComboBox
     Friend WithEvents txtCity As Garvefen.ISOTextBox
     Friend WithEvents IsoLabel12 As Garvefen.ISOLabel
     Friend WithEvents txtAddressLine2 As Garvefen.ISOTextBox

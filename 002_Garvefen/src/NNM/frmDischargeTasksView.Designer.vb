@@ -24,45 +24,45 @@ Partial Class frmDischargeTasksView
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmDischargeTasksView))
-        Me.lblCaption = New Garvefen.NNM.ISOLabel()
-        Me.Label1 = New Garvefen.NNM.ISOLabel()
-        Me.IsoLabel2 = New Garvefen.NNM.ISOLabel()
-        Me.IsoLabel3 = New Garvefen.NNM.ISOLabel()
-        Me.IsoLabel4 = New Garvefen.NNM.ISOLabel()
-        Me.IsoLabel5 = New Garvefen.NNM.ISOLabel()
-        Me.IsoLabel6 = New Garvefen.NNM.ISOLabel()
-        Me.IsoLabel7 = New Garvefen.NNM.ISOLabel()
-        Me.IsoLabel8 = New Garvefen.NNM.ISOLabel()
-        Me.lblName = New Garvefen.NNM.ISOLabel()
-        Me.lblBirthDate = New Garvefen.NNM.ISOLabel()
-        Me.lblBirthWeight = New Garvefen.NNM.ISOLabel()
-        Me.lblBirthGA = New Garvefen.NNM.ISOLabel()
-        Me.lblCGA = New Garvefen.NNM.ISOLabel()
-        Me.lblMother = New Garvefen.NNM.ISOLabel()
-        Me.grdDiagnoses = New Garvefen.NNM.ISOGrid()
-        Me.grdReminders = New Garvefen.NNM.ISOGrid()
-        Me.grdMinutes = New Garvefen.NNM.ISOGrid()
+        Me.lblCaption = New Garvefen.ISOLabel()
+        Me.Label1 = New Garvefen.ISOLabel()
+        Me.IsoLabel2 = New Garvefen.ISOLabel()
+        Me.IsoLabel3 = New Garvefen.ISOLabel()
+        Me.IsoLabel4 = New Garvefen.ISOLabel()
+        Me.IsoLabel5 = New Garvefen.ISOLabel()
+        Me.IsoLabel6 = New Garvefen.ISOLabel()
+        Me.IsoLabel7 = New Garvefen.ISOLabel()
+        Me.IsoLabel8 = New Garvefen.ISOLabel()
+        Me.lblName = New Garvefen.ISOLabel()
+        Me.lblBirthDate = New Garvefen.ISOLabel()
+        Me.lblBirthWeight = New Garvefen.ISOLabel()
+        Me.lblBirthGA = New Garvefen.ISOLabel()
+        Me.lblCGA = New Garvefen.ISOLabel()
+        Me.lblMother = New Garvefen.ISOLabel()
+        Me.grdDiagnoses = New Garvefen.ISOGrid()
+        Me.grdReminders = New Garvefen.ISOGrid()
+        Me.grdMinutes = New Garvefen.ISOGrid()
         Me.dtMinutesDate = New Garvefen.NNM.ISODateEdit()
-        Me.IsoLabel15 = New Garvefen.NNM.ISOLabel()
+        Me.IsoLabel15 = New Garvefen.ISOLabel()
         Me.dtMinutesTime = New Garvefen.NNM.ISOTimeEdit()
-        Me.cmdSaveMinutes = New Garvefen.NNM.ISOButton()
-        Me.txtMinutes = New Garvefen.NNM.ISOTextBox()
-        Me.cmdDemog = New Garvefen.NNM.ISOButton()
-        Me.cmdReferrals = New Garvefen.NNM.ISOButton()
-        Me.cmdDischargeInfo = New Garvefen.NNM.ISOButton()
-        Me.cmdSelectMinutes = New Garvefen.NNM.ISOButton()
-        Me.cmdViewMinutes = New Garvefen.NNM.ISOButton()
-        Me.cmdClose = New Garvefen.NNM.ISOButton()
-        Me.cmdDiagnoses = New Garvefen.NNM.ISOButton()
-        Me.cmdShowReminders = New Garvefen.NNM.ISOButton()
-        Me.cmdAddReminder = New Garvefen.NNM.ISOButton()
-        Me.cmdEditReminder = New Garvefen.NNM.ISOButton()
-        Me.cmdDeleteReminder = New Garvefen.NNM.ISOButton()
-        Me.cmdPerform = New Garvefen.NNM.ISOButton()
-        Me.cmdViewTask = New Garvefen.NNM.ISOButton()
-        Me.cmdReport = New Garvefen.NNM.ISOButton()
-        Me.lblEstDischarge = New Garvefen.NNM.ISOLabel()
-        Me.cmdHelp = New Garvefen.NNM.ISOButton()
+        Me.cmdSaveMinutes = New Garvefen.ISOButton()
+        Me.txtMinutes = New Garvefen.ISOTextBox()
+        Me.cmdDemog = New Garvefen.ISOButton()
+        Me.cmdReferrals = New Garvefen.ISOButton()
+        Me.cmdDischargeInfo = New Garvefen.ISOButton()
+        Me.cmdSelectMinutes = New Garvefen.ISOButton()
+        Me.cmdViewMinutes = New Garvefen.ISOButton()
+        Me.cmdClose = New Garvefen.ISOButton()
+        Me.cmdDiagnoses = New Garvefen.ISOButton()
+        Me.cmdShowReminders = New Garvefen.ISOButton()
+        Me.cmdAddReminder = New Garvefen.ISOButton()
+        Me.cmdEditReminder = New Garvefen.ISOButton()
+        Me.cmdDeleteReminder = New Garvefen.ISOButton()
+        Me.cmdPerform = New Garvefen.ISOButton()
+        Me.cmdViewTask = New Garvefen.ISOButton()
+        Me.cmdReport = New Garvefen.ISOButton()
+        Me.lblEstDischarge = New Garvefen.ISOLabel()
+        Me.cmdHelp = New Garvefen.ISOButton()
         CType(Me.lblCaption, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.Label1, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.IsoLabel2, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -854,44 +854,44 @@ Partial Class frmDischargeTasksView
         Me.PerformLayout()
 
     End Sub
-    Public WithEvents lblCaption As Garvefen.NNM.ISOLabel
-    Public WithEvents Label1 As Garvefen.NNM.ISOLabel
-    Public WithEvents IsoLabel2 As Garvefen.NNM.ISOLabel
-    Public WithEvents IsoLabel3 As Garvefen.NNM.ISOLabel
-    Public WithEvents IsoLabel4 As Garvefen.NNM.ISOLabel
-    Public WithEvents IsoLabel5 As Garvefen.NNM.ISOLabel
-    Public WithEvents IsoLabel6 As Garvefen.NNM.ISOLabel
-    Public WithEvents IsoLabel7 As Garvefen.NNM.ISOLabel
-    Public WithEvents IsoLabel8 As Garvefen.NNM.ISOLabel
-    Public WithEvents lblName As Garvefen.NNM.ISOLabel
-    Public WithEvents lblBirthDate As Garvefen.NNM.ISOLabel
-    Public WithEvents lblBirthWeight As Garvefen.NNM.ISOLabel
-    Public WithEvents lblBirthGA As Garvefen.NNM.ISOLabel
-    Public WithEvents lblCGA As Garvefen.NNM.ISOLabel
-    Public WithEvents lblMother As Garvefen.NNM.ISOLabel
-    Public WithEvents grdDiagnoses As Garvefen.NNM.ISOGrid
-    Public WithEvents grdReminders As Garvefen.NNM.ISOGrid
-    Public WithEvents grdMinutes As Garvefen.NNM.ISOGrid
+    Public WithEvents lblCaption As Garvefen.ISOLabel
+    Public WithEvents Label1 As Garvefen.ISOLabel
+    Public WithEvents IsoLabel2 As Garvefen.ISOLabel
+    Public WithEvents IsoLabel3 As Garvefen.ISOLabel
+    Public WithEvents IsoLabel4 As Garvefen.ISOLabel
+    Public WithEvents IsoLabel5 As Garvefen.ISOLabel
+    Public WithEvents IsoLabel6 As Garvefen.ISOLabel
+    Public WithEvents IsoLabel7 As Garvefen.ISOLabel
+    Public WithEvents IsoLabel8 As Garvefen.ISOLabel
+    Public WithEvents lblName As Garvefen.ISOLabel
+    Public WithEvents lblBirthDate As Garvefen.ISOLabel
+    Public WithEvents lblBirthWeight As Garvefen.ISOLabel
+    Public WithEvents lblBirthGA As Garvefen.ISOLabel
+    Public WithEvents lblCGA As Garvefen.ISOLabel
+    Public WithEvents lblMother As Garvefen.ISOLabel
+    Public WithEvents grdDiagnoses As Garvefen.ISOGrid
+    Public WithEvents grdReminders As Garvefen.ISOGrid
+    Public WithEvents grdMinutes As Garvefen.ISOGrid
     Public WithEvents dtMinutesDate As Garvefen.NNM.ISODateEdit
-    Public WithEvents IsoLabel15 As Garvefen.NNM.ISOLabel
+    Public WithEvents IsoLabel15 As Garvefen.ISOLabel
     Public WithEvents dtMinutesTime As Garvefen.NNM.ISOTimeEdit
-    Public WithEvents cmdSaveMinutes As Garvefen.NNM.ISOButton
-    Public WithEvents txtMinutes As Garvefen.NNM.ISOTextBox
-    Public WithEvents cmdDemog As Garvefen.NNM.ISOButton
-    Public WithEvents cmdReferrals As Garvefen.NNM.ISOButton
-    Public WithEvents cmdDischargeInfo As Garvefen.NNM.ISOButton
-    Public WithEvents cmdSelectMinutes As Garvefen.NNM.ISOButton
-    Public WithEvents cmdViewMinutes As Garvefen.NNM.ISOButton
-    Public WithEvents cmdClose As Garvefen.NNM.ISOButton
-    Public WithEvents cmdDiagnoses As Garvefen.NNM.ISOButton
-    Public WithEvents cmdShowReminders As Garvefen.NNM.ISOButton
-    Public WithEvents cmdAddReminder As Garvefen.NNM.ISOButton
-    Public WithEvents cmdEditReminder As Garvefen.NNM.ISOButton
-    Public WithEvents cmdDeleteReminder As Garvefen.NNM.ISOButton
-    Public WithEvents cmdPerform As Garvefen.NNM.ISOButton
-    Public WithEvents cmdViewTask As Garvefen.NNM.ISOButton
-    Public WithEvents cmdReport As Garvefen.NNM.ISOButton
-    Public WithEvents lblEstDischarge As Garvefen.NNM.ISOLabel
-    Protected WithEvents cmdHelp As Garvefen.NNM.ISOButton
+    Public WithEvents cmdSaveMinutes As Garvefen.ISOButton
+    Public WithEvents txtMinutes As Garvefen.ISOTextBox
+    Public WithEvents cmdDemog As Garvefen.ISOButton
+    Public WithEvents cmdReferrals As Garvefen.ISOButton
+    Public WithEvents cmdDischargeInfo As Garvefen.ISOButton
+    Public WithEvents cmdSelectMinutes As Garvefen.ISOButton
+    Public WithEvents cmdViewMinutes As Garvefen.ISOButton
+    Public WithEvents cmdClose As Garvefen.ISOButton
+    Public WithEvents cmdDiagnoses As Garvefen.ISOButton
+    Public WithEvents cmdShowReminders As Garvefen.ISOButton
+    Public WithEvents cmdAddReminder As Garvefen.ISOButton
+    Public WithEvents cmdEditReminder As Garvefen.ISOButton
+    Public WithEvents cmdDeleteReminder As Garvefen.ISOButton
+    Public WithEvents cmdPerform As Garvefen.ISOButton
+    Public WithEvents cmdViewTask As Garvefen.ISOButton
+    Public WithEvents cmdReport As Garvefen.ISOButton
+    Public WithEvents lblEstDischarge As Garvefen.ISOLabel
+    Protected WithEvents cmdHelp As Garvefen.ISOButton
 End Class
 End Namespace

@@ -24,18 +24,18 @@ Partial Class frmGroupNoteComments
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
 		Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmGroupNoteComments))
-		Me.lblTitle = New Garvefen.NNM.ISOLabel
-		Me.cmdHelp = New Garvefen.NNM.ISOButton
-		Me.cmdClose = New Garvefen.NNM.ISOButton
-		Me.cmdDelete = New Garvefen.NNM.ISOButton
+		Me.lblTitle = New Garvefen.ISOLabel
+		Me.cmdHelp = New Garvefen.ISOButton
+		Me.cmdClose = New Garvefen.ISOButton
+		Me.cmdDelete = New Garvefen.ISOButton
 		Me.cmbOutline = New Garvefen.NNM.ISOComboBox
-		Me.IsoLabel1 = New Garvefen.NNM.ISOLabel
+		Me.IsoLabel1 = New Garvefen.ISOLabel
 		Me.cmbSelect = New Garvefen.NNM.ISOComboBox
-		Me.IsoLabel2 = New Garvefen.NNM.ISOLabel
-		Me.cmdMaintain = New Garvefen.NNM.ISOButton
-		Me.cmdAdd = New Garvefen.NNM.ISOButton
-		Me.grdPatientNoteComments = New Garvefen.NNM.ISOGrid
-		Me.grdPossibleComments = New Garvefen.NNM.ISOGrid
+		Me.IsoLabel2 = New Garvefen.ISOLabel
+		Me.cmdMaintain = New Garvefen.ISOButton
+		Me.cmdAdd = New Garvefen.ISOButton
+		Me.grdPatientNoteComments = New Garvefen.ISOGrid
+		Me.grdPossibleComments = New Garvefen.ISOGrid
 		CType(Me.lblTitle, System.ComponentModel.ISupportInitialize).BeginInit()
 		CType(Me.cmdHelp, System.ComponentModel.ISupportInitialize).BeginInit()
 		CType(Me.cmdClose, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -260,18 +260,18 @@ Partial Class frmGroupNoteComments
 		Me.PerformLayout()
 
 	End Sub
-	Friend WithEvents lblTitle As Garvefen.NNM.ISOLabel
+	Friend WithEvents lblTitle As Garvefen.ISOLabel
 
-	Protected WithEvents cmdHelp As Garvefen.NNM.ISOButton
-	Public WithEvents cmdClose As Garvefen.NNM.ISOButton
-	Public WithEvents cmdDelete As Garvefen.NNM.ISOButton
+	Protected WithEvents cmdHelp As Garvefen.ISOButton
+	Public WithEvents cmdClose As Garvefen.ISOButton
+	Public WithEvents cmdDelete As Garvefen.ISOButton
 	Friend WithEvents cmbOutline As Garvefen.NNM.ISOComboBox
-	Friend WithEvents IsoLabel1 As Garvefen.NNM.ISOLabel
+	Friend WithEvents IsoLabel1 As Garvefen.ISOLabel
 	Friend WithEvents cmbSelect As Garvefen.NNM.ISOComboBox
-	Friend WithEvents IsoLabel2 As Garvefen.NNM.ISOLabel
-	Public WithEvents cmdMaintain As Garvefen.NNM.ISOButton
-	Public WithEvents cmdAdd As Garvefen.NNM.ISOButton
-	Friend WithEvents grdPatientNoteComments As Garvefen.NNM.ISOGrid
-	Friend WithEvents grdPossibleComments As Garvefen.NNM.ISOGrid
+	Friend WithEvents IsoLabel2 As Garvefen.ISOLabel
+	Public WithEvents cmdMaintain As Garvefen.ISOButton
+	Public WithEvents cmdAdd As Garvefen.ISOButton
+	Friend WithEvents grdPatientNoteComments As Garvefen.ISOGrid
+	Friend WithEvents grdPossibleComments As Garvefen.ISOGrid
 End Class
 End Namespace

@@ -23,12 +23,12 @@ Partial Class frmGroupNoteMaintain
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.lblTitle = New Garvefen.NNM.ISOLabel()
-        Me.txtName = New Garvefen.NNM.ISOTextBox()
-        Me.IsoLabel7 = New Garvefen.NNM.ISOLabel()
-        Me.cmdCancel = New Garvefen.NNM.ISOButton()
-        Me.cmdOK = New Garvefen.NNM.ISOButton()
-        Me.cmdDelete = New Garvefen.NNM.ISOButton()
+        Me.lblTitle = New Garvefen.ISOLabel()
+        Me.txtName = New Garvefen.ISOTextBox()
+        Me.IsoLabel7 = New Garvefen.ISOLabel()
+        Me.cmdCancel = New Garvefen.ISOButton()
+        Me.cmdOK = New Garvefen.ISOButton()
+        Me.cmdDelete = New Garvefen.ISOButton()
         CType(Me.lblTitle, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.txtName, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.IsoLabel7, System.ComponentModel.ISupportInitialize).BeginInit()

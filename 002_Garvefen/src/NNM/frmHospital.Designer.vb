@@ -36,7 +36,7 @@ Partial Class frmHospital
         Me.txtZip4 = New Garvefen.ISOTextBox()
         Me.txtZip5 = New Garvefen.ISOTextBox()
         Me.lblCounty = New Garvefen.ISOLabel()
-        Me.cmbState = New Garvefen.ISOComboBox()
+        Me.cmbState = New Garvefen.NNM.ISOComboBox()
         Me.txtWebSite = New Garvefen.ISOTextBox()
         Me.IsoLabel10 = New Garvefen.ISOLabel()
         Me.txtCity = New Garvefen.ISOTextBox()
@@ -1240,7 +1240,7 @@ Partial Class frmHospital
     Friend WithEvents txtZip4 As Garvefen.ISOTextBox
     Friend WithEvents txtZip5 As Garvefen.ISOTextBox
     Protected WithEvents lblCounty As Garvefen.ISOLabel
-    Public WithEvents cmbState As Garvefen.ISOComboBox
+    Public WithEvents cmbState As Garvefen.NNM.ISOComboBox
     Friend WithEvents txtWebSite As Garvefen.ISOTextBox
     Protected WithEvents IsoLabel10 As Garvefen.ISOLabel
     Friend WithEvents txtCity As Garvefen.ISOTextBox

@@ -27,51 +27,51 @@ Partial Class frmInfantAdmitShort
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmInfantAdmitShort))
         Me.txtAdmitDate = New Garvefen.NNM.ISODateEdit()
-        Me.IsoLabel3 = New Garvefen.NNM.ISOLabel()
+        Me.IsoLabel3 = New Garvefen.ISOLabel()
         Me.tmAdmitTime = New Garvefen.NNM.ISOTimeEdit()
-        Me.Label2 = New Garvefen.NNM.ISOLabel()
+        Me.Label2 = New Garvefen.ISOLabel()
         Me.txtWeight = New Garvefen.NNM.ISONumericTextBox()
-        Me.lblDepartment = New Garvefen.NNM.ISOLabel()
+        Me.lblDepartment = New Garvefen.ISOLabel()
         Me.cmbDepartment = New Garvefen.NNM.ISOComboBox()
-        Me.IsoLabel10 = New Garvefen.NNM.ISOLabel()
-        Me.IsoLabel11 = New Garvefen.NNM.ISOLabel()
+        Me.IsoLabel10 = New Garvefen.ISOLabel()
+        Me.IsoLabel11 = New Garvefen.ISOLabel()
         Me.txtWorkingWeight = New Garvefen.NNM.ISONumericTextBox()
-        Me.lblBirthWeight = New Garvefen.NNM.ISOLabel()
-        Me.IsoLabel12 = New Garvefen.NNM.ISOLabel()
+        Me.lblBirthWeight = New Garvefen.ISOLabel()
+        Me.IsoLabel12 = New Garvefen.ISOLabel()
         Me.pnlBelowLocations = New System.Windows.Forms.Panel()
-        Me.lblUpdatedOn = New Garvefen.NNM.ISOLabel()
-        Me.lblUpdatedBy = New Garvefen.NNM.ISOLabel()
-        Me.lblUpdatedOnLbl = New Garvefen.NNM.ISOLabel()
-        Me.lblUpdatedByLbl = New Garvefen.NNM.ISOLabel()
-        Me.IsoLabel9 = New Garvefen.NNM.ISOLabel()
-        Me.txtAccountNumber = New Garvefen.NNM.ISOTextBox()
-        Me.IsoLabel8 = New Garvefen.NNM.ISOLabel()
+        Me.lblUpdatedOn = New Garvefen.ISOLabel()
+        Me.lblUpdatedBy = New Garvefen.ISOLabel()
+        Me.lblUpdatedOnLbl = New Garvefen.ISOLabel()
+        Me.lblUpdatedByLbl = New Garvefen.ISOLabel()
+        Me.IsoLabel9 = New Garvefen.ISOLabel()
+        Me.txtAccountNumber = New Garvefen.ISOTextBox()
+        Me.IsoLabel8 = New Garvefen.ISOLabel()
         Me.cmbResident = New Garvefen.NNM.ISOComboBox()
-        Me.IsoLabel7 = New Garvefen.NNM.ISOLabel()
+        Me.IsoLabel7 = New Garvefen.ISOLabel()
         Me.cmbPrimaryAttending = New Garvefen.NNM.ISOComboBox()
-        Me.IsoLabel6 = New Garvefen.NNM.ISOLabel()
+        Me.IsoLabel6 = New Garvefen.ISOLabel()
         Me.cmbAttending = New Garvefen.NNM.ISOComboBox()
-        Me.IsoLabel23 = New Garvefen.NNM.ISOLabel()
+        Me.IsoLabel23 = New Garvefen.ISOLabel()
         Me.cmbAdmitType = New Garvefen.NNM.ISOComboBox()
         Me.grpReferredBy = New System.Windows.Forms.GroupBox()
-        Me.rbNotYetSpecified = New Garvefen.NNM.ISORadioButton()
-        Me.rbPediatrician = New Garvefen.NNM.ISORadioButton()
-        Me.rbObstetrician = New Garvefen.NNM.ISORadioButton()
-        Me.cmdFindPediatrician = New Garvefen.NNM.ISOButton()
-        Me.lblPediatrician = New Garvefen.NNM.ISOLabel()
-        Me.IsoLabel4 = New Garvefen.NNM.ISOLabel()
-        Me.txtPediatricianID = New Garvefen.NNM.ISOTextBox()
-        Me.IsoLabel24 = New Garvefen.NNM.ISOLabel()
+        Me.rbNotYetSpecified = New Garvefen.ISORadioButton()
+        Me.rbPediatrician = New Garvefen.ISORadioButton()
+        Me.rbObstetrician = New Garvefen.ISORadioButton()
+        Me.cmdFindPediatrician = New Garvefen.ISOButton()
+        Me.lblPediatrician = New Garvefen.ISOLabel()
+        Me.IsoLabel4 = New Garvefen.ISOLabel()
+        Me.txtPediatricianID = New Garvefen.ISOTextBox()
+        Me.IsoLabel24 = New Garvefen.ISOLabel()
         Me.cmbTransHospital = New Garvefen.NNM.ISOComboBox()
-        Me.cmdDelete = New Garvefen.NNM.ISOButton()
-        Me.cmdClose = New Garvefen.NNM.ISOButton()
-        Me.cmdSaveAndClose = New Garvefen.NNM.ISOButton()
-        Me.cmdHelp = New Garvefen.NNM.ISOButton()
+        Me.cmdDelete = New Garvefen.ISOButton()
+        Me.cmdClose = New Garvefen.ISOButton()
+        Me.cmdSaveAndClose = New Garvefen.ISOButton()
+        Me.cmdHelp = New Garvefen.ISOButton()
         Me.pnlLoc1 = New System.Windows.Forms.Panel()
-        Me.lblLoc1 = New Garvefen.NNM.ISOLabel()
+        Me.lblLoc1 = New Garvefen.ISOLabel()
         Me.cmbLoc1 = New Garvefen.NNM.ISOComboBox()
         Me.pnlLoc2 = New System.Windows.Forms.Panel()
-        Me.lblLoc2 = New Garvefen.NNM.ISOLabel()
+        Me.lblLoc2 = New Garvefen.ISOLabel()
         Me.cmbLoc2 = New Garvefen.NNM.ISOComboBox()
         CType(Me.txtAdmitDate, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.IsoLabel3, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -988,51 +988,51 @@ Partial Class frmInfantAdmitShort
 
     End Sub
     Public WithEvents txtAdmitDate As Garvefen.NNM.ISODateEdit
-    Public WithEvents IsoLabel3 As Garvefen.NNM.ISOLabel
+    Public WithEvents IsoLabel3 As Garvefen.ISOLabel
     Public WithEvents tmAdmitTime As Garvefen.NNM.ISOTimeEdit
-    Public WithEvents Label2 As Garvefen.NNM.ISOLabel
+    Public WithEvents Label2 As Garvefen.ISOLabel
     Public WithEvents txtWeight As Garvefen.NNM.ISONumericTextBox
-    Public WithEvents lblDepartment As Garvefen.NNM.ISOLabel
+    Public WithEvents lblDepartment As Garvefen.ISOLabel
     Public WithEvents cmbDepartment As Garvefen.NNM.ISOComboBox
-    Public WithEvents IsoLabel10 As Garvefen.NNM.ISOLabel
-    Public WithEvents IsoLabel11 As Garvefen.NNM.ISOLabel
+    Public WithEvents IsoLabel10 As Garvefen.ISOLabel
+    Public WithEvents IsoLabel11 As Garvefen.ISOLabel
     Public WithEvents txtWorkingWeight As Garvefen.NNM.ISONumericTextBox
-    Public WithEvents lblBirthWeight As Garvefen.NNM.ISOLabel
-    Public WithEvents IsoLabel12 As Garvefen.NNM.ISOLabel
+    Public WithEvents lblBirthWeight As Garvefen.ISOLabel
+    Public WithEvents IsoLabel12 As Garvefen.ISOLabel
     Friend WithEvents pnlBelowLocations As System.Windows.Forms.Panel
-    Friend WithEvents IsoLabel9 As Garvefen.NNM.ISOLabel
-    Friend WithEvents txtAccountNumber As Garvefen.NNM.ISOTextBox
-    Public WithEvents IsoLabel8 As Garvefen.NNM.ISOLabel
+    Friend WithEvents IsoLabel9 As Garvefen.ISOLabel
+    Friend WithEvents txtAccountNumber As Garvefen.ISOTextBox
+    Public WithEvents IsoLabel8 As Garvefen.ISOLabel
     Public WithEvents cmbResident As Garvefen.NNM.ISOComboBox
-    Public WithEvents IsoLabel7 As Garvefen.NNM.ISOLabel
+    Public WithEvents IsoLabel7 As Garvefen.ISOLabel
     Public WithEvents cmbPrimaryAttending As Garvefen.NNM.ISOComboBox
-    Public WithEvents IsoLabel6 As Garvefen.NNM.ISOLabel
+    Public WithEvents IsoLabel6 As Garvefen.ISOLabel
     Public WithEvents cmbAttending As Garvefen.NNM.ISOComboBox
-    Public WithEvents IsoLabel23 As Garvefen.NNM.ISOLabel
+    Public WithEvents IsoLabel23 As Garvefen.ISOLabel
     Public WithEvents cmbAdmitType As Garvefen.NNM.ISOComboBox
     Public WithEvents grpReferredBy As System.Windows.Forms.GroupBox
-    Public WithEvents rbNotYetSpecified As Garvefen.NNM.ISORadioButton
-    Public WithEvents rbPediatrician As Garvefen.NNM.ISORadioButton
-    Public WithEvents rbObstetrician As Garvefen.NNM.ISORadioButton
-    Public WithEvents cmdFindPediatrician As Garvefen.NNM.ISOButton
-    Public WithEvents lblPediatrician As Garvefen.NNM.ISOLabel
-    Public WithEvents IsoLabel4 As Garvefen.NNM.ISOLabel
-    Public WithEvents txtPediatricianID As Garvefen.NNM.ISOTextBox
-    Public WithEvents IsoLabel24 As Garvefen.NNM.ISOLabel
+    Public WithEvents rbNotYetSpecified As Garvefen.ISORadioButton
+    Public WithEvents rbPediatrician As Garvefen.ISORadioButton
+    Public WithEvents rbObstetrician As Garvefen.ISORadioButton
+    Public WithEvents cmdFindPediatrician As Garvefen.ISOButton
+    Public WithEvents lblPediatrician As Garvefen.ISOLabel
+    Public WithEvents IsoLabel4 As Garvefen.ISOLabel
+    Public WithEvents txtPediatricianID As Garvefen.ISOTextBox
+    Public WithEvents IsoLabel24 As Garvefen.ISOLabel
     Public WithEvents cmbTransHospital As Garvefen.NNM.ISOComboBox
-    Public WithEvents cmdDelete As Garvefen.NNM.ISOButton
-    Public WithEvents cmdClose As Garvefen.NNM.ISOButton
-    Public WithEvents cmdSaveAndClose As Garvefen.NNM.ISOButton
-    Public WithEvents cmdHelp As Garvefen.NNM.ISOButton
+    Public WithEvents cmdDelete As Garvefen.ISOButton
+    Public WithEvents cmdClose As Garvefen.ISOButton
+    Public WithEvents cmdSaveAndClose As Garvefen.ISOButton
+    Public WithEvents cmdHelp As Garvefen.ISOButton
     Friend WithEvents pnlLoc1 As System.Windows.Forms.Panel
-    Public WithEvents lblLoc1 As Garvefen.NNM.ISOLabel
+    Public WithEvents lblLoc1 As Garvefen.ISOLabel
     Public WithEvents cmbLoc1 As Garvefen.NNM.ISOComboBox
     Friend WithEvents pnlLoc2 As System.Windows.Forms.Panel
-    Public WithEvents lblLoc2 As Garvefen.NNM.ISOLabel
+    Public WithEvents lblLoc2 As Garvefen.ISOLabel
     Public WithEvents cmbLoc2 As Garvefen.NNM.ISOComboBox
-    Public WithEvents lblUpdatedOn As Garvefen.NNM.ISOLabel
-    Public WithEvents lblUpdatedBy As Garvefen.NNM.ISOLabel
-    Public WithEvents lblUpdatedOnLbl As Garvefen.NNM.ISOLabel
-    Public WithEvents lblUpdatedByLbl As Garvefen.NNM.ISOLabel
+    Public WithEvents lblUpdatedOn As Garvefen.ISOLabel
+    Public WithEvents lblUpdatedBy As Garvefen.ISOLabel
+    Public WithEvents lblUpdatedOnLbl As Garvefen.ISOLabel
+    Public WithEvents lblUpdatedByLbl As Garvefen.ISOLabel
 End Class
 End Namespace

@@ -25,34 +25,34 @@ Partial Class frmInfantDepartmentTransfer
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.tmTransferTime = New Garvefen.NNM.ISOTimeEdit()
-        Me.Label2 = New Garvefen.NNM.ISOLabel()
+        Me.Label2 = New Garvefen.ISOLabel()
         Me.txtTransferDate = New Garvefen.NNM.ISODateEdit()
-        Me.IsoLabel3 = New Garvefen.NNM.ISOLabel()
+        Me.IsoLabel3 = New Garvefen.ISOLabel()
         Me.pnlLoc1 = New System.Windows.Forms.Panel()
-        Me.lblFromLoc1 = New Garvefen.NNM.ISOLabel()
-        Me.lblFromLoc1Label = New Garvefen.NNM.ISOLabel()
-        Me.chkChangeLoc1 = New Garvefen.NNM.ISOCheckbox()
-        Me.lblToLoc1Label = New Garvefen.NNM.ISOLabel()
+        Me.lblFromLoc1 = New Garvefen.ISOLabel()
+        Me.lblFromLoc1Label = New Garvefen.ISOLabel()
+        Me.chkChangeLoc1 = New Garvefen.ISOCheckbox()
+        Me.lblToLoc1Label = New Garvefen.ISOLabel()
         Me.cmbLoc1 = New Garvefen.NNM.ISOComboBox()
-        Me.lblToDeptLabel = New Garvefen.NNM.ISOLabel()
+        Me.lblToDeptLabel = New Garvefen.ISOLabel()
         Me.cmbDepartment = New Garvefen.NNM.ISOComboBox()
-        Me.chkChangeRoom = New Garvefen.NNM.ISOCheckbox()
-        Me.lblFromDeptLabel = New Garvefen.NNM.ISOLabel()
-        Me.lblFromRoom = New Garvefen.NNM.ISOLabel()
+        Me.chkChangeRoom = New Garvefen.ISOCheckbox()
+        Me.lblFromDeptLabel = New Garvefen.ISOLabel()
+        Me.lblFromRoom = New Garvefen.ISOLabel()
         Me.pnlLoc2 = New System.Windows.Forms.Panel()
-        Me.lblFromLoc2 = New Garvefen.NNM.ISOLabel()
-        Me.lblFromLoc2Label = New Garvefen.NNM.ISOLabel()
-        Me.chkChangeLoc2 = New Garvefen.NNM.ISOCheckbox()
-        Me.lblToLoc2Label = New Garvefen.NNM.ISOLabel()
+        Me.lblFromLoc2 = New Garvefen.ISOLabel()
+        Me.lblFromLoc2Label = New Garvefen.ISOLabel()
+        Me.chkChangeLoc2 = New Garvefen.ISOCheckbox()
+        Me.lblToLoc2Label = New Garvefen.ISOLabel()
         Me.cmbloc2 = New Garvefen.NNM.ISOComboBox()
         Me.pnlBelowLocations = New System.Windows.Forms.Panel()
-        Me.cmdHelp = New Garvefen.NNM.ISOButton()
-        Me.cmdClose = New Garvefen.NNM.ISOButton()
-        Me.cmdSaveAndClose = New Garvefen.NNM.ISOButton()
-        Me.lblUpdatedOn = New Garvefen.NNM.ISOLabel()
-        Me.IsoLabel2 = New Garvefen.NNM.ISOLabel()
-        Me.lblUpdatedBy = New Garvefen.NNM.ISOLabel()
-        Me.IsoLabel1 = New Garvefen.NNM.ISOLabel()
+        Me.cmdHelp = New Garvefen.ISOButton()
+        Me.cmdClose = New Garvefen.ISOButton()
+        Me.cmdSaveAndClose = New Garvefen.ISOButton()
+        Me.lblUpdatedOn = New Garvefen.ISOLabel()
+        Me.IsoLabel2 = New Garvefen.ISOLabel()
+        Me.lblUpdatedBy = New Garvefen.ISOLabel()
+        Me.IsoLabel1 = New Garvefen.ISOLabel()
         CType(Me.tmTransferTime, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.Label2, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.txtTransferDate, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -662,34 +662,34 @@ Partial Class frmInfantDepartmentTransfer
 
     End Sub
     Public WithEvents tmTransferTime As Garvefen.NNM.ISOTimeEdit
-    Public WithEvents Label2 As Garvefen.NNM.ISOLabel
+    Public WithEvents Label2 As Garvefen.ISOLabel
     Public WithEvents txtTransferDate As Garvefen.NNM.ISODateEdit
-    Public WithEvents IsoLabel3 As Garvefen.NNM.ISOLabel
+    Public WithEvents IsoLabel3 As Garvefen.ISOLabel
     Friend WithEvents pnlLoc1 As System.Windows.Forms.Panel
-    Public WithEvents lblToDeptLabel As Garvefen.NNM.ISOLabel
+    Public WithEvents lblToDeptLabel As Garvefen.ISOLabel
     Public WithEvents cmbDepartment As Garvefen.NNM.ISOComboBox
-    Public WithEvents chkChangeRoom As Garvefen.NNM.ISOCheckbox
-    Public WithEvents lblFromDeptLabel As Garvefen.NNM.ISOLabel
-    Public WithEvents lblFromRoom As Garvefen.NNM.ISOLabel
-    Public WithEvents lblFromLoc1 As Garvefen.NNM.ISOLabel
-    Public WithEvents lblFromLoc1Label As Garvefen.NNM.ISOLabel
-    Public WithEvents chkChangeLoc1 As Garvefen.NNM.ISOCheckbox
-    Public WithEvents lblToLoc1Label As Garvefen.NNM.ISOLabel
+    Public WithEvents chkChangeRoom As Garvefen.ISOCheckbox
+    Public WithEvents lblFromDeptLabel As Garvefen.ISOLabel
+    Public WithEvents lblFromRoom As Garvefen.ISOLabel
+    Public WithEvents lblFromLoc1 As Garvefen.ISOLabel
+    Public WithEvents lblFromLoc1Label As Garvefen.ISOLabel
+    Public WithEvents chkChangeLoc1 As Garvefen.ISOCheckbox
+    Public WithEvents lblToLoc1Label As Garvefen.ISOLabel
     Public WithEvents cmbLoc1 As Garvefen.NNM.ISOComboBox
     Friend WithEvents pnlLoc2 As System.Windows.Forms.Panel
-    Public WithEvents lblFromLoc2 As Garvefen.NNM.ISOLabel
-    Public WithEvents lblFromLoc2Label As Garvefen.NNM.ISOLabel
-    Public WithEvents chkChangeLoc2 As Garvefen.NNM.ISOCheckbox
-    Public WithEvents lblToLoc2Label As Garvefen.NNM.ISOLabel
+    Public WithEvents lblFromLoc2 As Garvefen.ISOLabel
+    Public WithEvents lblFromLoc2Label As Garvefen.ISOLabel
+    Public WithEvents chkChangeLoc2 As Garvefen.ISOCheckbox
+    Public WithEvents lblToLoc2Label As Garvefen.ISOLabel
     Public WithEvents cmbloc2 As Garvefen.NNM.ISOComboBox
     Friend WithEvents pnlBelowLocations As System.Windows.Forms.Panel
-    Public WithEvents cmdHelp As Garvefen.NNM.ISOButton
-    Public WithEvents cmdClose As Garvefen.NNM.ISOButton
-    Public WithEvents cmdSaveAndClose As Garvefen.NNM.ISOButton
-    Public WithEvents lblUpdatedOn As Garvefen.NNM.ISOLabel
-    Public WithEvents IsoLabel2 As Garvefen.NNM.ISOLabel
-    Public WithEvents lblUpdatedBy As Garvefen.NNM.ISOLabel
-    Public WithEvents IsoLabel1 As Garvefen.NNM.ISOLabel
+    Public WithEvents cmdHelp As Garvefen.ISOButton
+    Public WithEvents cmdClose As Garvefen.ISOButton
+    Public WithEvents cmdSaveAndClose As Garvefen.ISOButton
+    Public WithEvents lblUpdatedOn As Garvefen.ISOLabel
+    Public WithEvents IsoLabel2 As Garvefen.ISOLabel
+    Public WithEvents lblUpdatedBy As Garvefen.ISOLabel
+    Public WithEvents IsoLabel1 As Garvefen.ISOLabel
 
 End Class
 End Namespace

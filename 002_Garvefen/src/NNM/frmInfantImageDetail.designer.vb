@@ -23,24 +23,24 @@ Partial Class frmInfantImageDetail
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.cmdHelp = New Garvefen.NNM.ISOButton()
-        Me.cmdCancel = New Garvefen.NNM.ISOButton()
-        Me.cmdApply = New Garvefen.NNM.ISOButton()
-        Me.cmdOk = New Garvefen.NNM.ISOButton()
-        Me.lblStartedBy = New Garvefen.NNM.ISOLabel()
-        Me.txtDescription = New Garvefen.NNM.ISOTextBox()
-        Me.lblProc = New Garvefen.NNM.ISOLabel()
+        Me.cmdHelp = New Garvefen.ISOButton()
+        Me.cmdCancel = New Garvefen.ISOButton()
+        Me.cmdApply = New Garvefen.ISOButton()
+        Me.cmdOk = New Garvefen.ISOButton()
+        Me.lblStartedBy = New Garvefen.ISOLabel()
+        Me.txtDescription = New Garvefen.ISOTextBox()
+        Me.lblProc = New Garvefen.ISOLabel()
         Me.tmDataTime = New Garvefen.NNM.ISOTimeEdit()
         Me.dtDataDate = New Garvefen.NNM.ISODateEdit()
-        Me.lblStartDate = New Garvefen.NNM.ISOLabel()
-        Me.IsoLabel1 = New Garvefen.NNM.ISOLabel()
-        Me.txtFile = New Garvefen.NNM.ISOTextBox()
-        Me.cmdBrowse = New Garvefen.NNM.ISOButton()
-        Me.cmdView = New Garvefen.NNM.ISOButton()
-        Me.lblUpdatedOn = New Garvefen.NNM.ISOLabel()
-        Me.IsoLabel2 = New Garvefen.NNM.ISOLabel()
-        Me.lblUpdatedBy = New Garvefen.NNM.ISOLabel()
-        Me.IsoLabel3 = New Garvefen.NNM.ISOLabel()
+        Me.lblStartDate = New Garvefen.ISOLabel()
+        Me.IsoLabel1 = New Garvefen.ISOLabel()
+        Me.txtFile = New Garvefen.ISOTextBox()
+        Me.cmdBrowse = New Garvefen.ISOButton()
+        Me.cmdView = New Garvefen.ISOButton()
+        Me.lblUpdatedOn = New Garvefen.ISOLabel()
+        Me.IsoLabel2 = New Garvefen.ISOLabel()
+        Me.lblUpdatedBy = New Garvefen.ISOLabel()
+        Me.IsoLabel3 = New Garvefen.ISOLabel()
         CType(Me.cmdHelp, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.cmdCancel, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.cmdApply, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -413,23 +413,23 @@ Partial Class frmInfantImageDetail
         Me.PerformLayout()
 
     End Sub
-    Protected WithEvents cmdHelp As Garvefen.NNM.ISOButton
-    Public WithEvents cmdCancel As Garvefen.NNM.ISOButton
-    Public WithEvents cmdApply As Garvefen.NNM.ISOButton
-    Public WithEvents cmdOk As Garvefen.NNM.ISOButton
-    Public WithEvents lblStartedBy As Garvefen.NNM.ISOLabel
-    Public WithEvents txtDescription As Garvefen.NNM.ISOTextBox
-    Public WithEvents lblProc As Garvefen.NNM.ISOLabel
+    Protected WithEvents cmdHelp As Garvefen.ISOButton
+    Public WithEvents cmdCancel As Garvefen.ISOButton
+    Public WithEvents cmdApply As Garvefen.ISOButton
+    Public WithEvents cmdOk As Garvefen.ISOButton
+    Public WithEvents lblStartedBy As Garvefen.ISOLabel
+    Public WithEvents txtDescription As Garvefen.ISOTextBox
+    Public WithEvents lblProc As Garvefen.ISOLabel
     Public WithEvents tmDataTime As Garvefen.NNM.ISOTimeEdit
     Public WithEvents dtDataDate As Garvefen.NNM.ISODateEdit
-    Public WithEvents lblStartDate As Garvefen.NNM.ISOLabel
-    Public WithEvents IsoLabel1 As Garvefen.NNM.ISOLabel
-    Public WithEvents txtFile As Garvefen.NNM.ISOTextBox
-    Public WithEvents cmdBrowse As Garvefen.NNM.ISOButton
-    Public WithEvents cmdView As Garvefen.NNM.ISOButton
-    Public WithEvents lblUpdatedOn As Garvefen.NNM.ISOLabel
-    Public WithEvents IsoLabel2 As Garvefen.NNM.ISOLabel
-    Public WithEvents lblUpdatedBy As Garvefen.NNM.ISOLabel
-    Public WithEvents IsoLabel3 As Garvefen.NNM.ISOLabel
+    Public WithEvents lblStartDate As Garvefen.ISOLabel
+    Public WithEvents IsoLabel1 As Garvefen.ISOLabel
+    Public WithEvents txtFile As Garvefen.ISOTextBox
+    Public WithEvents cmdBrowse As Garvefen.ISOButton
+    Public WithEvents cmdView As Garvefen.ISOButton
+    Public WithEvents lblUpdatedOn As Garvefen.ISOLabel
+    Public WithEvents IsoLabel2 As Garvefen.ISOLabel
+    Public WithEvents lblUpdatedBy As Garvefen.ISOLabel
+    Public WithEvents IsoLabel3 As Garvefen.ISOLabel
 End Class
 End Namespace

@@ -24,14 +24,14 @@ Partial Class frmInfantImages
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
 	    Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmInfantImages))
-        Me.cmdView = New Garvefen.NNM.ISOButton()
-        Me.cmdDelete = New Garvefen.NNM.ISOButton()
-        Me.cmdEdit = New Garvefen.NNM.ISOButton()
-        Me.cmdNew = New Garvefen.NNM.ISOButton()
-        Me.cmdClose = New Garvefen.NNM.ISOButton()
-        Me.cmdHelp = New Garvefen.NNM.ISOButton()
-        Me.grdImages = New Garvefen.NNM.ISOGrid()
-        Me.lblHeader = New Garvefen.NNM.ISOLabel()
+        Me.cmdView = New Garvefen.ISOButton()
+        Me.cmdDelete = New Garvefen.ISOButton()
+        Me.cmdEdit = New Garvefen.ISOButton()
+        Me.cmdNew = New Garvefen.ISOButton()
+        Me.cmdClose = New Garvefen.ISOButton()
+        Me.cmdHelp = New Garvefen.ISOButton()
+        Me.grdImages = New Garvefen.ISOGrid()
+        Me.lblHeader = New Garvefen.ISOLabel()
         CType(Me.cmdView,System.ComponentModel.ISupportInitialize).BeginInit
         CType(Me.cmdDelete,System.ComponentModel.ISupportInitialize).BeginInit
         CType(Me.cmdEdit,System.ComponentModel.ISupportInitialize).BeginInit

@@ -24,9 +24,9 @@ Partial Class frmInfantReassign
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.IsoLabel8 = New Garvefen.ISOLabel()
-        Me.cmbResident = New Garvefen.ISOComboBox()
+        Me.cmbResident = New Garvefen.NNM.ISOComboBox()
         Me.IsoLabel6 = New Garvefen.ISOLabel()
-        Me.cmbAttending = New Garvefen.ISOComboBox()
+        Me.cmbAttending = New Garvefen.NNM.ISOComboBox()
         Me.cmdClose = New Garvefen.ISOButton()
         Me.cmdSaveAndClose = New Garvefen.ISOButton()
         Me.cmdHelp = New Garvefen.ISOButton()

@@ -26,12 +26,12 @@ Partial Class frmInfoControlEvents
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmInfoControlEvents))
         Me.IsoLabel1 = New Garvefen.ISOLabel()
         Me.Label10 = New Garvefen.ISOLabel()
-        Me.cmbControlEvent = New Garvefen.ISOComboBox()
+        Me.cmbControlEvent = New Garvefen.NNM.ISOComboBox()
         Me.gbAmendmentRequest = New System.Windows.Forms.GroupBox()
         Me.lblStatusDeterminedBy = New Garvefen.ISOLabel()
-        Me.tmStatusTime = New Garvefen.ISOTimeEdit()
+        Me.tmStatusTime = New Garvefen.NNM.ISOTimeEdit()
         Me.IsoLabel7 = New Garvefen.ISOLabel()
-        Me.dtStatusDate = New Garvefen.ISODateEdit()
+        Me.dtStatusDate = New Garvefen.NNM.ISODateEdit()
         Me.IsoLabel6 = New Garvefen.ISOLabel()
         Me.cmdFind = New Garvefen.ISOButton()
         Me.txtStatusDetBy = New Garvefen.ISOTextBox()
@@ -40,7 +40,7 @@ Partial Class frmInfoControlEvents
         Me.IsoLabel4 = New Garvefen.ISOLabel()
         Me.txtAmendmentText = New Garvefen.ISOTextBox()
         Me.IsoLabel10 = New Garvefen.ISOLabel()
-        Me.cmbStatus = New Garvefen.ISOComboBox()
+        Me.cmbStatus = New Garvefen.NNM.ISOComboBox()
         Me.Label5 = New Garvefen.ISOLabel()
         Me.txtComments = New Garvefen.ISOTextBox()
         Me.Label7 = New Garvefen.ISOLabel()
@@ -713,20 +713,20 @@ Partial Class frmInfoControlEvents
 End Sub
     Public WithEvents IsoLabel1 As Garvefen.ISOLabel
     Public WithEvents Label10 As Garvefen.ISOLabel
-    Public WithEvents cmbControlEvent As Garvefen.ISOComboBox
+    Public WithEvents cmbControlEvent As Garvefen.NNM.ISOComboBox
     Public WithEvents gbAmendmentRequest As System.Windows.Forms.GroupBox
     Friend WithEvents txtAmendmentText As Garvefen.ISOTextBox
     Friend WithEvents IsoLabel10 As Garvefen.ISOLabel
-    Public WithEvents cmbStatus As Garvefen.ISOComboBox
+    Public WithEvents cmbStatus As Garvefen.NNM.ISOComboBox
     Public WithEvents Label5 As Garvefen.ISOLabel
     Friend WithEvents txtStatusDetBy As Garvefen.ISOTextBox
     Friend WithEvents IsoLabel5 As Garvefen.ISOLabel
     Friend WithEvents txtReqBy As Garvefen.ISOTextBox
     Friend WithEvents IsoLabel4 As Garvefen.ISOLabel
     Public WithEvents cmdFind As Garvefen.ISOButton
-    Public WithEvents dtStatusDate As Garvefen.ISODateEdit
+    Public WithEvents dtStatusDate As Garvefen.NNM.ISODateEdit
     Public WithEvents IsoLabel6 As Garvefen.ISOLabel
-    Public WithEvents tmStatusTime As Garvefen.ISOTimeEdit
+    Public WithEvents tmStatusTime As Garvefen.NNM.ISOTimeEdit
     Public WithEvents IsoLabel7 As Garvefen.ISOLabel
     Public WithEvents txtComments As Garvefen.ISOTextBox
     Public WithEvents Label7 As Garvefen.ISOLabel

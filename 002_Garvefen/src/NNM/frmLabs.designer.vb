@@ -24,21 +24,21 @@ Partial Public Class frmLabs
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.cmdRefresh = New Garvefen.Flowsheet.ISOFSButton()
-        Me.IsoLabel3 = New Garvefen.Flowsheet.ISOLabel()
-        Me.tmEndTime = New Garvefen.Flowsheet.ISOTimeEdit()
-        Me.dtEndDate = New Garvefen.Flowsheet.ISODateEdit()
-        Me.Label3 = New Garvefen.Flowsheet.ISOLabel()
-        Me.tmStartTime = New Garvefen.Flowsheet.ISOTimeEdit()
-        Me.dtStartDate = New Garvefen.Flowsheet.ISODateEdit()
-        Me.IsoLabel1 = New Garvefen.Flowsheet.ISOLabel()
-        Me.Label2 = New Garvefen.Flowsheet.ISOLabel()
-        Me.lblTimeframe = New Garvefen.Flowsheet.ISOLabel()
-        Me.lblPatientName = New Garvefen.Flowsheet.ISOLabel()
-        Me.lblDepartment = New Garvefen.Flowsheet.ISOLabel()
-        Me.cmbLabSelect = New Garvefen.Flowsheet.ISOComboBox()
+        Me.IsoLabel3 = New Garvefen.ISOLabel()
+        Me.tmEndTime = New Garvefen.NNM.ISOTimeEdit()
+        Me.dtEndDate = New Garvefen.NNM.ISODateEdit()
+        Me.Label3 = New Garvefen.ISOLabel()
+        Me.tmStartTime = New Garvefen.NNM.ISOTimeEdit()
+        Me.dtStartDate = New Garvefen.NNM.ISODateEdit()
+        Me.IsoLabel1 = New Garvefen.ISOLabel()
+        Me.Label2 = New Garvefen.ISOLabel()
+        Me.lblTimeframe = New Garvefen.ISOLabel()
+        Me.lblPatientName = New Garvefen.ISOLabel()
+        Me.lblDepartment = New Garvefen.ISOLabel()
+        Me.cmbLabSelect = New Garvefen.NNM.ISOComboBox()
         Me.cmdClose = New Garvefen.Flowsheet.ISOFSButton()
         Me.cmdLockScreen = New Garvefen.Flowsheet.ISOFSButton()
-        Me.cmdHelp = New Garvefen.Flowsheet.ISOButton()
+        Me.cmdHelp = New Garvefen.ISOButton()
         Me.grpLabsView = New System.Windows.Forms.Panel()
         CType(Me.cmdRefresh, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.IsoLabel3, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -450,21 +450,21 @@ Partial Public Class frmLabs
 
     End Sub
     Friend WithEvents cmdRefresh As Garvefen.Flowsheet.ISOFSButton
-    Public WithEvents IsoLabel3 As Garvefen.Flowsheet.ISOLabel
-    Public WithEvents tmEndTime As Garvefen.Flowsheet.ISOTimeEdit
-    Public WithEvents dtEndDate As Garvefen.Flowsheet.ISODateEdit
-    Public WithEvents Label3 As Garvefen.Flowsheet.ISOLabel
-    Public WithEvents tmStartTime As Garvefen.Flowsheet.ISOTimeEdit
-    Public WithEvents dtStartDate As Garvefen.Flowsheet.ISODateEdit
-    Friend WithEvents IsoLabel1 As Garvefen.Flowsheet.ISOLabel
-    Friend WithEvents Label2 As Garvefen.Flowsheet.ISOLabel
-    Friend WithEvents lblTimeframe As Garvefen.Flowsheet.ISOLabel
-    Friend WithEvents lblPatientName As Garvefen.Flowsheet.ISOLabel
-    Public WithEvents lblDepartment As Garvefen.Flowsheet.ISOLabel
-    Public WithEvents cmbLabSelect As Garvefen.Flowsheet.ISOComboBox
+    Public WithEvents IsoLabel3 As Garvefen.ISOLabel
+    Public WithEvents tmEndTime As Garvefen.NNM.ISOTimeEdit
+    Public WithEvents dtEndDate As Garvefen.NNM.ISODateEdit
+    Public WithEvents Label3 As Garvefen.ISOLabel
+    Public WithEvents tmStartTime As Garvefen.NNM.ISOTimeEdit
+    Public WithEvents dtStartDate As Garvefen.NNM.ISODateEdit
+    Friend WithEvents IsoLabel1 As Garvefen.ISOLabel
+    Friend WithEvents Label2 As Garvefen.ISOLabel
+    Friend WithEvents lblTimeframe As Garvefen.ISOLabel
+    Friend WithEvents lblPatientName As Garvefen.ISOLabel
+    Public WithEvents lblDepartment As Garvefen.ISOLabel
+    Public WithEvents cmbLabSelect As Garvefen.NNM.ISOComboBox
     Friend WithEvents cmdClose As Garvefen.Flowsheet.ISOFSButton
     Friend WithEvents cmdLockScreen As Garvefen.Flowsheet.ISOFSButton
-    Public WithEvents cmdHelp As Garvefen.Flowsheet.ISOButton
+    Public WithEvents cmdHelp As Garvefen.ISOButton
     Friend WithEvents grpLabsView As System.Windows.Forms.Panel
 End Class
 End Namespace

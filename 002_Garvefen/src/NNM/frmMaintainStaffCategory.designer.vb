@@ -25,7 +25,7 @@ Partial Class frmMaintainStaffCategory
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmMaintainStaffCategory))
         Me.IsoLabel2 = New Garvefen.ISOLabel()
-        Me.cmbStaffCategory = New Garvefen.ISOComboBox()
+        Me.cmbStaffCategory = New Garvefen.NNM.ISOComboBox()
         Me.cmdFindStaff = New Garvefen.ISOButton()
         Me.lblStaff = New Garvefen.ISOLabel()
         Me.IsoLabel4 = New Garvefen.ISOLabel()
@@ -229,7 +229,7 @@ Partial Class frmMaintainStaffCategory
 
 End Sub
     Public WithEvents IsoLabel2 As Garvefen.ISOLabel
-    Public WithEvents cmbStaffCategory As Garvefen.ISOComboBox
+    Public WithEvents cmbStaffCategory As Garvefen.NNM.ISOComboBox
     Public WithEvents cmdFindStaff As Garvefen.ISOButton
     Public WithEvents lblStaff As Garvefen.ISOLabel
     Public WithEvents IsoLabel4 As Garvefen.ISOLabel

@@ -24,10 +24,10 @@ Partial Class frmMultiSelect
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.cmdOK = New Garvefen.NNM.ISOButton()
-        Me.cmdCancel = New Garvefen.NNM.ISOButton()
+        Me.cmdOK = New Garvefen.ISOButton()
+        Me.cmdCancel = New Garvefen.ISOButton()
         Me.cmbInput = New Garvefen.NNM.ISOComboBox()
-        Me.lblCaption = New Garvefen.NNM.ISOLabel()
+        Me.lblCaption = New Garvefen.ISOLabel()
         CType(Me.cmdOK, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.cmdCancel, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.cmbInput, System.ComponentModel.ISupportInitialize).BeginInit()

@@ -7,27 +7,27 @@ Partial Class frmNNMDemographicsOBHistory
     Friend WithEvents IsoLabel71 As Garvefen.ISOLabel
     Friend WithEvents IsoLabel70 As Garvefen.ISOLabel
     Public WithEvents IsoLabel72 As Garvefen.ISOLabel
-    Public WithEvents txtYearsEducation As Garvefen.ISONumericTextBox
+    Public WithEvents txtYearsEducation As Garvefen.NNM.ISONumericTextBox
     Public WithEvents GroupBox13 As GroupBox
-    Public WithEvents cmbDBsecondarypayor As Garvefen.ISOComboBox
-    Public WithEvents cmbDBprimarypayor As Garvefen.ISOComboBox
+    Public WithEvents cmbDBsecondarypayor As Garvefen.NNM.ISOComboBox
+    Public WithEvents cmbDBprimarypayor As Garvefen.NNM.ISOComboBox
     Friend WithEvents txtEmployer As Garvefen.ISOTextBox
-    Public WithEvents cmbDBindustry As Garvefen.ISOComboBox
-    Public WithEvents cmbDBSecondaryLanguage As Garvefen.ISOComboBox
-    Public WithEvents cmbDBPrimaryLanguage As Garvefen.ISOComboBox
-    Public WithEvents cmbDBreligion As Garvefen.ISOComboBox
-    Public WithEvents cmbDBoccupation As Garvefen.ISOComboBox
+    Public WithEvents cmbDBindustry As Garvefen.NNM.ISOComboBox
+    Public WithEvents cmbDBSecondaryLanguage As Garvefen.NNM.ISOComboBox
+    Public WithEvents cmbDBPrimaryLanguage As Garvefen.NNM.ISOComboBox
+    Public WithEvents cmbDBreligion As Garvefen.NNM.ISOComboBox
+    Public WithEvents cmbDBoccupation As Garvefen.NNM.ISOComboBox
     Friend WithEvents IsoLabel77 As Garvefen.ISOLabel
     Friend WithEvents IsoLabel76 As Garvefen.ISOLabel
     Friend WithEvents IsoLabel75 As Garvefen.ISOLabel
     Friend WithEvents IsoLabel74 As Garvefen.ISOLabel
     Friend WithEvents IsoLabel73 As Garvefen.ISOLabel
     Public WithEvents chkInsideCity As Garvefen.ISOCheckbox
-    Public WithEvents cmbDBcounty As Garvefen.ISOComboBox
-    Public WithEvents cmbDBcountry As Garvefen.ISOComboBox
+    Public WithEvents cmbDBcounty As Garvefen.NNM.ISOComboBox
+    Public WithEvents cmbDBcountry As Garvefen.NNM.ISOComboBox
     Friend WithEvents txtZip4 As Garvefen.ISOTextBox
     Friend WithEvents txtApmtNumber As Garvefen.ISOTextBox
-    Public WithEvents cmbDBstate As Garvefen.ISOComboBox
+    Public WithEvents cmbDBstate As Garvefen.NNM.ISOComboBox
     Friend WithEvents IsoLabel79 As Garvefen.ISOLabel
     Public WithEvents IsoLabel85 As Garvefen.ISOLabel
     Public WithEvents IsoLabel84 As Garvefen.ISOLabel
@@ -46,20 +46,20 @@ Partial Class frmNNMDemographicsOBHistory
     Friend WithEvents grdDataVerifications As Garvefen.ISOGrid
     Public WithEvents cmdDataVerifications As Garvefen.ISOButton
     Friend WithEvents IsoLabel90 As Garvefen.ISOLabel
-    Public WithEvents txtNumCordVessels As Garvefen.ISONumericTextBox
+    Public WithEvents txtNumCordVessels As Garvefen.NNM.ISONumericTextBox
     Public WithEvents GroupBox14 As GroupBox
     Friend WithEvents IsoLabel78 As Garvefen.ISOLabel
     Friend WithEvents IsoLabel88 As Garvefen.ISOLabel
-    Public WithEvents txtBirthAbGirthIN As Garvefen.ISONumericTextBox
-    Public WithEvents txtBirthAbGirthCM As Garvefen.ISONumericTextBox
+    Public WithEvents txtBirthAbGirthIN As Garvefen.NNM.ISONumericTextBox
+    Public WithEvents txtBirthAbGirthCM As Garvefen.NNM.ISONumericTextBox
     Friend WithEvents IsoLabel89 As Garvefen.ISOLabel
     Public WithEvents rbBirthAbGirthOpt2 As Garvefen.ISORadioButton
     Public WithEvents rbBirthAbGirthOpt1 As Garvefen.ISORadioButton
     Public WithEvents GroupBox15 As GroupBox
     Friend WithEvents IsoLabel91 As Garvefen.ISOLabel
     Friend WithEvents IsoLabel92 As Garvefen.ISOLabel
-    Public WithEvents txtBirthChestCircIN As Garvefen.ISONumericTextBox
-    Public WithEvents txtBirthChestCircCM As Garvefen.ISONumericTextBox
+    Public WithEvents txtBirthChestCircIN As Garvefen.NNM.ISONumericTextBox
+    Public WithEvents txtBirthChestCircCM As Garvefen.NNM.ISONumericTextBox
     Friend WithEvents IsoLabel93 As Garvefen.ISOLabel
     Public WithEvents rbBirthChestCircOpt2 As Garvefen.ISORadioButton
     Public WithEvents rbBirthChestCircOpt1 As Garvefen.ISORadioButton

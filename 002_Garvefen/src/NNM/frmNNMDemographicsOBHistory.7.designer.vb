@@ -12,8 +12,8 @@ Partial Class frmNNMDemographicsOBHistory
     Friend WithEvents tpDemog As C1.Win.C1Command.C1DockingTabPage
     Friend WithEvents tpVerify As C1.Win.C1Command.C1DockingTabPage
     Public WithEvents gbName As System.Windows.Forms.GroupBox
-    Public WithEvents tmBirthTime As Garvefen.ISOTimeEdit
-    Public WithEvents dtBirthDate As Garvefen.ISODateEdit
+    Public WithEvents tmBirthTime As Garvefen.NNM.ISOTimeEdit
+    Public WithEvents dtBirthDate As Garvefen.NNM.ISODateEdit
     Public WithEvents Label2 As Garvefen.ISOLabel
     Public WithEvents Label3 As Garvefen.ISOLabel
     Public WithEvents lblUpdatedOn As ISOLabel

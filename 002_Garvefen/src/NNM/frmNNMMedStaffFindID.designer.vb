@@ -25,32 +25,32 @@ Partial Class frmNNMMedStaffFindID
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmNNMMedStaffFindID))
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
-        Me.txtLastNameTo = New Garvefen.NNM.ISOTextBox()
-        Me.Label2 = New Garvefen.NNM.ISOLabel()
-        Me.txtLastNameFrom = New Garvefen.NNM.ISOTextBox()
-        Me.Label1 = New Garvefen.NNM.ISOLabel()
+        Me.txtLastNameTo = New Garvefen.ISOTextBox()
+        Me.Label2 = New Garvefen.ISOLabel()
+        Me.txtLastNameFrom = New Garvefen.ISOTextBox()
+        Me.Label1 = New Garvefen.ISOLabel()
         Me.GroupBox2 = New System.Windows.Forms.GroupBox()
-        Me.radInactive = New Garvefen.NNM.ISORadioButton()
-        Me.radActive = New Garvefen.NNM.ISORadioButton()
-        Me.radActiveAll = New Garvefen.NNM.ISORadioButton()
+        Me.radInactive = New Garvefen.ISORadioButton()
+        Me.radActive = New Garvefen.ISORadioButton()
+        Me.radActiveAll = New Garvefen.ISORadioButton()
         Me.GroupBox3 = New System.Windows.Forms.GroupBox()
-        Me.radExternal = New Garvefen.NNM.ISORadioButton()
-        Me.radInternal = New Garvefen.NNM.ISORadioButton()
-        Me.radIEAll = New Garvefen.NNM.ISORadioButton()
-        Me.lblStaffType = New Garvefen.NNM.ISOLabel()
+        Me.radExternal = New Garvefen.ISORadioButton()
+        Me.radInternal = New Garvefen.ISORadioButton()
+        Me.radIEAll = New Garvefen.ISORadioButton()
+        Me.lblStaffType = New Garvefen.ISOLabel()
         Me.cmbStaffTypes = New Garvefen.NNM.ISOComboBox()
-        Me.lblSpecialty = New Garvefen.NNM.ISOLabel()
+        Me.lblSpecialty = New Garvefen.ISOLabel()
         Me.cmbSpecialties = New Garvefen.NNM.ISOComboBox()
-        Me.lblMedicalGroup = New Garvefen.NNM.ISOLabel()
+        Me.lblMedicalGroup = New Garvefen.ISOLabel()
         Me.cmbMedicalGroups = New Garvefen.NNM.ISOComboBox()
-        Me.cmdGenerate = New Garvefen.NNM.ISOButton()
-        Me.cmdClose = New Garvefen.NNM.ISOButton()
-        Me.cmdSelect = New Garvefen.NNM.ISOButton()
-        Me.grdUsers = New Garvefen.NNM.ISOGrid()
-        Me.cmdHelp = New Garvefen.NNM.ISOButton()
-        Me.lblHeader = New Garvefen.NNM.ISOLabel()
-        Me.cmdNew = New Garvefen.NNM.ISOButton()
-        Me.cmdPrint = New Garvefen.NNM.ISOButton()
+        Me.cmdGenerate = New Garvefen.ISOButton()
+        Me.cmdClose = New Garvefen.ISOButton()
+        Me.cmdSelect = New Garvefen.ISOButton()
+        Me.grdUsers = New Garvefen.ISOGrid()
+        Me.cmdHelp = New Garvefen.ISOButton()
+        Me.lblHeader = New Garvefen.ISOLabel()
+        Me.cmdNew = New Garvefen.ISOButton()
+        Me.cmdPrint = New Garvefen.ISOButton()
         Me.GroupBox1.SuspendLayout()
         CType(Me.txtLastNameTo, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.Label2, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -512,32 +512,32 @@ Partial Class frmNNMMedStaffFindID
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents grdUsers As Garvefen.NNM.ISOGrid
-    Friend WithEvents cmdSelect As Garvefen.NNM.ISOButton
-    Friend WithEvents cmdClose As Garvefen.NNM.ISOButton
-    Friend WithEvents cmdGenerate As Garvefen.NNM.ISOButton
+    Friend WithEvents grdUsers As Garvefen.ISOGrid
+    Friend WithEvents cmdSelect As Garvefen.ISOButton
+    Friend WithEvents cmdClose As Garvefen.ISOButton
+    Friend WithEvents cmdGenerate As Garvefen.ISOButton
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
-    Friend WithEvents txtLastNameTo As Garvefen.NNM.ISOTextBox
-    Friend WithEvents Label2 As Garvefen.NNM.ISOLabel
-    Friend WithEvents txtLastNameFrom As Garvefen.NNM.ISOTextBox
-    Friend WithEvents Label1 As Garvefen.NNM.ISOLabel
+    Friend WithEvents txtLastNameTo As Garvefen.ISOTextBox
+    Friend WithEvents Label2 As Garvefen.ISOLabel
+    Friend WithEvents txtLastNameFrom As Garvefen.ISOTextBox
+    Friend WithEvents Label1 As Garvefen.ISOLabel
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
-    Friend WithEvents radInactive As Garvefen.NNM.ISORadioButton
-    Friend WithEvents radActive As Garvefen.NNM.ISORadioButton
-    Friend WithEvents radActiveAll As Garvefen.NNM.ISORadioButton
+    Friend WithEvents radInactive As Garvefen.ISORadioButton
+    Friend WithEvents radActive As Garvefen.ISORadioButton
+    Friend WithEvents radActiveAll As Garvefen.ISORadioButton
     Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
-    Friend WithEvents radExternal As Garvefen.NNM.ISORadioButton
-    Friend WithEvents radInternal As Garvefen.NNM.ISORadioButton
-    Friend WithEvents radIEAll As Garvefen.NNM.ISORadioButton
+    Friend WithEvents radExternal As Garvefen.ISORadioButton
+    Friend WithEvents radInternal As Garvefen.ISORadioButton
+    Friend WithEvents radIEAll As Garvefen.ISORadioButton
     Friend WithEvents cmbMedicalGroups As Garvefen.NNM.ISOComboBox
-    Friend WithEvents lblMedicalGroup As Garvefen.NNM.ISOLabel
-    Friend WithEvents lblSpecialty As Garvefen.NNM.ISOLabel
+    Friend WithEvents lblMedicalGroup As Garvefen.ISOLabel
+    Friend WithEvents lblSpecialty As Garvefen.ISOLabel
     Friend WithEvents cmbSpecialties As Garvefen.NNM.ISOComboBox
-    Friend WithEvents lblStaffType As Garvefen.NNM.ISOLabel
+    Friend WithEvents lblStaffType As Garvefen.ISOLabel
     Friend WithEvents cmbStaffTypes As Garvefen.NNM.ISOComboBox
-    Protected WithEvents cmdHelp As Garvefen.NNM.ISOButton
-    Public WithEvents lblHeader As Garvefen.NNM.ISOLabel
-    Protected WithEvents cmdNew As Garvefen.NNM.ISOButton
-    Protected WithEvents cmdPrint As Garvefen.NNM.ISOButton
+    Protected WithEvents cmdHelp As Garvefen.ISOButton
+    Public WithEvents lblHeader As Garvefen.ISOLabel
+    Protected WithEvents cmdNew As Garvefen.ISOButton
+    Protected WithEvents cmdPrint As Garvefen.ISOButton
 End Class
 End Namespace

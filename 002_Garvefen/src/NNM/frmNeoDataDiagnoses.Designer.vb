@@ -24,15 +24,15 @@ Partial Class frmNeoDataDiagnoses
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmNeoDataDiagnoses))
-        Me.grdDiagnoses = New Garvefen.NNM.ISOGrid()
-        Me.IsoLabel1 = New Garvefen.NNM.ISOLabel()
-        Me.cmdClose = New Garvefen.NNM.ISOButton()
+        Me.grdDiagnoses = New Garvefen.ISOGrid()
+        Me.IsoLabel1 = New Garvefen.ISOLabel()
+        Me.cmdClose = New Garvefen.ISOButton()
         Me.gbFilters = New System.Windows.Forms.GroupBox()
-        Me.chkInactive = New Garvefen.NNM.ISOCheckbox()
-        Me.chkResolved = New Garvefen.NNM.ISOCheckbox()
-        Me.chkActive = New Garvefen.NNM.ISOCheckbox()
-        Me.cmdHelp = New Garvefen.NNM.ISOButton()
-        Me.lblNDName = New Garvefen.NNM.ISOLabel()
+        Me.chkInactive = New Garvefen.ISOCheckbox()
+        Me.chkResolved = New Garvefen.ISOCheckbox()
+        Me.chkActive = New Garvefen.ISOCheckbox()
+        Me.cmdHelp = New Garvefen.ISOButton()
+        Me.lblNDName = New Garvefen.ISOLabel()
         CType(Me.grdDiagnoses, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.IsoLabel1, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.cmdClose, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -233,14 +233,14 @@ Partial Class frmNeoDataDiagnoses
         Me.ResumeLayout(False)
 
     End Sub
-    Public WithEvents grdDiagnoses As Garvefen.NNM.ISOGrid
-    Public WithEvents IsoLabel1 As Garvefen.NNM.ISOLabel
-    Public WithEvents cmdClose As Garvefen.NNM.ISOButton
+    Public WithEvents grdDiagnoses As Garvefen.ISOGrid
+    Public WithEvents IsoLabel1 As Garvefen.ISOLabel
+    Public WithEvents cmdClose As Garvefen.ISOButton
     Friend WithEvents gbFilters As System.Windows.Forms.GroupBox
-    Friend WithEvents chkInactive As Garvefen.NNM.ISOCheckbox
-    Friend WithEvents chkResolved As Garvefen.NNM.ISOCheckbox
-    Friend WithEvents chkActive As Garvefen.NNM.ISOCheckbox
-    Public WithEvents cmdHelp As Garvefen.NNM.ISOButton
-    Friend WithEvents lblNDName As Garvefen.NNM.ISOLabel
+    Friend WithEvents chkInactive As Garvefen.ISOCheckbox
+    Friend WithEvents chkResolved As Garvefen.ISOCheckbox
+    Friend WithEvents chkActive As Garvefen.ISOCheckbox
+    Public WithEvents cmdHelp As Garvefen.ISOButton
+    Friend WithEvents lblNDName As Garvefen.ISOLabel
 End Class
 End Namespace

@@ -26,30 +26,30 @@ Partial Class frmNewNote
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmNewNote))
         Me.tmNoteTime = New Garvefen.NNM.ISOTimeEdit()
         Me.dtNoteDate = New Garvefen.NNM.ISODateEdit()
-        Me.lblDateTime = New Garvefen.NNM.ISOLabel()
-        Me.IsoLabel2 = New Garvefen.NNM.ISOLabel()
+        Me.lblDateTime = New Garvefen.ISOLabel()
+        Me.IsoLabel2 = New Garvefen.ISOLabel()
         Me.tmClinicalTime = New Garvefen.NNM.ISOTimeEdit()
         Me.dtClinicalDate = New Garvefen.NNM.ISODateEdit()
-        Me.IsoLabel3 = New Garvefen.NNM.ISOLabel()
+        Me.IsoLabel3 = New Garvefen.ISOLabel()
         Me.tmClinicalEndTime = New Garvefen.NNM.ISOTimeEdit()
         Me.dtClinicalEndDate = New Garvefen.NNM.ISODateEdit()
-        Me.IsoLabel4 = New Garvefen.NNM.ISOLabel()
+        Me.IsoLabel4 = New Garvefen.ISOLabel()
         Me.cmbNoteType = New Garvefen.NNM.ISOComboBox()
-        Me.IsoLabel5 = New Garvefen.NNM.ISOLabel()
-        Me.lblRevisionLabel = New Garvefen.NNM.ISOLabel()
-        Me.IsoLabel7 = New Garvefen.NNM.ISOLabel()
+        Me.IsoLabel5 = New Garvefen.ISOLabel()
+        Me.lblRevisionLabel = New Garvefen.ISOLabel()
+        Me.IsoLabel7 = New Garvefen.ISOLabel()
         Me.cmbCopy = New Garvefen.NNM.ISOComboBox()
-        Me.lblWrittenBy = New Garvefen.NNM.ISOLabel()
-        Me.lblRevisionNum = New Garvefen.NNM.ISOLabel()
-        Me.txtStaffID = New Garvefen.NNM.ISOTextBox()
-        Me.cmdCancel = New Garvefen.NNM.ISOButton()
-        Me.cmdOK = New Garvefen.NNM.ISOButton()
-        Me.cmdCopyFrom = New Garvefen.NNM.ISOButton()
-        Me.cmdHelp = New Garvefen.NNM.ISOButton()
-        Me.cmdS1 = New Garvefen.NNM.ISOButton()
-        Me.cmdS2 = New Garvefen.NNM.ISOButton()
-        Me.cmdFindPhyID = New Garvefen.NNM.ISOButton()
-        Me.lblStaff = New Garvefen.NNM.ISOLabel()
+        Me.lblWrittenBy = New Garvefen.ISOLabel()
+        Me.lblRevisionNum = New Garvefen.ISOLabel()
+        Me.txtStaffID = New Garvefen.ISOTextBox()
+        Me.cmdCancel = New Garvefen.ISOButton()
+        Me.cmdOK = New Garvefen.ISOButton()
+        Me.cmdCopyFrom = New Garvefen.ISOButton()
+        Me.cmdHelp = New Garvefen.ISOButton()
+        Me.cmdS1 = New Garvefen.ISOButton()
+        Me.cmdS2 = New Garvefen.ISOButton()
+        Me.cmdFindPhyID = New Garvefen.ISOButton()
+        Me.lblStaff = New Garvefen.ISOLabel()
         CType(Me.tmNoteTime, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.dtNoteDate, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.lblDateTime, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -621,29 +621,29 @@ Partial Class frmNewNote
     End Sub
     Public WithEvents tmNoteTime As Garvefen.NNM.ISOTimeEdit
     Public WithEvents dtNoteDate As Garvefen.NNM.ISODateEdit
-    Friend WithEvents lblDateTime As Garvefen.NNM.ISOLabel
-    Friend WithEvents IsoLabel2 As Garvefen.NNM.ISOLabel
+    Friend WithEvents lblDateTime As Garvefen.ISOLabel
+    Friend WithEvents IsoLabel2 As Garvefen.ISOLabel
     Public WithEvents tmClinicalTime As Garvefen.NNM.ISOTimeEdit
     Public WithEvents dtClinicalDate As Garvefen.NNM.ISODateEdit
-    Friend WithEvents IsoLabel3 As Garvefen.NNM.ISOLabel
+    Friend WithEvents IsoLabel3 As Garvefen.ISOLabel
     Public WithEvents tmClinicalEndTime As Garvefen.NNM.ISOTimeEdit
     Public WithEvents dtClinicalEndDate As Garvefen.NNM.ISODateEdit
-    Friend WithEvents IsoLabel4 As Garvefen.NNM.ISOLabel
+    Friend WithEvents IsoLabel4 As Garvefen.ISOLabel
     Friend WithEvents cmbNoteType As Garvefen.NNM.ISOComboBox
-    Friend WithEvents IsoLabel5 As Garvefen.NNM.ISOLabel
-    Friend WithEvents lblRevisionLabel As Garvefen.NNM.ISOLabel
-    Friend WithEvents IsoLabel7 As Garvefen.NNM.ISOLabel
+    Friend WithEvents IsoLabel5 As Garvefen.ISOLabel
+    Friend WithEvents lblRevisionLabel As Garvefen.ISOLabel
+    Friend WithEvents IsoLabel7 As Garvefen.ISOLabel
     Friend WithEvents cmbCopy As Garvefen.NNM.ISOComboBox
-    Friend WithEvents lblWrittenBy As Garvefen.NNM.ISOLabel
-    Friend WithEvents lblRevisionNum As Garvefen.NNM.ISOLabel
-    Friend WithEvents txtStaffID As Garvefen.NNM.ISOTextBox
-    Public WithEvents cmdCancel As Garvefen.NNM.ISOButton
-    Public WithEvents cmdOK As Garvefen.NNM.ISOButton
-    Public WithEvents cmdCopyFrom As Garvefen.NNM.ISOButton
-    Protected WithEvents cmdHelp As Garvefen.NNM.ISOButton
-    Public WithEvents cmdS1 As Garvefen.NNM.ISOButton
-    Public WithEvents cmdS2 As Garvefen.NNM.ISOButton
-    Public WithEvents cmdFindPhyID As Garvefen.NNM.ISOButton
-    Friend WithEvents lblStaff As Garvefen.NNM.ISOLabel
+    Friend WithEvents lblWrittenBy As Garvefen.ISOLabel
+    Friend WithEvents lblRevisionNum As Garvefen.ISOLabel
+    Friend WithEvents txtStaffID As Garvefen.ISOTextBox
+    Public WithEvents cmdCancel As Garvefen.ISOButton
+    Public WithEvents cmdOK As Garvefen.ISOButton
+    Public WithEvents cmdCopyFrom As Garvefen.ISOButton
+    Protected WithEvents cmdHelp As Garvefen.ISOButton
+    Public WithEvents cmdS1 As Garvefen.ISOButton
+    Public WithEvents cmdS2 As Garvefen.ISOButton
+    Public WithEvents cmdFindPhyID As Garvefen.ISOButton
+    Friend WithEvents lblStaff As Garvefen.ISOLabel
 End Class
 End Namespace

@@ -23,12 +23,12 @@ Partial Class frmNoteApplyTemplate
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.lblNotice = New Garvefen.Controls.ISOLabel()
-        Me.IsoLabel4 = New Garvefen.Controls.ISOLabel()
-        Me.cmbTemplateName = New Garvefen.Controls.ISOComboBox()
-        Me.cmdHelp = New Garvefen.Controls.ISOButton()
-        Me.cmdOK = New Garvefen.Controls.ISOButton()
-        Me.cmdCancel = New Garvefen.Controls.ISOButton()
+        Me.lblNotice = New Garvefen.ISOLabel()
+        Me.IsoLabel4 = New Garvefen.ISOLabel()
+        Me.cmbTemplateName = New Garvefen.NNM.ISOComboBox()
+        Me.cmdHelp = New Garvefen.ISOButton()
+        Me.cmdOK = New Garvefen.ISOButton()
+        Me.cmdCancel = New Garvefen.ISOButton()
         CType(Me.lblNotice, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.IsoLabel4, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.cmbTemplateName, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -139,11 +139,11 @@ Partial Class frmNoteApplyTemplate
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents lblNotice As Controls.ISOLabel
-    Friend WithEvents IsoLabel4 As Controls.ISOLabel
-    Friend WithEvents cmbTemplateName As Controls.ISOComboBox
-    Protected WithEvents cmdHelp As Controls.ISOButton
-    Public WithEvents cmdOK As Controls.ISOButton
-    Public WithEvents cmdCancel As Controls.ISOButton
+    Friend WithEvents lblNotice As Garvefen.ISOLabel
+    Friend WithEvents IsoLabel4 As Garvefen.ISOLabel
+    Friend WithEvents cmbTemplateName As Garvefen.NNM.ISOComboBox
+    Protected WithEvents cmdHelp As Garvefen.ISOButton
+    Public WithEvents cmdOK As Garvefen.ISOButton
+    Public WithEvents cmdCancel As Garvefen.ISOButton
 End Class
 End Namespace

@@ -43,7 +43,7 @@ Partial Class frmNoteLineCodes
         Me.Label5 = New Garvefen.ISOLabel()
         Me.txtNoteLineCodeID = New Garvefen.ISOTextBox()
         Me.Label2 = New Garvefen.ISOLabel()
-        Me.txtSortSeq = New Garvefen.ISONumericTextBox()
+        Me.txtSortSeq = New Garvefen.NNM.ISONumericTextBox()
         Me.tpOtherClassifications = New Garvefen.ISOTabPage()
         Me.gbClinicalCategories = New System.Windows.Forms.GroupBox()
         Me.chkSurgery = New Garvefen.ISOCheckbox()

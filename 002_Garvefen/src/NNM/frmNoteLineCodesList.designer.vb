@@ -24,13 +24,13 @@ Partial Class frmNoteLineCodesList
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmNoteLineCodesList))
-        Me.grdNoteLineCodes = New Garvefen.NNM.ISOGrid()
-        Me.cmdClose = New Garvefen.NNM.ISOButton()
-        Me.cmdEdit = New Garvefen.NNM.ISOButton()
-        Me.cmdAdd = New Garvefen.NNM.ISOButton()
-        Me.cmdFind = New Garvefen.NNM.ISOButton()
-        Me.cmdPrint = New Garvefen.NNM.ISOButton()
-        Me.cmdViewHelpText = New Garvefen.NNM.ISOButton()
+        Me.grdNoteLineCodes = New Garvefen.ISOGrid()
+        Me.cmdClose = New Garvefen.ISOButton()
+        Me.cmdEdit = New Garvefen.ISOButton()
+        Me.cmdAdd = New Garvefen.ISOButton()
+        Me.cmdFind = New Garvefen.ISOButton()
+        Me.cmdPrint = New Garvefen.ISOButton()
+        Me.cmdViewHelpText = New Garvefen.ISOButton()
         CType(Me.grdNoteLineCodes, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.cmdClose, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.cmdEdit, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -164,12 +164,12 @@ Partial Class frmNoteLineCodesList
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents grdNoteLineCodes As Garvefen.NNM.ISOGrid
-    Public WithEvents cmdClose As Garvefen.NNM.ISOButton
-    Public WithEvents cmdEdit As Garvefen.NNM.ISOButton
-    Public WithEvents cmdAdd As Garvefen.NNM.ISOButton
-    Public WithEvents cmdFind As Garvefen.NNM.ISOButton
-    Public WithEvents cmdPrint As Garvefen.NNM.ISOButton
-    Public WithEvents cmdViewHelpText As Garvefen.NNM.ISOButton
+    Friend WithEvents grdNoteLineCodes As Garvefen.ISOGrid
+    Public WithEvents cmdClose As Garvefen.ISOButton
+    Public WithEvents cmdEdit As Garvefen.ISOButton
+    Public WithEvents cmdAdd As Garvefen.ISOButton
+    Public WithEvents cmdFind As Garvefen.ISOButton
+    Public WithEvents cmdPrint As Garvefen.ISOButton
+    Public WithEvents cmdViewHelpText As Garvefen.ISOButton
 End Class
 End Namespace

@@ -25,9 +25,9 @@ Partial Class frmPatientNoteReport
     Private Sub InitializeComponent()
         Me.lblTitle = New Garvefen.ISOLabel()
         Me.lblDateTime = New Garvefen.ISOLabel()
-        Me.dtStartDate = New Garvefen.ISODateEdit()
+        Me.dtStartDate = New Garvefen.NNM.ISODateEdit()
         Me.IsoLabel1 = New Garvefen.ISOLabel()
-        Me.dtEndDate = New Garvefen.ISODateEdit()
+        Me.dtEndDate = New Garvefen.NNM.ISODateEdit()
         Me.cmdHelp = New Garvefen.ISOButton()
         Me.cmdClose = New Garvefen.ISOButton()
         Me.cmdPrint = New Garvefen.ISOButton()
@@ -225,9 +225,9 @@ Partial Class frmPatientNoteReport
     End Sub
     Friend WithEvents lblTitle As Garvefen.ISOLabel
     Friend WithEvents lblDateTime As Garvefen.ISOLabel
-    Public WithEvents dtStartDate As Garvefen.ISODateEdit
+    Public WithEvents dtStartDate As Garvefen.NNM.ISODateEdit
     Friend WithEvents IsoLabel1 As Garvefen.ISOLabel
-    Public WithEvents dtEndDate As Garvefen.ISODateEdit
+    Public WithEvents dtEndDate As Garvefen.NNM.ISODateEdit
     Protected WithEvents cmdHelp As Garvefen.ISOButton
     Public WithEvents cmdClose As Garvefen.ISOButton
     Public WithEvents cmdPrint As Garvefen.ISOButton

@@ -23,49 +23,49 @@ Partial Class frmQuickView
 	'Do not modify it using the code editor.
 	<System.Diagnostics.DebuggerStepThrough()> _
 	Private Sub InitializeComponent()
-        Me.lblPatientName = New Garvefen.NNM.ISOLabel()
-        Me.IsoLabel2 = New Garvefen.NNM.ISOLabel()
-        Me.lblMRN = New Garvefen.NNM.ISOLabel()
-        Me.lblTimeframe = New Garvefen.NNM.ISOLabel()
-        Me.IsoLabel5 = New Garvefen.NNM.ISOLabel()
-        Me.lblWeight = New Garvefen.NNM.ISOLabel()
-        Me.cmdPrevDay = New Garvefen.NNM.ISOButton()
-        Me.CmdClose = New Garvefen.NNM.ISOButton()
-        Me.CmdHelp = New Garvefen.NNM.ISOButton()
-        Me.CmdNextDay = New Garvefen.NNM.ISOButton()
-        Me.CmdNutrCalc = New Garvefen.NNM.ISOButton()
-        Me.CmdMedOrder = New Garvefen.NNM.ISOButton()
-        Me.CmdScorSum = New Garvefen.NNM.ISOButton()
-        Me.CmdFSComments = New Garvefen.NNM.ISOButton()
+        Me.lblPatientName = New Garvefen.ISOLabel()
+        Me.IsoLabel2 = New Garvefen.ISOLabel()
+        Me.lblMRN = New Garvefen.ISOLabel()
+        Me.lblTimeframe = New Garvefen.ISOLabel()
+        Me.IsoLabel5 = New Garvefen.ISOLabel()
+        Me.lblWeight = New Garvefen.ISOLabel()
+        Me.cmdPrevDay = New Garvefen.ISOButton()
+        Me.CmdClose = New Garvefen.ISOButton()
+        Me.CmdHelp = New Garvefen.ISOButton()
+        Me.CmdNextDay = New Garvefen.ISOButton()
+        Me.CmdNutrCalc = New Garvefen.ISOButton()
+        Me.CmdMedOrder = New Garvefen.ISOButton()
+        Me.CmdScorSum = New Garvefen.ISOButton()
+        Me.CmdFSComments = New Garvefen.ISOButton()
         Me.gbInputOutput = New System.Windows.Forms.GroupBox()
-        Me.cmdDiag = New Garvefen.NNM.ISOButton()
-        Me.txtEnv = New Garvefen.NNM.ISOTextBox()
-        Me.lblEnvAsOf = New Garvefen.NNM.ISOLabel()
-        Me.lblTargetL2 = New Garvefen.NNM.ISOLabel()
-        Me.lblPOpercent = New Garvefen.NNM.ISOLabel()
-        Me.LblTargetL1 = New Garvefen.NNM.ISOLabel()
-        Me.LblOutputAsOf = New Garvefen.NNM.ISOLabel()
-        Me.LblEnv = New Garvefen.NNM.ISOLabel()
-        Me.TxtTtlHour = New Garvefen.NNM.ISOTextBox()
-        Me.LblTtlhour = New Garvefen.NNM.ISOLabel()
-        Me.TxtTotal = New Garvefen.NNM.ISOTextBox()
-        Me.LblTotal = New Garvefen.NNM.ISOLabel()
-        Me.TxtUrineHour = New Garvefen.NNM.ISOTextBox()
-        Me.LblUrineHour = New Garvefen.NNM.ISOLabel()
-        Me.TxtUrinemlkg = New Garvefen.NNM.ISOTextBox()
-        Me.TxtEnteral = New Garvefen.NNM.ISOTextBox()
-        Me.LblUrinemlkg = New Garvefen.NNM.ISOLabel()
-        Me.LblEnteral = New Garvefen.NNM.ISOLabel()
-        Me.TxtUrine = New Garvefen.NNM.ISOTextBox()
-        Me.LblUrine = New Garvefen.NNM.ISOLabel()
-        Me.LblOutput = New Garvefen.NNM.ISOLabel()
-        Me.LblIV = New Garvefen.NNM.ISOLabel()
-        Me.TxtIV = New Garvefen.NNM.ISOTextBox()
-        Me.LblInput = New Garvefen.NNM.ISOLabel()
+        Me.cmdDiag = New Garvefen.ISOButton()
+        Me.txtEnv = New Garvefen.ISOTextBox()
+        Me.lblEnvAsOf = New Garvefen.ISOLabel()
+        Me.lblTargetL2 = New Garvefen.ISOLabel()
+        Me.lblPOpercent = New Garvefen.ISOLabel()
+        Me.LblTargetL1 = New Garvefen.ISOLabel()
+        Me.LblOutputAsOf = New Garvefen.ISOLabel()
+        Me.LblEnv = New Garvefen.ISOLabel()
+        Me.TxtTtlHour = New Garvefen.ISOTextBox()
+        Me.LblTtlhour = New Garvefen.ISOLabel()
+        Me.TxtTotal = New Garvefen.ISOTextBox()
+        Me.LblTotal = New Garvefen.ISOLabel()
+        Me.TxtUrineHour = New Garvefen.ISOTextBox()
+        Me.LblUrineHour = New Garvefen.ISOLabel()
+        Me.TxtUrinemlkg = New Garvefen.ISOTextBox()
+        Me.TxtEnteral = New Garvefen.ISOTextBox()
+        Me.LblUrinemlkg = New Garvefen.ISOLabel()
+        Me.LblEnteral = New Garvefen.ISOLabel()
+        Me.TxtUrine = New Garvefen.ISOTextBox()
+        Me.LblUrine = New Garvefen.ISOLabel()
+        Me.LblOutput = New Garvefen.ISOLabel()
+        Me.LblIV = New Garvefen.ISOLabel()
+        Me.TxtIV = New Garvefen.ISOTextBox()
+        Me.LblInput = New Garvefen.ISOLabel()
         Me.grpQuickView = New System.Windows.Forms.Panel()
-        Me.lblDOB = New Garvefen.NNM.ISOLabel()
-        Me.lblDOLPMA = New Garvefen.NNM.ISOLabel()
-        Me.lblWorkingWeight = New Garvefen.NNM.ISOLabel()
+        Me.lblDOB = New Garvefen.ISOLabel()
+        Me.lblDOLPMA = New Garvefen.ISOLabel()
+        Me.lblWorkingWeight = New Garvefen.ISOLabel()
         Me.C1StatusBar1 = New C1.Win.C1Ribbon.C1StatusBar()
         Me.fsDatePicker = New C1.Win.C1Ribbon.RibbonDatePicker()
         Me.RibbonMenu1 = New C1.Win.C1Ribbon.RibbonMenu()
@@ -77,7 +77,7 @@ Partial Class frmQuickView
         Me.cmdTasks = New C1.Win.C1Ribbon.RibbonButton()
         Me.lblCurrentZoom = New C1.Win.C1Ribbon.RibbonLabel()
         Me.zoomBar = New C1.Win.C1Ribbon.RibbonTrackBar()
-        Me.cmdlines = New Garvefen.NNM.ISOButton()
+        Me.cmdlines = New Garvefen.ISOButton()
         CType(Me.lblPatientName, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.IsoLabel2, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.lblMRN, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -969,47 +969,47 @@ Partial Class frmQuickView
         Me.PerformLayout()
 
     End Sub
-    Public WithEvents lblPatientName As Garvefen.NNM.ISOLabel
-    Public WithEvents IsoLabel2 As Garvefen.NNM.ISOLabel
-    Public WithEvents lblMRN As Garvefen.NNM.ISOLabel
-    Public WithEvents lblTimeframe As Garvefen.NNM.ISOLabel
-    Public WithEvents IsoLabel5 As Garvefen.NNM.ISOLabel
-    Public WithEvents lblWeight As Garvefen.NNM.ISOLabel
-    Public WithEvents cmdPrevDay As Garvefen.NNM.ISOButton
-    Public WithEvents CmdClose As Garvefen.NNM.ISOButton
-	Public WithEvents CmdHelp As Garvefen.NNM.ISOButton
-    Public WithEvents CmdNextDay As Garvefen.NNM.ISOButton
-    Public WithEvents CmdNutrCalc As Garvefen.NNM.ISOButton
-	Public WithEvents CmdMedOrder As Garvefen.NNM.ISOButton
-	Public WithEvents CmdScorSum As Garvefen.NNM.ISOButton
-    Public WithEvents CmdFSComments As Garvefen.NNM.ISOButton
+    Public WithEvents lblPatientName As Garvefen.ISOLabel
+    Public WithEvents IsoLabel2 As Garvefen.ISOLabel
+    Public WithEvents lblMRN As Garvefen.ISOLabel
+    Public WithEvents lblTimeframe As Garvefen.ISOLabel
+    Public WithEvents IsoLabel5 As Garvefen.ISOLabel
+    Public WithEvents lblWeight As Garvefen.ISOLabel
+    Public WithEvents cmdPrevDay As Garvefen.ISOButton
+    Public WithEvents CmdClose As Garvefen.ISOButton
+	Public WithEvents CmdHelp As Garvefen.ISOButton
+    Public WithEvents CmdNextDay As Garvefen.ISOButton
+    Public WithEvents CmdNutrCalc As Garvefen.ISOButton
+	Public WithEvents CmdMedOrder As Garvefen.ISOButton
+	Public WithEvents CmdScorSum As Garvefen.ISOButton
+    Public WithEvents CmdFSComments As Garvefen.ISOButton
     Public WithEvents gbInputOutput As System.Windows.Forms.GroupBox
-    Friend WithEvents LblEnv As Garvefen.NNM.ISOLabel
-    Friend WithEvents TxtTtlHour As Garvefen.NNM.ISOTextBox
-    Friend WithEvents LblTtlhour As Garvefen.NNM.ISOLabel
-    Friend WithEvents TxtTotal As Garvefen.NNM.ISOTextBox
-    Friend WithEvents LblTotal As Garvefen.NNM.ISOLabel
-    Friend WithEvents TxtUrineHour As Garvefen.NNM.ISOTextBox
-    Friend WithEvents LblUrineHour As Garvefen.NNM.ISOLabel
-    Friend WithEvents TxtUrinemlkg As Garvefen.NNM.ISOTextBox
+    Friend WithEvents LblEnv As Garvefen.ISOLabel
+    Friend WithEvents TxtTtlHour As Garvefen.ISOTextBox
+    Friend WithEvents LblTtlhour As Garvefen.ISOLabel
+    Friend WithEvents TxtTotal As Garvefen.ISOTextBox
+    Friend WithEvents LblTotal As Garvefen.ISOLabel
+    Friend WithEvents TxtUrineHour As Garvefen.ISOTextBox
+    Friend WithEvents LblUrineHour As Garvefen.ISOLabel
+    Friend WithEvents TxtUrinemlkg As Garvefen.ISOTextBox
     Friend WithEvents TxtEnteral As ISOTextBox
-    Friend WithEvents LblUrinemlkg As Garvefen.NNM.ISOLabel
-    Friend WithEvents LblEnteral As Garvefen.NNM.ISOLabel
+    Friend WithEvents LblUrinemlkg As Garvefen.ISOLabel
+    Friend WithEvents LblEnteral As Garvefen.ISOLabel
     Friend WithEvents TxtUrine As ISOTextBox
-    Friend WithEvents LblUrine As Garvefen.NNM.ISOLabel
-    Friend WithEvents LblOutput As Garvefen.NNM.ISOLabel
-    Friend WithEvents LblIV As Garvefen.NNM.ISOLabel
-    Friend WithEvents LblInput As Garvefen.NNM.ISOLabel
-    Public WithEvents LblTargetL1 As Garvefen.NNM.ISOLabel
-    Public WithEvents LblOutputAsOf As Garvefen.NNM.ISOLabel
-    Friend WithEvents TxtIV As Garvefen.NNM.ISOTextBox
+    Friend WithEvents LblUrine As Garvefen.ISOLabel
+    Friend WithEvents LblOutput As Garvefen.ISOLabel
+    Friend WithEvents LblIV As Garvefen.ISOLabel
+    Friend WithEvents LblInput As Garvefen.ISOLabel
+    Public WithEvents LblTargetL1 As Garvefen.ISOLabel
+    Public WithEvents LblOutputAsOf As Garvefen.ISOLabel
+    Friend WithEvents TxtIV As Garvefen.ISOTextBox
     Friend WithEvents grpQuickView As System.Windows.Forms.Panel
-    Public WithEvents lblDOB As Garvefen.NNM.ISOLabel
-    Public WithEvents lblDOLPMA As Garvefen.NNM.ISOLabel
-	Public WithEvents lblWorkingWeight As Garvefen.NNM.ISOLabel
-    Friend WithEvents lblPOpercent As Garvefen.NNM.ISOLabel
-    Public WithEvents lblTargetL2 As Garvefen.NNM.ISOLabel
-    Public WithEvents lblEnvAsOf As Garvefen.NNM.ISOLabel
+    Public WithEvents lblDOB As Garvefen.ISOLabel
+    Public WithEvents lblDOLPMA As Garvefen.ISOLabel
+	Public WithEvents lblWorkingWeight As Garvefen.ISOLabel
+    Friend WithEvents lblPOpercent As Garvefen.ISOLabel
+    Public WithEvents lblTargetL2 As Garvefen.ISOLabel
+    Public WithEvents lblEnvAsOf As Garvefen.ISOLabel
     Friend WithEvents txtEnv As ISOTextBox
 	Friend WithEvents C1StatusBar1 As C1.Win.C1Ribbon.C1StatusBar
 	Friend WithEvents fsDatePicker As C1.Win.C1Ribbon.RibbonDatePicker
@@ -1022,7 +1022,7 @@ Partial Class frmQuickView
 	Friend WithEvents cmdTasks As C1.Win.C1Ribbon.RibbonButton
 	Friend WithEvents lblCurrentZoom As C1.Win.C1Ribbon.RibbonLabel
 	Friend WithEvents zoomBar As C1.Win.C1Ribbon.RibbonTrackBar
-    Public WithEvents cmdDiag As Garvefen.NNM.ISOButton
-    Public WithEvents cmdlines As Garvefen.NNM.ISOButton
+    Public WithEvents cmdDiag As Garvefen.ISOButton
+    Public WithEvents cmdlines As Garvefen.ISOButton
 End Class
 End Namespace

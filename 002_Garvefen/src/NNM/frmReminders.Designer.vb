@@ -24,28 +24,28 @@ Partial Class frmReminders
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmReminders))
-        Me.grdReminders = New Garvefen.NNM.ISOGrid
+        Me.grdReminders = New Garvefen.ISOGrid
         Me.gbFor = New System.Windows.Forms.GroupBox
-        Me.rbForAll = New Garvefen.NNM.ISORadioButton
-        Me.rbForUserOrJob = New Garvefen.NNM.ISORadioButton
-        Me.rbForUser = New Garvefen.NNM.ISORadioButton
+        Me.rbForAll = New Garvefen.ISORadioButton
+        Me.rbForUserOrJob = New Garvefen.ISORadioButton
+        Me.rbForUser = New Garvefen.ISORadioButton
         Me.gbSchedule = New System.Windows.Forms.GroupBox
         Me.tmTime = New Garvefen.NNM.ISOTimeEdit
         Me.dtDate = New Garvefen.NNM.ISODateEdit
-        Me.IsoLabel3 = New Garvefen.NNM.ISOLabel
-        Me.rbScheduleAll = New Garvefen.NNM.ISORadioButton
-        Me.rbScheduleDue = New Garvefen.NNM.ISORadioButton
-        Me.rbSchedulePastDue = New Garvefen.NNM.ISORadioButton
+        Me.IsoLabel3 = New Garvefen.ISOLabel
+        Me.rbScheduleAll = New Garvefen.ISORadioButton
+        Me.rbScheduleDue = New Garvefen.ISORadioButton
+        Me.rbSchedulePastDue = New Garvefen.ISORadioButton
         Me.gbStatus = New System.Windows.Forms.GroupBox
-        Me.rbStatusAll = New Garvefen.NNM.ISORadioButton
-        Me.rbStatusOpen = New Garvefen.NNM.ISORadioButton
-        Me.cmdRefresh = New Garvefen.NNM.ISOButton
-        Me.cmdClose = New Garvefen.NNM.ISOButton
-        Me.cmdNew = New Garvefen.NNM.ISOButton
-        Me.cmdEdit = New Garvefen.NNM.ISOButton
-        Me.cmdDelete = New Garvefen.NNM.ISOButton
-        Me.cmdDo = New Garvefen.NNM.ISOButton
-        Me.cmdHelp = New Garvefen.NNM.ISOButton
+        Me.rbStatusAll = New Garvefen.ISORadioButton
+        Me.rbStatusOpen = New Garvefen.ISORadioButton
+        Me.cmdRefresh = New Garvefen.ISOButton
+        Me.cmdClose = New Garvefen.ISOButton
+        Me.cmdNew = New Garvefen.ISOButton
+        Me.cmdEdit = New Garvefen.ISOButton
+        Me.cmdDelete = New Garvefen.ISOButton
+        Me.cmdDo = New Garvefen.ISOButton
+        Me.cmdHelp = New Garvefen.ISOButton
         CType(Me.grdReminders, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.gbFor.SuspendLayout()
         Me.gbSchedule.SuspendLayout()
@@ -455,27 +455,27 @@ Partial Class frmReminders
         Me.ResumeLayout(False)
 
     End Sub
-    Public WithEvents grdReminders As Garvefen.NNM.ISOGrid
+    Public WithEvents grdReminders As Garvefen.ISOGrid
     Public WithEvents gbFor As System.Windows.Forms.GroupBox
-    Public WithEvents rbForAll As Garvefen.NNM.ISORadioButton
-    Public WithEvents rbForUserOrJob As Garvefen.NNM.ISORadioButton
-    Public WithEvents rbForUser As Garvefen.NNM.ISORadioButton
+    Public WithEvents rbForAll As Garvefen.ISORadioButton
+    Public WithEvents rbForUserOrJob As Garvefen.ISORadioButton
+    Public WithEvents rbForUser As Garvefen.ISORadioButton
     Public WithEvents gbSchedule As System.Windows.Forms.GroupBox
-    Public WithEvents rbScheduleAll As Garvefen.NNM.ISORadioButton
-    Public WithEvents rbScheduleDue As Garvefen.NNM.ISORadioButton
-    Public WithEvents rbSchedulePastDue As Garvefen.NNM.ISORadioButton
+    Public WithEvents rbScheduleAll As Garvefen.ISORadioButton
+    Public WithEvents rbScheduleDue As Garvefen.ISORadioButton
+    Public WithEvents rbSchedulePastDue As Garvefen.ISORadioButton
     Public WithEvents tmTime As Garvefen.NNM.ISOTimeEdit
     Public WithEvents dtDate As Garvefen.NNM.ISODateEdit
-    Public WithEvents IsoLabel3 As Garvefen.NNM.ISOLabel
+    Public WithEvents IsoLabel3 As Garvefen.ISOLabel
     Public WithEvents gbStatus As System.Windows.Forms.GroupBox
-    Public WithEvents rbStatusAll As Garvefen.NNM.ISORadioButton
-    Public WithEvents rbStatusOpen As Garvefen.NNM.ISORadioButton
-    Public WithEvents cmdRefresh As Garvefen.NNM.ISOButton
-    Public WithEvents cmdClose As Garvefen.NNM.ISOButton
-    Public WithEvents cmdNew As Garvefen.NNM.ISOButton
-    Public WithEvents cmdEdit As Garvefen.NNM.ISOButton
-    Public WithEvents cmdDelete As Garvefen.NNM.ISOButton
-    Public WithEvents cmdDo As Garvefen.NNM.ISOButton
+    Public WithEvents rbStatusAll As Garvefen.ISORadioButton
+    Public WithEvents rbStatusOpen As Garvefen.ISORadioButton
+    Public WithEvents cmdRefresh As Garvefen.ISOButton
+    Public WithEvents cmdClose As Garvefen.ISOButton
+    Public WithEvents cmdNew As Garvefen.ISOButton
+    Public WithEvents cmdEdit As Garvefen.ISOButton
+    Public WithEvents cmdDelete As Garvefen.ISOButton
+    Public WithEvents cmdDo As Garvefen.ISOButton
     Public WithEvents cmdHelp As ISOButton
 End Class
 End Namespace

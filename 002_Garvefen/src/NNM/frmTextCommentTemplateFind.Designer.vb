@@ -23,13 +23,13 @@ Partial Class frmTextCommentTemplateFind
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.cmdCancelClose = New Garvefen.NNM.ISOButton
-        Me.cmdDelete = New Garvefen.NNM.ISOButton
-        Me.cmdEdit = New Garvefen.NNM.ISOButton
-        Me.cmdNew = New Garvefen.NNM.ISOButton
-        Me.cmdInsert = New Garvefen.NNM.ISOButton
+        Me.cmdCancelClose = New Garvefen.ISOButton
+        Me.cmdDelete = New Garvefen.ISOButton
+        Me.cmdEdit = New Garvefen.ISOButton
+        Me.cmdNew = New Garvefen.ISOButton
+        Me.cmdInsert = New Garvefen.ISOButton
         Me.cmbTemplateName = New Garvefen.NNM.ISOComboBox
-        Me.lblTemplateName = New Garvefen.NNM.ISOLabel
+        Me.lblTemplateName = New Garvefen.ISOLabel
         CType(Me.cmdCancelClose, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.cmdDelete, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.cmdEdit, System.ComponentModel.ISupportInitialize).BeginInit()

@@ -24,25 +24,25 @@ Partial Class frmUserReport
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmUserReport))
-        Me.lblUpdatedOn = New Garvefen.NNM.ISOLabel
-        Me.lblUpdatedBy = New Garvefen.NNM.ISOLabel
-        Me.lblUpdatedByPrompt = New Garvefen.NNM.ISOLabel
-        Me.txtDescription = New Garvefen.NNM.ISOTextBox
-        Me.Label3 = New Garvefen.NNM.ISOLabel
-        Me.cmdHelp = New Garvefen.NNM.ISOButton
-        Me.cmdClose = New Garvefen.NNM.ISOButton
-        Me.cmdSaveAndClose = New Garvefen.NNM.ISOButton
-        Me.tpOtherClassifications = New Garvefen.NNM.ISOTabPage
-        Me.cmdSelectNone = New Garvefen.NNM.ISOButton
-        Me.cmdSelectAll = New Garvefen.NNM.ISOButton
-        Me.grdJobCategories = New Garvefen.NNM.ISOGrid
-        Me.lblUpdatedOnPrompt = New Garvefen.NNM.ISOLabel
-        Me.tpBasic = New Garvefen.NNM.ISOTabPage
-        Me.cmdRunReport = New Garvefen.NNM.ISOButton
-        Me.cmdBrowse = New Garvefen.NNM.ISOButton
-        Me.txtFileName = New Garvefen.NNM.ISOTextBox
-        Me.IsoLabel1 = New Garvefen.NNM.ISOLabel
-        Me.tcMain = New Garvefen.NNM.ISOTabControl
+        Me.lblUpdatedOn = New Garvefen.ISOLabel
+        Me.lblUpdatedBy = New Garvefen.ISOLabel
+        Me.lblUpdatedByPrompt = New Garvefen.ISOLabel
+        Me.txtDescription = New Garvefen.ISOTextBox
+        Me.Label3 = New Garvefen.ISOLabel
+        Me.cmdHelp = New Garvefen.ISOButton
+        Me.cmdClose = New Garvefen.ISOButton
+        Me.cmdSaveAndClose = New Garvefen.ISOButton
+        Me.tpOtherClassifications = New Garvefen.ISOTabPage
+        Me.cmdSelectNone = New Garvefen.ISOButton
+        Me.cmdSelectAll = New Garvefen.ISOButton
+        Me.grdJobCategories = New Garvefen.ISOGrid
+        Me.lblUpdatedOnPrompt = New Garvefen.ISOLabel
+        Me.tpBasic = New Garvefen.ISOTabPage
+        Me.cmdRunReport = New Garvefen.ISOButton
+        Me.cmdBrowse = New Garvefen.ISOButton
+        Me.txtFileName = New Garvefen.ISOTextBox
+        Me.IsoLabel1 = New Garvefen.ISOLabel
+        Me.tcMain = New Garvefen.ISOTabControl
         CType(Me.lblUpdatedOn, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.lblUpdatedBy, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.lblUpdatedByPrompt, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -388,24 +388,24 @@ Partial Class frmUserReport
         Me.PerformLayout()
 
     End Sub
-    Protected WithEvents lblUpdatedOn As Garvefen.NNM.ISOLabel
-    Protected WithEvents lblUpdatedBy As Garvefen.NNM.ISOLabel
-    Protected WithEvents lblUpdatedByPrompt As Garvefen.NNM.ISOLabel
-    Friend WithEvents txtDescription As Garvefen.NNM.ISOTextBox
-    Protected WithEvents Label3 As Garvefen.NNM.ISOLabel
-    Protected WithEvents cmdHelp As Garvefen.NNM.ISOButton
-    Protected WithEvents cmdClose As Garvefen.NNM.ISOButton
-    Protected WithEvents cmdSaveAndClose As Garvefen.NNM.ISOButton
-    Friend WithEvents tpOtherClassifications As Garvefen.NNM.ISOTabPage
-    Protected WithEvents lblUpdatedOnPrompt As Garvefen.NNM.ISOLabel
-    Friend WithEvents tpBasic As Garvefen.NNM.ISOTabPage
-    Friend WithEvents tcMain As Garvefen.NNM.ISOTabControl
-    Friend WithEvents txtFileName As Garvefen.NNM.ISOTextBox
-    Protected WithEvents IsoLabel1 As Garvefen.NNM.ISOLabel
-    Public WithEvents cmdBrowse As Garvefen.NNM.ISOButton
-    Public WithEvents cmdSelectNone As Garvefen.NNM.ISOButton
-    Public WithEvents cmdSelectAll As Garvefen.NNM.ISOButton
-    Friend WithEvents grdJobCategories As Garvefen.NNM.ISOGrid
-    Public WithEvents cmdRunReport As Garvefen.NNM.ISOButton
+    Protected WithEvents lblUpdatedOn As Garvefen.ISOLabel
+    Protected WithEvents lblUpdatedBy As Garvefen.ISOLabel
+    Protected WithEvents lblUpdatedByPrompt As Garvefen.ISOLabel
+    Friend WithEvents txtDescription As Garvefen.ISOTextBox
+    Protected WithEvents Label3 As Garvefen.ISOLabel
+    Protected WithEvents cmdHelp As Garvefen.ISOButton
+    Protected WithEvents cmdClose As Garvefen.ISOButton
+    Protected WithEvents cmdSaveAndClose As Garvefen.ISOButton
+    Friend WithEvents tpOtherClassifications As Garvefen.ISOTabPage
+    Protected WithEvents lblUpdatedOnPrompt As Garvefen.ISOLabel
+    Friend WithEvents tpBasic As Garvefen.ISOTabPage
+    Friend WithEvents tcMain As Garvefen.ISOTabControl
+    Friend WithEvents txtFileName As Garvefen.ISOTextBox
+    Protected WithEvents IsoLabel1 As Garvefen.ISOLabel
+    Public WithEvents cmdBrowse As Garvefen.ISOButton
+    Public WithEvents cmdSelectNone As Garvefen.ISOButton
+    Public WithEvents cmdSelectAll As Garvefen.ISOButton
+    Friend WithEvents grdJobCategories As Garvefen.ISOGrid
+    Public WithEvents cmdRunReport As Garvefen.ISOButton
 End Class
 End Namespace

@@ -25,15 +25,15 @@ Partial Class frmUserReportList
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmUserReportList))
-        Me.IsoLabel1 = New Garvefen.NNM.ISOLabel()
-        Me.grdUserReports = New Garvefen.NNM.ISOGrid()
-        Me.cmdView = New Garvefen.NNM.ISOButton()
-        Me.cmdAdd = New Garvefen.NNM.ISOButton()
-        Me.cmdEdit = New Garvefen.NNM.ISOButton()
-        Me.cmdDelete = New Garvefen.NNM.ISOButton()
-        Me.cmdPrint = New Garvefen.NNM.ISOButton()
-        Me.cmdClose = New Garvefen.NNM.ISOButton()
-        Me.cmdHelp = New Garvefen.NNM.ISOButton()
+        Me.IsoLabel1 = New Garvefen.ISOLabel()
+        Me.grdUserReports = New Garvefen.ISOGrid()
+        Me.cmdView = New Garvefen.ISOButton()
+        Me.cmdAdd = New Garvefen.ISOButton()
+        Me.cmdEdit = New Garvefen.ISOButton()
+        Me.cmdDelete = New Garvefen.ISOButton()
+        Me.cmdPrint = New Garvefen.ISOButton()
+        Me.cmdClose = New Garvefen.ISOButton()
+        Me.cmdHelp = New Garvefen.ISOButton()
         CType(Me.IsoLabel1, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.grdUserReports, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.cmdView, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -197,14 +197,14 @@ Partial Class frmUserReportList
         Me.ResumeLayout(False)
 
     End Sub
-    Public WithEvents IsoLabel1 As Garvefen.NNM.ISOLabel
-    Friend WithEvents grdUserReports As Garvefen.NNM.ISOGrid
-    Public WithEvents cmdView As Garvefen.NNM.ISOButton
-    Public WithEvents cmdAdd As Garvefen.NNM.ISOButton
-    Public WithEvents cmdEdit As Garvefen.NNM.ISOButton
-    Public WithEvents cmdDelete As Garvefen.NNM.ISOButton
-    Public WithEvents cmdPrint As Garvefen.NNM.ISOButton
-    Public WithEvents cmdClose As Garvefen.NNM.ISOButton
-    Protected WithEvents cmdHelp As Garvefen.NNM.ISOButton
+    Public WithEvents IsoLabel1 As Garvefen.ISOLabel
+    Friend WithEvents grdUserReports As Garvefen.ISOGrid
+    Public WithEvents cmdView As Garvefen.ISOButton
+    Public WithEvents cmdAdd As Garvefen.ISOButton
+    Public WithEvents cmdEdit As Garvefen.ISOButton
+    Public WithEvents cmdDelete As Garvefen.ISOButton
+    Public WithEvents cmdPrint As Garvefen.ISOButton
+    Public WithEvents cmdClose As Garvefen.ISOButton
+    Protected WithEvents cmdHelp As Garvefen.ISOButton
 End Class
 End Namespace

@@ -13,38 +13,38 @@ Namespace NNM
             MyBase.Dispose(disposing)
         End Try
     End Sub
-    Public WithEvents lblReportTitle As Garvefen.NNM.ISOLabel
+    Public WithEvents lblReportTitle As Garvefen.ISOLabel
     Public WithEvents dtEndDate As Garvefen.NNM.ISODateEdit
-    Public WithEvents IsoLabel1 As Garvefen.NNM.ISOLabel
+    Public WithEvents IsoLabel1 As Garvefen.ISOLabel
     Public WithEvents dtStartDate As Garvefen.NNM.ISODateEdit
-    Public WithEvents Label3 As Garvefen.NNM.ISOLabel
-    Public WithEvents lblSpecificTask As Garvefen.NNM.ISOLabel
-    Public WithEvents IsoLabel2 As Garvefen.NNM.ISOLabel
+    Public WithEvents Label3 As Garvefen.ISOLabel
+    Public WithEvents lblSpecificTask As Garvefen.ISOLabel
+    Public WithEvents IsoLabel2 As Garvefen.ISOLabel
     Public WithEvents cmbTable As Garvefen.NNM.ISOComboBox
     Public WithEvents fmePatients As Windows.Forms.GroupBox
-    Public WithEvents rbUserName As Garvefen.NNM.ISORadioButton
-    Public WithEvents rbDataAffected As Garvefen.NNM.ISORadioButton
-    Public WithEvents chkDescSort As Garvefen.NNM.ISOCheckbox
+    Public WithEvents rbUserName As Garvefen.ISORadioButton
+    Public WithEvents rbDataAffected As Garvefen.ISORadioButton
+    Public WithEvents chkDescSort As Garvefen.ISOCheckbox
     Public WithEvents fmeAuditTypes As Windows.Forms.GroupBox
-    Public WithEvents chkPrint As Garvefen.NNM.ISOCheckbox
-    Public WithEvents chkView As Garvefen.NNM.ISOCheckbox
-    Public WithEvents CmdHelp As Garvefen.NNM.ISOButton
-    Public WithEvents cmdClose As Garvefen.NNM.ISOButton
-    Public WithEvents cmdPrintPreview As Garvefen.NNM.ISOButton
-    Public WithEvents lblStaff As Garvefen.NNM.ISOLabel
-    Public WithEvents IsoLabel4 As Garvefen.NNM.ISOLabel
-    Public WithEvents txtStaffID As Garvefen.NNM.ISOTextBox
-    Public WithEvents rbActionType As Garvefen.NNM.ISORadioButton
-    Public WithEvents rbPatient As Garvefen.NNM.ISORadioButton
-    Public WithEvents rbDateTime As Garvefen.NNM.ISORadioButton
-    Public WithEvents chkCopy As Garvefen.NNM.ISOCheckbox
-    Public WithEvents cmdFindStaff As Garvefen.NNM.ISOButton
-    Public WithEvents IsoLabel3 As Garvefen.NNM.ISOLabel
-    Public WithEvents IsoLabel5 As Garvefen.NNM.ISOLabel
-    Public WithEvents IsoButton1 As Garvefen.NNM.ISOButton
-    Public WithEvents IsoButton2 As Garvefen.NNM.ISOButton
-    Public WithEvents IsoButton3 As Garvefen.NNM.ISOButton
-    Public WithEvents IsoLabel6 As Garvefen.NNM.ISOLabel
+    Public WithEvents chkPrint As Garvefen.ISOCheckbox
+    Public WithEvents chkView As Garvefen.ISOCheckbox
+    Public WithEvents CmdHelp As Garvefen.ISOButton
+    Public WithEvents cmdClose As Garvefen.ISOButton
+    Public WithEvents cmdPrintPreview As Garvefen.ISOButton
+    Public WithEvents lblStaff As Garvefen.ISOLabel
+    Public WithEvents IsoLabel4 As Garvefen.ISOLabel
+    Public WithEvents txtStaffID As Garvefen.ISOTextBox
+    Public WithEvents rbActionType As Garvefen.ISORadioButton
+    Public WithEvents rbPatient As Garvefen.ISORadioButton
+    Public WithEvents rbDateTime As Garvefen.ISORadioButton
+    Public WithEvents chkCopy As Garvefen.ISOCheckbox
+    Public WithEvents cmdFindStaff As Garvefen.ISOButton
+    Public WithEvents IsoLabel3 As Garvefen.ISOLabel
+    Public WithEvents IsoLabel5 As Garvefen.ISOLabel
+    Public WithEvents IsoButton1 As Garvefen.ISOButton
+    Public WithEvents IsoButton2 As Garvefen.ISOButton
+    Public WithEvents IsoButton3 As Garvefen.ISOButton
+    Public WithEvents IsoLabel6 As Garvefen.ISOLabel
 
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
@@ -55,38 +55,38 @@ Namespace NNM
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(rptAuditTrail))
-        Me.lblReportTitle = New Garvefen.NNM.ISOLabel()
+        Me.lblReportTitle = New Garvefen.ISOLabel()
         Me.dtEndDate = New Garvefen.NNM.ISODateEdit()
-        Me.IsoLabel1 = New Garvefen.NNM.ISOLabel()
+        Me.IsoLabel1 = New Garvefen.ISOLabel()
         Me.dtStartDate = New Garvefen.NNM.ISODateEdit()
-        Me.Label3 = New Garvefen.NNM.ISOLabel()
-        Me.lblSpecificTask = New Garvefen.NNM.ISOLabel()
-        Me.IsoLabel2 = New Garvefen.NNM.ISOLabel()
+        Me.Label3 = New Garvefen.ISOLabel()
+        Me.lblSpecificTask = New Garvefen.ISOLabel()
+        Me.IsoLabel2 = New Garvefen.ISOLabel()
         Me.cmbTable = New Garvefen.NNM.ISOComboBox()
         Me.fmePatients = New System.Windows.Forms.GroupBox()
-        Me.rbActionType = New Garvefen.NNM.ISORadioButton()
-        Me.rbPatient = New Garvefen.NNM.ISORadioButton()
-        Me.rbDateTime = New Garvefen.NNM.ISORadioButton()
-        Me.rbUserName = New Garvefen.NNM.ISORadioButton()
-        Me.rbDataAffected = New Garvefen.NNM.ISORadioButton()
-        Me.chkDescSort = New Garvefen.NNM.ISOCheckbox()
+        Me.rbActionType = New Garvefen.ISORadioButton()
+        Me.rbPatient = New Garvefen.ISORadioButton()
+        Me.rbDateTime = New Garvefen.ISORadioButton()
+        Me.rbUserName = New Garvefen.ISORadioButton()
+        Me.rbDataAffected = New Garvefen.ISORadioButton()
+        Me.chkDescSort = New Garvefen.ISOCheckbox()
         Me.fmeAuditTypes = New System.Windows.Forms.GroupBox()
-        Me.chkCopy = New Garvefen.NNM.ISOCheckbox()
-        Me.chkPrint = New Garvefen.NNM.ISOCheckbox()
-        Me.chkView = New Garvefen.NNM.ISOCheckbox()
-        Me.CmdHelp = New Garvefen.NNM.ISOButton()
-        Me.cmdClose = New Garvefen.NNM.ISOButton()
-        Me.cmdPrintPreview = New Garvefen.NNM.ISOButton()
-        Me.lblStaff = New Garvefen.NNM.ISOLabel()
-        Me.IsoLabel4 = New Garvefen.NNM.ISOLabel()
-        Me.txtStaffID = New Garvefen.NNM.ISOTextBox()
-        Me.cmdFindStaff = New Garvefen.NNM.ISOButton()
-        Me.IsoLabel3 = New Garvefen.NNM.ISOLabel()
-        Me.IsoLabel5 = New Garvefen.NNM.ISOLabel()
-        Me.IsoButton1 = New Garvefen.NNM.ISOButton()
-        Me.IsoButton2 = New Garvefen.NNM.ISOButton()
-        Me.IsoButton3 = New Garvefen.NNM.ISOButton()
-        Me.IsoLabel6 = New Garvefen.NNM.ISOLabel()
+        Me.chkCopy = New Garvefen.ISOCheckbox()
+        Me.chkPrint = New Garvefen.ISOCheckbox()
+        Me.chkView = New Garvefen.ISOCheckbox()
+        Me.CmdHelp = New Garvefen.ISOButton()
+        Me.cmdClose = New Garvefen.ISOButton()
+        Me.cmdPrintPreview = New Garvefen.ISOButton()
+        Me.lblStaff = New Garvefen.ISOLabel()
+        Me.IsoLabel4 = New Garvefen.ISOLabel()
+        Me.txtStaffID = New Garvefen.ISOTextBox()
+        Me.cmdFindStaff = New Garvefen.ISOButton()
+        Me.IsoLabel3 = New Garvefen.ISOLabel()
+        Me.IsoLabel5 = New Garvefen.ISOLabel()
+        Me.IsoButton1 = New Garvefen.ISOButton()
+        Me.IsoButton2 = New Garvefen.ISOButton()
+        Me.IsoButton3 = New Garvefen.ISOButton()
+        Me.IsoLabel6 = New Garvefen.ISOLabel()
         CType(Me.lblReportTitle, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.dtEndDate, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.IsoLabel1, System.ComponentModel.ISupportInitialize).BeginInit()

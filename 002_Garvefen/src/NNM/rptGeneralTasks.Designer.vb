@@ -25,25 +25,25 @@ Partial Class rptGeneralTasks
     Private Sub InitializeComponent()
         Me.fmeDateRange = New System.Windows.Forms.GroupBox()
         Me.dtEndDate = New Garvefen.NNM.ISODateEdit()
-        Me.IsoLabel1 = New Garvefen.NNM.ISOLabel()
+        Me.IsoLabel1 = New Garvefen.ISOLabel()
         Me.dtBeginDate = New Garvefen.NNM.ISODateEdit()
-        Me.Label3 = New Garvefen.NNM.ISOLabel()
+        Me.Label3 = New Garvefen.ISOLabel()
         Me.fmePatients = New System.Windows.Forms.GroupBox()
-        Me.lblDepartment = New Garvefen.NNM.ISOLabel()
+        Me.lblDepartment = New Garvefen.ISOLabel()
         Me.cmbDepartment = New Garvefen.NNM.ISOComboBox()
-        Me.rbAllPatients = New Garvefen.NNM.ISORadioButton()
-        Me.rbOnService = New Garvefen.NNM.ISORadioButton()
-        Me.lblReportTitle = New Garvefen.NNM.ISOLabel()
-        Me.IsoLabel2 = New Garvefen.NNM.ISOLabel()
+        Me.rbAllPatients = New Garvefen.ISORadioButton()
+        Me.rbOnService = New Garvefen.ISORadioButton()
+        Me.lblReportTitle = New Garvefen.ISOLabel()
+        Me.IsoLabel2 = New Garvefen.ISOLabel()
         Me.cmbTask = New Garvefen.NNM.ISOComboBox()
-        Me.lblSpecificTask = New Garvefen.NNM.ISOLabel()
+        Me.lblSpecificTask = New Garvefen.ISOLabel()
         Me.cmbSpecificTask = New Garvefen.NNM.ISOComboBox()
         Me.fmeSections = New System.Windows.Forms.GroupBox()
-        Me.chkShowNotedBy = New Garvefen.NNM.ISOCheckbox()
-        Me.chkShowComments = New Garvefen.NNM.ISOCheckbox()
-        Me.cmdClose = New Garvefen.NNM.ISOButton()
-        Me.cmdPrintPreview = New Garvefen.NNM.ISOButton()
-        Me.CmdHelp = New Garvefen.NNM.ISOButton()
+        Me.chkShowNotedBy = New Garvefen.ISOCheckbox()
+        Me.chkShowComments = New Garvefen.ISOCheckbox()
+        Me.cmdClose = New Garvefen.ISOButton()
+        Me.cmdPrintPreview = New Garvefen.ISOButton()
+        Me.CmdHelp = New Garvefen.ISOButton()
         Me.fmeDateRange.SuspendLayout()
         CType(Me.dtEndDate, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.IsoLabel1, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -493,24 +493,24 @@ Partial Class rptGeneralTasks
     End Sub
     Public WithEvents fmeDateRange As System.Windows.Forms.GroupBox
     Public WithEvents fmePatients As System.Windows.Forms.GroupBox
-    Public WithEvents rbAllPatients As Garvefen.NNM.ISORadioButton
-    Public WithEvents rbOnService As Garvefen.NNM.ISORadioButton
-    Public WithEvents lblReportTitle As Garvefen.NNM.ISOLabel
+    Public WithEvents rbAllPatients As Garvefen.ISORadioButton
+    Public WithEvents rbOnService As Garvefen.ISORadioButton
+    Public WithEvents lblReportTitle As Garvefen.ISOLabel
     Public WithEvents dtEndDate As Garvefen.NNM.ISODateEdit
-    Public WithEvents IsoLabel1 As Garvefen.NNM.ISOLabel
+    Public WithEvents IsoLabel1 As Garvefen.ISOLabel
     Public WithEvents dtBeginDate As Garvefen.NNM.ISODateEdit
-    Public WithEvents Label3 As Garvefen.NNM.ISOLabel
-    Public WithEvents lblDepartment As Garvefen.NNM.ISOLabel
+    Public WithEvents Label3 As Garvefen.ISOLabel
+    Public WithEvents lblDepartment As Garvefen.ISOLabel
     Public WithEvents cmbDepartment As Garvefen.NNM.ISOComboBox
-    Public WithEvents IsoLabel2 As Garvefen.NNM.ISOLabel
+    Public WithEvents IsoLabel2 As Garvefen.ISOLabel
     Public WithEvents cmbTask As Garvefen.NNM.ISOComboBox
-    Public WithEvents lblSpecificTask As Garvefen.NNM.ISOLabel
+    Public WithEvents lblSpecificTask As Garvefen.ISOLabel
     Public WithEvents cmbSpecificTask As Garvefen.NNM.ISOComboBox
     Public WithEvents fmeSections As System.Windows.Forms.GroupBox
-    Public WithEvents cmdClose As Garvefen.NNM.ISOButton
-    Public WithEvents cmdPrintPreview As Garvefen.NNM.ISOButton
-    Public WithEvents chkShowNotedBy As Garvefen.NNM.ISOCheckbox
-    Public WithEvents chkShowComments As Garvefen.NNM.ISOCheckbox
-    Public WithEvents CmdHelp As Garvefen.NNM.ISOButton
+    Public WithEvents cmdClose As Garvefen.ISOButton
+    Public WithEvents cmdPrintPreview As Garvefen.ISOButton
+    Public WithEvents chkShowNotedBy As Garvefen.ISOCheckbox
+    Public WithEvents chkShowComments As Garvefen.ISOCheckbox
+    Public WithEvents CmdHelp As Garvefen.ISOButton
 End Class
 End Namespace

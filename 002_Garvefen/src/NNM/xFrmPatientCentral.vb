@@ -14,7 +14,7 @@ Partial Public Class FrmPatientCentral
     Public WithEvents CmdHelp As ISOButton
     Public WithEvents CmdClose As ISOButton
     Public WithEvents dtDate As ISODateEdit
-    Public WithEvents cmdRefresh As Garvefen.NNM.ISOButton
+    Public WithEvents cmdRefresh As Garvefen.ISOButton
 
 #Region "Disable / Enable screen logic"
 

@@ -1,5 +1,5 @@
 Imports Garvefen.Garvefen.Global_Subs
-Namespace CYRITRA.ChecklistTool
+Namespace NNM.ChecklistTool
 Partial Class FrmTask
 	Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-Namespace CYRITRA.ChecklistTool
+Namespace NNM.ChecklistTool
 Partial Class FrmTask
     Inherits System.Windows.Forms.Form
 
@@ -28,7 +28,7 @@ Partial Class FrmTask
         Me.cmdExpandCheck = New Garvefen.ISOButton()
         Me.tvChecklist = New Infragistics.Win.UltraWinTree.UltraTree()
         Me.lblCheckUserName = New Garvefen.ISOLabel()
-        Me.dtCheckDate = New Garvefen.ISODateEdit()
+        Me.dtCheckDate = New Garvefen.NNM.ISODateEdit()
         Me.txtCheckTime = New Garvefen.ISOTextBox()
         Me.Label6 = New Garvefen.ISOLabel()
         Me.txtCheckUserID = New Garvefen.ISOTextBox()
@@ -37,13 +37,13 @@ Partial Class FrmTask
         Me.Label3 = New Garvefen.ISOLabel()
         Me.txtCheckComments = New Garvefen.ISOTextBox()
         Me.PnlStart = New System.Windows.Forms.Panel()
-        Me.dtStartDate = New Garvefen.ISODateEdit()
+        Me.dtStartDate = New Garvefen.NNM.ISODateEdit()
         Me.Label2 = New Garvefen.ISOLabel()
         Me.txtStartTime = New Garvefen.ISOTextBox()
         Me.Label1 = New Garvefen.ISOLabel()
         Me.PnlCompletionDate = New System.Windows.Forms.Panel()
         Me.cmdNow = New Garvefen.ISOButton()
-        Me.dtDoneDate = New Garvefen.ISODateEdit()
+        Me.dtDoneDate = New Garvefen.NNM.ISODateEdit()
         Me.Label8 = New Garvefen.ISOLabel()
         Me.Label7 = New Garvefen.ISOLabel()
         Me.txtCompletionTime = New Garvefen.ISOTextBox()
@@ -74,7 +74,7 @@ Partial Class FrmTask
         Me.cmdNew = New Garvefen.ISOButton()
         Me.cmdSave = New Garvefen.ISOButton()
         Me.Label10 = New Garvefen.ISOLabel()
-        Me.cmbTaskName = New Garvefen.ISOComboBox()
+        Me.cmbTaskName = New Garvefen.NNM.ISOComboBox()
         Me.cmdPrevious = New Garvefen.ISOButton()
         Me.cmdNext = New Garvefen.ISOButton()
         Me.lblHeader = New Garvefen.ISOLabel()

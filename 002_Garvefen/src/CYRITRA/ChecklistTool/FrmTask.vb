@@ -1,4 +1,4 @@
-Namespace CYRITRA.ChecklistTool
+Namespace NNM.ChecklistTool
 Partial Public Class FrmTask
     Inherits System.Windows.Forms.Form
 
@@ -432,13 +432,13 @@ Partial Public Class FrmTask
     End Function
 
 
-    Private Function AuditDeleteTaskCYRITRA(
+    Private Function AuditDeleteTaskNNM(
         ByVal TaskRow As DataRowView,
         ByVal ExtraStr As String,
         Optional ByRef Trans As IDbTransaction = Nothing) As Boolean
 
         ' Tasks rows are identified by OrgID, PatientID and TaskID for the audit.
-        AuditDeleteTaskCYRITRA = ModTask.AuditDeleteCYRITRA(
+        AuditDeleteTaskNNM = ModTask.AuditDeleteNNM(
         TaskRow, "Tasks", PatientID, New String() {"OrgID", "PatientID", "TaskID"},
         New String() {"VerifiedBy", "VerifiedOn"}, ExtraStr, Trans)
 

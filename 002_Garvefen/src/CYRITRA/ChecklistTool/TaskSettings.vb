@@ -2,7 +2,7 @@ Imports System.ComponentModel
 Imports System.Drawing.Design
 Imports System.Data.Common
 
-Namespace CYRITRA.ChecklistTool
+Namespace NNM.ChecklistTool
 <System.Runtime.InteropServices.ComVisible(False)> _
 Public Class TaskNodePropertyAttribute
     Inherits Attribute
@@ -378,13 +378,13 @@ Public Class TaskNodeSettings
         End Try
     End Sub
 
-    Public Function GenerateCYRITRAAuditChangeString(ByVal TaskType As TaskSettings.TypeEnum, Optional ByVal Depth As Integer = 0) As String
+    Public Function GenerateNNMAuditChangeString(ByVal TaskType As TaskSettings.TypeEnum, Optional ByVal Depth As Integer = 0) As String
         Try
             ' A change entry ends each node with two separators, while a delete entry uses one.
             ' Any code that parses these strings depends on the difference.
-            Dim StrOut = AuditHelper(TaskType, Depth) & CYRITRAAuditSep & CYRITRAAuditSep
+            Dim StrOut = AuditHelper(TaskType, Depth) & NNMAuditSep & NNMAuditSep
             For Each TN As TaskNodeSettings In Children
-                StrOut += TN.GenerateCYRITRAAuditChangeString(TaskType, Depth + 1)
+                StrOut += TN.GenerateNNMAuditChangeString(TaskType, Depth + 1)
             Next
             Return StrOut
         Catch ex As Exception
@@ -394,11 +394,11 @@ Public Class TaskNodeSettings
         End Try
     End Function
 
-    Public Function GenerateCYRITRAAuditDeleteString(ByVal TaskType As TaskSettings.TypeEnum, Optional ByVal Depth As Integer = 0) As String
+    Public Function GenerateNNMAuditDeleteString(ByVal TaskType As TaskSettings.TypeEnum, Optional ByVal Depth As Integer = 0) As String
         Try
-            Dim StrOut = AuditHelper(TaskType, Depth) & CYRITRAAuditSep
+            Dim StrOut = AuditHelper(TaskType, Depth) & NNMAuditSep
             For Each TN As TaskNodeSettings In Children
-                StrOut += TN.GenerateCYRITRAAuditDeleteString(TaskType, Depth + 1)
+                StrOut += TN.GenerateNNMAuditDeleteString(TaskType, Depth + 1)
             Next
             Return StrOut
         Catch ex As Exception
@@ -412,7 +412,7 @@ Public Class TaskNodeSettings
             ' For ScoreTree this gives "Caption" + separator + " Score: 1.5 Checkable: True
             ' ChildrenRadio: False TreeDepth: 0". Any other task type gives only the caption and
             ' the separator.
-            Dim StrOut = m_Caption & CYRITRAAuditSep
+            Dim StrOut = m_Caption & NNMAuditSep
             Select Case TaskType
                 Case TaskSettings.TypeEnum.ScoreTree
                     StrOut &= " Score: " & m_Score

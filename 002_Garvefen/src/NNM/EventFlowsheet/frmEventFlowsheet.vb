@@ -205,9 +205,9 @@ Public Class frmEventFlowsheet
 
         'Now handle button type columns
         Select Case gridColDef.DBColDef.Type
-            Case mdlFlowsheetEnums.GridColumnType.Special
+            Case modFlowsheetEnums.GridColumnType.Special
                 Select Case gridColDef.DBColDef.SpecialType
-                    Case mdlFlowsheetEnums.GridSpecialColumnType.BPText
+                    Case modFlowsheetEnums.GridSpecialColumnType.BPText
 
                         ' Any key except Tab opens the BP dialog, so Tab still moves between
                         ' cells. BP data lives in the "NrsVitals1" model and O2 data in
@@ -229,7 +229,7 @@ Public Class frmEventFlowsheet
                             If DEMode <> FormModeEnum.DisplayMode Then modelMgr.FlowsheetTableDefinitions("NrsVitals1").UpdateDatarowFromModel(bpMdl, uiGrid.Data(uiGrid.Row).Row)
                         End Using
 
-                    Case mdlFlowsheetEnums.GridSpecialColumnType.O2Details
+                    Case modFlowsheetEnums.GridSpecialColumnType.O2Details
                         If uiGrid.Data.Count = 0 OrElse (Not modelMgr.CurrentModelCollection.ContainsKey("NrsVitals")) OrElse e.KeyChar = vbTab _
                             Then Exit Select
 
@@ -288,9 +288,9 @@ Public Class frmEventFlowsheet
         End If
 
         Select Case uiGrid.CurrentColumn.Definition.DBColDef.Type
-            Case mdlFlowsheetEnums.GridColumnType.Special
+            Case modFlowsheetEnums.GridColumnType.Special
                 Select Case uiGrid.CurrentColumn.Definition.DBColDef.SpecialType
-                    Case mdlFlowsheetEnums.GridSpecialColumnType.BPText
+                    Case modFlowsheetEnums.GridSpecialColumnType.BPText
                         If uiGrid.Data.Count = 0 OrElse (Not modelMgr.CurrentModelCollection.ContainsKey("NrsVitals1")) Then Exit Select
 
                         Dim bpMdl As mdlFlowsheet
@@ -303,7 +303,7 @@ Public Class frmEventFlowsheet
                             If DEMode <> FormModeEnum.DisplayMode Then modelMgr.FlowsheetTableDefinitions("NrsVitals1").UpdateDatarowFromModel(bpMdl, uiGrid.Data(uiGrid.Row).Row)
                         End Using
 
-                    Case mdlFlowsheetEnums.GridSpecialColumnType.O2Details
+                    Case modFlowsheetEnums.GridSpecialColumnType.O2Details
                         If uiGrid.Data.Count = 0 OrElse (Not modelMgr.CurrentModelCollection.ContainsKey("NrsVitals")) Then Exit Select
 
                         Dim o2Mdl As mdlFlowsheetVitals2
@@ -771,8 +771,8 @@ Public Class frmEventFlowsheet
         'We check to see if the last value of the column is still valid for options. If not, we clear options for given column type.
         Dim currentVal = ""
         For Each col In gdEventFlowsheet.ColumnDefinitionsCurrentlyActive
-            If col.DBColDef.Type = mdlFlowsheetEnums.GridColumnType.MultiSelectList OrElse col.DBColDef.Type = mdlFlowsheetEnums.GridColumnType.SingleSelectList OrElse (col.DBColDef.Type = mdlFlowsheetEnums.GridColumnType.Special AndAlso _
-                                                                                                                                                                      (col.DBColDef.SpecialType = mdlFlowsheetEnums.GridSpecialColumnType.Checklist OrElse col.DBColDef.SpecialType = mdlFlowsheetEnums.GridSpecialColumnType.Diet)) Then
+            If col.DBColDef.Type = modFlowsheetEnums.GridColumnType.MultiSelectList OrElse col.DBColDef.Type = modFlowsheetEnums.GridColumnType.SingleSelectList OrElse (col.DBColDef.Type = modFlowsheetEnums.GridColumnType.Special AndAlso _
+                                                                                                                                                                      (col.DBColDef.SpecialType = modFlowsheetEnums.GridSpecialColumnType.Checklist OrElse col.DBColDef.SpecialType = modFlowsheetEnums.GridSpecialColumnType.Diet)) Then
                 ' O2Mode keeps its value in its own column. Every other list column keeps its code
                 ' IDs in the matching "Internal" column.
                 If col.DBColumnname = "O2Mode" Then
