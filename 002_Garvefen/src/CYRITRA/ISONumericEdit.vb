@@ -8,8 +8,30 @@ Imports System.ComponentModel
 
 Namespace NNM
 
-    Public Class ISONumericEdit
+    Public Class ISONumericTextBox
         Inherits C1NumericEdit
+
+        ''' <summary>
+        ''' The entity field a control strategy binds this box to.
+        ''' </summary>
+        Public Property FieldBoundTo As String
+
+        ''' <summary>
+        ''' Shows or hides the up/down buttons.
+        ''' </summary>
+        <System.ComponentModel.DefaultValue(False)>
+        Public Property ShowSpinnerButtons() As Boolean
+            Get
+                Return (VisibleButtons And DropDownControlButtonFlags.UpDown) = DropDownControlButtonFlags.UpDown
+            End Get
+            Set(ByVal value As Boolean)
+                If value Then
+                    VisibleButtons = VisibleButtons Or DropDownControlButtonFlags.UpDown
+                Else
+                    VisibleButtons = VisibleButtons And Not DropDownControlButtonFlags.UpDown
+                End If
+            End Set
+        End Property
 
         ''' <summary>
         ''' Integer-place count used for the format when a limit is absent.

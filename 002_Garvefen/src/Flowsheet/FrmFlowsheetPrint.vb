@@ -251,7 +251,7 @@ Public Class FrmFlowsheetPrint
         If Not Me.DesignMode Then
             ' The view audit is written only for users with some permission level, and at most
             ' once per form.
-            If Me.SecurityLevel <> NNMPrivilegeSecuirtyLevel.NoPermission Then
+            If Me.SecurityLevel <> NNMPrivilegeSecuirtyLevel.NoAccessLevel Then
                 'Only do view audit for non designer, AFTER security level is determined and non-Permission, only audit one time in screen life (Possible for
                 'Set Visible to be called multiple times)
                 If Not _viewAuditDone Then
@@ -264,7 +264,7 @@ Public Class FrmFlowsheetPrint
                     _viewAuditDone = True
                 End If
             End If
-            If Me.SecurityLevel = NNMPrivilegeSecuirtyLevel.NoPermission Then
+            If Me.SecurityLevel = NNMPrivilegeSecuirtyLevel.NoAccessLevel Then
                 If value Then
                     NNMPrivileges.DisplayPermissionDenied(Me.PermissionID)
 

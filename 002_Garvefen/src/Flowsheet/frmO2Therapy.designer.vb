@@ -44,7 +44,7 @@ Partial Class frmO2Therapy
         Me.LblLocation = New ISOLabel()
         Me.lblCurWeight1 = New ISOLabel()
         Me.grpO2Delivery = New System.Windows.Forms.GroupBox()
-        Me.txtO2Perc = New ISONumericTextBox()
+        Me.txtO2Perc = New NNM.ISONumericTextBox()
         Me.cmbVentBrand = New Garvefen.NNM.ISOComboBox()
         Me.lblVentBrand = New ISOLabel()
         Me.cmbIntubatedReason = New Garvefen.NNM.ISOComboBox()
@@ -61,18 +61,18 @@ Partial Class frmO2Therapy
         Me.grpVitals2 = New System.Windows.Forms.GroupBox()
         Me.msbRespiratoryTreatment = New ISOMultiSelectBox()
         Me.lblRespiratoryTreatment = New ISOLabel()
-        Me.txtTcPO2 = New ISONumericTextBox()
+        Me.txtTcPO2 = New NNM.ISONumericTextBox()
         Me.lblTcPO2 = New ISOLabel()
         Me.lblVitals2UpdatedText = New ISOLabel()
-        Me.txtSaO2Post = New ISONumericTextBox()
+        Me.txtSaO2Post = New NNM.ISONumericTextBox()
         Me.LblSaO2Post = New ISOLabel()
-        Me.txtTcCO2 = New ISONumericTextBox()
+        Me.txtTcCO2 = New NNM.ISONumericTextBox()
         Me.lblTcCO2 = New ISOLabel()
-        Me.txtSaO2Pre = New ISONumericTextBox()
+        Me.txtSaO2Pre = New NNM.ISONumericTextBox()
         Me.LblSaO2 = New ISOLabel()
         Me.grpEnvironment = New System.Windows.Forms.GroupBox()
         Me.lblEnvironmentUpdatedText = New ISOLabel()
-        Me.txtHumid = New ISONumericTextBox()
+        Me.txtHumid = New NNM.ISONumericTextBox()
         Me.LblHumid = New ISOLabel()
         Me.grpRT = New System.Windows.Forms.GroupBox()
         Me.Panel2 = New System.Windows.Forms.Panel()
@@ -86,9 +86,9 @@ Partial Class frmO2Therapy
         Me.lblCurrWeight2 = New ISOLabel()
         Me.grpVitals1 = New System.Windows.Forms.GroupBox()
         Me.lblVitals1UpdatedText = New ISOLabel()
-        Me.txtRespRate = New ISONumericTextBox()
+        Me.txtRespRate = New NNM.ISONumericTextBox()
         Me.LblRespRate = New ISOLabel()
-        Me.txtHR = New ISONumericTextBox()
+        Me.txtHR = New NNM.ISONumericTextBox()
         Me.LblHR = New ISOLabel()
         Me.cmdSaveandClose = New ISOButton()
         Me.cmdHelp = New ISOButton()
@@ -1400,17 +1400,17 @@ Partial Class frmO2Therapy
     Public WithEvents cmdHelp As ISOButton
     Public WithEvents cmdBloodGas As ISOButton
     Public WithEvents lblCurrWeight2 As ISOLabel
-    Public WithEvents txtHumid As ISONumericTextBox
+    Public WithEvents txtHumid As NNM.ISONumericTextBox
     Public WithEvents LblHumid As ISOLabel
-    Public WithEvents txtSaO2Pre As ISONumericTextBox
+    Public WithEvents txtSaO2Pre As NNM.ISONumericTextBox
     Public WithEvents LblSaO2 As ISOLabel
-    Public WithEvents txtTcCO2 As ISONumericTextBox
+    Public WithEvents txtTcCO2 As NNM.ISONumericTextBox
     Public WithEvents lblTcCO2 As ISOLabel
-    Public WithEvents txtRespRate As ISONumericTextBox
+    Public WithEvents txtRespRate As NNM.ISONumericTextBox
     Public WithEvents LblRespRate As ISOLabel
-    Public WithEvents txtSaO2Post As ISONumericTextBox
+    Public WithEvents txtSaO2Post As NNM.ISONumericTextBox
     Public WithEvents LblSaO2Post As ISOLabel
-    Public WithEvents txtHR As ISONumericTextBox
+    Public WithEvents txtHR As NNM.ISONumericTextBox
     Public WithEvents LblHR As ISOLabel
     Public WithEvents grpAssess1 As System.Windows.Forms.GroupBox
     Public WithEvents LblRetract As ISOLabel
@@ -1446,8 +1446,8 @@ Partial Class frmO2Therapy
     Public WithEvents lblCalcTotalPressure As ISOLabel
     Public WithEvents dtDataTime As Garvefen.NNM.ISOTimeEdit
     Public WithEvents lblDataTime As ISOLabel
-    Public WithEvents txtO2Perc As ISONumericTextBox
-    Public WithEvents txtTcPO2 As ISONumericTextBox
+    Public WithEvents txtO2Perc As NNM.ISONumericTextBox
+    Public WithEvents txtTcPO2 As NNM.ISONumericTextBox
     Public WithEvents lblTcPO2 As ISOLabel
     Friend WithEvents msbRespiratoryTreatment As ISOMultiSelectBox
     Public WithEvents lblRespiratoryTreatment As ISOLabel

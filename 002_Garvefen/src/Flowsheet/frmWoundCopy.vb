@@ -156,7 +156,7 @@ Public Class frmWoundCopy
 								End Select
 
 							Case modFlowsheetEnums.GridColumnType.Number
-								Dim x As New ISONumericTextBox()
+								Dim x As New NNM.ISONumericTextBox()
 								x.Height = CONTROL_HEIGHT_NUMERIC
 								x.Anchor = AnchorStyles.Left
 								x.BackColor = System.Drawing.Color.White

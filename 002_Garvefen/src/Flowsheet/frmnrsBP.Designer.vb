@@ -34,15 +34,15 @@ Partial Class frmnrsBP
         Me.LblDias = New ISOLabel()
         Me.LblMean = New ISOLabel()
         Me.LblCalibrated = New ISOLabel()
-        Me.txtCuffSyst = New ISONumericTextBox()
-        Me.txtArtSyst = New ISONumericTextBox()
-        Me.txtCuffDias = New ISONumericTextBox()
-        Me.txtArtDias = New ISONumericTextBox()
-        Me.txtCuffMean = New ISONumericTextBox()
-        Me.txtArtMean = New ISONumericTextBox()
-        Me.txtUACSyst = New ISONumericTextBox()
-        Me.txtUACDias = New ISONumericTextBox()
-        Me.txtUACMean = New ISONumericTextBox()
+        Me.txtCuffSyst = New NNM.ISONumericTextBox()
+        Me.txtArtSyst = New NNM.ISONumericTextBox()
+        Me.txtCuffDias = New NNM.ISONumericTextBox()
+        Me.txtArtDias = New NNM.ISONumericTextBox()
+        Me.txtCuffMean = New NNM.ISONumericTextBox()
+        Me.txtArtMean = New NNM.ISONumericTextBox()
+        Me.txtUACSyst = New NNM.ISONumericTextBox()
+        Me.txtUACDias = New NNM.ISONumericTextBox()
+        Me.txtUACMean = New NNM.ISONumericTextBox()
         Me.LblUAC = New ISOLabel()
         Me.chkArtLine = New ISOCheckbox()
         Me.ChkUAC = New ISOCheckbox()
@@ -541,15 +541,15 @@ Partial Class frmnrsBP
     Public WithEvents LblDias As ISOLabel
     Public WithEvents LblMean As ISOLabel
     Public WithEvents LblCalibrated As ISOLabel
-    Public WithEvents txtCuffSyst As ISONumericTextBox
-    Public WithEvents txtArtSyst As ISONumericTextBox
-    Public WithEvents txtCuffDias As ISONumericTextBox
-    Public WithEvents txtArtDias As ISONumericTextBox
-    Public WithEvents txtCuffMean As ISONumericTextBox
-    Public WithEvents txtArtMean As ISONumericTextBox
-    Public WithEvents txtUACSyst As ISONumericTextBox
-    Public WithEvents txtUACDias As ISONumericTextBox
-    Public WithEvents txtUACMean As ISONumericTextBox
+    Public WithEvents txtCuffSyst As NNM.ISONumericTextBox
+    Public WithEvents txtArtSyst As NNM.ISONumericTextBox
+    Public WithEvents txtCuffDias As NNM.ISONumericTextBox
+    Public WithEvents txtArtDias As NNM.ISONumericTextBox
+    Public WithEvents txtCuffMean As NNM.ISONumericTextBox
+    Public WithEvents txtArtMean As NNM.ISONumericTextBox
+    Public WithEvents txtUACSyst As NNM.ISONumericTextBox
+    Public WithEvents txtUACDias As NNM.ISONumericTextBox
+    Public WithEvents txtUACMean As NNM.ISONumericTextBox
     Public WithEvents LblUAC As ISOLabel
     Public WithEvents chkArtLine As ISOCheckbox
     Public WithEvents ChkUAC As ISOCheckbox

@@ -529,7 +529,7 @@ Partial Public Class FrmPatientCentral
         ' Privilege levels are ordered: NoAccess also loses viewing, and anything below
         ' CanEditAllData loses create, edit, copy, delete and revise.
         Dim sec As UserRoles.NNMPrivilegeSecuirtyLevel = NNMPrivileges.GetNNMPrivilegeLevel("PatientNotes")
-        If sec = UserRoles.NNMPrivilegeSecuirtyLevel.NoAccess Then cmdViewNote.Enabled = False
+        If sec = UserRoles.NNMPrivilegeSecuirtyLevel.NoAccessLevel Then cmdViewNote.Enabled = False
         If sec < UserRoles.NNMPrivilegeSecuirtyLevel.CanEditAllData Then
             cmdNewNote.Enabled = False
             cmdEditNote.Enabled = False

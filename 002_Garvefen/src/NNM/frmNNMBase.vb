@@ -55,7 +55,7 @@ Public Class frmNNMBase
     ''' </summary>
     Protected Overrides Sub SetVisibleCore(value As Boolean)
         If Not DesignMode Then
-            If value AndAlso SecurityLevel = UserRoles.NNMPrivilegeSecuirtyLevel.NoAccess AndAlso _permissionID <> "" Then
+            If value AndAlso SecurityLevel = UserRoles.NNMPrivilegeSecuirtyLevel.NoAccessLevel AndAlso _permissionID <> "" Then
                 NNMPrivileges.DisplayPermissionDenied(_permissionID)
                 DialogResult = DialogResult.Abort
                 Return

@@ -1,7 +1,7 @@
 Namespace NNM
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmNNMMedAllergyDetails
-    Inherits ISOScreenBase.frmNNMPtBase
+    Inherits Garvefen.NNM.frmNNMPtBase
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -1,6 +1,6 @@
 Namespace NNM
 Public Class frmNNMMedAllergyDetails
-    Inherits ISOScreenBase.frmNNMPtBase
+    Inherits Garvefen.NNM.frmNNMPtBase
 
     Dim _MedAllergyEntry As mdlNNMMedAllergyEntry
     Public Property MedAllergyEntry() As mdlNNMMedAllergyEntry

@@ -78,7 +78,7 @@ Public Class frmReminders
     ''' </summary>
     Protected Overrides Sub SetVisibleCore(ByVal value As Boolean)
         If Not Me.DesignMode Then
-            If SecurityLevel <> UserRoles.NNMPrivilegeSecuirtyLevel.NoAccess Then
+            If SecurityLevel <> UserRoles.NNMPrivilegeSecuirtyLevel.NoAccessLevel Then
                 If Not _viewAuditDone Then
                     Dim displayedPermissionID As String = NNMPrivilegeCollection.FindPermissionName(Me.PermissionID)
                     If Not Infant Is Nothing Then

@@ -98,7 +98,7 @@ Public Class frmUserReportList
     Protected Overrides Sub SetVisibleCore(ByVal value As Boolean)
         ' The view audit is written only when access is not NoAccess, and at most once per
         ' instance even if the form is shown again.
-        If Not DesignMode AndAlso SecurityLevel <> UserRoles.NNMPrivilegeSecuirtyLevel.NoAccess Then
+        If Not DesignMode AndAlso SecurityLevel <> UserRoles.NNMPrivilegeSecuirtyLevel.NoAccessLevel Then
             If Not _viewAuditDone Then
                 ' This form is a model form so only audit the first time it is shown
                 '

@@ -117,7 +117,7 @@ Public Class rptAuditTrail
         If Me.DesignMode() = False Then
             ' SetVisibleCore runs on every show and hide; the flag limits the view audit to one
             ' record per form instance, and only users with some access are audited.
-            If SecurityLevel <> UserRoles.NNMPrivilegeSecuirtyLevel.None AndAlso _viewAuditDone = False Then
+            If SecurityLevel <> UserRoles.NNMPrivilegeSecuirtyLevel.NoAccessLevel AndAlso _viewAuditDone = False Then
                 Dim PN As String = NNMPrivilegeCollection.FindPermissionName(PermissionID)
                 If Infant IsNot Nothing Then
                     clsNNMAudit.AuditNNMCreateViewRecord(Infant.PatientID, PN)
@@ -126,7 +126,7 @@ Public Class rptAuditTrail
                 End If
                 _viewAuditDone = True
             End If
-            If SecurityLevel = UserRoles.NNMPrivilegeSecuirtyLevel.None Then
+            If SecurityLevel = UserRoles.NNMPrivilegeSecuirtyLevel.NoAccessLevel Then
                 ' Only showing is blocked; a hide call still reaches the base so the form can be
                 ' hidden or closed. Returning before the base call keeps the form from becoming
                 ' visible.
