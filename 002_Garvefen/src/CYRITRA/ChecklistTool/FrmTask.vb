@@ -2,18 +2,6 @@ Namespace NNM.ChecklistTool
 Partial Public Class FrmTask
     Inherits System.Windows.Forms.Form
 
-    Private EditMode As Boolean
-    Private m_DefaultDate As Date
-    Private m_DefaultTime As String
-
-    Private m_CurrentTask As TaskData
-
-    Friend WithEvents tvChecklist As Infragistics.Win.UltraWinTree.UltraTree
-    Friend WithEvents cmdDeleteAction As ISOButton
-    Friend WithEvents cmdCreateAction As ISOButton
-    Protected WithEvents cmdCheckFindStaffID As ISOButton
-    Friend WithEvents cmdCheckMoveUp As ISOButton
-    Friend WithEvents cmdCheckMoveDown As ISOButton
 
     '====================================================================================================
     '=== Functions for Updating the Checklist Tree
