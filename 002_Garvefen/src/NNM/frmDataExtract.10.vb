@@ -1,7 +1,7 @@
 Imports ICLClassLibrary2.ICLADO
 Imports CrystalDecisions.Shared
-Imports Garvefen.modGrowthChart
-Imports Garvefen.NNMMisc
+Imports ElroVo.modGrowthChart
+Imports ElroVo.NNMMisc
 
 Namespace NNM
 Partial Public Class frmDataExtract

@@ -1,7 +1,7 @@
 Namespace NNM.EventFlowsheet
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmEventFlowsheetPicker
-    Inherits Garvefen.NNM.frmNNMPtBase
+    Inherits ElroVo.frmNNMPtBase
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _

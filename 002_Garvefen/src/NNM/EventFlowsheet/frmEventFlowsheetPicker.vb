@@ -2,7 +2,7 @@ Imports Garvefen.NNM.EventFlowsheet
 
 Namespace NNM.EventFlowsheet
 Public Class frmEventFlowsheetPicker
-    Inherits Garvefen.NNM.frmNNMPtBase
+    Inherits ElroVo.frmNNMPtBase
 
     Private CtlManager As NNMCtlManager
 
@@ -65,7 +65,7 @@ Public Class frmEventFlowsheetPicker
 
     Private Sub frmEventFlowsheetPicker_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Any level below full access leaves the form read-only, with Save disabled.
-        If SecurityLevel = Garvefen.NNM.UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel Then
+        If SecurityLevel = ElroVo.UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel Then
             CtlManager.EnableInputs()
             cmdSave.Enabled = True
         Else
