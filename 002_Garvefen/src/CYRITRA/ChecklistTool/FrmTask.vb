@@ -1,19 +1,7 @@
-Namespace CYRITRA.ChecklistTool
+Namespace NNM.ChecklistTool
 Partial Public Class FrmTask
     Inherits System.Windows.Forms.Form
 
-    Private EditMode As Boolean
-    Private m_DefaultDate As Date
-    Private m_DefaultTime As String
-
-    Private m_CurrentTask As TaskData
-
-    Friend WithEvents tvChecklist As Infragistics.Win.UltraWinTree.UltraTree
-    Friend WithEvents cmdDeleteAction As ISOButton
-    Friend WithEvents cmdCreateAction As ISOButton
-    Protected WithEvents cmdCheckFindStaffID As ISOButton
-    Friend WithEvents cmdCheckMoveUp As ISOButton
-    Friend WithEvents cmdCheckMoveDown As ISOButton
 
     '====================================================================================================
     '=== Functions for Updating the Checklist Tree
@@ -432,13 +420,13 @@ Partial Public Class FrmTask
     End Function
 
 
-    Private Function AuditDeleteTaskCYRITRA(
+    Private Function AuditDeleteTaskNNM(
         ByVal TaskRow As DataRowView,
         ByVal ExtraStr As String,
         Optional ByRef Trans As IDbTransaction = Nothing) As Boolean
 
         ' Tasks rows are identified by OrgID, PatientID and TaskID for the audit.
-        AuditDeleteTaskCYRITRA = ModTask.AuditDeleteCYRITRA(
+        AuditDeleteTaskNNM = ModTask.AuditDeleteNNM(
         TaskRow, "Tasks", PatientID, New String() {"OrgID", "PatientID", "TaskID"},
         New String() {"VerifiedBy", "VerifiedOn"}, ExtraStr, Trans)
 
