@@ -708,3 +708,219 @@ INSERT INTO ClinicalDataMenu (FormName, DisplayName, IsSpecial, AffectsReminders
 INSERT INTO ClinicalDataMenu (FormName, DisplayName, IsSpecial, AffectsReminders, AllClinicalDataSortOrder, LabsSortOrder, ExamsSortOrder, FlowsheetQuickLinksSortOrder, PatientCentralScreenButtonsSortOrder, AllowedOnAllClinicalData, AllowedOnLabs, AllowedOnExams, AllowedOnPatientCentralButtons, AllowedOnFlowsheetQuicklinks, RefreshPatientInfo) VALUES ('frmNutritionCalculations', 'Nutrition Calculator', 1, 0, NULL, NULL, NULL, NULL, NULL, 1, 1, 1, 1, 1, 0)
 INSERT INTO ClinicalDataMenu (FormName, DisplayName, IsSpecial, AffectsReminders, AllClinicalDataSortOrder, LabsSortOrder, ExamsSortOrder, FlowsheetQuickLinksSortOrder, PatientCentralScreenButtonsSortOrder, AllowedOnAllClinicalData, AllowedOnLabs, AllowedOnExams, AllowedOnPatientCentralButtons, AllowedOnFlowsheetQuicklinks, RefreshPatientInfo) VALUES ('frmScoringSummaryFlowsheet', 'General Tasks', 1, 0, NULL, NULL, NULL, 5, NULL, 0, 0, 0, 0, 1, 0)
 GO
+
+-- Checklist tool (general tasks), reminders and their rules, event flowsheet types (issue 18).
+
+CREATE TABLE TaskCodes (
+    TaskCodeID nvarchar(50) NOT NULL PRIMARY KEY,
+    TaskDescription nvarchar(200) NULL,
+    TaskType nvarchar(20) NULL,
+    EnableStartDateTime bit NOT NULL DEFAULT 0,
+    DischargePlanningTask bit NOT NULL DEFAULT 0,
+    SingleResultOnly bit NOT NULL DEFAULT 0,
+    RequiresResult bit NOT NULL DEFAULT 0,
+    SystemUse bit NOT NULL DEFAULT 0,
+    AllowAfterDischarge bit NOT NULL DEFAULT 0,
+    Active bit NOT NULL DEFAULT 1,
+    TriggerWarning bit NOT NULL DEFAULT 0,
+    RemindHoursBefore int NULL,
+    IncludeOnScoreSummary bit NOT NULL DEFAULT 0,
+    EventFlowsheetEnable bit NOT NULL DEFAULT 0,
+    VerifiedBy nvarchar(50) NULL,
+    VerifiedOn datetime NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE TaskResultCodes (
+    TaskResultCodeID int NOT NULL PRIMARY KEY,
+    TaskCodeID nvarchar(50) NOT NULL,
+    TaskResultDescription nvarchar(200) NULL,
+    SortOrder int NOT NULL DEFAULT 0,
+    ParentResultCode int NULL,
+    Score float NOT NULL DEFAULT 0,
+    Checkable bit NOT NULL DEFAULT 1,
+    ChildrenRadio bit NOT NULL DEFAULT 0,
+    AllowNA bit NOT NULL DEFAULT 1,
+    IsMultiAction bit NOT NULL DEFAULT 0,
+    Editable bit NOT NULL DEFAULT 0,
+    CollapseIfNA bit NOT NULL DEFAULT 0,
+    IndOfChildren bit NOT NULL DEFAULT 0,
+    AllowChildrenToMove bit NOT NULL DEFAULT 0,
+    PrintWithParent bit NOT NULL DEFAULT 0
+)
+
+CREATE TABLE TaskCodesForSystem (
+    TaskCodeID nvarchar(50) NOT NULL PRIMARY KEY,
+    TaskDescription nvarchar(200) NULL,
+    RemindHoursBefore int NULL,
+    DischargePlanningTask bit NOT NULL DEFAULT 0,
+    Active bit NOT NULL DEFAULT 1
+)
+
+CREATE TABLE TaskCodeOutlines (
+    TaskCodeID nvarchar(50) NOT NULL,
+    NoteLineCodeID nvarchar(50) NOT NULL,
+    OnlyIncludeWithinTimeframe bit NOT NULL DEFAULT 0,
+    PrintScoreOnly bit NOT NULL DEFAULT 0,
+    NodePrintStatusComplete int NOT NULL DEFAULT 0,
+    NodePrintStatusIncomplete int NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    PRIMARY KEY (TaskCodeID, NoteLineCodeID)
+)
+
+CREATE TABLE Tasks (
+    TaskID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(20) NOT NULL,
+    PatientID int NOT NULL,
+    AdmitID int NULL,
+    TaskCodeID nvarchar(50) NULL,
+    TaskDescription nvarchar(200) NULL,
+    TaskType nvarchar(20) NULL,
+    EnableStartDateTime bit NOT NULL DEFAULT 0,
+    SingleResultOnly bit NOT NULL DEFAULT 0,
+    RequiresResult bit NOT NULL DEFAULT 0,
+    DischargePlanningTask bit NOT NULL DEFAULT 0,
+    EventFlowsheetEnable bit NOT NULL DEFAULT 0,
+    DataDate datetime NULL,
+    DataTime nvarchar(8) NULL,
+    StartDate datetime NULL,
+    StartTime nvarchar(8) NULL,
+    PerformedByID nvarchar(50) NULL,
+    TaskComments nvarchar(max) NULL,
+    ResultsSummary nvarchar(max) NULL,
+    TotalScore float NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE TaskResults (
+    TaskResultID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(20) NOT NULL,
+    PatientID int NULL,
+    TaskID int NOT NULL,
+    TaskResultCodeID int NULL,
+    TaskResultDescription nvarchar(200) NULL,
+    CheckState nvarchar(10) NULL,
+    CurrentScore float NULL,
+    NodeScore float NULL,
+    ChecklistDate datetime NULL,
+    ChecklistTime nvarchar(8) NULL,
+    ChecklistComments nvarchar(max) NULL,
+    ChecklistUserID nvarchar(50) NULL,
+    TreeDepth int NOT NULL DEFAULT 0,
+    SortOrder int NOT NULL DEFAULT 0,
+    Checkable bit NOT NULL DEFAULT 1,
+    AllowNA bit NOT NULL DEFAULT 1,
+    HasChildren bit NOT NULL DEFAULT 0,
+    ChildrenRadio bit NOT NULL DEFAULT 0,
+    IsMultiAction bit NOT NULL DEFAULT 0,
+    IsActionNode bit NOT NULL DEFAULT 0,
+    Editable bit NOT NULL DEFAULT 0,
+    CollapseIfNA bit NOT NULL DEFAULT 0,
+    IndOfChildren bit NOT NULL DEFAULT 0,
+    AllowChildrenToMove bit NOT NULL DEFAULT 0,
+    PrintWithParent bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE TaskReminderRules (
+    OrgID nvarchar(20) NOT NULL,
+    TaskReminderRuleID int NOT NULL,
+    RuleDescription nvarchar(200) NULL,
+    DisplayDescription nvarchar(200) NULL,
+    TaskCodeID nvarchar(50) NULL,
+    TaskCodeQualifierID nvarchar(50) NULL,
+    TriggerEventCodeID1 nvarchar(20) NULL,
+    TriggerEventCodeID2 nvarchar(20) NULL,
+    TriggerEventCodeID3 nvarchar(20) NULL,
+    TriggerEventCodeID4 nvarchar(20) NULL,
+    TriggerEventCodeID5 nvarchar(20) NULL,
+    GenOnlyOneReminder bit NOT NULL DEFAULT 0,
+    ReminderTargetQualifier nvarchar(50) NULL,
+    ReminderTargetDays int NULL,
+    RemindStaffTypeID nvarchar(20) NULL,
+    Active bit NOT NULL DEFAULT 1,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    PRIMARY KEY (OrgID, TaskReminderRuleID)
+)
+
+CREATE TABLE TaskReminderRuleParameters (
+    OrgID nvarchar(20) NOT NULL,
+    TaskReminderRuleParameterID int NOT NULL,
+    TaskReminderRuleID int NOT NULL,
+    EventNumber int NOT NULL,
+    SortOrder int NOT NULL DEFAULT 0,
+    MyField nvarchar(100) NULL,
+    MyOperator nvarchar(20) NULL,
+    Value1 nvarchar(200) NULL,
+    Value2 nvarchar(200) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    PRIMARY KEY (OrgID, TaskReminderRuleParameterID)
+)
+
+CREATE TABLE Reminders (
+    OrgID nvarchar(20) NOT NULL,
+    ReminderID int NOT NULL,
+    PatientID int NOT NULL,
+    AdmitID int NULL,
+    TaskCodeID nvarchar(50) NULL,
+    TaskCodeQualifierID nvarchar(50) NULL,
+    ReminderText nvarchar(200) NULL,
+    TargetDate datetime NULL,
+    ReminderTime nvarchar(8) NULL,
+    RemindHoursBefore int NULL,
+    RemindStaffTypeID nvarchar(20) NULL,
+    RemindUserID nvarchar(50) NULL,
+    DischargePlanningTask bit NOT NULL DEFAULT 0,
+    NotNeeded bit NOT NULL DEFAULT 0,
+    TriggerWarning bit NOT NULL DEFAULT 1,
+    GeneratingRule nvarchar(200) NULL,
+    GeneratingRuleID int NULL,
+    CompletedByID nvarchar(50) NULL,
+    CompletionDate datetime NULL,
+    CompletionTime nvarchar(8) NULL,
+    RelTableName nvarchar(100) NULL,
+    Comments nvarchar(max) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    PRIMARY KEY (OrgID, ReminderID)
+)
+
+CREATE TABLE EventFlowsheetCodes (
+    EventType nvarchar(20) NOT NULL PRIMARY KEY,
+    CodeDescription nvarchar(100) NULL,
+    AllowComments bit NOT NULL DEFAULT 0,
+    StoreComments nvarchar(100) NULL,
+    InactiveNotAllowed bit NOT NULL DEFAULT 0,
+    DeleteNotAllowed bit NOT NULL DEFAULT 0,
+    Active bit NOT NULL DEFAULT 1,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE EventFlowsheetCodesDRAFT (
+    EventType nvarchar(20) NOT NULL PRIMARY KEY,
+    CodeDescription nvarchar(100) NULL,
+    AllowComments bit NOT NULL DEFAULT 0,
+    StoreComments nvarchar(100) NULL,
+    InactiveNotAllowed bit NOT NULL DEFAULT 0,
+    DeleteNotAllowed bit NOT NULL DEFAULT 0,
+    Active bit NOT NULL DEFAULT 1,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('ReminderGenerationEnabled', '1', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowRemiderDateChange', '0', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('RequireMRN', '1', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('requireBandNumber', '0', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('RequireEDC', '0', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('BandNumberLabel', 'Band Number', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('QuickAdmitFields', 'InfantGender;InfantFirstName;InfantLastName;DOB;InfantBirthWeight;GA;InfantMRN;UltimateDeliveryMethod;MotherFirstName;MotherLastName;AmDT;DeptID;AdmitDocID;AdmitWeight;AdmitWorkingWeight;Pedia;InfantReferredByAdmit', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('QuickAdmitFieldsDraft', 'InfantGender;InfantFirstName;InfantLastName;DOB;InfantBirthWeight;GA;InfantMRN;UltimateDeliveryMethod;MotherFirstName;MotherLastName;AmDT;DeptID;AdmitDocID;AdmitWeight;AdmitWorkingWeight;Pedia;InfantReferredByAdmit', 0)
+GO
