@@ -1,0 +1,135 @@
+Imports System.Windows.Forms
+Imports Garvefen
+Imports Garvefen.NNM
+Imports Garvefen.NNM.ChecklistTool
+Imports Garvefen.NNM.QuickAdmit
+
+''' <summary>
+''' The checklist tool, the reminder rules and Quick Admit, through the project's own classes on the database that
+''' build.sh makes from the shipped schema on the SQL Server stand-in.
+''' </summary>
+Public Class ChecklistReminderQuickAdmitTests
+
+    Private Const UserID As String = "admin"
+    Private Const Password As String = "Neonate#7"
+    Private Const PatientID As Integer = 9101
+
+    Private Shared Sub Exec(ByVal sql As String)
+        Assert.True(ICLADO.ExecNonQuery(sql, True, ""), sql)
+    End Sub
+
+    Private Shared Sub ConnectAndLogIn()
+        Dim err As String = ""
+        Assert.True(ICLADO.CnCreateAndOpen(String.Format("Data Source=127.0.0.1,{0};Initial Catalog={1};User ID=sa;Password=x",
+                                                        Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"),
+                                                        Environment.GetEnvironmentVariable("SQLSTANDIN_DATABASE")), True, err), err)
+        NNMConfig.ClearCachedConfiguration()
+        Dim salt As String = NNMEncryption.GenerateSalt()
+        Exec("UPDATE SecurityInfo SET Salt = " & GenericADO.SQLStr(salt) & ", PasswordHash = " & GenericADO.SQLStr(NNMEncryption.GeneratePasswordHash(salt & LCase(Password))) &
+             ", UserPassword = NULL, NumberFailedLogins = 0, LockedOut = 0, ActiveFlag = 1 WHERE MedStaffID = " & GenericADO.SQLStr(UserID))
+        Assert.True(Logins.ValidateLogin(UserID, Password, Logins.NNMLoginCallers.LoginScreen))
+    End Sub
+
+    ''' <summary>Runs the action with a timer that closes each message box it shows, and returns their texts.</summary>
+    Private Shared Function ClosingMessageBoxes(ByVal action As Action) As List(Of String)
+        Dim texts As New List(Of String)
+        Using t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       If f.GetType().Name = "MessageBoxForm" Then
+                                           texts.Add(String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)))
+                                           f.Close()
+                                       End If
+                                   Next
+                               End Sub
+            t.Start()
+            action()
+        End Using
+        Return texts
+    End Function
+
+    <Fact>
+    Public Sub ChecklistTaskTreeIsBuiltFromItsSettings()
+        ConnectAndLogIn()
+        Exec("DELETE FROM TaskResultCodes WHERE TaskCodeID = 'TSTLINE'")
+        Exec("DELETE FROM TaskCodes WHERE TaskCodeID = 'TSTLINE'")
+        Exec("INSERT INTO TaskCodes (TaskCodeID, TaskDescription, TaskType, EnableStartDateTime) VALUES ('TSTLINE', 'Line care', 'Checklist', 1)")
+        Exec("INSERT INTO TaskResultCodes (TaskResultCodeID, TaskCodeID, TaskResultDescription, SortOrder, ParentResultCode, Checkable, IsMultiAction) VALUES (9001, 'TSTLINE', 'Dressing', 0, NULL, 1, 0)")
+        Exec("INSERT INTO TaskResultCodes (TaskResultCodeID, TaskCodeID, TaskResultDescription, SortOrder, ParentResultCode, Checkable, IsMultiAction) VALUES (9002, 'TSTLINE', 'Cleaned', 0, 9001, 1, 0)")
+        Exec("INSERT INTO TaskResultCodes (TaskResultCodeID, TaskCodeID, TaskResultDescription, SortOrder, ParentResultCode, Checkable, IsMultiAction) VALUES (9003, 'TSTLINE', 'Changed', 1, 9001, 1, 0)")
+        Exec("INSERT INTO TaskResultCodes (TaskResultCodeID, TaskCodeID, TaskResultDescription, SortOrder, ParentResultCode, Checkable, IsMultiAction) VALUES (9004, 'TSTLINE', 'Flush', 1, NULL, 1, 1)")
+
+        ModTask.LoadTaskCodesUseExistingResultDataView()
+        Dim task As New TaskData(Nothing)
+        task.SetFromTaskSettings(ModTask.FindTask("tstline"))
+
+        Assert.Equal(TaskSettings.TypeEnum.ChecklistTree, task.TaskType)
+        Assert.Equal({"Dressing", "Flush"}, task.Nodes.Select(Function(n) n.Caption).ToArray())
+        Assert.Equal({"Cleaned", "Changed"}, task.Nodes(0).Children.Select(Function(n) n.Caption).ToArray())
+        Assert.True(task.Nodes(0).Children(0).Checkable)
+        ' A multi-action node is never checkable, whatever its settings say.
+        Assert.False(task.Nodes(1).Checkable)
+    End Sub
+
+    <Fact>
+    Public Sub AdmitRunsTheReminderRulesAndOnlyTheMatchingRuleMakesAReminder()
+        ConnectAndLogIn()
+        Dim org As String = NNMGlobals.CurrentUser.OrgID
+        For Each table As String In {"Reminders", "InfantAdmits", "InfantLiveBirths", "Infants"}
+            Exec("DELETE FROM " & table & " WHERE PatientID = " & PatientID)
+        Next
+        Exec("DELETE FROM TaskReminderRuleParameters WHERE TaskReminderRuleID IN (9101, 9102)")
+        Exec("DELETE FROM TaskReminderRules WHERE TaskReminderRuleID IN (9101, 9102)")
+        Exec("DELETE FROM TaskCodes WHERE TaskCodeID = 'TSTEYE'")
+        Exec("INSERT INTO Infants (OrgID, PatientID, FirstName, LastName) VALUES (" & GenericADO.SQLStr(org) & ", " & PatientID & ", 'Baby', 'Rules')")
+        Exec("INSERT INTO InfantLiveBirths (OrgID, PatientID, BirthDate, BirthTime, BirthWeight) VALUES (" & GenericADO.SQLStr(org) & ", " & PatientID & ", '2026-03-01', '06:00', 1000)")
+        Exec("INSERT INTO InfantAdmits (OrgID, PatientID, AdmitID, AdmitDate, AdmitTime) VALUES (" & GenericADO.SQLStr(org) & ", " & PatientID & ", 1, '2026-03-02', '08:30')")
+        Exec("INSERT INTO TaskCodes (TaskCodeID, TaskDescription, TaskType, RemindHoursBefore) VALUES ('TSTEYE', 'Eye exam', 'Single Task', 4)")
+        For Each rule In {New With {.ID = 9101, .Op = "<", .Text = "Eye exam under 1500 g"}, New With {.ID = 9102, .Op = ">", .Text = "Eye exam over 2500 g"}}
+            Exec("INSERT INTO TaskReminderRules (OrgID, TaskReminderRuleID, RuleDescription, DisplayDescription, TaskCodeID, TaskCodeQualifierID, TriggerEventCodeID1, ReminderTargetQualifier, ReminderTargetDays, Active) VALUES (" &
+                 GenericADO.SQLStr(org) & ", " & rule.ID & ", '" & rule.Text & "', 'Eye exam', 'General task', 'TSTEYE', 'admit', 'days from event', 28, 1)")
+            Exec("INSERT INTO TaskReminderRuleParameters (OrgID, TaskReminderRuleParameterID, TaskReminderRuleID, EventNumber, SortOrder, MyField, MyOperator, Value1) VALUES (" &
+                 GenericADO.SQLStr(org) & ", " & rule.ID & ", " & rule.ID & ", 6, 1, 'BirthWeight', '" & rule.Op & "', '" & If(rule.Op = "<", "1500", "2500") & "')")
+        Next
+        ReminderGenerationRulesCache.ClearCodes()
+
+        Dim infant As New NNMInfant(org, PatientID, "dataextract")
+        Reminders.RulesProcessor.Process_Event(org, infant, "admit", New Date(2026, 3, 2, 8, 30, 0))
+
+        Dim made As DataTable = Nothing
+        ICLADO.CreateAndFillDt("SELECT GeneratingRuleID, TaskCodeQualifierID, ReminderText, TargetDate FROM Reminders WHERE PatientID = " & PatientID, made)
+        Assert.Equal(1, made.Rows.Count)
+        Assert.Equal(9101, CInt(made.Rows(0)("GeneratingRuleID")))
+        Assert.Equal("TSTEYE", CStr(made.Rows(0)("TaskCodeQualifierID")))
+        Assert.Equal("Eye exam", CStr(made.Rows(0)("ReminderText")))
+        Assert.Equal(New Date(2026, 3, 30), CDate(made.Rows(0)("TargetDate")).Date)
+    End Sub
+
+    <Fact>
+    Public Sub QuickAdmitRefusesAnInfantWithARequiredFieldLeftEmpty()
+        ConnectAndLogIn()
+        Dim data As New QuickAdmitData()
+        data.FieldStr("Infants.GenderCodeID") = "M"
+        data.FieldStr("Infants.FirstName") = "Baby"
+        data.FieldStr("Infants.LastName") = "Quick"
+        data.FieldDate("InfantLiveBirths.BirthDate") = New Date(2026, 3, 1)
+        data.FieldStr("InfantLiveBirths.BirthTime") = "06:00"
+        data.FieldDouble("InfantLiveBirths.BirthWeight") = 1000
+        data.FieldInt("InfantLiveBirths.GestationalAgeWeeks") = 28
+        data.FieldInt("InfantLiveBirths.GestationalAgeDaysAdd") = 3
+        data.FieldStr("Infants.MedicalRecordNumber") = "QA9101"
+        data.FieldStr("Mothers.CurrentFirstName") = "Ann"
+        ' Mother Last Name, a required field of the Quick Admit set-up, is left empty.
+        Dim saved As Boolean = True
+        Dim shown As List(Of String) = Nothing
+        Using frm As New frmNNMQuickAdmit(data)
+            frm.Show()
+            shown = ClosingMessageBoxes(Sub() saved = frm.Save())
+            Assert.True(frm.Visible)
+        End Using
+        Assert.False(saved)
+        Assert.Contains(shown, Function(s) s.Contains("Mother Last Name is required."))
+        Assert.Equal(0, CInt(ICLADO.ExecScalar("SELECT COUNT(*) FROM Infants WHERE MedicalRecordNumber = 'QA9101'")))
+    End Sub
+
+End Class
