@@ -1,16 +1,6 @@
 Namespace NNM
 Public Module modADTInterface
 
-    ''' <summary>
-    ''' ADTData.Reviewed: the receiver stages a row as Pending (1); admitting it, from the ADT list or through
-    ''' Quick Admit, marks it transferred (2, as HL7 ReviewedEnum.revTransferred).
-    ''' </summary>
-    Public Enum ADTDataReviewedState
-        Pending = 1
-        Admitted = 2
-        QuickAdmitSaved = 2
-    End Enum
-
     Public Interface IInterfaceDataObject
         Inherits IIsoDataObject
         ReadOnly Property IsNewInfant As Boolean

@@ -320,7 +320,7 @@ Namespace NNM.QuickAdmit
                 If Entity.ADTDataID > 0 Then
                     ' This marks the ADT record as saved by quick admission. It runs inside the
                     ' transaction, so a later failure undoes it.
-                    ExecNonQuery("Update ADTData set Reviewed = " & ADTDataReviewedState.QuickAdmitSaved & ", UpdatedBy = " & SQLStr(NNMGlobals.CurrentUser.MedicalStaffID) & ", UpdatedOn = dbo.ISOGetDate() where ADTDataID = " & Entity.ADTDataID, Trans, "")
+                    ExecNonQuery("Update ADTData set Reviewed = " & ADTDataReviewedState.Admitted & ", UpdatedBy = " & SQLStr(NNMGlobals.CurrentUser.MedicalStaffID) & ", UpdatedOn = dbo.ISOGetDate() where ADTDataID = " & Entity.ADTDataID, Trans, "")
                 End If
 
                 If Not Entity.InfantData.Commit Then
