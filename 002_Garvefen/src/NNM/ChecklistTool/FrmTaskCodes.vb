@@ -111,12 +111,11 @@ Public Class FrmTaskCodes
     End Sub
 
     ''' <summary>
-    ''' Shows a task code: its settings (only those its type uses) and its node tree (only the node settings
-    ''' its type uses; a single task has no nodes).
+    ''' Shows a task code: its settings and its node tree, each node with only the settings its task type uses (a
+    ''' single task has no nodes).
     ''' </summary>
     Public Sub ShowTask(ByVal task As TaskSettings)
         m_Current = task
-        pgTask.BrowsableAttributes = New AttributeCollection(New TaskSettingsTypeAttribute(task.TypeString))
         pgTask.SelectedObject = task
         pgNode.BrowsableAttributes = New AttributeCollection(New TaskNodePropertyAttribute(NodeFlags(task.Type)))
         pgNode.SelectedObject = Nothing
