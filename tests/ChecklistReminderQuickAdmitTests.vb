@@ -75,15 +75,14 @@ Public Class ChecklistReminderQuickAdmitTests
     Public Sub AdmitRunsTheReminderRulesAndOnlyTheMatchingRuleMakesAReminder()
         ConnectAndLogIn()
         Dim org As String = NNMGlobals.CurrentUser.OrgID
-        For Each table As String In {"Reminders", "InfantAdmits", "InfantLiveBirths", "Infants"}
+        For Each table As String In {"Reminders", "InfantLiveBirths", "Infants"}
             Exec("DELETE FROM " & table & " WHERE PatientID = " & PatientID)
         Next
         Exec("DELETE FROM TaskReminderRuleParameters WHERE TaskReminderRuleID IN (9101, 9102)")
         Exec("DELETE FROM TaskReminderRules WHERE TaskReminderRuleID IN (9101, 9102)")
         Exec("DELETE FROM TaskCodes WHERE TaskCodeID = 'TSTEYE'")
         Exec("INSERT INTO Infants (OrgID, PatientID, FirstName, LastName) VALUES (" & GenericADO.SQLStr(org) & ", " & PatientID & ", 'Baby', 'Rules')")
-        Exec("INSERT INTO InfantLiveBirths (OrgID, PatientID, BirthDate, BirthTime, BirthWeight) VALUES (" & GenericADO.SQLStr(org) & ", " & PatientID & ", '2026-03-01', '06:00', 1000)")
-        Exec("INSERT INTO InfantAdmits (OrgID, PatientID, AdmitID, AdmitDate, AdmitTime) VALUES (" & GenericADO.SQLStr(org) & ", " & PatientID & ", 1, '2026-03-02', '08:30')")
+        Exec("INSERT INTO InfantLiveBirths (OrgID, PatientID, BirthWeight) VALUES (" & GenericADO.SQLStr(org) & ", " & PatientID & ", 1000)")
         Exec("INSERT INTO TaskCodes (TaskCodeID, TaskDescription, TaskType, RemindHoursBefore) VALUES ('TSTEYE', 'Eye exam', 'Single Task', 4)")
         For Each rule In {New With {.ID = 9101, .Op = "<", .Text = "Eye exam under 1500 g"}, New With {.ID = 9102, .Op = ">", .Text = "Eye exam over 2500 g"}}
             Exec("INSERT INTO TaskReminderRules (OrgID, TaskReminderRuleID, RuleDescription, DisplayDescription, TaskCodeID, TaskCodeQualifierID, TriggerEventCodeID1, ReminderTargetQualifier, ReminderTargetDays, Active) VALUES (" &
