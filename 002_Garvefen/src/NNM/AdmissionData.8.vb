@@ -3,7 +3,7 @@ Imports Garvefen.NNM
 
 Namespace NNM
 Partial Public Class AdmissionData
-    Implements Global.Garvefen.NNM.IAdmit
+    Implements Global.Garvefen.IAdmit
 
     Public Class mdlDischargeInformation
         Inherits mdlPTDataBase
@@ -97,7 +97,7 @@ Partial Public Class AdmissionData
     ''' <remarks></remarks>
     '''#############################################################################
     Public Class AuxilaryDataObj
-        Implements Global.Garvefen.NNM.IIsoDataObject
+        Implements Global.Garvefen.IIsoDataObject
 
 
         ''' <summary>

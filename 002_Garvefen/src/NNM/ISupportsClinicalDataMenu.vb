@@ -3,7 +3,7 @@ Public Interface ISupportsClinicalDataMenu
 ''' <summary>
 ''' The host supplies the infant the clinical data menu is built for.
 ''' </summary>
-Function GetInfantForClinicalDataMenu() As Entity.NNMInfant
+Function GetInfantForClinicalDataMenu() As NNMInfant
 Function GetWorkingDateTime() As DateTime
 Sub BuildClinicalDataMenus()
 Sub RefreshRemindersButton()

@@ -6,7 +6,6 @@ Imports System.Object
 Imports Microsoft.VisualBasic
 Imports C1.Win.C1TrueDBGrid
 Imports System.Drawing
-Imports System.ICloneable
 
 Imports System.Text  'for StringBuilder build of file
 Imports System.IO    'for StreamWriter and StringWriter objects build of file

@@ -11,7 +11,6 @@ Partial Public Class frmDataExtract
     Public Enum OutputOption
         XML
     End Enum
-    Private Property Infant As NNMInfant
 
     Private Sub WriteFluidNutritionDataPoints()
         Dim dr As DataRow = Nothing

@@ -6,8 +6,6 @@ Namespace NNM
 Partial Public Class frmDataExtract
     Inherits frmNNMCfgBase
 
-    Private Property Infant As NNMInfant
-    Private Property DayFraction As Decimal
 
 
     Private _ServiceStayCount As Long

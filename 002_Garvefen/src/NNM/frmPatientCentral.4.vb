@@ -14,9 +14,6 @@ Partial Public Class FrmPatientCentral
     Inherits frmNNMPtBase
     Implements ISupportsClinicalDataMenu
 
-    Private gdPatientNotes As mdlGridDefinition
-    Private WithEvents BlinkTimer As Timer
-    Private RemindersButtonStandardColor As Color
 
 
 #Region "Clinical Documentation Menu Events"

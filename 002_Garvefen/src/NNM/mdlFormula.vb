@@ -2,7 +2,7 @@ Imports C1.Win.C1TrueDBGrid
 
 Namespace NNM
 Public Class mdlFormula
-    Inherits Garvefen.NNM.mdlSetupBaseWithClassifiers
+    Inherits mdlSetupBaseWithClassifiers
 
 
 #Region " Factory Methods "

@@ -19,7 +19,7 @@ Public Class mstNNMInfantProcedures
     End Sub
 
 
-    Protected Overrides Function MakeEntry(Dr As System.Data.DataRow) As Model.mdlBase
+    Protected Overrides Function MakeEntry(Dr As System.Data.DataRow) As mdlBase
         Return Nothing
     End Function
 
