@@ -351,7 +351,7 @@ Partial Public Class FrmPatientCentral
 
     Private Sub NotesGrid_FetchCellStyle(sender As System.Object, e As C1.Win.C1TrueDBGrid.FetchCellStyleEventArgs)
         Dim grid = CType(sender, FlowsheetGrid)
-        Dim colDef As FlowshtCellFieldDef = e.Column.Definition
+        Dim colDef As Flowsheet.mdlGridColumnDefinition = e.Column.Definition
         ' Column names are matched case-insensitively.
         Select Case colDef.DBColumnname.ToLower
             Case "revision"

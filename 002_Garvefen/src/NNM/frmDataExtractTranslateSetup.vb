@@ -53,7 +53,7 @@ Public Class frmDataExtractTranslateSetup
             Dim ColumnName As String = entry.ColumnName
             Dim GridDef As mdlGridDefinition = gridDefinitions(TableName)
             Dim GridCaption As String = GridDef.FieldStr("Caption")
-            Dim GridColumn As mdlGridColumn = GridDef.FindColumn(TableName, ColumnName)
+            Dim GridColumn As Flowsheet.mdlGridColumnDefinition = GridDef.FindColumn(TableName, ColumnName)
             Dim ColumnCaption As String = GridColumn.FieldStr("Caption")
             Dim dv As DataView = NursingFlowsheetCodes.GetFlowsheetCodes(ColumnDescriptions.GetColumnDescription(TableName, ColumnName).FieldStr("FlowsheetListCode"), False, "")
             For Each dvr As DataRowView In dv
