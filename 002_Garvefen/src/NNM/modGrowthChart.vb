@@ -30,11 +30,9 @@ Public Module modGrowthChart
     ''' </summary>
     Public Function GetReferenceCurve(ByVal ChartType As GrowthChartEnum, ByVal GenderCodeID As String, ByRef dtRefCurve As DataTable, ByRef strNeedGrowthChartData As String) As Boolean
         Dim TableName As String = ChartTableName(ChartType)
-        dtRefCurve = Nothing
-        CreateAndFillDt("select * from " & TableName & " where Gender = " & SQLStr(UCase(Trim(DbStr(GenderCodeID)))) & " order by Week", dtRefCurve, Nothing)
+        dtRefCurve = ClinicalSql.FillTable("select * from " & TableName & " where Gender = @Gender order by Week", "@Gender", UCase(Trim(DbStr(GenderCodeID))))
         If dtRefCurve.Rows.Count = 0 Then
-            dtRefCurve = Nothing
-            CreateAndFillDt("select * from " & TableName & " where Gender = 'B' order by Week", dtRefCurve, Nothing)
+            dtRefCurve = ClinicalSql.FillTable("select * from " & TableName & " where Gender = 'B' order by Week")
         End If
         If dtRefCurve.Rows.Count = 0 Then
             strNeedGrowthChartData = TableName

@@ -1,0 +1,257 @@
+Imports System.Data.Common
+
+Namespace NNM
+
+''' <summary>
+''' The entry screens that the clinical data menu rows name and ClinicalDataMenu.CallFormByName
+''' creates with (NNMInfant, working date and time), each in its plainest form: the standard exam
+''' screen over the form's modelset, with a text box for every column of the entry that is not a
+''' key, the date and time, or the audit columns.
+''' </summary>
+Public Class frmNNMClinicalEntry
+    Inherits frmNNMStandardExam
+
+    Private Shared ReadOnly NotShown As String() = {"orgid", "patientid", "admitid", "updatedby", "updatedon", "revised", "revision", "rowguid"}
+    Friend ReadOnly pnlFields As New FlowLayoutPanel
+
+    Public Sub New(ByVal Exams As mstPTDataBase, ByVal PermissionID As String, ByVal WorkingDateTime As Date, ByVal Caption As String, _
+                   Optional ByVal DateField As String = "DataDate", Optional ByVal TimeField As String = "DataTime")
+        MyBase.New(Exams, PermissionID, WorkingDateTime)
+        Exams.Fill()
+        Me.Text = Caption
+        lblHeader.Text = Caption
+        pnlFields.Location = New Point(20, 130)
+        pnlFields.Size = New Size(780, 170)
+        pnlFields.AutoScroll = True
+        Me.Controls.Add(pnlFields)
+
+        Dim keys As New List(Of String)
+        For Each col As DataColumn In Exams.DataView.Table.PrimaryKey
+            keys.Add(col.ColumnName.ToLower)
+        Next
+        With CtlManager
+            If DateField <> "" Then .AddCtlStrategy(New CtlStrategyDate(DateField, dtDate))
+            If TimeField <> "" Then .AddCtlStrategy(New CtlStrategyTime(TimeField, tmStartTime))
+            .AddCtlStrategy(New CtlStrategyUpdatedBy("UpdatedBy", lblUpdatedBy))
+            .AddCtlStrategy(New CtlStrategyLabel("UpdatedOn", lblUpdatedOn, "M/d/yy HH:mm:ss"))
+            For Each col As DataColumn In Exams.DataView.Table.Columns
+                Dim name As String = col.ColumnName
+                If keys.Contains(name.ToLower) OrElse col.AutoIncrement OrElse NotShown.Contains(name.ToLower) _
+                   OrElse String.Equals(name, DateField, StringComparison.OrdinalIgnoreCase) _
+                   OrElse String.Equals(name, TimeField, StringComparison.OrdinalIgnoreCase) Then
+                    Continue For
+                End If
+                Dim lbl As New Label With {.Text = name, .Width = 120, .TextAlign = ContentAlignment.MiddleRight}
+                Dim txt As New ISOTextBox With {.Name = "txt" & name, .Width = 120}
+                pnlFields.Controls.Add(lbl)
+                pnlFields.Controls.Add(txt)
+                .AddCtlStrategy(New CtlStrategyTextBox(name, txt))
+            Next
+        End With
+    End Sub
+
+End Class
+
+''' <summary>
+''' The entries of one table for the infant, for the screens whose model has no modelset of its
+''' own; Make builds each model from its seed.
+''' </summary>
+Public Class mstInfantEntries
+    Inherits mstPTDataBase
+
+    Private ReadOnly _make As Func(Of ModelDataSeed, mdlBase)
+
+    Public Sub New(ByVal Infant As NNMInfant, ByVal TableName As String, ByVal OrderBy As String, ByVal Make As Func(Of ModelDataSeed, mdlBase))
+        MyBase.New(ICLADO.GetConnection, GarvefenAppsEnum.appNNM, NNMGlobals.CurrentUser.MedicalStaffID, Infant)
+        _make = Make
+        Me.SelectQuery = "SELECT * FROM " & TableName & _
+                         " WHERE OrgID = " & SQLStr(Infant.OrgID) & _
+                         " AND PatientID = " & SQLInt(Infant.PatientID) & _
+                         " ORDER BY " & OrderBy
+    End Sub
+
+    Protected Overrides Function MakeEntry(ByVal Dr As DataRow) As mdlBase
+        Return _make(New ModelDataSeed(Infant, DataAdapter, Dr))
+    End Function
+End Class
+
+Public Class frmBili
+    Inherits frmNNMClinicalEntry
+    Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
+        MyBase.New(New mstBili(Infant), "frmBili", WorkingDateTime, "Bili")
+    End Sub
+End Class
+
+Public Class frmBloodGas
+    Inherits frmNNMClinicalEntry
+    Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
+        MyBase.New(New mstNNMNrsBloodGas(Infant), "frmBloodGas", WorkingDateTime, "Blood Gas")
+    End Sub
+End Class
+
+Public Class frmLFT
+    Inherits frmNNMClinicalEntry
+    Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
+        MyBase.New(New mstLFTs(Infant), "frmLFT", WorkingDateTime, "Liver Function Test")
+    End Sub
+End Class
+
+Public Class frmCBC
+    Inherits frmNNMClinicalEntry
+    Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
+        MyBase.New(New mstCBC(Infant), "frmCBC", WorkingDateTime, "CBC")
+    End Sub
+End Class
+
+Public Class frmBloodCulture
+    Inherits frmNNMClinicalEntry
+    Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
+        MyBase.New(New mstBloodCulture(Infant), "frmBloodCulture", WorkingDateTime, "Blood Culture")
+    End Sub
+End Class
+
+Public Class frmTrachCulture
+    Inherits frmNNMClinicalEntry
+    Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
+        MyBase.New(New mstTrachCulture(Infant), "frmTrachCulture", WorkingDateTime, "Trach Culture")
+    End Sub
+End Class
+
+Public Class frmSpinalCulture
+    Inherits frmNNMClinicalEntry
+    Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
+        MyBase.New(New mstSpinalCulture(Infant), "frmSpinalCulture", WorkingDateTime, "Spinal Fluid Culture")
+    End Sub
+End Class
+
+Public Class frmUrineCulture
+    Inherits frmNNMClinicalEntry
+    Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
+        MyBase.New(New mstUrineCulture(Infant), "frmUrineCulture", WorkingDateTime, "Urine Culture")
+    End Sub
+End Class
+
+Public Class frmMedLevel
+    Inherits frmNNMClinicalEntry
+    Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
+        MyBase.New(New mstMedLevel(Infant), "frmMedLevel", WorkingDateTime, "Medication Level")
+    End Sub
+End Class
+
+Public Class frmInfantBloodScreen
+    Inherits frmNNMClinicalEntry
+    Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
+        MyBase.New(New mstInfantBloodScreen(Infant), "frmInfantBloodScreen", WorkingDateTime, "State Blood Screen", "SpecimanDate", "SpecimanTime")
+    End Sub
+End Class
+
+Public Class frmDrugScreen
+    Inherits frmNNMClinicalEntry
+    Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
+        MyBase.New(New mstDrugScreen(Infant), "frmDrugScreen", WorkingDateTime, "Drug Screen")
+    End Sub
+End Class
+
+Public Class frmUrinalysis
+    Inherits frmNNMClinicalEntry
+    Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
+        MyBase.New(New mstUrinalysis(Infant), "frmUrinalysis", WorkingDateTime, "Urinalysis")
+    End Sub
+End Class
+
+Public Class frmSpecialExam
+    Inherits frmNNMClinicalEntry
+    Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
+        MyBase.New(New mstSpecialExams(Infant), "frmSpecialExam", WorkingDateTime, "Special Exam")
+    End Sub
+End Class
+
+Public Class frmNNMEyeExams
+    Inherits frmNNMClinicalEntry
+    Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
+        MyBase.New(New mstEyeExams(Infant), "frmNNMEyeExams", WorkingDateTime, "Eye Exam")
+    End Sub
+End Class
+
+Public Class frmHearingTest
+    Inherits frmNNMClinicalEntry
+    Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
+        MyBase.New(New mstHearingTest(Infant), "frmHearingTest", WorkingDateTime, "Hearing Test")
+    End Sub
+End Class
+
+Public Class frmHeadUltrasound
+    Inherits frmNNMClinicalEntry
+    Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
+        MyBase.New(New mstHeadUltrasound(Infant), "frmHeadUltrasound", WorkingDateTime, "Head Ultrasound")
+    End Sub
+End Class
+
+Public Class frmNNMCTScans
+    Inherits frmNNMClinicalEntry
+    Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
+        MyBase.New(New mstCTScans(Infant), "frmNNMCTScans", WorkingDateTime, "CT Scan")
+    End Sub
+End Class
+
+Public Class frmNNMFluidTargets
+    Inherits frmNNMClinicalEntry
+    Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
+        MyBase.New(New mstNNMFluidTargets(Infant), "frmNNMFluidTargets", WorkingDateTime, "Fluid Targets")
+    End Sub
+End Class
+
+Public Class frmNNMInfantMedications
+    Inherits frmNNMClinicalEntry
+    Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
+        MyBase.New(New mstInfantEntries(Infant, "InfantMedications", "OrderedDate + OrderedTime", Function(s) New mdlNNMInfantMedication(s)), _
+                   "frmNNMInfantMedications", WorkingDateTime, "Medications", "OrderedDate", "OrderedTime")
+    End Sub
+End Class
+
+Public Class frmNNMMedAllergy
+    Inherits frmNNMClinicalEntry
+    Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
+        MyBase.New(New mstInfantEntries(Infant, "MedicationAllergies", "StartDate", Function(s) New mdlNNMMedAllergyEntry(s)), _
+                   "frmNNMMedAllergy", WorkingDateTime, "Medication Allergies", "StartDate", "")
+    End Sub
+End Class
+
+Public Class frmImmunizations2
+    Inherits frmNNMClinicalEntry
+    Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
+        MyBase.New(New mstImmunizations(Infant), "frmImmunizations2", WorkingDateTime, "Immunizations")
+    End Sub
+End Class
+
+Public Class frmGeneralComments
+    Inherits frmNNMClinicalEntry
+    Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
+        MyBase.New(New mstGeneralComments(Infant), "frmGeneralComments", WorkingDateTime, "General Comments")
+    End Sub
+End Class
+
+Public Class frmNNMInfantDiagnoses
+    Inherits frmNNMClinicalEntry
+    Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
+        MyBase.New(New mstInfantEntries(Infant, "InfantProblems", "OnsetDate", Function(s) New mdlNNMInfantDiagnosis(s, Infant)), _
+                   "frmNNMInfantDiagnoses", WorkingDateTime, "Diagnoses", "OnsetDate", "")
+    End Sub
+End Class
+
+Public Class frmNNMInfantProcedures
+    Inherits frmNNMClinicalEntry
+    Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
+        MyBase.New(New mstNNMInfantProcedures(Infant), "frmNNMInfantProcedures", WorkingDateTime, "Procedures", "DateStarted", "TimeStarted")
+    End Sub
+End Class
+
+Public Class frmAdmitHistoryText
+    Inherits frmNNMClinicalEntry
+    Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
+        MyBase.New(New mstInfantEntries(Infant, "AdmitData", "DataDate", Function(s) New mdlAdmitHistoryText(s)), _
+                   "frmAdmitHistoryText", WorkingDateTime, "Admission History")
+    End Sub
+End Class
+
+End Namespace

@@ -1,0 +1,102 @@
+Namespace NNM
+''' <summary>
+''' The note editor that clsCreateNoteHelper opens for a new, copied, revised or edited note, in
+''' its plainest form: the note as clsFormatNotes formats it, the outline topics through
+''' frmPatientNoteLines, and on close the note's edit lock given back.
+''' </summary>
+Public Class frmNoteDesigner
+    Inherits frmNNMPtBase
+
+    Private ReadOnly _patientNoteID As Integer
+    Private ReadOnly _workingDateTime As Date
+    Friend ReadOnly txtNote As New TextBox
+    Friend ReadOnly cmdTopics As New Button
+    Friend ReadOnly cmdClose As New Button
+
+    ''' <summary>
+    ''' True when the note is only viewed: no topics editing, and the edit lock (never taken) is
+    ''' left alone.
+    ''' </summary>
+    Public Property NoteViewOnly As Boolean
+
+    Public Sub New(ByVal Infant As NNMInfant, ByVal PatientNoteID As Integer, ByVal WorkingDateTime As Date)
+        MyBase.New(Infant, "PatientNotes")
+        _patientNoteID = PatientNoteID
+        _workingDateTime = WorkingDateTime
+        Me.Text = "Note - " & Infant.FullName
+        Me.ClientSize = New Size(760, 560)
+        txtNote.Multiline = True
+        txtNote.ReadOnly = True
+        txtNote.ScrollBars = ScrollBars.Both
+        txtNote.WordWrap = False
+        txtNote.Font = New Font(FontFamily.GenericMonospace, 9)
+        txtNote.Dock = DockStyle.Fill
+        Dim buttons As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .Height = 36, .FlowDirection = FlowDirection.RightToLeft}
+        cmdClose.Text = "Close"
+        cmdTopics.Text = "Outline Topics..."
+        cmdTopics.AutoSize = True
+        buttons.Controls.AddRange(New Control() {cmdClose, cmdTopics})
+        Me.Controls.Add(txtNote)
+        Me.Controls.Add(buttons)
+        AddHandler cmdTopics.Click, AddressOf cmdTopics_Click
+        AddHandler cmdClose.Click, Sub() Me.Close()
+        AddHandler Me.Load, Sub() ShowNote()
+        AddHandler Me.FormClosed, Sub() ReleaseEditLock()
+    End Sub
+
+    Public ReadOnly Property PatientNoteID As Integer
+        Get
+            Return _patientNoteID
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Formats the note and shows its text.
+    ''' </summary>
+    Friend Sub ShowNote()
+        cmdTopics.Enabled = Not NoteViewOnly
+        Dim fn As New clsFormatNotes(Infant, _patientNoteID)
+        fn.Format_Note()
+        txtNote.Text = fn.ContentText()
+    End Sub
+
+    Private Sub cmdTopics_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim noteDate As Object = NoteCommand("SELECT NoteDate FROM PatientNotes WHERE PatientNoteID = @PatientNoteID").ExecuteScalar()
+        If noteDate Is Nothing OrElse IsDBNull(noteDate) Then Exit Sub
+        Dim notes As New mstPatientNotes(Infant, CDate(noteDate))
+        notes.Fill()
+        Dim note As mdlPatientNotes = CType(notes.FindEntry("PatientNoteID = " & _patientNoteID), mdlPatientNotes)
+        If note Is Nothing Then Exit Sub
+        Using frm As New frmPatientNoteLines(Infant, note, _workingDateTime)
+            frm.ShowDialog(Me)
+        End Using
+        ShowNote()
+    End Sub
+
+    ''' <summary>
+    ''' Gives back the edit lock the current user took on the note when it was opened for editing.
+    ''' </summary>
+    Private Sub ReleaseEditLock()
+        If NoteViewOnly Then Exit Sub
+        Dim cmd As IDbCommand = NoteCommand("UPDATE PatientNotes SET EditNowByID = NULL, EditStartedOn = NULL WHERE PatientNoteID = @PatientNoteID AND EditNowByID = @UserID")
+        Dim p As IDbDataParameter = cmd.CreateParameter()
+        p.ParameterName = "@UserID"
+        p.Value = NNMGlobals.CurrentUser.MedicalStaffID
+        cmd.Parameters.Add(p)
+        cmd.ExecuteNonQuery()
+    End Sub
+
+    Private Function NoteCommand(ByVal sql As String) As IDbCommand
+        ICLADO.EnsureCnOpen()
+        Dim cmd As IDbCommand = ICLADO.GetConnection().CreateCommand()
+        cmd.CommandText = sql
+        cmd.Transaction = ICLADO.CnGetTransaction()
+        Dim p As IDbDataParameter = cmd.CreateParameter()
+        p.ParameterName = "@PatientNoteID"
+        p.Value = _patientNoteID
+        cmd.Parameters.Add(p)
+        Return cmd
+    End Function
+
+End Class
+End Namespace
