@@ -29,7 +29,7 @@ Partial Public Class AdmissionData
         MyDate = Me.AdmitDate.Value
         ' The starting IDs come from the admit-date row when one exists, otherwise from the
         ' admission's own admit attending and resident.
-        MyAdmissionDataForDate = MyAdmissionDataForDates.Item(MyDate)
+        MyAdmissionDataForDate = MyAdmissionDataForDates.AdmissionDataForDateAsOf(MyDate)
         If (MyAdmissionDataForDate IsNot Nothing) Then
             PrimaryID = GenericADO.DbStr(MyAdmissionDataForDate.Field("DoctorIDPrimary"))
             ResidentID = GenericADO.DbStr(MyAdmissionDataForDate.Field("ResidentID"))
@@ -38,7 +38,7 @@ Partial Public Class AdmissionData
             ResidentID = Me.ResidentID
         End If
         While MyDate <= EndDate
-            MyAdmissionDataForDate = MyAdmissionDataForDates.Item(MyDate)
+            MyAdmissionDataForDate = MyAdmissionDataForDates.AdmissionDataForDateAsOf(MyDate)
             If (MyAdmissionDataForDate Is Nothing) Then
                 MyAdmissionDataForDate = MyAdmissionDataForDates.NewEntry
                 MyAdmissionDataForDate.Field("DoctorIDPrimary") = PrimaryID

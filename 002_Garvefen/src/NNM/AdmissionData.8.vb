@@ -186,6 +186,15 @@ Partial Public Class AdmissionData
             End Set
         End Property
 
+        Public Property Item(ByVal FieldName As String) As Object
+            Get
+                Return Field(FieldName)
+            End Get
+            Set(value As Object)
+                Field(FieldName) = value
+            End Set
+        End Property
+
         Public ReadOnly Property OriginalField(ByVal FieldName As String) As Object
             Get
                 ' An unknown name returns Nothing rather than throwing, unlike Field, so it is

@@ -202,7 +202,7 @@ Namespace NNM
                     ' RefreshPatientInfo so that the new infant is what gets shown.
                     CallFormByName(owningForm, "frmNNMDemographicsOBHistory", {infant}, mdlMenuItem.FieldBool("AffectsReminders"), False)
                     'Re-select the patient so that changed maternal information is shown.
-                    Dim iPatient As New NNMInfant(NNMConfig.NNMConfigItem("SiteOrgID", , ), infant.PatientID, "frminitialentry.load_patient_info")
+                    Dim iPatient As New NNMInfant(NNMConfig.NNMConfigItem("SiteOrgID"), infant.PatientID, "frminitialentry.load_patient_info")
                     ' The owning window must be a frmNNMPtBase, or this cast throws.
                     CType(owningForm, frmNNMPtBase).ResetInfant(iPatient)
                     CType(owningForm, ISupportsClinicalDataMenu).RefreshPatientInfo()

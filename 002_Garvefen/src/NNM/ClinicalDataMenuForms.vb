@@ -254,4 +254,11 @@ Public Class frmAdmitHistoryText
     End Sub
 End Class
 
+Public Class FrmBallardTool
+    Inherits frmNNMClinicalEntry
+    Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
+        MyBase.New(New MstBallardTool(Infant), "frmBallardTool", WorkingDateTime, "New Ballard Score")
+    End Sub
+End Class
+
 End Namespace

@@ -15,7 +15,7 @@ Public Class CtlStrategyLabComments
 	Public Overrides Sub SetScreenValue()
 		MyBase.SetScreenValue()
 		If Entity.FieldStr("HL7SessionNum") <> "" Then
-			Ctl.Font = Garvefen.modControlsMisc.CloneWithFontFamily(_originalFont, "Courier New")
+			Ctl.Font = Garvefen.NNM.modControlsMisc.CloneWithFontFamily(_originalFont, "Courier New")
 		Else
 			Ctl.Font = _originalFont
 		End If

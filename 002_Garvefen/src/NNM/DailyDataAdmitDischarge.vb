@@ -101,7 +101,7 @@ Public Class mstAdmissionDataForDate : Inherits mstPTDataBase
     Public ReadOnly Property FirstAdmissionDataForDate() As mdlAdmissionDataForDate
         Get
             If Me.Count > 0 Then
-                Return Me.Item(0)
+                Return Me.Entry(0)
             Else
                 Return Nothing
             End If
@@ -112,7 +112,7 @@ Public Class mstAdmissionDataForDate : Inherits mstPTDataBase
     Public ReadOnly Property LastAdmissionDataForDate() As mdlAdmissionDataForDate
         Get
             If Me.Count > 0 Then
-                Return Me.Item(Me.Count - 1)
+                Return Me.Entry(Me.Count - 1)
             Else
                 Return Nothing
             End If

@@ -82,19 +82,19 @@ Public Class FormatFlowsheet
         ' Any row they did return would remain in the table and count toward the suppress checks
         ' at the end.
         mySQL = "SELECT TOP 1 * FROM FlowsheetReportRecords WHERE OrgID='xxx'"
-        ICLADO.CreateDaAndFillDs(daFlowsheetReportRecords, mySQL, GenericADO.DaCommands._SelectOnly, True, dtFlowsheetReportRecords)
+        ICLADO.CreateDaAndFillDs(daFlowsheetReportRecords, mySQL, GenericADO.DaCommands.dacNone, True, dtFlowsheetReportRecords)
 
         mySQL = "SELECT TOP 1 * FROM FlowsheetReportRecordsNursingCares WHERE OrgID='xxx'"
-        ICLADO.CreateDaAndFillDs(daFlowsheetReportRecordsNursingCares, mySQL, GenericADO.DaCommands._SelectOnly, True, dtFlowsheetReportRecordsNursingCares)
+        ICLADO.CreateDaAndFillDs(daFlowsheetReportRecordsNursingCares, mySQL, GenericADO.DaCommands.dacNone, True, dtFlowsheetReportRecordsNursingCares)
 
         mySQL = "SELECT TOP 1 * FROM FlowsheetReportRecordsIntakes WHERE OrgID='xxx'"
-        ICLADO.CreateDaAndFillDs(daFlowsheetReportRecordsIntakes, mySQL, GenericADO.DaCommands._SelectOnly, True, dtFlowsheetReportRecordsIntakes)
+        ICLADO.CreateDaAndFillDs(daFlowsheetReportRecordsIntakes, mySQL, GenericADO.DaCommands.dacNone, True, dtFlowsheetReportRecordsIntakes)
 
         mySQL = "SELECT TOP 1 * FROM FlowsheetReportRecordsIVs WHERE OrgID='xxx'"
-        ICLADO.CreateDaAndFillDs(daFlowsheetReportRecordsIVs, mySQL, GenericADO.DaCommands._SelectOnly, True, dtFlowsheetReportRecordsIVs)
+        ICLADO.CreateDaAndFillDs(daFlowsheetReportRecordsIVs, mySQL, GenericADO.DaCommands.dacNone, True, dtFlowsheetReportRecordsIVs)
 
         mySQL = "SELECT TOP 1 * FROM FlowsheetReportRecordsFluidTotals WHERE OrgID='xxx'"
-        ICLADO.CreateDaAndFillDs(daFlowsheetReportRecordsFluidTotals, mySQL, GenericADO.DaCommands._SelectOnly, True, dtFlowsheetReportRecordsFluidTotals)
+        ICLADO.CreateDaAndFillDs(daFlowsheetReportRecordsFluidTotals, mySQL, GenericADO.DaCommands.dacNone, True, dtFlowsheetReportRecordsFluidTotals)
 
         ' Entries must match TabID exactly and nothing is trimmed. "3, 7" yields "3" and " 7", and
         ' the second never matches. An empty PrintTabs gives one empty entry.

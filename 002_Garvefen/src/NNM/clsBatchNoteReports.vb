@@ -784,7 +784,7 @@ Public Class clsBatchNoteReports
                 Case LineTypeEnum.Header
                     dr("FontStyle") = "B"
                     dr("FontSize") = 10
-                Case LineTypeEnum.Outline_Topic
+                Case LineTypeEnum.OutlineTopic
                     dr("FontStyle") = "R"
                     dr("FontSize") = 8
 
@@ -794,7 +794,7 @@ Public Class clsBatchNoteReports
                     ' at the end of the loop. As a result, the blank line comes ahead of the topic
                     ' in ProgressNoteLines.
                     OutputLineForCrystalReport(NewLine)
-                Case LineTypeEnum.Comment, LineTypeEnum.Numbering_List
+                Case LineTypeEnum.Comment, LineTypeEnum.DataLine
                     dr("FontStyle") = "R"
                     dr("FontSize") = 8
                 Case LineTypeEnum.Footer
@@ -869,14 +869,14 @@ Public Class clsBatchNoteReports
                 LineIndent = 0
                 MaxCharactersInLine = GenericADO.DbInt(NNMConfig.NNMConfigItem("MDMLineWidth"))
 
-            Case LineTypeEnum.Outline_Topic
+            Case LineTypeEnum.OutlineTopic
                 LineIndent = GenericADO.DbInt(NNMConfig.NNMConfigItem("MDMNoteIndentOutlineTopic"))
                 MaxCharactersInLine = GenericADO.DbInt(NNMConfig.NNMConfigItem("MDMLineWidth")) - LineIndent
                 ' The CR LF ahead of the topic gives it a break before it in the interface text,
                 ' like the blank comment row the graphical output places ahead of each topic.
                 TextToWrite = vbCrLf & TextToWrite
 
-            Case LineTypeEnum.Comment, LineTypeEnum.Numbering_List
+            Case LineTypeEnum.Comment, LineTypeEnum.DataLine
                 ' Each level above 3 adds four spaces. With MDMNoteIndentComment 6 and LineLevel 5
                 ' the indent is 6 + 8 = 14, and with MDMLineWidth 80 each piece holds at most 66
                 ' characters.
@@ -1162,7 +1162,7 @@ Public Class clsBatchNoteReports
                 ' The line inserts, the outbound document row and this state change share one
                 ' transaction. Any failure rolls back all three and rethrows to the caller, so the
                 ' note stays pending and nothing is half written.
-                Call ICLADO.ExecNonQuery("UPDATE PatientNotes SET MDMInterfaceState = " & MDMInterfaceStateEnum.misCreatedPendingSend & " WHERE PatientNoteID = " & GenericADO.DbInt(Me.drNote("PatientNoteID")), tr, "")
+                Call ICLADO.ExecNonQuery("UPDATE PatientNotes SET MDMInterfaceState = " & MDMInterfaceStateEnum.misPending & " WHERE PatientNoteID = " & GenericADO.DbInt(Me.drNote("PatientNoteID")), tr, "")
             End If
 
             tr.Commit()

@@ -290,5 +290,12 @@ Partial Public Class clsFormatNotes
     End Sub
 
 
+    ''' <summary>
+    ''' A count in thousands, as the note shows WBC and platelets: the value and "K".
+    ''' </summary>
+    Private Function ToStrDbK(ByVal Value As Double) As String
+        Return ToStrISODecimalPlaces(Value) & "K"
+    End Function
+
 End Class
 End Namespace

@@ -40,7 +40,7 @@ Partial Public Class clsFormatNotes
             PrintLine = GeneralComments
             Call Print_Line(PrintLine, 3, LineTypeEnum.DataLine)
             Dim admitdata As mdlAdmitHistoryText = mdlAdmitHistoryText.CreateAdmitData(Infant)
-            admitdata.set_FieldStr("GeneralComments", GeneralComments)
+            admitdata.FieldStr("GeneralComments") = GeneralComments
             admitdata.Commit()
         End If
     End Sub
@@ -58,7 +58,7 @@ Partial Public Class clsFormatNotes
               " and Revised = 0 " & _
               " and VentTubeSize is not null " & _
               " order by datadate desc, datatime desc"
-        Call Garvefen.CLADO.CreateAndFillDt(SQL, dtResults)
+        Call Garvefen.ICLADO.CreateAndFillDt(SQL, dtResults)
         If dtResults.Rows.Count > 0 Then
             With dtResults.Rows.Item(0)
                 strLineData = strLineData & "ET Tube Size on " & DbDateTimeCombineStr(.Item("DataDate"), .Item("DataTime")) & ": " & DbDbl(.Item("VentTubeSize")).ToStrISODecimalPlaces(, "InfantO2TherapyRunDetails", "VentTubeSize") & "   "
@@ -72,7 +72,7 @@ Partial Public Class clsFormatNotes
           " and Revised = 0 " & _
           " and VentTubeTapedAt is not null " & _
           " order by datadate desc, datatime desc"
-        Call Garvefen.CLADO.CreateAndFillDt(SQL, dtResults)
+        Call Garvefen.ICLADO.CreateAndFillDt(SQL, dtResults)
         If dtResults.Rows.Count > 0 Then
             With dtResults.Rows.Item(0)
                 strLineData = strLineData & "ET Tube Taped At on " & DbDateTimeCombineStr(.Item("DataDate"), .Item("DataTime")) & ": " & DbDbl(.Item("VentTubeTapedAt")).ToStrISODecimalPlaces(, "InfantO2TherapyRunDetails", "VentTubeTapedAt") & "   "
@@ -100,7 +100,7 @@ Partial Public Class clsFormatNotes
               " and InternalNasalAssessmentsID <> '' " & _
               " order by datadate desc, datatime desc"
         dtResults = Nothing
-        Call Garvefen.CLADO.CreateAndFillDt(SQL, dtResults)
+        Call Garvefen.ICLADO.CreateAndFillDt(SQL, dtResults)
         If dtResults.Rows.Count > 0 Then
             With dtResults.Rows.Item(0)
                 strLineData = strLineData & "Nasal Assessment on " & DbDateTimeCombineStr(.Item("DataDate"), .Item("DataTime")) & ": "

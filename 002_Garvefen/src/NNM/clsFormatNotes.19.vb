@@ -139,7 +139,7 @@ Partial Public Class clsFormatNotes
                 'print current WT
                 Print_Weight_Line(4, True)
 
-                line = "Current Working Weight (" & ToStrISODateTimeFmt(MyWW.CurrentWorkingWeight.WeightDateTime) & "):  " & ToStrISODecimalPlaces(MyWW.CurrentWorkingWeight.Value, -1, "Vitals", "WorkingWeight") & " grams"
+                line = "Current Working Weight (" & ToStrISODateTimeFmt(MyWW.fo.WeightDateTime) & "):  " & ToStrISODecimalPlaces(MyWW.fo.Value, -1, "Vitals", "WorkingWeight") & " grams"
                 If DarFormat Then
                     line = "D:  " & line
                 End If

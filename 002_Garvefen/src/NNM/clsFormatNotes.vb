@@ -206,7 +206,7 @@ Partial Public Class clsFormatNotes
         drPatientNotes = dtNoteParent.Rows(0)
     End Sub
 
-    Protected Sub Print_Line(ByRef LineText As String, ByVal LineLevel As Integer, ByVal LineType As LineTypeEnum)
+    Protected Sub Print_Line(ByRef LineText As String, ByVal LineLevel As Integer, Optional ByVal LineType As LineTypeEnum = LineTypeEnum.DataLine)
 
         Select Case LineType
             Case LineTypeEnum.Header

@@ -24,7 +24,7 @@ Partial Public Class frmDataExtract
 
 #Region "DataPointCalcs"
 
-    Private Sub CreateSimpleDataPoint(ByVal DPName As String, ByVal DPValue As String, ByVal DPFormat As String, ByVal DPParent As Object)
+    Private Sub CreateSimpleDataPoint(ByVal DPName As String, ByVal DPValue As String, ByVal DPFormat As String, Optional ByVal DPParent As Object = Nothing)
 
         'DPName - Data point name.  This will become the XML element name
         'DPValue - The value of the data point

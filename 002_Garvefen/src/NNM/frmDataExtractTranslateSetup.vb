@@ -51,7 +51,7 @@ Public Class frmDataExtractTranslateSetup
         For Each entry As DataExtractTranslateDefinition.Entry In _definition.Entries
             Dim TableName As String = entry.TableName
             Dim ColumnName As String = entry.ColumnName
-            Dim GridDef As mdlGridDefinition = gridDefinitions(TableName)
+            Dim GridDef As mdlGridDefinition = FlowsheetGridDefinitions.gridDefinitions(TableName)
             Dim GridCaption As String = GridDef.FieldStr("Caption")
             Dim GridColumn As Flowsheet.mdlGridColumnDefinition = GridDef.FindColumn(TableName, ColumnName)
             Dim ColumnCaption As String = GridColumn.FieldStr("Caption")
@@ -141,12 +141,12 @@ Public Class frmDataExtractTranslateSetup
                     drNew("DataPointCodeID") = _definition.DataPointCodeID
                     drNew("CategoryID") = DR("CategoryID")
                     drNew("NursingFlowSheetCodeID") = DR("NursingFlowSheetCodeID")
-                    drNew("updatedby") = UserID
+                    drNew("updatedby") = NNMGlobals.CurrentUser.MedicalStaffID
                     drNew("UpdatedOn") = UpdateTime
                     _dtDataPointTranslations.Rows.Add(drNew)
                 Else
                     'Updating existing translation cross reference
-                    dt("updatedby") = UserID
+                    dt("updatedby") = NNMGlobals.CurrentUser.MedicalStaffID
                     dt("UpdatedOn") = UpdateTime
                 End If
             Else
@@ -163,7 +163,7 @@ Public Class frmDataExtractTranslateSetup
             Dim newChecked As String = IfStr(DbBool(DR("Active")), "Checked", "Unchecked")
             strChanges &= CreateChangeStr(strCode, origChecked, newChecked)
         Next
-        strChanges &= CreateChangeStr("UpdatedBy", _originalUpdatedBy, UserID)
+        strChanges &= CreateChangeStr("UpdatedBy", _originalUpdatedBy, NNMGlobals.CurrentUser.MedicalStaffID)
         strChanges &= CreateChangeStr("UpdatedOn", _originalUpdatedOn, UpdateTime.ToString)
         Dim trn As IDbTransaction = Nothing
         Try
@@ -172,7 +172,7 @@ Public Class frmDataExtractTranslateSetup
             Dim strDescription = "DataPointCodeID: " + _definition.DataPointCodeID
             ' The audit record is written inside the Try, so a failure here or in the adapter
             ' update reaches the rollback.
-            clsNNMAudit.AuditNNMCreateRecord(GetConnection(), CnGetTransaction(), _dtDataPointTranslations.TableName, strIdentifier, strDescription, UserID, "Chg", strChanges, 0, Nothing, Nothing)
+            clsNNMAudit.AuditNNMCreateRecord(GetConnection(), CnGetTransaction(), _dtDataPointTranslations.TableName, strIdentifier, strDescription, NNMGlobals.CurrentUser.MedicalStaffID, "Chg", strChanges, 0, Nothing, Nothing)
 
             SetDataAdapterTransaction(_daDataPointTranslations, trn)
             _daDataPointTranslations.Update(_dtDataPointTranslations)

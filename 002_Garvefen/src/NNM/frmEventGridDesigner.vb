@@ -412,7 +412,7 @@ Public Class frmEventGridDesigner
         PropDetails.SelectedObject = myColumn.Definition.PropertySettings
         ' The property grid shows only the properties allowed by this column's attribute settings.
         ' ClearSelected sets BrowsableAttributes back to Nothing.
-        PropDetails.BrowsableAttributes = New AttributeCollection(New Attribute() {New isoPropertyGridFilterAttribute(myColumn.Definition.MyPropertyAttributeSettings)})
+        PropDetails.BrowsableAttributes = New System.ComponentModel.AttributeCollection(New Attribute() {New isoPropertyGridFilterAttribute(myColumn.Definition.MyPropertyAttributeSettings)})
 
         CurrentlySelectedObject = myColumn.Definition
     End Sub

@@ -122,7 +122,7 @@ Public Class frmInfantDepartmentTransfer
         Dim CurrentLoc_UpdatedOn? As DateTime = Nothing
         ' This can return Nothing. The current location ids then become empty strings, and an
         ' unchecked location is saved as "".
-        _CurrentLocHist = AdmissionData.LocationsHistories.Item(_MyCurrentDateTime)
+        _CurrentLocHist = AdmissionData.LocationsHistories.LocationsAsOf(_MyCurrentDateTime)
         If Not _CurrentLocHist Is Nothing Then
             lblFromLoc1.Text = _CurrentLocHist.LocationOneValueDescription
             CurrentLoc1ID = DbStr(_CurrentLocHist("CurrentLocation1ID"))

@@ -41,7 +41,7 @@ Public Class frmInfantReassign
         MyAdmissionDataForDates = AdmissionData.AdmissionDataForDates
         ' Nothing when no entry exists for this date. That decides whether the OR clauses are
         ' added and whether the combos are preset.
-        CurrentDayADFD = MyAdmissionDataForDates.Item(WorkingDate)
+        CurrentDayADFD = MyAdmissionDataForDates.AdmissionDataForDateAsOf(WorkingDate)
 
         'Add ability to pick NEO Specialists from the Attending list only.
         'Default will be true if the configuration item has not been defined.

@@ -285,7 +285,7 @@ Namespace NNM
             ' A closed edit state takes the new-record path: placeholder names, today's date and
             ' "Not Yet Specified" choices are filled in. The verification and Ballard buttons are
             ' disabled, and the verifications grid is not loaded.
-            If Me.currentInfant.EditMode = ADODB.adStateConstants.adStateClosed Then
+            If Me.currentInfant.EditMode = ConnectionState.Closed Then
                 Me.cmbBasisOfGestationalAge.Text = "Not Yet Specified"
                 Me.txtFirstName.Text = "Baby Girl"
                 Me.cmbDBGender.Text = "Female"

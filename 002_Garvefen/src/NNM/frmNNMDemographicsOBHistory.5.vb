@@ -374,7 +374,7 @@ Partial Public Class frmNNMDemographicsOBHistory
     Private Sub cmdClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdClose.Click
         ' With no edit in progress the reference is just dropped. Otherwise pending edits on each
         ' model are rejected so they are not left on currentInfant.
-        If currentInfant.EditMode = DBMode.None Then
+        If currentInfant.EditMode = NNMInfant.InfantEditMode.AddMode Then
             currentInfant = Nothing
         Else
             If currentInfant.InfantModel IsNot Nothing Then currentInfant.InfantModel.RejectChanges()

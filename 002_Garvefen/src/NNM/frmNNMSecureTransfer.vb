@@ -89,7 +89,7 @@ Public Class frmNNMSecureTransfer
             If ICLADO.EnsureCnOpen Then
                 Dim strSQL As String = "Select * from SecureFileTransferLog ORDER BY [TransmittedDateTime] Desc"
                 DtSent.Clear()
-                ICLADO.CreateDaAndFillDs(DaTransferred, strSQL, GenericADO.DaCommands.SelectCommand, True, DtSent, Nothing, False)
+                ICLADO.CreateDaAndFillDs(DaTransferred, strSQL, GenericADO.DaCommands.dacNone, True, DtSent, Nothing, False)
                 grdTransferred.SetDataBinding(DtSent.DefaultView, "", True)
             End If
         Catch ex As Exception

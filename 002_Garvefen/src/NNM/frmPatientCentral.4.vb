@@ -286,7 +286,7 @@ End Sub
         ' reminder count all read it.
         SetActiveAdmissionFromWorkingDateTime()
         EnableEverything()
-        BuildGrid()
+        BuildGrid(True)
         SetPatientInfoLabels()
         SetupButtonsAndMenusBasedOnPatientInfo()
         RefreshRemindersButton()

@@ -432,7 +432,7 @@ Public Class frmPatientNoteLines
 
     Private Sub mnuClearDiagnosisText_Click(sender As Object, e As EventArgs) Handles mnuClearDiagnosisText.Click
         Dim drv As DataRowView
-        Dim mdl As New mdlPatientNoteLines
+        Dim mdl As mdlPatientNoteLines
         Dim PatientNoteLineID As Integer
 
         ' A Row equal to Count is past the last line, where no note line exists.

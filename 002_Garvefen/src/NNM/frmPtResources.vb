@@ -238,6 +238,20 @@ Partial Public Class frmPtResources
         Call Garvefen.NNM.ShowNNMHelp(Me, "Patient_Education_Resources_Screen.htm")
     End Sub
 
+    ''' <summary>
+    ''' The file button of a resource row: the chosen file becomes the row's path, and its name the
+    ''' description when none is typed. Called with Nothing for a row just added.
+    ''' </summary>
+    Private Sub grdResources_ButtonClick(ByVal sender As Object, ByVal e As ColEventArgs)
+        Using dlg As New OpenFileDialog
+            If dlg.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            grdResources("ResourceFilePath") = dlg.FileName
+            If GenericADO.DbStr(grdResources("ResourceDescription")) = "" Then
+                grdResources("ResourceDescription") = Path.GetFileNameWithoutExtension(dlg.FileName)
+            End If
+        End Using
+    End Sub
+
     Private Sub grdResources_Click(sender As Object, e As EventArgs) Handles grdResources.Click
 
     End Sub

@@ -11,7 +11,7 @@ Public Class mdlCounty
     Public Shared Function GetCounty(ByVal CountyID As String) As mdlCounty
         ' Returns Nothing, not an error, when no CountyCodes row has this ID; callers must check
         ' for Nothing.
-        Dim DataSeed As ModelDataSeed = ModelDataSeed.GetEntrySeedWhereNoRecordFoundIsOK("CountyCodes", "CountyID = " & SQLStr(CountyID))
+        Dim DataSeed As ModelDataSeed = ModelDataSeed.GetEntrySeedWhereNoRecordFoundIsOK("CountyCodes", "CountyID = " & SQLStr(CountyID), Nothing)
         If IsNothing(DataSeed) Then Return Nothing 'No County record found
 
         Return New mdlCounty(DataSeed)

@@ -206,7 +206,7 @@ Namespace NNM
                 Dim dt As DataTable = Nothing
                 ' The load uses the screen connection's current transaction, so detail reads and
                 ' writes share that transaction.
-                CreateDaAndFillDs(da, screen.Connection, sSQL, GenericADO.DaCommands.All, True, dt, CnGetTransaction(screen.Connection), False)
+                CreateDaAndFillDs(da, screen.Connection, sSQL, GenericADO.DaCommands.dacAll, True, dt, CnGetTransaction(screen.Connection), False)
                 Return New CustomFieldDrugScreen(dt, da, screen)
 
             End Function

@@ -264,7 +264,7 @@ Public Class mstInfantDepartmentStays : Inherits mstPTDataBase
    Public ReadOnly Property FirstDepartmentStay() As mdlInfantDepartmentStay
       Get
          If Me.Count > 0 Then
-            Return Me.Item(0)
+            Return Me.Entry(0)
          Else
             Return Nothing
          End If
@@ -275,7 +275,7 @@ Public Class mstInfantDepartmentStays : Inherits mstPTDataBase
    Public ReadOnly Property LastDepartmentStay() As mdlInfantDepartmentStay
       Get
          If Me.Count > 0 Then
-            Return Me.Item(Me.Count - 1)
+            Return Me.Entry(Me.Count - 1)
          Else
             Return Nothing
          End If

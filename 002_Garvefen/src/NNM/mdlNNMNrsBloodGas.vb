@@ -15,8 +15,8 @@ Public Class mdlNNMNrsBloodGas
     Protected Overrides Sub SetDefaultValues()
         MyBase.SetDefaultValues()
         ' New entries start unrevised, which matches the revised = 0 filter the list loads with.
-        set_FieldInt("Revision", 0)
-        set_FieldBool("Revised", False)
+        FieldInt("Revision") = 0
+        FieldBool("Revised") = False
     End Sub
 
     Public Overrides ReadOnly Property AuditExcludedColumns() As System.Collections.Generic.List(Of String)

@@ -22,7 +22,7 @@ Partial Public Class mdlNoteLineCodes
                                     "as MyJobCategories on MyJobCategories.StaffTypeID = StaffTypes.StaffTypeID " & _
                                     "Where StaffTypes.Active <> 0 order by Description"
 
-        CreateDaAndFillDs(Da, Connection, strSelect, DaCommands.DaSelect, True, Dt, CnGetTransaction(Connection), False)
+        CreateDaAndFillDs(Da, Connection, strSelect, DaCommands.dacNone, True, Dt, CnGetTransaction(Connection), False)
         Dim MyAuthorizedJobCategories As New CustomFieldJobCategories(Dt, Da)
         AddCustomField("AuthorizedJobCategories", MyAuthorizedJobCategories)
     End Sub

@@ -85,7 +85,7 @@ Public Class mdlPregnancy
             Dim DA As Common.DbDataAdapter = Nothing
             ' The select runs inside the connection's current transaction, so rows written earlier
             ' in that transaction are visible.
-            GenericADO.CreateDaAndFillDs(DA, preg.Connection, "SELECT * FROM InfMaternalScreens WHERE PregnancyID = " & CStr(preg.FieldInt("PregnancyID")) & " AND OrgID = " & GenericADO.SQLStr(preg.FieldStr("OrgID")), GenericADO.DaCommands.SelectOnly, True, DT, GenericADO.CnGetTransaction(preg.Connection), False)
+            GenericADO.CreateDaAndFillDs(DA, preg.Connection, "SELECT * FROM InfMaternalScreens WHERE PregnancyID = " & CStr(preg.FieldInt("PregnancyID")) & " AND OrgID = " & GenericADO.SQLStr(preg.FieldStr("OrgID")), GenericADO.DaCommands.dacNone, True, DT, GenericADO.CnGetTransaction(preg.Connection), False)
             Return New CustomFieldMaternalScreens(DT, DA, preg)
         End Function
 
@@ -123,7 +123,7 @@ Public Class mdlPregnancy
         Public Shared Function Create(preg As mdlPregnancy, TableName As String) As CustomFieldPregMultiSelect
             Dim DT As DataTable = Nothing
             Dim DA As Common.DbDataAdapter = Nothing
-            GenericADO.CreateDaAndFillDs(DA, preg.Connection, "SELECT * FROM " & TableName & " WHERE PregnancyID = " & CStr(preg.FieldInt("PregnancyID")) & " AND OrgID = " & GenericADO.SQLStr(preg.FieldStr("OrgID")), GenericADO.DaCommands.SelectOnly, True, DT, GenericADO.CnGetTransaction(preg.Connection), False)
+            GenericADO.CreateDaAndFillDs(DA, preg.Connection, "SELECT * FROM " & TableName & " WHERE PregnancyID = " & CStr(preg.FieldInt("PregnancyID")) & " AND OrgID = " & GenericADO.SQLStr(preg.FieldStr("OrgID")), GenericADO.DaCommands.dacNone, True, DT, GenericADO.CnGetTransaction(preg.Connection), False)
             Return New CustomFieldPregMultiSelect(DT, DA, preg)
         End Function
 

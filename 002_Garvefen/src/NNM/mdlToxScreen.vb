@@ -6,7 +6,7 @@ Public Class mdlToxScreen
     Public Shared Function GetToxScreen(ByVal ToxScreenCodeID As String) As mdlToxScreen
         Dim oSeed As ModelDataSeed
         oSeed = ModelDataSeed.GetEntrySeedWhereNoRecordFoundIsOK( _
-        "ToxScreenCodes", "ToxScreenCodeID = " & GenericADO.SQLStr(ToxScreenCodeID))
+        "ToxScreenCodes", "ToxScreenCodeID = " & GenericADO.SQLStr(ToxScreenCodeID), Nothing)
         ' A missing record is expected here, so callers get Nothing and must check for it.
         If IsNothing(oSeed) Then
             Return Nothing

@@ -102,7 +102,7 @@ Public Class mdlLocationsHistory : Inherits mdlPTDataBase
 
     Public Overrides Function ValidateEntryForCommit() As Boolean
         If Not MyBase.ValidateEntryForCommit() Then Return False
-        Dim PInf As GarveFenNNM.NNMInfant = Me.Infant
+        Dim PInf As NNMInfant = Me.Infant
         ' The discharge check runs before any field check, so a discharged admission fails with
         ' this message only. SkipDischargeCheck bypasses it.
         If Not Me._SkipDischargeCheck AndAlso PInf.ActiveAdmission.IsDischarged Then
@@ -176,7 +176,7 @@ Public Class mdlLocationsHistory : Inherits mdlPTDataBase
     End Function
 
     Public Overrides Function ValidateEntryForDelete() As Boolean
-        Dim PInf As GarveFenNNM.NNMInfant = Me.Infant
+        Dim PInf As NNMInfant = Me.Infant
 
         If Not MyBase.ValidateEntryForDelete() Then Return False
 
@@ -271,7 +271,7 @@ Public Class mstLocationsHistorys : Inherits mstPTDataBase
         Get
             ' This is the earliest transfer, given the ascending order from Fill.
             If Me.Count > 0 Then
-                Return Me.Item(0)
+                Return Me.Entry(0)
             Else
                 Return Nothing
             End If
@@ -291,7 +291,7 @@ Public Class mstLocationsHistorys : Inherits mstPTDataBase
             Dim i As Integer
 
             For i = 0 To Me.Count - 1
-                Dim testDR As mdlLocationsHistory = Me.Item(i)
+                Dim testDR As mdlLocationsHistory = Me.Entry(i)
                 If Not testDR.DataDateTime Is Nothing Then
                     If testDR.DataDateTime <= AsOfDate Then
                         'If the next row's date is later, go ahead and exit
@@ -299,7 +299,7 @@ Public Class mstLocationsHistorys : Inherits mstPTDataBase
                         If i + 1 = Me.Count Then
                             Return testDR
                         Else
-                            Dim LHItemNext As mdlLocationsHistory = Me.Item(i + 1)
+                            Dim LHItemNext As mdlLocationsHistory = Me.Entry(i + 1)
                             If Not LHItemNext.DataDateTime Is Nothing Then
                                 If LHItemNext.DataDateTime <= AsOfDate Then
                                     'Keep going
