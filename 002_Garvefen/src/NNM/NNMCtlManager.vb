@@ -376,7 +376,7 @@ Public MustInherit Class CtlStrategy(Of T As Control)
     ' Without this typecast, the control defaults to the default value color
     ' for "enabled=false"
     If TypeOf Ctl Is C1TextBox Then
-      CType(Ctl, C1TextBox).BackColor = BackColor
+      CType(CObj(Ctl), C1TextBox).BackColor = BackColor
     Else
       Ctl.BackColor = BackColor
     End If
