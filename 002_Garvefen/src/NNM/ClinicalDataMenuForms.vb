@@ -259,6 +259,31 @@ Public Class FrmBallardTool
     Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
         MyBase.New(New MstBallardTool(Infant), "frmBallardTool", WorkingDateTime, "New Ballard Score")
     End Sub
+
+    ''' <summary>
+    ''' True when the entry on screen is the infant's latest Ballard entry.
+    ''' </summary>
+    Public ReadOnly Property OnMostRecentBallard As Boolean
+        Get
+            Return CurrentExam IsNot Nothing AndAlso Exams.AbsolutePosition = Exams.Count - 1
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The gestational age the entry on screen scores: the sum of its neuromuscular and physical
+    ''' scores, through the Ballard table.
+    ''' </summary>
+    Public ReadOnly Property TotalGestAge As String
+        Get
+            If CurrentExam Is Nothing Then Return ""
+            Dim total As Integer = 0
+            For Each fld As String In New String() {"Posture", "SquareWindow", "ArmRecoil", "PoplitealAngle", "ScarfSign", "HeelToEar", _
+                                                    "Skin", "Lanugo", "PlantarSurface", "Breast", "EyeEar", "GenitalsMale", "GenitalsFemale"}
+                total += DbInt(CurrentExam.Field(fld))
+            Next
+            Return clsBallardTool.Get_Gestational_Age(total)
+        End Get
+    End Property
 End Class
 
 End Namespace

@@ -659,4 +659,43 @@ Public Class frmNNMFamilyHealthHistory
     End Sub
 End Class
 
+''' <summary>
+''' Picks a user (a medical staff member); SelectedUserID holds the chosen ID, or "" when none.
+''' </summary>
+Public Class frmSelectUser
+    Inherits Form
+
+    Friend ReadOnly grdUsers As New DataGridView
+    Friend ReadOnly cmdOK As New Button
+    Friend ReadOnly cmdCancel As New Button
+
+    Public Property SelectedUserID As String = ""
+
+    Public Sub New()
+        Text = "Select User"
+        ClientSize = New Size(480, 360)
+        StartPosition = FormStartPosition.CenterParent
+        grdUsers.Dock = DockStyle.Fill
+        grdUsers.ReadOnly = True
+        grdUsers.AllowUserToAddRows = False
+        grdUsers.SelectionMode = DataGridViewSelectionMode.FullRowSelect
+        Dim buttons As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .Height = 36, .FlowDirection = FlowDirection.RightToLeft}
+        cmdCancel.Text = "Cancel"
+        cmdCancel.DialogResult = DialogResult.Cancel
+        cmdOK.Text = "OK"
+        CancelButton = cmdCancel
+        buttons.Controls.AddRange(New Control() {cmdCancel, cmdOK})
+        Controls.Add(grdUsers)
+        Controls.Add(buttons)
+        AddHandler cmdOK.Click, AddressOf cmdOK_Click
+        grdUsers.DataSource = ClinicalSql.FillTable("SELECT MedicalStaffID, LastName, FirstName FROM MedicalStaff ORDER BY LastName, FirstName")
+    End Sub
+
+    Private Sub cmdOK_Click(ByVal sender As Object, ByVal e As EventArgs)
+        If grdUsers.CurrentRow Is Nothing Then Exit Sub
+        SelectedUserID = DbStr(CType(grdUsers.CurrentRow.DataBoundItem, DataRowView).Row("MedicalStaffID"))
+        DialogResult = DialogResult.OK
+    End Sub
+End Class
+
 End Namespace

@@ -42,7 +42,7 @@ Public Class FNCalcs
             Me.FeedDateTime = feedDateTime
             ' Age is counted from the feed's date with the time dropped. DOL adds 1, so a feed on
             ' the birth date has age 0 and DOL 1.
-            Me.FeedAge = DateDiff(DateInterval.Day, Infant.BirthDate, feedDateTime.Date)
+            Me.FeedAge = DateDiff(DateInterval.Day, Infant.BirthDate.Value, feedDateTime.Date)
             Me.FeedDOL = Me.FeedAge + 1
             Me.FeedPMA = Garvefen.NNM.modFNMisc.PMAstring(Infant.GestationalAgeTotalDays, Infant.BirthDate, feedDateTime.Date) 'weeks 
             Me.FeedDiet = feedDiet
@@ -62,7 +62,7 @@ Public Class FNCalcs
     Public Class IVOccurance
         Public Sub New(ByVal IVDate As DateTime, ByVal Infant As Garvefen.NNM.NNMInfant, ByVal IVAmount As Double, ByVal IVAmountPerKg As Double, ByVal IVComponents As String, ByVal IVProteinGrams As Double, ByVal IVProteinGramsPerKg As Double, ByVal IVLipidGrams As Double, ByVal IVLipidGramsPerKg As Double)
             Me.IVDate = IVDate
-            Me.IVAge = DateDiff(DateInterval.Day, Infant.BirthDate, IVDate)
+            Me.IVAge = DateDiff(DateInterval.Day, Infant.BirthDate.Value, IVDate)
             Me.IVDOL = Me.IVAge + 1
             Me.IVPMA = Garvefen.NNM.modFNMisc.PMAstring(Infant.GestationalAgeTotalDays, Infant.BirthDate, IVDate) 'weeks 
             Me.IVAmount = IVAmount
@@ -135,7 +135,7 @@ Public Class FNCalcs
     Public Class ReGainBW
         Public Sub New(ByVal RegainBWDate As DateTime, ByVal Infant As Garvefen.NNM.NNMInfant)
             Me.RegainBWDate = RegainBWDate
-            Me.RegainBWAge = DateDiff(DateInterval.Day, Infant.BirthDate, RegainBWDate)
+            Me.RegainBWAge = DateDiff(DateInterval.Day, Infant.BirthDate.Value, RegainBWDate)
             Me.RegainBWDOL = Me.RegainBWAge + 1
             Me.RegainBWPMA = Garvefen.NNM.modFNMisc.PMAstring(Infant.GestationalAgeTotalDays, Infant.BirthDate, RegainBWDate) 'weeks 
         End Sub
@@ -1120,7 +1120,7 @@ Public Class FNCalcs
     Private Sub DoIntakeCalculations()
         If IntakeCalculationsDone = False Then
             ' Age is whole days from birth to the window's start date; DOL adds 1.
-            Me._AgeAtStartDate = DateDiff(DateInterval.Day, Infant.BirthDate, StartDateTime.Date)
+            Me._AgeAtStartDate = DateDiff(DateInterval.Day, Infant.BirthDate.Value, StartDateTime.Date)
             _DOLAtStartDate = _AgeAtStartDate + 1
             _PMAAtStartDate = modFNMisc.PMAstring(Infant.GestationalAgeTotalDays, Infant.BirthDate, StartDateTime.Date)
             ' The two left joins only tag rows. BreastClassifier is non-null when the feeding

@@ -109,7 +109,7 @@ Public Class FlowsheetXMLExport
     ''' <param name="drTabDefinitions">The tab definition.</param>
     ''' <param name="dtGridColumnDefinitions">The column definitions of the tab.</param>
     Private Sub GenTabLines(ByVal drTabDefinitions As DataRow, ByVal dtGridColumnDefinitions As DataTable)
-        Dim SQLNow As String = ICLADO.SQLServerDateTime()
+        Dim SQLNow As String = CStr(ICLADO.SQLServerDateTime())
         Dim strPrimaryTable As String = ""
         strPrimaryTable = CStr(GenericADO.DbStr(drTabDefinitions("PrimaryTable")))
 

@@ -15,7 +15,7 @@ Public Class GridViewDataSrcFsCodes
 
 		' ToTable returns a new copy on every call. Columns are renamed to the CodeID, Description
 		' and SortOrder names the strategies read.
-		Dim Dt As System.Data.DataTable = Flowsheet.NursingFlowsheetCodes.GetFlowsheetCodes(_codeType).ToTable()
+		Dim Dt As System.Data.DataTable = Flowsheet.NursingFlowsheetCodes.GetFlowsheetCodes(_codeType, True).ToTable()
 
 		Dt.Columns("NursingFlowSheetCodeID").ColumnName = "CodeID"
 		Dt.Columns("CodeDescription").ColumnName = "Description"

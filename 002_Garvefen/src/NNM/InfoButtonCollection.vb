@@ -145,7 +145,7 @@ Namespace NNM
         Private Sub Show(ByVal CodeSystemOID As String, ByVal CodeOID As String, ByVal Desciption As String)
             ' The privilege check runs before any URL is built; below Read, the user is only shown
             ' the denial.
-            If NNMPrivileges.GetNNMPrivilegeLevel("InfoButton") < NNMPrivLevel.Read Then
+            If NNMPrivileges.GetNNMPrivilegeLevel("InfoButton") < UserRoles.NNMPrivilegeSecuirtyLevel.ReadOnlyLevel Then
                 NNMPrivileges.DisplayPermissionDenied("InfoButton")
                 Return
             End If

@@ -1058,7 +1058,7 @@ Public Class MeasuresGenerator
                         ' The NeoData path needs an open NeoData connection and a version check
                         ' passing in both directions before any ID is mapped. Either failure
                         ' throws, ends in the prompt, and returns 0 with nothing cached.
-                        If EnsureNdCnOpen("", GetConnection, NDInterop.NdCn) = True Then
+                        If EnsureNdCnOpen("", GetConnection, NDInterop.NdCn, "") = True Then
                             Dim failureMsg As String = ""
                             If BidirectionalVersionCheck(NDInterop.NdCn, GarvefenAppsEnum.appNeodata, GarvefenAppsEnum.appNNM, failureMsg) = True Then
                                 Dim ndPatientID As Integer
@@ -1154,12 +1154,12 @@ Public Class MeasuresGenerator
             If Not rpt.Load(NNMConfig.NNMConfigItem("SQLServerReportsFolder") & "\MeasuresReport.rpt") Then
                 MsgBox(rpt.ErrorMsg, , "Report Error") : Exit Sub
             End If
-            rpt.SetAuditingParams(CrystalReportAuditTypeEnum.NoAuditing)
-            rpt.SetCommonFormulaFields()
+            rpt.SetAuditingParams(CrystalReportAuditTypeEnum.NoAuditing, Nothing, "")
+            rpt.SetCommonFormulaFields(Nothing)
             ' ReportDetailsText is evaluated here. For an unknown stage it throws, and the prompt
             ' below replaces the preview.
             rpt.SetFormulaField("ReportDetails", SQLStr(ReportDetailsText))
-            rpt.ShowPrintPreview()
+            rpt.ShowPrintPreview(Nothing, True, True)
         Catch ex As Exception
             GenericErrorPrompt(ex, "")
         End Try

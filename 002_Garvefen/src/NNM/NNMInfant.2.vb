@@ -1041,17 +1041,17 @@ Partial Public Class NNMInfant
         ''' </summary>
         Public ReadOnly Property DoctorPrimaryOBFirstName() As String
             Get
-                Return GenericADO.DbStr(NNMMedStaff.GetMedicalStaffEntry(Me.DoctorIDPrimaryOB).FieldObj("FirstName"))
+                Return GenericADO.DbStr(NNMMedStaff.GetMedicalStaffEntry(Me.DoctorIDPrimaryOB).Item("FirstName"))
             End Get
         End Property
         Public ReadOnly Property DoctorPrimaryOBMiddleName() As String
             Get
-                Return GenericADO.DbStr(NNMMedStaff.GetMedicalStaffEntry(Me.DoctorIDPrimaryOB).FieldObj("MiddleName"))
+                Return GenericADO.DbStr(NNMMedStaff.GetMedicalStaffEntry(Me.DoctorIDPrimaryOB).Item("MiddleName"))
             End Get
         End Property
         Public ReadOnly Property DoctorPrimaryOBLastName() As String
             Get
-                Return GenericADO.DbStr(NNMMedStaff.GetMedicalStaffEntry(Me.DoctorIDPrimaryOB).FieldObj("LastName"))
+                Return GenericADO.DbStr(NNMMedStaff.GetMedicalStaffEntry(Me.DoctorIDPrimaryOB).Item("LastName"))
             End Get
         End Property
 

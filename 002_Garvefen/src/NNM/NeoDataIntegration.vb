@@ -8,7 +8,7 @@ Namespace NNM
 Module NeoDataIntegration
 
 	Public Sub LaunchNeoData(infant As NNMInfant, workingDate As DateTime)
-		If NNMPrivileges.GetNNMPrivilegeLevel("Neodata") <= LevelDenied Then
+		If NNMPrivileges.GetNNMPrivilegeLevel("Neodata") <= UserRoles.NNMPrivilegeSecuirtyLevel.NoAccessLevel Then
 			NNMPrivileges.DisplayPermissionDenied("Neodata")
 			Exit Sub
 		End If
@@ -44,7 +44,7 @@ Module NeoDataIntegration
 	End Sub
 
 	Public Sub ShowNDDiags(infant As NNMInfant, workingDate As DateTime)
-		If NNMPrivileges.GetNNMPrivilegeLevel("NeoDataDiagnoses") <= LevelDenied Then
+		If NNMPrivileges.GetNNMPrivilegeLevel("NeoDataDiagnoses") <= UserRoles.NNMPrivilegeSecuirtyLevel.NoAccessLevel Then
 			NNMPrivileges.DisplayPermissionDenied("NeoDataDiagnoses")
 			Exit Sub
 		End If

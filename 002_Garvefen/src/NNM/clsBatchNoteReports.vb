@@ -1082,7 +1082,7 @@ Public Class clsBatchNoteReports
         If Me.OutputType = BatchNoteReportOutputEnum.MDM AndAlso Me.NotePreview = False Then
             ' Privilege levels ranked below nplDepartmentManager are refused for a real send. A
             ' preview skips the check.
-            If NNMPrivileges.GetNNMPrivilegeLevel("SendOutboundDocument") < NNMPrivilegeLevelEnum.nplDepartmentManager Then
+            If NNMPrivileges.GetNNMPrivilegeLevel("SendOutboundDocument") < UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel Then
                 NNMPrivileges.DisplayPermissionDenied("SendOutboundDocument")
                 Return False
             End If

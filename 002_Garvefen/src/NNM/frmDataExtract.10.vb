@@ -297,7 +297,7 @@ Partial Public Class frmDataExtract
         For Each row As DataRow In _dtInfantProblems.Rows
             ' Day of life counts the birth date as day 1, so a problem identified the day after
             ' birth gets 2.
-            _OnsetDayOfLife = DateDiff(DateInterval.Day, Infant.BirthDate, DbDate(row.Item("IdentifiedDateTime")).Date) + 1
+            _OnsetDayOfLife = DateDiff(DateInterval.Day, Infant.BirthDate.Value, DbDate(row.Item("IdentifiedDateTime")).Date) + 1
             row.Item("OnsetDayOfLife") = _OnsetDayOfLife
 
             ' Rows without a stage or grade still get their onset day but are left out of the
@@ -383,7 +383,7 @@ NextDiagnosis:
             _OnsetDayOfLife = -1
             If dt.Rows.Count > 0 Then
                 row = dt.Rows(0)
-                _OnsetDayOfLife = DateDiff(DateInterval.Day, Infant.BirthDate, DbDate(row.Item("IdentifiedDateTime")).Date) + 1
+                _OnsetDayOfLife = DateDiff(DateInterval.Day, Infant.BirthDate.Value, DbDate(row.Item("IdentifiedDateTime")).Date) + 1
                 CreateSimpleDataPoint(_AltAbbreviation, _OnsetDayOfLife.ToString, "string", Nothing)
             End If
         End If
@@ -526,7 +526,7 @@ NextDiagnosis:
                         dtRow = _dtDOLdays.NewRow()
                         dtRow.Item("CalendarDate") = tempDate
                         ' Birth date is day 1.
-                        dtRow.Item("DayOfLife") = DateDiff(DateInterval.Day, Infant.BirthDate, tempDate) + 1
+                        dtRow.Item("DayOfLife") = DateDiff(DateInterval.Day, Infant.BirthDate.Value, tempDate) + 1
                         _dtDOLdays.Rows.Add(dtRow)
 
                         tempDate = tempDate.AddDays(1)

@@ -43,7 +43,7 @@ Partial Public Class frmDischargeTasksView
         ' needed here.
         Load_Minutes()
 
-        If Me.SecurityLevel < UserRoles.NNMPrivilegeSecuirtyLevel.Standard Then
+        If Me.SecurityLevel < UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel Then
             cmdDeleteReminder.Enabled = False
             cmdAddReminder.Enabled = False
             cmdDeleteReminder.Enabled = False
@@ -57,7 +57,7 @@ Partial Public Class frmDischargeTasksView
 
         ' This check comes after the security-level block, so it can only disable the reminder
         ' buttons further. If it ran first, the Else branch above would turn them back on.
-        If NNMPrivileges.GetNNMPrivilegeLevel("frmReminders") < UserRoles.NNMPrivilegeSecuirtyLevel.Standard Then
+        If NNMPrivileges.GetNNMPrivilegeLevel("frmReminders") < UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel Then
             cmdDeleteReminder.Enabled = False
             cmdAddReminder.Enabled = False
             cmdDeleteReminder.Enabled = False
@@ -287,7 +287,7 @@ Partial Public Class frmDischargeTasksView
     Private Sub cmdReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdReport.Click
 
         ' Users below Minimum privilege for the report are refused before anything is loaded.
-        If NNMPrivileges.GetNNMPrivilegeLevel("DischPlanningReport") < UserRoles.NNMPrivilegeSecuirtyLevel.Minimum Then
+        If NNMPrivileges.GetNNMPrivilegeLevel("DischPlanningReport") < UserRoles.NNMPrivilegeSecuirtyLevel.ReadOnlyLevel Then
             NNMPrivileges.DisplayPermissionDenied("DischPlanningReport")
             Exit Sub
         End If

@@ -20,7 +20,7 @@ Public Class frmGroupNoteMaintain
         Me.OutlineID = OutlineID
     End Sub
     Private Sub frmGroupNoteMaintain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        If SecurityLevel < AccessLevel.AssignOption Then
+        If SecurityLevel < UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel Then
             Me.cmdOK.Enabled = False
             Me.cmdDelete.Enabled = False
         End If

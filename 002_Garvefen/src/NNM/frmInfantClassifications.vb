@@ -43,7 +43,7 @@ Partial Public Class frmInfantClassifications
 
     grdClassifications.SetDataBinding(_dtGrid, "", True)
 
-    If SecurityLevel < NNMEnums.SecurityLevels.FullAccess Then
+    If SecurityLevel < UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel Then
       grdClassifications.AllowUpdate = False
       cmdSaveAndClose.Enabled = False
       cmdClose.Text = "Close"
@@ -127,7 +127,7 @@ Partial Public Class frmInfantClassifications
       _daAssignedToPt.Update(_dtAssignedToPt)
       ICLADO.TransCommitChk(blnTranOverAll, tran)
       ' Clears the transaction from the adapter once it has been committed.
-      GenericADO.SetDataAdapterTransaction(_daAssignedToPt)
+      GenericADO.SetDataAdapterTransaction(_daAssignedToPt, Nothing)
       Me.Close()
 
     Catch exc As System.Data.DBConcurrencyException

@@ -9,7 +9,7 @@ Public Class frmLongTermProvidersEnterID
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
-        If SecurityLevel < SecurityLevelRefType.SecuritySuperUser Then
+        If SecurityLevel < UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel Then
             ' Only super users may create organizations; others can still pick and edit existing
             ' ones.
             cmdNew.Enabled = False

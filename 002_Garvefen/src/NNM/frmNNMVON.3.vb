@@ -698,7 +698,7 @@ Namespace NNM
                     End If
                     ' The transferring hospital is read from the first entry of the admissions
                     ' list.
-                    HospitalsID = GenericADO.DbStr(pt.Admissions(0).HospitalIDTransferedFrom)
+                    HospitalsID = GenericADO.DbStr(pt.Admissions.FirstAdmission.HospitalIDTransferedFrom)
 
                     'Look up the VON Center No of the hospital the patient was transferred from
                     If HospitalsID <> "" Then

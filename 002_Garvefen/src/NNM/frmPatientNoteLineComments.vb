@@ -54,7 +54,7 @@ Public Class frmPatientNoteLineComments
         RefreshCommentGroups()
         RefreshInfantProblems()
         'Make some controls invisible for read only users
-        If NNMPrivileges.GetNNMPrivilegeLevel("PatientNotes") < PrivilegeCode.FullAccess Then
+        If NNMPrivileges.GetNNMPrivilegeLevel("PatientNotes") < UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel Then
             Me.cmdInfantProblems.Enabled = False
             Me.cmdDeleteSelComm.Enabled = False
             Me.cmdDeletePatientComment.Enabled = False
@@ -585,7 +585,7 @@ Public Class frmPatientNoteLineComments
 #Region " Selectable Comment Groups "
 
     Private Sub cmdMaintainComment_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdMaintainComment.Click
-        If NNMPrivileges.GetNNMPrivilegeLevel("NoteCommentGroupsMe") < PrivilegeCode.ReadOnly Then
+        If NNMPrivileges.GetNNMPrivilegeLevel("NoteCommentGroupsMe") < UserRoles.NNMPrivilegeSecuirtyLevel.ReadOnlyLevel Then
             NNMPrivileges.DisplayPermissionDenied("NoteCommentGroupsMe")
             Return
         End If

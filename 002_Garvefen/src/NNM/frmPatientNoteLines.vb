@@ -65,7 +65,7 @@ Public Class frmPatientNoteLines
 
         'Set it up as read-only if they have add entry level privilege but their job category doesn't 
         'have auto-populate privilege
-        If NNMPrivileges.GetNNMPrivilegeLevel("PatientNotes") < NNMPrivileges.PrivilegeLevels.primAutopopulate Then
+        If NNMPrivileges.GetNNMPrivilegeLevel("PatientNotes") < UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel Then
             ' Hiding the code and diagnosis grids leaves nothing to drag in, so these users can
             ' still reorder lines but cannot add lines or attach diagnoses.
             grdInfantProblems.Visible = False

@@ -26,7 +26,7 @@ Public Class frmPatientNoteReport
         ' Both dates default to the SQL Server date, not the local clock, so the initial range is
         ' a single day.
         Dim dteToday As DateTime
-        dteToday = GarvefenADO.ICLADO.SQLServerDateTime
+        dteToday = ICLADO.SQLServerDateTime
 
         dtStartDate.Value = dteToday
         dtEndDate.Value = dteToday

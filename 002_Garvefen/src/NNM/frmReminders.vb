@@ -196,7 +196,7 @@ Public Class frmReminders
         End If
 
         'change to read only if indicated
-        If Me.SecurityLevel < UserRoles.NNMPrivilegeSecuirtyLevel.ReadWrite Then
+        If Me.SecurityLevel < UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel Then
             Me.cmdDelete.Enabled = False
             Me.cmdEdit.Enabled = False
             Me.cmdNew.Enabled = False

@@ -395,7 +395,7 @@ Public Class frmRemindersEnter
                 Entity.Field("RemindStaffTypeID") = Nothing
             Else
                 ' Reached only if none of the three buttons is checked.
-                ASSERT_NO_ENTRY()
+                Debug.Fail("No reminder recipient option is checked.")
             End If
         End Sub
 

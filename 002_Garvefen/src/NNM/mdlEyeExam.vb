@@ -29,7 +29,7 @@ Public Class mdlEyeExam
     Protected Overrides Sub SetDefaultValues()
         MyBase.SetDefaultValues()
         If DbBool(NNMConfigItem("EyeExamDefaultNormal")) Then
-            Dim OpthoCodes As DataView = NursingFlowsheetCodes.GetFlowsheetCodes("EyeExamDetails")
+            Dim OpthoCodes As DataView = NursingFlowsheetCodes.GetFlowsheetCodes("EyeExamDetails", True)
             Dim strNormal As String = ""
 
             For Each orow As DataRowView In OpthoCodes
@@ -53,7 +53,7 @@ Public Class mdlEyeExam
         ' Description and Result layout.
         _dtLDetails = _dtRDetails.Clone
 
-        Dim dvLExamCodes As DataView = NursingFlowsheetCodes.GetFlowsheetCodes("EyeExamDetails", , CCM(FieldStr("LDetailsNormal"), FieldStr("LDetailsAbnormal"), ","))
+        Dim dvLExamCodes As DataView = NursingFlowsheetCodes.GetFlowsheetCodes("EyeExamDetails", True, CCM(FieldStr("LDetailsNormal"), FieldStr("LDetailsAbnormal"), ","))
         Dim LNormalCodes() As String = FieldStr("LDetailsNormal").ToLower.Split(CChar(","))
         Dim LAbnormalCodes() As String = FieldStr("LDetailsAbnormal").ToLower.Split(CChar(","))
 
@@ -73,7 +73,7 @@ Public Class mdlEyeExam
             _dtLDetails.Rows.Add(cid, cd, drsult)
         Next
 
-        Dim dvRExamCodes As DataView = NursingFlowsheetCodes.GetFlowsheetCodes("EyeExamDetails", , CCM(FieldStr("RDetailsNormal"), FieldStr("RDetailsAbnormal"), ","))
+        Dim dvRExamCodes As DataView = NursingFlowsheetCodes.GetFlowsheetCodes("EyeExamDetails", True, CCM(FieldStr("RDetailsNormal"), FieldStr("RDetailsAbnormal"), ","))
         Dim RNormalCodes() As String = FieldStr("RDetailsNormal").ToLower.Split(CChar(","))
         Dim RAbnormalCodes() As String = FieldStr("RDetailsAbnormal").ToLower.Split(CChar(","))
 
@@ -163,7 +163,7 @@ Public Class mdlEyeExam
 
 
         '*** Do not allow exam date time to be after the current date time
-        If NDDateTime.DateAndTime(FieldDate("DataDate"), FieldDate("DataTime")) > CurDateTime(Connection) Then
+        If NDDateTime.DateAndTime(FieldDate("DataDate"), FieldDate("DataTime")) > NDDateTime.CurDateTime(Connection) Then
             SetError("Exam Date/Time cannot be in the future.")
             Err.FieldName = "DataDate"
             Return False

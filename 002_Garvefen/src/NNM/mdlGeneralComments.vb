@@ -31,7 +31,7 @@ Public Class mdlGeneralComments
 
         ' Don't allow date before birth date/time
         If DbDateTimeCombine(Me("DataDate"), Me("DataTime")) < Infant.BirthDateTime Then
-            SetError("Error Message", "Date/Time cannot be prior to the birth date/time, which is: " & Infant.BirthDateTime.ToStrISODateTimeFmt & ".", "DataDate")
+            SetError("Error Message", "Date/Time cannot be prior to the birth date/time, which is: " & Infant.BirthDateTime.Value.ToStrISODateTimeFmt & ".", "DataDate")
             Return False
         End If
 
@@ -40,7 +40,7 @@ Public Class mdlGeneralComments
             ' Edits to existing entries skip this check, so an older entry dated before the admit
             ' time can still be saved.
             If DbDateTimeCombine(Me("DataDate"), Me("DataTime")) < Infant.ActiveAdmission.AdmitDateTime.Value Then
-                SetError("Error Message", "Date/Time cannot be prior to the admit date/time, which is: " & Infant.ActiveAdmission.AdmitDateTime.ToStrISODateTimeFmt & ".", "DataDate")
+                SetError("Error Message", "Date/Time cannot be prior to the admit date/time, which is: " & Infant.ActiveAdmission.AdmitDateTime.Value.ToStrISODateTimeFmt & ".", "DataDate")
                 Return False
             End If
         End If

@@ -109,7 +109,7 @@ Public Class mdlInfantLiveBirth
 
             ' The possible duplicate check runs only when a new infant is inserted. Only the first
             ' matching infant is named, and answering Yes lets validation continue.
-            If CType(Infant, NNMInfant).EditMode = Enumerations.enumPXEditMode.INSERT_MODE Then
+            If CType(Infant, NNMInfant).EditMode = NNMInfant.InfantEditMode.AddMode Then
                 sSQL = "select Infants.*, InfantLiveBirths.BirthDate from Infants " &
                         " left outer join InfantLiveBirths on Infants.OrgID = InfantLiveBirths.OrgID " &
                         " and Infants.PatientID = InfantLiveBirths.PatientID " &
@@ -128,7 +128,7 @@ Public Class mdlInfantLiveBirth
                 End If
             End If
 
-            If CType(Infant, NNMInfant).EditMode = Enumerations.enumPXEditMode.INSERT_MODE Then
+            If CType(Infant, NNMInfant).EditMode = NNMInfant.InfantEditMode.AddMode Then
                 If IsDate(dbStr(Field("BirthTime"))) Then
                     dBirthDateTime = dbDateTimeCombine(Field("BirthDate"), Field("BirthTime"))
                     dsystemtime = SQLServerDateTime()

@@ -65,7 +65,7 @@ Namespace NNM
                 Dim dtFieldDate = Me.FieldDate("ApptDate")
 
                 If dtFieldDate < CType(Infant, NNMInfant).BirthDate Then
-                    Call SetError("Appointment date cannot be prior to the birth date which is " & Garvefen.NNM.ToStrISODateFmt(CType(Infant, NNMInfant).BirthDate.Value))
+                    Call SetError("Appointment date cannot be prior to the birth date which is " & ToStrISODateFmt(CType(Infant, NNMInfant).BirthDate.Value))
                     Err.FieldName = "ApptDate"
                     Return (False)
                 End If
@@ -74,7 +74,7 @@ Namespace NNM
                     dtFieldDate = NDDateTime.DateAndTime(Me.FieldDate("ApptDate"), Me.FieldDate("ApptTime"))
 
                     If dtFieldDate < CType(Infant, NNMInfant).BirthDateTime Then
-                        Call SetError("Appointment date cannot be prior to the birth date/time which is " & Garvefen.NNM.ToStrISODateTimeFmt(CType(Infant, NNMInfant).BirthDateTime.Value))
+                        Call SetError("Appointment date cannot be prior to the birth date/time which is " & ToStrISODateTimeFmt(CType(Infant, NNMInfant).BirthDateTime.Value))
                         Err.FieldName = "ApptDate"
                         Return (False)
                     End If
@@ -127,7 +127,7 @@ Namespace NNM
 
         Public Overrides Function Delete() As Boolean
             Dim Trans As IDbTransaction = Nothing, TransOpen As Boolean = False
-            Trans = Connection.CnGetTransaction()
+            Trans = CnGetTransaction(Connection)
             ' A transaction is begun, committed and rolled back here only when none is open;
             ' otherwise the caller's transaction is left to the caller.
             If Trans Is Nothing Then TransOpen = True : Trans = Connection.CnBeginTransaction()
@@ -151,7 +151,7 @@ Namespace NNM
                     Sql.AppendLine(" FROM   SupportServices ")
                     Sql.AppendLine(" WHERE  SupportServiceID = " & SQLStr(FieldStr("SupportServiceID")))
                     ' Runs inside the connection's current transaction, if there is one.
-                    Res = DbStr(ExecScalar(Connection, Sql.ToString, Connection.CnGetTransaction, False, 30))
+                    Res = DbStr(ExecScalar(Connection, Sql.ToString, CnGetTransaction(Connection), False, 30))
                     LastFk = FieldStr("SupportServiceID")
                 End If
                 Return Res

@@ -26,7 +26,7 @@ Public Class mdlMedLevel
 
 	Public ReadOnly Property MedLevelDetails() As DataTable
 		Get
-			Return CustomFieldData("MedLevelDetails")
+			Return Field("MedLevelDetails")
 		End Get
 	End Property
 

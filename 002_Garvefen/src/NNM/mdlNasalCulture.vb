@@ -5,6 +5,11 @@ Namespace NNM
 Public Class mdlNasalCulture
 	Inherits mdlPTDataBase
 
+	''' <summary>
+	''' Set when an administrator edits the entry; the date/time uniqueness is then left to the modelset.
+	''' </summary>
+	Public Property AdminMode As Boolean
+
 	Public Sub New(DataSeed As ModelDataSeed)
 		MyBase.New(DataSeed)
 		'ADD IN CUSTOM FIELDS
@@ -16,7 +21,7 @@ Public Class mdlNasalCulture
 	End Sub
 
 	Public Overrides Function ValidateEntryForCommit() As Boolean
-		Dim CHint = CHintCallerInfo() + ".ValidateEntryForCommit"
+		Dim CHint = Me.GetType().Name + ".ValidateEntryForCommit"
 
 		If Not MyBase.ValidateEntryForCommit() Then Return False
 		If Not Validate_FieldIsRequired("DataDate", "Date Drawn") Then Return False

@@ -3,7 +3,7 @@ Public Class mdlNoteComments
     Inherits mdlBase
 
     Public Sub New(ByVal Da As System.Data.Common.DbDataAdapter, ByVal Dr As System.Data.DataRow)
-        MyBase.New(GarvefenADO.ICLADO.GetConnection(), GarvefenAppsEnum.appNNM, NNMGlobals.CurrentUser.MedicalStaffID, Da, Dr)
+        MyBase.New(ICLADO.GetConnection(), GarvefenAppsEnum.appNNM, NNMGlobals.CurrentUser.MedicalStaffID, Da, Dr)
     End Sub
 
     ''' <summary>

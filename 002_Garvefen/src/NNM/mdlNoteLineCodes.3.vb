@@ -75,7 +75,7 @@ Partial Public Class mdlNoteLineCodes
 
                 ' Field name, old list and new list, each followed by a Chr(181) separator.
                 Dim prevAndnew As String = "AuthorizedJobCategories" & Chr(181) & prevvalue & Chr(181) & newvalue & Chr(181)
-                clsNNMAudit.AuditNNMCreateRecord(cn, tx, "NoteLineCodes", RecordID, strKey, UserID, "Chg", prevAndnew)
+                clsNNMAudit.AuditNNMCreateRecord(cn, tx, "NoteLineCodes", RecordID, strKey, UserID, "Chg", prevAndnew, 0, Nothing, Nothing)
             End If
 
             da.Update(dtucJobTypes)

@@ -104,12 +104,12 @@ Public Class mdlPhysicalExam
         ElseIf GenericADO.DbDateTimeCombine(Me("DataDate"), Me("DataTime")) > GenericADO.SQLServerDateTime(Connection) Then
             ' The future check compares against the SQL Server clock, not the workstation's.
             SetError("Error Message", "Date/Time cannot be in the future.", "DataDate")
-            GenericWin.Err.FieldName = "DataDate"
+            Err.FieldName = "DataDate"
             Return False
 
         ElseIf GenericADO.DbDateTimeCombine(Me("DataDate"), Me("DataTime")) < Infant.BirthDateTime Then
             SetError("Error Message", "Date/Time cannot be prior to the birth date/time, which is: " & Infant.BirthDateTime.Value.ToStrISODateTimeFmt & ".", "DataDate")
-            GenericWin.Err.FieldName = "DataDate"
+            Err.FieldName = "DataDate"
             Return False
 
             'Bug 37523

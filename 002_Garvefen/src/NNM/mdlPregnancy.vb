@@ -168,6 +168,16 @@ Public Class mdlPregnancy
 
     End Class
 
+    ''' <summary>
+    ''' The stored value of a date-or-yes choice: a date is kept, any other non-blank choice is stored
+    ''' as YesValue, and a blank one as Null.
+    ''' </summary>
+    Private Shared Function GetActualValueComboBox(ByVal Value As String, ByVal YesValue As String) As Object
+        If Trim(Value) = "" Then Return DBNull.Value
+        If IsDate(Value) Then Return Value
+        Return YesValue
+    End Function
+
 #Region " Commit "
     Public Overrides Function Commit() As Boolean
         ' Trimmed so a whitespace-only basis is stored blank.

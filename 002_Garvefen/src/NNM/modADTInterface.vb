@@ -609,7 +609,7 @@ Public Module modADTInterface
         Dim Output As New QuickAdmitData(infant)
         ' Configured defaults are set only for a brand new infant, so an existing patient's record
         ' is not reset.
-        If infant.EditMode = Garvefen.NNM.BaseADOEditMode.stNew Then Output.SetDefaultValues()
+        If infant.EditMode = NNMInfant.InfantEditMode.AddMode Then Output.SetDefaultValues()
 
         Return InitalizeQuickAdmitData(New InterfaceEnvData(Output, drADTData, ShowingQuickAdmitForm, UseTodayAsAdmit))
     End Function
