@@ -529,13 +529,8 @@ Partial Public Class FrmPatientCentral
         ' Privilege levels are ordered: NoAccess also loses viewing, and anything below
         ' CanEditAllData loses create, edit, copy, delete and revise.
         Dim sec As UserRoles.NNMPrivilegeSecuirtyLevel = NNMPrivileges.GetNNMPrivilegeLevel("PatientNotes")
-<<<<<<< ours
-        If sec = UserRoles.NNMPrivilegeSecuirtyLevel.NoAccess Then cmdViewNote.Enabled = False
-        If sec < UserRoles.NNMPrivilegeSecuirtyLevel.CanEditAllData Then
-=======
         If sec = UserRoles.NNMPrivilegeSecuirtyLevel.NoAccessLevel Then cmdViewNote.Enabled = False
         If sec < UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel Then
->>>>>>> theirs
             cmdNewNote.Enabled = False
             cmdEditNote.Enabled = False
             cmdCopyNote.Enabled = False
