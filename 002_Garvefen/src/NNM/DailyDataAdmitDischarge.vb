@@ -98,10 +98,22 @@ Public Class mstAdmissionDataForDate : Inherits mstPTDataBase
     ''' <summary>
     ''' This is the earliest entry that could have been possible entered in order 
     ''' </summary>
+    ''' <summary>
+    ''' The entry whose DataDate is the given day, or Nothing.
+    ''' </summary>
+    Public Overloads ReadOnly Property Item(ByVal ForDate As Date) As mdlAdmissionDataForDate
+        Get
+            For Each entry As mdlAdmissionDataForDate In Me
+                If entry.FieldDate("DataDate").Date = ForDate.Date Then Return entry
+            Next
+            Return Nothing
+        End Get
+    End Property
+
     Public ReadOnly Property FirstAdmissionDataForDate() As mdlAdmissionDataForDate
         Get
             If Me.Count > 0 Then
-                Return Me.Entry(0)
+                Return Me.Item(0)
             Else
                 Return Nothing
             End If
@@ -112,7 +124,7 @@ Public Class mstAdmissionDataForDate : Inherits mstPTDataBase
     Public ReadOnly Property LastAdmissionDataForDate() As mdlAdmissionDataForDate
         Get
             If Me.Count > 0 Then
-                Return Me.Entry(Me.Count - 1)
+                Return Me.Item(Me.Count - 1)
             Else
                 Return Nothing
             End If

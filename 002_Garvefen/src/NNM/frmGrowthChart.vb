@@ -15,7 +15,7 @@ Public Class frmGrowthChart
         MyBase.New(Infant, "frmGrowthChart")
         _chartType = ChartType
 
-        Me.Text = ChartTableName(ChartType) & " - " & Infant.FullName
+        Me.Text = ChartType.ToString & " Growth Chart - " & Infant.FullName
         Me.ClientSize = New Size(520, 480)
         lblInfant.Dock = DockStyle.Top
         lblInfant.Height = 40

@@ -1,8 +1,7 @@
 Namespace NNM
 ''' <summary>
-''' Growth reference curves: one table per measure (WeightChart, HeadCircChart, LengthChart), a row
-''' per Gender ('F', 'M' or 'B' for both) and post-menstrual Week with the Percent10, Percent50 and
-''' Percent90 values.
+''' The reference growth curves kept in the WeightChart, HeadCircChart and LengthChart tables (set up
+''' under Setup, Growth Charts): one row per week with its percentiles, for Gender F, M or B (both).
 ''' </summary>
 Public Module modGrowthChart
 
@@ -12,34 +11,31 @@ Public Module modGrowthChart
         Length
     End Enum
 
-    Public Function ChartTableName(ByVal ChartType As GrowthChartEnum) As String
-        Select Case ChartType
-            Case GrowthChartEnum.HeadCirc
-                Return "HeadCircChart"
-            Case GrowthChartEnum.Length
-                Return "LengthChart"
-            Case Else
-                Return "WeightChart"
-        End Select
-    End Function
-
     ''' <summary>
-    ''' Fills dtRefCurve with the curve for the gender, or for both genders where the gender has
-    ''' none. Returns False, with the missing chart named in strNeedGrowthChartData, when no rows
-    ''' are set up.
+    ''' Fills dtRefCurve with the chart's rows for the infant's gender, or with the rows for both
+    ''' genders when that gender has none. With no rows at all, strNeedGrowthChartData says which
+    ''' chart needs its data and False is returned.
     ''' </summary>
     Public Function GetReferenceCurve(ByVal ChartType As GrowthChartEnum, ByVal GenderCodeID As String, ByRef dtRefCurve As DataTable, ByRef strNeedGrowthChartData As String) As Boolean
-        Dim TableName As String = ChartTableName(ChartType)
-        dtRefCurve = ClinicalSql.FillTable("select * from " & TableName & " where Gender = @Gender order by Week", "@Gender", UCase(Trim(DbStr(GenderCodeID))))
-        If dtRefCurve.Rows.Count = 0 Then
-            dtRefCurve = ClinicalSql.FillTable("select * from " & TableName & " where Gender = 'B' order by Week")
-        End If
-        If dtRefCurve.Rows.Count = 0 Then
-            strNeedGrowthChartData = TableName
-            Return False
-        End If
-        strNeedGrowthChartData = ""
-        Return True
+        Dim tableName As String = ChartType.ToString & "Chart"
+        ICLADO.EnsureCnOpen()
+        For Each gender As String In {UCase(GenderCodeID), "B"}
+            dtRefCurve = New DataTable
+            Using cmd As IDbCommand = ICLADO.GetConnection.CreateCommand()
+                cmd.CommandText = "SELECT * FROM " & tableName & " WHERE Gender = @Gender ORDER BY Week"
+                cmd.Transaction = ICLADO.CnGetTransaction()
+                Dim param As IDbDataParameter = cmd.CreateParameter()
+                param.ParameterName = "@Gender"
+                param.Value = gender
+                cmd.Parameters.Add(param)
+                Using reader As IDataReader = cmd.ExecuteReader()
+                    dtRefCurve.Load(reader)
+                End Using
+            End Using
+            If dtRefCurve.Rows.Count > 0 Then Return True
+        Next
+        strNeedGrowthChartData = "The " & ChartType.ToString & " growth chart has no reference data.  Enter it under Setup, Growth Charts."
+        Return False
     End Function
 
 End Module
