@@ -1,0 +1,118 @@
+Imports System.Windows.Forms
+Imports Garvefen
+Imports Garvefen.NNM
+
+''' <summary>
+''' The clinical modules on the database that build.sh makes from the shipped schema on the SQL
+''' Server stand-in: an admission and its discharge through AdmissionData, a note copied through
+''' clsCreateNoteHelper and formatted by clsFormatNotes, and a clinical data menu form opened by name.
+''' </summary>
+Public Class ClinicalTests
+
+    Private Const UserID As String = "admin"
+    Private Const PatientID As Integer = 9001
+
+    Private Shared Function Connect() As String
+        Dim err As String = ""
+        Assert.True(ICLADO.CnCreateAndOpen(String.Format("Data Source=127.0.0.1,{0};Initial Catalog={1};User ID=sa;Password=x",
+                                                        Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"),
+                                                        Environment.GetEnvironmentVariable("SQLSTANDIN_DATABASE")), True, err), err)
+        NNMConfig.ClearCachedConfiguration()
+        NNMGlobals.CurrentUser = New NNMUser(UserID)
+        Return NNMConfig.NNMConfigItem("SiteOrgID")
+    End Function
+
+    Private Shared Sub Exec(ByVal sql As String)
+        Assert.True(ICLADO.ExecNonQuery(sql, True, ""))
+    End Sub
+
+    ''' <summary>A new infant born two days ago, with no admission.</summary>
+    Private Shared Function NewInfant(ByVal orgID As String) As NNMInfant
+        For Each t As String In {"InfantDischarges", "AdmissionDataForDate", "InfantDepartmentStays", "LocationsHistory", "AdmitData", "PatientNoteLines", "PatientNotes", "Bili", "Infants"}
+            Exec("DELETE FROM " & t & " WHERE PatientID = " & PatientID)
+        Next
+        Dim born As Date = Date.Today.AddDays(-2)
+        Exec("INSERT INTO Infants (OrgID, PatientID, MedicalRecordNumber, LastName, FirstName, GenderCodeID, BirthDate, BirthTime) VALUES (" &
+             GenericADO.SQLStr(orgID) & ", " & PatientID & ", 'MR9001', 'Test', 'Baby', 'F', " & GenericADO.SQLDate(born, True) & ", '1900-01-01 08:00')")
+        Return New NNMInfant(orgID, PatientID, "frminitialentry.load_patient_info")
+    End Function
+
+    ''' <summary>Admits the infant yesterday at 09:00 into the first department and returns the admission.</summary>
+    Private Shared Function Admit(ByVal infant As NNMInfant) As AdmissionData
+        Dim adm As AdmissionData = infant.Admissions.CreateAdmission()
+        adm.InfantAdmitModel("AdmitDate") = Date.Today.AddDays(-1)
+        adm.InfantAdmitModel("AdmitTime") = #9:00:00 AM#
+        adm.InfantAdmitModel("DoctorIDAdmit") = UserID
+        adm.InfantAdmitModel("DoctorIDPrimary") = UserID
+        Dim aux As AdmissionData.AuxilaryDataObj = adm.Admission_GetAuxData()
+        aux("DepartmentID") = ICLADO.ExecScalar("SELECT TOP 1 DepartmentID FROM Departments ORDER BY DepartmentID")
+        Assert.True(adm.Admission_ValidateForCommit(aux), If(adm.Err Is Nothing, "", adm.Err.Description))
+        Assert.True(adm.Admission_Commit(), If(adm.Err Is Nothing, "", adm.Err.Description))
+        Return adm
+    End Function
+
+    <Fact>
+    Public Sub AdmitReadBackAndDischarge()
+        Dim orgID As String = Connect()
+        Admit(NewInfant(orgID))
+
+        Dim infant As New NNMInfant(orgID, PatientID, "frminitialentry.load_patient_info")
+        Dim adm As AdmissionData = infant.Admissions.LastAdmission
+        Assert.Equal(Date.Today.AddDays(-1).AddHours(9), adm.AdmitDateTime.Value)
+        Assert.False(adm.IsDischarged)
+
+        adm.DischargeCreate()
+        adm.InfantDischargeModel("DischargeDate") = Date.Today
+        adm.InfantDischargeModel("DischargeTime") = #10:00:00 AM#
+        adm.InfantDischargeModel("DoctorIDDischarge") = UserID
+        adm.InfantDischargeModel("DischargeDispositionCodeID") = "Home"
+        Assert.True(adm.Discharge_ValidateForCommit() AndAlso adm.Discharge_Commit(), If(adm.Err Is Nothing, "", adm.Err.Description))
+
+        Dim reread As New NNMInfant(orgID, PatientID, "frminitialentry.load_patient_info")
+        Assert.True(reread.Admissions.LastAdmission.IsDischarged)
+        Assert.Equal(Date.Today.AddHours(10), reread.Admissions.LastAdmission.DischargeDateTime.Value)
+    End Sub
+
+    <Fact>
+    Public Sub CopiedNoteIsFormattedIntoItsLines()
+        Dim orgID As String = Connect()
+        Dim infant As NNMInfant = NewInfant(orgID)
+        Dim adm As AdmissionData = Admit(infant)
+        infant.ActiveAdmission = adm
+        Exec("INSERT INTO PatientNotes (OrgID, PatientID, AdmitID, NoteTypeID, NoteDate, NoteTime, DailyID, Revision, Revised, CreatedBy) VALUES (" &
+             GenericADO.SQLStr(orgID) & ", " & PatientID & ", " & adm.AdmitID & ", 'PROG', " & GenericADO.SQLDate(Date.Today, True) & ", '1900-01-01 11:00', 1, 0, 0, 'admin')")
+        Dim oldID As Integer = CInt(ICLADO.ExecScalar("SELECT MAX(PatientNoteID) FROM PatientNotes WHERE PatientID = " & PatientID))
+        Exec("INSERT INTO PatientNoteLines (OrgID, PatientID, PatientNoteID, ProblemNumber, NoteLineCodeID, NoteLineText) VALUES (" &
+             GenericADO.SQLStr(orgID) & ", " & PatientID & ", " & oldID & ", 1, 'RESP', 'Breathing comfortably in room air')")
+
+        Dim helper As New clsCreateNoteHelper(infant, Date.Today.AddHours(11))
+        Dim newID As Integer = helper.CopyNoteHelper(oldID, False, "PROG", Date.Today, #11:30:00 AM#, Date.Today, #12:00:00 AM#, Date.Today, #11:30:00 AM#, UserID)
+        Assert.True(newID > oldID)
+
+        Dim fmt As New clsFormatNotes(infant, newID)
+        fmt.Format_Note()
+        Assert.Contains(fmt.GetContent(), Function(l) l.LineText.Contains("Breathing comfortably in room air"))
+    End Sub
+
+    <Fact>
+    Public Sub ClinicalDataMenuOpensAFormByName()
+        Dim orgID As String = Connect()
+        Dim infant As NNMInfant = NewInfant(orgID)
+        infant.ActiveAdmission = Admit(infant)
+        Dim opened As String = ""
+        Using owner As New Form, t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       If TypeOf f Is frmNNMClinicalEntry Then
+                                           opened = f.GetType().Name
+                                           f.Close()
+                                       End If
+                                   Next
+                               End Sub
+            t.Start()
+            ClinicalDataMenu.CallFormByName(owner, "frmBili", New Object() {infant, Date.Today.AddHours(12)})
+        End Using
+        Assert.Equal("frmBili", opened)
+    End Sub
+
+End Class
