@@ -254,6 +254,14 @@ Public Class frmAdmitHistoryText
     End Sub
 End Class
 
+Public Class frmNNMNrsWeight
+    Inherits frmNNMClinicalEntry
+    Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
+        MyBase.New(New mstInfantEntries(Infant, "Vitals", "DataDate + DataTime", Function(s) New mdlNNMVitals(s)), _
+                   "frmNrsWeight", WorkingDateTime, "Weight")
+    End Sub
+End Class
+
 Public Class FrmBallardTool
     Inherits frmNNMClinicalEntry
     Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
