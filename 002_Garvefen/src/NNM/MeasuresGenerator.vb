@@ -586,10 +586,10 @@ Public Class MeasuresGenerator
                         ' unset StartDate or EndDate drops that bound. With neither set, every
                         ' admission counts.
                         If StartDate > Nothing Then
-                            WhereClause = CCM(WhereClause, "AdmitDate >= " & SQLDate(StartDate), " AND ")
+                            WhereClause = CCM(WhereClause, "AdmitDate >= " & SQLDate(StartDate, True), " AND ")
                         End If
                         If EndDate > Nothing Then
-                            WhereClause = CCM(WhereClause, "AdmitDate <= " & SQLDate(EndDate), " AND ")
+                            WhereClause = CCM(WhereClause, "AdmitDate <= " & SQLDate(EndDate, True), " AND ")
                         End If
 
                         Dim Dt As DataTable = Nothing

@@ -96,7 +96,7 @@ Partial Public Class clsFormatNotes
              SQLStr(Infant.OrgID) & _
              " and AdmitID = " & SQLInt(Infant.ActiveAdmission.AdmitID) & _
              " and PatientID = " & SQLInt(Infant.PatientID) & _
-             "  and DataDate = " & SQLDateTime(DataRetrievalEndDateTime.Date) & _
+             "  and DataDate = " & SQLDateTime(DataRetrievalEndDateTime.Date, True) & _
              " order by datadate desc, datatime desc"
 
         Dim dtVitals As DataTable = Nothing
@@ -144,8 +144,8 @@ Partial Public Class clsFormatNotes
             " and PatientID = " & SQLInt(Infant.PatientID) & _
             " and AdmitID = " & SQLInt(Infant.ActiveAdmission.AdmitID) & _
             " and PerformedByStaffID = " & SQLStr(drPatientNotes.Item("CreatedForUserID")) & _
-            " and DataDate + DataTime > = " & SQLDateTime(NoteDateTime.AddDays(-1)) & _
-            " and DataDate + DataTime <= " & SQLDateTime(NoteDateTime) & _
+            " and DataDate + DataTime > = " & SQLDateTime(NoteDateTime.AddDays(-1), True) & _
+            " and DataDate + DataTime <= " & SQLDateTime(NoteDateTime, True) & _
             " order by datadate desc, datatime desc"
 
         Dim dtPhysicalExam As DataTable = Nothing
@@ -238,8 +238,8 @@ Partial Public Class clsFormatNotes
                         "where orgid = " & SQLStr(Infant.OrgID) & _
                         " and PatientID = " & SQLInt(Infant.PatientID) & " and AdmitID = " & SQLInt(Infant.ActiveAdmission.AdmitID) & _
                         " and PerformedByStaffID = " & SQLStr(drPatientNotes.Item("CreatedForUserID")) & _
-                        " and DataDate + DataTime > = " & SQLDateTime(NoteDateTime.AddDays(-1)) & _
-                        " and DataDate + DataTime <= " & SQLDateTime(NoteDateTime) & _
+                        " and DataDate + DataTime > = " & SQLDateTime(NoteDateTime.AddDays(-1), True) & _
+                        " and DataDate + DataTime <= " & SQLDateTime(NoteDateTime, True) & _
                         " order by datadate desc, datatime desc"
         Else
             ' Staff in category "D" always get the fixed 24-hour window ending at NoteDateTime,
@@ -351,8 +351,8 @@ Partial Public Class clsFormatNotes
             " where  orgid = " & SQLStr(Infant.OrgID) & _
             " and PatientID = " & SQLInt(Infant.PatientID) & _
             " and AdmitID = " & SQLInt(Infant.ActiveAdmission.AdmitID) & _
-            " and DateStarted + TimeStarted <= " & SQLDateTime(DataRetrievalEndDateTime) & _
-            " and (DateEnded IS NULL or DateEnded + TimeEnded > " & SQLDateTime(DataRetrievalEndDateTime) & ") " & _
+            " and DateStarted + TimeStarted <= " & SQLDateTime(DataRetrievalEndDateTime, True) & _
+            " and (DateEnded IS NULL or DateEnded + TimeEnded > " & SQLDateTime(DataRetrievalEndDateTime, True) & ") " & _
             " order by DateEnded + TimeEnded"
 
         Dim dtListInfantProcedures As DataTable = Nothing
@@ -395,8 +395,8 @@ Partial Public Class clsFormatNotes
                 " where  orgid = " & SQLStr(Infant.OrgID) & _
                 " and PatientID = " & SQLInt(Infant.PatientID) & _
                 " and AdmitID = " & SQLInt(Infant.ActiveAdmission.AdmitID) & _
-                " and (DateEnded + TimeEnded >= " & SQLDateTime(DataRetrievalStartDateTime) & _
-                " and DateEnded + TimeEnded <= " & SQLDateTime(DataRetrievalEndDateTime) & ") " & _
+                " and (DateEnded + TimeEnded >= " & SQLDateTime(DataRetrievalStartDateTime, True) & _
+                " and DateEnded + TimeEnded <= " & SQLDateTime(DataRetrievalEndDateTime, True) & ") " & _
                 " order by DateEnded + TimeEnded"
 
         Dim dtListInfantProcedures As DataTable = Nothing

@@ -216,7 +216,7 @@ Partial Public Class clsFormatNotes
         ' Only cultures drawn by the retrieval end date and still set to print are fetched, so
         ' cultures stopped earlier never reach the prompt or the note.
         ICLADO.CreateAndFillDt("Select * from " & CultureType & " where PatientID = " & SQLInt(Infant.PatientID) & " and orgid = " & SQLStr(Infant.OrgID) & " and AdmitID = " & SQLInt(Infant.ActiveAdmission.AdmitID) & _
-                                " and DataDate + datatime  <= " & SQLDateTime(DataRetrievalEndDateTime) & " and ContinuePrinting <> 0 order by datadate desc, datatime desc", dtCulture)
+                                " and DataDate + datatime  <= " & SQLDateTime(DataRetrievalEndDateTime, True) & " and ContinuePrinting <> 0 order by datadate desc, datatime desc", dtCulture)
 
         For Each drCulture As DataRow In dtCulture.Rows
             ' PrintCheckDone is passed by value, so changing it here only affects this loop.

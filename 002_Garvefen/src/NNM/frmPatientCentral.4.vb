@@ -63,7 +63,7 @@ End Sub
 Private Sub RefreshRemindersButton() Implements ISupportsClinicalDataMenu.RefreshRemindersButton
     ' With flashing turned off the timer and the button color are left untouched.
     If NNMConfig.NNMConfigItem("FlashReminderButton") Then
-        Dim strWorkingDateTimeForSQL As String = GenericADO.SQLDateTime(ICLADO.SQLServerDateTime())
+        Dim strWorkingDateTimeForSQL As String = GenericADO.SQLDateTime(ICLADO.SQLServerDateTime(), True)
         Dim objResult As Object
 
         ' Counts open reminders for this infant that are addressed to everyone or to the current

@@ -213,36 +213,36 @@ Public Class frmQuickView
                 ' If UrineYesNoOrAmount, add an Internal column for numeric sum purposes
                 If colDef.DBColumnname = "UrineYesNoOrAmount" Then dtQuickView.Columns.Add("InternalUrineCC", GetType(System.Double))
                 Select Case colDef.DBColDef.Type
-                    Case Flowsheet.modFlowsheetEnums.GridColumnType.Time
+                    Case modFlowsheetEnums.GridColumnType.Time
                         dtQuickView.Columns.Add(colDef.DBColumnname, GetType(System.DateTime))
-                    Case Flowsheet.modFlowsheetEnums.GridColumnType.Number
+                    Case modFlowsheetEnums.GridColumnType.Number
                         dtQuickView.Columns.Add(colDef.DBColumnname, GetType(System.Double))
-                    Case Flowsheet.modFlowsheetEnums.GridColumnType.SingleSelectList _
-                        , Flowsheet.modFlowsheetEnums.GridColumnType.MultiSelectList
+                    Case modFlowsheetEnums.GridColumnType.SingleSelectList _
+                        , modFlowsheetEnums.GridColumnType.MultiSelectList
                         dtQuickView.Columns.Add(colDef.DBColumnname, GetType(System.String))
                         ' The Internal column keeps the code ID list alongside the display text.
                         ' FormatColumnDataForPrint reads it for list and checklist columns.
                         dtQuickView.Columns.Add("Internal" & colDef.DBColumnname, GetType(System.String))
-                    Case Flowsheet.modFlowsheetEnums.GridColumnType.Text
+                    Case modFlowsheetEnums.GridColumnType.Text
                         dtQuickView.Columns.Add(colDef.DBColumnname, GetType(System.String))
-                    Case Flowsheet.modFlowsheetEnums.GridColumnType.Boolean
+                    Case modFlowsheetEnums.GridColumnType.Boolean
                         ' Flowsheet boolean columns are supposed to be nullable if the 
                         ' underlying table column is nullable
                         dtQuickView.Columns.Add(colDef.DBColumnname, GetType(System.Boolean))
                         ' New rows show unchecked rather than DBNull.
                         dtQuickView.Columns(colDef.DBColumnname).DefaultValue = False
-                    Case Flowsheet.modFlowsheetEnums.GridColumnType.Special
+                    Case modFlowsheetEnums.GridColumnType.Special
                         Select Case colDef.DBColDef.SpecialType
-                            Case Flowsheet.modFlowsheetEnums.GridSpecialColumnType.Checklist
+                            Case modFlowsheetEnums.GridSpecialColumnType.Checklist
                                 dtQuickView.Columns.Add("Internal" & colDef.DBColumnname, GetType(System.String))
                                 dtQuickView.Columns.Add(colDef.DBColumnname, GetType(System.String))
-                            Case Flowsheet.modFlowsheetEnums.GridSpecialColumnType.LotNumber
+                            Case modFlowsheetEnums.GridSpecialColumnType.LotNumber
                                 dtQuickView.Columns.Add(colDef.DBColumnname, GetType(System.String))
                                 ' These extra columns are filled from LotNumber1 and LotNumber2
                                 ' when NrsIntakes is read.
                                 dtQuickView.Columns.Add(colDef.DBColumnname & "1", GetType(System.String))
                                 dtQuickView.Columns.Add(colDef.DBColumnname & "2", GetType(System.String))
-                            Case Flowsheet.modFlowsheetEnums.GridSpecialColumnType.BreastMilkBarcodeCheck
+                            Case modFlowsheetEnums.GridSpecialColumnType.BreastMilkBarcodeCheck
                                 dtQuickView.Columns.Add(colDef.DBColumnname, GetType(System.Boolean))
                                 ' The name "Barcode" is fixed, so only one BreastMilkBarcodeCheck
                                 ' column can exist per definition, or Columns.Add throws on the
@@ -358,12 +358,12 @@ Public Class frmQuickView
                 ' If column exists in dtQuickView and in the grid definition and is not revised or revision (handled by e.g. UrineYesNoOrAmount)
                 If gdQuickView.FindColumn(tableName, dc.ColumnName) IsNot Nothing AndAlso dtQuickView.Columns.Contains(dc.ColumnName) AndAlso dc.ColumnName <> "DataTime" Then
                     drQV(dc.ColumnName) = drFS(dc.ColumnName)
-                    If gdQuickView.FindColumn(tableName, dc.ColumnName).DBColDef.Type = Flowsheet.modFlowsheetEnums.GridColumnType.SingleSelectList _
-                       OrElse gdQuickView.FindColumn(tableName, dc.ColumnName).DBColDef.Type = Flowsheet.modFlowsheetEnums.GridColumnType.MultiSelectList Then
+                    If gdQuickView.FindColumn(tableName, dc.ColumnName).DBColDef.Type = modFlowsheetEnums.GridColumnType.SingleSelectList _
+                       OrElse gdQuickView.FindColumn(tableName, dc.ColumnName).DBColDef.Type = modFlowsheetEnums.GridColumnType.MultiSelectList Then
                         If dtFS.Columns.Contains("Internal" & dc.ColumnName) Then drQV("Internal" & dc.ColumnName) = drFS("Internal" & dc.ColumnName)
                     End If
-                    If gdQuickView.FindColumn(tableName, dc.ColumnName).DBColDef.Type = Flowsheet.modFlowsheetEnums.GridColumnType.Special AndAlso _
-                        gdQuickView.FindColumn(tableName, dc.ColumnName).DBColDef.SpecialType = Flowsheet.modFlowsheetEnums.GridSpecialColumnType.Checklist Then
+                    If gdQuickView.FindColumn(tableName, dc.ColumnName).DBColDef.Type = modFlowsheetEnums.GridColumnType.Special AndAlso _
+                        gdQuickView.FindColumn(tableName, dc.ColumnName).DBColDef.SpecialType = modFlowsheetEnums.GridSpecialColumnType.Checklist Then
                         If dtFS.Columns.Contains("Internal" & dc.ColumnName) Then drQV("Internal" & dc.ColumnName) = drFS("Internal" & dc.ColumnName)
                     End If
                 End If
@@ -928,31 +928,31 @@ Public Class frmQuickView
                 Return ""
             Case Else
                 Select Case colDef.DBColDef.Type
-                    Case Flowsheet.modFlowsheetEnums.GridColumnType.Boolean
+                    Case modFlowsheetEnums.GridColumnType.Boolean
                         retString = IIf(DbBool(val), "Yes", "No")
-                    Case Flowsheet.modFlowsheetEnums.GridColumnType.CalculatedField
+                    Case modFlowsheetEnums.GridColumnType.CalculatedField
                         retString = DbDbl(val).ToStrISODecimalPlaces(5)
-                    Case Flowsheet.modFlowsheetEnums.GridColumnType.Number
+                    Case modFlowsheetEnums.GridColumnType.Number
                         retString = DbDbl(val).ToStrISODecimalPlaces(5)
-                    Case Flowsheet.modFlowsheetEnums.GridColumnType.Date
+                    Case modFlowsheetEnums.GridColumnType.Date
                         retString = DbDate(val).ToStrISODateFmt
-                    Case Flowsheet.modFlowsheetEnums.GridColumnType.ManualID
+                    Case modFlowsheetEnums.GridColumnType.ManualID
                         retString = ""
-                    Case Flowsheet.modFlowsheetEnums.GridColumnType.SingleSelectList _
-                      , Flowsheet.modFlowsheetEnums.GridColumnType.MultiSelectList
+                    Case modFlowsheetEnums.GridColumnType.SingleSelectList _
+                      , modFlowsheetEnums.GridColumnType.MultiSelectList
                         retString = Flowsheet.NursingFlowsheetCodes.GetEntriesSTRINGFromFlowsheetCodeIDList(DbStr(dr("Internal" & columnName)))
-                    Case Flowsheet.modFlowsheetEnums.GridColumnType.Text
+                    Case modFlowsheetEnums.GridColumnType.Text
                         retString = DbStr(val)
-                    Case Flowsheet.modFlowsheetEnums.GridColumnType.Special
+                    Case modFlowsheetEnums.GridColumnType.Special
                         Select Case colDef.DBColDef.SpecialType
-                            Case Flowsheet.modFlowsheetEnums.GridSpecialColumnType.ScoreTree
+                            Case modFlowsheetEnums.GridSpecialColumnType.ScoreTree
                                 If DbStr(val) <> "" Then retString = DbDbl(val).ToStrISODecimalPlaces(5) Else Return ""
-                            Case Flowsheet.modFlowsheetEnums.GridSpecialColumnType.Checklist
+                            Case modFlowsheetEnums.GridSpecialColumnType.Checklist
                                 retString = Flowsheet.NursingFlowsheetCodes.GetEntriesSTRINGFromFlowsheetCodeIDList(DbStr(dr("Internal" & columnName)))
                             Case Else
                                 retString = DbStr(val)
                         End Select
-                    Case Flowsheet.modFlowsheetEnums.GridColumnType.Time
+                    Case modFlowsheetEnums.GridColumnType.Time
                         If DbStr(val) <> "" Then retString = DbDate(val).ToStrISOTimeFmt Else Return ""
                     Case Else
                         ' A new column type must be handled above, or this throws.

@@ -110,7 +110,7 @@ Namespace NNM
       ' the entry is being deactivated.
       If FieldDef.FieldName = "Active" AndAlso Not Me.FieldBool("Active") Then
         'Check if entry is being used in the configuration file.
-        For Each item In List.ConfigInUseDefs
+        For Each item As ConfigInUseDef In List.ConfigInUseDefs
           ' The configuration value is compared as text with the ID's ToString, so an ID of 12
           ' matches "12" but not "012".
           If NNMConfig.NNMConfigItem(item.ConfigName) = Me.ListID.ToString Then
@@ -127,7 +127,7 @@ Namespace NNM
       ' deletion uses.
       If FieldDef.FieldName = Me.ListIDColumnName Then
         'Check if entry is in use anywhere else in the datbabase.
-        For Each item In List.InUseSearchDefs
+        For Each item As ListInUseSearchDef In List.InUseSearchDefs
           If Me.ExecEntryInUseQuery(item.Table, item.Field) Then
             Call SetError("Entry In Use", "You can not change the field " & FieldDef.Caption & " because it is being used in one or more " & item.Location & ".")
             Return False
@@ -135,7 +135,7 @@ Namespace NNM
         Next
 
         'Check if entry is being used in the configuration file.
-        For Each item In List.ConfigInUseDefs
+        For Each item As ConfigInUseDef In List.ConfigInUseDefs
           If NNMConfig.NNMConfigItem(item.ConfigName) = Me.ListID.ToString Then
             Call SetError("Entry In Use For Configuration", "You can not change the field " & FieldDef.Caption & " because it is being used in then configuration item " & item.ConfigDesc & ".")
             Return False
@@ -231,7 +231,7 @@ Namespace NNM
     Protected Overridable Function Validate_CheckEntryInUse() As Boolean
       Try
         'Check if entry is in use anywhere else in the datbabase.
-        For Each item In List.InUseSearchDefs
+        For Each item As ListInUseSearchDef In List.InUseSearchDefs
           If Me.ExecEntryInUseQuery(item.Table, item.Field) Then
             ' Deactivation is offered as the alternative, because it keeps the referenced row in
             ' the database.
@@ -241,7 +241,7 @@ Namespace NNM
         Next
 
         'Check if entry is being used in the configuration file.
-        For Each item In List.ConfigInUseDefs
+        For Each item As ConfigInUseDef In List.ConfigInUseDefs
           If NNMConfig.NNMConfigItem(item.ConfigName) = Me.ListID.ToString Then
             Call SetError("Entry In Use For Configuration", "The entry you are attempting to delete is being used in the configuration item " & item.ConfigDesc & "." & vbCrLf & vbCrLf & "This Result cannot be deleted.")
             Return False

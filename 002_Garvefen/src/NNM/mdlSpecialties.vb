@@ -66,7 +66,7 @@ Public Class mdlSpecialties
                     ExecNonQuery("insert into SupportServices (SupportServiceID, Name, APORSCodeID, Active, UpdatedBy, UpdatedOn) VALUES (" & _
                                  SQLStr(Me("SpecialtyID")) & "," & SQLStr(Me("Name")) & "," & _
                                  SQLStr("4  Other") & "," & _
-                                 SQLBool(True) & "," & SQLStr(Me("UpdatedBy")) & "," & SQLDateTime(Me("UpdatedOn")) & ")", LocalTrans)
+                                 SQLBool(True) & "," & SQLStr(Me("UpdatedBy")) & "," & SQLDateTime(Me("UpdatedOn"), True) & ")", LocalTrans)
                 End If
 
                 'Commit transtion if no One before
