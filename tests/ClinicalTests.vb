@@ -98,7 +98,7 @@ Public Class ClinicalTests
     Public Sub ClinicalDataMenuOpensAFormByName()
         Dim orgID As String = Connect()
         Dim infant As NNMInfant = NewInfant(orgID)
-        infant.ActiveAdmission = Admit(infant)
+        infant.ActiveAdmission = infant.Admissions.CreateAdmission()
         Dim opened As String = ""
         Using owner As New Form, t As New Timer With {.Interval = 200}
             AddHandler t.Tick, Sub()
