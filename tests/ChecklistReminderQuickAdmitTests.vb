@@ -11,7 +11,6 @@ Imports Garvefen.NNM.QuickAdmit
 Public Class ChecklistReminderQuickAdmitTests
 
     Private Const UserID As String = "admin"
-    Private Const Password As String = "Neonate#7"
     Private Const PatientID As Integer = 9101
 
     Private Shared Sub Exec(ByVal sql As String)
@@ -24,10 +23,10 @@ Public Class ChecklistReminderQuickAdmitTests
                                                         Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"),
                                                         Environment.GetEnvironmentVariable("SQLSTANDIN_DATABASE")), True, err), err)
         NNMConfig.ClearCachedConfiguration()
-        Dim salt As String = NNMEncryption.GenerateSalt()
-        Exec("UPDATE SecurityInfo SET Salt = " & GenericADO.SQLStr(salt) & ", PasswordHash = " & GenericADO.SQLStr(NNMEncryption.GeneratePasswordHash(salt & LCase(Password))) &
-             ", UserPassword = NULL, NumberFailedLogins = 0, LockedOut = 0, ActiveFlag = 1 WHERE MedStaffID = " & GenericADO.SQLStr(UserID))
-        Assert.True(Logins.ValidateLogin(UserID, Password, Logins.NNMLoginCallers.LoginScreen))
+        ' As the host does once its user has logged in.
+        Dim host As New NNMInterop
+        host.InitializeICL()
+        host.SetCurrentUser(UserID)
     End Sub
 
     ''' <summary>Runs the action with a timer that closes each message box it shows, and returns their texts.</summary>
