@@ -893,7 +893,7 @@ CREATE TABLE Reminders (
 
 -- The audit trail that clsNNMAudit writes for each committed record (a reminder's, a task's ...).
 CREATE TABLE AuditTrail (
-    AuditTrailID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    MyKey int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     TableName nvarchar(100) NULL,
     TableKey nvarchar(400) NULL,
     TableKeyLiterals nvarchar(400) NULL,
@@ -903,7 +903,8 @@ CREATE TABLE AuditTrail (
     ListChanges nvarchar(max) NULL,
     PatientID int NULL,
     ParentTableName nvarchar(100) NULL,
-    ParentTableKey nvarchar(400) NULL
+    ParentTableKey nvarchar(400) NULL,
+    WorkStation nvarchar(100) NULL
 )
 
 CREATE TABLE EventFlowsheetCodes (
@@ -930,6 +931,8 @@ CREATE TABLE EventFlowsheetCodesDRAFT (
     UpdatedOn datetime NULL
 )
 
+INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('frmEventFlowsheetsSetup', 'Event Flowsheet Setup', 0, 0)
+INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('frmNMMQuickAdmitSetup', 'Quick Admission Setup', 0, 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('ReminderGenerationEnabled', '1', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowRemiderDateChange', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('RequireMRN', '1', 0)

@@ -5,7 +5,7 @@ Namespace NNM
 ''' Event flowsheet set-up (Settings menu): lists the draft event flowsheet types (EventFlowsheetCodesDRAFT); the
 ''' selected type's description, active flag and comment settings are edited and saved, its grid opens in
 ''' frmEventGridDesigner, and the draft can be compared with production and moved to production
-''' (FlowsheetFunctions.CompareOrMergeEventFlowsheet). Holds the "frmEventFlowsheetsSetup" feature lock.
+''' (FlowsheetFunctions.CompareOrMergeEventFlowsheet). Opened under the "frmEventGridDesigner" (Event Flowsheet Setup) privilege; holds the "frmEventFlowsheetsSetup" feature lock.
 ''' </summary>
 Public Class frmEventFlowsheetsSetup
     Inherits NNM.frmNNMCfgBase
@@ -26,7 +26,7 @@ Public Class frmEventFlowsheetsSetup
     Private _current As mdlEventFlowsheetType
 
     Public Sub New()
-        MyBase.New("frmEventFlowsheetsSetup")
+        MyBase.New("frmEventGridDesigner")
         Me.Name = "frmEventFlowsheetsSetup"
         Me.Text = "Event Flowsheet Setup (Draft)"
         Me.StartPosition = FormStartPosition.CenterScreen
