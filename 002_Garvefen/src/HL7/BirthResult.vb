@@ -7,6 +7,8 @@ Partial Public Class BirthResult
     ' holds field values in a collection so the fields can be organized and displayed
     ' (can be as formatted in strings, etc)
     Private _valuesColl As BirthDataCollection
+    ' The physician and transcription entries, in the order they were added
+    Private _physicians As isoCollection(Of BirthResult.PhysicianData)
     ''' <summary>
     ''' Created in the constructor and never replaced, so it is not Nothing after construction.
     ''' </summary>

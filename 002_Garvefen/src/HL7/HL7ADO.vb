@@ -46,6 +46,12 @@ Partial Public Class HL7ADO
 
     Private _errorMessage As String
 
+    ' The static setup lists, each loaded once per instance by its Get... function.
+    Private fieldsAvailableCollection As isoCollection(Of ApplicationField)
+    Private attributeCollection As isoCollection(Of InterfaceAttribute)
+    Private hl7FieldsCollection As isoCollection(Of HL7FieldDef)
+    Private defaultMapsCollection As isoCollection(Of HL7DefaultMap)
+
     ''' <summary>
     ''' The constructor for the Data Access Layer.  Calling this constructor is equivalent
     ''' to calling New with no parameters and then setting the Connectionstring property
@@ -1081,6 +1087,17 @@ Partial Public Class HL7ADO
     End Function
 
     ''' <summary>
+    ''' The short form the outbound and monitor loaders use: the line is offered in every HL7 version
+    ''' and to both applications.
+    ''' </summary>
+    Friend Function AddInterfaceDefaultMapLines(ByVal mapToAddTo As HL7DefaultMap, Segment As String,
+                                                Field As Integer, Component As Integer, SubComponent As Integer,
+                                                Arguments As String, OutputFieldName As String, Optional SortOrder As Integer = 0) As Boolean
+        Return AddInterfaceDefaultMapLines(mapToAddTo, Segment, Field, Component, SubComponent, Arguments, OutputFieldName, SortOrder,
+                                           True, True, True, True, True, True, True, True)
+    End Function
+
+    ''' <summary>
     ''' Gets the interface settings from our database
     ''' </summary>
     ''' <returns></returns>
@@ -1130,7 +1147,7 @@ Partial Public Class HL7ADO
     ''' <param name="status"></param>
     ''' <param name="errorMessage"></param>
     ''' <returns></returns>
-    Public Function WriteMessageToDB(ByVal message As HL7Message, ByVal status As HL7Enumerations.TransactionStatusEnum, ByVal errorMessage As String) As Boolean
+    Public Function WriteMessageToDB(ByVal message As HL7Message, ByVal status As HL7Enumerations.TransactionStatusEnum, Optional ByVal errorMessage As String = "") As Boolean
 
         Try
             ' Up to three attempts. A DbException or a connection that will not open leads to

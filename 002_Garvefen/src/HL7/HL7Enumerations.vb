@@ -137,5 +137,31 @@ Namespace HL7
             dirOutbound
             dirBoth
         End Enum
+
+        ''' <summary>Log levels of receiver entries: an entry is written when the logger's LoggingLevel is at least this.</summary>
+        Public Enum Logging
+            [Error] = 2
+            Serial = 3
+            Full = 4
+        End Enum
+
+        ''' <summary>Log levels of message log entries about the business rules.</summary>
+        Public Enum BusinessSeverity
+            [Error] = 2
+            Warning = 4
+        End Enum
+
+        ''' <summary>Log levels of message log entries.</summary>
+        Public Enum MessagePriority
+            Warning = 4
+        End Enum
+
+        ''' <summary>Longest text the NeoData columns of these types hold.</summary>
+        Public Enum NDStringTypes
+            NVarchar30 = 30
+            NVarchar60 = 60
+            NVarchar200 = 200
+            NVarchar255 = 255
+        End Enum
     End Module
 End Namespace

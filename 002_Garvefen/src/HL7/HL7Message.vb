@@ -20,6 +20,7 @@ Namespace HL7
     'PRIVATE VARIABLES ==========================================================================================================
     Private _messageText As String 'Raw HL7 Text
     Private _segments As String()
+    Public HL7Fields As New isoCollection(Of HL7Field) 'Every field, component and subcomponent parsed from the message
     Private _TransmissionType As TransmissionTypeEnum
     Private _EventCode As String
     Private _MessageControlID As String
@@ -426,14 +427,14 @@ Namespace HL7
             End If
 
             'Ensure the first segment is an MSH Segment
-            If Not Segments.Item(0).ToLower.StartsWith("msh" & FieldSeparator) Then
+            If Not Segments(0).ToLower.StartsWith("msh" & FieldSeparator) Then
                 _errorMessage = "A message must always begin with a MSH Segment"
                 WriteCriticalLogEntry(System.Threading.Thread.CurrentThread.Name & ": " & _errorMessage)
                 Return False
             End If
 
             'Work in the MSH Segment
-            strMshSegment = Segments.Item(0)
+            strMshSegment = Segments(0)
 
             'Check for one potential formatting error inside the header -- some systems/user combinations send MSH||> etc instead of MSH|^~\|
             If strMshSegment.ToUpper.StartsWith("MSH" & FieldSeparator & FieldSeparator) Then

@@ -2,8 +2,6 @@ Namespace HL7
 Partial Public Class HL7Receiver
     Implements IHL7Interface
 
-    Public Delegate Sub UpdateStatusEventHandler(ByVal message As String)
-    Public Delegate Sub UpdateCounterStatusEventHandler(ByVal message As String)
 
 
     Public Sub UpdateInterfaceStatus()

@@ -51,6 +51,11 @@ Namespace HL7
         ''' The _all threads
         ''' </summary>
         Private _allThreads As ArrayList = New ArrayList
+        ''' <summary>
+        ''' The open connections and the TCP listeners of this receiver
+        ''' </summary>
+        Private activeStreams As New List(Of MyNetworkStream)
+        Private listeners As New List(Of IsoHL7TcpListener)
         '''<summary>
         '''IP listening on for incoming connections
         '''</summary>

@@ -59,6 +59,7 @@ Namespace HL7
         Private _assigningAuthority As String
         Private _ackTimeout As Int32
         Private _settings As MessageSettings
+        Private activeStreams As isoCollection(Of MyNetworkStream) 'The open connection, Nothing until one is made
         Private _numMinutesToPurge As Int32 = 15
         Private _autoStart As Boolean
         Private _active As Boolean = False
@@ -628,7 +629,7 @@ Namespace HL7
                         ' A connection string that contains "jet" in any letter case is treated as
                         ' not SQL Server.
                         Dim CfgSQLTarget As Boolean = Not ConnectionString.ToLower.Contains("jet")
-                        If GenericADO.CnCreateAndOpen(cn, ConnectionString, CfgSQLTarget) Then
+                        If GenericADO.CnCreateAndOpen(cn, ConnectionString, CfgSQLTarget, Nothing) Then
                             Me.Logging.SyncAuxInterfaceLog(cn)
                             GenericADO.CnCloseAndDispose(cn)
                         End If

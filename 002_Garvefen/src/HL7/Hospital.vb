@@ -44,6 +44,13 @@ Partial Public Class Hospital
     Private Shared applicationFieldsLock As New Object
     Private Shared mapsLock As New Object
 
+    ' The static setup lists are shared by every hospital; the maps are this hospital's own.
+    Private Shared _defaultMaps As isoCollection(Of HL7DefaultMap)
+    Private Shared _hl7Definitions As isoCollection(Of HL7FieldDef)
+    Private Shared _attributes As isoCollection(Of InterfaceAttribute)
+    Private Shared _applicationFields As isoCollection(Of ApplicationField)
+    Private _maps As isoCollection(Of HL7Map)
+
     Public Property HospitalID() As String
         Get
             HospitalID = _hospitalId
@@ -1512,7 +1519,7 @@ Partial Public Class Hospital
     Public Function RestartWatcherLoop() As Boolean
         Try
             Dim cl As New clsLogging(HospitalID)
-            cl.LoggingLevel = Logging.LogLevel.Verbose
+            cl.LoggingLevel = Logging.Full
             Dim ih As New InteropHelpers
 
             If HL7ADO.IsNNM Then Return False
@@ -1667,7 +1674,7 @@ Partial Public Class Hospital
             Dim siteOrgID As String = ""
             Dim ado As New HL7ADO(ConnectionString)
             Dim cl As New clsLogging(HospitalID)
-            cl.LoggingLevel = Logging.LogLevel.Verbose
+            cl.LoggingLevel = Logging.Full
 
             If HL7ADO.IsNNM = False Then Exit Sub
 
@@ -1787,7 +1794,7 @@ Partial Public Class Hospital
                             If ICLADO.TableExist(sqlTableName, True) Then
                                 ' The cutoff is 7 days before the server time: at 02:00 on day D,
                                 ' rows dated up to D-7 02:00 are deleted.
-                                ICLADO.ExecNonQuery("DELETE FROM " & sqlTableName & " WHERE " & sqlDateColumnName & " <= " & GenericADO.SQLDate(sqlServerDateTime.AddDays(-7)))
+                                ICLADO.ExecNonQuery("DELETE FROM " & sqlTableName & " WHERE " & sqlDateColumnName & " <= " & GenericADO.SQLDate(sqlServerDateTime.AddDays(-7), True))
                             End If
 
                             Dim connectionString As String = GenericADO.BuildConnectionStringSQL(sqlInstance, sqlDatabase, sqlUser, sqlPassword, 60, "DBMSSOCN", False)
@@ -1827,12 +1834,12 @@ Partial Public Class Hospital
         ICLADO.CreateAndFillDt("Select ListInfantDepartmentstays.PatientID, ListInfantDepartmentstays.AdmitID, DeptName, AdmitDate, " &
                 "AdmitTime FROM ListInfantDepartmentstays" &
                 " WHERE  ListInfantDepartmentstays.OrgID = " & GenericADO.SQLStr(orgID) &
-                " AND DateStarted + timeStarted <= " & GenericADO.SQLDateTime(runDate) &
-                " AND (DateEnded is null or DateEnded + TimeEnded >= " & GenericADO.SQLDateTime(runDate.AddDays(1)) & ")", dt)
+                " AND DateStarted + timeStarted <= " & GenericADO.SQLDateTime(runDate, True) &
+                " AND (DateEnded is null or DateEnded + TimeEnded >= " & GenericADO.SQLDateTime(runDate.AddDays(1), True) & ")", dt)
 
         Dim patients As String = ""
         For Each dr As DataRow In dt.Rows
-            patients = CCM(patients, GenericADO.DbInt(dr("PatientID")).ToString)
+            patients = CCM(patients, GenericADO.DbInt(dr("PatientID")).ToString, ",")
         Next
 
         Dim dtTabDefinitions As DataTable = Nothing
@@ -1884,10 +1891,10 @@ Partial Public Class Hospital
         System.IO.File.WriteAllText(filePath, xmlData)
     End Sub
     Private Sub WriteExportToDB(xmlData As String, runDate As Date, connectionString As String, tableName As String, dateColName As String, dataColName As String)
-        Dim sql As String = "INSERT INTO " & tableName & " (" & dateColName & ", " & dataColName & ") VALUES (" & GenericADO.SQLDateTime(runDate) & ", " & GenericADO.SQLStr(xmlData) & ")"
+        Dim sql As String = "INSERT INTO " & tableName & " (" & dateColName & ", " & dataColName & ") VALUES (" & GenericADO.SQLDateTime(runDate, Not connectionString.ToLower.Contains("jet")) & ", " & GenericADO.SQLStr(xmlData) & ")"
         Try
             Dim cn As IDbConnection = Nothing
-            If GenericADO.CnCreateAndOpen(cn, connectionString, Not connectionString.ToLower.Contains("jet")) Then
+            If GenericADO.CnCreateAndOpen(cn, connectionString, Not connectionString.ToLower.Contains("jet"), Nothing) Then
                 GenericADO.ExecNonQuery(cn, sql, "HL7Hospital.WriteExportToDB")
                 GenericADO.CnCloseAndDispose(cn)
             Else

@@ -6,6 +6,8 @@ Partial Public Class HospitalManager
     Inherits MarshalByRefObject
     Implements IHospitalManager
 
+    Private _hospitals As isoCollection(Of Hospital)
+
     ''' <summary>
     ''' Remote clients calling through .NET Remoting act on this one instance in the server process.
     ''' It starts with no hospitals until SetupHospitals or LoadNewHospital adds them.
@@ -53,9 +55,9 @@ Partial Public Class HospitalManager
             ' load in the configuration file from which we shall find the hospital to reload
             Dim ErrorMessage As String = ""
             ' A config file that cannot be read throws, and the message goes back to the caller.
-            If Not LoadConfigFile(ErrorMessage) Then Throw New Exception(ErrorMessage)
+            If Not Config.LoadConfigFile(ErrorMessage) Then Throw New Exception(ErrorMessage)
 
-            Dim hospitalList As XmlNodeList = configFile.FirstChild.SelectNodes("Hospital")
+            Dim hospitalList As XmlNodeList = Config.configFile.FirstChild.SelectNodes("Hospital")
             For Each hospitalNode As XmlNode In hospitalList
                 ' Every Hospital element must have a HospitalID child, or this lookup fails on
                 ' Nothing.
@@ -101,9 +103,9 @@ Partial Public Class HospitalManager
 
         ' load in the configuration file from which we shall find the hospital to load
         Dim ErrorMessage As String = ""
-        If Not LoadConfigFile(ErrorMessage) Then Throw New Exception(ErrorMessage)
+        If Not Config.LoadConfigFile(ErrorMessage) Then Throw New Exception(ErrorMessage)
 
-        Dim hospitalList As XmlNodeList = configFile.FirstChild.SelectNodes("Hospital")
+        Dim hospitalList As XmlNodeList = Config.configFile.FirstChild.SelectNodes("Hospital")
         For Each hospitalNode As XmlNode In hospitalList
             If hospitalNode.SelectSingleNode("HospitalID").InnerText = hospitalID Then
                 ' found the hospital - load it in
@@ -145,11 +147,11 @@ Partial Public Class HospitalManager
     Public Function SetupHospitals() As Boolean Implements IHospitalManager.SetupHospitals
 
         Dim ErrorMessage As String = ""
-        If Not LoadConfigFile(ErrorMessage) Then Throw New Exception(ErrorMessage)
+        If Not Config.LoadConfigFile(ErrorMessage) Then Throw New Exception(ErrorMessage)
         WriteToConsole("HOSPITAL MANAGER: Config File Read")
 
         ' load in all hospitals
-        Dim hospitalList As XmlNodeList = configFile.FirstChild.SelectNodes("Hospital")
+        Dim hospitalList As XmlNodeList = Config.configFile.FirstChild.SelectNodes("Hospital")
         If Not hospitalList Is Nothing Then
             For Each hospitalNode As XmlNode In hospitalList
                 Dim hospital As New Hospital(hospitalNode)

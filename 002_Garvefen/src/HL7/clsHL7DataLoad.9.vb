@@ -128,6 +128,7 @@ End Class
 Public Class HL7DefaultMap
     Inherits HL7Map
 
+    Private _mapLines As isoCollection(Of HL7DefaultMapLine)
     Private _Version21 As Boolean
     Private _Version22 As Boolean
     Private _Version23 As Boolean

@@ -571,7 +571,7 @@ Public Class clsLogging
         Catch ex As Exception
             'Keep going.  We just want to write to the events
         End Try
-        ShutdownInterfaceProcess()
+        helpers.ShutdownInterfaceProcess()
     End Sub
 
     ''' <summary>
