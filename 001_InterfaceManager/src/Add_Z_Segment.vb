@@ -50,7 +50,7 @@ Public Class Add_Z_Segment
 
         ' An inbound map into an application field that only allows OBX drops the Z rule, so the
         ' segment must then appear in allowedSegments.
-        If ApplicationField.AllowedSegments.ToString = "OBX" AndAlso Map.Direction = HL7Enumerations.MapDirection.Inbound Then
+        If ApplicationField.AllowedSegments.ToString = "OBX" AndAlso Map.Direction = HL7Enumerations.MapDirection.dirInbound Then
             CheckForZ = False
         End If
 
@@ -125,7 +125,7 @@ Public Class Add_Z_Segment
         If Me.HL7FieldDefReplace(oHL7FieldDef) Then
             'If we have gone through trying to replace an existing HL7 Field check whether or not the original HL7 Field being added has already
             'been mapped.  If it has we cannot use the HL7 Field that will replace it as it is already associated with an application field
-            If Me.Map.Direction <> HL7Enumerations.MapDirection.Inbound OrElse Me.Already_Mapped(DisplayFieldNames) = False Then
+            If Me.Map.Direction <> HL7Enumerations.MapDirection.dirInbound OrElse Me.Already_Mapped(DisplayFieldNames) = False Then
                 'The HL7 Field exists in the correct version of the specification. The field defined by the user wasn't actually associated 
                 'with the appropriate HL7 Version, but the field being used in the HL7 Specification is actually associated with the correct version of the HL7 Specification.  Advise the user of this
                 MsgBox("The HL7 field that was entered (" & passSegment & " " & passPosition & ") was not found within the HL7 Specification." & vbCrLf & vbCrLf & "However, an HL7 field with the same relative position was found in the HL7 Specification (" & oHL7FieldDef.DisplaySegmentAndField & " - " & oHL7FieldDef.ElementName & "). This field will be used instead of the field provided in the text box.")
@@ -155,7 +155,7 @@ Public Class Add_Z_Segment
             ' Outbound fields not in the specification are accepted as user defined without an
             ' already-mapped check. Inbound ones fall through to the check below and keep
             ' passIsUserDefined at its current value.
-            If Me.Map.Direction = HL7Enumerations.MapDirection.Outbound Then
+            If Me.Map.Direction = HL7Enumerations.MapDirection.dirOutbound Then
                 'If the HL7 Field entered isn't defined in the HL7 Specification but it is a Z Segment field, assume it is
                 'user defined and allow the user to continue
                 Me.passIsUserDefined = True

@@ -65,7 +65,7 @@ Public Class MapLineGroup
     Public ReadOnly Property DisplaySegmentAndField As String
         Get
             Dim disp As String = ""
-            For Each ms In m_MapLines
+            For Each ms As HL7MapLine In m_MapLines
                 ' A separator goes only between entries, so lines A and B give "A, B".
                 If disp <> "" Then disp &= ", "
                 disp &= ms.DisplaySegmentAndField

@@ -53,11 +53,11 @@ Public Class clsMapHelpers
         If typeNode Is Nothing Then
             Dim msgType As String = inputElement.SelectSingleNode("MessageType").InnerText
             Select Case msgType
-                Case "ADT" : mapDef.TransmissionType = TransmissionTypeEnum.Patient
+                Case "ADT" : mapDef.TransmissionType = TransmissionTypeEnum.Admission
                 Case "BTH" : mapDef.TransmissionType = TransmissionTypeEnum.Billing
-                Case "MDM" : mapDef.TransmissionType = TransmissionTypeEnum.Document
+                Case "MDM" : mapDef.TransmissionType = TransmissionTypeEnum.Note
                 Case "ORU" : mapDef.TransmissionType = TransmissionTypeEnum.Lab
-                Case Else : mapDef.TransmissionType = TransmissionTypeEnum.NotSet
+                Case Else : mapDef.TransmissionType = TransmissionTypeEnum.Unknown
             End Select
         Else
             mapDef.TransmissionType = CInt(typeNode.InnerText)

@@ -12,7 +12,7 @@ Public Class frmAuditLogView
         Dim ed As Date = Date.MaxValue
         If dtStartDate.Checked Then sd = dtStartDate.Value
         If dtEndDate.Checked Then ed = dtEndDate.Value
-        txtAuditLog.Text = ReadAuditLog(sd, ed)
+        txtAuditLog.Text = Audit.ReadAuditLog(sd, ed)
         txtAuditLog.Focus()
         ' Putting the caret at the end scrolls to the last lines, and deselecting afterwards
         ' leaves nothing highlighted.
@@ -32,7 +32,7 @@ Public Class frmAuditLogView
     End Sub
 
     Private Sub frmAuditLogView_Shown(sender As Object, e As EventArgs) Handles Me.Shown
-        ValidateTOC()
+        Audit.ValidateTOC()
         RefreshLog()
     End Sub
 

@@ -16,7 +16,7 @@ Public Class frmBuildConnectionString
         Me.gbSQL.Visible = False
         Me.gbNDConnection.Visible = False
 
-        If gTargetApplication = GarvefenAppsEnum.NeoData Then
+        If gTargetApplication = GarvefenAppsEnum.appNeodata Then
             Me.gbNDConnection.Visible = True
             ' Checking this fires the CheckedChanged handler, so the SQL group is visible even
             ' when currentHospital is Nothing.
@@ -141,7 +141,7 @@ Public Class frmBuildConnectionString
     Friend Function BuildConnectionString() As String
         Dim retStr As String
 
-        If gTargetApplication = GarvefenAppsEnum.NeoData Then
+        If gTargetApplication = GarvefenAppsEnum.appNeodata Then
 
             retStr = ""
 

@@ -346,7 +346,7 @@ Public Class frmConfigureMap
             End
         End If
 
-        If currentMap.Direction = HL7.HL7Enumerations.MapDirection.OutputCreate Then
+        If currentMap.Direction = HL7.HL7Enumerations.MapDirection.dirOutbound Then
             cmdTestHL7File.Visible = False
         End If
         ' For transmission type 6 the version cannot be changed here.

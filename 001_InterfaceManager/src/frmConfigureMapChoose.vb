@@ -134,7 +134,7 @@ Public Class frmConfigureMapChoose
             ' No message and no map means nothing was read, so nothing is logged or saved.
             If map Is Nothing Then
                 Exit Sub
-            ElseIf map.Direction = HL7Enumerations.MapDirection.Outbound Then
+            ElseIf map.Direction = HL7Enumerations.MapDirection.dirOutbound Then
                 MsgBox("Imported map is an Outbound type. To import an Outbound map, go to the specific Transmitter you want to import the map for and import from there.")
                 Exit Sub
             End If
@@ -149,7 +149,7 @@ Public Class frmConfigureMapChoose
                         ' A match needs the same transmission type and either equal directions or
                         ' Both on one side. Each match asks its own confirmation, and declining
                         ' stops the whole import.
-                        If (existingMap.Direction = map.Direction OrElse map.Direction = HL7Enumerations.MapDirection.Both OrElse existingMap.Direction = HL7Enumerations.MapDirection.Both) Then
+                        If (existingMap.Direction = map.Direction OrElse map.Direction = HL7Enumerations.MapDirection.dirBoth OrElse existingMap.Direction = HL7Enumerations.MapDirection.dirBoth) Then
                             If MsgBox("Are you sure you want to overwrite your existing map with the one you are importing?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                                 ado.DeleteMap(existingMap.MapID)
 

@@ -547,7 +547,7 @@ Public Class frmConfigureReceiver
     End Sub
 
     Private Sub cmdMaps_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdMaps.Click
-        Dim frm As New frmConfigureMapChoose() With {.direction = Garvefen.HL7.HL7Enumerations.MapDirection.hl7Only}
+        Dim frm As New frmConfigureMapChoose() With {.direction = Garvefen.HL7.HL7Enumerations.MapDirection.dirBoth}
         frm.ShowDialog()
         ' Latches: a later map dialog that changes nothing does not clear an earlier change.
         If frm.MapsChanged = True Then

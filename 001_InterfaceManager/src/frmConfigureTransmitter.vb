@@ -43,10 +43,10 @@ Public Class frmConfigureTransmitter
         ' hold the enum's number, not its name. This runs after population, so it overrides any
         ' stored HL7Version for MDM and ADT; other types keep the loaded value.
         Select Case CType(TransmitterNode.SelectSingleNode("TransmissionType").InnerText, Garvefen.HL7.HL7Enumerations.TransmissionTypeEnum)
-            Case Garvefen.HL7.HL7Enumerations.TransmissionTypeEnum.MDM
+            Case Garvefen.HL7.HL7Enumerations.TransmissionTypeEnum.Note
                 HL7Version.Text = "2.5.1"
                 HL7Version.Enabled = True
-            Case Garvefen.HL7.HL7Enumerations.TransmissionTypeEnum.ADT
+            Case Garvefen.HL7.HL7Enumerations.TransmissionTypeEnum.Admission
                 HL7Version.Text = "2.3.1"
                 HL7Version.Enabled = False
         End Select

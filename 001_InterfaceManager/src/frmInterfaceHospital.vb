@@ -46,12 +46,12 @@ Public Class frmInterfaceHospital
         ' The key is checked against the name as typed, so renaming a hospital needs a matching
         ' key. The Standard key is always required; the Daily Data key is checked only when
         ' non-empty.
-        If clsHL7Security.ValidateLicenseKey(txtHospitalName.Text, txtLicenseKey.Text, clsHL7Security.LicenseTypeEnum.Standard) = False Then
+        If clsHL7Security.ValidateLicenseKey(txtHospitalName.Text, txtLicenseKey.Text, clsHL7Security.LicenseTypeEnum.BaseInterface) = False Then
             MsgBox("Invalid License Key.  Please contact Garvefen Technical Support to obtain a license key.")
             Exit Sub
         End If
         If txtDailyDataLicenseKey.Text <> "" Then
-            If clsHL7Security.ValidateLicenseKey(txtHospitalName.Text, txtDailyDataLicenseKey.Text, clsHL7Security.LicenseTypeEnum.DailyData) = False Then
+            If clsHL7Security.ValidateLicenseKey(txtHospitalName.Text, txtDailyDataLicenseKey.Text, clsHL7Security.LicenseTypeEnum.DailyDataInterface) = False Then
                 MsgBox("Invalid Daily Data License Key.  Please contact Garvefen Technical Support to obtain a license key.")
                 Exit Sub
             End If
@@ -68,12 +68,12 @@ Public Class frmInterfaceHospital
                 ' The revision is checked for the application that matches the IsNNM mode. A
                 ' revision of zero or less is refused.
                 If HL7ADO.IsNNM Then
-                    If hl7db.GetAppCurrRevision(Garvefen.GarvefenAppsEnum.OmniLabAdvanced) <= 0 Then
+                    If hl7db.GetAppCurrRevision(Garvefen.GarvefenAppsEnum.appNNM) <= 0 Then
                         MsgBox("The " & HL7ADO.ClientName & " database is not on a new enough version to accommodate the Garvefen Interface.  Please update to the latest " & HL7ADO.ClientName & " and try again.")
                         Exit Sub
                     End If
                 Else
-                    If hl7db.GetAppCurrRevision(Garvefen.GarvefenAppsEnum.OmniLab) <= 0 Then
+                    If hl7db.GetAppCurrRevision(Garvefen.GarvefenAppsEnum.appNeodata) <= 0 Then
                         MsgBox("The " & HL7ADO.ClientName & " database is not on a new enough version to accommodate the Garvefen Interface.  Please update to the latest " & HL7ADO.ClientName & " and try again.")
                         Exit Sub
                     End If

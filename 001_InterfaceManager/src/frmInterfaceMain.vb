@@ -42,9 +42,9 @@ Public Class frmInterfaceMain
         ' Any other target value keeps the title set in the designer. The page heading always
         ' copies the window title.
         Select Case gTargetApplication
-            Case Garvefen.GarvefenAppsEnum.NeoData
+            Case Garvefen.GarvefenAppsEnum.appNeodata
                 Me.Text = "NeoData Interface Manager"
-            Case Garvefen.GarvefenAppsEnum.NeoNotesManager
+            Case Garvefen.GarvefenAppsEnum.appNNM
                 Me.Text = "NNM Interface Manager"
         End Select
         noPageTitle.Text = Me.Text
@@ -88,17 +88,17 @@ Public Class frmInterfaceMain
             Select Case CInt(Garvefen.HL7.Config.configFile.FirstChild.SelectSingleNode("TargetApplication").InnerText)
                 Case 1
                     gHelpFileName = AppDomain.CurrentDomain.BaseDirectory & "NeoData.chm"
-                    gTargetApplication = Garvefen.GarvefenAppsEnum.NeoData
+                    gTargetApplication = Garvefen.GarvefenAppsEnum.appNeodata
                 Case 2
                     gHelpFileName = AppDomain.CurrentDomain.BaseDirectory & "neonatal_notes_manager.chm"
-                    gTargetApplication = Garvefen.GarvefenAppsEnum.NeoNotesManager
+                    gTargetApplication = Garvefen.GarvefenAppsEnum.appNNM
                 Case Else
                     gHelpFileName = AppDomain.CurrentDomain.BaseDirectory & "NeoData.chm"
-                    gTargetApplication = Garvefen.GarvefenAppsEnum.NeoData
+                    gTargetApplication = Garvefen.GarvefenAppsEnum.appNeodata
             End Select
         Catch ex As Exception
             gHelpFileName = AppDomain.CurrentDomain.BaseDirectory & "NeoData.chm"
-            gTargetApplication = Garvefen.GarvefenAppsEnum.NeoData
+            gTargetApplication = Garvefen.GarvefenAppsEnum.appNeodata
         End Try
         ' The delete handler reads this shared setting to decide whether the NeoData-only
         ' recipient updates run, so it must be set on every reload.
@@ -117,7 +117,7 @@ Public Class frmInterfaceMain
 
         ' Default service name per application. It is applied to the controller now so the first
         ' status poll has a name.
-        If gTargetApplication = Garvefen.GarvefenAppsEnum.NeoData Then
+        If gTargetApplication = Garvefen.GarvefenAppsEnum.appNeodata Then
             gServiceName = "Garvefen Interface Processor"
         Else
             gServiceName = "Garvefen NNM Interface Processor"
@@ -518,7 +518,7 @@ Public Class frmInterfaceMain
 
                 ' For NeoData only, existing outbound immunization and problem rows are kept, and
                 ' " (DELETED)" is appended to their recipient.
-                If Garvefen.HL7.HL7ADO.TargetApplication = Garvefen.GarvefenAppsEnum.NeoData Then
+                If Garvefen.HL7.HL7ADO.TargetApplication = Garvefen.GarvefenAppsEnum.appNeodata Then
                     'Remove (Deleted) users from the transmitter
                     data.ExecNonQuery("UPDATE InterfaceOutboundImmunizations SET Recipient = Recipient + ' (DELETED)' WHERE TransID IN (" & TransmitterList & ")", Nothing, 30)
                     If data.HasError Then

@@ -158,9 +158,9 @@ Public Class frmManageTransmitters
       Dim TransNode As XmlNode
       ' Only one Documents recipient is allowed per hospital. The check runs before anything is
       ' created, so nothing needs undoing on refusal.
-      If CType(selForm.SelectedMap, HL7Map).TransmissionType = HL7Enumerations.TransmissionTypeEnum.Document Then
+      If CType(selForm.SelectedMap, HL7Map).TransmissionType = HL7Enumerations.TransmissionTypeEnum.Note Then
         For Each docTrans As Xml.XmlNode In currentHospital.TransmitterNodes
-          If docTrans.SelectSingleNode("TransmissionType").InnerText = CStr(CInt(HL7Enumerations.TransmissionTypeEnum.Document)) Then
+          If docTrans.SelectSingleNode("TransmissionType").InnerText = CStr(CInt(HL7Enumerations.TransmissionTypeEnum.Note)) Then
             MsgBox("Only one recipient with the Documents data type allowed.")
             Exit Sub
           End If
@@ -227,9 +227,9 @@ Public Class frmManageTransmitters
       Select Case TransType
         ' Item rows are kept for history. Only their recipient gets a suffix, e.g. "Clinic"
         ' becomes "Clinic (DELETED)".
-        Case HL7.HL7Enumerations.TransmissionTypeEnum.Immunizations
+        Case HL7.HL7Enumerations.TransmissionTypeEnum.Immunization
           ado.ExecNonQuery("UPDATE InterfaceOutboundImmunizations SET Recipient = Recipient + ' (DELETED)' WHERE TransID = " & GenericADO.SQLStr(transStr), Nothing, 30)
-        Case HL7.HL7Enumerations.TransmissionTypeEnum.ProblemList
+        Case HL7.HL7Enumerations.TransmissionTypeEnum.Problem
           ado.ExecNonQuery("UPDATE InterfaceOutboundProblems SET Recipient = Recipient + ' (DELETED)' WHERE TransID = " & GenericADO.SQLStr(transStr), Nothing, 30)
       End Select
       Dim errMsg As String = ""

@@ -16,11 +16,11 @@ Public Class frmSelectDataType
         Dim DefaultMaps As Garvefen.isoCollection(Of Garvefen.HL7.HL7DefaultMap) =
             currentHospital.GetDefaultMaps
 
-        DefaultMaps.Filter = "Direction = " & Garvefen.MapDirectionEnum.Outbound
+        DefaultMaps.Filter = "Direction = " & Garvefen.HL7.HL7Enumerations.MapDirection.dirOutbound
         Select Case gTargetApplication
-            Case Garvefen.GarvefenAppsEnum.ND
+            Case Garvefen.GarvefenAppsEnum.appNeodata
                 DefaultMaps.Filter = "UseInND = True"
-            Case Garvefen.GarvefenAppsEnum.NNM
+            Case Garvefen.GarvefenAppsEnum.appNNM
                 DefaultMaps.Filter = "UseInNNM = True"
         End Select
 

@@ -33,7 +33,7 @@ Public Class frmTranslateTable
         grdTranslate.DataSource = translateLines
         ' Only the headers swap, because binding still puts Value in the first column and Text in
         ' the second.
-        If Direction = HL7Enumerations.MapDirection.Feedback Then    'Change labels if required
+        If Direction = HL7Enumerations.MapDirection.dirOutbound Then    'Change labels if required
             grdTranslate.Columns(0).HeaderText = "Application Value"
             grdTranslate.Columns(1).HeaderText = "HIS Value"
         End If
