@@ -264,6 +264,43 @@ CREATE TABLE NNMColumnDescriptionsDRAFT (
 )
 GO
 
+-- HL7 interface: settings, a hospital's maps and map lines, translate tables (HL7ADO, Hospital, HL7Receiver)
+CREATE TABLE InterfaceSettings (
+    optionField nvarchar(100) NOT NULL PRIMARY KEY,
+    optionValue nvarchar(max) NULL
+)
+
+CREATE TABLE InterfaceMaps (
+    InterfaceMapID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    TransmissionType int NOT NULL,
+    Direction int NOT NULL,
+    SegmentList nvarchar(255) NULL,
+    HospitalId nvarchar(50) NOT NULL,
+    Name nvarchar(100) NOT NULL,
+    HL7Version nvarchar(10) NULL,
+    TransmitterID nvarchar(50) NULL
+)
+
+CREATE TABLE InterfaceMapLines (
+    InterfaceMapLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    MapID int NOT NULL,
+    Segment nvarchar(10) NULL,
+    Field int NULL,
+    Component int NULL,
+    SubComponent int NULL,
+    Arguments nvarchar(max) NULL,
+    OutputFieldName nvarchar(100) NULL
+)
+
+CREATE TABLE InterfaceCodesTranslateTable (
+    InterfaceCodesTranslateTableID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    HospitalID nvarchar(50) NOT NULL,
+    MapID int NOT NULL,
+    ApplicationFieldName nvarchar(100) NOT NULL,
+    InputValue nvarchar(255) NULL,
+    OutputValue nvarchar(255) NULL
+)
+
 -- Seed
 INSERT INTO VersionMatrix (AppName, CurrRevision, NeoDataRequired, NNMRequired, HL7InterfaceRequired) VALUES ('NNM', 1626, 0, 0, 0)
 INSERT INTO VersionMatrix (AppName, CurrRevision, NeoDataRequired, NNMRequired, HL7InterfaceRequired) VALUES ('HL7Interface3', 5652, 0, 0, 0)

@@ -59,7 +59,7 @@ Partial Public Class HL7ADO
     ''' <param name="connectionString">A connection string as would be used to make a direct
     ''' connection to an ADO.NET provider.</param>
     Public Sub New(ByVal connectionString As String)
-        ConnectionString = connectionString
+        Me.ConnectionString = connectionString
     End Sub
 
     ''' <summary>

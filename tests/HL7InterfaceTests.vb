@@ -1,0 +1,75 @@
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+Imports System.Runtime.Serialization
+Imports Garvefen.HL7
+
+' The HL7 interface against the SQL Server stand-in that build.sh starts (SQLSTANDIN_PORT, SQLSTANDIN_DATABASE).
+' The receiver's own constructor opens its log, an Access database through OleDb, which Mono does not have, so
+' the receiver is made without it: its protocol set as its configuration would, and a log that writes nothing.
+Public Class HL7InterfaceTests
+
+    Private Const SB As Char = Chr(11)
+    Private Shared ReadOnly EB As String = Chr(28) & Chr(13)
+    Private Const ADT As String = "MSH|^~\&|HIS|GENERAL|NEODATA|GARVEFEN|202612141015||ADT^A01|MSG00001|P|2.3" & vbCr &
+                                  "EVN|A01|202612141015" & vbCr &
+                                  "PID|1||123456^^^GEN^MR||Baby^Boy||20261214|M" & vbCr &
+                                  "PV1|1|I|NICU^12^1"
+
+    ' A hospital whose inbound ADT map is made from the default map, as Hospital.ValidateMaps makes a missing map.
+    Private Shared Function NewHospital() As Hospital
+        HL7ADO.TargetApplication = Garvefen.GarvefenAppsEnum.appNeodata
+        Dim hospital As New Hospital()
+        hospital.ConnectionString = String.Format("Server=127.0.0.1,{0};Database={1};User ID=sa;Password=x;Connect Timeout=10;",
+                                                  Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"), Environment.GetEnvironmentVariable("SQLSTANDIN_DATABASE"))
+        Dim ado As New HL7ADO(hospital.ConnectionString)
+        Assert.True(ado.CreateMap(hospital.GetDefaultMap(HL7Enumerations.TransmissionTypeEnum.Admission, "2.3"), hospital.HospitalID, hospital.GetApplicationFields()), ado.ErrorMessage)
+        Assert.True(hospital.RefreshMaps())
+        Return hospital
+    End Function
+
+    Private Shared Function NewReceiver() As HL7Receiver
+        Dim receiver = DirectCast(FormatterServices.GetUninitializedObject(GetType(HL7Receiver)), HL7Receiver)
+        receiver.Protocol = "mllp"
+        receiver.ApplicationName = "NeoData"
+        GetType(HL7Receiver).GetField("_logging", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(receiver, FormatterServices.GetUninitializedObject(GetType(clsLogging)))
+        Return receiver
+    End Function
+
+    <Fact>
+    Public Sub AdtMessageIsParsedMappedAndAcknowledged()
+        Dim hospital As Hospital = NewHospital()
+        Dim receiver As HL7Receiver = NewReceiver()
+
+        Dim message As New HL7Message(SB & ADT & EB, New MessageSettings(receiver), Nothing, hospital)
+        Assert.True(message.ValidateAndParseHL7(), message.ErrorMessage)
+        Assert.True(message.RunFilters(), message.ErrorMessage)
+        Assert.True(message.ConvertMessageToXML(), message.ErrorMessage)
+        Assert.Equal("123456", message.XMLDoc.SelectSingleNode("//MedRecId").InnerText)
+        Assert.Equal("Baby", message.XMLDoc.SelectSingleNode("//LastName").InnerText)
+        Assert.Equal("NICU", message.XMLDoc.SelectSingleNode("//AssignedLocation").InnerText)
+
+        ' The ACK goes back on the connection the message came in on.
+        Dim listener As New TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        Using client As New TcpClient("127.0.0.1", CType(listener.LocalEndpoint, IPEndPoint).Port),
+              stream As New MyNetworkStream(listener.AcceptSocket(), True)
+            listener.Stop()
+            Dim sendResponse As MethodInfo = GetType(HL7Receiver).GetMethod("SendResponse", BindingFlags.NonPublic Or BindingFlags.Instance)
+            Assert.True(CBool(sendResponse.Invoke(receiver, New Object() {message, stream, HL7Enumerations.ResponseType.ApplicationAccept})))
+            Dim buffer(4095) As Byte
+            Dim ack As String = Text.Encoding.ASCII.GetString(buffer, 0, client.GetStream().Read(buffer, 0, buffer.Length))
+            Assert.StartsWith(SB & "MSH|^~\&|NeoData|Garvefen|||", ack)
+            Assert.Contains("||ACK^A01|MSG00001|P|2.3|" & vbCr & "MSA|AA|MSG00001||", ack)
+            Assert.EndsWith(EB, ack)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MessageWithoutMshSegmentIsRefused()
+        Dim message As New HL7Message(SB & ADT.Substring(ADT.IndexOf("EVN|")) & EB, New MessageSettings(NewReceiver()), Nothing, New Hospital())
+        Assert.False(message.ValidateAndParseHL7())
+        Assert.Equal("A message must always begin with a MSH Segment", message.ErrorMessage)
+    End Sub
+
+End Class
