@@ -16,12 +16,16 @@ Public Class HL7InterfaceTests
                                   "PID|1||123456^^^GEN^MR||Baby^Boy||20261214|M" & vbCr &
                                   "PV1|1|I|NICU^12^1"
 
+    Private Shared Function ConnectionString() As String
+        Return String.Format("Server=127.0.0.1,{0};Database={1};User ID=sa;Password=x;",
+                             Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"), Environment.GetEnvironmentVariable("SQLSTANDIN_DATABASE"))
+    End Function
+
     ' A hospital whose inbound ADT map is made from the default map, as Hospital.ValidateMaps makes a missing map.
     Private Shared Function NewHospital() As Hospital
         HL7ADO.TargetApplication = Garvefen.GarvefenAppsEnum.appNeodata
         Dim hospital As New Hospital()
-        hospital.ConnectionString = String.Format("Server=127.0.0.1,{0};Database={1};User ID=sa;Password=x;Connect Timeout=10;",
-                                                  Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"), Environment.GetEnvironmentVariable("SQLSTANDIN_DATABASE"))
+        hospital.ConnectionString = ConnectionString()
         Dim ado As New HL7ADO(hospital.ConnectionString)
         Assert.True(ado.CreateMap(hospital.GetDefaultMap(HL7Enumerations.TransmissionTypeEnum.Admission, "2.3"), hospital.HospitalID, hospital.GetApplicationFields()), ado.ErrorMessage)
         Assert.True(hospital.RefreshMaps())
@@ -70,6 +74,20 @@ Public Class HL7InterfaceTests
         Dim message As New HL7Message(SB & ADT.Substring(ADT.IndexOf("EVN|")) & EB, New MessageSettings(NewReceiver()), Nothing, New Hospital())
         Assert.False(message.ValidateAndParseHL7())
         Assert.Equal("A message must always begin with a MSH Segment", message.ErrorMessage)
+    End Sub
+
+    ' No licence key passes, so a hospital loaded from the configuration stays invalid and gets no receiver.
+    <Fact>
+    Public Sub HospitalFromConfigurationIsRefusedItsLicence()
+        HL7ADO.TargetApplication = Garvefen.GarvefenAppsEnum.appNeodata
+        Config.configFile = New Xml.XmlDocument
+        Config.configFile.LoadXml("<Config><Hospital><Name>General</Name><LicenseKey>GEN-0001-0002</LicenseKey><HospitalID>GEN</HospitalID>" &
+                                  "<ConnectionString>" & ConnectionString() & "</ConnectionString><ReceiverConfig>" &
+                                  DefaultConfig.NeoData_DefaultConfig().SelectSingleNode("/Config/DefaultReceiverConfig").InnerXml & "</ReceiverConfig></Hospital></Config>")
+        Dim hospital As New Hospital(Config.configFile.SelectSingleNode("/Config/Hospital"))
+        Assert.False(hospital.IsValid)
+        Assert.Equal("Invalid License Key", hospital.IsValidReason)
+        Assert.Null(hospital.Receiver)
     End Sub
 
 End Class
