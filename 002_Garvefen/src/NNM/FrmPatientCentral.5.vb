@@ -351,7 +351,7 @@ Partial Public Class FrmPatientCentral
 
     Private Sub NotesGrid_FetchCellStyle(sender As System.Object, e As C1.Win.C1TrueDBGrid.FetchCellStyleEventArgs)
         Dim grid = CType(sender, FlowsheetGrid)
-        Dim colDef As FlowshtCellFieldDef = e.Column.Definition
+        Dim colDef As Flowsheet.mdlGridColumnDefinition = e.Column.Definition
         ' Column names are matched case-insensitively.
         Select Case colDef.DBColumnname.ToLower
             Case "revision"
@@ -530,7 +530,7 @@ Partial Public Class FrmPatientCentral
         ' CanEditAllData loses create, edit, copy, delete and revise.
         Dim sec As UserRoles.NNMPrivilegeSecuirtyLevel = NNMPrivileges.GetNNMPrivilegeLevel("PatientNotes")
         If sec = UserRoles.NNMPrivilegeSecuirtyLevel.NoAccessLevel Then cmdViewNote.Enabled = False
-        If sec < UserRoles.NNMPrivilegeSecuirtyLevel.CanEditAllData Then
+        If sec < UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel Then
             cmdNewNote.Enabled = False
             cmdEditNote.Enabled = False
             cmdCopyNote.Enabled = False
