@@ -745,3 +745,3638 @@ INSERT INTO ClinicalDataMenu (FormName, DisplayName, IsSpecial, AffectsReminders
 INSERT INTO ClinicalDataMenu (FormName, DisplayName, IsSpecial, AffectsReminders, AllClinicalDataSortOrder, LabsSortOrder, ExamsSortOrder, FlowsheetQuickLinksSortOrder, PatientCentralScreenButtonsSortOrder, AllowedOnAllClinicalData, AllowedOnLabs, AllowedOnExams, AllowedOnPatientCentralButtons, AllowedOnFlowsheetQuicklinks, RefreshPatientInfo) VALUES ('frmNutritionCalculations', 'Nutrition Calculator', 1, 0, NULL, NULL, NULL, NULL, NULL, 1, 1, 1, 1, 1, 0)
 INSERT INTO ClinicalDataMenu (FormName, DisplayName, IsSpecial, AffectsReminders, AllClinicalDataSortOrder, LabsSortOrder, ExamsSortOrder, FlowsheetQuickLinksSortOrder, PatientCentralScreenButtonsSortOrder, AllowedOnAllClinicalData, AllowedOnLabs, AllowedOnExams, AllowedOnPatientCentralButtons, AllowedOnFlowsheetQuicklinks, RefreshPatientInfo) VALUES ('frmScoringSummaryFlowsheet', 'General Tasks', 1, 0, NULL, NULL, NULL, 5, NULL, 0, 0, 0, 0, 1, 0)
 GO
+
+-- ======================================================================================================
+-- Clinical tables (issues 5, 7, 16, 18), derived from the model classes, the code-list definitions
+-- (clsListBase) and the SQL the code sends. Key columns: identity where the code leaves the ID to the
+-- database, a plain int key where it sets the ID itself (CommitEntryWithManualID, SetManualIDCol).
+-- ======================================================================================================
+
+-- Patients and admissions: infants, admissions, discharges, department stays and locations, mothers, pregnancies, births
+CREATE TABLE AdmissionDataForDate (
+    AdmissionDataForDateID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    AdmitDate datetime NULL,
+    DataDate datetime NULL,
+    DoctorIDAdmit nvarchar(50) NULL,
+    DoctorIDPrimary nvarchar(50) NULL,
+    Residentid nvarchar(50) NULL
+)
+
+CREATE TABLE AdmitData (
+    AdmitDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    orgid nvarchar(50) NULL,
+    PatientID int NULL,
+    AdmitDate datetime NULL,
+    AdmitTime datetime NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL
+)
+
+CREATE TABLE DemographicDataVerifications (
+    DemographicDataVerificationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Orgid nvarchar(50) NULL,
+    PatientID int NULL,
+    VerifiedOn datetime NULL
+)
+
+CREATE TABLE DischargeInformation (
+    DischargeInformationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    AdoptionInfoPublishPermitted bit NOT NULL DEFAULT 0,
+    AdoptionType nvarchar(255) NULL,
+    AdoptiveMotherName nvarchar(255) NULL,
+    AdoptiveMotherPhone nvarchar(255) NULL,
+    AltContactAddr1 nvarchar(255) NULL,
+    AltContactAddr2 nvarchar(255) NULL,
+    AltContactCity nvarchar(255) NULL,
+    AltContactName nvarchar(255) NULL,
+    AltContactPhone nvarchar(255) NULL,
+    AltContactRelationshipID nvarchar(50) NULL,
+    AltContactState nvarchar(255) NULL,
+    AltContactZip4 nvarchar(255) NULL,
+    AltContactZip5 nvarchar(255) NULL,
+    BottleFeed bit NOT NULL DEFAULT 0,
+    BreastFeed bit NOT NULL DEFAULT 0,
+    Description nvarchar(max) NULL,
+    DischargeFormula nvarchar(255) NULL,
+    EstimatedDischargeDate datetime NULL,
+    FamilyInformedOfLHN bit NOT NULL DEFAULT 0,
+    FormulaAmount float NULL,
+    FormulaFrequency nvarchar(255) NULL,
+    LHNAgencyID nvarchar(50) NULL,
+    MedicalStaffID nvarchar(50) NULL,
+    Name nvarchar(255) NULL,
+    NurseIDforRNcontact nvarchar(50) NULL,
+    OtherAgencyID nvarchar(50) NULL,
+    OtherIndividualID nvarchar(50) NULL,
+    PlacedForAdoption bit NOT NULL DEFAULT 0,
+    TreatmentPlan nvarchar(255) NULL,
+    TubeFeed bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE DischargePlanMinutes (
+    DischargePlanMinuteID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    orgid nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL
+)
+
+CREATE TABLE Fetuses (
+    FetusID int NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    BloodRh nvarchar(255) NULL,
+    BloodType nvarchar(255) NULL,
+    CurrentFirstName nvarchar(255) NULL,
+    CurrentLastName nvarchar(255) NULL,
+    currentmiddlename nvarchar(255) NULL,
+    DateOFBirth datetime NULL,
+    maidenlastname nvarchar(255) NULL,
+    MedicalRecordNumber nvarchar(50) NULL,
+    MembraneRuptureDate datetime NULL,
+    MembraneRuptureTime datetime NULL,
+    Mother nvarchar(255) NULL,
+    NumberUDF1 nvarchar(255) NULL,
+    NumberUDF2 nvarchar(255) NULL,
+    NumberUDF3 nvarchar(255) NULL,
+    NumberUDF4 nvarchar(255) NULL,
+    SSN nvarchar(255) NULL
+)
+
+CREATE TABLE InfantAdmitResuscitations (
+    InfantAdmitResuscitationID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    InfantAdmitResuscitationCodeID nvarchar(50) NULL
+)
+
+CREATE TABLE InfantAdmits (
+    AdmitID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    AccountNumber nvarchar(50) NULL,
+    AdmitDate datetime NULL,
+    AdmitTime datetime NULL,
+    AdmitTypeID nvarchar(50) NULL,
+    DoctorIDAdmit nvarchar(50) NULL,
+    DoctorIDPediatrician nvarchar(50) NULL,
+    DoctorIDPrimary nvarchar(50) NULL,
+    HospitalIDTransferedFrom nvarchar(50) NULL,
+    residentid nvarchar(50) NULL,
+    Weight float NULL
+)
+
+CREATE TABLE InfantDepartmentStays (
+    InfantDepartmentStayID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DateEnded datetime NULL,
+    DateStarted datetime NULL,
+    DepartmentID nvarchar(50) NULL,
+    TimeEnded datetime NULL,
+    TimeStarted datetime NULL
+)
+
+CREATE TABLE InfantDischarges (
+    InfantDischargeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    AgencyContactName nvarchar(255) NULL,
+    AgencyContactPhone nvarchar(255) NULL,
+    CauseOfDeath nvarchar(255) NULL,
+    DischargeDate datetime NULL,
+    DischargeDispositionCodeID nvarchar(50) NULL,
+    DischargedToDeptID nvarchar(50) NULL,
+    DischargeTime datetime NULL,
+    DoctorIDDischarge nvarchar(50) NULL,
+    HospitalIDTransferedTo nvarchar(50) NULL,
+    TransLTCareProviderID nvarchar(50) NULL,
+    TransOtherAgencyID nvarchar(50) NULL
+)
+
+CREATE TABLE InfantLiveBirths (
+    InfantLiveBirthID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    AbdominalGirth float NULL,
+    ApgarScore10Min int NULL,
+    ApgarScore1Min int NULL,
+    ApgarScore5Min int NULL,
+    BandNumber nvarchar(255) NULL,
+    BandNumberLabel nvarchar(255) NULL,
+    BasisOfGestationalAge nvarchar(255) NULL,
+    Birthdate datetime NULL,
+    BirthOrder int NULL,
+    BirthTime datetime NULL,
+    BirthWeight float NULL,
+    ChestGirth float NULL,
+    CordVesselsCount float NULL,
+    d nvarchar(255) NULL,
+    dates datetime NULL,
+    GestationalAgeDaysAdd int NULL,
+    GestationalAgeWeeks int NULL,
+    HeadCirc float NULL,
+    HospitalID nvarchar(50) NULL,
+    Length float NULL,
+    MotherAdmitID int NULL,
+    MotherTransportedFromHospitalID nvarchar(50) NULL,
+    Name nvarchar(255) NULL,
+    OutOfTotalBirths int NULL,
+    ParentsRequestedSSN nvarchar(255) NULL,
+    PregnancyID int NULL,
+    SizeVSGestationalAge nvarchar(255) NULL,
+    UltimateDeliveryMethod nvarchar(255) NULL,
+    ultrasound nvarchar(255) NULL,
+    US nvarchar(255) NULL
+)
+
+CREATE TABLE InfantRaces (
+    InfantRaceID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    InfantRaceCodeID nvarchar(50) NULL
+)
+
+CREATE TABLE InfantReferrals (
+    InfantReferralID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    ApptDate datetime NULL,
+    ApptKept nvarchar(255) NULL,
+    ApptMade bit NOT NULL DEFAULT 0,
+    ApptTime datetime NULL,
+    DoctorID nvarchar(50) NULL,
+    FullNameFirstMiddleLast nvarchar(255) NULL,
+    LongTermProviderID nvarchar(50) NULL,
+    MedicalStaffID nvarchar(50) NULL,
+    Name nvarchar(255) NULL,
+    ReferenceID int NULL,
+    ReferralOrder nvarchar(255) NULL,
+    ReferralType nvarchar(255) NULL,
+    SupportServiceID nvarchar(50) NULL,
+    TimeDuration datetime NULL,
+    TimeUnits nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE Infants (
+    PatientID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    AlsoKnownAs nvarchar(255) NULL,
+    AlternateID nvarchar(50) NULL,
+    AlternateIDLabel nvarchar(255) NULL,
+    BloodRh nvarchar(255) NULL,
+    BloodType nvarchar(255) NULL,
+    EligibleForAPORS bit NOT NULL DEFAULT 0,
+    EligibleForISQC bit NOT NULL DEFAULT 0,
+    EthnicID nvarchar(50) NULL,
+    fatheremail nvarchar(255) NULL,
+    FatherFirstName nvarchar(255) NULL,
+    fatherhomephone nvarchar(255) NULL,
+    FatherLastName nvarchar(255) NULL,
+    FirstName nvarchar(255) NULL,
+    Gender nvarchar(255) NULL,
+    GenderCodeID nvarchar(50) NULL,
+    InfantLanguageID nvarchar(50) NULL,
+    InsPlanIDPrimary nvarchar(50) NULL,
+    InsPlanIDSecondary nvarchar(50) NULL,
+    LastName nvarchar(255) NULL,
+    MedicalRecordNumber nvarchar(50) NULL,
+    MiddleName nvarchar(255) NULL,
+    MotherID int NULL,
+    nationalityid int NULL,
+    NoAllergies bit NOT NULL DEFAULT 0,
+    NoMeds bit NOT NULL DEFAULT 0,
+    NoProblems bit NOT NULL DEFAULT 0,
+    O2MaxValueAnalysisDone bit NOT NULL DEFAULT 0,
+    PregnancyID int NULL,
+    raceid nvarchar(50) NULL,
+    referredby nvarchar(50) NULL,
+    ShowMonitorsInterface bit NOT NULL DEFAULT 0,
+    SSN nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE InfMaternalComps (
+    InfMaternalCompID int NOT NULL PRIMARY KEY,
+    MaternalComplicationsID nvarchar(50) NULL,
+    MotherID int NULL
+)
+
+CREATE TABLE InfMaternalMeds (
+    InfMaternalMedID int NOT NULL PRIMARY KEY,
+    MaternalMedicationID nvarchar(50) NULL,
+    MotherID int NULL,
+    pregnancyid int NULL
+)
+
+CREATE TABLE InfMaternalRisks (
+    InfMaternalRiskID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    MaternalRiskFactorsID nvarchar(50) NULL,
+    MotherID int NULL,
+    PregnancyID int NULL
+)
+
+CREATE TABLE InfMaternalScreens (
+    InfMaternalScreenID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    MaternalScreensID nvarchar(50) NULL,
+    MotherID int NULL,
+    PregnancyID int NULL,
+    ResultID nvarchar(50) NULL
+)
+
+CREATE TABLE InterfaceIDReservation (
+    InterfaceID int NOT NULL PRIMARY KEY
+)
+
+CREATE TABLE LocationsHistory (
+    LocationsHistoryID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    CurrentLocation1ID nvarchar(50) NULL,
+    CurrentLocation2ID nvarchar(50) NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    Description nvarchar(max) NULL,
+    Location1ID nvarchar(50) NULL,
+    Location1Label nvarchar(255) NULL,
+    Location2ID nvarchar(50) NULL,
+    Location2Label nvarchar(255) NULL
+)
+
+CREATE TABLE Mothers (
+    MotherID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    Active bit NOT NULL DEFAULT 1,
+    BloodRh nvarchar(255) NULL,
+    BloodType nvarchar(255) NULL,
+    CurrentFirstName nvarchar(255) NULL,
+    CurrentLastName nvarchar(255) NULL,
+    currentmiddlename nvarchar(255) NULL,
+    DateOfBirth datetime NULL,
+    MaidenLastName nvarchar(255) NULL,
+    MedicalRecordNumber nvarchar(50) NULL,
+    MembraneRuptureDate datetime NULL,
+    MembraneRuptureTime datetime NULL,
+    Mother nvarchar(255) NULL,
+    NewPreg nvarchar(255) NULL,
+    NumberUDF1 nvarchar(255) NULL,
+    NumberUDF2 nvarchar(255) NULL,
+    NumberUDF3 nvarchar(255) NULL,
+    NumberUDF4 nvarchar(255) NULL,
+    SSN nvarchar(255) NULL
+)
+
+CREATE TABLE PatientDataForDate (
+    PatientDataForDateID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL
+)
+
+CREATE TABLE Pregnancies (
+    PregnancyID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    Abortions int NULL,
+    Active bit NOT NULL DEFAULT 1,
+    AssignedEDC datetime NULL,
+    AssignedEDCBasedOn datetime NULL,
+    AssistedFertilization nvarchar(255) NULL,
+    AutologousDonor nvarchar(255) NULL,
+    CareByCertifiedNurse nvarchar(255) NULL,
+    CareByFamilyPractice nvarchar(255) NULL,
+    CareByLayMidwife nvarchar(255) NULL,
+    CodeDescription nvarchar(max) NULL,
+    DoctorIDPerinatologist nvarchar(50) NULL,
+    DoctorIDPrimaryOB nvarchar(50) NULL,
+    fatheralsoknownas nvarchar(255) NULL,
+    fatherfirstname nvarchar(255) NULL,
+    fatherlastname nvarchar(255) NULL,
+    fathermiddlename nvarchar(255) NULL,
+    feedingprefcode nvarchar(255) NULL,
+    FirstBreastPumpDate datetime NULL,
+    FirstBreastPumpTime datetime NULL,
+    FullTerms int NULL,
+    HistoryOfLostCustody nvarchar(255) NULL,
+    InterestedInVBAC nvarchar(255) NULL,
+    InternalFeedingPrefCode nvarchar(255) NULL,
+    LastMenstrualPeriodDate datetime NULL,
+    LivingChildren int NULL,
+    MedicalStaffID nvarchar(50) NULL,
+    motheralsoknownas nvarchar(255) NULL,
+    MotherID int NULL,
+    mothermiddlename nvarchar(255) NULL,
+    NursingFlowSheetCodeID int NULL,
+    PlannedPlaceForAdoption nvarchar(255) NULL,
+    PregnancyNumHere nvarchar(255) NULL,
+    Prematures int NULL,
+    PrevPlacedForAdoption nvarchar(255) NULL,
+    PriorHospitalizations nvarchar(255) NULL,
+    ReleasedForReporting nvarchar(255) NULL,
+    TubalLigationDate datetime NULL,
+    VBACPriorAttempt nvarchar(255) NULL
+)
+
+CREATE TABLE PregnancyComments (
+    PregnancyCommentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    orgID nvarchar(50) NULL,
+    comments nvarchar(max) NULL,
+    MotherID int NULL,
+    PregnancyID int NULL
+)
+
+CREATE TABLE PregnancyDeliveryStatistics (
+    PregnancyDeliveryStatisticID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    doctorgroupiddelivering nvarchar(255) NULL,
+    DoctorIDDelivering nvarchar(50) NULL,
+    laborcompletetime datetime NULL,
+    LaborOnsetDate datetime NULL,
+    LaborOnsetTime datetime NULL,
+    MotherAge int NULL,
+    PregnancyID int NULL
+)
+
+CREATE TABLE PregnancyMotherDemog (
+    PregnancyMotherDemogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Country nvarchar(255) NULL,
+    CountryID nvarchar(50) NULL,
+    Description nvarchar(max) NULL,
+    Industry nvarchar(255) NULL,
+    IndustryID nvarchar(50) NULL,
+    InsPlanIDPrimary nvarchar(50) NULL,
+    InsPlanIDSecondary nvarchar(50) NULL,
+    LanguageID nvarchar(50) NULL,
+    MaritalStatusID nvarchar(50) NULL,
+    motheraddrapptnumber nvarchar(255) NULL,
+    motheraddrcity nvarchar(255) NULL,
+    MotherAddrCounty nvarchar(255) NULL,
+    motheraddrdir1 nvarchar(255) NULL,
+    motheraddrdir2 nvarchar(255) NULL,
+    MotherAddressCountryID nvarchar(50) NULL,
+    motheraddrnumber nvarchar(255) NULL,
+    MotherAddrState nvarchar(255) NULL,
+    motheraddrstreet nvarchar(255) NULL,
+    motheraddrzipcode4 nvarchar(255) NULL,
+    motheraddrzipcode5 nvarchar(255) NULL,
+    motheralternatephone nvarchar(255) NULL,
+    motheremail nvarchar(255) NULL,
+    motheremployer nvarchar(255) NULL,
+    motherfax nvarchar(255) NULL,
+    motherhosproomphone nvarchar(255) NULL,
+    MotherIndustryID nvarchar(50) NULL,
+    MotherMaritalStatusID nvarchar(50) NULL,
+    MotherOccupationID nvarchar(50) NULL,
+    motherphone nvarchar(255) NULL,
+    MotherPrimaryLanguageID nvarchar(50) NULL,
+    MotherReligionID nvarchar(50) NULL,
+    MotherSecondLanguageID nvarchar(50) NULL,
+    motherwebsite nvarchar(255) NULL,
+    MotherYearsOfEducation int NULL,
+    Occupation nvarchar(255) NULL,
+    OccupationID nvarchar(50) NULL,
+    PayorID nvarchar(50) NULL,
+    PregnancyID int NULL,
+    ReligionID nvarchar(50) NULL,
+    State nvarchar(255) NULL,
+    StateID nvarchar(50) NULL,
+    StateName nvarchar(255) NULL
+)
+
+CREATE TABLE ReservedIDs (
+    ReservedIDID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    nnmID int NULL,
+    nnmTableName nvarchar(255) NULL
+)
+
+-- Notes: patient notes and lines, note templates, outline topics (NoteLineCodes), comments, comment groups, text comment templates
+CREATE TABLE ConsultComments (
+    ConsultCommentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Comments nvarchar(max) NULL,
+    ConsultType nvarchar(255) NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    Image nvarchar(255) NULL,
+    PerformedBy nvarchar(50) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE GeneralComments (
+    GeneralCommentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    CommentsByStaffID nvarchar(50) NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    MedicalStaffID nvarchar(50) NULL
+)
+
+CREATE TABLE NoteCommentGroupDetails (
+    NoteCommentGroupDetailID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CommentID int NULL,
+    CommentSortOrder nvarchar(255) NULL,
+    NoteCommentGroupID int NULL
+)
+
+CREATE TABLE NoteCommentGroups (
+    NoteCommentGroupID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AllUsers bit NOT NULL DEFAULT 0,
+    Description nvarchar(max) NULL,
+    OutlineTopicID nvarchar(50) NULL,
+    UserID nvarchar(50) NULL
+)
+
+CREATE TABLE NoteComments (
+    Mykey int NOT NULL PRIMARY KEY,
+    AllUsers bit NOT NULL DEFAULT 0,
+    AutoLoadIntoNote nvarchar(max) NULL,
+    Comment nvarchar(max) NULL,
+    CommentType nvarchar(255) NULL,
+    CommentTypeDefault nvarchar(255) NULL,
+    SortSeq float NULL,
+    UserID nvarchar(50) NULL
+)
+
+CREATE TABLE NoteLineCodes (
+    NoteLineCodeid int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    clinicaldataretrieved bit NOT NULL DEFAULT 0,
+    NoteLineDescription nvarchar(max) NULL,
+    Sortseq float NULL,
+    StaffTypeID nvarchar(50) NULL,
+    TopicAuthorized bit NOT NULL DEFAULT 0
+)
+
+CREATE TABLE NoteMiscLines (
+    NoteMiscLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+
+CREATE TABLE NoteTemplateHeaders (
+    NoteTemplateHeaderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AllUsers bit NOT NULL DEFAULT 0,
+    TemplateDescription nvarchar(max) NULL,
+    TemplateID int NULL,
+    UserID nvarchar(50) NULL
+)
+
+CREATE TABLE NoteTemplateLineComments (
+    NoteTemplateLineCommentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    orgid nvarchar(50) NULL,
+    TemplateID int NULL,
+    TemplateLineID int NULL
+)
+
+CREATE TABLE NoteTemplateLines (
+    NoteTemplateLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    NoteLineCodeID nvarchar(50) NULL,
+    ProblemNumber int NULL,
+    TemplateID int NULL,
+    TemplateLineID int NULL
+)
+
+CREATE TABLE NoteTypes (
+    NoteTypeID nvarchar(9) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    DocumentDateTime datetime NULL,
+    Enabled nvarchar(255) NULL,
+    NoteTypeDescription nvarchar(30) NULL,
+    SortOrder int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE OutlineTopicJobCategories (
+    OutlineTopicJobCategoryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    NoteLineCodeID nvarchar(50) NULL,
+    NoteLineDescription nvarchar(max) NULL,
+    sortseq float NULL,
+    StaffTypeID nvarchar(50) NULL,
+    TopicAuthorized bit NOT NULL DEFAULT 0
+)
+
+CREATE TABLE PatientNoteLineComments (
+    PatientNoteLineCommentID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    AutoBuiltFromClinicalData nvarchar(255) NULL,
+    CommentNumber nvarchar(255) NULL,
+    DischargeComment int NULL,
+    LineLevel int NULL,
+    PatientNoteComment nvarchar(max) NULL,
+    PatientNoteID int NULL,
+    PatientNoteLineID int NULL,
+    PlanFlag bit NOT NULL DEFAULT 0,
+    stafftypeid nvarchar(50) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE PatientNoteLines (
+    PatientNoteLineID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    LineText nvarchar(max) NULL,
+    NoteLineCodeID nvarchar(50) NULL,
+    PatientNoteID int NULL,
+    ProblemNumber int NULL,
+    SortOrder int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE PatientNotes (
+    PatientNoteID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    AccountNum nvarchar(50) NULL,
+    AlternateID nvarchar(50) NULL,
+    CreatedByUserID nvarchar(50) NULL,
+    CreatedForUserID nvarchar(50) NULL,
+    CreationDate datetime NULL,
+    CreationDateTime datetime NULL,
+    CreationTime datetime NULL,
+    CurrAttendingFirstName nvarchar(255) NULL,
+    CurrAttendingLastName nvarchar(255) NULL,
+    DailyID int NULL,
+    EditNowByID nvarchar(50) NULL,
+    EditStartedOn datetime NULL,
+    FirstName nvarchar(255) NULL,
+    InterfaceID int NULL,
+    InterfaceNoteID int NULL,
+    LastName nvarchar(255) NULL,
+    LastTransmittedDateTime datetime NULL,
+    MDMInterfaceState int NULL,
+    MedRecId nvarchar(50) NULL,
+    MedRecNum nvarchar(50) NULL,
+    MessageControlID nvarchar(50) NULL,
+    MiddleName nvarchar(255) NULL,
+    NoteDate datetime NULL,
+    NoteDateTime datetime NULL,
+    NoteStatus int NULL,
+    NoteTime datetime NULL,
+    NoteType nvarchar(255) NULL,
+    NoteTypeID nvarchar(50) NULL,
+    PatientFirstName nvarchar(255) NULL,
+    PatientLastName nvarchar(255) NULL,
+    PrimAttendingFirstName nvarchar(255) NULL,
+    PrimAttendingLastName nvarchar(255) NULL,
+    PrintDailyAttending bit NOT NULL DEFAULT 0,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    SignedByUserID nvarchar(50) NULL,
+    TransmitErrorMessage nvarchar(max) NULL,
+    VoidOn datetime NULL,
+    VoidReason nvarchar(255) NULL,
+    VoidUserID nvarchar(50) NULL
+)
+
+CREATE TABLE ProcedureComments (
+    ProcedureCommentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    Comment nvarchar(max) NULL,
+    CommentsByStaffID nvarchar(50) NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    FullNameFirstMiddleLast nvarchar(255) NULL,
+    InfantProcedureID float NULL,
+    MedicalStaffID nvarchar(50) NULL
+)
+
+CREATE TABLE ProcedureText (
+    ProcedureTextID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    AllowPersonalProcedureComments nvarchar(max) NULL,
+    ProcedureCodeID nvarchar(50) NULL,
+    UserID nvarchar(50) NULL
+)
+
+CREATE TABLE ProgressNoteLines (
+    ProgressNoteLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CreatedByUserID nvarchar(50) NULL
+)
+
+CREATE TABLE TextCommentTemplates (
+    TextCommentTemplatesID int NOT NULL PRIMARY KEY,
+    AllowGlobalTextCommentTemplates nvarchar(255) NULL,
+    Description nvarchar(max) NULL,
+    TextBlock nvarchar(max) NULL,
+    UserID nvarchar(50) NULL
+)
+
+-- Reminders, their generation rules and patient education resources
+CREATE TABLE PatientResourceParmRules (
+    PatientResourceParmRuleID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientResourceRuleID int NULL
+)
+
+CREATE TABLE PatientResources (
+    PatientResourceID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientResourceRuleID int NULL,
+    ResourceDescription nvarchar(max) NULL
+)
+
+CREATE TABLE Reminders (
+    ReminderID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Comments nvarchar(max) NULL,
+    CompletionDate datetime NULL,
+    CompletionTime datetime NULL,
+    DischargePlanningTask bit NOT NULL DEFAULT 0,
+    GeneratingRule nvarchar(255) NULL,
+    GeneratingRuleID int NULL,
+    marked nvarchar(255) NULL,
+    NotNeeded bit NOT NULL DEFAULT 0,
+    RelTableName nvarchar(255) NULL,
+    ReminderIDFullfilled int NULL,
+    ReminderText nvarchar(max) NULL,
+    ReminderTime datetime NULL,
+    RemindHoursBefore int NULL,
+    TargetDate datetime NULL,
+    TaskCodeID nvarchar(50) NULL,
+    TaskCodeQualifierID nvarchar(50) NULL,
+    TaskQualDesc nvarchar(max) NULL,
+    TriggerWarning bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE TaskCodesForSystem (
+    TaskCodesForSystemID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DischargePlanningTask bit NOT NULL DEFAULT 0,
+    RelatedForm nvarchar(255) NULL,
+    RemindHoursBefore int NULL,
+    TaskCodeID nvarchar(50) NULL,
+    TaskDescription nvarchar(max) NULL,
+    TriggerWarning bit NOT NULL DEFAULT 0
+)
+
+CREATE TABLE TaskReminderRuleParameters (
+    TaskReminderRuleParameterID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    EventNumber int NULL,
+    SortOrder int NULL,
+    TaskReminderRuleid int NULL
+)
+
+CREATE TABLE TaskReminderRules (
+    TaskReminderRuleID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    Active bit NOT NULL DEFAULT 1,
+    RuleDescription nvarchar(max) NULL,
+    TaskCodeID nvarchar(50) NULL,
+    TaskCodeQualifierID nvarchar(50) NULL,
+    TriggerEventCodeID1 nvarchar(255) NULL,
+    TriggerEventCodeID2 nvarchar(255) NULL,
+    TriggerEventCodeID3 nvarchar(255) NULL,
+    TriggerEventCodeID4 nvarchar(255) NULL,
+    TriggerEventCodeID5 nvarchar(255) NULL
+)
+
+-- Checklist tasks
+CREATE TABLE TaskCodeOutlines (
+    TaskCodeOutlineID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DataDate datetime NULL,
+    EventFlowsheetPrint nvarchar(255) NULL,
+    EventFlowsheetPrintIncomplete nvarchar(255) NULL,
+    NodePrintStatusComplete int NULL,
+    NodePrintStatusIncomplete int NULL,
+    NoteLineCodeID nvarchar(50) NULL,
+    OnlyIncludeWithinTimeframe datetime NULL,
+    PrintScoreOnly bit NOT NULL DEFAULT 0,
+    TaskCodeID nvarchar(50) NULL
+)
+
+CREATE TABLE TaskCodes (
+    TaskCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    AssociatedFlowsheetField nvarchar(255) NULL,
+    DischargePlanningTask bit NOT NULL DEFAULT 0,
+    RemindHoursBefore int NULL,
+    SystemUse bit NOT NULL DEFAULT 0,
+    TaskDescription nvarchar(max) NULL
+)
+
+CREATE TABLE TaskResultCodes (
+    TaskResultCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ParentResultCode nvarchar(255) NULL,
+    TaskCodeID nvarchar(50) NULL
+)
+
+CREATE TABLE TaskResults (
+    TaskResultID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    orgid nvarchar(50) NULL,
+    ChecklistDate datetime NULL,
+    ChecklistUserID nvarchar(50) NULL,
+    CurrentScore float NULL,
+    ResultsSummary nvarchar(max) NULL,
+    SortOrder int NULL,
+    TaskID int NULL,
+    TaskResultCodeID int NULL
+)
+
+CREATE TABLE Tasks (
+    TaskID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DateEnded datetime NULL,
+    EnableStartDateTime datetime NULL,
+    PerformedByID nvarchar(50) NULL,
+    StartDate datetime NULL,
+    StartTime datetime NULL,
+    TaskCodeID nvarchar(50) NULL,
+    TaskDescription nvarchar(max) NULL,
+    TaskType nvarchar(255) NULL
+)
+
+-- Event flowsheets
+CREATE TABLE EventFlowsheetCodes (
+    EventFlowsheetCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CodeDescription nvarchar(max) NULL,
+    EventType nvarchar(255) NULL
+)
+
+CREATE TABLE EventFlowsheetReportRecords (
+    EventFlowsheetReportRecordID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    CreatedByUserID nvarchar(50) NULL
+)
+
+CREATE TABLE EventFlowsheets (
+    EventFlowsheetID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgId nvarchar(50) NULL,
+    PatientID int NULL,
+    EventType nvarchar(255) NULL,
+    LastMovedToProductionBy nvarchar(50) NULL,
+    LastMovedToProductionOn datetime NULL,
+    LinkedID int NULL,
+    StartDate datetime NULL,
+    StartTime datetime NULL,
+    TabID int NULL,
+    TableName nvarchar(255) NULL,
+    Type int NULL
+)
+
+-- Nursing flowsheet: flowsheets, grid and tab definitions, vitals, IVs, intakes, outputs, O2 therapy, nursing codes, value ranges
+CREATE TABLE CodeClassifications (
+    CodeClassificationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Amount float NULL,
+    BreastClassifier nvarchar(255) NULL,
+    BreastMinutes float NULL,
+    CaloriesConsumed float NULL,
+    CodeClassifierID nvarchar(50) NULL,
+    CodeType nvarchar(255) NULL,
+    CodeValue nvarchar(255) NULL,
+    DataDate datetime NULL,
+    Description nvarchar(max) NULL,
+    DietID nvarchar(50) NULL,
+    DonorMilkMl nvarchar(255) NULL,
+    DonorMilkPercent float NULL,
+    EarlyHyperal bit NOT NULL DEFAULT 0,
+    EnteralCalciumMgs nvarchar(255) NULL,
+    EnteralFatGrams float NULL,
+    EnteralIronMgs nvarchar(255) NULL,
+    EnteralMagnesiumMgs nvarchar(255) NULL,
+    EnteralPhosphorusMgs nvarchar(255) NULL,
+    EnteralProteinCalories nvarchar(255) NULL,
+    EnteralProteinGrams float NULL,
+    EnteralVitaminAIUs nvarchar(255) NULL,
+    EnteralVitaminDIUs nvarchar(255) NULL,
+    EnteralZincMgs nvarchar(255) NULL,
+    FormulaMl nvarchar(255) NULL,
+    FormulaName nvarchar(255) NULL,
+    FormulaPercent float NULL,
+    HyperalBagNumber nvarchar(255) NULL,
+    HyperalBagVolume float NULL,
+    HyperalDextrosePct float NULL,
+    HyperalHeparin float NULL,
+    HyperalProteinGrams float NULL,
+    IVEntryDate datetime NULL,
+    LipidsID nvarchar(50) NULL,
+    MethodID nvarchar(50) NULL,
+    MOMBottleTubeMl nvarchar(255) NULL,
+    MotherMilkPercent int NULL,
+    ResidAmount float NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Type int NULL
+)
+
+CREATE TABLE CodeClassifiers (
+    CodeClassifierID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(max) NULL,
+    ExtractNoForVON nvarchar(255) NULL,
+    SystemUse bit NOT NULL DEFAULT 0
+)
+
+CREATE TABLE FeedingMethods (
+    FeedingMethodID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
+    Intakes nvarchar(255) NULL,
+    Type int NULL
+)
+
+CREATE TABLE FlowsheetReportRecords (
+    FlowsheetReportRecordID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    EntityDateTime datetime NULL,
+    EntryType nvarchar(255) NULL,
+    GeneratedByUserID nvarchar(50) NULL
+)
+
+CREATE TABLE FlowsheetReportRecordsFluidTotals (
+    FlowsheetReportRecordsFluidTotalID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    GeneratedByUserID nvarchar(50) NULL,
+    SectionNum nvarchar(255) NULL
+)
+
+CREATE TABLE FlowsheetReportRecordsIntakes (
+    FlowsheetReportRecordsIntakeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    GeneratedByUserID nvarchar(50) NULL
+)
+
+CREATE TABLE FlowsheetReportRecordsIVs (
+    FlowsheetReportRecordsIVID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    EntityIVIDUserAssigned nvarchar(255) NULL,
+    EntrEntityDateTime datetime NULL,
+    GeneratedByUserID nvarchar(50) NULL,
+    Revision int NULL
+)
+
+CREATE TABLE FlowsheetReportRecordsNursingCares (
+    FlowsheetReportRecordsNursingCareID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    EntityDateTime datetime NULL,
+    GeneratedByUserID nvarchar(50) NULL,
+    Revision int NULL,
+    WndEntityID float NULL
+)
+
+CREATE TABLE Flowsheets (
+    FlowsheetID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    AccountNum nvarchar(50) NULL,
+    FirstName nvarchar(255) NULL,
+    FlowsheetDate datetime NULL,
+    InterfaceID int NULL,
+    LastName nvarchar(255) NULL,
+    MDMInterfaceState int NULL,
+    MedRecId nvarchar(50) NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE FluidNutrition (
+    FluidNutritionID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DataDate datetime NULL,
+    FormulaID nvarchar(50) NULL
+)
+
+CREATE TABLE FluidTargets (
+    FluidTargetID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    MlPerHour float NULL,
+    MlPerKgPerDay float NULL
+)
+
+CREATE TABLE Formulas (
+    FormulaID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    FormulaName nvarchar(255) NULL
+)
+
+CREATE TABLE GridColumnDefinitionsDRAFT (
+    GridColumnDefinitionsDRAFTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Caption nvarchar(255) NULL,
+    copyforward bit NOT NULL DEFAULT 0,
+    DbColumnName nvarchar(255) NULL,
+    dbtablename nvarchar(255) NULL,
+    defaultvalue int NULL,
+    GridColumnID int NULL,
+    GridID int NULL,
+    GridTable nvarchar(255) NULL,
+    maxwidth int NULL,
+    minutes nvarchar(255) NULL,
+    nnmtablename nvarchar(255) NULL,
+    post nvarchar(255) NULL,
+    pre nvarchar(255) NULL,
+    seconds nvarchar(255) NULL,
+    SplitID int NULL,
+    type int NULL
+)
+
+CREATE TABLE GridColumnOrders (
+    GridColumnOrderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    GridTable nvarchar(255) NULL,
+    IDColumnName nvarchar(255) NULL,
+    Modifier nvarchar(255) NULL,
+    OrderType int NULL,
+    Revision int NULL
+)
+
+CREATE TABLE GridColumnOrdersDRAFT (
+    GridColumnOrdersDRAFTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    GridTable nvarchar(255) NULL
+)
+
+CREATE TABLE GridSplitDefinitionsDRAFT (
+    GridSplitDefinitionsDRAFTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    GridID int NULL,
+    GridTable nvarchar(255) NULL
+)
+
+CREATE TABLE InfantLines (
+    InfantLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DateStarted datetime NULL,
+    linetypeid int NULL
+)
+
+CREATE TABLE InfantO2TherapyRunDetails (
+    InfantO2TherapyRunDetailsID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    AnteriorApicalLeft nvarchar(255) NULL,
+    AnteriorApicalRight nvarchar(255) NULL,
+    AnteriorBasalLeft nvarchar(255) NULL,
+    AnteriorBasalRight nvarchar(255) NULL,
+    ApneaTime datetime NULL,
+    BagPresent nvarchar(255) NULL,
+    ByBagMask nvarchar(255) NULL,
+    Cannula nvarchar(255) NULL,
+    CircuitChangeDate datetime NULL,
+    Comments nvarchar(max) NULL,
+    CPAP nvarchar(255) NULL,
+    CPAPBackgroundRate nvarchar(255) NULL,
+    CPAPNasalProngsLength nvarchar(255) NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    DeliveryMode nvarchar(255) NULL,
+    EDICatheter nvarchar(255) NULL,
+    EdiCatheterLocation nvarchar(255) NULL,
+    EdiMin nvarchar(255) NULL,
+    EdiPeak nvarchar(255) NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    ETtubeRetaped bit NOT NULL DEFAULT 0,
+    ETtubeRetapeReasonID nvarchar(50) NULL,
+    ExpiratoryTime datetime NULL,
+    FiO2Analyzed nvarchar(255) NULL,
+    FiO2Calibration nvarchar(255) NULL,
+    FiO2High nvarchar(255) NULL,
+    FiO2Low nvarchar(255) NULL,
+    Flow nvarchar(255) NULL,
+    FlowRate float NULL,
+    FlowRateID int NULL,
+    GasTemp nvarchar(255) NULL,
+    Hood nvarchar(255) NULL,
+    InfantO2TherapyRunID int NULL,
+    Intubated bit NOT NULL DEFAULT 0,
+    IntubatedReason nvarchar(255) NULL,
+    IP nvarchar(255) NULL,
+    ITimePercent datetime NULL,
+    JetBackupIERatio nvarchar(255) NULL,
+    JetBackupItime datetime NULL,
+    JetBackupPEEP nvarchar(255) NULL,
+    JetBackupPIP float NULL,
+    JetBackupRate float NULL,
+    JetBackupTemperature nvarchar(255) NULL,
+    LeakPercent nvarchar(255) NULL,
+    MAP float NULL,
+    MapHigh nvarchar(255) NULL,
+    MapLow nvarchar(255) NULL,
+    MaskSizeID int NULL,
+    MeanPressure nvarchar(255) NULL,
+    MethHGBLevel float NULL,
+    MinuteVolume nvarchar(255) NULL,
+    NasalCannulaType nvarchar(255) NULL,
+    NasalProngColor nvarchar(255) NULL,
+    NasalProngsSize nvarchar(255) NULL,
+    NAVALevel nvarchar(255) NULL,
+    NextRTCheckIn nvarchar(255) NULL,
+    NO2Analyzed float NULL,
+    NOAnalyzed float NULL,
+    NOOrdered float NULL,
+    NrsVitalsID int NULL,
+    O2CPAPValue float NULL,
+    O2Percent float NULL,
+    OperationalVerification nvarchar(255) NULL,
+    PeakPressure nvarchar(255) NULL,
+    PeepHigh nvarchar(255) NULL,
+    PeepLow nvarchar(255) NULL,
+    PlateauPressure nvarchar(255) NULL,
+    PosteriorApicalLeft nvarchar(255) NULL,
+    PosteriorApicalRight nvarchar(255) NULL,
+    PosteriorBasalLeft nvarchar(255) NULL,
+    PosteriorBasalRight nvarchar(255) NULL,
+    PressureLimitHigh nvarchar(255) NULL,
+    PressureLimitLow nvarchar(255) NULL,
+    PressureSupport float NULL,
+    R_DataDate datetime NULL,
+    R_DataTime datetime NULL,
+    R_ORGID nvarchar(50) NULL,
+    R_PatientID int NULL,
+    R_Revision nvarchar(255) NULL,
+    Respirations float NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    SecretionsAmount nvarchar(255) NULL,
+    SecretionsColor nvarchar(255) NULL,
+    SecretionsConsistancy nvarchar(255) NULL,
+    Sensitivity nvarchar(255) NULL,
+    ServoHigh nvarchar(255) NULL,
+    ServoLow nvarchar(255) NULL,
+    TotalRate nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    Vent nvarchar(255) NULL,
+    VentDeltaP float NULL,
+    VentHertz float NULL,
+    VentIERatio nvarchar(255) NULL,
+    VentItime datetime NULL,
+    VentMinVolume nvarchar(255) NULL,
+    VentMinVolumeHighAlarm nvarchar(255) NULL,
+    VentMinVolumeLowAlarm nvarchar(255) NULL,
+    VentPEEP float NULL,
+    VentPIP float NULL,
+    VentRate float NULL,
+    VentServo nvarchar(255) NULL,
+    VentSN nvarchar(255) NULL,
+    VentTemp float NULL,
+    VentTidalVolume float NULL,
+    VentTubeSize float NULL,
+    VentTubeTapedAt float NULL,
+    Venttype nvarchar(255) NULL,
+    VentWiggle nvarchar(255) NULL,
+    VerifiedBy nvarchar(50) NULL,
+    VerifiedOn datetime NULL,
+    VerifyNoLeak nvarchar(255) NULL,
+    VTExhaled nvarchar(255) NULL,
+    VTExpCalc nvarchar(255) NULL,
+    VTSpontaneous nvarchar(255) NULL
+)
+
+CREATE TABLE InfantO2TherapyRuns (
+    InfantO2TherapyRunID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    DeliveryMode nvarchar(255) NULL,
+    EndDate datetime NULL,
+    EndTime datetime NULL,
+    NitricOxide nvarchar(255) NULL,
+    PATIENTIDS nvarchar(255) NULL,
+    RunComplete bit NOT NULL DEFAULT 0,
+    StartDate datetime NULL,
+    StartTime datetime NULL
+)
+
+CREATE TABLE IVDetailsTemplate (
+    IVDetailsTemplateID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    IVDetailTemplateID int NULL,
+    TemplateName nvarchar(255) NULL,
+    TemplateType nvarchar(255) NULL
+)
+
+CREATE TABLE IVFluids (
+    IVFluidsID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+
+CREATE TABLE LineTypes (
+    linetypeid int IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+
+CREATE TABLE NrsAbs (
+    NrsABsID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    EntryType nvarchar(255) NULL,
+    InternalActivity nvarchar(255) NULL,
+    InternalObservation nvarchar(255) NULL,
+    InternalRespPattern nvarchar(255) NULL,
+    Revised bit NOT NULL DEFAULT 0
+)
+
+CREATE TABLE NrsAssessCVResps (
+    NrsAssessCVRespID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DataDate datetime NULL
+)
+
+CREATE TABLE NrsAssessments (
+    NrsAssessmentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    calories nvarchar(255) NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    InternalGIAbdomen nvarchar(255) NULL,
+    InternalIntBreakdownText nvarchar(max) NULL,
+    InternalIntRashText nvarchar(max) NULL,
+    IntHeadCirc float NULL,
+    IntLength float NULL,
+    ml nvarchar(255) NULL,
+    Revised bit NOT NULL DEFAULT 0
+)
+
+CREATE TABLE NrsBloodGases (
+    NrsBloodGasesID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    BaseValue float NULL,
+    Bedside nvarchar(255) NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    O2 float NULL,
+    Ph float NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    Type int NULL
+)
+
+CREATE TABLE NrsEnvironments (
+    NrsEnvironmentsID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    datatime datetime NULL,
+    EyesCovered bit NOT NULL DEFAULT 0,
+    InternalLights nvarchar(255) NULL,
+    InternalPhotoTherapyText nvarchar(max) NULL,
+    Lights nvarchar(255) NULL,
+    Lumens float NULL,
+    phototherapytext nvarchar(max) NULL,
+    Revised bit NOT NULL DEFAULT 0
+)
+
+CREATE TABLE NrsIntakes (
+    NrsIntakeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    orgid nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DietID nvarchar(50) NULL,
+    InternalResidualsText nvarchar(max) NULL,
+    MethodID nvarchar(50) NULL,
+    Revised bit NOT NULL DEFAULT 0
+)
+
+CREATE TABLE NrsIVEntries (
+    NrsIVEntryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    AmtInfusedLastHr float NULL,
+    AmtOnPump float NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    NrsIVsID int NULL,
+    pumpzeroed bit NOT NULL DEFAULT 0,
+    Revised bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(50) NULL
+)
+
+CREATE TABLE NrsIVMedications (
+    NrsIVMedicationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    MedicationGivenID int NULL,
+    NrsIVsID int NULL
+)
+
+CREATE TABLE NrsIVs (
+    NrsIVsID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Albumin float NULL,
+    BagHungBy nvarchar(50) NULL,
+    BloodProduct nvarchar(255) NULL,
+    BloodUnitNumber nvarchar(255) NULL,
+    CalciumGluconate float NULL,
+    CalciumGluconateUnit nvarchar(50) NULL,
+    ComponentsDescription nvarchar(max) NULL,
+    continuedfromid nvarchar(50) NULL,
+    DataDateTime datetime NULL,
+    EarlyHyperal bit NOT NULL DEFAULT 0,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    Heparin float NULL,
+    HyperalBagNumber nvarchar(255) NULL,
+    HyperalBagVolume float NULL,
+    HyperalDextrosePct float NULL,
+    HyperalHeparin float NULL,
+    HyperalProteinGrams float NULL,
+    InternalBloodProduct nvarchar(255) NULL,
+    IVIDUserAssigned nvarchar(255) NULL,
+    KAcetate float NULL,
+    KAcetateUnit nvarchar(50) NULL,
+    KCL float NULL,
+    KCLUnit nvarchar(50) NULL,
+    LipidsCaloriesPerMl float NULL,
+    LipidsConcentrationPercentage float NULL,
+    LipidsID nvarchar(50) NULL,
+    MedicationConcentration float NULL,
+    MedicationConcentrationUOM nvarchar(50) NULL,
+    MedicationGivenID int NULL,
+    MedicationGivenIDs nvarchar(255) NULL,
+    NaAcetate float NULL,
+    NaAcetateUnit nvarchar(50) NULL,
+    NaCL float NULL,
+    NaCLUnit nvarchar(50) NULL,
+    NormalSaline nvarchar(255) NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    RingersSolution bit NOT NULL DEFAULT 0,
+    SolutionDextrosePct float NULL,
+    StartDate datetime NULL,
+    StartTime datetime NULL,
+    StopDate datetime NULL,
+    StopTime datetime NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE NrsMonitors (
+    NrsMonitorID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DataDate datetime NULL
+)
+
+CREATE TABLE NrsNursingCares (
+    NrsNursingCaresID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    EntityDateTime datetime NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    SortDateTime datetime NULL,
+    UpdatedBy nvarchar(50) NULL
+)
+
+CREATE TABLE NrsOutputs (
+    NrsOutputsID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    AbdomenCC nvarchar(255) NULL,
+    CTCollector1CC nvarchar(255) NULL,
+    CTCollector2CC nvarchar(255) NULL,
+    DataDate datetime NULL,
+    EmesisCC nvarchar(255) NULL,
+    FSCodeID int NULL,
+    Hemofiltrate nvarchar(255) NULL,
+    InternalEmesisType nvarchar(255) NULL,
+    InternalStoolType nvarchar(255) NULL,
+    InternalUrineSource nvarchar(255) NULL,
+    NGCC nvarchar(255) NULL,
+    OutputDateTime datetime NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    StoolCC float NULL,
+    StoolSource nvarchar(255) NULL,
+    StoolType nvarchar(255) NULL,
+    UrineCC float NULL
+)
+
+CREATE TABLE NrsParentCares (
+    NrsParentCareID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    orgid nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    InternalParentProvidedsText nvarchar(max) NULL,
+    InternalPerson nvarchar(255) NULL,
+    InteventionLength float NULL,
+    revised bit NOT NULL DEFAULT 0
+)
+
+CREATE TABLE NrsTempEnvs (
+    NrsTempEnvID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    NrsVitalsID int NULL,
+    TempEnvCodeID int NULL
+)
+
+CREATE TABLE NrsVitals (
+    NrsVitalsID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    BP nvarchar(255) NULL,
+    ConchaTempBed float NULL,
+    DataDate datetime NULL,
+    DataDateTime datetime NULL,
+    DataTime datetime NULL,
+    HeartRate float NULL,
+    HR nvarchar(255) NULL,
+    InfantO2TherapyRunDetailsID int NULL,
+    InternalNasalAssessmentsID nvarchar(50) NULL,
+    InternalTempEnvID nvarchar(50) NULL,
+    NasalAssessmentsID int NULL,
+    NeuroActivity nvarchar(255) NULL,
+    O2Mode nvarchar(255) NULL,
+    O2Percent float NULL,
+    O2SatPost float NULL,
+    O2SatPre float NULL,
+    post nvarchar(255) NULL,
+    pre nvarchar(255) NULL,
+    RespColor nvarchar(255) NULL,
+    Respirations float NULL,
+    RespRetractions nvarchar(255) NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    RR nvarchar(255) NULL,
+    SuctionLocation nvarchar(255) NULL,
+    SuctionMethod nvarchar(255) NULL,
+    SuctionResultsID int NULL,
+    Temp nvarchar(255) NULL,
+    TransCO2 float NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE NrsVitals1 (
+    NrsVitals1ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    ArtDias int NULL,
+    ArtMean float NULL,
+    ArtSyst int NULL,
+    BPText nvarchar(max) NULL,
+    CuffDias int NULL,
+    CuffMean float NULL,
+    CuffSyst int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    HeartRate float NULL,
+    InternalTempEnvID nvarchar(50) NULL,
+    PainScore float NULL,
+    Respirations float NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    SedationScore float NULL,
+    TempEnvID nvarchar(50) NULL,
+    TempISC float NULL,
+    TempOfEnv float NULL,
+    TempPTAxillary float NULL,
+    TempPTUnspecified float NULL,
+    UACDias int NULL,
+    UACMean float NULL,
+    UACSyst int NULL,
+    updatedby nvarchar(50) NULL,
+    Weight float NULL
+)
+
+CREATE TABLE NrsWounds (
+    NrsWoundsID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    EntityID float NULL,
+    NrsNursingCaresID int NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(50) NULL
+)
+
+CREATE TABLE NursingFlowsheetCodes (
+    NursingFlowsheetCodeID int NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Code nvarchar(255) NULL,
+    CodeDescription nvarchar(max) NULL,
+    CodeType nvarchar(255) NULL
+)
+
+CREATE TABLE NursingFlowsheetCodeTypes (
+    NursingFlowsheetCodeTypeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    ColumnName nvarchar(255) NULL,
+    DeliveryMode nvarchar(255) NULL,
+    firstname nvarchar(255) NULL,
+    FlowsheetStartDateTime datetime NULL,
+    FullNameFirstMiddleLast nvarchar(255) NULL,
+    GeneratedByUserID nvarchar(50) NULL,
+    lastname nvarchar(255) NULL,
+    middlename nvarchar(255) NULL,
+    ReferenceRange nvarchar(255) NULL,
+    SortOrder int NULL,
+    TypeID nvarchar(50) NULL,
+    UserMaintainable nvarchar(255) NULL
+)
+
+CREATE TABLE O2DeliveryModes (
+    O2DeliveryModeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    DeliveryMode nvarchar(255) NULL,
+    IsCannula bit NOT NULL DEFAULT 0,
+    IsCPAP bit NOT NULL DEFAULT 0,
+    IsVent bit NOT NULL DEFAULT 0,
+    SortSequence int NULL
+)
+
+CREATE TABLE O2DeliveryModesDRAFT (
+    O2DeliveryModesDRAFTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    O2DeliveryModeID nvarchar(50) NULL,
+    SortSequence int NULL
+)
+
+CREATE TABLE O2Relationships (
+    O2RelationshipID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ColumnName nvarchar(255) NULL,
+    DeliveryMode nvarchar(255) NULL,
+    SortOrder int NULL
+)
+
+CREATE TABLE O2RelationshipsDRAFT (
+    O2RelationshipsDRAFTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ColumnName nvarchar(255) NULL,
+    CurrentlyActive bit NOT NULL DEFAULT 0
+)
+
+CREATE TABLE RTEntries (
+    RTEntryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    Migrated nvarchar(255) NULL,
+    Revision int NULL
+)
+
+CREATE TABLE RTRelationships (
+    RTRelationshipID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    ColumnName nvarchar(255) NULL,
+    DeliveryMode nvarchar(255) NULL,
+    Description nvarchar(max) NULL,
+    IsCannula bit NOT NULL DEFAULT 0,
+    IsCPAP bit NOT NULL DEFAULT 0,
+    IsHood bit NOT NULL DEFAULT 0,
+    IsVent bit NOT NULL DEFAULT 0,
+    O2DeliveryModeID nvarchar(50) NULL,
+    SortSequence int NULL
+)
+
+CREATE TABLE RTRelationshipsDRAFT (
+    RTRelationshipsDRAFTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ColumnName nvarchar(255) NULL,
+    CurrentlyActive bit NOT NULL DEFAULT 0,
+    DeliveryMode nvarchar(255) NULL,
+    Edit nvarchar(255) NULL,
+    SortOrder int NULL
+)
+
+CREATE TABLE TabDefinitions (
+    TabDefinitionID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ActiveDateHistory datetime NULL,
+    Caption nvarchar(255) NULL,
+    CurrentlyActive bit NOT NULL DEFAULT 0,
+    EndDateTime datetime NULL,
+    IncludeOnPrint nvarchar(255) NULL,
+    Interface nvarchar(255) NULL,
+    LastMovedToProductionBy nvarchar(50) NULL,
+    LastMovedToProductionOn datetime NULL,
+    PrimaryTable nvarchar(255) NULL,
+    SecondaryTable nvarchar(255) NULL,
+    SortOrder int NULL,
+    SplitID int NULL,
+    SystemUse bit NOT NULL DEFAULT 0,
+    TabId int NULL
+)
+
+CREATE TABLE TabDefinitionsDRAFT (
+    TabDefinitionsDRAFTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    bagging nvarchar(255) NULL,
+    LastMovedToProductionBy nvarchar(50) NULL,
+    LastMovedToProductionOn datetime NULL,
+    PrimaryTable nvarchar(255) NULL,
+    SecondaryTable nvarchar(255) NULL,
+    SortOrder int NULL,
+    SystemUse bit NOT NULL DEFAULT 0,
+    TabID int NULL
+)
+
+CREATE TABLE Transfusions (
+    TransfusionID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    BloodProduct nvarchar(255) NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL
+)
+
+CREATE TABLE ValueRanges (
+    ValueRangeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    AbsoluteLowerLimit float NULL,
+    RangeColumnName nvarchar(255) NULL,
+    RangeTableName nvarchar(255) NULL
+)
+
+CREATE TABLE ValueRangesDRAFT (
+    ValueRangesDRAFTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    AbsoluteLowerLimit float NULL,
+    RangeColumnName nvarchar(255) NULL,
+    RangeTableName nvarchar(255) NULL
+)
+
+CREATE TABLE Vitals (
+    VitalID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    BPdiast float NULL,
+    BPsyst float NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    HeadCirc float NULL,
+    HeartRate float NULL,
+    Length float NULL,
+    O2Sat float NULL,
+    Respirations float NULL,
+    Tempr float NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    Weight float NULL,
+    WorkingWeight float NULL
+)
+
+-- Data extracts
+CREATE TABLE DailyExtractLog (
+    DailyExtractLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    EntryDateTime datetime NULL,
+    EntryID int NULL,
+    EntryText nvarchar(max) NULL
+)
+
+CREATE TABLE DataExtractDataPoints (
+    DataExtractDataPointID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AltAbbreviation nvarchar(255) NULL,
+    DataExtractID int NULL,
+    DataPointCodeID nvarchar(50) NULL
+)
+
+CREATE TABLE DataExtractRuleParameters (
+    DataExtractRuleParameterID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataExtractDataPointID int NULL,
+    DataExtractID int NULL,
+    ExtractRuleType nvarchar(255) NULL,
+    MedicationCodeClassifierID int NULL,
+    Operator nvarchar(255) NULL,
+    ProcedureCodeClassifierID int NULL
+)
+
+CREATE TABLE DataExtracts (
+    DataExtractID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    DefaultFileName nvarchar(255) NULL,
+    ExtractDescription nvarchar(max) NULL,
+    LastRunByUserID nvarchar(50) NULL,
+    LastRunTime datetime NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE DataPointCodes (
+    DataPointCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+
+CREATE TABLE DataPointTranslations (
+    DataPointTranslationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CategoryID nvarchar(50) NULL,
+    Code nvarchar(255) NULL,
+    DataPointCodeID nvarchar(50) NULL,
+    NursingFlowSheetCodeID int NULL
+)
+
+-- Audit trail and logs
+CREATE TABLE AuditPatientDataEvents (
+    AuditPatientDataEventID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AuditDate datetime NULL,
+    AuditID int NULL,
+    AuditNNMUser nvarchar(255) NULL,
+    AuditType nvarchar(255) NULL,
+    AuditWorkstation nvarchar(50) NULL,
+    DataDescription nvarchar(max) NULL,
+    IncludesMultPts nvarchar(255) NULL,
+    ORGPTPATIENTID int NULL
+)
+
+CREATE TABLE AuditPatientDataEvents_Hash (
+    AuditPatientDataEvents_HashID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Hash nvarchar(255) NULL
+)
+
+CREATE TABLE AuditTrail (
+    MyKey int NOT NULL PRIMARY KEY,
+    PatientID int NULL,
+    ListChanges nvarchar(255) NULL,
+    ParentTableKey nvarchar(255) NULL,
+    ParentTableName nvarchar(255) NULL,
+    TableKey nvarchar(255) NULL,
+    TableKeyLiterals nvarchar(255) NULL,
+    TableName nvarchar(255) NULL,
+    UpdateDateTime datetime NULL,
+    UpdateType nvarchar(255) NULL,
+    UpdateUser datetime NULL,
+    Workstation nvarchar(50) NULL
+)
+
+CREATE TABLE AuditTrail_Hash (
+    AuditTrail_HashID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Hash nvarchar(255) NULL,
+    RowID int NULL
+)
+
+CREATE TABLE AuditTrailReportRecords (
+    AuditTrailReportRecordID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    MyKey int NULL,
+    ReportUserID nvarchar(50) NULL
+)
+
+CREATE TABLE DatabaseUpdateHistory (
+    DatabaseUpdateHistoryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AppName nvarchar(255) NULL,
+    EndDateTime datetime NULL,
+    EndVersion int NULL,
+    HL7InterfaceRequired nvarchar(255) NULL,
+    NeoDataRequired int NULL,
+    NNMRequired int NULL,
+    StartDateTime datetime NULL,
+    StartVersion nvarchar(255) NULL,
+    Workstation nvarchar(50) NULL
+)
+
+CREATE TABLE EventLog (
+    MyKey int NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
+    EventDateTime datetime NULL,
+    EventID nvarchar(50) NULL,
+    FirstName nvarchar(255) NULL,
+    LastName nvarchar(255) NULL,
+    MRN nvarchar(50) NULL,
+    TableKey nvarchar(255) NULL,
+    TableName nvarchar(255) NULL,
+    Type int NULL,
+    UpdateDateTime datetime NULL,
+    UpdateType nvarchar(255) NULL,
+    UpdateUser datetime NULL,
+    UserID nvarchar(50) NULL,
+    Workstation nvarchar(50) NULL
+)
+
+CREATE TABLE PatientAccessLog (
+    PatientAccessLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    orgid nvarchar(50) NULL,
+    PatientID int NULL,
+    AccessDate datetime NULL,
+    AccessUserID nvarchar(50) NULL
+)
+
+CREATE TABLE SecureFileTransferLog (
+    SecureFileTransferLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    FileName nvarchar(255) NULL,
+    HashValue nvarchar(255) NULL,
+    TransmittedDateTime datetime NULL,
+    VPNName nvarchar(255) NULL
+)
+
+CREATE TABLE UpgradeEvents (
+    UpgradeEventID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    EventDesc nvarchar(max) NULL,
+    EventType nvarchar(255) NULL
+)
+
+CREATE TABLE UpgradeFailure (
+    UpgradeFailureID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+
+-- Interfaces: ADT, birth, lab and monitor data, outbound documents and billing
+CREATE TABLE ADTData (
+    ADTDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmissionDate datetime NULL,
+    AdmissionTime datetime NULL,
+    AssignedLocation nvarchar(255) NULL,
+    AssignedLocation1 nvarchar(255) NULL,
+    AssignedLocation2 nvarchar(255) NULL,
+    AssignedRoom nvarchar(255) NULL,
+    BandNumber nvarchar(255) NULL,
+    BirthDate datetime NULL,
+    BirthOrder int NULL,
+    BirthTime datetime NULL,
+    FirstName nvarchar(255) NULL,
+    HospitalID nvarchar(50) NULL,
+    LastName nvarchar(255) NULL,
+    MedRecID nvarchar(50) NULL,
+    MessageControlID nvarchar(50) NULL,
+    MiddleName nvarchar(255) NULL,
+    MotherAddress nvarchar(255) NULL,
+    MotherAddress2 nvarchar(255) NULL,
+    MotherBirthDate datetime NULL,
+    MotherCity nvarchar(255) NULL,
+    MotherCountry nvarchar(255) NULL,
+    MotherFirstName nvarchar(255) NULL,
+    MotherHospitalID nvarchar(50) NULL,
+    MotherLastName nvarchar(255) NULL,
+    MotherMiddleName nvarchar(255) NULL,
+    MotherMRN nvarchar(255) NULL,
+    MotherPhone nvarchar(255) NULL,
+    MotherSSN nvarchar(255) NULL,
+    MotherState nvarchar(255) NULL,
+    MotherZip nvarchar(255) NULL,
+    MsgDate datetime NULL,
+    MsgTime datetime NULL,
+    MultipleBirth nvarchar(255) NULL,
+    PriorLocation nvarchar(255) NULL,
+    PriorRoom nvarchar(255) NULL,
+    Reviewed nvarchar(255) NULL,
+    SecondaryID nvarchar(50) NULL,
+    Sex nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE AuxInterfaceLog (
+    AuxInterfaceLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    direction int NULL,
+    Error nvarchar(255) NULL,
+    hl7Data nvarchar(255) NULL,
+    HospitalID nvarchar(50) NULL,
+    InterfaceGUID nvarchar(50) NULL,
+    MedRecNum nvarchar(50) NULL,
+    MessageControlID nvarchar(50) NULL,
+    Status nvarchar(255) NULL,
+    TransactionDateTime datetime NULL,
+    TransmissionType int NULL,
+    TriggerEvent nvarchar(255) NULL
+)
+
+CREATE TABLE BirthData (
+    BirthDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AbnormalFlags nvarchar(255) NULL,
+    Comments nvarchar(max) NULL,
+    DateTimeReceived datetime NULL,
+    HospCode nvarchar(255) NULL,
+    HospitalID nvarchar(50) NULL,
+    MedRecID nvarchar(50) NULL,
+    MessageControlID nvarchar(50) NULL,
+    ReferenceRange nvarchar(255) NULL,
+    ResultStatus nvarchar(255) NULL,
+    Reviewed nvarchar(255) NULL,
+    SentDate datetime NULL,
+    SentTime datetime NULL,
+    Units nvarchar(255) NULL,
+    Value nvarchar(255) NULL
+)
+
+CREATE TABLE BirthDataSupplemental (
+    BirthDataSupplementalID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Comments nvarchar(max) NULL,
+    DateTimeReceived datetime NULL,
+    MessageControlID nvarchar(50) NULL,
+    PhysicianName nvarchar(255) NULL,
+    ReportReleaseDate datetime NULL
+)
+
+CREATE TABLE DailyInterfaceData (
+    DailyInterfaceDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DateTimeReceived datetime NULL,
+    HospitalID nvarchar(50) NULL,
+    MedRecID nvarchar(50) NULL,
+    MessageControlID nvarchar(50) NULL,
+    NDField nvarchar(255) NULL,
+    ObservationDateTime datetime NULL,
+    Result nvarchar(255) NULL
+)
+
+CREATE TABLE DocumentASCII (
+    DocumentASCIIId int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DocHeaderDocumentID int NULL,
+    DocumentID int NULL,
+    LineText nvarchar(max) NULL
+)
+
+CREATE TABLE DocumentsHeader (
+    DocumentsHeaderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PatientID int NULL,
+    AdmitAttendingDictationCode nvarchar(255) NULL,
+    AdmitAttendingFirstName nvarchar(255) NULL,
+    AdmitAttendingFullName nvarchar(255) NULL,
+    AdmitAttendingLastName nvarchar(255) NULL,
+    AdmitAttendingNPI nvarchar(255) NULL,
+    AdmitAttendingUserID nvarchar(50) NULL,
+    BirthDate datetime NULL,
+    CreationDateTime datetime NULL,
+    CurrentAttendingDictationCode nvarchar(255) NULL,
+    CurrentAttendingFirstName nvarchar(255) NULL,
+    CurrentAttendingFullName nvarchar(255) NULL,
+    CurrentAttendingLastName nvarchar(255) NULL,
+    CurrentAttendingNPI nvarchar(255) NULL,
+    CurrentAttendingUserID nvarchar(50) NULL,
+    DailyAttendingDictationCode nvarchar(255) NULL,
+    DailyAttendingFirstName nvarchar(255) NULL,
+    DailyAttendingFullName nvarchar(255) NULL,
+    DailyAttendingLastName nvarchar(255) NULL,
+    DailyAttendingNPI nvarchar(255) NULL,
+    DailyAttendingUserID nvarchar(50) NULL,
+    DischargeAttendingDictationCode nvarchar(255) NULL,
+    DischargeAttendingFirstName nvarchar(255) NULL,
+    DischargeAttendingFullName nvarchar(255) NULL,
+    DischargeAttendingLastName nvarchar(255) NULL,
+    DischargeAttendingNPI nvarchar(255) NULL,
+    DischargeAttendingUserID nvarchar(50) NULL,
+    DocumentID int NULL,
+    InterfaceDocumentID int NULL,
+    PatientAdmissionID int NULL,
+    PatientFirstName nvarchar(255) NULL,
+    PatientLastName nvarchar(255) NULL,
+    PatientMiddleName nvarchar(255) NULL,
+    PatientMRN nvarchar(255) NULL,
+    PatientSecondaryID int NULL,
+    PreparerDictationCode nvarchar(255) NULL,
+    PreparerFirstName nvarchar(255) NULL,
+    PreparerFullName nvarchar(255) NULL,
+    PreparerLastName nvarchar(255) NULL,
+    PreparerNPI nvarchar(255) NULL,
+    PreparerUserID nvarchar(50) NULL,
+    PrimarySignedOn datetime NULL,
+    PrimarySignerDictationCode nvarchar(255) NULL,
+    PrimarySignerFirstName nvarchar(255) NULL,
+    PrimarySignerFullName nvarchar(255) NULL,
+    PrimarySignerLastName nvarchar(255) NULL,
+    PrimarySignerNPI nvarchar(255) NULL,
+    PrimarySignerUserID nvarchar(50) NULL,
+    Revision int NULL,
+    SecondarySignedOn datetime NULL,
+    SecondarySignerDictationCode nvarchar(255) NULL,
+    SecondarySignerFirstName nvarchar(255) NULL,
+    SecondarySignerFullName nvarchar(255) NULL,
+    SecondarySignerLastName nvarchar(255) NULL,
+    SecondarySignerNPI nvarchar(255) NULL,
+    SecondarySignerUserID nvarchar(50) NULL,
+    Sex nvarchar(255) NULL
+)
+
+CREATE TABLE InterfaceBirthDataTrans (
+    InterfaceBirthDataTranID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    HospCode nvarchar(255) NULL,
+    NDField nvarchar(255) NULL
+)
+
+CREATE TABLE InterfaceDailyDataTrans (
+    InterfaceDailyDataTranID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+
+CREATE TABLE InterfaceDBInfo (
+    InterfaceDBInfoID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Flags int NULL,
+    MajorVersion int NULL,
+    MinorVersion int NULL,
+    Revision int NULL
+)
+
+CREATE TABLE InterfaceDocTypes (
+    InterfaceDocTypeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DocTypeCode nvarchar(255) NULL,
+    DocTypeDesc nvarchar(max) NULL,
+    Enabled nvarchar(255) NULL,
+    FooterEnabled bit NOT NULL DEFAULT 0,
+    FooterTemplate nvarchar(255) NULL,
+    HeaderEnabled bit NOT NULL DEFAULT 0,
+    HeaderTemplate nvarchar(255) NULL,
+    NoteTypeID nvarchar(50) NULL
+)
+
+CREATE TABLE InterfaceLabNameTrans (
+    InterfaceLabNameTranID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Field nvarchar(255) NULL,
+    ForeignLabID nvarchar(50) NULL,
+    LabTable nvarchar(255) NULL,
+    NeoDataValue nvarchar(255) NULL
+)
+
+CREATE TABLE InterfaceLog (
+    InterfaceLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    direction int NULL,
+    EntryDateTime datetime NULL,
+    Error nvarchar(255) NULL,
+    EventSource nvarchar(255) NULL,
+    hl7Data nvarchar(255) NULL,
+    HospitalID nvarchar(50) NULL,
+    MedRecNum nvarchar(50) NULL,
+    MessageControlID nvarchar(50) NULL,
+    MessageEntry nvarchar(255) NULL,
+    MessageText nvarchar(max) NULL,
+    SequenceNum int NULL,
+    Status nvarchar(255) NULL,
+    TransactionDateTime datetime NULL,
+    TransmissionType int NULL,
+    TriggerEvent nvarchar(255) NULL,
+    Verbose nvarchar(255) NULL
+)
+
+CREATE TABLE InterfaceMonitorTrans (
+    InterfaceMonitorTranID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OurFieldName nvarchar(255) NULL,
+    OurTableName nvarchar(255) NULL
+)
+
+CREATE TABLE InterfaceOutboundBilling (
+    InterfaceOutboundBillingID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AutoRuleName nvarchar(255) NULL,
+    BillCode nvarchar(255) NULL,
+    ChargeDate datetime NULL,
+    LastTransmittedDateTime datetime NULL,
+    MedRecNum nvarchar(50) NULL
+)
+
+CREATE TABLE InterfaceOutboundBillingDiagnosis (
+    InterfaceOutboundBillingDiagnosiID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+
+CREATE TABLE InterfaceOutboundDocumentLines (
+    InterfaceOutboundDocumentLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DocumentID int NULL,
+    DocumentRevision int NULL,
+    InterfaceDocumentID int NULL,
+    OutboundDocumentLineID int NULL,
+    Revision int NULL
+)
+
+CREATE TABLE InterfaceOutboundDocuments (
+    InterfaceOutboundDocumentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DepartmentID nvarchar(50) NULL,
+    DictationDateTime datetime NULL,
+    DocumentCompletionStatus nvarchar(255) NULL,
+    DocumentID int NULL,
+    DocumentIDFinal nvarchar(255) NULL,
+    DocumentType nvarchar(255) NULL,
+    LastTransmittedByUserName nvarchar(50) NULL,
+    LastTransmittedDateTime datetime NULL,
+    MessageControlID nvarchar(50) NULL,
+    Recipient nvarchar(255) NULL,
+    Revision int NULL,
+    ServiceDateTime datetime NULL,
+    TranscriptionDateTime datetime NULL,
+    TranscriptionistID int NULL,
+    TransmitErrorMessage nvarchar(max) NULL
+)
+
+CREATE TABLE InterfaceOutboundRecipients (
+    InterfaceOutboundRecipientID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+
+CREATE TABLE InterfaceOutboundTPNElements (
+    InterfaceOutboundTPNElementID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    TPNTransID int NULL
+)
+
+CREATE TABLE InterfaceStandardFields (
+    InterfaceStandardFieldID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+
+CREATE TABLE InterfaceStatus (
+    InterfaceStatuID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    HL7Interface nvarchar(255) NULL,
+    NeedsReset bit NOT NULL DEFAULT 0
+)
+
+CREATE TABLE LabCodePanelDetail (
+    LabCodePanelDetailID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    LabPanelID int NULL,
+    NNMColumnName nvarchar(255) NULL,
+    NNMTableName nvarchar(255) NULL
+)
+
+CREATE TABLE LabData (
+    LabDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AbnormalFlags nvarchar(255) NULL,
+    Comments nvarchar(max) NULL,
+    DateTimeReceived datetime NULL,
+    HospitalID nvarchar(50) NULL,
+    LabDate datetime NULL,
+    LabTable nvarchar(255) NULL,
+    LabTime datetime NULL,
+    LabType nvarchar(255) NULL,
+    MedRecID nvarchar(50) NULL,
+    MessageControlID nvarchar(50) NULL,
+    performinglabmnemonic nvarchar(255) NULL,
+    ReferenceRange nvarchar(255) NULL,
+    Result nvarchar(255) NULL,
+    ResultStatus nvarchar(255) NULL,
+    Reviewed nvarchar(255) NULL,
+    SessionNum nvarchar(255) NULL,
+    Units nvarchar(255) NULL
+)
+
+CREATE TABLE LabDataComplete (
+    LabDataCompleteID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PatientID int NULL,
+    LabDate datetime NULL,
+    LabTime datetime NULL,
+    SessionNum nvarchar(255) NULL,
+    SpecType nvarchar(255) NULL
+)
+
+CREATE TABLE LabDataSupplemental (
+    LabDataSupplementalID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PatientID int NULL,
+    Comments nvarchar(max) NULL,
+    MessageControlID nvarchar(50) NULL,
+    PhysicianName nvarchar(255) NULL,
+    ReportReleaseDate datetime NULL,
+    Reviewed nvarchar(255) NULL,
+    SessionNum nvarchar(255) NULL,
+    SpecimenCollectDate datetime NULL,
+    SpecimenSource nvarchar(255) NULL,
+    SuppID int NULL,
+    TestingLabAddress1 nvarchar(255) NULL,
+    TestingLabAddress2 nvarchar(255) NULL,
+    TestingLabCity nvarchar(255) NULL,
+    TestingLabMnemonic nvarchar(255) NULL,
+    TestingLabName nvarchar(255) NULL,
+    TestingLabPhone nvarchar(255) NULL,
+    TestingLabState nvarchar(255) NULL,
+    TestingLabZip nvarchar(255) NULL,
+    time datetime NULL
+)
+
+CREATE TABLE LabNames (
+    LabNameID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    LabName nvarchar(255) NULL,
+    LabTable nvarchar(255) NULL,
+    LabType nvarchar(255) NULL
+)
+
+CREATE TABLE LabPanels (
+    LabPanelID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
+    LOINC nvarchar(255) NULL
+)
+
+CREATE TABLE MonitorData (
+    MonitorDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DateTimeReceived datetime NULL,
+    HospitalID nvarchar(50) NULL,
+    MedRecID nvarchar(50) NULL,
+    MessageControlID nvarchar(50) NULL,
+    ObservationDateTime datetime NULL,
+    ObservationIdentifier nvarchar(255) NULL,
+    OurFieldName nvarchar(255) NULL,
+    OurTableName nvarchar(255) NULL,
+    Result nvarchar(255) NULL
+)
+
+-- NeoData and dashboard
+CREATE TABLE CodeSystems (
+    CodeSystemID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OID int NULL
+)
+
+CREATE TABLE CurrentPatients (
+    CurrentPatientID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+
+CREATE TABLE DashboardMeasures (
+    InternalMeasureID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    MeasureGUID uniqueidentifier NULL,
+    Label varchar(500) NULL,
+    DataObjectType int NULL,
+    SecondaryMeasures varchar(500) NULL,
+    InternalDataType int NULL,
+    TableName varchar(100) NULL,
+    FieldName varchar(100) NULL,
+    PKFieldName varchar(100) NULL,
+    CalculatedFieldName varchar(200) NULL,
+    ExtraInformation varchar(5000) NULL,
+    FHIRResourceType varchar(200) NULL,
+    CalculatedFieldIsPatientSpecific bit NULL,
+    SampleValue varchar(5000) NULL
+)
+
+CREATE TABLE DashboardPanelClasses (
+    PanelClassGUID uniqueidentifier NOT NULL PRIMARY KEY,
+    PanelClassFlag int NULL,
+    Name varchar(500) NULL
+)
+
+CREATE TABLE DashboardPanelDefinitionMappings (
+    PanelClassID uniqueidentifier NULL,
+    MeasurementID uniqueidentifier NULL
+)
+
+CREATE TABLE Diagnoses (
+    DiagnoseID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PatientID int NULL,
+    EndDate datetime NULL,
+    InactiveDate datetime NULL,
+    StartDate datetime NULL,
+    System nvarchar(255) NULL
+)
+
+CREATE TABLE MeasuresReportLines (
+    MeasuresReportLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+
+CREATE TABLE Patients (
+    PatientID int NOT NULL PRIMARY KEY,
+    BirthDate datetime NULL,
+    FirstName nvarchar(255) NULL,
+    LastName nvarchar(255) NULL,
+    MedRecNum nvarchar(50) NULL,
+    PregnancyID int NULL
+)
+
+-- Lists the code reads as views (List...): kept as plain tables with the columns the code reads
+CREATE TABLE ListAllLabs (
+    ListAllLabID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DataDate datetime NULL
+)
+
+CREATE TABLE ListBloodGasesActive (
+    ListBloodGasesActiveID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Base float NULL,
+    BaseValue float NULL,
+    CO2 float NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    HCO3 float NULL,
+    O2 float NULL,
+    Ph float NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    Type int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    VerifiedBy nvarchar(50) NULL,
+    VerifiedOn datetime NULL
+)
+
+CREATE TABLE ListDocuments (
+    ListDocumentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    PatientID int NULL,
+    DocTypeID nvarchar(50) NULL,
+    DocumentID int NULL,
+    MDMInterfaceState int NULL,
+    Revision int NULL
+)
+
+CREATE TABLE ListFirstInfantHospitalStay (
+    ListFirstInfantHospitalStayID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    FirstInfantAdmitDateTime datetime NULL
+)
+
+CREATE TABLE ListInfantDataForADT (
+    ListInfantDataForADTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AccountNum nvarchar(50) NULL,
+    AdmissionDate datetime NULL,
+    AdmissionTime datetime NULL,
+    BirthOrder int NULL,
+    BirthOrderOutOf nvarchar(255) NULL,
+    InfantBandNumber nvarchar(255) NULL,
+    InfantBirthDate datetime NULL,
+    InfantBirthTime datetime NULL,
+    InfantFirstName nvarchar(255) NULL,
+    InfantGender nvarchar(255) NULL,
+    InfantLastName nvarchar(255) NULL,
+    InfantMiddleName nvarchar(255) NULL,
+    InfantMRN nvarchar(255) NULL,
+    InfantSecondaryID int NULL,
+    MotherAddrCity nvarchar(255) NULL,
+    MotherAddress nvarchar(255) NULL,
+    MotherAddrState nvarchar(255) NULL,
+    MotherAddrZip4 nvarchar(255) NULL,
+    MotherAddrZip5 nvarchar(255) NULL,
+    MotherBirthDate datetime NULL,
+    MotherMRN nvarchar(255) NULL,
+    MotherPhone nvarchar(255) NULL,
+    MothersFirstName nvarchar(255) NULL,
+    MothersLastName nvarchar(255) NULL,
+    MothersMiddleName nvarchar(255) NULL,
+    MotherSSN nvarchar(255) NULL
+)
+
+CREATE TABLE ListInfantDepartmentStays (
+    ListInfantDepartmentStayID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    AdmitDate datetime NULL,
+    AdmitTime datetime NULL,
+    DateEnded datetime NULL,
+    DateStarted datetime NULL,
+    DepartmentID nvarchar(50) NULL,
+    DeptName nvarchar(255) NULL,
+    DischargeDate datetime NULL,
+    FirstName nvarchar(255) NULL,
+    LastName nvarchar(255) NULL,
+    OurService nvarchar(255) NULL,
+    TimeEnded datetime NULL,
+    TimeStarted datetime NULL
+)
+
+CREATE TABLE ListInfantDischargeDetail (
+    ListInfantDischargeDetailID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DischargeDate datetime NULL
+)
+
+CREATE TABLE ListInfantHospitalStays (
+    ListInfantHospitalStayID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    AdmitDate datetime NULL,
+    DischargeDate datetime NULL,
+    FlowsheetDate datetime NULL
+)
+
+CREATE TABLE ListInfantMedicationsOrdered (
+    ListInfantMedicationsOrderedID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Comments nvarchar(max) NULL,
+    ContinueAfterDischarge nvarchar(255) NULL,
+    DateEnded datetime NULL,
+    generalmedicationid nvarchar(50) NULL,
+    GenericName nvarchar(255) NULL,
+    MedicationGivenID int NULL,
+    MedicineName nvarchar(255) NULL,
+    OrderDetails nvarchar(max) NULL,
+    OrderedDate datetime NULL
+)
+
+CREATE TABLE ListInfantMotherBirth (
+    ListInfantMotherBirthID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    BirthDate datetime NULL,
+    BirthHospitalID nvarchar(50) NULL,
+    BirthOrder int NULL,
+    BirthWeight float NULL,
+    FirstName nvarchar(255) NULL,
+    GenderCodeID nvarchar(50) NULL,
+    InfantMedRecordNum nvarchar(255) NULL,
+    LastName nvarchar(255) NULL,
+    MotherID int NULL,
+    OutOfTotalBirths int NULL
+)
+
+CREATE TABLE ListInfantProblems (
+    ListInfantProblemID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    BillingPriority nvarchar(255) NULL,
+    Description nvarchar(max) NULL,
+    DiagnosisStatuscodeID nvarchar(50) NULL,
+    ProblemCodeID nvarchar(50) NULL
+)
+
+CREATE TABLE ListInfantProcedures (
+    ListInfantProcedureID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Description nvarchar(max) NULL,
+    InfantProcedureID float NULL,
+    InternalProcVerifyMethodID int NULL,
+    ProcedureCodeID nvarchar(50) NULL,
+    ProcedureType nvarchar(255) NULL,
+    ProcVerifiedByStaffID nvarchar(50) NULL
+)
+
+CREATE TABLE ListInfantProceduresWorking (
+    ListInfantProceduresWorkingID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DateStarted datetime NULL
+)
+
+CREATE TABLE ListInfantReferrals (
+    ListInfantReferralID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    orgid nvarchar(50) NULL,
+    PatientID int NULL,
+    ApptDate datetime NULL,
+    DoctorID nvarchar(50) NULL,
+    DoctorName nvarchar(255) NULL,
+    InfantReferralID int NULL,
+    LongTermProviderID nvarchar(50) NULL,
+    LongTermProviderName nvarchar(255) NULL,
+    ReminderIDFullfilled int NULL,
+    SupportServiceName nvarchar(255) NULL
+)
+
+CREATE TABLE ListInfantsIncludingDeleted (
+    ListInfantsIncludingDeletedID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    patientid int NULL,
+    MedicalRecordNumber nvarchar(50) NULL
+)
+
+CREATE TABLE ListIntakes (
+    ListIntakeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Amount float NULL,
+    BreastMinutes float NULL,
+    CaloriesPerOunce float NULL,
+    CodeClassifierID nvarchar(50) NULL,
+    CodeValue nvarchar(255) NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    Description nvarchar(max) NULL,
+    DietID nvarchar(50) NULL,
+    DonorMilkPercent float NULL,
+    FatGramsPerDeciliter float NULL,
+    FormulaName nvarchar(255) NULL,
+    FormulaPercent float NULL,
+    MotherMilkPercent int NULL,
+    ProteinGramsPerDeciliter float NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Type int NULL
+)
+
+CREATE TABLE ListLastHeadCircForDate (
+    ListLastHeadCircForDateID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    IntHeadCirc float NULL
+)
+
+CREATE TABLE ListLastWeightForDate (
+    ListLastWeightForDateID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    Weight float NULL
+)
+
+CREATE TABLE ListLongTermProviders (
+    ListLongTermProviderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1
+)
+
+CREATE TABLE ListMedicalStaffWithAuthorities (
+    ListMedicalStaffWithAuthorityID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    MedicalStaffID nvarchar(50) NULL
+)
+
+CREATE TABLE ListMedicalStaffWithSpecialties (
+    ListMedicalStaffWithSpecialtyID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Employee bit NOT NULL DEFAULT 0,
+    MedicalGroupID nvarchar(50) NULL,
+    MedicalStaffID nvarchar(50) NULL,
+    Name nvarchar(255) NULL,
+    SpecialtyID nvarchar(50) NULL,
+    StaffCategory nvarchar(255) NULL,
+    StaffTypeID nvarchar(50) NULL
+)
+
+CREATE TABLE ListNrsInfantMedications (
+    ListNrsInfantMedicationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    orgid nvarchar(50) NULL,
+    PatientID int NULL,
+    DateStarted datetime NULL,
+    OrderedDate datetime NULL
+)
+
+CREATE TABLE ListNrsIVMedications (
+    ListNrsIVMedicationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    GenericName nvarchar(255) NULL,
+    MedicationGivenID int NULL,
+    MedicineName nvarchar(255) NULL,
+    NrsIVsID int NULL,
+    OrderDetails nvarchar(max) NULL,
+    OrderedDate datetime NULL
+)
+
+CREATE TABLE ListOutboundDocuments (
+    ListOutboundDocumentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    PatientID int NULL,
+    DocTypeId nvarchar(50) NULL,
+    DocumentID int NULL
+)
+
+CREATE TABLE ListPatientNoteLineComments (
+    ListPatientNoteLineCommentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    orgid nvarchar(50) NULL,
+    PatientID int NULL,
+    NoteLineCodeID nvarchar(50) NULL,
+    PatientNoteID int NULL,
+    PlanFlag bit NOT NULL DEFAULT 0,
+    PlanSectionCommentNumber nvarchar(255) NULL
+)
+
+CREATE TABLE ListPatientNoteLines (
+    ListPatientNoteLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    PatientNoteID int NULL
+)
+
+CREATE TABLE ListPatientNotes (
+    ListPatientNoteID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DailyID int NULL,
+    NoteDate datetime NULL,
+    NoteTime datetime NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    SignedDate datetime NULL,
+    VoidUserID nvarchar(50) NULL
+)
+
+CREATE TABLE ListReminders (
+    ListReminderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    CompletionDate datetime NULL,
+    CompletionDateTime datetime NULL,
+    DischargePlanningTask bit NOT NULL DEFAULT 0,
+    NotNeeded bit NOT NULL DEFAULT 0,
+    ReminderID int NULL,
+    ReminderText nvarchar(max) NULL,
+    ReminderTime datetime NULL,
+    RemindStaffTypeID nvarchar(50) NULL,
+    RemindUserID nvarchar(50) NULL,
+    TargetDate datetime NULL,
+    TargetDateTime datetime NULL,
+    TaskCodeID nvarchar(50) NULL,
+    TaskCodeQualifierID nvarchar(50) NULL
+)
+
+-- Clinical entries: physical exam, consults, blood draws, labs, cultures, procedures, diagnoses, medications, allergies, immunizations, images, exams
+CREATE TABLE ABs (
+    ABID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    orgid nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    datatime datetime NULL,
+    SignificantEvents float NULL
+)
+
+CREATE TABLE Bili (
+    BiliID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    Direct float NULL,
+    PhotoTherapyAtAllToday nvarchar(255) NULL,
+    RiskID nvarchar(50) NULL,
+    TCValue float NULL,
+    Total float NULL
+)
+
+CREATE TABLE BloodCulture (
+    BloodCultureID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    BloodTaken float NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    LabText nvarchar(max) NULL,
+    Result nvarchar(255) NULL,
+    Site nvarchar(255) NULL
+)
+
+CREATE TABLE BloodCultureResults (
+    BloodCultureResultsID int NOT NULL PRIMARY KEY,
+    BloodCultureID int NULL,
+    PathogenID nvarchar(50) NULL
+)
+
+CREATE TABLE BloodDraw (
+    BloodDrawID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    BloodDrawnCodeID nvarchar(50) NULL,
+    BloodTaken float NULL,
+    Comments nvarchar(max) NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    Description nvarchar(max) NULL,
+    DrawReasonID nvarchar(50) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE CBC (
+    CBCID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    bands float NULL,
+    base float NULL,
+    Bedside nvarchar(255) NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    eosino float NULL,
+    lymphs float NULL,
+    meta float NULL,
+    monos float NULL,
+    segs float NULL
+)
+
+CREATE TABLE CTScans (
+    CTScanID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    LeftResult nvarchar(255) NULL,
+    PVL bit NOT NULL DEFAULT 0,
+    RightResult nvarchar(255) NULL
+)
+
+CREATE TABLE DrugScreen (
+    DrugScreenID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    resultsummary nvarchar(max) NULL
+)
+
+CREATE TABLE DrugScreenDetails (
+    DrugScreenDetailsID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    DrugScreenID int NULL,
+    ToxScreenCodeID nvarchar(50) NULL
+)
+
+CREATE TABLE EyeExam (
+    EyeExamID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    LDetailsAbnormal nvarchar(255) NULL,
+    LDetailsNormal nvarchar(255) NULL,
+    LeftStage nvarchar(255) NULL,
+    NextExamIn int NULL,
+    NextExamUOM nvarchar(255) NULL,
+    RDetailsAbnormal nvarchar(255) NULL,
+    RDetailsNormal nvarchar(255) NULL,
+    RightStage nvarchar(255) NULL
+)
+
+CREATE TABLE FamilyHealthHistory (
+    FamilyHealthHistoryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PatientID int NULL,
+    Comments nvarchar(max) NULL,
+    FHHProblemListID int NULL,
+    FHHProblemStatusListID int NULL,
+    FHHRelativeListID int NULL,
+    FHHStatusListID int NULL,
+    ProblemOnset datetime NULL,
+    ProblemResolved datetime NULL
+)
+
+CREATE TABLE HeadUltrasound (
+    HeadUltrasoundID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    LeftHydrocephalus bit NOT NULL DEFAULT 0,
+    LeftResult nvarchar(255) NULL,
+    LeftSidePVLCaudothalamic bit NOT NULL DEFAULT 0,
+    LeftSidePVLFrontal bit NOT NULL DEFAULT 0,
+    LeftSidePVLOccipital bit NOT NULL DEFAULT 0,
+    LeftSidePVLParietal bit NOT NULL DEFAULT 0,
+    LeftSidePVLResult nvarchar(255) NULL,
+    NextExamIn int NULL,
+    NextExamUOM nvarchar(255) NULL,
+    RightHydrocephalus bit NOT NULL DEFAULT 0,
+    RightResult nvarchar(255) NULL,
+    RightSidePVLCaudothalamic bit NOT NULL DEFAULT 0,
+    RightSidePVLFrontal bit NOT NULL DEFAULT 0,
+    RightSidePVLOccipital bit NOT NULL DEFAULT 0,
+    RightSidePVLParietal bit NOT NULL DEFAULT 0,
+    RightSidePVLResult nvarchar(255) NULL
+)
+
+CREATE TABLE HearingTest (
+    HearingTestID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    NextExamIn int NULL,
+    NextExamUOM nvarchar(255) NULL
+)
+
+CREATE TABLE Images (
+    ImageID int NOT NULL PRIMARY KEY,
+    orgid nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    Description nvarchar(max) NULL,
+    FileName nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE Immunizations2 (
+    Immunizations2ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Amount float NULL,
+    CVXCode nvarchar(255) NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    ImmunizationCodeID nvarchar(50) NULL,
+    LotNumber nvarchar(255) NULL,
+    ManufacturerCode nvarchar(255) NULL,
+    ManufacturerName nvarchar(255) NULL,
+    Units nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE InfantBloodScreenDetails (
+    InfantBloodScreenDetailsID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    BloodScreenCodeID nvarchar(50) NULL,
+    InfantBloodScreenID int NULL
+)
+
+CREATE TABLE InfantBloodScreens (
+    InfantBloodScreenID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DoctorID nvarchar(50) NULL,
+    ScreenAtOtherHospitalID nvarchar(50) NULL,
+    SpecimanDate datetime NULL
+)
+
+CREATE TABLE InfantMedications (
+    MedicationGivenID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DateEnded datetime NULL,
+    doctorid nvarchar(50) NULL,
+    MedicationCodeID nvarchar(50) NULL,
+    MedicationFormID nvarchar(50) NULL,
+    MedicationFrequencyID nvarchar(50) NULL,
+    MedicationRouteID nvarchar(50) NULL,
+    OrderedDate datetime NULL,
+    UnitOfMeasureID nvarchar(50) NULL
+)
+
+CREATE TABLE InfantProblems (
+    InfantProblemID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DateIdentified datetime NULL,
+    DateResolved datetime NULL,
+    DiagnosisStatusCodeId nvarchar(50) NULL,
+    ProblemCodeID nvarchar(50) NULL
+)
+
+CREATE TABLE InfantProcedures (
+    InfantProcedureID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    CodeDescription nvarchar(max) NULL,
+    CompletedByStaffID nvarchar(50) NULL,
+    ContinueAfterDischarge nvarchar(255) NULL,
+    DateEnded datetime NULL,
+    DateStarted datetime NULL,
+    EventFlowsheetEnable bit NOT NULL DEFAULT 0,
+    FullNameFirstMiddleLast nvarchar(255) NULL,
+    InfantProblemID int NULL,
+    InternalProcVerifyMethodID int NULL,
+    MedicalStaffID nvarchar(50) NULL,
+    NumberField1 nvarchar(255) NULL,
+    NumberField2 nvarchar(255) NULL,
+    NumberField3 nvarchar(255) NULL,
+    NursingFlowSheetCodeID int NULL,
+    one nvarchar(255) NULL,
+    PerformedByStaffID nvarchar(50) NULL,
+    ProcedureCodeID nvarchar(50) NULL,
+    ProcedureOrder nvarchar(255) NULL,
+    ProcVerifiedByStaffID nvarchar(50) NULL,
+    ProcVerifyMethodID int NULL,
+    ReasonForDiagnosisCodeID int NULL,
+    ReminderIDFullfilled int NULL,
+    TimeEnded datetime NULL,
+    TimeStarted datetime NULL,
+    YesNoField1 nvarchar(255) NULL,
+    YesNoField2 nvarchar(255) NULL,
+    YesNoField3 nvarchar(255) NULL
+)
+
+CREATE TABLE InformationEvents (
+    InformationEventID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    AmendmentText nvarchar(max) NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    EventDetail nvarchar(255) NULL,
+    EventID nvarchar(50) NULL,
+    Intubations nvarchar(255) NULL,
+    MedicalStaffID nvarchar(50) NULL,
+    RequestedBy nvarchar(50) NULL,
+    Status nvarchar(255) NULL,
+    StatusDeterminedBy nvarchar(50) NULL,
+    StatusDeterminedDate datetime NULL,
+    StatusDeterminedTime datetime NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE LFTs (
+    LFTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    Date datetime NULL,
+    Time datetime NULL
+)
+
+CREATE TABLE MedicationAllergies (
+    MedicationAllergyID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    InactiveDate datetime NULL,
+    MedicationCodeGeneralCode nvarchar(255) NULL,
+    ReactionListID int NULL,
+    SeverityListID int NULL,
+    StartDate datetime NULL
+)
+
+CREATE TABLE MedLevel (
+    MedLevelID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL
+)
+
+CREATE TABLE MedLevelDetails (
+    MedLevelDetailsID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    MedicationCodeID nvarchar(50) NULL,
+    MedLevelID int NULL,
+    Result nvarchar(255) NULL,
+    Timing nvarchar(255) NULL
+)
+
+CREATE TABLE NasalCulture (
+    NasalCultureID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    LabText nvarchar(max) NULL,
+    Result nvarchar(255) NULL
+)
+
+CREATE TABLE NasalCultureResults (
+    NasalCultureResultsID int NOT NULL PRIMARY KEY,
+    NasalCultureID int NULL
+)
+
+CREATE TABLE NeoProfile (
+    NeoProfileID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Bedside nvarchar(255) NULL,
+    BloodTaken float NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    Glucose float NULL,
+    InternalGlucoseMethodID nvarchar(50) NULL,
+    Na float NULL
+)
+
+CREATE TABLE NewBallard (
+    NewBallardID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL
+)
+
+CREATE TABLE NNMTemplateTest (
+    NNMTemplateTestID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL
+)
+
+CREATE TABLE PhysicalExam (
+    PhysicalExamID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Abdomen nvarchar(255) NULL,
+    Anus nvarchar(255) NULL,
+    Chest nvarchar(255) NULL,
+    Comments nvarchar(max) NULL,
+    Cry nvarchar(255) NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    Ears nvarchar(255) NULL,
+    Extremities nvarchar(255) NULL,
+    Eyes nvarchar(255) NULL,
+    Genitalia nvarchar(255) NULL,
+    Grasp nvarchar(255) NULL,
+    Head nvarchar(255) NULL,
+    Heart nvarchar(255) NULL,
+    Hips nvarchar(255) NULL,
+    Moro nvarchar(255) NULL,
+    Neck nvarchar(255) NULL,
+    Nose nvarchar(255) NULL,
+    PerformedByStaffID nvarchar(50) NULL,
+    Skin int NULL,
+    Suck nvarchar(255) NULL,
+    Throat nvarchar(255) NULL,
+    Tone nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE SpecialExam (
+    LabID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Comments nvarchar(max) NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    LabName nvarchar(255) NULL,
+    Normal bit NOT NULL DEFAULT 0,
+    Positive bit NOT NULL DEFAULT 0,
+    ReminderIDFullfilled int NULL
+)
+
+CREATE TABLE SpinalFluidCulture (
+    SpinalFluidCultureID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    LabText nvarchar(max) NULL,
+    Result nvarchar(255) NULL
+)
+
+CREATE TABLE SpinalFluidCultureResults (
+    SpinalFluidCultureResultID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PathogenID nvarchar(50) NULL,
+    SpinalFluidCultureID int NULL
+)
+
+CREATE TABLE TrachealAspirateCulture (
+    TrachealAspirateCultureID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    LabText nvarchar(max) NULL,
+    Result nvarchar(255) NULL,
+    ResultSummary nvarchar(max) NULL
+)
+
+CREATE TABLE TrachealAspirateCultureResults (
+    TrachealAspirateCultureResultID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PathogenID nvarchar(50) NULL,
+    TrachealAspirateCultureID int NULL
+)
+
+CREATE TABLE Urinalysis (
+    UrinalysiID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL
+)
+
+CREATE TABLE UrineCulture (
+    UrineCultureID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    LabText nvarchar(max) NULL,
+    Method nvarchar(255) NULL,
+    Result nvarchar(255) NULL,
+    ResultSummary nvarchar(max) NULL
+)
+
+CREATE TABLE UrineCultureResults (
+    UrineCultureResultID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PathogenID nvarchar(50) NULL,
+    UrineCultureID int NULL
+)
+
+-- Code lists (frmNNMListCfg, the code-list editors and the clinical screens' pick lists)
+CREATE TABLE AdmitTypes (
+    AdmitTypeid int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(max) NULL
+)
+
+CREATE TABLE BiliRiskCodes (
+    RiskID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE BloodDrawnCodes (
+    BloodDrawnCodeID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE BloodScreenCodes (
+    BloodScreenCodeID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE Countries (
+    CountryID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE CountyCodes (
+    CountyCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    CountyID nvarchar(50) NULL,
+    CountyName nvarchar(255) NULL,
+    State nvarchar(255) NULL,
+    StateID nvarchar(50) NULL
+)
+
+CREATE TABLE Departments (
+    DepartmentID nvarchar(50) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    Active bit NOT NULL DEFAULT 1,
+    Control nvarchar(255) NULL,
+    DeptName nvarchar(255) NULL,
+    OurService nvarchar(255) NULL,
+    sortorder int NULL
+)
+
+CREATE TABLE DiagnosisStatusCodes (
+    DiagnosisStatusCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DiagnosisStatusDescription nvarchar(max) NULL
+)
+
+CREATE TABLE DischargeDispositionCodes (
+    DischargeDispositionCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DispositionDescription nvarchar(max) NULL
+)
+
+CREATE TABLE DoctorGroupTypes (
+    DoctorGroupTypeID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE EmployeeClasses (
+    EmployeeClassID nvarchar(100) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE EmployeeTypes (
+    EmployeeTypeID nvarchar(100) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE Ethnics (
+    EthnicID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(max) NULL,
+    Ethnic nvarchar(255) NULL,
+    EthnicName nvarchar(255) NULL,
+    MUcode nvarchar(255) NULL
+)
+
+CREATE TABLE FHHProblemList (
+    FHHProblemListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    FHHProblem nvarchar(255) NULL,
+    ListID int NULL
+)
+
+CREATE TABLE FHHProblemStatusList (
+    FHHProblemStatusListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    FHHProblemStatus nvarchar(55) NULL,
+    ListID int NULL,
+    SNOMED nvarchar(20) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE FHHRelativeList (
+    FHHRelativeListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    FHHRelative nvarchar(55) NULL,
+    ListID int NULL,
+    RelationDegree float NULL,
+    SNOMED nvarchar(20) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE FHHStatusList (
+    FHHStatusListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    FHHStatus nvarchar(55) NULL,
+    ListID int NULL,
+    SNOMED nvarchar(20) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE FieldParams (
+    FieldParamID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    FieldLabel nvarchar(255) NULL,
+    FieldName nvarchar(255) NULL,
+    FieldType nvarchar(255) NULL,
+    NumberFormat nvarchar(255) NULL
+)
+
+CREATE TABLE GenderCodes (
+    GenderCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    GenderName nvarchar(255) NULL
+)
+
+CREATE TABLE GroupFields (
+    GroupFieldID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    FieldName nvarchar(255) NULL,
+    FormName nvarchar(255) NULL,
+    FormType nvarchar(255) NULL,
+    GroupName nvarchar(255) NULL,
+    Width int NULL
+)
+
+CREATE TABLE HeadCircChart (
+    HeadCircChartID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+
+CREATE TABLE ImmunizationCodes (
+    ImmunizationCodeID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE Industries (
+    IndustryID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE InfantMotherTransHosp (
+    InfantMotherTransHospID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+
+CREATE TABLE InteropSettings (
+    InteropSettingID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CurrentValue bit NOT NULL DEFAULT 0
+)
+
+CREATE TABLE Languages (
+    LanguageID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    LanguageCode nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE LengthChart (
+    LengthChartID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+
+CREATE TABLE Locations1 (
+    Location1ID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE Locations2 (
+    Location2ID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE LongTermProviders (
+    LongTermProviderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Name nvarchar(255) NULL,
+    SupportServiceID nvarchar(50) NULL,
+    VermontOxCode nvarchar(255) NULL
+)
+
+CREATE TABLE MaritalStatuses (
+    MaritalStatusID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL
+)
+
+CREATE TABLE MaternalComplications (
+    MaternalComplicationsID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
+    MaternalComplication nvarchar(255) NULL
+)
+
+CREATE TABLE MaternalMedications (
+    MaternalMedicationsID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL
+)
+
+CREATE TABLE MaternalRiskFactors (
+    MaternalRiskFactorsID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL
+)
+
+CREATE TABLE MaternalScreenResults (
+    MatScreenResultsID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    IncludeOnNote bit NOT NULL DEFAULT 0,
+    SortOrder int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE MaternalScreens (
+    MaternalScreensID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
+    MaternalScreen nvarchar(255) NULL
+)
+
+CREATE TABLE MedicalGroups (
+    MedicalGroupID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    DoctorGroupTypeID nvarchar(50) NULL,
+    GroupType nvarchar(255) NULL,
+    Name nvarchar(255) NULL
+)
+
+CREATE TABLE MedicationAllergyReactionList (
+    MedicationAllergyReactionListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    ListID int NULL,
+    Reaction nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE MedicationAllergySeverityList (
+    MedicationAllergySeverityListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    ListID int NULL,
+    Severity nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE MedicationCodes (
+    MedicationCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    BrandName nvarchar(255) NULL,
+    DispenseUOMID nvarchar(50) NULL,
+    DoseFormID nvarchar(50) NULL,
+    GeneralMedicationID nvarchar(50) NULL,
+    GenericName nvarchar(255) NULL,
+    StrengthUOMID nvarchar(50) NULL
+)
+
+CREATE TABLE MedicationCodesGeneral (
+    Code int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    CodeDescription nvarchar(max) NULL
+)
+
+CREATE TABLE MedicationForms (
+    MedicationFormCode nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE MedicationIntervals (
+    MedicationIntervalCode nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    manytime datetime NULL,
+    onetime datetime NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE MedicationRoutes (
+    MedicationRouteID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
+    MedicationRoute nvarchar(255) NULL,
+    MedicationRouteCode nvarchar(255) NULL
+)
+
+CREATE TABLE MedicationUnitofMeasure (
+    MedicationUnitCode nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE Occupations (
+    OccupationID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE OtherAgencies (
+    OtherAgencyID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    City nvarchar(255) NULL,
+    DischargeDispositionCodeID nvarchar(50) NULL,
+    Discharges nvarchar(255) NULL,
+    HeathDeptAgency bit NOT NULL DEFAULT 0,
+    Name nvarchar(255) NULL,
+    StateAgencyCode nvarchar(255) NULL,
+    VermontOxCode nvarchar(255) NULL
+)
+
+CREATE TABLE OtherIndividuals (
+    OtherIndividualID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL
+)
+
+CREATE TABLE Pathogens (
+    PathogenID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ResultSummary nvarchar(max) NULL
+)
+
+CREATE TABLE Payors (
+    PayorID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    PayorTypeID nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE PayorTypes (
+    PayorTypeID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE ProblemCodes (
+    ProblemCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    AgeAllowedHighLimit float NULL,
+    AgeAllowedLowLimit float NULL,
+    AvailableForNICUBilling bit NOT NULL DEFAULT 0,
+    BillingPriority nvarchar(255) NULL,
+    Cardiovascular bit NOT NULL DEFAULT 0,
+    DateIdentified datetime NULL,
+    DateResolved datetime NULL,
+    Dermatologic bit NOT NULL DEFAULT 0,
+    Description nvarchar(max) NULL,
+    Diagnosis nvarchar(255) NULL,
+    DiagnosisStatusCodeID nvarchar(50) NULL,
+    DiagnosisStatusDescription nvarchar(max) NULL,
+    DischargePlanning bit NOT NULL DEFAULT 0,
+    Gastrointestinal bit NOT NULL DEFAULT 0,
+    GeneralHealth bit NOT NULL DEFAULT 0,
+    Genetics bit NOT NULL DEFAULT 0,
+    GenitoUrinary bit NOT NULL DEFAULT 0,
+    Hematologic bit NOT NULL DEFAULT 0,
+    ICD10Code nvarchar(255) NULL,
+    ICD9Code nvarchar(255) NULL,
+    InfantProblemID int NULL,
+    Infection bit NOT NULL DEFAULT 0,
+    MetabolicEndocrine bit NOT NULL DEFAULT 0,
+    MusculoSkeletal bit NOT NULL DEFAULT 0,
+    Neurologic bit NOT NULL DEFAULT 0,
+    Opthalmology bit NOT NULL DEFAULT 0,
+    PainSedation bit NOT NULL DEFAULT 0,
+    Perinatal bit NOT NULL DEFAULT 0,
+    Respiratory bit NOT NULL DEFAULT 0,
+    SNOMED nvarchar(255) NULL,
+    Social bit NOT NULL DEFAULT 0,
+    StageOrGrade int NULL,
+    Status nvarchar(255) NULL,
+    Studies bit NOT NULL DEFAULT 0,
+    Surgery bit NOT NULL DEFAULT 0,
+    TimeIdentified datetime NULL,
+    TimeResolved datetime NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    VONBirthDefectCode nvarchar(255) NULL,
+    VONCongenInfCode nvarchar(255) NULL,
+    YesNoField1 nvarchar(255) NULL,
+    YesNoField2 nvarchar(255) NULL,
+    YesNoField3 nvarchar(255) NULL
+)
+
+CREATE TABLE ProcedureCodes (
+    ProcedureCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    CPTCode nvarchar(255) NULL,
+    Description nvarchar(max) NULL,
+    EventFlowsheetPrint nvarchar(255) NULL,
+    GeneralProcedureID nvarchar(50) NULL,
+    ICD9Code nvarchar(255) NULL,
+    InfantTreatment bit NOT NULL DEFAULT 0
+)
+
+CREATE TABLE ProductionCodesGeneral (
+    ProductionCodesGeneralID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Code nvarchar(255) NULL,
+    CodeDescription nvarchar(max) NULL,
+    DeleteNotAllowed bit NOT NULL DEFAULT 0,
+    Description nvarchar(max) NULL,
+    SortSequence int NULL
+)
+
+CREATE TABLE Races (
+    RaceID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+
+CREATE TABLE ReferenceSources (
+    ReferenceSourceID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    Description nvarchar(max) NULL,
+    ReferenceDescription nvarchar(max) NULL,
+    ReferenceLocation nvarchar(255) NULL
+)
+
+CREATE TABLE Religions (
+    ReligionID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE ResuscitationProcedures (
+    ResuscitationProcedureID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
+    ResuscitationProcID nvarchar(50) NULL
+)
+
+CREATE TABLE SecurityAccessKeys (
+    SecurityAccessKeyID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AccessKey nvarchar(255) NULL,
+    KeyTime datetime NULL,
+    UserID nvarchar(50) NULL
+)
+
+CREATE TABLE SpecialLabExamCodes (
+    SpecialLabExamCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ShowOnLabView nvarchar(255) NULL,
+    SpecialExamID nvarchar(50) NULL,
+    SpecialExamName nvarchar(255) NULL
+)
+
+CREATE TABLE Specialties (
+    SpecialtyID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Name nvarchar(255) NULL,
+    StaffCategory nvarchar(255) NULL
+)
+
+CREATE TABLE StaffTypeSigningAuthorities (
+    StaffTypeSigningAuthorityID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    Active bit NOT NULL DEFAULT 1,
+    CanSignForStaffTypeID nvarchar(50) NULL,
+    StaffTypeID nvarchar(50) NULL
+)
+
+CREATE TABLE States (
+    StateID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    StateName nvarchar(255) NULL
+)
+
+CREATE TABLE SupportServices (
+    SupportServiceID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    APORSCodeID int NULL,
+    Name nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE ToxScreenCodes (
+    ToxScreenCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+
+CREATE TABLE UserPreferences (
+    UserPreferenceID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    UserID nvarchar(50) NULL
+)
+
+CREATE TABLE UserReports (
+    UserReportsID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    FileName nvarchar(255) NULL,
+    ReportDescription nvarchar(max) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE UserReportsJobCategories (
+    UserReportsJobCategoryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    StaffTypeID nvarchar(50) NULL,
+    topicauthorized bit NOT NULL DEFAULT 0,
+    UserReportsID int NULL
+)
+
+CREATE TABLE Users (
+    UserID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    UserName nvarchar(50) NULL
+)
+
+CREATE TABLE XMedicalStaffSpecialty (
+    XMedicalStaffSpecialtyID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    MedicalStaffID nvarchar(50) NULL,
+    SpecialtyID nvarchar(50) NULL
+)
