@@ -802,18 +802,13 @@ CREATE TABLE DischargeInformation (
     AltContactZip5 nvarchar(255) NULL,
     BottleFeed bit NOT NULL DEFAULT 0,
     BreastFeed bit NOT NULL DEFAULT 0,
-    Description nvarchar(max) NULL,
     DischargeFormula nvarchar(255) NULL,
     EstimatedDischargeDate datetime NULL,
     FamilyInformedOfLHN bit NOT NULL DEFAULT 0,
     FormulaAmount float NULL,
     FormulaFrequency nvarchar(255) NULL,
     LHNAgencyID nvarchar(50) NULL,
-    MedicalStaffID nvarchar(50) NULL,
-    Name nvarchar(255) NULL,
     NurseIDforRNcontact nvarchar(50) NULL,
-    OtherAgencyID nvarchar(50) NULL,
-    OtherIndividualID nvarchar(50) NULL,
     PlacedForAdoption bit NOT NULL DEFAULT 0,
     TreatmentPlan nvarchar(255) NULL,
     TubeFeed bit NOT NULL DEFAULT 0,
@@ -838,7 +833,7 @@ CREATE TABLE Fetuses (
     CurrentFirstName nvarchar(255) NULL,
     CurrentLastName nvarchar(255) NULL,
     currentmiddlename nvarchar(255) NULL,
-    DateOFBirth datetime NULL,
+    DateOfBirth datetime NULL,
     maidenlastname nvarchar(255) NULL,
     MedicalRecordNumber nvarchar(50) NULL,
     MembraneRuptureDate datetime NULL,
@@ -930,11 +925,10 @@ CREATE TABLE InfantLiveBirths (
     Length float NULL,
     MotherAdmitID int NULL,
     MotherTransportedFromHospitalID nvarchar(50) NULL,
-    Name nvarchar(255) NULL,
     OutOfTotalBirths int NULL,
     ParentsRequestedSSN nvarchar(255) NULL,
     PregnancyID int NULL,
-    SizeVSGestationalAge nvarchar(255) NULL,
+    SizeVsGestationalAge nvarchar(255) NULL,
     UltimateDeliveryMethod nvarchar(255) NULL,
     ultrasound nvarchar(255) NULL,
     US nvarchar(255) NULL
@@ -957,10 +951,7 @@ CREATE TABLE InfantReferrals (
     ApptMade bit NOT NULL DEFAULT 0,
     ApptTime datetime NULL,
     DoctorID nvarchar(50) NULL,
-    FullNameFirstMiddleLast nvarchar(255) NULL,
     LongTermProviderID nvarchar(50) NULL,
-    MedicalStaffID nvarchar(50) NULL,
-    Name nvarchar(255) NULL,
     ReferenceID int NULL,
     ReferralOrder nvarchar(255) NULL,
     ReferralType nvarchar(255) NULL,
@@ -1053,10 +1044,7 @@ CREATE TABLE LocationsHistory (
     CurrentLocation2ID nvarchar(50) NULL,
     DataDate datetime NULL,
     DataTime datetime NULL,
-    Description nvarchar(max) NULL,
-    Location1ID nvarchar(50) NULL,
     Location1Label nvarchar(255) NULL,
-    Location2ID nvarchar(50) NULL,
     Location2Label nvarchar(255) NULL
 )
 
@@ -1102,7 +1090,6 @@ CREATE TABLE Pregnancies (
     CareByCertifiedNurse nvarchar(255) NULL,
     CareByFamilyPractice nvarchar(255) NULL,
     CareByLayMidwife nvarchar(255) NULL,
-    CodeDescription nvarchar(max) NULL,
     DoctorIDPerinatologist nvarchar(50) NULL,
     DoctorIDPrimaryOB nvarchar(50) NULL,
     fatheralsoknownas nvarchar(255) NULL,
@@ -1118,11 +1105,9 @@ CREATE TABLE Pregnancies (
     InternalFeedingPrefCode nvarchar(255) NULL,
     LastMenstrualPeriodDate datetime NULL,
     LivingChildren int NULL,
-    MedicalStaffID nvarchar(50) NULL,
     motheralsoknownas nvarchar(255) NULL,
     MotherID int NULL,
     mothermiddlename nvarchar(255) NULL,
-    NursingFlowSheetCodeID int NULL,
     PlannedPlaceForAdoption nvarchar(255) NULL,
     PregnancyNumHere nvarchar(255) NULL,
     Prematures int NULL,
@@ -1154,15 +1139,8 @@ CREATE TABLE PregnancyDeliveryStatistics (
 
 CREATE TABLE PregnancyMotherDemog (
     PregnancyMotherDemogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Country nvarchar(255) NULL,
-    CountryID nvarchar(50) NULL,
-    Description nvarchar(max) NULL,
-    Industry nvarchar(255) NULL,
-    IndustryID nvarchar(50) NULL,
     InsPlanIDPrimary nvarchar(50) NULL,
     InsPlanIDSecondary nvarchar(50) NULL,
-    LanguageID nvarchar(50) NULL,
-    MaritalStatusID nvarchar(50) NULL,
     motheraddrapptnumber nvarchar(255) NULL,
     motheraddrcity nvarchar(255) NULL,
     MotherAddrCounty nvarchar(255) NULL,
@@ -1188,14 +1166,7 @@ CREATE TABLE PregnancyMotherDemog (
     MotherSecondLanguageID nvarchar(50) NULL,
     motherwebsite nvarchar(255) NULL,
     MotherYearsOfEducation int NULL,
-    Occupation nvarchar(255) NULL,
-    OccupationID nvarchar(50) NULL,
-    PayorID nvarchar(50) NULL,
-    PregnancyID int NULL,
-    ReligionID nvarchar(50) NULL,
-    State nvarchar(255) NULL,
-    StateID nvarchar(50) NULL,
-    StateName nvarchar(255) NULL
+    PregnancyID int NULL
 )
 
 CREATE TABLE ReservedIDs (
@@ -1227,8 +1198,7 @@ CREATE TABLE GeneralComments (
     PatientID int NULL,
     CommentsByStaffID nvarchar(50) NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
-    MedicalStaffID nvarchar(50) NULL
+    DataTime datetime NULL
 )
 
 CREATE TABLE NoteCommentGroupDetails (
@@ -1321,12 +1291,10 @@ CREATE TABLE PatientNoteLineComments (
     PatientID int NULL,
     AutoBuiltFromClinicalData nvarchar(255) NULL,
     CommentNumber nvarchar(255) NULL,
-    DischargeComment int NULL,
-    LineLevel int NULL,
+    dischargecomment int NULL,
     PatientNoteComment nvarchar(max) NULL,
     PatientNoteID int NULL,
     PatientNoteLineID int NULL,
-    PlanFlag bit NOT NULL DEFAULT 0,
     stafftypeid nvarchar(50) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
@@ -1400,9 +1368,7 @@ CREATE TABLE ProcedureComments (
     CommentsByStaffID nvarchar(50) NULL,
     DataDate datetime NULL,
     DataTime datetime NULL,
-    FullNameFirstMiddleLast nvarchar(255) NULL,
-    InfantProcedureID float NULL,
-    MedicalStaffID nvarchar(50) NULL
+    InfantProcedureID float NULL
 )
 
 CREATE TABLE ProcedureText (
@@ -1525,7 +1491,9 @@ CREATE TABLE TaskCodes (
 
 CREATE TABLE TaskResultCodes (
     TaskResultCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
     ParentResultCode nvarchar(255) NULL,
+    SortOrder int NULL,
     TaskCodeID nvarchar(50) NULL
 )
 
@@ -1708,7 +1676,11 @@ CREATE TABLE Flowsheets (
 
 CREATE TABLE FluidNutrition (
     FluidNutritionID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
     DataDate datetime NULL,
+    DataTime datetime NULL,
     FormulaID nvarchar(50) NULL
 )
 
@@ -1763,13 +1735,22 @@ CREATE TABLE GridColumnOrders (
 
 CREATE TABLE GridColumnOrdersDRAFT (
     GridColumnOrdersDRAFTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    GridTable nvarchar(255) NULL
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    GridTable nvarchar(255) NULL,
+    IDColumnName nvarchar(255) NULL,
+    Modifier nvarchar(255) NULL,
+    OrderType int NULL,
+    Revision int NULL
 )
 
 CREATE TABLE GridSplitDefinitionsDRAFT (
     GridSplitDefinitionsDRAFTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     GridID int NULL,
-    GridTable nvarchar(255) NULL
+    GridTable nvarchar(255) NULL,
+    SortOrder int NULL
 )
 
 CREATE TABLE InfantLines (
@@ -1914,6 +1895,7 @@ CREATE TABLE InfantO2TherapyRuns (
     DataDate datetime NULL,
     DataTime datetime NULL,
     DeliveryMode nvarchar(255) NULL,
+    Description nvarchar(max) NULL,
     EndDate datetime NULL,
     EndTime datetime NULL,
     NitricOxide nvarchar(255) NULL,
@@ -2008,9 +1990,11 @@ CREATE TABLE NrsEnvironments (
 
 CREATE TABLE NrsIntakes (
     NrsIntakeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
     orgid nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
+    DataTime datetime NULL,
     DietID nvarchar(50) NULL,
     InternalResidualsText nvarchar(max) NULL,
     MethodID nvarchar(50) NULL,
@@ -2067,8 +2051,6 @@ CREATE TABLE NrsIVs (
     KAcetateUnit nvarchar(50) NULL,
     KCL float NULL,
     KCLUnit nvarchar(50) NULL,
-    LipidsCaloriesPerMl float NULL,
-    LipidsConcentrationPercentage float NULL,
     LipidsID nvarchar(50) NULL,
     MedicationConcentration float NULL,
     MedicationConcentrationUOM nvarchar(50) NULL,
@@ -2079,6 +2061,7 @@ CREATE TABLE NrsIVs (
     NaCL float NULL,
     NaCLUnit nvarchar(50) NULL,
     NormalSaline nvarchar(255) NULL,
+    ResetBloodBalance nvarchar(255) NULL,
     Revised bit NOT NULL DEFAULT 0,
     Revision int NULL,
     RingersSolution bit NOT NULL DEFAULT 0,
@@ -2118,6 +2101,7 @@ CREATE TABLE NrsOutputs (
     CTCollector1CC nvarchar(255) NULL,
     CTCollector2CC nvarchar(255) NULL,
     DataDate datetime NULL,
+    DataTime datetime NULL,
     EmesisCC nvarchar(255) NULL,
     FSCodeID int NULL,
     Hemofiltrate nvarchar(255) NULL,
@@ -2239,7 +2223,8 @@ CREATE TABLE NursingFlowsheetCodes (
     Active bit NOT NULL DEFAULT 1,
     Code nvarchar(255) NULL,
     CodeDescription nvarchar(max) NULL,
-    CodeType nvarchar(255) NULL
+    CodeType nvarchar(255) NULL,
+    SortSequence int NULL
 )
 
 CREATE TABLE NursingFlowsheetCodeTypes (
@@ -2272,6 +2257,11 @@ CREATE TABLE O2DeliveryModes (
 
 CREATE TABLE O2DeliveryModesDRAFT (
     O2DeliveryModesDRAFTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    DeliveryMode nvarchar(255) NULL,
+    IsCannula bit NOT NULL DEFAULT 0,
+    IsCPAP bit NOT NULL DEFAULT 0,
+    IsVent bit NOT NULL DEFAULT 0,
     O2DeliveryModeID nvarchar(50) NULL,
     SortSequence int NULL
 )
@@ -2279,6 +2269,7 @@ CREATE TABLE O2DeliveryModesDRAFT (
 CREATE TABLE O2Relationships (
     O2RelationshipID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ColumnName nvarchar(255) NULL,
+    CurrentlyActive bit NOT NULL DEFAULT 0,
     DeliveryMode nvarchar(255) NULL,
     SortOrder int NULL
 )
@@ -2286,7 +2277,9 @@ CREATE TABLE O2Relationships (
 CREATE TABLE O2RelationshipsDRAFT (
     O2RelationshipsDRAFTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ColumnName nvarchar(255) NULL,
-    CurrentlyActive bit NOT NULL DEFAULT 0
+    CurrentlyActive bit NOT NULL DEFAULT 0,
+    DeliveryMode nvarchar(255) NULL,
+    SortOrder int NULL
 )
 
 CREATE TABLE RTEntries (
@@ -2301,28 +2294,40 @@ CREATE TABLE RTRelationships (
     RTRelationshipID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     ColumnName nvarchar(255) NULL,
+    CurrentlyActive bit NOT NULL DEFAULT 0,
     DeliveryMode nvarchar(255) NULL,
     Description nvarchar(max) NULL,
+    Edit nvarchar(255) NULL,
     IsCannula bit NOT NULL DEFAULT 0,
     IsCPAP bit NOT NULL DEFAULT 0,
     IsHood bit NOT NULL DEFAULT 0,
     IsVent bit NOT NULL DEFAULT 0,
     O2DeliveryModeID nvarchar(50) NULL,
+    SortOrder int NULL,
     SortSequence int NULL
 )
 
 CREATE TABLE RTRelationshipsDRAFT (
     RTRelationshipsDRAFTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
     ColumnName nvarchar(255) NULL,
     CurrentlyActive bit NOT NULL DEFAULT 0,
     DeliveryMode nvarchar(255) NULL,
+    Description nvarchar(max) NULL,
     Edit nvarchar(255) NULL,
-    SortOrder int NULL
+    IsCannula bit NOT NULL DEFAULT 0,
+    IsCPAP bit NOT NULL DEFAULT 0,
+    IsHood bit NOT NULL DEFAULT 0,
+    IsVent bit NOT NULL DEFAULT 0,
+    O2DeliveryModeID nvarchar(50) NULL,
+    SortOrder int NULL,
+    SortSequence int NULL
 )
 
 CREATE TABLE TabDefinitions (
     TabDefinitionID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ActiveDateHistory datetime NULL,
+    bagging nvarchar(255) NULL,
     Caption nvarchar(255) NULL,
     CurrentlyActive bit NOT NULL DEFAULT 0,
     EndDateTime datetime NULL,
@@ -2340,12 +2345,19 @@ CREATE TABLE TabDefinitions (
 
 CREATE TABLE TabDefinitionsDRAFT (
     TabDefinitionsDRAFTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ActiveDateHistory datetime NULL,
     bagging nvarchar(255) NULL,
+    Caption nvarchar(255) NULL,
+    CurrentlyActive bit NOT NULL DEFAULT 0,
+    EndDateTime datetime NULL,
+    IncludeOnPrint nvarchar(255) NULL,
+    Interface nvarchar(255) NULL,
     LastMovedToProductionBy nvarchar(50) NULL,
     LastMovedToProductionOn datetime NULL,
     PrimaryTable nvarchar(255) NULL,
     SecondaryTable nvarchar(255) NULL,
     SortOrder int NULL,
+    SplitID int NULL,
     SystemUse bit NOT NULL DEFAULT 0,
     TabID int NULL
 )
@@ -2409,7 +2421,8 @@ CREATE TABLE DataExtractDataPoints (
     DataExtractDataPointID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     AltAbbreviation nvarchar(255) NULL,
     DataExtractID int NULL,
-    DataPointCodeID nvarchar(50) NULL
+    DataPointCodeID nvarchar(50) NULL,
+    SortSeq float NULL
 )
 
 CREATE TABLE DataExtractRuleParameters (
@@ -2436,7 +2449,8 @@ CREATE TABLE DataExtracts (
 )
 
 CREATE TABLE DataPointCodes (
-    DataPointCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+    DataPointCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DataPointDescription nvarchar(max) NULL
 )
 
 CREATE TABLE DataPointTranslations (
@@ -2908,6 +2922,7 @@ CREATE TABLE LabNames (
 
 CREATE TABLE LabPanels (
     LabPanelID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
     Description nvarchar(max) NULL,
     LOINC nvarchar(255) NULL
 )
@@ -2926,13 +2941,30 @@ CREATE TABLE MonitorData (
 )
 
 -- NeoData and dashboard
+CREATE TABLE Admissions (
+    AdmissionID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    PatientID int NULL,
+    AdmitDate datetime NULL,
+    DischargeDate datetime NULL
+)
+
 CREATE TABLE CodeSystems (
     CodeSystemID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     OID int NULL
 )
 
 CREATE TABLE CurrentPatients (
-    CurrentPatientID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+    CurrentPatientID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL
+)
+
+CREATE TABLE DailyInfo (
+    DailyInfoID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    Weight float NULL
 )
 
 CREATE TABLE DashboardMeasures (
@@ -2966,6 +2998,7 @@ CREATE TABLE DashboardPanelDefinitionMappings (
 CREATE TABLE Diagnoses (
     DiagnoseID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PatientID int NULL,
+    DiagnosisID nvarchar(50) NULL,
     EndDate datetime NULL,
     InactiveDate datetime NULL,
     StartDate datetime NULL,
@@ -2976,8 +3009,14 @@ CREATE TABLE MeasuresReportLines (
     MeasuresReportLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY
 )
 
+CREATE TABLE Medications (
+    MedicationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PatientID int NULL
+)
+
 CREATE TABLE Patients (
     PatientID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
     BirthDate datetime NULL,
     FirstName nvarchar(255) NULL,
     LastName nvarchar(255) NULL,
@@ -2988,7 +3027,8 @@ CREATE TABLE Patients (
 -- Lists the code reads as views (List...): kept as plain tables with the columns the code reads
 CREATE TABLE ListAllLabs (
     ListAllLabID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    DataDate datetime NULL
+    DataDate datetime NULL,
+    LabName nvarchar(255) NULL
 )
 
 CREATE TABLE ListBloodGasesActive (
@@ -3016,11 +3056,16 @@ CREATE TABLE ListBloodGasesActive (
 CREATE TABLE ListDocuments (
     ListDocumentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
     PatientID int NULL,
+    DocTypeDesc nvarchar(max) NULL,
     DocTypeID nvarchar(50) NULL,
+    DocumentDate datetime NULL,
     DocumentID int NULL,
+    FullName nvarchar(255) NULL,
     MDMInterfaceState int NULL,
-    Revision int NULL
+    Revision int NULL,
+    SignedByUserID nvarchar(50) NULL
 )
 
 CREATE TABLE ListFirstInfantHospitalStay (
@@ -3092,7 +3137,9 @@ CREATE TABLE ListInfantHospitalStays (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     AdmitDate datetime NULL,
+    AdmitTime datetime NULL,
     DischargeDate datetime NULL,
+    DischargeTime datetime NULL,
     FlowsheetDate datetime NULL
 )
 
@@ -3144,12 +3191,16 @@ CREATE TABLE ListInfantProcedures (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
+    DateEnded datetime NULL,
+    DateStarted datetime NULL,
     Description nvarchar(max) NULL,
     InfantProcedureID float NULL,
     InternalProcVerifyMethodID int NULL,
     ProcedureCodeID nvarchar(50) NULL,
     ProcedureType nvarchar(255) NULL,
-    ProcVerifiedByStaffID nvarchar(50) NULL
+    ProcVerifiedByStaffID nvarchar(50) NULL,
+    TimeEnded datetime NULL,
+    TimeStarted datetime NULL
 )
 
 CREATE TABLE ListInfantProceduresWorking (
@@ -3171,6 +3222,7 @@ CREATE TABLE ListInfantReferrals (
     InfantReferralID int NULL,
     LongTermProviderID nvarchar(50) NULL,
     LongTermProviderName nvarchar(255) NULL,
+    ReferralOrder nvarchar(255) NULL,
     ReminderIDFullfilled int NULL,
     SupportServiceName nvarchar(255) NULL
 )
@@ -3222,7 +3274,9 @@ CREATE TABLE ListLastWeightForDate (
 
 CREATE TABLE ListLongTermProviders (
     ListLongTermProviderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Active bit NOT NULL DEFAULT 1
+    Active bit NOT NULL DEFAULT 1,
+    LongTermProviderID nvarchar(50) NULL,
+    Name nvarchar(255) NULL
 )
 
 CREATE TABLE ListMedicalStaffWithAuthorities (
@@ -3234,8 +3288,11 @@ CREATE TABLE ListMedicalStaffWithSpecialties (
     ListMedicalStaffWithSpecialtyID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     Employee bit NOT NULL DEFAULT 0,
+    FirstName nvarchar(255) NULL,
+    LastName nvarchar(255) NULL,
     MedicalGroupID nvarchar(50) NULL,
     MedicalStaffID nvarchar(50) NULL,
+    MiddleName nvarchar(255) NULL,
     Name nvarchar(255) NULL,
     SpecialtyID nvarchar(50) NULL,
     StaffCategory nvarchar(255) NULL,
@@ -3248,7 +3305,10 @@ CREATE TABLE ListNrsInfantMedications (
     orgid nvarchar(50) NULL,
     PatientID int NULL,
     DateStarted datetime NULL,
-    OrderedDate datetime NULL
+    MedicationGivenID int NULL,
+    OrderedDate datetime NULL,
+    OrderedTime datetime NULL,
+    TimeStarted datetime NULL
 )
 
 CREATE TABLE ListNrsIVMedications (
@@ -3267,7 +3327,8 @@ CREATE TABLE ListOutboundDocuments (
     AdmitID int NULL,
     PatientID int NULL,
     DocTypeId nvarchar(50) NULL,
-    DocumentID int NULL
+    DocumentID int NULL,
+    Revision int NULL
 )
 
 CREATE TABLE ListPatientNoteLineComments (
@@ -3298,6 +3359,7 @@ CREATE TABLE ListPatientNotes (
     Revised bit NOT NULL DEFAULT 0,
     Revision int NULL,
     SignedDate datetime NULL,
+    SignedTime datetime NULL,
     VoidUserID nvarchar(50) NULL
 )
 
@@ -3370,12 +3432,10 @@ CREATE TABLE BloodDraw (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
-    BloodDrawnCodeID nvarchar(50) NULL,
     BloodTaken float NULL,
     Comments nvarchar(max) NULL,
     DataDate datetime NULL,
     DataTime datetime NULL,
-    Description nvarchar(max) NULL,
     DrawReasonID nvarchar(50) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
@@ -3535,7 +3595,8 @@ CREATE TABLE InfantBloodScreens (
     PatientID int NULL,
     DoctorID nvarchar(50) NULL,
     ScreenAtOtherHospitalID nvarchar(50) NULL,
-    SpecimanDate datetime NULL
+    SpecimanDate datetime NULL,
+    SpecimanTime datetime NULL
 )
 
 CREATE TABLE InfantMedications (
@@ -3569,20 +3630,16 @@ CREATE TABLE InfantProcedures (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
-    CodeDescription nvarchar(max) NULL,
     CompletedByStaffID nvarchar(50) NULL,
     ContinueAfterDischarge nvarchar(255) NULL,
     DateEnded datetime NULL,
     DateStarted datetime NULL,
     EventFlowsheetEnable bit NOT NULL DEFAULT 0,
-    FullNameFirstMiddleLast nvarchar(255) NULL,
     InfantProblemID int NULL,
     InternalProcVerifyMethodID int NULL,
-    MedicalStaffID nvarchar(50) NULL,
     NumberField1 nvarchar(255) NULL,
     NumberField2 nvarchar(255) NULL,
     NumberField3 nvarchar(255) NULL,
-    NursingFlowSheetCodeID int NULL,
     one nvarchar(255) NULL,
     PerformedByStaffID nvarchar(50) NULL,
     ProcedureCodeID nvarchar(50) NULL,
@@ -3609,7 +3666,6 @@ CREATE TABLE InformationEvents (
     EventDetail nvarchar(255) NULL,
     EventID nvarchar(50) NULL,
     Intubations nvarchar(255) NULL,
-    MedicalStaffID nvarchar(50) NULL,
     RequestedBy nvarchar(50) NULL,
     Status nvarchar(255) NULL,
     StatusDeterminedBy nvarchar(50) NULL,
@@ -3845,6 +3901,18 @@ CREATE TABLE BloodScreenCodes (
     UpdatedOn datetime NULL
 )
 
+CREATE TABLE ClinicalCategories (
+    ClinicalCategoryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CategoryDesc nvarchar(max) NULL,
+    CategoryID nvarchar(50) NULL
+)
+
+CREATE TABLE copyfields (
+    copyfieldID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CopyField nvarchar(255) NULL,
+    CopyTable nvarchar(255) NULL
+)
+
 CREATE TABLE Countries (
     CountryID nvarchar(100) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
@@ -3888,6 +3956,12 @@ CREATE TABLE DoctorGroupTypes (
     Description nvarchar(100) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
+)
+
+CREATE TABLE DrugTypeList (
+    DrugTypeListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
+    DrugType nvarchar(255) NULL
 )
 
 CREATE TABLE EmployeeClasses (
@@ -4004,7 +4078,14 @@ CREATE TABLE InfantMotherTransHosp (
 
 CREATE TABLE InteropSettings (
     InteropSettingID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    CurrentValue bit NOT NULL DEFAULT 0
+    CurrentValue bit NOT NULL DEFAULT 0,
+    Setting nvarchar(255) NULL
+)
+
+CREATE TABLE LabTypeList (
+    LabTypeListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
+    LabType nvarchar(255) NULL
 )
 
 CREATE TABLE Languages (
@@ -4018,6 +4099,12 @@ CREATE TABLE Languages (
 
 CREATE TABLE LengthChart (
     LengthChartID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+
+CREATE TABLE Lipids (
+    LipidID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(max) NULL
 )
 
 CREATE TABLE Locations1 (
@@ -4179,6 +4266,7 @@ CREATE TABLE OtherAgencies (
 
 CREATE TABLE OtherIndividuals (
     OtherIndividualID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
     Description nvarchar(max) NULL
 )
 
@@ -4209,43 +4297,19 @@ CREATE TABLE ProblemCodes (
     Active bit NOT NULL DEFAULT 1,
     AgeAllowedHighLimit float NULL,
     AgeAllowedLowLimit float NULL,
-    AvailableForNICUBilling bit NOT NULL DEFAULT 0,
     BillingPriority nvarchar(255) NULL,
-    Cardiovascular bit NOT NULL DEFAULT 0,
     DateIdentified datetime NULL,
     DateResolved datetime NULL,
-    Dermatologic bit NOT NULL DEFAULT 0,
     Description nvarchar(max) NULL,
     Diagnosis nvarchar(255) NULL,
     DiagnosisStatusCodeID nvarchar(50) NULL,
-    DiagnosisStatusDescription nvarchar(max) NULL,
-    DischargePlanning bit NOT NULL DEFAULT 0,
-    Gastrointestinal bit NOT NULL DEFAULT 0,
-    GeneralHealth bit NOT NULL DEFAULT 0,
-    Genetics bit NOT NULL DEFAULT 0,
-    GenitoUrinary bit NOT NULL DEFAULT 0,
-    Hematologic bit NOT NULL DEFAULT 0,
     ICD10Code nvarchar(255) NULL,
     ICD9Code nvarchar(255) NULL,
     InfantProblemID int NULL,
-    Infection bit NOT NULL DEFAULT 0,
-    MetabolicEndocrine bit NOT NULL DEFAULT 0,
-    MusculoSkeletal bit NOT NULL DEFAULT 0,
-    Neurologic bit NOT NULL DEFAULT 0,
-    Opthalmology bit NOT NULL DEFAULT 0,
-    PainSedation bit NOT NULL DEFAULT 0,
-    Perinatal bit NOT NULL DEFAULT 0,
-    Respiratory bit NOT NULL DEFAULT 0,
     SNOMED nvarchar(255) NULL,
-    Social bit NOT NULL DEFAULT 0,
-    StageOrGrade int NULL,
     Status nvarchar(255) NULL,
-    Studies bit NOT NULL DEFAULT 0,
-    Surgery bit NOT NULL DEFAULT 0,
     TimeIdentified datetime NULL,
     TimeResolved datetime NULL,
-    UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL,
     VONBirthDefectCode nvarchar(255) NULL,
     VONCongenInfCode nvarchar(255) NULL,
     YesNoField1 nvarchar(255) NULL,
@@ -4274,7 +4338,10 @@ CREATE TABLE ProductionCodesGeneral (
 )
 
 CREATE TABLE Races (
-    RaceID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+    RaceID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(max) NULL,
+    MUCode nvarchar(255) NULL
 )
 
 CREATE TABLE ReferenceSources (
@@ -4328,6 +4395,13 @@ CREATE TABLE StaffTypeSigningAuthorities (
     StaffTypeID nvarchar(50) NULL
 )
 
+CREATE TABLE standardlists (
+    standardlistID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
+    ListName nvarchar(255) NULL,
+    ListValue nvarchar(255) NULL
+)
+
 CREATE TABLE States (
     StateID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
@@ -4343,8 +4417,17 @@ CREATE TABLE SupportServices (
     UpdatedOn datetime NULL
 )
 
+CREATE TABLE tblExternalData (
+    tblExternalDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Created nvarchar(255) NULL,
+    Data nvarchar(max) NULL,
+    ID float NULL
+)
+
 CREATE TABLE ToxScreenCodes (
-    ToxScreenCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+    ToxScreenCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(max) NULL
 )
 
 CREATE TABLE UserPreferences (
@@ -4380,3 +4463,15 @@ CREATE TABLE XMedicalStaffSpecialty (
     MedicalStaffID nvarchar(50) NULL,
     SpecialtyID nvarchar(50) NULL
 )
+
+GO
+
+-- Columns the code reads or writes on tables of the sections above
+ALTER TABLE Settings ADD UpdatedBy nvarchar(50) NULL, UpdatedOn datetime NULL
+GO
+ALTER TABLE GridDefinitions ADD LastMovedToProductionBy nvarchar(50) NULL, LastMovedToProductionOn datetime NULL
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD LastMovedToProductionBy nvarchar(50) NULL, LastMovedToProductionOn datetime NULL
+GO
+ALTER TABLE GridColumnDefinitions ADD DefaultValue nvarchar(255) NULL, ActiveDateHistory nvarchar(max) NULL, Type int NULL, Pre nvarchar(50) NULL, Post nvarchar(50) NULL, NNMTableName nvarchar(100) NULL
+GO
