@@ -866,6 +866,8 @@ CREATE TABLE InfantAdmits (
     DoctorIDPrimary nvarchar(50) NULL,
     HospitalIDTransferedFrom nvarchar(50) NULL,
     residentid nvarchar(50) NULL,
+    Value1 nvarchar(255) NULL,
+    Value2 float NULL,
     Weight float NULL
 )
 
@@ -896,7 +898,9 @@ CREATE TABLE InfantDischarges (
     DoctorIDDischarge nvarchar(50) NULL,
     HospitalIDTransferedTo nvarchar(50) NULL,
     TransLTCareProviderID nvarchar(50) NULL,
-    TransOtherAgencyID nvarchar(50) NULL
+    TransOtherAgencyID nvarchar(50) NULL,
+    Value1 nvarchar(255) NULL,
+    Value2 float NULL
 )
 
 CREATE TABLE InfantLiveBirths (
@@ -931,7 +935,9 @@ CREATE TABLE InfantLiveBirths (
     SizeVsGestationalAge nvarchar(255) NULL,
     UltimateDeliveryMethod nvarchar(255) NULL,
     ultrasound nvarchar(255) NULL,
-    US nvarchar(255) NULL
+    US nvarchar(255) NULL,
+    Value1 nvarchar(255) NULL,
+    Value2 float NULL
 )
 
 CREATE TABLE InfantRaces (
@@ -1231,9 +1237,7 @@ CREATE TABLE NoteLineCodes (
     NoteLineCodeid int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     clinicaldataretrieved bit NOT NULL DEFAULT 0,
     NoteLineDescription nvarchar(max) NULL,
-    Sortseq float NULL,
-    StaffTypeID nvarchar(50) NULL,
-    TopicAuthorized bit NOT NULL DEFAULT 0
+    Sortseq float NULL
 )
 
 CREATE TABLE NoteMiscLines (
@@ -1396,7 +1400,8 @@ CREATE TABLE TextCommentTemplates (
 CREATE TABLE PatientResourceParmRules (
     PatientResourceParmRuleID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     OrgID nvarchar(50) NULL,
-    PatientResourceRuleID int NULL
+    PatientResourceRuleID int NULL,
+    value1 nvarchar(255) NULL
 )
 
 CREATE TABLE PatientResources (
@@ -1448,7 +1453,9 @@ CREATE TABLE TaskReminderRuleParameters (
     OrgID nvarchar(50) NULL,
     EventNumber int NULL,
     SortOrder int NULL,
-    TaskReminderRuleid int NULL
+    TaskReminderRuleid int NULL,
+    Value1 nvarchar(255) NULL,
+    Value2 float NULL
 )
 
 CREATE TABLE TaskReminderRules (
@@ -1605,6 +1612,7 @@ CREATE TABLE CodeClassifiers (
     Active bit NOT NULL DEFAULT 1,
     Description nvarchar(max) NULL,
     ExtractNoForVON nvarchar(255) NULL,
+    Infants nvarchar(255) NULL,
     SystemUse bit NOT NULL DEFAULT 0
 )
 
@@ -1702,22 +1710,29 @@ CREATE TABLE Formulas (
 
 CREATE TABLE GridColumnDefinitionsDRAFT (
     GridColumnDefinitionsDRAFTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ActiveDateHistory datetime NULL,
     Caption nvarchar(255) NULL,
-    copyforward bit NOT NULL DEFAULT 0,
-    DbColumnName nvarchar(255) NULL,
-    dbtablename nvarchar(255) NULL,
-    defaultvalue int NULL,
+    CopyForward bit NOT NULL DEFAULT 0,
+    CurrentlyActive bit NOT NULL DEFAULT 0,
+    DBColumnName nvarchar(255) NULL,
+    DBTableName nvarchar(255) NULL,
+    DefaultValue int NULL,
     GridColumnID int NULL,
     GridID int NULL,
     GridTable nvarchar(255) NULL,
-    maxwidth int NULL,
+    MaxWidth int NULL,
     minutes nvarchar(255) NULL,
-    nnmtablename nvarchar(255) NULL,
-    post nvarchar(255) NULL,
-    pre nvarchar(255) NULL,
+    MinWidth int NULL,
+    NNMTableName nvarchar(255) NULL,
+    Post nvarchar(255) NULL,
+    Pre nvarchar(255) NULL,
+    Proportion int NULL,
     seconds nvarchar(255) NULL,
+    SortOrder int NULL,
     SplitID int NULL,
-    type int NULL
+    SplitIndex int NULL,
+    Type int NULL,
+    UserConfigurable bit NOT NULL DEFAULT 0
 )
 
 CREATE TABLE GridColumnOrders (
@@ -1993,6 +2008,7 @@ CREATE TABLE NrsIntakes (
     AdmitID int NULL,
     orgid nvarchar(50) NULL,
     PatientID int NULL,
+    Amount float NULL,
     DataDate datetime NULL,
     DataTime datetime NULL,
     DietID nvarchar(50) NULL,
@@ -2256,13 +2272,12 @@ CREATE TABLE O2DeliveryModes (
 )
 
 CREATE TABLE O2DeliveryModesDRAFT (
-    O2DeliveryModesDRAFTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    O2DeliveryModeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     DeliveryMode nvarchar(255) NULL,
     IsCannula bit NOT NULL DEFAULT 0,
     IsCPAP bit NOT NULL DEFAULT 0,
     IsVent bit NOT NULL DEFAULT 0,
-    O2DeliveryModeID nvarchar(50) NULL,
     SortSequence int NULL
 )
 
@@ -2405,6 +2420,8 @@ CREATE TABLE Vitals (
     Tempr float NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL,
+    Value1 nvarchar(255) NULL,
+    Value2 float NULL,
     Weight float NULL,
     WorkingWeight float NULL
 )
@@ -2434,7 +2451,9 @@ CREATE TABLE DataExtractRuleParameters (
     ExtractRuleType nvarchar(255) NULL,
     MedicationCodeClassifierID int NULL,
     Operator nvarchar(255) NULL,
-    ProcedureCodeClassifierID int NULL
+    ProcedureCodeClassifierID int NULL,
+    Value1 nvarchar(255) NULL,
+    Value2 float NULL
 )
 
 CREATE TABLE DataExtracts (
@@ -3058,7 +3077,6 @@ CREATE TABLE ListDocuments (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
-    DocTypeDesc nvarchar(max) NULL,
     DocTypeID nvarchar(50) NULL,
     DocumentDate datetime NULL,
     DocumentID int NULL,
@@ -4298,18 +4316,12 @@ CREATE TABLE ProblemCodes (
     AgeAllowedHighLimit float NULL,
     AgeAllowedLowLimit float NULL,
     BillingPriority nvarchar(255) NULL,
-    DateIdentified datetime NULL,
-    DateResolved datetime NULL,
     Description nvarchar(max) NULL,
     Diagnosis nvarchar(255) NULL,
-    DiagnosisStatusCodeID nvarchar(50) NULL,
     ICD10Code nvarchar(255) NULL,
     ICD9Code nvarchar(255) NULL,
-    InfantProblemID int NULL,
     SNOMED nvarchar(255) NULL,
     Status nvarchar(255) NULL,
-    TimeIdentified datetime NULL,
-    TimeResolved datetime NULL,
     VONBirthDefectCode nvarchar(255) NULL,
     VONCongenInfCode nvarchar(255) NULL,
     YesNoField1 nvarchar(255) NULL,
