@@ -1009,12 +1009,15 @@ CREATE TABLE Infants (
 
 CREATE TABLE InfMaternalComps (
     InfMaternalCompID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
     MaternalComplicationsID nvarchar(50) NULL,
-    MotherID int NULL
+    MotherID int NULL,
+    PregnancyID int NULL
 )
 
 CREATE TABLE InfMaternalMeds (
     InfMaternalMedID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
     MaternalMedicationID nvarchar(50) NULL,
     MotherID int NULL,
     pregnancyid int NULL
@@ -1236,6 +1239,7 @@ CREATE TABLE NoteComments (
 CREATE TABLE NoteLineCodes (
     NoteLineCodeid int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     clinicaldataretrieved bit NOT NULL DEFAULT 0,
+    GeneralTaskDataRetrieved nvarchar(255) NULL,
     NoteLineDescription nvarchar(max) NULL,
     Sortseq float NULL
 )
@@ -1299,6 +1303,8 @@ CREATE TABLE PatientNoteLineComments (
     PatientNoteComment nvarchar(max) NULL,
     PatientNoteID int NULL,
     PatientNoteLineID int NULL,
+    PlanFlag bit NOT NULL DEFAULT 0,
+    PlanSectionCommentNumber nvarchar(255) NULL,
     stafftypeid nvarchar(50) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
@@ -1429,6 +1435,8 @@ CREATE TABLE Reminders (
     ReminderText nvarchar(max) NULL,
     ReminderTime datetime NULL,
     RemindHoursBefore int NULL,
+    RemindStaffTypeID nvarchar(50) NULL,
+    RemindUserID nvarchar(50) NULL,
     TargetDate datetime NULL,
     TaskCodeID nvarchar(50) NULL,
     TaskCodeQualifierID nvarchar(50) NULL,
@@ -1522,6 +1530,7 @@ CREATE TABLE Tasks (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
+    DataTime datetime NULL,
     DateEnded datetime NULL,
     EnableStartDateTime datetime NULL,
     PerformedByID nvarchar(50) NULL,
@@ -1535,6 +1544,7 @@ CREATE TABLE Tasks (
 -- Event flowsheets
 CREATE TABLE EventFlowsheetCodes (
     EventFlowsheetCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
     CodeDescription nvarchar(max) NULL,
     EventType nvarchar(255) NULL
 )
@@ -1628,14 +1638,16 @@ CREATE TABLE FlowsheetReportRecords (
     OrgID nvarchar(50) NULL,
     EntityDateTime datetime NULL,
     EntryType nvarchar(255) NULL,
-    GeneratedByUserID nvarchar(50) NULL
+    GeneratedByUserID nvarchar(50) NULL,
+    Revision int NULL
 )
 
 CREATE TABLE FlowsheetReportRecordsFluidTotals (
     FlowsheetReportRecordsFluidTotalID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     OrgID nvarchar(50) NULL,
     GeneratedByUserID nvarchar(50) NULL,
-    SectionNum nvarchar(255) NULL
+    SectionNum nvarchar(255) NULL,
+    SortOrder int NULL
 )
 
 CREATE TABLE FlowsheetReportRecordsIntakes (
@@ -1643,7 +1655,8 @@ CREATE TABLE FlowsheetReportRecordsIntakes (
     OrgID nvarchar(50) NULL,
     EntityDateTime datetime NULL,
     EntityID float NULL,
-    GeneratedByUserID nvarchar(50) NULL
+    GeneratedByUserID nvarchar(50) NULL,
+    Revision int NULL
 )
 
 CREATE TABLE FlowsheetReportRecordsIVs (
@@ -1651,6 +1664,7 @@ CREATE TABLE FlowsheetReportRecordsIVs (
     OrgID nvarchar(50) NULL,
     EntityIVIDUserAssigned nvarchar(255) NULL,
     EntrEntityDateTime datetime NULL,
+    EntrRevision int NULL,
     GeneratedByUserID nvarchar(50) NULL,
     Revision int NULL
 )
@@ -1661,7 +1675,8 @@ CREATE TABLE FlowsheetReportRecordsNursingCares (
     EntityDateTime datetime NULL,
     GeneratedByUserID nvarchar(50) NULL,
     Revision int NULL,
-    WndEntityID float NULL
+    WndEntityID float NULL,
+    WndRevision int NULL
 )
 
 CREATE TABLE Flowsheets (
@@ -1709,30 +1724,23 @@ CREATE TABLE Formulas (
 )
 
 CREATE TABLE GridColumnDefinitionsDRAFT (
-    GridColumnDefinitionsDRAFTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    ActiveDateHistory datetime NULL,
-    Caption nvarchar(255) NULL,
-    CopyForward bit NOT NULL DEFAULT 0,
-    CurrentlyActive bit NOT NULL DEFAULT 0,
-    DBColumnName nvarchar(255) NULL,
-    DBTableName nvarchar(255) NULL,
-    DefaultValue int NULL,
-    GridColumnID int NULL,
-    GridID int NULL,
-    GridTable nvarchar(255) NULL,
-    MaxWidth int NULL,
-    minutes nvarchar(255) NULL,
-    MinWidth int NULL,
-    NNMTableName nvarchar(255) NULL,
-    Post nvarchar(255) NULL,
-    Pre nvarchar(255) NULL,
-    Proportion int NULL,
-    seconds nvarchar(255) NULL,
-    SortOrder int NULL,
-    SplitID int NULL,
+    GridColumnID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    GridID int NOT NULL,
+    SplitID int NOT NULL DEFAULT -1,
     SplitIndex int NULL,
-    Type int NULL,
-    UserConfigurable bit NOT NULL DEFAULT 0
+    SortOrder int NULL,
+    GridTable nvarchar(100) NULL,
+    DBTableName nvarchar(100) NULL,
+    DBColumnName nvarchar(100) NULL,
+    Caption nvarchar(100) NULL,
+    MinWidth int NULL,
+    MaxWidth int NULL,
+    Proportion float NULL,
+    CopyForward bit NOT NULL DEFAULT 0,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    UserConfigurable bit NOT NULL DEFAULT 1,
+    DefaultValue nvarchar(255) NULL,
+    ActiveDateHistory nvarchar(max) NULL
 )
 
 CREATE TABLE GridColumnOrders (
@@ -1762,10 +1770,12 @@ CREATE TABLE GridColumnOrdersDRAFT (
 )
 
 CREATE TABLE GridSplitDefinitionsDRAFT (
-    GridSplitDefinitionsDRAFTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    GridID int NULL,
-    GridTable nvarchar(255) NULL,
-    SortOrder int NULL
+    SplitID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    GridID int NOT NULL,
+    SortOrder int NULL,
+    Caption nvarchar(100) NULL,
+    GridTable nvarchar(100) NULL,
+    ActiveDateHistory nvarchar(max) NULL
 )
 
 CREATE TABLE InfantLines (
@@ -1774,7 +1784,10 @@ CREATE TABLE InfantLines (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DateStarted datetime NULL,
-    linetypeid int NULL
+    DateStopped datetime NULL,
+    linetypeid int NULL,
+    TimeStarted datetime NULL,
+    TimeStopped datetime NULL
 )
 
 CREATE TABLE InfantO2TherapyRunDetails (
@@ -1914,6 +1927,7 @@ CREATE TABLE InfantO2TherapyRuns (
     EndDate datetime NULL,
     EndTime datetime NULL,
     NitricOxide nvarchar(255) NULL,
+    NOOrdered float NULL,
     PATIENTIDS nvarchar(255) NULL,
     RunComplete bit NOT NULL DEFAULT 0,
     StartDate datetime NULL,
@@ -1932,7 +1946,8 @@ CREATE TABLE IVFluids (
 )
 
 CREATE TABLE LineTypes (
-    linetypeid int IDENTITY(1,1) NOT NULL PRIMARY KEY
+    linetypeid int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL
 )
 
 CREATE TABLE NrsAbs (
@@ -1951,7 +1966,8 @@ CREATE TABLE NrsAbs (
 
 CREATE TABLE NrsAssessCVResps (
     NrsAssessCVRespID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    DataDate datetime NULL
+    DataDate datetime NULL,
+    DataTime datetime NULL
 )
 
 CREATE TABLE NrsAssessments (
@@ -2009,6 +2025,7 @@ CREATE TABLE NrsIntakes (
     orgid nvarchar(50) NULL,
     PatientID int NULL,
     Amount float NULL,
+    BreastMinutes float NULL,
     DataDate datetime NULL,
     DataTime datetime NULL,
     DietID nvarchar(50) NULL,
@@ -2025,9 +2042,14 @@ CREATE TABLE NrsIVEntries (
     AmtOnPump float NULL,
     DataDate datetime NULL,
     DataTime datetime NULL,
+    EntityDateTime datetime NULL,
+    InternalSite nvarchar(255) NULL,
     NrsIVsID int NULL,
     pumpzeroed bit NOT NULL DEFAULT 0,
+    Rate nvarchar(255) NULL,
     Revised bit NOT NULL DEFAULT 0,
+    Site nvarchar(255) NULL,
+    SiteCheck nvarchar(255) NULL,
     UpdatedBy nvarchar(50) NULL
 )
 
@@ -2092,7 +2114,8 @@ CREATE TABLE NrsIVs (
 
 CREATE TABLE NrsMonitors (
     NrsMonitorID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    DataDate datetime NULL
+    DataDate datetime NULL,
+    DataTime datetime NULL
 )
 
 CREATE TABLE NrsNursingCares (
@@ -2148,6 +2171,7 @@ CREATE TABLE NrsParentCares (
 
 CREATE TABLE NrsTempEnvs (
     NrsTempEnvID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
     NrsVitalsID int NULL,
     TempEnvCodeID int NULL
 )
@@ -2229,6 +2253,7 @@ CREATE TABLE NrsWounds (
     DataDate datetime NULL,
     DataTime datetime NULL,
     EntityID float NULL,
+    InternalLocation nvarchar(255) NULL,
     NrsNursingCaresID int NULL,
     Revised bit NOT NULL DEFAULT 0,
     UpdatedBy nvarchar(50) NULL
@@ -2267,6 +2292,7 @@ CREATE TABLE O2DeliveryModes (
     DeliveryMode nvarchar(255) NULL,
     IsCannula bit NOT NULL DEFAULT 0,
     IsCPAP bit NOT NULL DEFAULT 0,
+    IsHood bit NOT NULL DEFAULT 0,
     IsVent bit NOT NULL DEFAULT 0,
     SortSequence int NULL
 )
@@ -2277,6 +2303,7 @@ CREATE TABLE O2DeliveryModesDRAFT (
     DeliveryMode nvarchar(255) NULL,
     IsCannula bit NOT NULL DEFAULT 0,
     IsCPAP bit NOT NULL DEFAULT 0,
+    IsHood bit NOT NULL DEFAULT 0,
     IsVent bit NOT NULL DEFAULT 0,
     SortSequence int NULL
 )
@@ -2452,6 +2479,7 @@ CREATE TABLE DataExtractRuleParameters (
     MedicationCodeClassifierID int NULL,
     Operator nvarchar(255) NULL,
     ProcedureCodeClassifierID int NULL,
+    SortOrder int NULL,
     Value1 nvarchar(255) NULL,
     Value2 float NULL
 )
@@ -2808,6 +2836,8 @@ CREATE TABLE InterfaceLog (
 
 CREATE TABLE InterfaceMonitorTrans (
     InterfaceMonitorTranID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    HospCode nvarchar(255) NULL,
+    MonitorEntryID nvarchar(50) NULL,
     OurFieldName nvarchar(255) NULL,
     OurTableName nvarchar(255) NULL
 )
@@ -2822,7 +2852,8 @@ CREATE TABLE InterfaceOutboundBilling (
 )
 
 CREATE TABLE InterfaceOutboundBillingDiagnosis (
-    InterfaceOutboundBillingDiagnosiID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+    InterfaceOutboundBillingDiagnosiID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    InterfaceOutboundBillingID int NULL
 )
 
 CREATE TABLE InterfaceOutboundDocumentLines (
@@ -2881,11 +2912,13 @@ CREATE TABLE LabCodePanelDetail (
 
 CREATE TABLE LabData (
     LabDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PatientID int NULL,
     AbnormalFlags nvarchar(255) NULL,
     Comments nvarchar(max) NULL,
     DateTimeReceived datetime NULL,
     HospitalID nvarchar(50) NULL,
     LabDate datetime NULL,
+    LabDescr nvarchar(255) NULL,
     LabTable nvarchar(255) NULL,
     LabTime datetime NULL,
     LabType nvarchar(255) NULL,
@@ -2897,6 +2930,8 @@ CREATE TABLE LabData (
     ResultStatus nvarchar(255) NULL,
     Reviewed nvarchar(255) NULL,
     SessionNum nvarchar(255) NULL,
+    SortOrder int NULL,
+    SpecType nvarchar(255) NULL,
     Units nvarchar(255) NULL
 )
 
@@ -3077,12 +3112,17 @@ CREATE TABLE ListDocuments (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
+    CreationDateTime datetime NULL,
     DocTypeID nvarchar(50) NULL,
     DocumentDate datetime NULL,
     DocumentID int NULL,
     FullName nvarchar(255) NULL,
+    InternalDocID int NULL,
+    LastName nvarchar(255) NULL,
     MDMInterfaceState int NULL,
+    MedRecID nvarchar(50) NULL,
     Revision int NULL,
+    Sex nvarchar(255) NULL,
     SignedByUserID nvarchar(50) NULL
 )
 
@@ -3173,6 +3213,7 @@ CREATE TABLE ListInfantMedicationsOrdered (
     GenericName nvarchar(255) NULL,
     MedicationGivenID int NULL,
     MedicineName nvarchar(255) NULL,
+    MedName nvarchar(255) NULL,
     OrderDetails nvarchar(max) NULL,
     OrderedDate datetime NULL
 )
@@ -3215,6 +3256,7 @@ CREATE TABLE ListInfantProcedures (
     InfantProcedureID float NULL,
     InternalProcVerifyMethodID int NULL,
     ProcedureCodeID nvarchar(50) NULL,
+    ProcedureOrder nvarchar(255) NULL,
     ProcedureType nvarchar(255) NULL,
     ProcVerifiedByStaffID nvarchar(50) NULL,
     TimeEnded datetime NULL,
@@ -3235,6 +3277,7 @@ CREATE TABLE ListInfantReferrals (
     orgid nvarchar(50) NULL,
     PatientID int NULL,
     ApptDate datetime NULL,
+    ApptTime datetime NULL,
     DoctorID nvarchar(50) NULL,
     DoctorName nvarchar(255) NULL,
     InfantReferralID int NULL,
@@ -3247,8 +3290,12 @@ CREATE TABLE ListInfantReferrals (
 
 CREATE TABLE ListInfantsIncludingDeleted (
     ListInfantsIncludingDeletedID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
     patientid int NULL,
-    MedicalRecordNumber nvarchar(50) NULL
+    FirstName nvarchar(255) NULL,
+    LastName nvarchar(255) NULL,
+    MedicalRecordNumber nvarchar(50) NULL,
+    MiddleName nvarchar(255) NULL
 )
 
 CREATE TABLE ListIntakes (
@@ -3332,6 +3379,7 @@ CREATE TABLE ListNrsInfantMedications (
 CREATE TABLE ListNrsIVMedications (
     ListNrsIVMedicationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     OrgID nvarchar(50) NULL,
+    BrandName nvarchar(255) NULL,
     GenericName nvarchar(255) NULL,
     MedicationGivenID int NULL,
     MedicineName nvarchar(255) NULL,
@@ -3346,6 +3394,7 @@ CREATE TABLE ListOutboundDocuments (
     PatientID int NULL,
     DocTypeId nvarchar(50) NULL,
     DocumentID int NULL,
+    MDMInterfaceState int NULL,
     Revision int NULL
 )
 
@@ -3363,7 +3412,8 @@ CREATE TABLE ListPatientNoteLines (
     ListPatientNoteLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
-    PatientNoteID int NULL
+    PatientNoteID int NULL,
+    ProblemNumber int NULL
 )
 
 CREATE TABLE ListPatientNotes (
@@ -3371,9 +3421,11 @@ CREATE TABLE ListPatientNotes (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
+    CreatedFor nvarchar(255) NULL,
     DailyID int NULL,
     NoteDate datetime NULL,
     NoteTime datetime NULL,
+    NoteTypeDescription nvarchar(max) NULL,
     Revised bit NOT NULL DEFAULT 0,
     Revision int NULL,
     SignedDate datetime NULL,
@@ -3623,12 +3675,15 @@ CREATE TABLE InfantMedications (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DateEnded datetime NULL,
+    DateStarted datetime NULL,
     doctorid nvarchar(50) NULL,
     MedicationCodeID nvarchar(50) NULL,
     MedicationFormID nvarchar(50) NULL,
     MedicationFrequencyID nvarchar(50) NULL,
     MedicationRouteID nvarchar(50) NULL,
     OrderedDate datetime NULL,
+    OrderedTime datetime NULL,
+    TimeStarted datetime NULL,
     UnitOfMeasureID nvarchar(50) NULL
 )
 
@@ -3640,7 +3695,10 @@ CREATE TABLE InfantProblems (
     DateIdentified datetime NULL,
     DateResolved datetime NULL,
     DiagnosisStatusCodeId nvarchar(50) NULL,
-    ProblemCodeID nvarchar(50) NULL
+    ProblemCodeID nvarchar(50) NULL,
+    StageOrGrade int NULL,
+    TimeIdentified datetime NULL,
+    TimeResolved datetime NULL
 )
 
 CREATE TABLE InfantProcedures (
@@ -4064,6 +4122,7 @@ CREATE TABLE GenderCodes (
 CREATE TABLE GroupFields (
     GroupFieldID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     FieldName nvarchar(255) NULL,
+    FieldOrder nvarchar(255) NULL,
     FormName nvarchar(255) NULL,
     FormType nvarchar(255) NULL,
     GroupName nvarchar(255) NULL,
@@ -4290,6 +4349,7 @@ CREATE TABLE OtherIndividuals (
 
 CREATE TABLE Pathogens (
     PathogenID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
     ResultSummary nvarchar(max) NULL
 )
 
@@ -4337,7 +4397,8 @@ CREATE TABLE ProcedureCodes (
     EventFlowsheetPrint nvarchar(255) NULL,
     GeneralProcedureID nvarchar(50) NULL,
     ICD9Code nvarchar(255) NULL,
-    InfantTreatment bit NOT NULL DEFAULT 0
+    InfantTreatment bit NOT NULL DEFAULT 0,
+    ProcedureType nvarchar(255) NULL
 )
 
 CREATE TABLE ProductionCodesGeneral (
@@ -4353,7 +4414,8 @@ CREATE TABLE Races (
     RaceID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     Description nvarchar(max) NULL,
-    MUCode nvarchar(255) NULL
+    MUCode nvarchar(255) NULL,
+    RaceName nvarchar(255) NULL
 )
 
 CREATE TABLE ReferenceSources (
@@ -4481,9 +4543,22 @@ GO
 -- Columns the code reads or writes on tables of the sections above
 ALTER TABLE Settings ADD UpdatedBy nvarchar(50) NULL, UpdatedOn datetime NULL
 GO
-ALTER TABLE GridDefinitions ADD LastMovedToProductionBy nvarchar(50) NULL, LastMovedToProductionOn datetime NULL
+ALTER TABLE GridDefinitions ADD LastMovedToProductionBy nvarchar(50) NULL, LastMovedToProductionOn datetime NULL, CopyForwardStrategy int NULL, RevisionLimitStrategy int NULL
 GO
-ALTER TABLE GridDefinitionsDRAFT ADD LastMovedToProductionBy nvarchar(50) NULL, LastMovedToProductionOn datetime NULL
+ALTER TABLE GridDefinitionsDRAFT ADD LastMovedToProductionBy nvarchar(50) NULL, LastMovedToProductionOn datetime NULL, CopyForwardStrategy int NULL, RevisionLimitStrategy int NULL
 GO
-ALTER TABLE GridColumnDefinitions ADD DefaultValue nvarchar(255) NULL, ActiveDateHistory nvarchar(max) NULL, Type int NULL, Pre nvarchar(50) NULL, Post nvarchar(50) NULL, NNMTableName nvarchar(100) NULL
+ALTER TABLE GridColumnDefinitions ADD DefaultValue nvarchar(255) NULL, ActiveDateHistory nvarchar(max) NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD LOINC nvarchar(50) NULL, RelatedfrmLabsColumnName nvarchar(100) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD LOINC nvarchar(50) NULL, RelatedfrmLabsColumnName nvarchar(100) NULL
+GO
+ALTER TABLE Hospitals ADD CountyCode nvarchar(20) NULL
+GO
+ALTER TABLE InterfaceMaps ADD MessageType nvarchar(20) NULL
+GO
+-- The staff's full names the reports and flowsheets read
+ALTER TABLE MedicalStaff ADD FullNameLastFirstMiddle AS (ISNULL(LastName, '') + ', ' + ISNULL(FirstName, '') + ' ' + ISNULL(MiddleName, ''))
+GO
+ALTER TABLE MedicalStaff ADD FullNameFirstMiddleLast AS (ISNULL(FirstName, '') + ' ' + ISNULL(MiddleName + ' ', '') + ISNULL(LastName, ''))
 GO
