@@ -773,7 +773,8 @@ CREATE TABLE AdmitData (
     AdmitDate datetime NULL,
     AdmitTime datetime NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL
+    DataTime datetime NULL,
+    GeneralComments nvarchar(max) NULL
 )
 
 CREATE TABLE DemographicDataVerifications (
@@ -898,9 +899,7 @@ CREATE TABLE InfantDischarges (
     DoctorIDDischarge nvarchar(50) NULL,
     HospitalIDTransferedTo nvarchar(50) NULL,
     TransLTCareProviderID nvarchar(50) NULL,
-    TransOtherAgencyID nvarchar(50) NULL,
-    Value1 nvarchar(255) NULL,
-    Value2 float NULL
+    TransOtherAgencyID nvarchar(50) NULL
 )
 
 CREATE TABLE InfantLiveBirths (
@@ -932,7 +931,7 @@ CREATE TABLE InfantLiveBirths (
     OutOfTotalBirths int NULL,
     ParentsRequestedSSN nvarchar(255) NULL,
     PregnancyID int NULL,
-    SizeVsGestationalAge nvarchar(255) NULL,
+    SizeVSGestationalAge nvarchar(255) NULL,
     UltimateDeliveryMethod nvarchar(255) NULL,
     ultrasound nvarchar(255) NULL,
     US nvarchar(255) NULL,
@@ -1237,7 +1236,7 @@ CREATE TABLE NoteComments (
 )
 
 CREATE TABLE NoteLineCodes (
-    NoteLineCodeid int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    NoteLineCodeid nvarchar(50) NOT NULL PRIMARY KEY,
     clinicaldataretrieved bit NOT NULL DEFAULT 0,
     GeneralTaskDataRetrieved nvarchar(255) NULL,
     NoteLineDescription nvarchar(max) NULL,
@@ -1274,8 +1273,6 @@ CREATE TABLE NoteTemplateLines (
 CREATE TABLE NoteTypes (
     NoteTypeID nvarchar(9) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
-    DocumentDateTime datetime NULL,
-    Enabled nvarchar(255) NULL,
     NoteTypeDescription nvarchar(30) NULL,
     SortOrder int NULL,
     UpdatedBy nvarchar(50) NULL,
@@ -1286,8 +1283,6 @@ CREATE TABLE OutlineTopicJobCategories (
     OutlineTopicJobCategoryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     OrgID nvarchar(50) NULL,
     NoteLineCodeID nvarchar(50) NULL,
-    NoteLineDescription nvarchar(max) NULL,
-    sortseq float NULL,
     StaffTypeID nvarchar(50) NULL,
     TopicAuthorized bit NOT NULL DEFAULT 0
 )
@@ -1305,7 +1300,6 @@ CREATE TABLE PatientNoteLineComments (
     PatientNoteLineID int NULL,
     PlanFlag bit NOT NULL DEFAULT 0,
     PlanSectionCommentNumber nvarchar(255) NULL,
-    stafftypeid nvarchar(50) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
 )
@@ -1386,6 +1380,7 @@ CREATE TABLE ProcedureText (
     Active bit NOT NULL DEFAULT 1,
     AllowPersonalProcedureComments nvarchar(max) NULL,
     ProcedureCodeID nvarchar(50) NULL,
+    ProcedureText nvarchar(max) NULL,
     UserID nvarchar(50) NULL
 )
 
@@ -1483,7 +1478,6 @@ CREATE TABLE TaskReminderRules (
 -- Checklist tasks
 CREATE TABLE TaskCodeOutlines (
     TaskCodeOutlineID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    DataDate datetime NULL,
     EventFlowsheetPrint nvarchar(255) NULL,
     EventFlowsheetPrintIncomplete nvarchar(255) NULL,
     NodePrintStatusComplete int NULL,
@@ -1495,7 +1489,7 @@ CREATE TABLE TaskCodeOutlines (
 )
 
 CREATE TABLE TaskCodes (
-    TaskCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    TaskCodeID nvarchar(50) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     AssociatedFlowsheetField nvarchar(255) NULL,
     DischargePlanningTask bit NOT NULL DEFAULT 0,
@@ -1574,60 +1568,31 @@ CREATE TABLE EventFlowsheets (
 -- Nursing flowsheet: flowsheets, grid and tab definitions, vitals, IVs, intakes, outputs, O2 therapy, nursing codes, value ranges
 CREATE TABLE CodeClassifications (
     CodeClassificationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    Amount float NULL,
-    BreastClassifier nvarchar(255) NULL,
-    BreastMinutes float NULL,
-    CaloriesConsumed float NULL,
     CodeClassifierID nvarchar(50) NULL,
     CodeType nvarchar(255) NULL,
     CodeValue nvarchar(255) NULL,
-    DataDate datetime NULL,
-    Description nvarchar(max) NULL,
-    DietID nvarchar(50) NULL,
-    DonorMilkMl nvarchar(255) NULL,
-    DonorMilkPercent float NULL,
-    EarlyHyperal bit NOT NULL DEFAULT 0,
-    EnteralCalciumMgs nvarchar(255) NULL,
-    EnteralFatGrams float NULL,
-    EnteralIronMgs nvarchar(255) NULL,
-    EnteralMagnesiumMgs nvarchar(255) NULL,
-    EnteralPhosphorusMgs nvarchar(255) NULL,
-    EnteralProteinCalories nvarchar(255) NULL,
-    EnteralProteinGrams float NULL,
-    EnteralVitaminAIUs nvarchar(255) NULL,
-    EnteralVitaminDIUs nvarchar(255) NULL,
-    EnteralZincMgs nvarchar(255) NULL,
-    FormulaMl nvarchar(255) NULL,
-    FormulaName nvarchar(255) NULL,
-    FormulaPercent float NULL,
-    HyperalBagNumber nvarchar(255) NULL,
-    HyperalBagVolume float NULL,
-    HyperalDextrosePct float NULL,
-    HyperalHeparin float NULL,
-    HyperalProteinGrams float NULL,
-    IVEntryDate datetime NULL,
-    LipidsID nvarchar(50) NULL,
-    MethodID nvarchar(50) NULL,
-    MOMBottleTubeMl nvarchar(255) NULL,
-    MotherMilkPercent int NULL,
-    ResidAmount float NULL,
-    Revised bit NOT NULL DEFAULT 0,
-    Type int NULL
+    Description nvarchar(max) NULL
 )
 
 CREATE TABLE CodeClassifiers (
-    CodeClassifierID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CodeClassifierID nvarchar(50) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     Description nvarchar(max) NULL,
     ExtractNoForVON nvarchar(255) NULL,
+    Formulas nvarchar(255) NULL,
+    InfantAdmitResuscitations nvarchar(255) NULL,
     Infants nvarchar(255) NULL,
+    MaternalComplications nvarchar(255) NULL,
+    MaternalMedications nvarchar(255) NULL,
+    MedicationCodes nvarchar(255) NULL,
+    medicationroutes nvarchar(255) NULL,
+    ProblemCodes nvarchar(255) NULL,
+    ProcedureCodes nvarchar(255) NULL,
     SystemUse bit NOT NULL DEFAULT 0
 )
 
 CREATE TABLE FeedingMethods (
-    FeedingMethodID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    FeedingMethodID nvarchar(50) NOT NULL PRIMARY KEY,
     Description nvarchar(max) NULL,
     Intakes nvarchar(255) NULL,
     Type int NULL
@@ -1719,7 +1684,7 @@ CREATE TABLE FluidTargets (
 )
 
 CREATE TABLE Formulas (
-    FormulaID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    FormulaID nvarchar(50) NOT NULL PRIMARY KEY,
     FormulaName nvarchar(255) NULL
 )
 
@@ -1920,8 +1885,6 @@ CREATE TABLE InfantO2TherapyRuns (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
-    DataDate datetime NULL,
-    DataTime datetime NULL,
     DeliveryMode nvarchar(255) NULL,
     Description nvarchar(max) NULL,
     EndDate datetime NULL,
@@ -1942,7 +1905,8 @@ CREATE TABLE IVDetailsTemplate (
 )
 
 CREATE TABLE IVFluids (
-    IVFluidsID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+    IVFluidsID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    InterfaceStatus int NULL
 )
 
 CREATE TABLE LineTypes (
@@ -2250,8 +2214,6 @@ CREATE TABLE NrsWounds (
     NrsWoundsID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
-    DataDate datetime NULL,
-    DataTime datetime NULL,
     EntityID float NULL,
     InternalLocation nvarchar(255) NULL,
     NrsNursingCaresID int NULL,
@@ -2287,7 +2249,7 @@ CREATE TABLE NursingFlowsheetCodeTypes (
 )
 
 CREATE TABLE O2DeliveryModes (
-    O2DeliveryModeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    O2DeliveryModeID nvarchar(50) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     DeliveryMode nvarchar(255) NULL,
     IsCannula bit NOT NULL DEFAULT 0,
@@ -2298,7 +2260,7 @@ CREATE TABLE O2DeliveryModes (
 )
 
 CREATE TABLE O2DeliveryModesDRAFT (
-    O2DeliveryModeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    O2DeliveryModeID nvarchar(50) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     DeliveryMode nvarchar(255) NULL,
     IsCannula bit NOT NULL DEFAULT 0,
@@ -2372,7 +2334,6 @@ CREATE TABLE TabDefinitions (
     bagging nvarchar(255) NULL,
     Caption nvarchar(255) NULL,
     CurrentlyActive bit NOT NULL DEFAULT 0,
-    EndDateTime datetime NULL,
     IncludeOnPrint nvarchar(255) NULL,
     Interface nvarchar(255) NULL,
     LastMovedToProductionBy nvarchar(50) NULL,
@@ -2391,7 +2352,6 @@ CREATE TABLE TabDefinitionsDRAFT (
     bagging nvarchar(255) NULL,
     Caption nvarchar(255) NULL,
     CurrentlyActive bit NOT NULL DEFAULT 0,
-    EndDateTime datetime NULL,
     IncludeOnPrint nvarchar(255) NULL,
     Interface nvarchar(255) NULL,
     LastMovedToProductionBy nvarchar(50) NULL,
@@ -2496,7 +2456,7 @@ CREATE TABLE DataExtracts (
 )
 
 CREATE TABLE DataPointCodes (
-    DataPointCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DataPointCodeID nvarchar(50) NOT NULL PRIMARY KEY,
     DataPointDescription nvarchar(max) NULL
 )
 
@@ -2746,6 +2706,7 @@ CREATE TABLE DocumentsHeader (
     DischargeAttendingUserID nvarchar(50) NULL,
     DocumentID int NULL,
     InterfaceDocumentID int NULL,
+    InterfaceStatus int NULL,
     PatientAdmissionID int NULL,
     PatientFirstName nvarchar(255) NULL,
     PatientLastName nvarchar(255) NULL,
@@ -2847,6 +2808,7 @@ CREATE TABLE InterfaceOutboundBilling (
     AutoRuleName nvarchar(255) NULL,
     BillCode nvarchar(255) NULL,
     ChargeDate datetime NULL,
+    InterfaceStatus int NULL,
     LastTransmittedDateTime datetime NULL,
     MedRecNum nvarchar(50) NULL
 )
@@ -2873,6 +2835,7 @@ CREATE TABLE InterfaceOutboundDocuments (
     DocumentID int NULL,
     DocumentIDFinal nvarchar(255) NULL,
     DocumentType nvarchar(255) NULL,
+    InterfaceStatus int NULL,
     LastTransmittedByUserName nvarchar(50) NULL,
     LastTransmittedDateTime datetime NULL,
     MessageControlID nvarchar(50) NULL,
@@ -3004,7 +2967,7 @@ CREATE TABLE Admissions (
 )
 
 CREATE TABLE CodeSystems (
-    CodeSystemID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CodeSystemID nvarchar(50) NOT NULL PRIMARY KEY,
     OID int NULL
 )
 
@@ -3394,6 +3357,7 @@ CREATE TABLE ListOutboundDocuments (
     PatientID int NULL,
     DocTypeId nvarchar(50) NULL,
     DocumentID int NULL,
+    InterfaceStatus int NULL,
     MDMInterfaceState int NULL,
     Revision int NULL
 )
@@ -3720,6 +3684,7 @@ CREATE TABLE InfantProcedures (
     PerformedByStaffID nvarchar(50) NULL,
     ProcedureCodeID nvarchar(50) NULL,
     ProcedureOrder nvarchar(255) NULL,
+    Proceduretext nvarchar(max) NULL,
     ProcVerifiedByStaffID nvarchar(50) NULL,
     ProcVerifyMethodID int NULL,
     ReasonForDiagnosisCodeID int NULL,
@@ -3948,7 +3913,7 @@ CREATE TABLE UrineCultureResults (
 
 -- Code lists (frmNNMListCfg, the code-list editors and the clinical screens' pick lists)
 CREATE TABLE AdmitTypes (
-    AdmitTypeid int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitTypeid nvarchar(50) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     Description nvarchar(max) NULL
 )
@@ -4017,12 +3982,12 @@ CREATE TABLE Departments (
 )
 
 CREATE TABLE DiagnosisStatusCodes (
-    DiagnosisStatusCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DiagnosisStatusCodeID nvarchar(50) NOT NULL PRIMARY KEY,
     DiagnosisStatusDescription nvarchar(max) NULL
 )
 
 CREATE TABLE DischargeDispositionCodes (
-    DischargeDispositionCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DischargeDispositionCodeID nvarchar(50) NOT NULL PRIMARY KEY,
     DispositionDescription nvarchar(max) NULL
 )
 
@@ -4059,7 +4024,7 @@ CREATE TABLE EmployeeTypes (
 )
 
 CREATE TABLE Ethnics (
-    EthnicID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    EthnicID nvarchar(50) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     Description nvarchar(max) NULL,
     Ethnic nvarchar(255) NULL,
@@ -4114,7 +4079,7 @@ CREATE TABLE FieldParams (
 )
 
 CREATE TABLE GenderCodes (
-    GenderCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    GenderCodeID nvarchar(50) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     GenderName nvarchar(255) NULL
 )
@@ -4201,7 +4166,7 @@ CREATE TABLE Locations2 (
 )
 
 CREATE TABLE LongTermProviders (
-    LongTermProviderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    LongTermProviderID nvarchar(50) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     Name nvarchar(255) NULL,
     SupportServiceID nvarchar(50) NULL,
@@ -4215,18 +4180,18 @@ CREATE TABLE MaritalStatuses (
 )
 
 CREATE TABLE MaternalComplications (
-    MaternalComplicationsID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    MaternalComplicationsID nvarchar(50) NOT NULL PRIMARY KEY,
     Description nvarchar(max) NULL,
     MaternalComplication nvarchar(255) NULL
 )
 
 CREATE TABLE MaternalMedications (
-    MaternalMedicationsID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    MaternalMedicationsID nvarchar(50) NOT NULL PRIMARY KEY,
     Description nvarchar(max) NULL
 )
 
 CREATE TABLE MaternalRiskFactors (
-    MaternalRiskFactorsID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    MaternalRiskFactorsID nvarchar(50) NOT NULL PRIMARY KEY,
     Description nvarchar(max) NULL
 )
 
@@ -4241,13 +4206,13 @@ CREATE TABLE MaternalScreenResults (
 )
 
 CREATE TABLE MaternalScreens (
-    MaternalScreensID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    MaternalScreensID nvarchar(50) NOT NULL PRIMARY KEY,
     Description nvarchar(max) NULL,
     MaternalScreen nvarchar(255) NULL
 )
 
 CREATE TABLE MedicalGroups (
-    MedicalGroupID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    MedicalGroupID nvarchar(50) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     DoctorGroupTypeID nvarchar(50) NULL,
     GroupType nvarchar(255) NULL,
@@ -4273,7 +4238,7 @@ CREATE TABLE MedicationAllergySeverityList (
 )
 
 CREATE TABLE MedicationCodes (
-    MedicationCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    MedicationCodeID nvarchar(50) NOT NULL PRIMARY KEY,
     BrandName nvarchar(255) NULL,
     DispenseUOMID nvarchar(50) NULL,
     DoseFormID nvarchar(50) NULL,
@@ -4307,7 +4272,7 @@ CREATE TABLE MedicationIntervals (
 )
 
 CREATE TABLE MedicationRoutes (
-    MedicationRouteID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    MedicationRouteID nvarchar(50) NOT NULL PRIMARY KEY,
     Description nvarchar(max) NULL,
     MedicationRoute nvarchar(255) NULL,
     MedicationRouteCode nvarchar(255) NULL
@@ -4330,7 +4295,7 @@ CREATE TABLE Occupations (
 )
 
 CREATE TABLE OtherAgencies (
-    OtherAgencyID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OtherAgencyID nvarchar(50) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     City nvarchar(255) NULL,
     DischargeDispositionCodeID nvarchar(50) NULL,
@@ -4342,13 +4307,13 @@ CREATE TABLE OtherAgencies (
 )
 
 CREATE TABLE OtherIndividuals (
-    OtherIndividualID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OtherIndividualID nvarchar(50) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     Description nvarchar(max) NULL
 )
 
 CREATE TABLE Pathogens (
-    PathogenID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PathogenID nvarchar(50) NOT NULL PRIMARY KEY,
     Description nvarchar(max) NULL,
     ResultSummary nvarchar(max) NULL
 )
@@ -4371,7 +4336,7 @@ CREATE TABLE PayorTypes (
 )
 
 CREATE TABLE ProblemCodes (
-    ProblemCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ProblemCodeID nvarchar(50) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     AgeAllowedHighLimit float NULL,
     AgeAllowedLowLimit float NULL,
@@ -4390,7 +4355,7 @@ CREATE TABLE ProblemCodes (
 )
 
 CREATE TABLE ProcedureCodes (
-    ProcedureCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ProcedureCodeID nvarchar(50) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     CPTCode nvarchar(255) NULL,
     Description nvarchar(max) NULL,
@@ -4411,7 +4376,7 @@ CREATE TABLE ProductionCodesGeneral (
 )
 
 CREATE TABLE Races (
-    RaceID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    RaceID nvarchar(50) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     Description nvarchar(max) NULL,
     MUCode nvarchar(255) NULL,
@@ -4455,7 +4420,7 @@ CREATE TABLE SpecialLabExamCodes (
 )
 
 CREATE TABLE Specialties (
-    SpecialtyID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SpecialtyID nvarchar(50) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     Name nvarchar(255) NULL,
     StaffCategory nvarchar(255) NULL
@@ -4477,13 +4442,13 @@ CREATE TABLE standardlists (
 )
 
 CREATE TABLE States (
-    StateID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    StateID nvarchar(50) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     StateName nvarchar(255) NULL
 )
 
 CREATE TABLE SupportServices (
-    SupportServiceID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SupportServiceID nvarchar(50) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     APORSCodeID int NULL,
     Name nvarchar(255) NULL,
@@ -4499,7 +4464,7 @@ CREATE TABLE tblExternalData (
 )
 
 CREATE TABLE ToxScreenCodes (
-    ToxScreenCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ToxScreenCodeID nvarchar(50) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     Description nvarchar(max) NULL
 )
