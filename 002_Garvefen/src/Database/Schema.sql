@@ -778,10 +778,11 @@ CREATE TABLE AdmitData (
 )
 
 CREATE TABLE DemographicDataVerifications (
-    DemographicDataVerificationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Orgid nvarchar(50) NULL,
-    PatientID int NULL,
-    VerifiedOn datetime NULL
+    VerifiedBy nvarchar(50) NOT NULL,
+    VerifiedOn datetime NOT NULL,
+    OrgID nvarchar(20) NOT NULL,
+    PatientID int NOT NULL,
+    PRIMARY KEY (OrgID, PatientID, VerifiedOn)
 )
 
 CREATE TABLE DischargeInformation (
@@ -1291,7 +1292,6 @@ CREATE TABLE PatientNoteLineComments (
     PatientNoteLineCommentID int NOT NULL PRIMARY KEY,
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
-    PatientID int NULL,
     AutoBuiltFromClinicalData nvarchar(255) NULL,
     CommentNumber nvarchar(255) NULL,
     dischargecomment int NULL,
@@ -1477,15 +1477,17 @@ CREATE TABLE TaskReminderRules (
 
 -- Checklist tasks
 CREATE TABLE TaskCodeOutlines (
-    TaskCodeOutlineID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    EventFlowsheetPrint nvarchar(255) NULL,
-    EventFlowsheetPrintIncomplete nvarchar(255) NULL,
+    TaskCodeID nvarchar(50) NOT NULL,
+    NoteLineCodeID nvarchar(50) NOT NULL,
+    OnlyIncludeWithinTimeframe bit NOT NULL DEFAULT 0,
+    PrintScoreOnly bit NOT NULL DEFAULT 0,
     NodePrintStatusComplete int NULL,
     NodePrintStatusIncomplete int NULL,
-    NoteLineCodeID nvarchar(50) NULL,
-    OnlyIncludeWithinTimeframe datetime NULL,
-    PrintScoreOnly bit NOT NULL DEFAULT 0,
-    TaskCodeID nvarchar(50) NULL
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    EventFlowsheetPrint bit NOT NULL DEFAULT 0,
+    EventFlowsheetPrintIncomplete bit NOT NULL DEFAULT 0,
+    PRIMARY KEY (TaskCodeID, NoteLineCodeID)
 )
 
 CREATE TABLE TaskCodes (
@@ -3268,16 +3270,15 @@ CREATE TABLE ListIntakes (
     Amount float NULL,
     BreastMinutes float NULL,
     CaloriesPerOunce float NULL,
-    CodeClassifierID nvarchar(50) NULL,
     CodeValue nvarchar(255) NULL,
     DataDate datetime NULL,
     DataTime datetime NULL,
-    Description nvarchar(max) NULL,
     DietID nvarchar(50) NULL,
     DonorMilkPercent float NULL,
     FatGramsPerDeciliter float NULL,
     FormulaName nvarchar(255) NULL,
     FormulaPercent float NULL,
+    MethodID nvarchar(50) NULL,
     MotherMilkPercent int NULL,
     ProteinGramsPerDeciliter float NULL,
     Revised bit NOT NULL DEFAULT 0,
@@ -3684,7 +3685,6 @@ CREATE TABLE InfantProcedures (
     PerformedByStaffID nvarchar(50) NULL,
     ProcedureCodeID nvarchar(50) NULL,
     ProcedureOrder nvarchar(255) NULL,
-    Proceduretext nvarchar(max) NULL,
     ProcVerifiedByStaffID nvarchar(50) NULL,
     ProcVerifyMethodID int NULL,
     ReasonForDiagnosisCodeID int NULL,
