@@ -1601,49 +1601,127 @@ CREATE TABLE FeedingMethods (
 )
 
 CREATE TABLE FlowsheetReportRecords (
-    FlowsheetReportRecordID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
+    OrgID varchar(9) NOT NULL,
+    PatientID bigint NOT NULL,
+    FlowsheetStartDateTime datetime NOT NULL,
+    GeneratedByUserID varchar(15) NOT NULL,
+    SortOrder int NOT NULL,
+    GeneratedDateTime datetime NOT NULL,
+    EntryType varchar(50) NULL,
+    EntityID float NOT NULL,
+    EntryByUserID varchar(15) NULL,
+    EntryByUserName varchar(100) NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    Revision int NULL,
+    LineLevel int NOT NULL,
     EntityDateTime datetime NULL,
-    EntryType nvarchar(255) NULL,
-    GeneratedByUserID nvarchar(50) NULL,
-    Revision int NULL
+    DataText varchar(5000) NULL,
+    CommentText varchar(2500) NULL,
+    Revised bit NULL,
+    DataText2 varchar(2500) NULL,
+    PRIMARY KEY (OrgID, PatientID, FlowsheetStartDateTime, GeneratedByUserID, SortOrder)
 )
 
 CREATE TABLE FlowsheetReportRecordsFluidTotals (
-    FlowsheetReportRecordsFluidTotalID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
-    GeneratedByUserID nvarchar(50) NULL,
-    SectionNum nvarchar(255) NULL,
-    SortOrder int NULL
+    OrgID varchar(9) NOT NULL,
+    PatientID bigint NOT NULL,
+    FlowsheetStartDateTime datetime NOT NULL,
+    GeneratedByUserID varchar(15) NOT NULL,
+    SortOrder int NOT NULL,
+    GeneratedDateTime datetime NOT NULL,
+    DataText varchar(5000) NULL,
+    SectionNum int NULL,
+    PRIMARY KEY (OrgID, PatientID, FlowsheetStartDateTime, GeneratedByUserID, SortOrder)
 )
 
 CREATE TABLE FlowsheetReportRecordsIntakes (
-    FlowsheetReportRecordsIntakeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
+    OrgID varchar(9) NOT NULL,
+    PatientID bigint NOT NULL,
+    FlowsheetStartDateTime datetime NOT NULL,
+    GeneratedByUserID varchar(15) NOT NULL,
+    SortOrder int NOT NULL,
+    GeneratedDateTime datetime NOT NULL,
+    EntryType varchar(50) NULL,
+    EntityID float NOT NULL,
+    EntryByUserID varchar(15) NULL,
+    EntryByUserName varchar(100) NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    Revision int NULL,
+    LineLevel int NOT NULL,
     EntityDateTime datetime NULL,
-    EntityID float NULL,
-    GeneratedByUserID nvarchar(50) NULL,
-    Revision int NULL
+    DataText varchar(5000) NULL,
+    CommentText varchar(2500) NULL,
+    Revised bit NULL,
+    TextLine2 varchar(500) NULL,
+    PRIMARY KEY (OrgID, PatientID, FlowsheetStartDateTime, GeneratedByUserID, SortOrder)
 )
 
 CREATE TABLE FlowsheetReportRecordsIVs (
-    FlowsheetReportRecordsIVID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
-    EntityIVIDUserAssigned nvarchar(255) NULL,
-    EntrEntityDateTime datetime NULL,
+    OrgID varchar(9) NOT NULL,
+    PatientID bigint NOT NULL,
+    FlowsheetStartDateTime datetime NOT NULL,
+    GeneratedByUserID varchar(15) NOT NULL,
+    SortOrder int NOT NULL,
+    GeneratedDateTime datetime NOT NULL,
+    EntryType varchar(50) NULL,
+    EntryByUserID varchar(15) NULL,
+    EntryByUserName varchar(100) NULL,
+    IVIDUserAssigned varchar(9) NULL,
+    StartDate datetime NULL,
+    StartTime varchar(11) NULL,
+    Revision int NULL,
+    LineLevel int NOT NULL,
+    EntityDateTime datetime NULL,
+    EntityIVIDUserAssigned varchar(9) NULL,
+    DataText varchar(5000) NULL,
+    CommentText varchar(2500) NULL,
+    Revised bit NULL,
+    NrsIVsID float NULL,
+    EntrEntityID float NULL,
+    EntrEntryByUserName varchar(100) NULL,
+    EntrDataDate datetime NULL,
+    EntrDataTime varchar(11) NULL,
     EntrRevision int NULL,
-    GeneratedByUserID nvarchar(50) NULL,
-    Revision int NULL
+    EntrLineLevel int NULL,
+    EntrEntityDateTime datetime NULL,
+    EntrDataText varchar(500) NULL,
+    EntrCommentText varchar(500) NULL,
+    EntrRevised bit NULL,
+    EntrNrsIVEntriesID float NULL,
+    PRIMARY KEY (OrgID, PatientID, FlowsheetStartDateTime, GeneratedByUserID, SortOrder)
 )
 
 CREATE TABLE FlowsheetReportRecordsNursingCares (
-    FlowsheetReportRecordsNursingCareID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
-    EntityDateTime datetime NULL,
-    GeneratedByUserID nvarchar(50) NULL,
+    OrgID varchar(9) NOT NULL,
+    PatientID bigint NOT NULL,
+    FlowsheetStartDateTime datetime NOT NULL,
+    GeneratedByUserID varchar(15) NOT NULL,
+    SortOrder int NOT NULL,
+    GeneratedDateTime datetime NOT NULL,
+    EntryType varchar(50) NULL,
+    EntityID float NOT NULL,
+    EntryByUserID varchar(15) NULL,
+    EntryByUserName varchar(100) NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
     Revision int NULL,
+    LineLevel int NOT NULL,
+    EntityDateTime datetime NULL,
+    DataText varchar(5000) NULL,
+    CommentText varchar(2500) NULL,
+    Revised bit NULL,
+    NrsNursingCaresID float NULL,
     WndEntityID float NULL,
-    WndRevision int NULL
+    WndEntryByUserName varchar(100) NULL,
+    WndRevision int NULL,
+    WndLineLevel int NULL,
+    WndDataText varchar(500) NULL,
+    WndCommentText varchar(500) NULL,
+    WndRevised bit NULL,
+    WndNrsWoundsID float NULL,
+    PRIMARY KEY (OrgID, PatientID, FlowsheetStartDateTime, GeneratedByUserID, SortOrder)
 )
 
 CREATE TABLE Flowsheets (
@@ -1691,58 +1769,70 @@ CREATE TABLE Formulas (
 )
 
 CREATE TABLE GridColumnDefinitionsDRAFT (
-    GridColumnID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    GridColumnID int IDENTITY(1,1) NOT NULL,
+    SplitIndex int NOT NULL,
     GridID int NOT NULL,
-    SplitID int NOT NULL DEFAULT -1,
-    SplitIndex int NULL,
-    SortOrder int NULL,
-    GridTable nvarchar(100) NULL,
-    DBTableName nvarchar(100) NULL,
-    DBColumnName nvarchar(100) NULL,
-    Caption nvarchar(100) NULL,
-    MinWidth int NULL,
-    MaxWidth int NULL,
-    Proportion float NULL,
-    CopyForward bit NOT NULL DEFAULT 0,
-    CurrentlyActive bit NOT NULL DEFAULT 1,
-    UserConfigurable bit NOT NULL DEFAULT 1,
-    DefaultValue nvarchar(255) NULL,
-    ActiveDateHistory nvarchar(max) NULL
+    SplitID int NOT NULL,
+    GridTable varchar(50) NOT NULL,
+    DBTableName varchar(50) NULL,
+    DbColumnName varchar(50) NOT NULL,
+    Caption varchar(50) NOT NULL,
+    SortOrder int NOT NULL,
+    UserConfigurable bit DEFAULT 1 NOT NULL,
+    MinWidth int NOT NULL,
+    MaxWidth int NOT NULL,
+    Proportion int NOT NULL,
+    CopyForward bit DEFAULT 0 NOT NULL,
+    DefaultValue varchar(20) NULL,
+    CurrentlyActive bit DEFAULT 1 NOT NULL,
+    ActiveDateHistory varchar(2000) NULL,
+    SampleValue varchar(100) NULL,
+    PRIMARY KEY (GridColumnID)
 )
 
 CREATE TABLE GridColumnOrders (
-    GridColumnOrderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
+    ColumnOrderID int IDENTITY(1,1) NOT NULL,
+    OrderType int NULL,
+    ColOrder varchar(2000) NULL,
+    Modifier varchar(2000) NULL,
+    UpdatedBy varchar(15) NULL,
+    UpdatedOn datetime NULL,
+    GridTable varchar(50) NULL,
     DataDate datetime NULL,
     DataTime datetime NULL,
-    GridTable nvarchar(255) NULL,
     IDColumnName nvarchar(255) NULL,
-    Modifier nvarchar(255) NULL,
-    OrderType int NULL,
-    Revision int NULL
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Revision int NULL,
+    PRIMARY KEY (ColumnOrderID)
 )
 
 CREATE TABLE GridColumnOrdersDRAFT (
-    GridColumnOrdersDRAFTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
+    ColumnOrderID int IDENTITY(1,1) NOT NULL,
+    OrderType int NULL,
+    ColOrder varchar(2000) NULL,
+    Modifier varchar(2000) NULL,
+    UpdatedBy varchar(15) NULL,
+    UpdatedOn datetime NULL,
+    GridTable varchar(50) NULL,
     DataDate datetime NULL,
     DataTime datetime NULL,
-    GridTable nvarchar(255) NULL,
     IDColumnName nvarchar(255) NULL,
-    Modifier nvarchar(255) NULL,
-    OrderType int NULL,
-    Revision int NULL
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Revision int NULL,
+    PRIMARY KEY (ColumnOrderID)
 )
 
 CREATE TABLE GridSplitDefinitionsDRAFT (
-    SplitID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SplitID int IDENTITY(1,1) NOT NULL,
+    Caption varchar(50) NOT NULL,
+    SortOrder int NOT NULL,
+    Fixed bit DEFAULT 0 NOT NULL,
     GridID int NOT NULL,
-    SortOrder int NULL,
-    Caption nvarchar(100) NULL,
-    GridTable nvarchar(100) NULL,
-    ActiveDateHistory nvarchar(max) NULL
+    GridTable varchar(50) NOT NULL,
+    ActiveDateHistory datetime NULL,
+    PRIMARY KEY (SplitID)
 )
 
 CREATE TABLE InfantLines (
@@ -1758,7 +1848,7 @@ CREATE TABLE InfantLines (
 )
 
 CREATE TABLE InfantO2TherapyRunDetails (
-    InfantO2TherapyRunDetailsID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    InfantO2TherapyRunDetailsID int NOT NULL PRIMARY KEY,
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
@@ -1786,6 +1876,7 @@ CREATE TABLE InfantO2TherapyRunDetails (
     EntityID float NULL,
     ETtubeRetaped bit NOT NULL DEFAULT 0,
     ETtubeRetapeReasonID nvarchar(50) NULL,
+    EventFlowsheetID int NULL,
     ExpiratoryTime datetime NULL,
     FiO2Analyzed nvarchar(255) NULL,
     FiO2Calibration nvarchar(255) NULL,
@@ -1808,6 +1899,7 @@ CREATE TABLE InfantO2TherapyRunDetails (
     JetBackupRate float NULL,
     JetBackupTemperature nvarchar(255) NULL,
     LeakPercent nvarchar(255) NULL,
+    LongComments nvarchar(max) NULL,
     MAP float NULL,
     MapHigh nvarchar(255) NULL,
     MapLow nvarchar(255) NULL,
@@ -1815,6 +1907,7 @@ CREATE TABLE InfantO2TherapyRunDetails (
     MeanPressure nvarchar(255) NULL,
     MethHGBLevel float NULL,
     MinuteVolume nvarchar(255) NULL,
+    MonitorAudit nvarchar(255) NULL,
     NasalCannulaType nvarchar(255) NULL,
     NasalProngColor nvarchar(255) NULL,
     NasalProngsSize nvarchar(255) NULL,
@@ -1917,40 +2010,68 @@ CREATE TABLE LineTypes (
 )
 
 CREATE TABLE NrsAbs (
-    NrsABsID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    NrsABsID int NOT NULL PRIMARY KEY,
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
     DataTime datetime NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
     EntryType nvarchar(255) NULL,
+    EventFlowsheetID int NULL,
     InternalActivity nvarchar(255) NULL,
     InternalObservation nvarchar(255) NULL,
     InternalRespPattern nvarchar(255) NULL,
-    Revised bit NOT NULL DEFAULT 0
+    LongComments nvarchar(max) NULL,
+    MonitorAudit nvarchar(255) NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE NrsAssessCVResps (
-    NrsAssessCVRespID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    NrsAssessCVRespsID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL
+    DataTime datetime NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
+    LongComments nvarchar(max) NULL,
+    MonitorAudit nvarchar(255) NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE NrsAssessments (
-    NrsAssessmentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    NrsAssessmentsID int NOT NULL PRIMARY KEY,
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     calories nvarchar(255) NULL,
     DataDate datetime NULL,
     DataTime datetime NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
     InternalGIAbdomen nvarchar(255) NULL,
     InternalIntBreakdownText nvarchar(max) NULL,
     InternalIntRashText nvarchar(max) NULL,
     IntHeadCirc float NULL,
     IntLength float NULL,
+    LongComments nvarchar(max) NULL,
     ml nvarchar(255) NULL,
-    Revised bit NOT NULL DEFAULT 0
+    MonitorAudit nvarchar(255) NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE NrsBloodGases (
@@ -1970,38 +2091,55 @@ CREATE TABLE NrsBloodGases (
 )
 
 CREATE TABLE NrsEnvironments (
-    NrsEnvironmentsID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    NrsEnvironmentsID int NOT NULL PRIMARY KEY,
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    datatime datetime NULL,
+    DataTime datetime NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
     EyesCovered bit NOT NULL DEFAULT 0,
     InternalLights nvarchar(255) NULL,
     InternalPhotoTherapyText nvarchar(max) NULL,
     Lights nvarchar(255) NULL,
+    LongComments nvarchar(max) NULL,
     Lumens float NULL,
+    MonitorAudit nvarchar(255) NULL,
     phototherapytext nvarchar(max) NULL,
-    Revised bit NOT NULL DEFAULT 0
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE NrsIntakes (
-    NrsIntakeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    NrsIntakesID int NOT NULL PRIMARY KEY,
     AdmitID int NULL,
-    orgid nvarchar(50) NULL,
+    OrgID nvarchar(50) NULL,
     PatientID int NULL,
     Amount float NULL,
     BreastMinutes float NULL,
     DataDate datetime NULL,
     DataTime datetime NULL,
     DietID nvarchar(50) NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
     InternalResidualsText nvarchar(max) NULL,
+    LongComments nvarchar(max) NULL,
     MethodID nvarchar(50) NULL,
-    Revised bit NOT NULL DEFAULT 0
+    MonitorAudit nvarchar(255) NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE NrsIVEntries (
-    NrsIVEntryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    NrsIVEntriesID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     AmtInfusedLastHr float NULL,
@@ -2009,14 +2147,20 @@ CREATE TABLE NrsIVEntries (
     DataDate datetime NULL,
     DataTime datetime NULL,
     EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
     InternalSite nvarchar(255) NULL,
+    LongComments nvarchar(max) NULL,
+    MonitorAudit nvarchar(255) NULL,
     NrsIVsID int NULL,
     pumpzeroed bit NOT NULL DEFAULT 0,
     Rate nvarchar(255) NULL,
     Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
     Site nvarchar(255) NULL,
     SiteCheck nvarchar(255) NULL,
-    UpdatedBy nvarchar(50) NULL
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE NrsIVMedications (
@@ -2027,7 +2171,7 @@ CREATE TABLE NrsIVMedications (
 )
 
 CREATE TABLE NrsIVs (
-    NrsIVsID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    NrsIVsID int NOT NULL PRIMARY KEY,
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
@@ -2039,10 +2183,13 @@ CREATE TABLE NrsIVs (
     CalciumGluconateUnit nvarchar(50) NULL,
     ComponentsDescription nvarchar(max) NULL,
     continuedfromid nvarchar(50) NULL,
+    DataDate datetime NULL,
     DataDateTime datetime NULL,
+    DataTime datetime NULL,
     EarlyHyperal bit NOT NULL DEFAULT 0,
     EntityDateTime datetime NULL,
     EntityID float NULL,
+    EventFlowsheetID int NULL,
     Heparin float NULL,
     HyperalBagNumber nvarchar(255) NULL,
     HyperalBagVolume float NULL,
@@ -2056,10 +2203,12 @@ CREATE TABLE NrsIVs (
     KCL float NULL,
     KCLUnit nvarchar(50) NULL,
     LipidsID nvarchar(50) NULL,
+    LongComments nvarchar(max) NULL,
     MedicationConcentration float NULL,
     MedicationConcentrationUOM nvarchar(50) NULL,
     MedicationGivenID int NULL,
     MedicationGivenIDs nvarchar(255) NULL,
+    MonitorAudit nvarchar(255) NULL,
     NaAcetate float NULL,
     NaAcetateUnit nvarchar(50) NULL,
     NaCL float NULL,
@@ -2079,26 +2228,44 @@ CREATE TABLE NrsIVs (
 )
 
 CREATE TABLE NrsMonitors (
-    NrsMonitorID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    DataDate datetime NULL,
-    DataTime datetime NULL
-)
-
-CREATE TABLE NrsNursingCares (
-    NrsNursingCaresID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    NrsMonitorsID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
     DataTime datetime NULL,
     EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
+    LongComments nvarchar(max) NULL,
+    MonitorAudit nvarchar(255) NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE NrsNursingCares (
+    NrsNursingCaresID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
+    LongComments nvarchar(max) NULL,
+    MonitorAudit nvarchar(255) NULL,
     Revised bit NOT NULL DEFAULT 0,
     Revision int NULL,
     SortDateTime datetime NULL,
-    UpdatedBy nvarchar(50) NULL
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE NrsOutputs (
-    NrsOutputsID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    NrsOutputsID int NOT NULL PRIMARY KEY,
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
@@ -2108,31 +2275,47 @@ CREATE TABLE NrsOutputs (
     DataDate datetime NULL,
     DataTime datetime NULL,
     EmesisCC nvarchar(255) NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
     FSCodeID int NULL,
     Hemofiltrate nvarchar(255) NULL,
     InternalEmesisType nvarchar(255) NULL,
     InternalStoolType nvarchar(255) NULL,
     InternalUrineSource nvarchar(255) NULL,
+    LongComments nvarchar(max) NULL,
+    MonitorAudit nvarchar(255) NULL,
     NGCC nvarchar(255) NULL,
     OutputDateTime datetime NULL,
     Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
     StoolCC float NULL,
     StoolSource nvarchar(255) NULL,
     StoolType nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
     UrineCC float NULL
 )
 
 CREATE TABLE NrsParentCares (
-    NrsParentCareID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    NrsParentCaresID int NOT NULL PRIMARY KEY,
     AdmitID int NULL,
-    orgid nvarchar(50) NULL,
+    OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
     DataTime datetime NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
     InternalParentProvidedsText nvarchar(max) NULL,
     InternalPerson nvarchar(255) NULL,
     InteventionLength float NULL,
-    revised bit NOT NULL DEFAULT 0
+    LongComments nvarchar(max) NULL,
+    MonitorAudit nvarchar(255) NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE NrsTempEnvs (
@@ -2143,7 +2326,7 @@ CREATE TABLE NrsTempEnvs (
 )
 
 CREATE TABLE NrsVitals (
-    NrsVitalsID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    NrsVitalsID int NOT NULL PRIMARY KEY,
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
@@ -2152,11 +2335,16 @@ CREATE TABLE NrsVitals (
     DataDate datetime NULL,
     DataDateTime datetime NULL,
     DataTime datetime NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
     HeartRate float NULL,
     HR nvarchar(255) NULL,
     InfantO2TherapyRunDetailsID int NULL,
     InternalNasalAssessmentsID nvarchar(50) NULL,
     InternalTempEnvID nvarchar(50) NULL,
+    LongComments nvarchar(max) NULL,
+    MonitorAudit nvarchar(255) NULL,
     NasalAssessmentsID int NULL,
     NeuroActivity nvarchar(255) NULL,
     O2Mode nvarchar(255) NULL,
@@ -2181,7 +2369,7 @@ CREATE TABLE NrsVitals (
 )
 
 CREATE TABLE NrsVitals1 (
-    NrsVitals1ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    NrsVitals1ID int NOT NULL PRIMARY KEY,
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
@@ -2194,11 +2382,17 @@ CREATE TABLE NrsVitals1 (
     CuffSyst int NULL,
     DataDate datetime NULL,
     DataTime datetime NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
     HeartRate float NULL,
     InternalTempEnvID nvarchar(50) NULL,
+    LongComments nvarchar(max) NULL,
+    MonitorAudit nvarchar(255) NULL,
     PainScore float NULL,
     Respirations float NULL,
     Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
     SedationScore float NULL,
     TempEnvID nvarchar(50) NULL,
     TempISC float NULL,
@@ -2208,19 +2402,27 @@ CREATE TABLE NrsVitals1 (
     UACDias int NULL,
     UACMean float NULL,
     UACSyst int NULL,
-    updatedby nvarchar(50) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
     Weight float NULL
 )
 
 CREATE TABLE NrsWounds (
-    NrsWoundsID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    NrsWoundsID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
+    EntityDateTime datetime NULL,
     EntityID float NULL,
+    EventFlowsheetID int NULL,
     InternalLocation nvarchar(255) NULL,
+    LongComments nvarchar(max) NULL,
+    MonitorAudit nvarchar(255) NULL,
     NrsNursingCaresID int NULL,
     Revised bit NOT NULL DEFAULT 0,
-    UpdatedBy nvarchar(50) NULL
+    Revision int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE NursingFlowsheetCodes (
@@ -2251,41 +2453,51 @@ CREATE TABLE NursingFlowsheetCodeTypes (
 )
 
 CREATE TABLE O2DeliveryModes (
-    O2DeliveryModeID nvarchar(50) NOT NULL PRIMARY KEY,
+    O2DeliveryModeID varchar(20) NOT NULL,
+    Description varchar(100) NOT NULL,
     Active bit NOT NULL DEFAULT 1,
-    DeliveryMode nvarchar(255) NULL,
+    SortSequence int NULL,
+    UpdatedBy varchar(15) NULL,
+    UpdatedOn datetime NULL,
+    IsVent bit NULL,
+    ActiveDateHistory varchar(2000) NULL,
     IsCannula bit NOT NULL DEFAULT 0,
     IsCPAP bit NOT NULL DEFAULT 0,
     IsHood bit NOT NULL DEFAULT 0,
-    IsVent bit NOT NULL DEFAULT 0,
-    SortSequence int NULL
+    PRIMARY KEY (O2DeliveryModeID)
 )
 
 CREATE TABLE O2DeliveryModesDRAFT (
-    O2DeliveryModeID nvarchar(50) NOT NULL PRIMARY KEY,
+    O2DeliveryModeID varchar(20) NOT NULL,
+    Description varchar(100) NOT NULL,
     Active bit NOT NULL DEFAULT 1,
-    DeliveryMode nvarchar(255) NULL,
+    SortSequence int NULL,
+    UpdatedBy varchar(15) NULL,
+    UpdatedOn datetime NULL,
+    IsVent bit NULL,
+    ActiveDateHistory varchar(2000) NULL,
     IsCannula bit NOT NULL DEFAULT 0,
     IsCPAP bit NOT NULL DEFAULT 0,
     IsHood bit NOT NULL DEFAULT 0,
-    IsVent bit NOT NULL DEFAULT 0,
-    SortSequence int NULL
+    PRIMARY KEY (O2DeliveryModeID)
 )
 
 CREATE TABLE O2Relationships (
-    O2RelationshipID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    ColumnName nvarchar(255) NULL,
-    CurrentlyActive bit NOT NULL DEFAULT 0,
-    DeliveryMode nvarchar(255) NULL,
-    SortOrder int NULL
+    DeliveryMode varchar(20) NOT NULL,
+    ColumnName varchar(200) NOT NULL,
+    SortOrder int NOT NULL,
+    CurrentlyActive bit DEFAULT 1 NOT NULL,
+    ActiveDateHistory varchar(2000) NULL,
+    PRIMARY KEY (DeliveryMode, ColumnName)
 )
 
 CREATE TABLE O2RelationshipsDRAFT (
-    O2RelationshipsDRAFTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    ColumnName nvarchar(255) NULL,
-    CurrentlyActive bit NOT NULL DEFAULT 0,
-    DeliveryMode nvarchar(255) NULL,
-    SortOrder int NULL
+    DeliveryMode varchar(20) NOT NULL,
+    ColumnName varchar(200) NOT NULL,
+    SortOrder int NOT NULL,
+    CurrentlyActive bit DEFAULT 1 NOT NULL,
+    ActiveDateHistory varchar(2000) NULL,
+    PRIMARY KEY (DeliveryMode, ColumnName)
 )
 
 CREATE TABLE RTEntries (
@@ -2297,73 +2509,77 @@ CREATE TABLE RTEntries (
 )
 
 CREATE TABLE RTRelationships (
-    RTRelationshipID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Active bit NOT NULL DEFAULT 1,
-    ColumnName nvarchar(255) NULL,
-    CurrentlyActive bit NOT NULL DEFAULT 0,
-    DeliveryMode nvarchar(255) NULL,
+    DeliveryMode varchar(20) NOT NULL,
+    ColumnName varchar(200) NOT NULL,
+    SortOrder int NOT NULL,
+    CurrentlyActive bit DEFAULT 1 NOT NULL,
+    ActiveDateHistory varchar(2000) NULL,
+    Active bit NOT NULL DEFAULT 0,
     Description nvarchar(max) NULL,
     Edit nvarchar(255) NULL,
     IsCannula bit NOT NULL DEFAULT 0,
     IsCPAP bit NOT NULL DEFAULT 0,
     IsHood bit NOT NULL DEFAULT 0,
     IsVent bit NOT NULL DEFAULT 0,
-    O2DeliveryModeID nvarchar(50) NULL,
-    SortOrder int NULL,
-    SortSequence int NULL
+    O2DeliveryModeID nvarchar(255) NULL,
+    SortSequence int NULL,
+    PRIMARY KEY (DeliveryMode, ColumnName)
 )
 
 CREATE TABLE RTRelationshipsDRAFT (
-    RTRelationshipsDRAFTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Active bit NOT NULL DEFAULT 1,
-    ColumnName nvarchar(255) NULL,
-    CurrentlyActive bit NOT NULL DEFAULT 0,
-    DeliveryMode nvarchar(255) NULL,
+    DeliveryMode varchar(20) NOT NULL,
+    ColumnName varchar(200) NOT NULL,
+    SortOrder int NOT NULL,
+    CurrentlyActive bit DEFAULT 1 NOT NULL,
+    ActiveDateHistory varchar(2000) NULL,
+    Active bit NOT NULL DEFAULT 0,
     Description nvarchar(max) NULL,
     Edit nvarchar(255) NULL,
     IsCannula bit NOT NULL DEFAULT 0,
     IsCPAP bit NOT NULL DEFAULT 0,
     IsHood bit NOT NULL DEFAULT 0,
     IsVent bit NOT NULL DEFAULT 0,
-    O2DeliveryModeID nvarchar(50) NULL,
-    SortOrder int NULL,
-    SortSequence int NULL
+    O2DeliveryModeID nvarchar(255) NULL,
+    SortSequence int NULL,
+    PRIMARY KEY (DeliveryMode, ColumnName)
 )
 
 CREATE TABLE TabDefinitions (
-    TabDefinitionID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    ActiveDateHistory datetime NULL,
-    bagging nvarchar(255) NULL,
-    Caption nvarchar(255) NULL,
-    CurrentlyActive bit NOT NULL DEFAULT 0,
-    IncludeOnPrint nvarchar(255) NULL,
-    Interface nvarchar(255) NULL,
-    LastMovedToProductionBy nvarchar(50) NULL,
-    LastMovedToProductionOn datetime NULL,
-    PrimaryTable nvarchar(255) NULL,
-    SecondaryTable nvarchar(255) NULL,
+    TabID int IDENTITY(1,1) NOT NULL,
+    Caption varchar(50) NOT NULL,
+    TabTooltipText varchar(500) NULL,
+    PrimaryTable varchar(50) NULL,
+    SecondaryTable varchar(50) NULL,
+    ShowMostRecentTime bit DEFAULT 1 NOT NULL,
     SortOrder int NULL,
-    SplitID int NULL,
-    SystemUse bit NOT NULL DEFAULT 0,
-    TabId int NULL
+    TabPrintCaption varchar(100) NULL,
+    IncludeOnPrint bit DEFAULT 1 NOT NULL,
+    UserDefined bit DEFAULT 0 NOT NULL,
+    SystemUse bit DEFAULT 0 NOT NULL,
+    CurrentlyActive bit DEFAULT 1 NOT NULL,
+    ActiveDateHistory varchar(2000) NULL,
+    LastMovedToProductionBy varchar(15) NULL,
+    LastMovedToProductionOn datetime NULL,
+    PRIMARY KEY (TabID)
 )
 
 CREATE TABLE TabDefinitionsDRAFT (
-    TabDefinitionsDRAFTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    ActiveDateHistory datetime NULL,
-    bagging nvarchar(255) NULL,
-    Caption nvarchar(255) NULL,
-    CurrentlyActive bit NOT NULL DEFAULT 0,
-    IncludeOnPrint nvarchar(255) NULL,
-    Interface nvarchar(255) NULL,
-    LastMovedToProductionBy nvarchar(50) NULL,
-    LastMovedToProductionOn datetime NULL,
-    PrimaryTable nvarchar(255) NULL,
-    SecondaryTable nvarchar(255) NULL,
+    TabID int IDENTITY(1,1) NOT NULL,
+    Caption varchar(50) NOT NULL,
+    TabTooltipText varchar(500) NULL,
+    PrimaryTable varchar(50) NULL,
+    SecondaryTable varchar(50) NULL,
+    ShowMostRecentTime bit DEFAULT 1 NOT NULL,
     SortOrder int NULL,
-    SplitID int NULL,
-    SystemUse bit NOT NULL DEFAULT 0,
-    TabID int NULL
+    TabPrintCaption varchar(100) NULL,
+    IncludeOnPrint bit DEFAULT 1 NOT NULL,
+    UserDefined bit DEFAULT 0 NOT NULL,
+    SystemUse bit DEFAULT 0 NOT NULL,
+    CurrentlyActive bit DEFAULT 1 NOT NULL,
+    ActiveDateHistory varchar(2000) NULL,
+    LastMovedToProductionBy varchar(15) NULL,
+    LastMovedToProductionOn datetime NULL,
+    PRIMARY KEY (TabID)
 )
 
 CREATE TABLE Transfusions (
@@ -2385,11 +2601,18 @@ CREATE TABLE ValueRanges (
 )
 
 CREATE TABLE ValueRangesDRAFT (
-    ValueRangesDRAFTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
+    OrgID varchar(9) NOT NULL,
+    RangeTableName varchar(100) NOT NULL,
+    RangeColumnName varchar(100) NOT NULL,
+    WarningLowerLimit float NULL,
+    WarningUpperLimit float NULL,
+    CriticalLowerLimit float NULL,
+    CriticalUpperLimit float NULL,
+    UpdatedBy varchar(15) NULL,
+    UpdatedOn datetime NULL,
     AbsoluteLowerLimit float NULL,
-    RangeColumnName nvarchar(255) NULL,
-    RangeTableName nvarchar(255) NULL
+    AbsoluteUpperLimit float NULL,
+    PRIMARY KEY (OrgID, RangeTableName, RangeColumnName)
 )
 
 CREATE TABLE Vitals (
@@ -2489,7 +2712,7 @@ CREATE TABLE AuditPatientDataEvents_Hash (
 )
 
 CREATE TABLE AuditTrail (
-    MyKey int NOT NULL PRIMARY KEY,
+    MyKey int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PatientID int NULL,
     ListChanges nvarchar(255) NULL,
     ParentTableKey nvarchar(255) NULL,
@@ -2516,20 +2739,21 @@ CREATE TABLE AuditTrailReportRecords (
 )
 
 CREATE TABLE DatabaseUpdateHistory (
-    DatabaseUpdateHistoryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    AppName nvarchar(255) NULL,
+    DatabaseUpdateHistoryID int IDENTITY(1,1) NOT NULL,
+    AppName varchar(50) NOT NULL,
+    StartDateTime datetime NULL,
     EndDateTime datetime NULL,
+    Workstation varchar(255) NULL,
+    StartVersion int NULL,
     EndVersion int NULL,
-    HL7InterfaceRequired nvarchar(255) NULL,
     NeoDataRequired int NULL,
     NNMRequired int NULL,
-    StartDateTime datetime NULL,
-    StartVersion nvarchar(255) NULL,
-    Workstation nvarchar(50) NULL
+    HL7InterfaceRequired int NULL,
+    PRIMARY KEY (DatabaseUpdateHistoryID)
 )
 
 CREATE TABLE EventLog (
-    MyKey int NOT NULL PRIMARY KEY,
+    MyKey int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Description nvarchar(max) NULL,
     EventDateTime datetime NULL,
     EventID nvarchar(50) NULL,
@@ -2569,7 +2793,7 @@ CREATE TABLE UpgradeEvents (
 )
 
 CREATE TABLE UpgradeFailure (
-    UpgradeFailureID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+    err varchar(2000) NULL
 )
 
 -- Interfaces: ADT, birth, lab and monitor data, outbound documents and billing
@@ -2618,18 +2842,21 @@ CREATE TABLE ADTData (
 )
 
 CREATE TABLE AuxInterfaceLog (
-    AuxInterfaceLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    direction int NULL,
-    Error nvarchar(255) NULL,
-    hl7Data nvarchar(255) NULL,
-    HospitalID nvarchar(50) NULL,
-    InterfaceGUID nvarchar(50) NULL,
-    MedRecNum nvarchar(50) NULL,
-    MessageControlID nvarchar(50) NULL,
-    Status nvarchar(255) NULL,
+    InterfaceLogID int IDENTITY (1,1) NOT NULL PRIMARY KEY,
     TransactionDateTime datetime NULL,
+    MsgType nvarchar(3) NULL,
+    TriggerEvent nvarchar(3) NULL,
+    Direction int NULL,
+    Status int NULL,
+    Error nvarchar(255) NULL,
+    FKField nvarchar(255) NULL,
+    HL7Data nvarchar(max) NULL,
+    MedRecNum nvarchar(60) NULL,
+    HospitalID nvarchar(60) NULL,
+    MessageControlID nvarchar(50) NULL,
+    TransmitterID nvarchar(50) NULL,
     TransmissionType int NULL,
-    TriggerEvent nvarchar(255) NULL
+    InterfaceGUID nvarchar(40) NOT NULL
 )
 
 CREATE TABLE BirthData (
@@ -4505,25 +4732,28 @@ CREATE TABLE XMedicalStaffSpecialty (
 
 GO
 
--- Columns the code reads or writes on tables of the sections above
+-- Columns the code reads or writes on tables of the sections above (for the grid, tab and column description tables,
+-- the columns of the code's own CREATE TABLE statements in FlowsheetBuilder)
+ALTER TABLE GridColumnDefinitions ADD DefaultValue varchar(20) NULL, ActiveDateHistory varchar(2000) NULL, SampleValue varchar(100) NULL
+GO
+ALTER TABLE GridDefinitions ADD IDColumnName varchar(50) NULL, AllowDefaultColumnValues bit DEFAULT 0 NOT NULL, AllowPersonalColumnOrder bit DEFAULT 0 NOT NULL, CopyForwardStrategy int NULL, RevisionLimitStrategy int NULL, RequireCommentForRevision bit DEFAULT 0 NOT NULL, LastMovedToProductionBy varchar(15) NULL, LastMovedToProductionOn datetime NULL
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD IDColumnName varchar(50) NULL, AllowDefaultColumnValues bit DEFAULT 0 NOT NULL, AllowPersonalColumnOrder bit DEFAULT 0 NOT NULL, CopyForwardStrategy int NULL, RevisionLimitStrategy int NULL, RequireCommentForRevision bit DEFAULT 0 NOT NULL, LastMovedToProductionBy varchar(15) NULL, LastMovedToProductionOn datetime NULL
+GO
+ALTER TABLE GridSplitDefinitions ADD Fixed bit DEFAULT 0 NOT NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD NursingFlowsheetCodeType varchar(30) NULL, UpdatedBy varchar(15) NULL, UpdatedOn datetime NULL, LOINC varchar(50) NULL, RelatedfrmLabsColumnName varchar(50) NULL, LabPanelResults varchar(1000) NULL, ReferenceRange varchar(200) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD NursingFlowsheetCodeType varchar(30) NULL, UpdatedBy varchar(15) NULL, UpdatedOn datetime NULL, LOINC varchar(50) NULL, RelatedfrmLabsColumnName varchar(50) NULL, LabPanelResults varchar(1000) NULL, ReferenceRange varchar(200) NULL
+GO
 ALTER TABLE Settings ADD UpdatedBy nvarchar(50) NULL, UpdatedOn datetime NULL
-GO
-ALTER TABLE GridDefinitions ADD LastMovedToProductionBy nvarchar(50) NULL, LastMovedToProductionOn datetime NULL, CopyForwardStrategy int NULL, RevisionLimitStrategy int NULL
-GO
-ALTER TABLE GridDefinitionsDRAFT ADD LastMovedToProductionBy nvarchar(50) NULL, LastMovedToProductionOn datetime NULL, CopyForwardStrategy int NULL, RevisionLimitStrategy int NULL
-GO
-ALTER TABLE GridColumnDefinitions ADD DefaultValue nvarchar(255) NULL, ActiveDateHistory nvarchar(max) NULL
-GO
-ALTER TABLE NNMColumnDescriptions ADD LOINC nvarchar(50) NULL, RelatedfrmLabsColumnName nvarchar(100) NULL
-GO
-ALTER TABLE NNMColumnDescriptionsDRAFT ADD LOINC nvarchar(50) NULL, RelatedfrmLabsColumnName nvarchar(100) NULL
 GO
 ALTER TABLE Hospitals ADD CountyCode nvarchar(20) NULL
 GO
 ALTER TABLE InterfaceMaps ADD MessageType nvarchar(20) NULL
 GO
 -- The staff's full names the reports and flowsheets read
-ALTER TABLE MedicalStaff ADD FullNameLastFirstMiddle AS (ISNULL(LastName, '') + ', ' + ISNULL(FirstName, '') + ' ' + ISNULL(MiddleName, ''))
+ALTER TABLE MedicalStaff ADD FullNameLastFirstMiddle AS (((([lastname]+', ')+[firstname])+' ')+isnull([middlename],''))
 GO
-ALTER TABLE MedicalStaff ADD FullNameFirstMiddleLast AS (ISNULL(FirstName, '') + ' ' + ISNULL(MiddleName + ' ', '') + ISNULL(LastName, ''))
+ALTER TABLE MedicalStaff ADD FullNameFirstMiddleLast AS (replace(((([firstname]+' ')+isnull([middlename],''))+' ')+[lastname],'  ',' '))
 GO
