@@ -835,7 +835,7 @@ CREATE TABLE Fetuses (
     CurrentFirstName nvarchar(255) NULL,
     CurrentLastName nvarchar(255) NULL,
     currentmiddlename nvarchar(255) NULL,
-    DateOfBirth datetime NULL,
+    DateOFBirth datetime NULL,
     maidenlastname nvarchar(255) NULL,
     MedicalRecordNumber nvarchar(50) NULL,
     MembraneRuptureDate datetime NULL,
@@ -850,7 +850,6 @@ CREATE TABLE Fetuses (
 
 CREATE TABLE InfantAdmitResuscitations (
     InfantAdmitResuscitationID int NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
     PatientID int NULL,
     InfantAdmitResuscitationCodeID nvarchar(50) NULL
 )
@@ -867,9 +866,6 @@ CREATE TABLE InfantAdmits (
     DoctorIDPediatrician nvarchar(50) NULL,
     DoctorIDPrimary nvarchar(50) NULL,
     HospitalIDTransferedFrom nvarchar(50) NULL,
-    residentid nvarchar(50) NULL,
-    Value1 nvarchar(255) NULL,
-    Value2 float NULL,
     Weight float NULL
 )
 
@@ -921,7 +917,6 @@ CREATE TABLE InfantLiveBirths (
     ChestGirth float NULL,
     CordVesselsCount float NULL,
     d nvarchar(255) NULL,
-    dates datetime NULL,
     GestationalAgeDaysAdd int NULL,
     GestationalAgeWeeks int NULL,
     HeadCirc float NULL,
@@ -932,12 +927,8 @@ CREATE TABLE InfantLiveBirths (
     OutOfTotalBirths int NULL,
     ParentsRequestedSSN nvarchar(255) NULL,
     PregnancyID int NULL,
-    SizeVSGestationalAge nvarchar(255) NULL,
-    UltimateDeliveryMethod nvarchar(255) NULL,
-    ultrasound nvarchar(255) NULL,
-    US nvarchar(255) NULL,
-    Value1 nvarchar(255) NULL,
-    Value2 float NULL
+    SizeVsGestationalAge nvarchar(255) NULL,
+    UltimateDeliveryMethod nvarchar(255) NULL
 )
 
 CREATE TABLE InfantRaces (
@@ -1033,7 +1024,6 @@ CREATE TABLE InfMaternalRisks (
 
 CREATE TABLE InfMaternalScreens (
     InfMaternalScreenID int NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
     MaternalScreensID nvarchar(50) NULL,
     MotherID int NULL,
     PregnancyID int NULL,
@@ -1072,7 +1062,6 @@ CREATE TABLE Mothers (
     MembraneRuptureDate datetime NULL,
     MembraneRuptureTime datetime NULL,
     Mother nvarchar(255) NULL,
-    NewPreg nvarchar(255) NULL,
     NumberUDF1 nvarchar(255) NULL,
     NumberUDF2 nvarchar(255) NULL,
     NumberUDF3 nvarchar(255) NULL,
@@ -1083,8 +1072,7 @@ CREATE TABLE Mothers (
 CREATE TABLE PatientDataForDate (
     PatientDataForDateID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    DataDate datetime NULL
+    PatientID int NULL
 )
 
 CREATE TABLE Pregnancies (
@@ -1099,7 +1087,6 @@ CREATE TABLE Pregnancies (
     CareByCertifiedNurse nvarchar(255) NULL,
     CareByFamilyPractice nvarchar(255) NULL,
     CareByLayMidwife nvarchar(255) NULL,
-    DoctorIDPerinatologist nvarchar(50) NULL,
     DoctorIDPrimaryOB nvarchar(50) NULL,
     fatheralsoknownas nvarchar(255) NULL,
     fatherfirstname nvarchar(255) NULL,
@@ -1238,14 +1225,16 @@ CREATE TABLE NoteComments (
 
 CREATE TABLE NoteLineCodes (
     NoteLineCodeid nvarchar(50) NOT NULL PRIMARY KEY,
-    clinicaldataretrieved bit NOT NULL DEFAULT 0,
     GeneralTaskDataRetrieved nvarchar(255) NULL,
     NoteLineDescription nvarchar(max) NULL,
     Sortseq float NULL
 )
 
 CREATE TABLE NoteMiscLines (
-    NoteMiscLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+    NoteMiscLineID nvarchar(50) NOT NULL PRIMARY KEY,
+    LineText nvarchar(max) NULL,
+    NoteMiscLineType nvarchar(255) NULL,
+    UserID nvarchar(50) NULL
 )
 
 CREATE TABLE NoteTemplateHeaders (
@@ -1292,7 +1281,6 @@ CREATE TABLE PatientNoteLineComments (
     PatientNoteLineCommentID int NOT NULL PRIMARY KEY,
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
-    AutoBuiltFromClinicalData nvarchar(255) NULL,
     CommentNumber nvarchar(255) NULL,
     dischargecomment int NULL,
     PatientNoteComment nvarchar(max) NULL,
@@ -1309,11 +1297,9 @@ CREATE TABLE PatientNoteLines (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
-    LineText nvarchar(max) NULL,
     NoteLineCodeID nvarchar(50) NULL,
     PatientNoteID int NULL,
     ProblemNumber int NULL,
-    SortOrder int NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
 )
@@ -1372,13 +1358,12 @@ CREATE TABLE ProcedureComments (
     CommentsByStaffID nvarchar(50) NULL,
     DataDate datetime NULL,
     DataTime datetime NULL,
-    InfantProcedureID float NULL
+    InfantProcedureID int NULL
 )
 
 CREATE TABLE ProcedureText (
     ProcedureTextID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
-    AllowPersonalProcedureComments nvarchar(max) NULL,
     ProcedureCodeID nvarchar(50) NULL,
     ProcedureText nvarchar(max) NULL,
     UserID nvarchar(50) NULL
@@ -1391,7 +1376,6 @@ CREATE TABLE ProgressNoteLines (
 
 CREATE TABLE TextCommentTemplates (
     TextCommentTemplatesID int NOT NULL PRIMARY KEY,
-    AllowGlobalTextCommentTemplates nvarchar(255) NULL,
     Description nvarchar(max) NULL,
     TextBlock nvarchar(max) NULL,
     UserID nvarchar(50) NULL
@@ -1399,15 +1383,19 @@ CREATE TABLE TextCommentTemplates (
 
 -- Reminders, their generation rules and patient education resources
 CREATE TABLE PatientResourceParmRules (
-    PatientResourceParmRuleID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PatientResourceParmRuleID nvarchar(50) NOT NULL PRIMARY KEY,
     OrgID nvarchar(50) NULL,
+    IsCustomField bit NOT NULL DEFAULT 0,
+    Operator nvarchar(255) NULL,
     PatientResourceRuleID int NULL,
-    value1 nvarchar(255) NULL
+    Value1 nvarchar(255) NULL,
+    Value2 float NULL
 )
 
 CREATE TABLE PatientResources (
     PatientResourceID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     OrgID nvarchar(50) NULL,
+    FilePath nvarchar(255) NULL,
     PatientResourceRuleID int NULL,
     ResourceDescription nvarchar(max) NULL
 )
@@ -1423,16 +1411,14 @@ CREATE TABLE Reminders (
     DischargePlanningTask bit NOT NULL DEFAULT 0,
     GeneratingRule nvarchar(255) NULL,
     GeneratingRuleID int NULL,
-    marked nvarchar(255) NULL,
     NotNeeded bit NOT NULL DEFAULT 0,
     RelTableName nvarchar(255) NULL,
-    ReminderIDFullfilled int NULL,
     ReminderText nvarchar(max) NULL,
     ReminderTime datetime NULL,
     RemindHoursBefore int NULL,
     RemindStaffTypeID nvarchar(50) NULL,
     RemindUserID nvarchar(50) NULL,
-    TargetDate datetime NULL,
+    Targetdate datetime NULL,
     TaskCodeID nvarchar(50) NULL,
     TaskCodeQualifierID nvarchar(50) NULL,
     TaskQualDesc nvarchar(max) NULL,
@@ -1452,9 +1438,10 @@ CREATE TABLE TaskCodesForSystem (
 )
 
 CREATE TABLE TaskReminderRuleParameters (
-    TaskReminderRuleParameterID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    TaskReminderRuleParameterID nvarchar(50) NOT NULL PRIMARY KEY,
     OrgID nvarchar(50) NULL,
     EventNumber int NULL,
+    Operator nvarchar(255) NULL,
     SortOrder int NULL,
     TaskReminderRuleid int NULL,
     Value1 nvarchar(255) NULL,
@@ -1464,15 +1451,11 @@ CREATE TABLE TaskReminderRuleParameters (
 CREATE TABLE TaskReminderRules (
     TaskReminderRuleID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     OrgID nvarchar(50) NULL,
-    Active bit NOT NULL DEFAULT 1,
+    ReminderTargetDays int NULL,
     RuleDescription nvarchar(max) NULL,
     TaskCodeID nvarchar(50) NULL,
     TaskCodeQualifierID nvarchar(50) NULL,
-    TriggerEventCodeID1 nvarchar(255) NULL,
-    TriggerEventCodeID2 nvarchar(255) NULL,
-    TriggerEventCodeID3 nvarchar(255) NULL,
-    TriggerEventCodeID4 nvarchar(255) NULL,
-    TriggerEventCodeID5 nvarchar(255) NULL
+    TriggerEventCodeID1 nvarchar(255) NULL
 )
 
 -- Checklist tasks
@@ -1503,7 +1486,6 @@ CREATE TABLE TaskCodes (
 CREATE TABLE TaskResultCodes (
     TaskResultCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Description nvarchar(max) NULL,
-    ParentResultCode nvarchar(255) NULL,
     SortOrder int NULL,
     TaskCodeID nvarchar(50) NULL
 )
@@ -1511,11 +1493,8 @@ CREATE TABLE TaskResultCodes (
 CREATE TABLE TaskResults (
     TaskResultID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     orgid nvarchar(50) NULL,
-    ChecklistDate datetime NULL,
     ChecklistUserID nvarchar(50) NULL,
     CurrentScore float NULL,
-    ResultsSummary nvarchar(max) NULL,
-    SortOrder int NULL,
     TaskID int NULL,
     TaskResultCodeID int NULL
 )
@@ -1527,11 +1506,10 @@ CREATE TABLE Tasks (
     PatientID int NULL,
     DataDate datetime NULL,
     DataTime datetime NULL,
-    DateEnded datetime NULL,
+    DescriptionDateTime datetime NULL,
     EnableStartDateTime datetime NULL,
     PerformedByID nvarchar(50) NULL,
     StartDate datetime NULL,
-    StartTime datetime NULL,
     TaskCodeID nvarchar(50) NULL,
     TaskDescription nvarchar(max) NULL,
     TaskType nvarchar(255) NULL
@@ -1559,7 +1537,7 @@ CREATE TABLE EventFlowsheets (
     EventType nvarchar(255) NULL,
     LastMovedToProductionBy nvarchar(50) NULL,
     LastMovedToProductionOn datetime NULL,
-    LinkedID int NULL,
+    LinkedID nvarchar(50) NULL,
     StartDate datetime NULL,
     StartTime datetime NULL,
     TabID int NULL,
@@ -1572,8 +1550,7 @@ CREATE TABLE CodeClassifications (
     CodeClassificationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CodeClassifierID nvarchar(50) NULL,
     CodeType nvarchar(255) NULL,
-    CodeValue nvarchar(255) NULL,
-    Description nvarchar(max) NULL
+    CodeValue nvarchar(255) NULL
 )
 
 CREATE TABLE CodeClassifiers (
@@ -1765,7 +1742,11 @@ CREATE TABLE FluidTargets (
 
 CREATE TABLE Formulas (
     FormulaID nvarchar(50) NOT NULL PRIMARY KEY,
-    FormulaName nvarchar(255) NULL
+    DonorMilkPercent float NULL,
+    FormulaName nvarchar(255) NULL,
+    FormulaPercent float NULL,
+    MotherMilkPercent int NULL,
+    SystemUse bit NOT NULL DEFAULT 0
 )
 
 CREATE TABLE GridColumnDefinitionsDRAFT (
@@ -1798,12 +1779,6 @@ CREATE TABLE GridColumnOrders (
     UpdatedBy varchar(15) NULL,
     UpdatedOn datetime NULL,
     GridTable varchar(50) NULL,
-    DataDate datetime NULL,
-    DataTime datetime NULL,
-    IDColumnName nvarchar(255) NULL,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    Revision int NULL,
     PRIMARY KEY (ColumnOrderID)
 )
 
@@ -1815,12 +1790,6 @@ CREATE TABLE GridColumnOrdersDRAFT (
     UpdatedBy varchar(15) NULL,
     UpdatedOn datetime NULL,
     GridTable varchar(50) NULL,
-    DataDate datetime NULL,
-    DataTime datetime NULL,
-    IDColumnName nvarchar(255) NULL,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    Revision int NULL,
     PRIMARY KEY (ColumnOrderID)
 )
 
@@ -1859,13 +1828,12 @@ CREATE TABLE InfantO2TherapyRunDetails (
     ApneaTime datetime NULL,
     BagPresent nvarchar(255) NULL,
     ByBagMask nvarchar(255) NULL,
-    Cannula nvarchar(255) NULL,
     CircuitChangeDate datetime NULL,
     Comments nvarchar(max) NULL,
-    CPAP nvarchar(255) NULL,
     CPAPBackgroundRate nvarchar(255) NULL,
     CPAPNasalProngsLength nvarchar(255) NULL,
     DataDate datetime NULL,
+    DataDateTime datetime NULL,
     DataTime datetime NULL,
     DeliveryMode nvarchar(255) NULL,
     EDICatheter nvarchar(255) NULL,
@@ -1886,7 +1854,6 @@ CREATE TABLE InfantO2TherapyRunDetails (
     FlowRate float NULL,
     FlowRateID int NULL,
     GasTemp nvarchar(255) NULL,
-    Hood nvarchar(255) NULL,
     InfantO2TherapyRunID int NULL,
     Intubated bit NOT NULL DEFAULT 0,
     IntubatedReason nvarchar(255) NULL,
@@ -1931,11 +1898,6 @@ CREATE TABLE InfantO2TherapyRunDetails (
     PressureLimitHigh nvarchar(255) NULL,
     PressureLimitLow nvarchar(255) NULL,
     PressureSupport float NULL,
-    R_DataDate datetime NULL,
-    R_DataTime datetime NULL,
-    R_ORGID nvarchar(50) NULL,
-    R_PatientID int NULL,
-    R_Revision nvarchar(255) NULL,
     Respirations float NULL,
     Revised bit NOT NULL DEFAULT 0,
     Revision int NULL,
@@ -1948,7 +1910,6 @@ CREATE TABLE InfantO2TherapyRunDetails (
     TotalRate nvarchar(255) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL,
-    Vent nvarchar(255) NULL,
     VentDeltaP float NULL,
     VentHertz float NULL,
     VentIERatio nvarchar(255) NULL,
@@ -1981,7 +1942,6 @@ CREATE TABLE InfantO2TherapyRuns (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DeliveryMode nvarchar(255) NULL,
-    Description nvarchar(max) NULL,
     EndDate datetime NULL,
     EndTime datetime NULL,
     NitricOxide nvarchar(255) NULL,
@@ -1994,7 +1954,9 @@ CREATE TABLE InfantO2TherapyRuns (
 
 CREATE TABLE IVDetailsTemplate (
     IVDetailsTemplateID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    IVDetailTemplateID int NULL,
+    IVDetailTemplateID nvarchar(50) NULL,
+    Name nvarchar(255) NULL,
+    Template nvarchar(255) NULL,
     TemplateName nvarchar(255) NULL,
     TemplateType nvarchar(255) NULL
 )
@@ -2009,24 +1971,32 @@ CREATE TABLE LineTypes (
     Description nvarchar(max) NULL
 )
 
-CREATE TABLE NrsAbs (
+CREATE TABLE NrsABs (
     NrsABsID int NOT NULL PRIMARY KEY,
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
+    Activity nvarchar(255) NULL,
+    Color nvarchar(255) NULL,
     DataDate datetime NULL,
     DataTime datetime NULL,
     EntityDateTime datetime NULL,
     EntityID float NULL,
     EntryType nvarchar(255) NULL,
     EventFlowsheetID int NULL,
+    HR nvarchar(255) NULL,
     InternalActivity nvarchar(255) NULL,
     InternalObservation nvarchar(255) NULL,
     InternalRespPattern nvarchar(255) NULL,
+    LengthOfBrady nvarchar(255) NULL,
     LongComments nvarchar(max) NULL,
     MonitorAudit nvarchar(255) NULL,
+    Observation nvarchar(255) NULL,
+    RespPattern nvarchar(255) NULL,
     Revised bit NOT NULL DEFAULT 0,
     Revision int NULL,
+    SaO2 nvarchar(255) NULL,
+    Stimulation nvarchar(255) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
 )
@@ -2054,7 +2024,6 @@ CREATE TABLE NrsAssessments (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
-    calories nvarchar(255) NULL,
     DataDate datetime NULL,
     DataTime datetime NULL,
     EntityDateTime datetime NULL,
@@ -2066,7 +2035,6 @@ CREATE TABLE NrsAssessments (
     IntHeadCirc float NULL,
     IntLength float NULL,
     LongComments nvarchar(max) NULL,
-    ml nvarchar(255) NULL,
     MonitorAudit nvarchar(255) NULL,
     Revised bit NOT NULL DEFAULT 0,
     Revision int NULL,
@@ -2079,7 +2047,6 @@ CREATE TABLE NrsBloodGases (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
-    BaseValue float NULL,
     Bedside nvarchar(255) NULL,
     DataDate datetime NULL,
     DataTime datetime NULL,
@@ -2120,21 +2087,36 @@ CREATE TABLE NrsIntakes (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     Amount float NULL,
+    Barcode nvarchar(255) NULL,
+    BarcodeVerified bit NOT NULL DEFAULT 0,
     BreastMinutes float NULL,
+    CalciumMgPerDeciliter nvarchar(255) NULL,
+    caloriesperounce float NULL,
     DataDate datetime NULL,
     DataTime datetime NULL,
+    Diet nvarchar(255) NULL,
     DietID nvarchar(50) NULL,
     EntityDateTime datetime NULL,
     EntityID float NULL,
     EventFlowsheetID int NULL,
+    FatGramsPerDeciliter float NULL,
     InternalResidualsText nvarchar(max) NULL,
+    IronMgPerDeciliter nvarchar(255) NULL,
     LongComments nvarchar(max) NULL,
+    LotNumber1 nvarchar(255) NULL,
+    LotNumber2 nvarchar(255) NULL,
+    MagnesiumMgPerDeciliter nvarchar(255) NULL,
     MethodID nvarchar(50) NULL,
     MonitorAudit nvarchar(255) NULL,
+    PhosphorusMgPerDeciliter nvarchar(255) NULL,
+    ProteinGramsPerDeciliter float NULL,
     Revised bit NOT NULL DEFAULT 0,
     Revision int NULL,
     UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
+    UpdatedOn datetime NULL,
+    VitaminAIUsPerDeciliter nvarchar(255) NULL,
+    VitaminDIUsPerDeciliter nvarchar(255) NULL,
+    ZincMgPerDeciliter nvarchar(255) NULL
 )
 
 CREATE TABLE NrsIVEntries (
@@ -2142,23 +2124,29 @@ CREATE TABLE NrsIVEntries (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
-    AmtInfusedLastHr float NULL,
     AmtOnPump float NULL,
+    ContinuedFromID nvarchar(50) NULL,
     DataDate datetime NULL,
+    DataDateTime datetime NULL,
     DataTime datetime NULL,
     EntityDateTime datetime NULL,
     EntityID float NULL,
     EventFlowsheetID int NULL,
     InternalSite nvarchar(255) NULL,
+    IVIDUserAssigned nvarchar(255) NULL,
     LongComments nvarchar(max) NULL,
     MonitorAudit nvarchar(255) NULL,
     NrsIVsID int NULL,
-    pumpzeroed bit NOT NULL DEFAULT 0,
+    PumpZeroed bit NOT NULL DEFAULT 0,
     Rate nvarchar(255) NULL,
     Revised bit NOT NULL DEFAULT 0,
     Revision int NULL,
     Site nvarchar(255) NULL,
     SiteCheck nvarchar(255) NULL,
+    StartDate datetime NULL,
+    StartTime datetime NULL,
+    StopDate datetime NULL,
+    StopTime datetime NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
 )
@@ -2183,9 +2171,7 @@ CREATE TABLE NrsIVs (
     CalciumGluconateUnit nvarchar(50) NULL,
     ComponentsDescription nvarchar(max) NULL,
     continuedfromid nvarchar(50) NULL,
-    DataDate datetime NULL,
     DataDateTime datetime NULL,
-    DataTime datetime NULL,
     EarlyHyperal bit NOT NULL DEFAULT 0,
     EntityDateTime datetime NULL,
     EntityID float NULL,
@@ -2269,29 +2255,19 @@ CREATE TABLE NrsOutputs (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
-    AbdomenCC nvarchar(255) NULL,
-    CTCollector1CC nvarchar(255) NULL,
-    CTCollector2CC nvarchar(255) NULL,
     DataDate datetime NULL,
     DataTime datetime NULL,
-    EmesisCC nvarchar(255) NULL,
     EntityDateTime datetime NULL,
     EntityID float NULL,
     EventFlowsheetID int NULL,
+    FlowsheetDate datetime NULL,
     FSCodeID int NULL,
-    Hemofiltrate nvarchar(255) NULL,
     InternalEmesisType nvarchar(255) NULL,
     InternalStoolType nvarchar(255) NULL,
-    InternalUrineSource nvarchar(255) NULL,
     LongComments nvarchar(max) NULL,
     MonitorAudit nvarchar(255) NULL,
-    NGCC nvarchar(255) NULL,
-    OutputDateTime datetime NULL,
     Revised bit NOT NULL DEFAULT 0,
     Revision int NULL,
-    StoolCC float NULL,
-    StoolSource nvarchar(255) NULL,
-    StoolType nvarchar(255) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL,
     UrineCC float NULL
@@ -2330,7 +2306,6 @@ CREATE TABLE NrsVitals (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
-    BP nvarchar(255) NULL,
     ConchaTempBed float NULL,
     DataDate datetime NULL,
     DataDateTime datetime NULL,
@@ -2339,10 +2314,8 @@ CREATE TABLE NrsVitals (
     EntityID float NULL,
     EventFlowsheetID int NULL,
     HeartRate float NULL,
-    HR nvarchar(255) NULL,
     InfantO2TherapyRunDetailsID int NULL,
     InternalNasalAssessmentsID nvarchar(50) NULL,
-    InternalTempEnvID nvarchar(50) NULL,
     LongComments nvarchar(max) NULL,
     MonitorAudit nvarchar(255) NULL,
     NasalAssessmentsID int NULL,
@@ -2351,18 +2324,14 @@ CREATE TABLE NrsVitals (
     O2Percent float NULL,
     O2SatPost float NULL,
     O2SatPre float NULL,
-    post nvarchar(255) NULL,
-    pre nvarchar(255) NULL,
     RespColor nvarchar(255) NULL,
     Respirations float NULL,
     RespRetractions nvarchar(255) NULL,
     Revised bit NOT NULL DEFAULT 0,
     Revision int NULL,
-    RR nvarchar(255) NULL,
     SuctionLocation nvarchar(255) NULL,
     SuctionMethod nvarchar(255) NULL,
     SuctionResultsID int NULL,
-    Temp nvarchar(255) NULL,
     TransCO2 float NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
@@ -2373,12 +2342,15 @@ CREATE TABLE NrsVitals1 (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
+    ArtCalib bit NOT NULL DEFAULT 0,
     ArtDias int NULL,
     ArtMean float NULL,
+    ArtSiteID nvarchar(50) NULL,
     ArtSyst int NULL,
     BPText nvarchar(max) NULL,
     CuffDias int NULL,
     CuffMean float NULL,
+    CuffSiteID nvarchar(50) NULL,
     CuffSyst int NULL,
     DataDate datetime NULL,
     DataTime datetime NULL,
@@ -2389,6 +2361,7 @@ CREATE TABLE NrsVitals1 (
     InternalTempEnvID nvarchar(50) NULL,
     LongComments nvarchar(max) NULL,
     MonitorAudit nvarchar(255) NULL,
+    ObsID nvarchar(50) NULL,
     PainScore float NULL,
     Respirations float NULL,
     Revised bit NOT NULL DEFAULT 0,
@@ -2399,12 +2372,12 @@ CREATE TABLE NrsVitals1 (
     TempOfEnv float NULL,
     TempPTAxillary float NULL,
     TempPTUnspecified float NULL,
+    UACCalib bit NOT NULL DEFAULT 0,
     UACDias int NULL,
     UACMean float NULL,
     UACSyst int NULL,
     UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL,
-    Weight float NULL
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE NrsWounds (
@@ -2412,6 +2385,7 @@ CREATE TABLE NrsWounds (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
+    Caption nvarchar(255) NULL,
     EntityDateTime datetime NULL,
     EntityID float NULL,
     EventFlowsheetID int NULL,
@@ -2419,6 +2393,7 @@ CREATE TABLE NrsWounds (
     LongComments nvarchar(max) NULL,
     MonitorAudit nvarchar(255) NULL,
     NrsNursingCaresID int NULL,
+    RequireCommentForRevision bit NOT NULL DEFAULT 0,
     Revised bit NOT NULL DEFAULT 0,
     Revision int NULL,
     UpdatedBy nvarchar(50) NULL,
@@ -2431,23 +2406,16 @@ CREATE TABLE NursingFlowsheetCodes (
     Code nvarchar(255) NULL,
     CodeDescription nvarchar(max) NULL,
     CodeType nvarchar(255) NULL,
-    SortSequence int NULL
+    DeleteNotAllowed bit NOT NULL DEFAULT 0,
+    Description nvarchar(max) NULL,
+    InactiveNotAllowed bit NOT NULL DEFAULT 0,
+    SortSequence int NULL,
+    WorkingSelectFlag bit NOT NULL DEFAULT 0
 )
 
 CREATE TABLE NursingFlowsheetCodeTypes (
     NursingFlowsheetCodeTypeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    ColumnName nvarchar(255) NULL,
-    DeliveryMode nvarchar(255) NULL,
-    firstname nvarchar(255) NULL,
-    FlowsheetStartDateTime datetime NULL,
-    FullNameFirstMiddleLast nvarchar(255) NULL,
-    GeneratedByUserID nvarchar(50) NULL,
-    lastname nvarchar(255) NULL,
-    middlename nvarchar(255) NULL,
-    ReferenceRange nvarchar(255) NULL,
-    SortOrder int NULL,
+    CodeType nvarchar(255) NULL,
     TypeID nvarchar(50) NULL,
     UserMaintainable nvarchar(255) NULL
 )
@@ -2461,6 +2429,7 @@ CREATE TABLE O2DeliveryModes (
     UpdatedOn datetime NULL,
     IsVent bit NULL,
     ActiveDateHistory varchar(2000) NULL,
+    ColumnName nvarchar(255) NULL,
     IsCannula bit NOT NULL DEFAULT 0,
     IsCPAP bit NOT NULL DEFAULT 0,
     IsHood bit NOT NULL DEFAULT 0,
@@ -2476,6 +2445,7 @@ CREATE TABLE O2DeliveryModesDRAFT (
     UpdatedOn datetime NULL,
     IsVent bit NULL,
     ActiveDateHistory varchar(2000) NULL,
+    ColumnName nvarchar(255) NULL,
     IsCannula bit NOT NULL DEFAULT 0,
     IsCPAP bit NOT NULL DEFAULT 0,
     IsHood bit NOT NULL DEFAULT 0,
@@ -2488,6 +2458,14 @@ CREATE TABLE O2Relationships (
     SortOrder int NOT NULL,
     CurrentlyActive bit DEFAULT 1 NOT NULL,
     ActiveDateHistory varchar(2000) NULL,
+    Active bit NOT NULL DEFAULT 0,
+    Description nvarchar(max) NULL,
+    IsCannula bit NOT NULL DEFAULT 0,
+    IsCPAP bit NOT NULL DEFAULT 0,
+    IsHood bit NOT NULL DEFAULT 0,
+    IsVent bit NOT NULL DEFAULT 0,
+    O2DeliveryModeID nvarchar(255) NULL,
+    SortSequence int NULL,
     PRIMARY KEY (DeliveryMode, ColumnName)
 )
 
@@ -2497,6 +2475,14 @@ CREATE TABLE O2RelationshipsDRAFT (
     SortOrder int NOT NULL,
     CurrentlyActive bit DEFAULT 1 NOT NULL,
     ActiveDateHistory varchar(2000) NULL,
+    Active bit NOT NULL DEFAULT 0,
+    Description nvarchar(max) NULL,
+    IsCannula bit NOT NULL DEFAULT 0,
+    IsCPAP bit NOT NULL DEFAULT 0,
+    IsHood bit NOT NULL DEFAULT 0,
+    IsVent bit NOT NULL DEFAULT 0,
+    O2DeliveryModeID nvarchar(255) NULL,
+    SortSequence int NULL,
     PRIMARY KEY (DeliveryMode, ColumnName)
 )
 
@@ -2516,7 +2502,6 @@ CREATE TABLE RTRelationships (
     ActiveDateHistory varchar(2000) NULL,
     Active bit NOT NULL DEFAULT 0,
     Description nvarchar(max) NULL,
-    Edit nvarchar(255) NULL,
     IsCannula bit NOT NULL DEFAULT 0,
     IsCPAP bit NOT NULL DEFAULT 0,
     IsHood bit NOT NULL DEFAULT 0,
@@ -2534,7 +2519,6 @@ CREATE TABLE RTRelationshipsDRAFT (
     ActiveDateHistory varchar(2000) NULL,
     Active bit NOT NULL DEFAULT 0,
     Description nvarchar(max) NULL,
-    Edit nvarchar(255) NULL,
     IsCannula bit NOT NULL DEFAULT 0,
     IsCPAP bit NOT NULL DEFAULT 0,
     IsHood bit NOT NULL DEFAULT 0,
@@ -2632,8 +2616,6 @@ CREATE TABLE Vitals (
     Tempr float NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL,
-    Value1 nvarchar(255) NULL,
-    Value2 float NULL,
     Weight float NULL,
     WorkingWeight float NULL
 )
@@ -2655,15 +2637,12 @@ CREATE TABLE DataExtractDataPoints (
 )
 
 CREATE TABLE DataExtractRuleParameters (
-    DataExtractRuleParameterID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DataExtractRuleParameterID nvarchar(50) NOT NULL PRIMARY KEY,
     OrgID nvarchar(50) NULL,
-    PatientID int NULL,
     DataExtractDataPointID int NULL,
     DataExtractID int NULL,
     ExtractRuleType nvarchar(255) NULL,
-    MedicationCodeClassifierID int NULL,
     Operator nvarchar(255) NULL,
-    ProcedureCodeClassifierID int NULL,
     SortOrder int NULL,
     Value1 nvarchar(255) NULL,
     Value2 float NULL
@@ -2688,9 +2667,8 @@ CREATE TABLE DataPointCodes (
 CREATE TABLE DataPointTranslations (
     DataPointTranslationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CategoryID nvarchar(50) NULL,
-    Code nvarchar(255) NULL,
     DataPointCodeID nvarchar(50) NULL,
-    NursingFlowSheetCodeID int NULL
+    NursingFlowsheetCodeID int NULL
 )
 
 -- Audit trail and logs
@@ -2757,15 +2735,7 @@ CREATE TABLE EventLog (
     Description nvarchar(max) NULL,
     EventDateTime datetime NULL,
     EventID nvarchar(50) NULL,
-    FirstName nvarchar(255) NULL,
-    LastName nvarchar(255) NULL,
-    MRN nvarchar(50) NULL,
-    TableKey nvarchar(255) NULL,
-    TableName nvarchar(255) NULL,
     Type int NULL,
-    UpdateDateTime datetime NULL,
-    UpdateType nvarchar(255) NULL,
-    UpdateUser datetime NULL,
     UserID nvarchar(50) NULL,
     Workstation nvarchar(50) NULL
 )
@@ -2796,47 +2766,23 @@ CREATE TABLE UpgradeFailure (
     err varchar(2000) NULL
 )
 
+CREATE TABLE CriticalErrorLog (
+    CriticalErrorLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    UserID nvarchar(50) NULL,
+    ErrorDateTime datetime NULL,
+    ErrorMsg nvarchar(max) NULL
+)
+
+CREATE TABLE DistReportingCriticalErrorLog (
+    DistReportingCriticalErrorLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ErrorDateTime datetime NULL,
+    ErrorMsg nvarchar(max) NULL
+)
+
 -- Interfaces: ADT, birth, lab and monitor data, outbound documents and billing
 CREATE TABLE ADTData (
     ADTDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    AdmissionDate datetime NULL,
-    AdmissionTime datetime NULL,
-    AssignedLocation nvarchar(255) NULL,
-    AssignedLocation1 nvarchar(255) NULL,
-    AssignedLocation2 nvarchar(255) NULL,
-    AssignedRoom nvarchar(255) NULL,
-    BandNumber nvarchar(255) NULL,
-    BirthDate datetime NULL,
-    BirthOrder int NULL,
-    BirthTime datetime NULL,
-    FirstName nvarchar(255) NULL,
-    HospitalID nvarchar(50) NULL,
-    LastName nvarchar(255) NULL,
-    MedRecID nvarchar(50) NULL,
-    MessageControlID nvarchar(50) NULL,
-    MiddleName nvarchar(255) NULL,
-    MotherAddress nvarchar(255) NULL,
-    MotherAddress2 nvarchar(255) NULL,
-    MotherBirthDate datetime NULL,
-    MotherCity nvarchar(255) NULL,
-    MotherCountry nvarchar(255) NULL,
-    MotherFirstName nvarchar(255) NULL,
-    MotherHospitalID nvarchar(50) NULL,
-    MotherLastName nvarchar(255) NULL,
-    MotherMiddleName nvarchar(255) NULL,
-    MotherMRN nvarchar(255) NULL,
-    MotherPhone nvarchar(255) NULL,
-    MotherSSN nvarchar(255) NULL,
-    MotherState nvarchar(255) NULL,
-    MotherZip nvarchar(255) NULL,
-    MsgDate datetime NULL,
-    MsgTime datetime NULL,
-    MultipleBirth nvarchar(255) NULL,
-    PriorLocation nvarchar(255) NULL,
-    PriorRoom nvarchar(255) NULL,
     Reviewed nvarchar(255) NULL,
-    SecondaryID nvarchar(50) NULL,
-    Sex nvarchar(255) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
 )
@@ -2860,48 +2806,21 @@ CREATE TABLE AuxInterfaceLog (
 )
 
 CREATE TABLE BirthData (
-    BirthDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    AbnormalFlags nvarchar(255) NULL,
-    Comments nvarchar(max) NULL,
-    DateTimeReceived datetime NULL,
-    HospCode nvarchar(255) NULL,
-    HospitalID nvarchar(50) NULL,
-    MedRecID nvarchar(50) NULL,
-    MessageControlID nvarchar(50) NULL,
-    ReferenceRange nvarchar(255) NULL,
-    ResultStatus nvarchar(255) NULL,
-    Reviewed nvarchar(255) NULL,
-    SentDate datetime NULL,
-    SentTime datetime NULL,
-    Units nvarchar(255) NULL,
-    Value nvarchar(255) NULL
+    BirthDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY
 )
 
 CREATE TABLE BirthDataSupplemental (
-    BirthDataSupplementalID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Comments nvarchar(max) NULL,
-    DateTimeReceived datetime NULL,
-    MessageControlID nvarchar(50) NULL,
-    PhysicianName nvarchar(255) NULL,
-    ReportReleaseDate datetime NULL
+    BirthDataSupplementalID int IDENTITY(1,1) NOT NULL PRIMARY KEY
 )
 
 CREATE TABLE DailyInterfaceData (
     DailyInterfaceDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    DateTimeReceived datetime NULL,
-    HospitalID nvarchar(50) NULL,
-    MedRecID nvarchar(50) NULL,
-    MessageControlID nvarchar(50) NULL,
-    NDField nvarchar(255) NULL,
-    ObservationDateTime datetime NULL,
-    Result nvarchar(255) NULL
+    ObservationDateTime datetime NULL
 )
 
 CREATE TABLE DocumentASCII (
     DocumentASCIIId int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    DocHeaderDocumentID int NULL,
-    DocumentID int NULL,
-    LineText nvarchar(max) NULL
+    DocumentID int NULL
 )
 
 CREATE TABLE DocumentsHeader (
@@ -2998,7 +2917,6 @@ CREATE TABLE InterfaceDocTypes (
 
 CREATE TABLE InterfaceLabNameTrans (
     InterfaceLabNameTranID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Field nvarchar(255) NULL,
     ForeignLabID nvarchar(50) NULL,
     LabTable nvarchar(255) NULL,
     NeoDataValue nvarchar(255) NULL
@@ -3026,6 +2944,7 @@ CREATE TABLE InterfaceLog (
 
 CREATE TABLE InterfaceMonitorTrans (
     InterfaceMonitorTranID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Field nvarchar(255) NULL,
     HospCode nvarchar(255) NULL,
     MonitorEntryID nvarchar(50) NULL,
     OurFieldName nvarchar(255) NULL,
@@ -3050,10 +2969,7 @@ CREATE TABLE InterfaceOutboundBillingDiagnosis (
 CREATE TABLE InterfaceOutboundDocumentLines (
     InterfaceOutboundDocumentLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     DocumentID int NULL,
-    DocumentRevision int NULL,
-    InterfaceDocumentID int NULL,
-    OutboundDocumentLineID int NULL,
-    Revision int NULL
+    OutboundDocumentLineID int NULL
 )
 
 CREATE TABLE InterfaceOutboundDocuments (
@@ -3077,7 +2993,8 @@ CREATE TABLE InterfaceOutboundDocuments (
 )
 
 CREATE TABLE InterfaceOutboundRecipients (
-    InterfaceOutboundRecipientID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+    InterfaceOutboundRecipientID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    HospitalID nvarchar(50) NULL
 )
 
 CREATE TABLE InterfaceOutboundTPNElements (
@@ -3105,26 +3022,14 @@ CREATE TABLE LabCodePanelDetail (
 CREATE TABLE LabData (
     LabDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PatientID int NULL,
-    AbnormalFlags nvarchar(255) NULL,
     Comments nvarchar(max) NULL,
     DateTimeReceived datetime NULL,
-    HospitalID nvarchar(50) NULL,
-    LabDate datetime NULL,
     LabDescr nvarchar(255) NULL,
     LabTable nvarchar(255) NULL,
-    LabTime datetime NULL,
     LabType nvarchar(255) NULL,
-    MedRecID nvarchar(50) NULL,
     MessageControlID nvarchar(50) NULL,
-    performinglabmnemonic nvarchar(255) NULL,
-    ReferenceRange nvarchar(255) NULL,
-    Result nvarchar(255) NULL,
-    ResultStatus nvarchar(255) NULL,
-    Reviewed nvarchar(255) NULL,
-    SessionNum nvarchar(255) NULL,
     SortOrder int NULL,
-    SpecType nvarchar(255) NULL,
-    Units nvarchar(255) NULL
+    SpecType nvarchar(255) NULL
 )
 
 CREATE TABLE LabDataComplete (
@@ -3139,14 +3044,8 @@ CREATE TABLE LabDataComplete (
 CREATE TABLE LabDataSupplemental (
     LabDataSupplementalID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PatientID int NULL,
-    Comments nvarchar(max) NULL,
-    MessageControlID nvarchar(50) NULL,
-    PhysicianName nvarchar(255) NULL,
-    ReportReleaseDate datetime NULL,
     Reviewed nvarchar(255) NULL,
     SessionNum nvarchar(255) NULL,
-    SpecimenCollectDate datetime NULL,
-    SpecimenSource nvarchar(255) NULL,
     SuppID int NULL,
     TestingLabAddress1 nvarchar(255) NULL,
     TestingLabAddress2 nvarchar(255) NULL,
@@ -3155,8 +3054,7 @@ CREATE TABLE LabDataSupplemental (
     TestingLabName nvarchar(255) NULL,
     TestingLabPhone nvarchar(255) NULL,
     TestingLabState nvarchar(255) NULL,
-    TestingLabZip nvarchar(255) NULL,
-    time datetime NULL
+    TestingLabZip nvarchar(255) NULL
 )
 
 CREATE TABLE LabNames (
@@ -3175,15 +3073,7 @@ CREATE TABLE LabPanels (
 
 CREATE TABLE MonitorData (
     MonitorDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    DateTimeReceived datetime NULL,
-    HospitalID nvarchar(50) NULL,
-    MedRecID nvarchar(50) NULL,
-    MessageControlID nvarchar(50) NULL,
-    ObservationDateTime datetime NULL,
-    ObservationIdentifier nvarchar(255) NULL,
-    OurFieldName nvarchar(255) NULL,
-    OurTableName nvarchar(255) NULL,
-    Result nvarchar(255) NULL
+    ObservationDateTime datetime NULL
 )
 
 -- NeoData and dashboard
@@ -3245,8 +3135,6 @@ CREATE TABLE Diagnoses (
     DiagnoseID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PatientID int NULL,
     DiagnosisID nvarchar(50) NULL,
-    EndDate datetime NULL,
-    InactiveDate datetime NULL,
     StartDate datetime NULL,
     System nvarchar(255) NULL
 )
@@ -3273,7 +3161,6 @@ CREATE TABLE Patients (
 -- Lists the code reads as views (List...): kept as plain tables with the columns the code reads
 CREATE TABLE ListAllLabs (
     ListAllLabID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    DataDate datetime NULL,
     LabName nvarchar(255) NULL
 )
 
@@ -3327,32 +3214,7 @@ CREATE TABLE ListFirstInfantHospitalStay (
 
 CREATE TABLE ListInfantDataForADT (
     ListInfantDataForADTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    AccountNum nvarchar(50) NULL,
-    AdmissionDate datetime NULL,
-    AdmissionTime datetime NULL,
-    BirthOrder int NULL,
-    BirthOrderOutOf nvarchar(255) NULL,
-    InfantBandNumber nvarchar(255) NULL,
-    InfantBirthDate datetime NULL,
-    InfantBirthTime datetime NULL,
-    InfantFirstName nvarchar(255) NULL,
-    InfantGender nvarchar(255) NULL,
-    InfantLastName nvarchar(255) NULL,
-    InfantMiddleName nvarchar(255) NULL,
-    InfantMRN nvarchar(255) NULL,
-    InfantSecondaryID int NULL,
-    MotherAddrCity nvarchar(255) NULL,
-    MotherAddress nvarchar(255) NULL,
-    MotherAddrState nvarchar(255) NULL,
-    MotherAddrZip4 nvarchar(255) NULL,
-    MotherAddrZip5 nvarchar(255) NULL,
-    MotherBirthDate datetime NULL,
-    MotherMRN nvarchar(255) NULL,
-    MotherPhone nvarchar(255) NULL,
-    MothersFirstName nvarchar(255) NULL,
-    MothersLastName nvarchar(255) NULL,
-    MothersMiddleName nvarchar(255) NULL,
-    MotherSSN nvarchar(255) NULL
+    InfantMRN nvarchar(255) NULL
 )
 
 CREATE TABLE ListInfantDepartmentStays (
@@ -3366,7 +3228,6 @@ CREATE TABLE ListInfantDepartmentStays (
     DateStarted datetime NULL,
     DepartmentID nvarchar(50) NULL,
     DeptName nvarchar(255) NULL,
-    DischargeDate datetime NULL,
     FirstName nvarchar(255) NULL,
     LastName nvarchar(255) NULL,
     OurService nvarchar(255) NULL,
@@ -3376,9 +3237,7 @@ CREATE TABLE ListInfantDepartmentStays (
 
 CREATE TABLE ListInfantDischargeDetail (
     ListInfantDischargeDetailID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    DischargeDate datetime NULL
+    OrgID nvarchar(50) NULL
 )
 
 CREATE TABLE ListInfantHospitalStays (
@@ -3387,10 +3246,10 @@ CREATE TABLE ListInfantHospitalStays (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     AdmitDate datetime NULL,
+    AdmitDateTime datetime NULL,
     AdmitTime datetime NULL,
     DischargeDate datetime NULL,
-    DischargeTime datetime NULL,
-    FlowsheetDate datetime NULL
+    DischargeTime datetime NULL
 )
 
 CREATE TABLE ListInfantMedicationsOrdered (
@@ -3398,16 +3257,13 @@ CREATE TABLE ListInfantMedicationsOrdered (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
-    Comments nvarchar(max) NULL,
     ContinueAfterDischarge nvarchar(255) NULL,
     DateEnded datetime NULL,
     generalmedicationid nvarchar(50) NULL,
     GenericName nvarchar(255) NULL,
     MedicationGivenID int NULL,
-    MedicineName nvarchar(255) NULL,
     MedName nvarchar(255) NULL,
-    OrderDetails nvarchar(max) NULL,
-    OrderedDate datetime NULL
+    OrderDetails nvarchar(max) NULL
 )
 
 CREATE TABLE ListInfantMotherBirth (
@@ -3419,7 +3275,6 @@ CREATE TABLE ListInfantMotherBirth (
     BirthOrder int NULL,
     BirthWeight float NULL,
     FirstName nvarchar(255) NULL,
-    GenderCodeID nvarchar(50) NULL,
     InfantMedRecordNum nvarchar(255) NULL,
     LastName nvarchar(255) NULL,
     MotherID int NULL,
@@ -3445,7 +3300,7 @@ CREATE TABLE ListInfantProcedures (
     DateEnded datetime NULL,
     DateStarted datetime NULL,
     Description nvarchar(max) NULL,
-    InfantProcedureID float NULL,
+    InfantProcedureID int NULL,
     InternalProcVerifyMethodID int NULL,
     ProcedureCodeID nvarchar(50) NULL,
     ProcedureOrder nvarchar(255) NULL,
@@ -3476,8 +3331,7 @@ CREATE TABLE ListInfantReferrals (
     LongTermProviderID nvarchar(50) NULL,
     LongTermProviderName nvarchar(255) NULL,
     ReferralOrder nvarchar(255) NULL,
-    ReminderIDFullfilled int NULL,
-    SupportServiceName nvarchar(255) NULL
+    ReminderIDFullfilled int NULL
 )
 
 CREATE TABLE ListInfantsIncludingDeleted (
@@ -3497,7 +3351,6 @@ CREATE TABLE ListIntakes (
     Amount float NULL,
     BreastMinutes float NULL,
     CaloriesPerOunce float NULL,
-    CodeValue nvarchar(255) NULL,
     DataDate datetime NULL,
     DataTime datetime NULL,
     DietID nvarchar(50) NULL,
@@ -3543,10 +3396,8 @@ CREATE TABLE ListMedicalStaffWithAuthorities (
 CREATE TABLE ListMedicalStaffWithSpecialties (
     ListMedicalStaffWithSpecialtyID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
-    Employee bit NOT NULL DEFAULT 0,
     FirstName nvarchar(255) NULL,
     LastName nvarchar(255) NULL,
-    MedicalGroupID nvarchar(50) NULL,
     MedicalStaffID nvarchar(50) NULL,
     MiddleName nvarchar(255) NULL,
     Name nvarchar(255) NULL,
@@ -3573,10 +3424,8 @@ CREATE TABLE ListNrsIVMedications (
     BrandName nvarchar(255) NULL,
     GenericName nvarchar(255) NULL,
     MedicationGivenID int NULL,
-    MedicineName nvarchar(255) NULL,
     NrsIVsID int NULL,
-    OrderDetails nvarchar(max) NULL,
-    OrderedDate datetime NULL
+    OrderDetails nvarchar(max) NULL
 )
 
 CREATE TABLE ListOutboundDocuments (
@@ -3614,15 +3463,12 @@ CREATE TABLE ListPatientNotes (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     CreatedFor nvarchar(255) NULL,
-    DailyID int NULL,
     NoteDate datetime NULL,
     NoteTime datetime NULL,
     NoteTypeDescription nvarchar(max) NULL,
     Revised bit NOT NULL DEFAULT 0,
-    Revision int NULL,
     SignedDate datetime NULL,
-    SignedTime datetime NULL,
-    VoidUserID nvarchar(50) NULL
+    SignedTime datetime NULL
 )
 
 CREATE TABLE ListReminders (
@@ -3680,6 +3526,7 @@ CREATE TABLE BloodCulture (
     DataTime datetime NULL,
     LabText nvarchar(max) NULL,
     Result nvarchar(255) NULL,
+    ResultSummary nvarchar(max) NULL,
     Site nvarchar(255) NULL
 )
 
@@ -3739,12 +3586,12 @@ CREATE TABLE DrugScreen (
     PatientID int NULL,
     DataDate datetime NULL,
     DataTime datetime NULL,
-    resultsummary nvarchar(max) NULL
+    ResultSummary nvarchar(max) NULL,
+    Source nvarchar(255) NULL
 )
 
 CREATE TABLE DrugScreenDetails (
     DrugScreenDetailsID int NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
     DrugScreenID int NULL,
     ToxScreenCodeID nvarchar(50) NULL
 )
@@ -3845,7 +3692,6 @@ CREATE TABLE Immunizations2 (
 
 CREATE TABLE InfantBloodScreenDetails (
     InfantBloodScreenDetailsID int NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
     BloodScreenCodeID nvarchar(50) NULL,
     InfantBloodScreenID int NULL
 )
@@ -3856,7 +3702,11 @@ CREATE TABLE InfantBloodScreens (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DoctorID nvarchar(50) NULL,
+    NextExamIn int NULL,
+    NextExamUOM nvarchar(255) NULL,
+    ResultsSummary nvarchar(max) NULL,
     ScreenAtOtherHospitalID nvarchar(50) NULL,
+    ScreenAtOurHospitalOutsideNICU bit NOT NULL DEFAULT 0,
     SpecimanDate datetime NULL,
     SpecimanTime datetime NULL
 )
@@ -3868,13 +3718,14 @@ CREATE TABLE InfantMedications (
     PatientID int NULL,
     DateEnded datetime NULL,
     DateStarted datetime NULL,
-    doctorid nvarchar(50) NULL,
+    DoctorID nvarchar(50) NULL,
     MedicationCodeID nvarchar(50) NULL,
     MedicationFormID nvarchar(50) NULL,
     MedicationFrequencyID nvarchar(50) NULL,
     MedicationRouteID nvarchar(50) NULL,
     OrderedDate datetime NULL,
     OrderedTime datetime NULL,
+    PlannedDays int NULL,
     TimeStarted datetime NULL,
     UnitOfMeasureID nvarchar(50) NULL
 )
@@ -3884,13 +3735,19 @@ CREATE TABLE InfantProblems (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
+    BillingPriority nvarchar(255) NULL,
     DateIdentified datetime NULL,
     DateResolved datetime NULL,
-    DiagnosisStatusCodeId nvarchar(50) NULL,
+    DiagnosisStatusCodeID nvarchar(50) NULL,
     ProblemCodeID nvarchar(50) NULL,
     StageOrGrade int NULL,
+    Status nvarchar(255) NULL,
     TimeIdentified datetime NULL,
-    TimeResolved datetime NULL
+    TimeResolved datetime NULL,
+    VONCongenInfCode nvarchar(255) NULL,
+    YesNoField1 nvarchar(255) NULL,
+    YesNoField2 nvarchar(255) NULL,
+    YesNoField3 nvarchar(255) NULL
 )
 
 CREATE TABLE InfantProcedures (
@@ -3908,7 +3765,6 @@ CREATE TABLE InfantProcedures (
     NumberField1 nvarchar(255) NULL,
     NumberField2 nvarchar(255) NULL,
     NumberField3 nvarchar(255) NULL,
-    one nvarchar(255) NULL,
     PerformedByStaffID nvarchar(50) NULL,
     ProcedureCodeID nvarchar(50) NULL,
     ProcedureOrder nvarchar(255) NULL,
@@ -3933,7 +3789,6 @@ CREATE TABLE InformationEvents (
     DataTime datetime NULL,
     EventDetail nvarchar(255) NULL,
     EventID nvarchar(50) NULL,
-    Intubations nvarchar(255) NULL,
     RequestedBy nvarchar(50) NULL,
     Status nvarchar(255) NULL,
     StatusDeterminedBy nvarchar(50) NULL,
@@ -3971,7 +3826,8 @@ CREATE TABLE MedLevel (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL
+    DataTime datetime NULL,
+    ValueSummary nvarchar(max) NULL
 )
 
 CREATE TABLE MedLevelDetails (
@@ -3991,7 +3847,8 @@ CREATE TABLE NasalCulture (
     DataDate datetime NULL,
     DataTime datetime NULL,
     LabText nvarchar(max) NULL,
-    Result nvarchar(255) NULL
+    Result nvarchar(255) NULL,
+    ResultSummary nvarchar(max) NULL
 )
 
 CREATE TABLE NasalCultureResults (
@@ -4005,7 +3862,6 @@ CREATE TABLE NeoProfile (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     Bedside nvarchar(255) NULL,
-    BloodTaken float NULL,
     DataDate datetime NULL,
     DataTime datetime NULL,
     Glucose float NULL,
@@ -4202,7 +4058,6 @@ CREATE TABLE Departments (
     DepartmentID nvarchar(50) NOT NULL PRIMARY KEY,
     OrgID nvarchar(50) NULL,
     Active bit NOT NULL DEFAULT 1,
-    Control nvarchar(255) NULL,
     DeptName nvarchar(255) NULL,
     OurService nvarchar(255) NULL,
     sortorder int NULL
@@ -4341,10 +4196,6 @@ CREATE TABLE Industries (
     UpdatedOn datetime NULL
 )
 
-CREATE TABLE InfantMotherTransHosp (
-    InfantMotherTransHospID int IDENTITY(1,1) NOT NULL PRIMARY KEY
-)
-
 CREATE TABLE InteropSettings (
     InteropSettingID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CurrentValue bit NOT NULL DEFAULT 0,
@@ -4395,9 +4246,25 @@ CREATE TABLE Locations2 (
 CREATE TABLE LongTermProviders (
     LongTermProviderID nvarchar(50) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
+    AddressLine1 nvarchar(255) NULL,
+    AddressLine2 nvarchar(255) NULL,
+    City nvarchar(255) NULL,
+    ContactName nvarchar(255) NULL,
+    CountyCode nvarchar(255) NULL,
+    DirectionsTo nvarchar(255) NULL,
+    Email nvarchar(255) NULL,
+    Fax nvarchar(255) NULL,
     Name nvarchar(255) NULL,
+    Phone nvarchar(255) NULL,
+    RegionServed nvarchar(255) NULL,
+    StateCode nvarchar(255) NULL,
     SupportServiceID nvarchar(50) NULL,
-    VermontOxCode nvarchar(255) NULL
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    VermontOxCode nvarchar(255) NULL,
+    WebSite nvarchar(255) NULL,
+    Zip4 nvarchar(255) NULL,
+    Zip5 nvarchar(255) NULL
 )
 
 CREATE TABLE MaritalStatuses (
@@ -4414,7 +4281,8 @@ CREATE TABLE MaternalComplications (
 
 CREATE TABLE MaternalMedications (
     MaternalMedicationsID nvarchar(50) NOT NULL PRIMARY KEY,
-    Description nvarchar(max) NULL
+    Description nvarchar(max) NULL,
+    MaternalMedication nvarchar(255) NULL
 )
 
 CREATE TABLE MaternalRiskFactors (
@@ -4466,18 +4334,34 @@ CREATE TABLE MedicationAllergySeverityList (
 
 CREATE TABLE MedicationCodes (
     MedicationCodeID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
     BrandName nvarchar(255) NULL,
+    Code nvarchar(255) NULL,
+    CodeDescription nvarchar(max) NULL,
+    DeleteNotAllowed bit NOT NULL DEFAULT 0,
+    Description nvarchar(max) NULL,
     DispenseUOMID nvarchar(50) NULL,
     DoseFormID nvarchar(50) NULL,
     GeneralMedicationID nvarchar(50) NULL,
     GenericName nvarchar(255) NULL,
+    InfantMed bit NOT NULL DEFAULT 0,
+    Medication nvarchar(255) NULL,
+    SortSequence int NULL,
     StrengthUOMID nvarchar(50) NULL
 )
 
 CREATE TABLE MedicationCodesGeneral (
     Code int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
-    CodeDescription nvarchar(max) NULL
+    BrandName nvarchar(255) NULL,
+    CodeDescription nvarchar(max) NULL,
+    DeleteNotAllowed bit NOT NULL DEFAULT 0,
+    Description nvarchar(max) NULL,
+    GenericName nvarchar(255) NULL,
+    InfantMed bit NOT NULL DEFAULT 0,
+    Medication nvarchar(255) NULL,
+    MedicationCodeID nvarchar(50) NULL,
+    SortSequence int NULL
 )
 
 CREATE TABLE MedicationForms (
@@ -4525,7 +4409,6 @@ CREATE TABLE OtherAgencies (
     OtherAgencyID nvarchar(50) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     City nvarchar(255) NULL,
-    DischargeDispositionCodeID nvarchar(50) NULL,
     Discharges nvarchar(255) NULL,
     HeathDeptAgency bit NOT NULL DEFAULT 0,
     Name nvarchar(255) NULL,
@@ -4541,8 +4424,7 @@ CREATE TABLE OtherIndividuals (
 
 CREATE TABLE Pathogens (
     PathogenID nvarchar(50) NOT NULL PRIMARY KEY,
-    Description nvarchar(max) NULL,
-    ResultSummary nvarchar(max) NULL
+    Description nvarchar(max) NULL
 )
 
 CREATE TABLE Payors (
@@ -4564,7 +4446,6 @@ CREATE TABLE PayorTypes (
 
 CREATE TABLE ProblemCodes (
     ProblemCodeID nvarchar(50) NOT NULL PRIMARY KEY,
-    Active bit NOT NULL DEFAULT 1,
     AgeAllowedHighLimit float NULL,
     AgeAllowedLowLimit float NULL,
     BillingPriority nvarchar(255) NULL,
@@ -4583,7 +4464,6 @@ CREATE TABLE ProblemCodes (
 
 CREATE TABLE ProcedureCodes (
     ProcedureCodeID nvarchar(50) NOT NULL PRIMARY KEY,
-    Active bit NOT NULL DEFAULT 1,
     CPTCode nvarchar(255) NULL,
     Description nvarchar(max) NULL,
     EventFlowsheetPrint nvarchar(255) NULL,
@@ -4650,7 +4530,9 @@ CREATE TABLE Specialties (
     SpecialtyID nvarchar(50) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     Name nvarchar(255) NULL,
-    StaffCategory nvarchar(255) NULL
+    StaffCategory nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE StaffTypeSigningAuthorities (
@@ -4687,17 +4569,21 @@ CREATE TABLE tblExternalData (
     tblExternalDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Created nvarchar(255) NULL,
     Data nvarchar(max) NULL,
-    ID float NULL
+    ID nvarchar(50) NULL
 )
 
 CREATE TABLE ToxScreenCodes (
     ToxScreenCodeID nvarchar(50) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
-    Description nvarchar(max) NULL
+    Description nvarchar(max) NULL,
+    Toxicology nvarchar(255) NULL
 )
 
 CREATE TABLE UserPreferences (
     UserPreferenceID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    LineText nvarchar(max) NULL,
+    NoteMiscLineID nvarchar(50) NULL,
+    NoteMiscLineType nvarchar(255) NULL,
     UserID nvarchar(50) NULL
 )
 
@@ -4712,7 +4598,6 @@ CREATE TABLE UserReports (
 
 CREATE TABLE UserReportsJobCategories (
     UserReportsJobCategoryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
     StaffTypeID nvarchar(50) NULL,
     topicauthorized bit NOT NULL DEFAULT 0,
     UserReportsID int NULL
@@ -4745,6 +4630,8 @@ GO
 ALTER TABLE NNMColumnDescriptions ADD NursingFlowsheetCodeType varchar(30) NULL, UpdatedBy varchar(15) NULL, UpdatedOn datetime NULL, LOINC varchar(50) NULL, RelatedfrmLabsColumnName varchar(50) NULL, LabPanelResults varchar(1000) NULL, ReferenceRange varchar(200) NULL
 GO
 ALTER TABLE NNMColumnDescriptionsDRAFT ADD NursingFlowsheetCodeType varchar(30) NULL, UpdatedBy varchar(15) NULL, UpdatedOn datetime NULL, LOINC varchar(50) NULL, RelatedfrmLabsColumnName varchar(50) NULL, LabPanelResults varchar(1000) NULL, ReferenceRange varchar(200) NULL
+GO
+ALTER TABLE Hospitals ADD AddressLine1 nvarchar(255) NULL, AddressLine2 nvarchar(255) NULL, City nvarchar(255) NULL, ContactName nvarchar(255) NULL, DirectionsTo nvarchar(255) NULL, Fax nvarchar(255) NULL, LDContact nvarchar(255) NULL, LDDeptPhone nvarchar(255) NULL, NICUDeptPhone nvarchar(255) NULL, NeonatologyContact nvarchar(255) NULL, NursuryContact nvarchar(255) NULL, NursuryDeptPhone nvarchar(255) NULL, OurGroup bit NULL, PerinatologyContact nvarchar(255) NULL, PerinatologyDeptPhone nvarchar(255) NULL, Phone nvarchar(255) NULL, PostPartumContact nvarchar(255) NULL, PostPartumDeptPhone nvarchar(255) NULL, RegionServed nvarchar(255) NULL, StateCode nvarchar(255) NULL, StateHospitalCode nvarchar(255) NULL, UpdatedBy nvarchar(50) NULL, UpdatedOn datetime NULL, WebSite nvarchar(255) NULL, Zip4 nvarchar(255) NULL, Zip5 nvarchar(255) NULL
 GO
 ALTER TABLE Settings ADD UpdatedBy nvarchar(50) NULL, UpdatedOn datetime NULL
 GO
