@@ -850,6 +850,7 @@ CREATE TABLE Fetuses (
 
 CREATE TABLE InfantAdmitResuscitations (
     InfantAdmitResuscitationID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
     PatientID int NULL,
     InfantAdmitResuscitationCodeID nvarchar(50) NULL
 )
@@ -1024,6 +1025,7 @@ CREATE TABLE InfMaternalRisks (
 
 CREATE TABLE InfMaternalScreens (
     InfMaternalScreenID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
     MaternalScreensID nvarchar(50) NULL,
     MotherID int NULL,
     PregnancyID int NULL,
@@ -1225,6 +1227,7 @@ CREATE TABLE NoteComments (
 
 CREATE TABLE NoteLineCodes (
     NoteLineCodeid nvarchar(50) NOT NULL PRIMARY KEY,
+    ClinicalDataRetrieved bit NOT NULL DEFAULT 0,
     GeneralTaskDataRetrieved nvarchar(255) NULL,
     NoteLineDescription nvarchar(max) NULL,
     Sortseq float NULL
@@ -1510,6 +1513,7 @@ CREATE TABLE Tasks (
     EnableStartDateTime datetime NULL,
     PerformedByID nvarchar(50) NULL,
     StartDate datetime NULL,
+    StartTime datetime NULL,
     TaskCodeID nvarchar(50) NULL,
     TaskDescription nvarchar(max) NULL,
     TaskType nvarchar(255) NULL
@@ -1724,9 +1728,21 @@ CREATE TABLE FluidNutrition (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
+    BreastMilkDayVolume float NULL,
+    BreastMilkFeedingVolume float NULL,
+    BreastMilkFrequency nvarchar(255) NULL,
+    BreastMilkPOFrequency nvarchar(255) NULL,
+    BreastMilkRoute nvarchar(255) NULL,
+    BreastMilkStrength nvarchar(255) NULL,
     DataDate datetime NULL,
     DataTime datetime NULL,
-    FormulaID nvarchar(50) NULL
+    FormulaDayVolume float NULL,
+    FormulaFeedingVolume float NULL,
+    FormulaFrequency nvarchar(255) NULL,
+    FormulaID nvarchar(50) NULL,
+    FormulaPOFrequency nvarchar(255) NULL,
+    FormulaRoute nvarchar(255) NULL,
+    FormulaStrength nvarchar(255) NULL
 )
 
 CREATE TABLE FluidTargets (
@@ -1945,7 +1961,6 @@ CREATE TABLE InfantO2TherapyRuns (
     EndDate datetime NULL,
     EndTime datetime NULL,
     NitricOxide nvarchar(255) NULL,
-    NOOrdered float NULL,
     PATIENTIDS nvarchar(255) NULL,
     RunComplete bit NOT NULL DEFAULT 0,
     StartDate datetime NULL,
@@ -2124,6 +2139,7 @@ CREATE TABLE NrsIVEntries (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
+    AmtInfusedLastHr float NULL,
     AmtOnPump float NULL,
     ContinuedFromID nvarchar(50) NULL,
     DataDate datetime NULL,
@@ -2852,7 +2868,9 @@ CREATE TABLE DocumentsHeader (
     DischargeAttendingLastName nvarchar(255) NULL,
     DischargeAttendingNPI nvarchar(255) NULL,
     DischargeAttendingUserID nvarchar(50) NULL,
+    DocumentDate datetime NULL,
     DocumentID int NULL,
+    DocumentTime datetime NULL,
     InterfaceDocumentID int NULL,
     InterfaceStatus int NULL,
     PatientAdmissionID int NULL,
@@ -3022,14 +3040,24 @@ CREATE TABLE LabCodePanelDetail (
 CREATE TABLE LabData (
     LabDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PatientID int NULL,
+    AbnormalFlags nvarchar(255) NULL,
     Comments nvarchar(max) NULL,
     DateTimeReceived datetime NULL,
+    LabDate datetime NULL,
     LabDescr nvarchar(255) NULL,
     LabTable nvarchar(255) NULL,
+    LabTime datetime NULL,
     LabType nvarchar(255) NULL,
     MessageControlID nvarchar(50) NULL,
+    PerformingLabMnemonic nvarchar(255) NULL,
+    ReferenceRange nvarchar(255) NULL,
+    Result nvarchar(255) NULL,
+    ResultStatus nvarchar(255) NULL,
+    Reviewed nvarchar(255) NULL,
+    SessionNum nvarchar(255) NULL,
     SortOrder int NULL,
-    SpecType nvarchar(255) NULL
+    SpecType nvarchar(255) NULL,
+    Units nvarchar(255) NULL
 )
 
 CREATE TABLE LabDataComplete (
@@ -3074,6 +3102,27 @@ CREATE TABLE LabPanels (
 CREATE TABLE MonitorData (
     MonitorDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ObservationDateTime datetime NULL
+)
+
+CREATE TABLE tblEnicqInfant (
+    tblEnicqInfantID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    VONInfantID nvarchar(50) NULL,
+    CenterID nvarchar(50) NULL,
+    PatientLastName nvarchar(100) NULL,
+    PatientFirstName nvarchar(100) NULL,
+    MRN nvarchar(50) NULL,
+    DOB datetime NULL,
+    BWgt float NULL,
+    DelDie int NULL,
+    FDISP int NULL
+)
+
+CREATE TABLE tblExternalData (
+    tblExternalDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Created nvarchar(255) NULL,
+    Data nvarchar(max) NULL,
+    ID nvarchar(50) NULL,
+    ImportConnectionID int NULL
 )
 
 -- NeoData and dashboard
@@ -3287,9 +3336,13 @@ CREATE TABLE ListInfantProblems (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     BillingPriority nvarchar(255) NULL,
+    DateIdentified datetime NULL,
+    DateResolved datetime NULL,
     Description nvarchar(max) NULL,
     DiagnosisStatuscodeID nvarchar(50) NULL,
-    ProblemCodeID nvarchar(50) NULL
+    ProblemCodeID nvarchar(50) NULL,
+    TimeIdentified datetime NULL,
+    TimeResolved datetime NULL
 )
 
 CREATE TABLE ListInfantProcedures (
@@ -3315,7 +3368,8 @@ CREATE TABLE ListInfantProceduresWorking (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
-    DateStarted datetime NULL
+    DateStarted datetime NULL,
+    TimeStarted datetime NULL
 )
 
 CREATE TABLE ListInfantReferrals (
@@ -3353,6 +3407,7 @@ CREATE TABLE ListIntakes (
     CaloriesPerOunce float NULL,
     DataDate datetime NULL,
     DataTime datetime NULL,
+    Description nvarchar(max) NULL,
     DietID nvarchar(50) NULL,
     DonorMilkPercent float NULL,
     FatGramsPerDeciliter float NULL,
@@ -3433,9 +3488,11 @@ CREATE TABLE ListOutboundDocuments (
     AdmitID int NULL,
     PatientID int NULL,
     DocTypeId nvarchar(50) NULL,
+    DocumentDateTime datetime NULL,
     DocumentID int NULL,
     InterfaceStatus int NULL,
     MDMInterfaceState int NULL,
+    PrimarySignerUserID nvarchar(50) NULL,
     Revision int NULL
 )
 
@@ -3692,6 +3749,7 @@ CREATE TABLE Immunizations2 (
 
 CREATE TABLE InfantBloodScreenDetails (
     InfantBloodScreenDetailsID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
     BloodScreenCodeID nvarchar(50) NULL,
     InfantBloodScreenID int NULL
 )
@@ -3882,7 +3940,8 @@ CREATE TABLE NNMTemplateTest (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
-    DataDate datetime NULL
+    DataDate datetime NULL,
+    DataTime datetime NULL
 )
 
 CREATE TABLE PhysicalExam (
@@ -4360,7 +4419,6 @@ CREATE TABLE MedicationCodesGeneral (
     GenericName nvarchar(255) NULL,
     InfantMed bit NOT NULL DEFAULT 0,
     Medication nvarchar(255) NULL,
-    MedicationCodeID nvarchar(50) NULL,
     SortSequence int NULL
 )
 
@@ -4448,7 +4506,6 @@ CREATE TABLE ProblemCodes (
     ProblemCodeID nvarchar(50) NOT NULL PRIMARY KEY,
     AgeAllowedHighLimit float NULL,
     AgeAllowedLowLimit float NULL,
-    BillingPriority nvarchar(255) NULL,
     Description nvarchar(max) NULL,
     Diagnosis nvarchar(255) NULL,
     ICD10Code nvarchar(255) NULL,
@@ -4470,7 +4527,8 @@ CREATE TABLE ProcedureCodes (
     GeneralProcedureID nvarchar(50) NULL,
     ICD9Code nvarchar(255) NULL,
     InfantTreatment bit NOT NULL DEFAULT 0,
-    ProcedureType nvarchar(255) NULL
+    ProcedureType nvarchar(255) NULL,
+    VONSurgeryCode nvarchar(255) NULL
 )
 
 CREATE TABLE ProductionCodesGeneral (
@@ -4521,6 +4579,7 @@ CREATE TABLE SecurityAccessKeys (
 
 CREATE TABLE SpecialLabExamCodes (
     SpecialLabExamCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    IncludeOnNote nvarchar(max) NULL,
     ShowOnLabView nvarchar(255) NULL,
     SpecialExamID nvarchar(50) NULL,
     SpecialExamName nvarchar(255) NULL
@@ -4563,13 +4622,6 @@ CREATE TABLE SupportServices (
     Name nvarchar(255) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
-)
-
-CREATE TABLE tblExternalData (
-    tblExternalDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Created nvarchar(255) NULL,
-    Data nvarchar(max) NULL,
-    ID nvarchar(50) NULL
 )
 
 CREATE TABLE ToxScreenCodes (
