@@ -758,9 +758,7 @@ CREATE TABLE AdmissionDataForDate (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
-    AdmitDate datetime NULL,
     DataDate datetime NULL,
-    DoctorIDAdmit nvarchar(50) NULL,
     DoctorIDPrimary nvarchar(50) NULL,
     Residentid nvarchar(50) NULL
 )
@@ -829,23 +827,8 @@ CREATE TABLE DischargePlanMinutes (
 
 CREATE TABLE Fetuses (
     FetusID int NOT NULL PRIMARY KEY,
-    Active bit NOT NULL DEFAULT 1,
-    BloodRh nvarchar(255) NULL,
-    BloodType nvarchar(255) NULL,
-    CurrentFirstName nvarchar(255) NULL,
-    CurrentLastName nvarchar(255) NULL,
-    currentmiddlename nvarchar(255) NULL,
-    DateOFBirth datetime NULL,
-    maidenlastname nvarchar(255) NULL,
-    MedicalRecordNumber nvarchar(50) NULL,
     MembraneRuptureDate datetime NULL,
-    MembraneRuptureTime datetime NULL,
-    Mother nvarchar(255) NULL,
-    NumberUDF1 nvarchar(255) NULL,
-    NumberUDF2 nvarchar(255) NULL,
-    NumberUDF3 nvarchar(255) NULL,
-    NumberUDF4 nvarchar(255) NULL,
-    SSN nvarchar(255) NULL
+    MembraneRuptureTime datetime NULL
 )
 
 CREATE TABLE InfantAdmitResuscitations (
@@ -863,11 +846,21 @@ CREATE TABLE InfantAdmits (
     AdmitDate datetime NULL,
     AdmitTime datetime NULL,
     AdmitTypeID nvarchar(50) NULL,
+    BandNumber nvarchar(255) NULL,
+    Comments nvarchar(max) NULL,
+    CompletedByID nvarchar(50) NULL,
+    CompletionDate datetime NULL,
+    CompletionTime datetime NULL,
     DoctorIDAdmit nvarchar(50) NULL,
     DoctorIDPediatrician nvarchar(50) NULL,
     DoctorIDPrimary nvarchar(50) NULL,
     HospitalIDTransferedFrom nvarchar(50) NULL,
-    Weight float NULL
+    ReferredBy nvarchar(50) NULL,
+    RelTableName nvarchar(255) NULL,
+    ReminderIDFullfilled int NULL,
+    ResidentID nvarchar(50) NULL,
+    Weight float NULL,
+    WorkingWeight float NULL
 )
 
 CREATE TABLE InfantDepartmentStays (
@@ -896,7 +889,7 @@ CREATE TABLE InfantDischarges (
     DischargeTime datetime NULL,
     DoctorIDDischarge nvarchar(50) NULL,
     HospitalIDTransferedTo nvarchar(50) NULL,
-    TransLTCareProviderID nvarchar(50) NULL,
+    TransLTcareProviderID nvarchar(50) NULL,
     TransOtherAgencyID nvarchar(50) NULL
 )
 
@@ -928,7 +921,7 @@ CREATE TABLE InfantLiveBirths (
     OutOfTotalBirths int NULL,
     ParentsRequestedSSN nvarchar(255) NULL,
     PregnancyID int NULL,
-    SizeVsGestationalAge nvarchar(255) NULL,
+    SizeVSGestationalAge nvarchar(255) NULL,
     UltimateDeliveryMethod nvarchar(255) NULL
 )
 
@@ -966,8 +959,11 @@ CREATE TABLE Infants (
     AlsoKnownAs nvarchar(255) NULL,
     AlternateID nvarchar(50) NULL,
     AlternateIDLabel nvarchar(255) NULL,
+    APORSPrinted datetime NULL,
+    assignednurseid nvarchar(50) NULL,
     BloodRh nvarchar(255) NULL,
     BloodType nvarchar(255) NULL,
+    DataReviewSuccessfull datetime NULL,
     EligibleForAPORS bit NOT NULL DEFAULT 0,
     EligibleForISQC bit NOT NULL DEFAULT 0,
     EthnicID nvarchar(50) NULL,
@@ -975,12 +971,16 @@ CREATE TABLE Infants (
     FatherFirstName nvarchar(255) NULL,
     fatherhomephone nvarchar(255) NULL,
     FatherLastName nvarchar(255) NULL,
+    FetusID int NULL,
     FirstName nvarchar(255) NULL,
     Gender nvarchar(255) NULL,
     GenderCodeID nvarchar(50) NULL,
+    InfantClassUpdatedBy nvarchar(50) NULL,
+    InfantClassUpdatedOn datetime NULL,
     InfantLanguageID nvarchar(50) NULL,
     InsPlanIDPrimary nvarchar(50) NULL,
     InsPlanIDSecondary nvarchar(50) NULL,
+    ISQCPrinted datetime NULL,
     LastName nvarchar(255) NULL,
     MedicalRecordNumber nvarchar(50) NULL,
     MiddleName nvarchar(255) NULL,
@@ -992,7 +992,7 @@ CREATE TABLE Infants (
     O2MaxValueAnalysisDone bit NOT NULL DEFAULT 0,
     PregnancyID int NULL,
     raceid nvarchar(50) NULL,
-    referredby nvarchar(50) NULL,
+    ReferredBy nvarchar(50) NULL,
     ShowMonitorsInterface bit NOT NULL DEFAULT 0,
     SSN nvarchar(255) NULL,
     UpdatedBy nvarchar(50) NULL,
@@ -1053,16 +1053,14 @@ CREATE TABLE Mothers (
     MotherID int NOT NULL PRIMARY KEY,
     OrgID nvarchar(50) NULL,
     Active bit NOT NULL DEFAULT 1,
-    BloodRh nvarchar(255) NULL,
+    BloodRH nvarchar(255) NULL,
     BloodType nvarchar(255) NULL,
     CurrentFirstName nvarchar(255) NULL,
     CurrentLastName nvarchar(255) NULL,
-    currentmiddlename nvarchar(255) NULL,
+    CurrentMiddleName nvarchar(255) NULL,
     DateOfBirth datetime NULL,
     MaidenLastName nvarchar(255) NULL,
     MedicalRecordNumber nvarchar(50) NULL,
-    MembraneRuptureDate datetime NULL,
-    MembraneRuptureTime datetime NULL,
     Mother nvarchar(255) NULL,
     NumberUDF1 nvarchar(255) NULL,
     NumberUDF2 nvarchar(255) NULL,
@@ -1091,10 +1089,10 @@ CREATE TABLE Pregnancies (
     CareByLayMidwife nvarchar(255) NULL,
     DoctorIDPrimaryOB nvarchar(50) NULL,
     fatheralsoknownas nvarchar(255) NULL,
-    fatherfirstname nvarchar(255) NULL,
-    fatherlastname nvarchar(255) NULL,
+    FatherFirstName nvarchar(255) NULL,
+    FatherLastName nvarchar(255) NULL,
     fathermiddlename nvarchar(255) NULL,
-    feedingprefcode nvarchar(255) NULL,
+    FeedingPrefCode nvarchar(255) NULL,
     FirstBreastPumpDate datetime NULL,
     FirstBreastPumpTime datetime NULL,
     FullTerms int NULL,
@@ -1103,14 +1101,20 @@ CREATE TABLE Pregnancies (
     InternalFeedingPrefCode nvarchar(255) NULL,
     LastMenstrualPeriodDate datetime NULL,
     LivingChildren int NULL,
-    motheralsoknownas nvarchar(255) NULL,
+    MotherAlsoKnownAs nvarchar(255) NULL,
+    MotherFirstName nvarchar(255) NULL,
     MotherID int NULL,
-    mothermiddlename nvarchar(255) NULL,
+    MotherLastName nvarchar(255) NULL,
+    MotherMiddleName nvarchar(255) NULL,
     PlannedPlaceForAdoption nvarchar(255) NULL,
+    Pregnancies int NULL,
     PregnancyNumHere nvarchar(255) NULL,
     Prematures int NULL,
+    PrenatalCare bit NOT NULL DEFAULT 0,
     PrevPlacedForAdoption nvarchar(255) NULL,
+    PriorCsection bit NOT NULL DEFAULT 0,
     PriorHospitalizations nvarchar(255) NULL,
+    ReferredToNeonatolgistBy nvarchar(50) NULL,
     ReleasedForReporting nvarchar(255) NULL,
     TubalLigationDate datetime NULL,
     VBACPriorAttempt nvarchar(255) NULL
@@ -1126,13 +1130,16 @@ CREATE TABLE PregnancyComments (
 
 CREATE TABLE PregnancyDeliveryStatistics (
     PregnancyDeliveryStatisticID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DeliveredHere bit NOT NULL DEFAULT 0,
     doctorgroupiddelivering nvarchar(255) NULL,
     DoctorIDDelivering nvarchar(50) NULL,
     laborcompletetime datetime NULL,
     LaborOnsetDate datetime NULL,
     LaborOnsetTime datetime NULL,
     MotherAge int NULL,
-    PregnancyID int NULL
+    PregnancyID int NULL,
+    TriedVBAC bit NOT NULL DEFAULT 0,
+    UltimateDeliveryMethod nvarchar(255) NULL
 )
 
 CREATE TABLE PregnancyMotherDemog (
@@ -1539,14 +1546,9 @@ CREATE TABLE EventFlowsheets (
     OrgId nvarchar(50) NULL,
     PatientID int NULL,
     EventType nvarchar(255) NULL,
-    LastMovedToProductionBy nvarchar(50) NULL,
-    LastMovedToProductionOn datetime NULL,
     LinkedID nvarchar(50) NULL,
     StartDate datetime NULL,
-    StartTime datetime NULL,
-    TabID int NULL,
-    TableName nvarchar(255) NULL,
-    Type int NULL
+    StartTime datetime NULL
 )
 
 -- Nursing flowsheet: flowsheets, grid and tab definitions, vitals, IVs, intakes, outputs, O2 therapy, nursing codes, value ranges
@@ -2039,20 +2041,41 @@ CREATE TABLE NrsAssessments (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
+    Barcode nvarchar(255) NULL,
+    BarcodeVerified bit NOT NULL DEFAULT 0,
+    BPText nvarchar(max) NULL,
+    Caption nvarchar(255) NULL,
+    CopyForward bit NOT NULL DEFAULT 0,
     DataDate datetime NULL,
+    DataDateTime datetime NULL,
     DataTime datetime NULL,
+    DeliveryMode nvarchar(255) NULL,
+    DietID nvarchar(50) NULL,
     EntityDateTime datetime NULL,
     EntityID float NULL,
+    EntityIVIDUserAssigned nvarchar(255) NULL,
     EventFlowsheetID int NULL,
+    IDColumnName nvarchar(255) NULL,
+    InfantO2TherapyRunID int NULL,
     InternalGIAbdomen nvarchar(255) NULL,
     InternalIntBreakdownText nvarchar(max) NULL,
     InternalIntRashText nvarchar(max) NULL,
     IntHeadCirc float NULL,
     IntLength float NULL,
+    IVIDUserAssigned nvarchar(255) NULL,
     LongComments nvarchar(max) NULL,
+    LotNumber nvarchar(255) NULL,
+    LotNumber1 nvarchar(255) NULL,
+    LotNumber2 nvarchar(255) NULL,
+    MethodID nvarchar(50) NULL,
     MonitorAudit nvarchar(255) NULL,
+    NrsIVsID int NULL,
+    NrsNursingCaresID int NULL,
+    O2Mode nvarchar(255) NULL,
+    RequireCommentForRevision bit NOT NULL DEFAULT 0,
     Revised bit NOT NULL DEFAULT 0,
     Revision int NULL,
+    StartTime datetime NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
 )
@@ -2193,7 +2216,6 @@ CREATE TABLE NrsIVs (
     EntityID float NULL,
     EventFlowsheetID int NULL,
     Heparin float NULL,
-    HyperalBagNumber nvarchar(255) NULL,
     HyperalBagVolume float NULL,
     HyperalDextrosePct float NULL,
     HyperalHeparin float NULL,
@@ -2219,7 +2241,6 @@ CREATE TABLE NrsIVs (
     ResetBloodBalance nvarchar(255) NULL,
     Revised bit NOT NULL DEFAULT 0,
     Revision int NULL,
-    RingersSolution bit NOT NULL DEFAULT 0,
     SolutionDextrosePct float NULL,
     StartDate datetime NULL,
     StartTime datetime NULL,
@@ -2445,7 +2466,6 @@ CREATE TABLE O2DeliveryModes (
     UpdatedOn datetime NULL,
     IsVent bit NULL,
     ActiveDateHistory varchar(2000) NULL,
-    ColumnName nvarchar(255) NULL,
     IsCannula bit NOT NULL DEFAULT 0,
     IsCPAP bit NOT NULL DEFAULT 0,
     IsHood bit NOT NULL DEFAULT 0,
@@ -2461,7 +2481,6 @@ CREATE TABLE O2DeliveryModesDRAFT (
     UpdatedOn datetime NULL,
     IsVent bit NULL,
     ActiveDateHistory varchar(2000) NULL,
-    ColumnName nvarchar(255) NULL,
     IsCannula bit NOT NULL DEFAULT 0,
     IsCPAP bit NOT NULL DEFAULT 0,
     IsHood bit NOT NULL DEFAULT 0,
@@ -2474,14 +2493,6 @@ CREATE TABLE O2Relationships (
     SortOrder int NOT NULL,
     CurrentlyActive bit DEFAULT 1 NOT NULL,
     ActiveDateHistory varchar(2000) NULL,
-    Active bit NOT NULL DEFAULT 0,
-    Description nvarchar(max) NULL,
-    IsCannula bit NOT NULL DEFAULT 0,
-    IsCPAP bit NOT NULL DEFAULT 0,
-    IsHood bit NOT NULL DEFAULT 0,
-    IsVent bit NOT NULL DEFAULT 0,
-    O2DeliveryModeID nvarchar(255) NULL,
-    SortSequence int NULL,
     PRIMARY KEY (DeliveryMode, ColumnName)
 )
 
@@ -2491,14 +2502,6 @@ CREATE TABLE O2RelationshipsDRAFT (
     SortOrder int NOT NULL,
     CurrentlyActive bit DEFAULT 1 NOT NULL,
     ActiveDateHistory varchar(2000) NULL,
-    Active bit NOT NULL DEFAULT 0,
-    Description nvarchar(max) NULL,
-    IsCannula bit NOT NULL DEFAULT 0,
-    IsCPAP bit NOT NULL DEFAULT 0,
-    IsHood bit NOT NULL DEFAULT 0,
-    IsVent bit NOT NULL DEFAULT 0,
-    O2DeliveryModeID nvarchar(255) NULL,
-    SortSequence int NULL,
     PRIMARY KEY (DeliveryMode, ColumnName)
 )
 
@@ -2516,14 +2519,6 @@ CREATE TABLE RTRelationships (
     SortOrder int NOT NULL,
     CurrentlyActive bit DEFAULT 1 NOT NULL,
     ActiveDateHistory varchar(2000) NULL,
-    Active bit NOT NULL DEFAULT 0,
-    Description nvarchar(max) NULL,
-    IsCannula bit NOT NULL DEFAULT 0,
-    IsCPAP bit NOT NULL DEFAULT 0,
-    IsHood bit NOT NULL DEFAULT 0,
-    IsVent bit NOT NULL DEFAULT 0,
-    O2DeliveryModeID nvarchar(255) NULL,
-    SortSequence int NULL,
     PRIMARY KEY (DeliveryMode, ColumnName)
 )
 
@@ -2533,14 +2528,6 @@ CREATE TABLE RTRelationshipsDRAFT (
     SortOrder int NOT NULL,
     CurrentlyActive bit DEFAULT 1 NOT NULL,
     ActiveDateHistory varchar(2000) NULL,
-    Active bit NOT NULL DEFAULT 0,
-    Description nvarchar(max) NULL,
-    IsCannula bit NOT NULL DEFAULT 0,
-    IsCPAP bit NOT NULL DEFAULT 0,
-    IsHood bit NOT NULL DEFAULT 0,
-    IsVent bit NOT NULL DEFAULT 0,
-    O2DeliveryModeID nvarchar(255) NULL,
-    SortSequence int NULL,
     PRIMARY KEY (DeliveryMode, ColumnName)
 )
 
@@ -3631,7 +3618,10 @@ CREATE TABLE CTScans (
     PatientID int NULL,
     DataDate datetime NULL,
     DataTime datetime NULL,
+    ExamType nvarchar(255) NULL,
     LeftResult nvarchar(255) NULL,
+    NextExamIn int NULL,
+    NextExamUOM nvarchar(255) NULL,
     PVL bit NOT NULL DEFAULT 0,
     RightResult nvarchar(255) NULL
 )
@@ -3720,7 +3710,7 @@ CREATE TABLE HearingTest (
 
 CREATE TABLE Images (
     ImageID int NOT NULL PRIMARY KEY,
-    orgid nvarchar(50) NULL,
+    OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
     DataTime datetime NULL,
@@ -3802,7 +3792,6 @@ CREATE TABLE InfantProblems (
     Status nvarchar(255) NULL,
     TimeIdentified datetime NULL,
     TimeResolved datetime NULL,
-    VONCongenInfCode nvarchar(255) NULL,
     YesNoField1 nvarchar(255) NULL,
     YesNoField2 nvarchar(255) NULL,
     YesNoField3 nvarchar(255) NULL
@@ -3941,7 +3930,9 @@ CREATE TABLE NNMTemplateTest (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL
+    DataTime datetime NULL,
+    NextExamIn int NULL,
+    NextExamUOM nvarchar(255) NULL
 )
 
 CREATE TABLE PhysicalExam (
@@ -4393,32 +4384,22 @@ CREATE TABLE MedicationAllergySeverityList (
 
 CREATE TABLE MedicationCodes (
     MedicationCodeID nvarchar(50) NOT NULL PRIMARY KEY,
-    Active bit NOT NULL DEFAULT 1,
     BrandName nvarchar(255) NULL,
-    Code nvarchar(255) NULL,
-    CodeDescription nvarchar(max) NULL,
-    DeleteNotAllowed bit NOT NULL DEFAULT 0,
-    Description nvarchar(max) NULL,
     DispenseUOMID nvarchar(50) NULL,
     DoseFormID nvarchar(50) NULL,
     GeneralMedicationID nvarchar(50) NULL,
     GenericName nvarchar(255) NULL,
     InfantMed bit NOT NULL DEFAULT 0,
     Medication nvarchar(255) NULL,
-    SortSequence int NULL,
     StrengthUOMID nvarchar(50) NULL
 )
 
 CREATE TABLE MedicationCodesGeneral (
     Code int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
-    BrandName nvarchar(255) NULL,
     CodeDescription nvarchar(max) NULL,
     DeleteNotAllowed bit NOT NULL DEFAULT 0,
     Description nvarchar(max) NULL,
-    GenericName nvarchar(255) NULL,
-    InfantMed bit NOT NULL DEFAULT 0,
-    Medication nvarchar(255) NULL,
     SortSequence int NULL
 )
 
@@ -4511,12 +4492,8 @@ CREATE TABLE ProblemCodes (
     ICD10Code nvarchar(255) NULL,
     ICD9Code nvarchar(255) NULL,
     SNOMED nvarchar(255) NULL,
-    Status nvarchar(255) NULL,
     VONBirthDefectCode nvarchar(255) NULL,
-    VONCongenInfCode nvarchar(255) NULL,
-    YesNoField1 nvarchar(255) NULL,
-    YesNoField2 nvarchar(255) NULL,
-    YesNoField3 nvarchar(255) NULL
+    VONCongenInfCode nvarchar(255) NULL
 )
 
 CREATE TABLE ProcedureCodes (
@@ -4633,9 +4610,6 @@ CREATE TABLE ToxScreenCodes (
 
 CREATE TABLE UserPreferences (
     UserPreferenceID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    LineText nvarchar(max) NULL,
-    NoteMiscLineID nvarchar(50) NULL,
-    NoteMiscLineType nvarchar(255) NULL,
     UserID nvarchar(50) NULL
 )
 
