@@ -769,9 +769,9 @@ CREATE TABLE AdmitData (
     orgid nvarchar(50) NULL,
     PatientID int NULL,
     AdmitDate datetime NULL,
-    AdmitTime datetime NULL,
+    AdmitTime varchar(11) NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     GeneralComments nvarchar(max) NULL
 )
 
@@ -822,13 +822,13 @@ CREATE TABLE DischargePlanMinutes (
     orgid nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL
+    DataTime varchar(11) NULL
 )
 
 CREATE TABLE Fetuses (
     FetusID int NOT NULL PRIMARY KEY,
     MembraneRuptureDate datetime NULL,
-    MembraneRuptureTime datetime NULL
+    MembraneRuptureTime varchar(11) NULL
 )
 
 CREATE TABLE InfantAdmitResuscitations (
@@ -844,13 +844,13 @@ CREATE TABLE InfantAdmits (
     PatientID int NULL,
     AccountNumber nvarchar(50) NULL,
     AdmitDate datetime NULL,
-    AdmitTime datetime NULL,
+    AdmitTime varchar(11) NULL,
     AdmitTypeID nvarchar(50) NULL,
     BandNumber nvarchar(255) NULL,
     Comments nvarchar(max) NULL,
     CompletedByID nvarchar(50) NULL,
     CompletionDate datetime NULL,
-    CompletionTime datetime NULL,
+    CompletionTime varchar(11) NULL,
     DoctorIDAdmit nvarchar(50) NULL,
     DoctorIDPediatrician nvarchar(50) NULL,
     DoctorIDPrimary nvarchar(50) NULL,
@@ -871,8 +871,8 @@ CREATE TABLE InfantDepartmentStays (
     DateEnded datetime NULL,
     DateStarted datetime NULL,
     DepartmentID nvarchar(50) NULL,
-    TimeEnded datetime NULL,
-    TimeStarted datetime NULL
+    TimeEnded varchar(11) NULL,
+    TimeStarted varchar(11) NULL
 )
 
 CREATE TABLE InfantDischarges (
@@ -886,7 +886,7 @@ CREATE TABLE InfantDischarges (
     DischargeDate datetime NULL,
     DischargeDispositionCodeID nvarchar(50) NULL,
     DischargedToDeptID nvarchar(50) NULL,
-    DischargeTime datetime NULL,
+    DischargeTime varchar(11) NULL,
     DoctorIDDischarge nvarchar(50) NULL,
     HospitalIDTransferedTo nvarchar(50) NULL,
     TransLTcareProviderID nvarchar(50) NULL,
@@ -906,7 +906,7 @@ CREATE TABLE InfantLiveBirths (
     BasisOfGestationalAge nvarchar(255) NULL,
     Birthdate datetime NULL,
     BirthOrder int NULL,
-    BirthTime datetime NULL,
+    BirthTime varchar(11) NULL,
     BirthWeight float NULL,
     ChestGirth float NULL,
     CordVesselsCount float NULL,
@@ -940,7 +940,7 @@ CREATE TABLE InfantReferrals (
     ApptDate datetime NULL,
     ApptKept nvarchar(255) NULL,
     ApptMade bit NOT NULL DEFAULT 0,
-    ApptTime datetime NULL,
+    ApptTime varchar(11) NULL,
     DoctorID nvarchar(50) NULL,
     LongTermProviderID nvarchar(50) NULL,
     ReferenceID int NULL,
@@ -1044,7 +1044,7 @@ CREATE TABLE LocationsHistory (
     CurrentLocation1ID nvarchar(50) NULL,
     CurrentLocation2ID nvarchar(50) NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     Location1Label nvarchar(255) NULL,
     Location2Label nvarchar(255) NULL
 )
@@ -1094,7 +1094,7 @@ CREATE TABLE Pregnancies (
     fathermiddlename nvarchar(255) NULL,
     FeedingPrefCode nvarchar(255) NULL,
     FirstBreastPumpDate datetime NULL,
-    FirstBreastPumpTime datetime NULL,
+    FirstBreastPumpTime varchar(11) NULL,
     FullTerms int NULL,
     HistoryOfLostCustody nvarchar(255) NULL,
     InterestedInVBAC nvarchar(255) NULL,
@@ -1135,7 +1135,7 @@ CREATE TABLE PregnancyDeliveryStatistics (
     DoctorIDDelivering nvarchar(50) NULL,
     laborcompletetime datetime NULL,
     LaborOnsetDate datetime NULL,
-    LaborOnsetTime datetime NULL,
+    LaborOnsetTime varchar(11) NULL,
     MotherAge int NULL,
     PregnancyID int NULL,
     TriedVBAC bit NOT NULL DEFAULT 0,
@@ -1189,7 +1189,7 @@ CREATE TABLE ConsultComments (
     Comments nvarchar(max) NULL,
     ConsultType nvarchar(255) NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     Image nvarchar(255) NULL,
     PerformedBy nvarchar(50) NULL,
     UpdatedBy nvarchar(50) NULL,
@@ -1203,7 +1203,7 @@ CREATE TABLE GeneralComments (
     PatientID int NULL,
     CommentsByStaffID nvarchar(50) NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL
+    DataTime varchar(11) NULL
 )
 
 CREATE TABLE NoteCommentGroupDetails (
@@ -1325,7 +1325,7 @@ CREATE TABLE PatientNotes (
     CreatedForUserID nvarchar(50) NULL,
     CreationDate datetime NULL,
     CreationDateTime datetime NULL,
-    CreationTime datetime NULL,
+    CreationTime varchar(11) NULL,
     CurrAttendingFirstName nvarchar(255) NULL,
     CurrAttendingLastName nvarchar(255) NULL,
     DailyID int NULL,
@@ -1344,7 +1344,7 @@ CREATE TABLE PatientNotes (
     NoteDate datetime NULL,
     NoteDateTime datetime NULL,
     NoteStatus int NULL,
-    NoteTime datetime NULL,
+    NoteTime varchar(11) NULL,
     NoteType nvarchar(255) NULL,
     NoteTypeID nvarchar(50) NULL,
     PatientFirstName nvarchar(255) NULL,
@@ -1367,7 +1367,7 @@ CREATE TABLE ProcedureComments (
     Comment nvarchar(max) NULL,
     CommentsByStaffID nvarchar(50) NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     InfantProcedureID int NULL
 )
 
@@ -1417,7 +1417,7 @@ CREATE TABLE Reminders (
     PatientID int NULL,
     Comments nvarchar(max) NULL,
     CompletionDate datetime NULL,
-    CompletionTime datetime NULL,
+    CompletionTime varchar(11) NULL,
     DischargePlanningTask bit NOT NULL DEFAULT 0,
     GeneratingRule nvarchar(255) NULL,
     GeneratingRuleID int NULL,
@@ -1515,12 +1515,12 @@ CREATE TABLE Tasks (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     DescriptionDateTime datetime NULL,
     EnableStartDateTime datetime NULL,
     PerformedByID nvarchar(50) NULL,
     StartDate datetime NULL,
-    StartTime datetime NULL,
+    StartTime varchar(11) NULL,
     TaskCodeID nvarchar(50) NULL,
     TaskDescription nvarchar(max) NULL,
     TaskType nvarchar(255) NULL
@@ -1548,7 +1548,7 @@ CREATE TABLE EventFlowsheets (
     EventType nvarchar(255) NULL,
     LinkedID nvarchar(50) NULL,
     StartDate datetime NULL,
-    StartTime datetime NULL
+    StartTime varchar(11) NULL
 )
 
 -- Nursing flowsheet: flowsheets, grid and tab definitions, vitals, IVs, intakes, outputs, O2 therapy, nursing codes, value ranges
@@ -1737,7 +1737,7 @@ CREATE TABLE FluidNutrition (
     BreastMilkRoute nvarchar(255) NULL,
     BreastMilkStrength nvarchar(255) NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     FormulaDayVolume float NULL,
     FormulaFeedingVolume float NULL,
     FormulaFrequency nvarchar(255) NULL,
@@ -1753,7 +1753,7 @@ CREATE TABLE FluidTargets (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     MlPerHour float NULL,
     MlPerKgPerDay float NULL
 )
@@ -1830,8 +1830,8 @@ CREATE TABLE InfantLines (
     DateStarted datetime NULL,
     DateStopped datetime NULL,
     linetypeid int NULL,
-    TimeStarted datetime NULL,
-    TimeStopped datetime NULL
+    TimeStarted varchar(11) NULL,
+    TimeStopped varchar(11) NULL
 )
 
 CREATE TABLE InfantO2TherapyRunDetails (
@@ -1843,7 +1843,7 @@ CREATE TABLE InfantO2TherapyRunDetails (
     AnteriorApicalRight nvarchar(255) NULL,
     AnteriorBasalLeft nvarchar(255) NULL,
     AnteriorBasalRight nvarchar(255) NULL,
-    ApneaTime datetime NULL,
+    ApneaTime float NULL,
     BagPresent nvarchar(255) NULL,
     ByBagMask nvarchar(255) NULL,
     CircuitChangeDate datetime NULL,
@@ -1852,7 +1852,7 @@ CREATE TABLE InfantO2TherapyRunDetails (
     CPAPNasalProngsLength nvarchar(255) NULL,
     DataDate datetime NULL,
     DataDateTime datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     DeliveryMode nvarchar(255) NULL,
     EDICatheter nvarchar(255) NULL,
     EdiCatheterLocation nvarchar(255) NULL,
@@ -1863,7 +1863,7 @@ CREATE TABLE InfantO2TherapyRunDetails (
     ETtubeRetaped bit NOT NULL DEFAULT 0,
     ETtubeRetapeReasonID nvarchar(50) NULL,
     EventFlowsheetID int NULL,
-    ExpiratoryTime datetime NULL,
+    ExpiratoryTime float NULL,
     FiO2Analyzed nvarchar(255) NULL,
     FiO2Calibration nvarchar(255) NULL,
     FiO2High nvarchar(255) NULL,
@@ -1961,12 +1961,12 @@ CREATE TABLE InfantO2TherapyRuns (
     PatientID int NULL,
     DeliveryMode nvarchar(255) NULL,
     EndDate datetime NULL,
-    EndTime datetime NULL,
+    EndTime varchar(11) NULL,
     NitricOxide nvarchar(255) NULL,
     PATIENTIDS nvarchar(255) NULL,
     RunComplete bit NOT NULL DEFAULT 0,
     StartDate datetime NULL,
-    StartTime datetime NULL
+    StartTime varchar(11) NULL
 )
 
 CREATE TABLE IVDetailsTemplate (
@@ -1996,7 +1996,7 @@ CREATE TABLE NrsABs (
     Activity nvarchar(255) NULL,
     Color nvarchar(255) NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     EntityDateTime datetime NULL,
     EntityID float NULL,
     EntryType nvarchar(255) NULL,
@@ -2024,7 +2024,7 @@ CREATE TABLE NrsAssessCVResps (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     EntityDateTime datetime NULL,
     EntityID float NULL,
     EventFlowsheetID int NULL,
@@ -2048,7 +2048,7 @@ CREATE TABLE NrsAssessments (
     CopyForward bit NOT NULL DEFAULT 0,
     DataDate datetime NULL,
     DataDateTime datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     DeliveryMode nvarchar(255) NULL,
     DietID nvarchar(50) NULL,
     EntityDateTime datetime NULL,
@@ -2087,7 +2087,7 @@ CREATE TABLE NrsBloodGases (
     PatientID int NULL,
     Bedside nvarchar(255) NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     O2 float NULL,
     Ph float NULL,
     Revised bit NOT NULL DEFAULT 0,
@@ -2101,7 +2101,7 @@ CREATE TABLE NrsEnvironments (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     EntityDateTime datetime NULL,
     EntityID float NULL,
     EventFlowsheetID int NULL,
@@ -2131,7 +2131,7 @@ CREATE TABLE NrsIntakes (
     CalciumMgPerDeciliter nvarchar(255) NULL,
     caloriesperounce float NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     Diet nvarchar(255) NULL,
     DietID nvarchar(50) NULL,
     EntityDateTime datetime NULL,
@@ -2167,7 +2167,7 @@ CREATE TABLE NrsIVEntries (
     ContinuedFromID nvarchar(50) NULL,
     DataDate datetime NULL,
     DataDateTime datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     EntityDateTime datetime NULL,
     EntityID float NULL,
     EventFlowsheetID int NULL,
@@ -2183,9 +2183,9 @@ CREATE TABLE NrsIVEntries (
     Site nvarchar(255) NULL,
     SiteCheck nvarchar(255) NULL,
     StartDate datetime NULL,
-    StartTime datetime NULL,
+    StartTime varchar(11) NULL,
     StopDate datetime NULL,
-    StopTime datetime NULL,
+    StopTime varchar(11) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
 )
@@ -2243,9 +2243,9 @@ CREATE TABLE NrsIVs (
     Revision int NULL,
     SolutionDextrosePct float NULL,
     StartDate datetime NULL,
-    StartTime datetime NULL,
+    StartTime varchar(11) NULL,
     StopDate datetime NULL,
-    StopTime datetime NULL,
+    StopTime varchar(11) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
 )
@@ -2256,7 +2256,7 @@ CREATE TABLE NrsMonitors (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     EntityDateTime datetime NULL,
     EntityID float NULL,
     EventFlowsheetID int NULL,
@@ -2274,7 +2274,7 @@ CREATE TABLE NrsNursingCares (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     EntityDateTime datetime NULL,
     EntityID float NULL,
     EventFlowsheetID int NULL,
@@ -2293,7 +2293,7 @@ CREATE TABLE NrsOutputs (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     EntityDateTime datetime NULL,
     EntityID float NULL,
     EventFlowsheetID int NULL,
@@ -2316,7 +2316,7 @@ CREATE TABLE NrsParentCares (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     EntityDateTime datetime NULL,
     EntityID float NULL,
     EventFlowsheetID int NULL,
@@ -2346,7 +2346,7 @@ CREATE TABLE NrsVitals (
     ConchaTempBed float NULL,
     DataDate datetime NULL,
     DataDateTime datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     EntityDateTime datetime NULL,
     EntityID float NULL,
     EventFlowsheetID int NULL,
@@ -2390,7 +2390,7 @@ CREATE TABLE NrsVitals1 (
     CuffSiteID nvarchar(50) NULL,
     CuffSyst int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     EntityDateTime datetime NULL,
     EntityID float NULL,
     EventFlowsheetID int NULL,
@@ -2508,7 +2508,7 @@ CREATE TABLE O2RelationshipsDRAFT (
 CREATE TABLE RTEntries (
     RTEntryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     Migrated nvarchar(255) NULL,
     Revision int NULL
 )
@@ -2576,7 +2576,7 @@ CREATE TABLE Transfusions (
     PatientID int NULL,
     BloodProduct nvarchar(255) NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL
+    DataTime varchar(11) NULL
 )
 
 CREATE TABLE ValueRanges (
@@ -2610,7 +2610,7 @@ CREATE TABLE Vitals (
     BPdiast float NULL,
     BPsyst float NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     HeadCirc float NULL,
     HeartRate float NULL,
     Length float NULL,
@@ -2857,7 +2857,7 @@ CREATE TABLE DocumentsHeader (
     DischargeAttendingUserID nvarchar(50) NULL,
     DocumentDate datetime NULL,
     DocumentID int NULL,
-    DocumentTime datetime NULL,
+    DocumentTime varchar(11) NULL,
     InterfaceDocumentID int NULL,
     InterfaceStatus int NULL,
     PatientAdmissionID int NULL,
@@ -3033,7 +3033,7 @@ CREATE TABLE LabData (
     LabDate datetime NULL,
     LabDescr nvarchar(255) NULL,
     LabTable nvarchar(255) NULL,
-    LabTime datetime NULL,
+    LabTime varchar(11) NULL,
     LabType nvarchar(255) NULL,
     MessageControlID nvarchar(50) NULL,
     PerformingLabMnemonic nvarchar(255) NULL,
@@ -3051,7 +3051,7 @@ CREATE TABLE LabDataComplete (
     LabDataCompleteID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PatientID int NULL,
     LabDate datetime NULL,
-    LabTime datetime NULL,
+    LabTime varchar(11) NULL,
     SessionNum nvarchar(255) NULL,
     SpecType nvarchar(255) NULL
 )
@@ -3209,7 +3209,7 @@ CREATE TABLE ListBloodGasesActive (
     BaseValue float NULL,
     CO2 float NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     HCO3 float NULL,
     O2 float NULL,
     Ph float NULL,
@@ -3259,7 +3259,7 @@ CREATE TABLE ListInfantDepartmentStays (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     AdmitDate datetime NULL,
-    AdmitTime datetime NULL,
+    AdmitTime varchar(11) NULL,
     DateEnded datetime NULL,
     DateStarted datetime NULL,
     DepartmentID nvarchar(50) NULL,
@@ -3267,8 +3267,8 @@ CREATE TABLE ListInfantDepartmentStays (
     FirstName nvarchar(255) NULL,
     LastName nvarchar(255) NULL,
     OurService nvarchar(255) NULL,
-    TimeEnded datetime NULL,
-    TimeStarted datetime NULL
+    TimeEnded varchar(11) NULL,
+    TimeStarted varchar(11) NULL
 )
 
 CREATE TABLE ListInfantDischargeDetail (
@@ -3283,9 +3283,9 @@ CREATE TABLE ListInfantHospitalStays (
     PatientID int NULL,
     AdmitDate datetime NULL,
     AdmitDateTime datetime NULL,
-    AdmitTime datetime NULL,
+    AdmitTime varchar(11) NULL,
     DischargeDate datetime NULL,
-    DischargeTime datetime NULL
+    DischargeTime varchar(11) NULL
 )
 
 CREATE TABLE ListInfantMedicationsOrdered (
@@ -3328,8 +3328,8 @@ CREATE TABLE ListInfantProblems (
     Description nvarchar(max) NULL,
     DiagnosisStatuscodeID nvarchar(50) NULL,
     ProblemCodeID nvarchar(50) NULL,
-    TimeIdentified datetime NULL,
-    TimeResolved datetime NULL
+    TimeIdentified varchar(11) NULL,
+    TimeResolved varchar(11) NULL
 )
 
 CREATE TABLE ListInfantProcedures (
@@ -3346,8 +3346,8 @@ CREATE TABLE ListInfantProcedures (
     ProcedureOrder nvarchar(255) NULL,
     ProcedureType nvarchar(255) NULL,
     ProcVerifiedByStaffID nvarchar(50) NULL,
-    TimeEnded datetime NULL,
-    TimeStarted datetime NULL
+    TimeEnded varchar(11) NULL,
+    TimeStarted varchar(11) NULL
 )
 
 CREATE TABLE ListInfantProceduresWorking (
@@ -3356,7 +3356,7 @@ CREATE TABLE ListInfantProceduresWorking (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DateStarted datetime NULL,
-    TimeStarted datetime NULL
+    TimeStarted varchar(11) NULL
 )
 
 CREATE TABLE ListInfantReferrals (
@@ -3365,7 +3365,7 @@ CREATE TABLE ListInfantReferrals (
     orgid nvarchar(50) NULL,
     PatientID int NULL,
     ApptDate datetime NULL,
-    ApptTime datetime NULL,
+    ApptTime varchar(11) NULL,
     DoctorID nvarchar(50) NULL,
     DoctorName nvarchar(255) NULL,
     InfantReferralID int NULL,
@@ -3393,7 +3393,7 @@ CREATE TABLE ListIntakes (
     BreastMinutes float NULL,
     CaloriesPerOunce float NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     Description nvarchar(max) NULL,
     DietID nvarchar(50) NULL,
     DonorMilkPercent float NULL,
@@ -3456,8 +3456,8 @@ CREATE TABLE ListNrsInfantMedications (
     DateStarted datetime NULL,
     MedicationGivenID int NULL,
     OrderedDate datetime NULL,
-    OrderedTime datetime NULL,
-    TimeStarted datetime NULL
+    OrderedTime varchar(11) NULL,
+    TimeStarted varchar(11) NULL
 )
 
 CREATE TABLE ListNrsIVMedications (
@@ -3508,11 +3508,11 @@ CREATE TABLE ListPatientNotes (
     PatientID int NULL,
     CreatedFor nvarchar(255) NULL,
     NoteDate datetime NULL,
-    NoteTime datetime NULL,
+    NoteTime varchar(11) NULL,
     NoteTypeDescription nvarchar(max) NULL,
     Revised bit NOT NULL DEFAULT 0,
     SignedDate datetime NULL,
-    SignedTime datetime NULL
+    SignedTime varchar(11) NULL
 )
 
 CREATE TABLE ListReminders (
@@ -3542,7 +3542,7 @@ CREATE TABLE ABs (
     orgid nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    datatime datetime NULL,
+    datatime varchar(11) NULL,
     SignificantEvents float NULL
 )
 
@@ -3552,7 +3552,7 @@ CREATE TABLE Bili (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     Direct float NULL,
     PhotoTherapyAtAllToday nvarchar(255) NULL,
     RiskID nvarchar(50) NULL,
@@ -3567,7 +3567,7 @@ CREATE TABLE BloodCulture (
     PatientID int NULL,
     BloodTaken float NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     LabText nvarchar(max) NULL,
     Result nvarchar(255) NULL,
     ResultSummary nvarchar(max) NULL,
@@ -3588,7 +3588,7 @@ CREATE TABLE BloodDraw (
     BloodTaken float NULL,
     Comments nvarchar(max) NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     DrawReasonID nvarchar(50) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
@@ -3603,7 +3603,7 @@ CREATE TABLE CBC (
     base float NULL,
     Bedside nvarchar(255) NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     eosino float NULL,
     lymphs float NULL,
     meta float NULL,
@@ -3617,7 +3617,7 @@ CREATE TABLE CTScans (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     ExamType nvarchar(255) NULL,
     LeftResult nvarchar(255) NULL,
     NextExamIn int NULL,
@@ -3632,7 +3632,7 @@ CREATE TABLE DrugScreen (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     ResultSummary nvarchar(max) NULL,
     Source nvarchar(255) NULL
 )
@@ -3649,7 +3649,7 @@ CREATE TABLE EyeExam (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     LDetailsAbnormal nvarchar(255) NULL,
     LDetailsNormal nvarchar(255) NULL,
     LeftStage nvarchar(255) NULL,
@@ -3678,7 +3678,7 @@ CREATE TABLE HeadUltrasound (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     LeftHydrocephalus bit NOT NULL DEFAULT 0,
     LeftResult nvarchar(255) NULL,
     LeftSidePVLCaudothalamic bit NOT NULL DEFAULT 0,
@@ -3703,7 +3703,7 @@ CREATE TABLE HearingTest (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     NextExamIn int NULL,
     NextExamUOM nvarchar(255) NULL
 )
@@ -3713,7 +3713,7 @@ CREATE TABLE Images (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     Description nvarchar(max) NULL,
     FileName nvarchar(255) NULL,
     UpdatedBy nvarchar(50) NULL,
@@ -3727,7 +3727,7 @@ CREATE TABLE Immunizations2 (
     Amount float NULL,
     CVXCode nvarchar(255) NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     ImmunizationCodeID nvarchar(50) NULL,
     LotNumber nvarchar(255) NULL,
     ManufacturerCode nvarchar(255) NULL,
@@ -3756,7 +3756,7 @@ CREATE TABLE InfantBloodScreens (
     ScreenAtOtherHospitalID nvarchar(50) NULL,
     ScreenAtOurHospitalOutsideNICU bit NOT NULL DEFAULT 0,
     SpecimanDate datetime NULL,
-    SpecimanTime datetime NULL
+    SpecimanTime varchar(11) NULL
 )
 
 CREATE TABLE InfantMedications (
@@ -3772,9 +3772,9 @@ CREATE TABLE InfantMedications (
     MedicationFrequencyID nvarchar(50) NULL,
     MedicationRouteID nvarchar(50) NULL,
     OrderedDate datetime NULL,
-    OrderedTime datetime NULL,
+    OrderedTime varchar(11) NULL,
     PlannedDays int NULL,
-    TimeStarted datetime NULL,
+    TimeStarted varchar(11) NULL,
     UnitOfMeasureID nvarchar(50) NULL
 )
 
@@ -3790,8 +3790,8 @@ CREATE TABLE InfantProblems (
     ProblemCodeID nvarchar(50) NULL,
     StageOrGrade int NULL,
     Status nvarchar(255) NULL,
-    TimeIdentified datetime NULL,
-    TimeResolved datetime NULL,
+    TimeIdentified varchar(11) NULL,
+    TimeResolved varchar(11) NULL,
     YesNoField1 nvarchar(255) NULL,
     YesNoField2 nvarchar(255) NULL,
     YesNoField3 nvarchar(255) NULL
@@ -3819,8 +3819,8 @@ CREATE TABLE InfantProcedures (
     ProcVerifyMethodID int NULL,
     ReasonForDiagnosisCodeID int NULL,
     ReminderIDFullfilled int NULL,
-    TimeEnded datetime NULL,
-    TimeStarted datetime NULL,
+    TimeEnded varchar(11) NULL,
+    TimeStarted varchar(11) NULL,
     YesNoField1 nvarchar(255) NULL,
     YesNoField2 nvarchar(255) NULL,
     YesNoField3 nvarchar(255) NULL
@@ -3833,14 +3833,14 @@ CREATE TABLE InformationEvents (
     PatientID int NULL,
     AmendmentText nvarchar(max) NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     EventDetail nvarchar(255) NULL,
     EventID nvarchar(50) NULL,
     RequestedBy nvarchar(50) NULL,
     Status nvarchar(255) NULL,
     StatusDeterminedBy nvarchar(50) NULL,
     StatusDeterminedDate datetime NULL,
-    StatusDeterminedTime datetime NULL,
+    StatusDeterminedTime varchar(11) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
 )
@@ -3851,9 +3851,9 @@ CREATE TABLE LFTs (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     Date datetime NULL,
-    Time datetime NULL
+    Time varchar(11) NULL
 )
 
 CREATE TABLE MedicationAllergies (
@@ -3873,7 +3873,7 @@ CREATE TABLE MedLevel (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     ValueSummary nvarchar(max) NULL
 )
 
@@ -3892,7 +3892,7 @@ CREATE TABLE NasalCulture (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     LabText nvarchar(max) NULL,
     Result nvarchar(255) NULL,
     ResultSummary nvarchar(max) NULL
@@ -3910,7 +3910,7 @@ CREATE TABLE NeoProfile (
     PatientID int NULL,
     Bedside nvarchar(255) NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     Glucose float NULL,
     InternalGlucoseMethodID nvarchar(50) NULL,
     Na float NULL
@@ -3921,7 +3921,7 @@ CREATE TABLE NewBallard (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL
+    DataTime varchar(11) NULL
 )
 
 CREATE TABLE NNMTemplateTest (
@@ -3930,7 +3930,7 @@ CREATE TABLE NNMTemplateTest (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     NextExamIn int NULL,
     NextExamUOM nvarchar(255) NULL
 )
@@ -3946,7 +3946,7 @@ CREATE TABLE PhysicalExam (
     Comments nvarchar(max) NULL,
     Cry nvarchar(255) NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     Ears nvarchar(255) NULL,
     Extremities nvarchar(255) NULL,
     Eyes nvarchar(255) NULL,
@@ -3974,7 +3974,7 @@ CREATE TABLE SpecialExam (
     PatientID int NULL,
     Comments nvarchar(max) NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     LabName nvarchar(255) NULL,
     Normal bit NOT NULL DEFAULT 0,
     Positive bit NOT NULL DEFAULT 0,
@@ -3987,7 +3987,7 @@ CREATE TABLE SpinalFluidCulture (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     LabText nvarchar(max) NULL,
     Result nvarchar(255) NULL
 )
@@ -4004,7 +4004,7 @@ CREATE TABLE TrachealAspirateCulture (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     LabText nvarchar(max) NULL,
     Result nvarchar(255) NULL,
     ResultSummary nvarchar(max) NULL
@@ -4022,7 +4022,7 @@ CREATE TABLE Urinalysis (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL
+    DataTime varchar(11) NULL
 )
 
 CREATE TABLE UrineCulture (
@@ -4031,7 +4031,7 @@ CREATE TABLE UrineCulture (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     LabText nvarchar(max) NULL,
     Method nvarchar(255) NULL,
     Result nvarchar(255) NULL,
