@@ -1228,7 +1228,11 @@ CREATE TABLE NoteComments (
     Comment nvarchar(max) NULL,
     CommentType nvarchar(255) NULL,
     CommentTypeDefault nvarchar(255) NULL,
+    DischargeComment int NULL,
     SortSeq float NULL,
+    TypicallyPlanComment nvarchar(max) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
     UserID nvarchar(50) NULL
 )
 
@@ -1236,6 +1240,7 @@ CREATE TABLE NoteLineCodes (
     NoteLineCodeid nvarchar(50) NOT NULL PRIMARY KEY,
     ClinicalDataRetrieved bit NOT NULL DEFAULT 0,
     GeneralTaskDataRetrieved nvarchar(255) NULL,
+    HelpDescription nvarchar(max) NULL,
     NoteLineDescription nvarchar(max) NULL,
     Sortseq float NULL
 )
@@ -1407,7 +1412,8 @@ CREATE TABLE PatientResources (
     OrgID nvarchar(50) NULL,
     FilePath nvarchar(255) NULL,
     PatientResourceRuleID int NULL,
-    ResourceDescription nvarchar(max) NULL
+    ResourceDescription nvarchar(max) NULL,
+    ResourceFilePath nvarchar(255) NULL
 )
 
 CREATE TABLE Reminders (
@@ -1486,44 +1492,83 @@ CREATE TABLE TaskCodeOutlines (
 CREATE TABLE TaskCodes (
     TaskCodeID nvarchar(50) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
+    AllowAfterDischarge bit NOT NULL DEFAULT 0,
     AssociatedFlowsheetField nvarchar(255) NULL,
     DischargePlanningTask bit NOT NULL DEFAULT 0,
+    EnableStartDateTime bit NOT NULL DEFAULT 0,
+    EventFlowsheetEnable bit NOT NULL DEFAULT 0,
+    IncludeOnScoreSummary bit NOT NULL DEFAULT 0,
     RemindHoursBefore int NULL,
+    RequiresResult bit NOT NULL DEFAULT 0,
+    SingleResultOnly bit NOT NULL DEFAULT 0,
     SystemUse bit NOT NULL DEFAULT 0,
-    TaskDescription nvarchar(max) NULL
+    TaskDescription nvarchar(max) NULL,
+    TaskType nvarchar(255) NULL,
+    TriggerWarning bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE TaskResultCodes (
     TaskResultCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AllowChildrenToMove bit NOT NULL DEFAULT 0,
+    AllowNA bit NOT NULL DEFAULT 0,
+    Checkable bit NOT NULL DEFAULT 0,
+    ChildrenRadio bit NOT NULL DEFAULT 0,
+    CollapseIfNA bit NOT NULL DEFAULT 0,
     Description nvarchar(max) NULL,
+    Editable bit NOT NULL DEFAULT 0,
+    IndOfChildren bit NOT NULL DEFAULT 0,
+    IsActionNode bit NOT NULL DEFAULT 0,
+    IsMultiAction bit NOT NULL DEFAULT 0,
+    ParentResultCode nvarchar(255) NULL,
+    PrintWithParent bit NOT NULL DEFAULT 0,
+    Score int NULL,
     SortOrder int NULL,
-    TaskCodeID nvarchar(50) NULL
+    TaskCodeID nvarchar(50) NULL,
+    TaskResultDescription nvarchar(max) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE TaskResults (
     TaskResultID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    orgid nvarchar(50) NULL,
+    OrgID nvarchar(50) NULL,
+    ChecklistComments nvarchar(max) NULL,
+    ChecklistDate datetime NULL,
+    ChecklistTime varchar(11) NULL,
     ChecklistUserID nvarchar(50) NULL,
+    CheckState nvarchar(255) NULL,
     CurrentScore float NULL,
+    NodeScore float NULL,
     TaskID int NULL,
-    TaskResultCodeID int NULL
+    TaskResultCodeID int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE Tasks (
-    TaskID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    TaskID int NOT NULL PRIMARY KEY,
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
     DataTime varchar(11) NULL,
-    DescriptionDateTime datetime NULL,
-    EnableStartDateTime datetime NULL,
+    DischargePlanningTask bit NOT NULL DEFAULT 0,
+    EnableStartDateTime bit NOT NULL DEFAULT 0,
+    EventFlowsheetEnable bit NOT NULL DEFAULT 0,
     PerformedByID nvarchar(50) NULL,
+    RequiresResult bit NOT NULL DEFAULT 0,
+    ResultsSummary nvarchar(max) NULL,
+    SingleResultOnly bit NOT NULL DEFAULT 0,
     StartDate datetime NULL,
     StartTime varchar(11) NULL,
     TaskCodeID nvarchar(50) NULL,
+    TaskComments nvarchar(max) NULL,
     TaskDescription nvarchar(max) NULL,
-    TaskType nvarchar(255) NULL
+    TaskType nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 -- Event flowsheets
@@ -1962,9 +2007,17 @@ CREATE TABLE InfantO2TherapyRuns (
     DeliveryMode nvarchar(255) NULL,
     EndDate datetime NULL,
     EndTime varchar(11) NULL,
+    InlineSuctionEver bit NOT NULL DEFAULT 0,
+    LongProngsEver bit NOT NULL DEFAULT 0,
+    MaxMAPEver float NULL,
+    MaxPeakPressureEver float NULL,
+    MaxPEEPEver float NULL,
+    MaxPercentEver float NULL,
+    MaxRateEver float NULL,
     NitricOxide nvarchar(255) NULL,
     PATIENTIDS nvarchar(255) NULL,
     RunComplete bit NOT NULL DEFAULT 0,
+    ShortProngsEver bit NOT NULL DEFAULT 0,
     StartDate datetime NULL,
     StartTime varchar(11) NULL
 )
@@ -2669,9 +2722,15 @@ CREATE TABLE DataPointCodes (
 
 CREATE TABLE DataPointTranslations (
     DataPointTranslationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Category nvarchar(255) NULL,
     CategoryID nvarchar(50) NULL,
+    Code nvarchar(255) NULL,
     DataPointCodeID nvarchar(50) NULL,
-    NursingFlowsheetCodeID int NULL
+    GridColumn nvarchar(255) NULL,
+    NursingFlowsheetCodeID int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 -- Audit trail and logs
@@ -3013,8 +3072,12 @@ CREATE TABLE InterfaceStandardFields (
 
 CREATE TABLE InterfaceStatus (
     InterfaceStatuID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ActiveConnections int NULL,
     HL7Interface nvarchar(255) NULL,
-    NeedsReset bit NOT NULL DEFAULT 0
+    LastUpdateDateTime datetime NULL,
+    MessagesProcessed int NULL,
+    NeedsReset bit NOT NULL DEFAULT 0,
+    StartTime datetime NULL
 )
 
 CREATE TABLE LabCodePanelDetail (
