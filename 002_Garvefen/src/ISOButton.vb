@@ -27,7 +27,12 @@ Public Class ISOButton
         End Get
         Set(ByVal value As Boolean)
             If value = False And MyBase.ContainsFocus Then
-                SetFocus(IntPtr.Zero)
+                Try
+                    SetFocus(IntPtr.Zero)
+                Catch ex As EntryPointNotFoundException
+                    ' No user32 (Mono): disabling the button moves the focus on by itself.
+                Catch ex As DllNotFoundException
+                End Try
             End If
             MyBase.Enabled = value
         End Set
