@@ -1,12 +1,8 @@
 ' Stand-in for CrystalDecisions.CrystalReports.Engine (the Crystal Reports document and its parts), which no
 ' registry serves: only the types and members the project calls. The report is not rendered: a ReportDocument keeps
 ' what the code gives it (selection formula, title, comments, formula field values, table logon, subreports) and
-' export, preview and print write that out as text lines.
-' The report file is not parsed as a Crystal file. It must exist; its text lines of the forms
-'     Table <name>
-'     Formula <name> = <text>
-'     Subreport <name>        (the Table and Formula lines after it belong to that subreport)
-' declare the tables, formula fields and subreports the report has. Other lines are ignored.
+' export, preview and print write that out as text lines. Load takes the report file name without reading the
+' file; a formula field the code names is created on first use.
 Imports System.IO
 Imports System.Text
 Imports CrystalDecisions.Shared
@@ -29,29 +25,9 @@ Namespace CrystalDecisions.CrystalReports.Engine
             m_FormatEngine = New FormatEngine(Me)
         End Sub
 
-        Private Sub New(ByVal subreportName As String)
-            Me.New()
-            m_Name = subreportName
-            m_IsLoaded = True
-        End Sub
-
         Public Sub Load(ByVal filename As String)
-            If Not File.Exists(filename) Then Throw New FileNotFoundException("Report file not found: " & filename, filename)
             m_FileName = filename
             m_Name = Path.GetFileNameWithoutExtension(filename)
-            Dim doc As ReportDocument = Me
-            For Each line As String In File.ReadAllLines(filename)
-                Dim t As String = line.Trim()
-                If t.StartsWith("Subreport ") Then
-                    doc = New ReportDocument(t.Substring(10).Trim())
-                    m_Subreports.Add(doc)
-                ElseIf t.StartsWith("Table ") Then
-                    doc.Database.Tables.Add(New Table(t.Substring(6).Trim()))
-                ElseIf t.StartsWith("Formula ") AndAlso t.Contains("=") Then
-                    Dim i As Integer = t.IndexOf("="c)
-                    doc.DataDefinition.FormulaFields.Add(New FormulaFieldDefinition(t.Substring(8, i - 8).Trim(), t.Substring(i + 1).Trim()))
-                End If
-            Next
             m_IsLoaded = True
         End Sub
 
@@ -223,11 +199,14 @@ Namespace CrystalDecisions.CrystalReports.Engine
     Public Class FormulaFieldDefinitions
         Inherits List(Of FormulaFieldDefinition)
 
-        ''' <summary>The formula field of that name; a name the report does not have is an error.</summary>
+        ''' <summary>The formula field of that name, created on first use.</summary>
         Default Public Overloads ReadOnly Property Item(ByVal name As String) As FormulaFieldDefinition
             Get
                 Dim f As FormulaFieldDefinition = Find(Function(d) String.Compare(d.Name, name, True) = 0)
-                If f Is Nothing Then Throw New ArgumentException("The report has no formula field named " & name & ".")
+                If f Is Nothing Then
+                    f = New FormulaFieldDefinition(name, "")
+                    Add(f)
+                End If
                 Return f
             End Get
         End Property
