@@ -11,7 +11,7 @@ Namespace NNM
 
     Public Sub ShowFrm()
         Try
-            modFormWrapper.ShowDialog(New rptGeneralTasks)
+            modFormWrapper.ShowDialog(New rptGeneralTasks(Nothing, ICLADO.SQLServerDateTime().Date))
         Catch err As Exception
             GenericErrorPrompt(err)
         End Try

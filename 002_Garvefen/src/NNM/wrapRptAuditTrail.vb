@@ -11,7 +11,7 @@ Namespace NNM
 
     Public Sub ShowFrm()
         Try
-            modFormWrapper.ShowDialog(New rptAuditTrail)
+            modFormWrapper.ShowDialog(New rptAuditTrail(Nothing, ICLADO.SQLServerDateTime().Date))
         Catch err As Exception
             GenericErrorPrompt(err)
         End Try
