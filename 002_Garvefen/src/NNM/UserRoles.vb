@@ -29,6 +29,11 @@ Public Module UserRoles
         ''' </summary>
         OnService = 5
     End Enum
+
+    ''' <summary>Privilege names (the PermissionID of NNMPrivilegeCollection) that forms pass as constants.</summary>
+    Public Class PermissLevelName
+        Public Const frmTaskView As String = "frmTaskView"
+    End Class
 End Module
 
 End Namespace

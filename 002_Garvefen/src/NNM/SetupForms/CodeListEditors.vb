@@ -113,13 +113,6 @@ Public Class frmMedicationRouteEnterID
     End Sub
 End Class
 
-Public Class frmNNMDiagnosisEnterID
-    Inherits frmCodeListEditor
-    Public Sub New()
-        MyBase.New("ProblemCodes", "ProblemCodeID", "Diagnosis Codes")
-    End Sub
-End Class
-
 Public Class frmNNMProcedureEnterID
     Inherits frmCodeListEditor
     Public Sub New()
