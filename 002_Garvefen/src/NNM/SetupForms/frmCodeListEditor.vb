@@ -87,7 +87,11 @@ Public Class frmCodeListEditor
         Using r As IDataReader = cmd.ExecuteReader()
             _dt.Load(r)
         End Using
+        ' Keys and required values are checked on save, so a new row can be added before they are typed.
+        _dt.PrimaryKey = Nothing
+        _dt.Constraints.Clear()
         For Each c As DataColumn In _dt.Columns
+            c.AllowDBNull = True
             c.ReadOnly = c.AutoIncrement
         Next
         grdList.DataSource = _dt
