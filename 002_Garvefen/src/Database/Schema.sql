@@ -708,3 +708,58 @@ INSERT INTO ClinicalDataMenu (FormName, DisplayName, IsSpecial, AffectsReminders
 INSERT INTO ClinicalDataMenu (FormName, DisplayName, IsSpecial, AffectsReminders, AllClinicalDataSortOrder, LabsSortOrder, ExamsSortOrder, FlowsheetQuickLinksSortOrder, PatientCentralScreenButtonsSortOrder, AllowedOnAllClinicalData, AllowedOnLabs, AllowedOnExams, AllowedOnPatientCentralButtons, AllowedOnFlowsheetQuicklinks, RefreshPatientInfo) VALUES ('frmNutritionCalculations', 'Nutrition Calculator', 1, 0, NULL, NULL, NULL, NULL, NULL, 1, 1, 1, 1, 1, 0)
 INSERT INTO ClinicalDataMenu (FormName, DisplayName, IsSpecial, AffectsReminders, AllClinicalDataSortOrder, LabsSortOrder, ExamsSortOrder, FlowsheetQuickLinksSortOrder, PatientCentralScreenButtonsSortOrder, AllowedOnAllClinicalData, AllowedOnLabs, AllowedOnExams, AllowedOnPatientCentralButtons, AllowedOnFlowsheetQuicklinks, RefreshPatientInfo) VALUES ('frmScoringSummaryFlowsheet', 'General Tasks', 1, 0, NULL, NULL, NULL, 5, NULL, 0, 0, 0, 0, 1, 0)
 GO
+
+-- Main window, logs and set-up (issue 17): the references menu, the System menu's logs, comments, user preferences.
+CREATE TABLE ReferenceSources (
+    ReferenceSourceID nvarchar(20) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(20) NULL,
+    ReferenceDescription nvarchar(100) NULL,
+    ReferenceLocation nvarchar(500) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE EventLog (
+    EventLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    EventDateTime datetime NULL,
+    UserID nvarchar(50) NULL,
+    [Type] nvarchar(20) NULL,
+    Description nvarchar(max) NULL
+)
+
+CREATE TABLE CriticalErrorLog (
+    CriticalErrorLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    UserID nvarchar(50) NULL,
+    ErrorDateTime datetime NULL,
+    ErrorMsg nvarchar(max) NULL
+)
+
+CREATE TABLE DatabaseUpdateHistory (
+    DatabaseUpdateHistoryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AppName nvarchar(50) NULL,
+    StartDateTime datetime NULL,
+    EndDateTime datetime NULL,
+    Workstation nvarchar(100) NULL,
+    StartVersion int NULL,
+    EndVersion int NULL,
+    NeoDataRequired int NULL,
+    HL7InterfaceRequired int NULL,
+    NNMRequired int NULL
+)
+
+CREATE TABLE NoteComments (
+    NoteCommentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CommentType nvarchar(50) NULL,
+    Comment nvarchar(max) NULL,
+    UserID nvarchar(50) NULL,
+    AllUsers bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE UserPreferences (
+    UserID nvarchar(50) NOT NULL PRIMARY KEY,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+GO
