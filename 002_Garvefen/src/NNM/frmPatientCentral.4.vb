@@ -14,9 +14,6 @@ Partial Public Class FrmPatientCentral
     Inherits frmNNMPtBase
     Implements ISupportsClinicalDataMenu
 
-    Private gdPatientNotes As mdlGridDefinition
-    Private WithEvents BlinkTimer As Timer
-    Private RemindersButtonStandardColor As Color
 
 
 #Region "Clinical Documentation Menu Events"
@@ -66,7 +63,7 @@ End Sub
 Private Sub RefreshRemindersButton() Implements ISupportsClinicalDataMenu.RefreshRemindersButton
     ' With flashing turned off the timer and the button color are left untouched.
     If NNMConfig.NNMConfigItem("FlashReminderButton") Then
-        Dim strWorkingDateTimeForSQL As String = GenericADO.SQLDateTime(ICLADO.SQLServerDateTime())
+        Dim strWorkingDateTimeForSQL As String = GenericADO.SQLDateTime(ICLADO.SQLServerDateTime(), True)
         Dim objResult As Object
 
         ' Counts open reminders for this infant that are addressed to everyone or to the current
@@ -289,7 +286,7 @@ End Sub
         ' reminder count all read it.
         SetActiveAdmissionFromWorkingDateTime()
         EnableEverything()
-        BuildGrid()
+        BuildGrid(True)
         SetPatientInfoLabels()
         SetupButtonsAndMenusBasedOnPatientInfo()
         RefreshRemindersButton()
