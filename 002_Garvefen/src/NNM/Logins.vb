@@ -614,8 +614,8 @@ Public Module Logins
 
     '# If we get here then there were rows in dt; if the computer name is NOT same as THIS
     '# computer we are logging into then we have a problem, login can not proceed.
-    If GenericADO.DbStr(dt(0).Item("ComputerName")).ToLower <> Environment.MachineName.ToLower() Then
-      err = New LoginEvent("This User ID is already logged into the computer named " & GenericADO.DbStr(dt(0).Item("ComputerName")).ToLower & ".  Login cannot proceed on this computer.", 11, "Access Denied - User already logged into computer '" & GenericADO.DbStr(dt(0).Item("ComputerName")) & "'")
+    If GenericADO.DbStr(dt.Rows(0).Item("ComputerName")).ToLower <> Environment.MachineName.ToLower() Then
+      err = New LoginEvent("This User ID is already logged into the computer named " & GenericADO.DbStr(dt.Rows(0).Item("ComputerName")).ToLower & ".  Login cannot proceed on this computer.", 11, "Access Denied - User already logged into computer '" & GenericADO.DbStr(dt.Rows(0).Item("ComputerName")) & "'")
       Return True
     End If
 

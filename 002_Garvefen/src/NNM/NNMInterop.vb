@@ -431,7 +431,7 @@ Public Class NNMInterop
             If dt.Rows.Count <> 1 Then
                 Throw New Exception("Expected to find 1 O2 Therapy Run with ID: " & runID & " and instead found: " & dt.Rows.Count & " in NNMInterop.Update_O2_Max_Values.     This should not have happened.  Please contact Garvefen Technical Support and report this error.")
             End If
-            O2Calcs.Update_O2_Max_Values_If_Needed(dt(0))
+            O2Calcs.Update_O2_Max_Values_If_Needed(dt.Rows(0))
 
             ' The adapter writes back whatever Update_O2_Max_Values_If_Needed changed in the row.
             da.Update(dt)
