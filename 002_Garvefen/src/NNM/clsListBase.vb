@@ -1196,7 +1196,7 @@ Public Class clsListBase
         Catch ex As DBConcurrencyException
             Me.SetError(New ErrBase("Concurrency Error", _
                                     "While you were editing information, another user changed the same data. Your data cannot be saved, since this would cause the other user's changes to be lost." & ControlChars.CrLf & ControlChars.CrLf & _
-                                        "You may need to re-enter your changes.", , True))
+                                        "You may need to re-enter your changes.", "", True))
             Return False
         End Try
 

@@ -120,7 +120,7 @@ Public Class frmNNMListCfg
             ' The list must exist before security is set, because the permission ID comes from it.
             ' WhereClause and TableModifier are read only here, so they must be set before the
             ' form is shown.
-            _list = clsListBase.CreateList(Connection, ApplicationDb, UserID, TableName, WhereClause)
+            _list = clsListBase.CreateList(Connection, ApplicationDb, NNMGlobals.CurrentUser.MedicalStaffID, TableName, WhereClause)
             ' An empty TableModifier leaves the list's own value in place.
             If Not String.IsNullOrEmpty(TableModifier) Then
                 _list.TableModifier = TableModifier

@@ -321,6 +321,16 @@ Namespace NNM
 
 #End Region
 
+    ''' <summary>Empties a field of a new entry, after a failed check on it.</summary>
+    Public Sub ClearField(ByVal FieldName As String)
+      Me(FieldName) = DBNull.Value
+    End Sub
+
+    ''' <summary>Puts a field of a saved entry back to its value as loaded, after a failed check on it.</summary>
+    Public Sub ResetToOriginal(ByVal FieldName As String)
+      Me(FieldName) = OriginalFieldValue(FieldName)
+    End Sub
+
   End Class
 
 End Namespace
