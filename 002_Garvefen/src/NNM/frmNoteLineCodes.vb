@@ -81,7 +81,7 @@ Public Class frmNoteLineCodes
     Private Sub frmNoteLineCodes_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Users below AccessLevel2 can open and view a topic, but every button that writes or
         ' deletes is disabled.
-        If SecurityLevel < clsIcllsAppSecurity.IsoSecurityLevel.AccessLevel2 Then
+        If SecurityLevel < UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel Then
             cmdOK.Enabled = False
             cmdDelete.Enabled = False
             cmdAddNew.Enabled = False

@@ -9,7 +9,7 @@ Public Class frmNoteLineCodesList
         InitializeComponent()
     End Sub
     Private Sub frmNoteLineCodesList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        If SecurityLevel < GUISecurityLevelEnum.WriteAccess Then
+        If SecurityLevel < UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel Then
             cmdEdit.Enabled = False
             cmdAdd.Enabled = False
         End If

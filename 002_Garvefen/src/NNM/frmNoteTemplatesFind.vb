@@ -45,7 +45,7 @@ Public Class frmNoteTemplatesFind
 
         ' Only Full security may delete, create, copy or import. Edit and Export stay enabled
         ' below Full.
-        If SecurityLevel < NNMGlobals.SecurityLevelUseTypes.Full Then
+        If SecurityLevel < UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel Then
             Me.cmdDelete.Enabled = False
             Me.cmdNew.Enabled = False
             Me.cmdCopy.Enabled = False
