@@ -40,7 +40,7 @@ Public Class mdlFlowsheetCodeListEntry
                     ' InterfaceLabNameTrans rows by code. A changed code would no longer match
                     ' them.
                     If FieldStr("Code") <> OriginalFieldValueStr("Code") Then
-                        Dim Err = New ErrBase("", "You are not allowed to change the code of an existing item.", "Code")
+                        Dim Err = New ErrBase("", "You are not allowed to change the code of an existing item.", "Code", False)
                         SetError(Err)
                         Return False
                     End If
@@ -48,13 +48,13 @@ Public Class mdlFlowsheetCodeListEntry
                         ' BloodProducts descriptions are locked outright. Other lists only ask for
                         ' confirmation.
                         If List.TableModifier = "BloodProducts" Then
-                            Dim Err = New ErrBase("", "You are not allowed to change the description of this item.", "CodeDescription")
+                            Dim Err = New ErrBase("", "You are not allowed to change the description of this item.", "CodeDescription", False)
                             SetError(Err)
                             Return False
                         End If
                         ' Only a No answer cancels. Any other result lets the save continue.
                         If Me.InquirePrompt("WARNING:  If you change the description of the item it may cause problems when analyzing past results.  Do you want to continue anyway?", "", MessageBoxButtons.YesNo, DialogResult.None) = DialogResult.No Then
-                            Dim Err = New ErrBase("", "Save Canceled.", "CodeDescription")
+                            Dim Err = New ErrBase("", "Save Canceled.", "CodeDescription", False)
                             SetError(Err)
                             Return False
                         End If
@@ -107,7 +107,7 @@ Public Class mdlFlowsheetCodeListEntry
                         End If
                     Next
                     If NoSave Then
-                        Dim Err = New ErrBase("", "This item cannot be set to inactive because it is used in a Reminder Rule Generation parameter (" & RuleDesc & ").", "Active")
+                        Dim Err = New ErrBase("", "This item cannot be set to inactive because it is used in a Reminder Rule Generation parameter (" & RuleDesc & ").", "Active", False)
                         SetError(Err)
                         Return False
                     End If
@@ -142,7 +142,7 @@ Public Class mdlFlowsheetCodeListEntry
                         End If
                     Next
                     If NoSave Then
-                        Dim Err = New ErrBase("", "This item cannot be set to inactive because it is used in a Patient Education Resource Rule parameter (" & RuleDesc & ").", "Active")
+                        Dim Err = New ErrBase("", "This item cannot be set to inactive because it is used in a Patient Education Resource Rule parameter (" & RuleDesc & ").", "Active", False)
                         SetError(Err)
                         Return False
                     End If
@@ -164,12 +164,12 @@ Public Class mdlFlowsheetCodeListEntry
                     If NNMConfigItem("NursingFlowSheetEnabled") Then
                         Return True
                     Else
-                        Dim Err = New ErrBase("", "This item cannot be set to inactive because it is used in reporting.", "Active")
+                        Dim Err = New ErrBase("", "This item cannot be set to inactive because it is used in reporting.", "Active", False)
                         SetError(Err)
                         Return False
                     End If
                 Case Else
-                    Dim Err = New ErrBase("", "This item cannot be set to inactive because it is used in reporting.", "Active")
+                    Dim Err = New ErrBase("", "This item cannot be set to inactive because it is used in reporting.", "Active", False)
                     SetError(Err)
                     Return False
             End Select
@@ -182,8 +182,8 @@ Public Class mdlFlowsheetCodeListEntry
     ''' first and then the database passes.
     ''' </summary>
     Public Overrides Function Validate_FieldIsUnique(ByVal ModelDesc As String, ByVal FieldName As String, ByVal FieldDesc As String) As Boolean
-        Dim LclError = New ErrBase("Error Message", "The " & FieldDesc & " of " & GenericADO.SQLStr(Me(FieldName)) & " is already in use on this list.", FieldName)
-        Dim LclError2 = New ErrBase("Error Message", GenericADO.SQLStr(Me(FieldName)) & " is already in use on this list by a deactivated code but the description is the same.", FieldName)
+        Dim LclError = New ErrBase("Error Message", "The " & FieldDesc & " of " & GenericADO.SQLStr(Me(FieldName)) & " is already in use on this list.", FieldName, False)
+        Dim LclError2 = New ErrBase("Error Message", GenericADO.SQLStr(Me(FieldName)) & " is already in use on this list by a deactivated code but the description is the same.", FieldName, False)
         Dim dbConcurrenceProblem As Boolean = False
         Dim ThisVal = Me(FieldName)
         Dim ThisType = ThisVal.GetType
@@ -281,7 +281,7 @@ Public Class mdlFlowsheetCodeListEntry
     Public Overrides Function ValidateEntryForDelete() As Boolean
         If MyBase.ValidateEntryForDelete() Then
             If FieldBool("DeleteNotAllowed") Then
-                Dim Err As New ErrBase("", "This item cannot be deleted because it is used in reporting.", "")
+                Dim Err As New ErrBase("", "This item cannot be deleted because it is used in reporting.", "", False)
                 SetError(Err)
                 Return False
             Else
