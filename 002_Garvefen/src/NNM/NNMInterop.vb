@@ -248,7 +248,7 @@ Public Class NNMInterop
         Catch ex As Exception
             frmFSUpgraderWaitScreen.CloseThreadedDialog()
             GenericErrorPrompt(ex)
-            Return FormatErrorText(ex)
+            Return FormatErrorText(ex, "")
         End Try
     End Function
 
@@ -324,7 +324,7 @@ Public Class NNMInterop
 
 
     Public Function O2TherapySummary() As String
-        Return modFNMisc.O2TherapySummary(GetInfant, True)
+        Return modFNMisc.O2TherapySummary(GetInfant, True, False)
     End Function
 
 #End Region
