@@ -22,20 +22,20 @@ Public Class frmNNMListCfgWrap
                         If NeoData.NDUsers.UserActive(NeoData.NDInterop.NdCn, NNMGlobals.CurrentUser.MedicalStaffID) Then
                             modFormWrapper.ShowDialog(New frmNNMListCfg(NeoData.NDInterop.NdCn, GarvefenAppsEnum.appNeodata, TableName))
                         Else
-                            MsgBox("Unable to access the List Configuration." & vbCrLf & vbCrLf & "The login account " & NNMGlobals.CurrentUser.MedicalStaffID & " does not exist or is not active within NeoData.  Consult your System Administrator or Technical Support staff for assistance.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "No Access")
+                            MsgBox("Unable to access the List Configuration." & vbCrLf & vbCrLf & "The login account " & NNMGlobals.CurrentUser.MedicalStaffID & " does not exist or is not active within NeoData.  Consult your System Administrator or Technical Support staff for assistance.", MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, "No Access")
                         End If
                     Else
-                        MsgBox(ErrorMessage, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Version Check Error")
+                        MsgBox(ErrorMessage, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, "Version Check Error")
                     End If
                 Else
-                    MsgBox(ErrorMessage, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Database Connection Error")
+                    MsgBox(ErrorMessage, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, "Database Connection Error")
                 End If
             Else
                 ' Without the linked database, the dialog runs against the local connection as
                 ' appNNM.
                 modFormWrapper.ShowDialog(New frmNNMListCfg(ICLADO.GetConnection(), GarvefenAppsEnum.appNNM, TableName))
             End If
-        Catch ex As Exception : GenericErrorPrompt(ex, "", True, 0)
+        Catch ex As Exception : GenericErrorPrompt(ex, "", True, False)
         End Try
     End Sub
 
@@ -45,7 +45,7 @@ Public Class frmNNMListCfgWrap
                                               "nursingflowsheetcodes", "CodeType = " & SQLStr(CodeType), CodeType))
             ' Runs only after the dialog call returns without an exception.
             Flowsheet.NursingFlowsheetCodes.ClearCodes()
-        Catch ex As Exception : GenericErrorPrompt(ex, "", True, 0)
+        Catch ex As Exception : GenericErrorPrompt(ex, "", True, False)
         End Try
     End Sub
 
@@ -70,7 +70,7 @@ Public Class frmNNMListCfgWrap
             ' argument.
             modFormWrapper.ShowDialog(New frmNNMListCfg(ICLADO.GetConnection(), GarvefenAppsEnum.appNNM,
                                               ChartVarName, "Gender = " & SQLStr(GenderAbbrev), Gender))
-        Catch ex As Exception : GenericErrorPrompt(ex, "", True, 0)
+        Catch ex As Exception : GenericErrorPrompt(ex, "", True, False)
         End Try
     End Sub
 End Class
