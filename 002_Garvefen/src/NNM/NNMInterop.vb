@@ -653,7 +653,7 @@ Public Class NNMInterop
             Dim ddt As DataTable = Nothing
             Dim dda As System.Data.Common.DbDataAdapter = Nothing
             'Grab the details
-            ICLADO.CreateDaAndFillDs(dda, "SELECT * FROM InfantO2TherapyRunDetails WHERE OrgID = " & SQLStr(NNMGlobals.CurrentUser.OrgID) & " AND InfantO2TherapyRunDetailsID = " & DbInt(ID), , True, ddt)
+            ICLADO.CreateDaAndFillDs(dda, "SELECT * FROM InfantO2TherapyRunDetails WHERE OrgID = " & SQLStr(NNMGlobals.CurrentUser.OrgID) & " AND InfantO2TherapyRunDetailsID = " & DbInt(ID), GenericADO.DaCommands.dacAll, True, ddt)
 
             Dim drBase As DataRow = ddt.Rows(0)
             Dim oInfant As New NNMInfant(NNMGlobals.CurrentUser.OrgID, DbInt(drBase("PatientID")), "o2detailfixprogram")
