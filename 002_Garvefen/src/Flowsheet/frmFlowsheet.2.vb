@@ -25,7 +25,6 @@ Partial Public Class frmFlowsheet
     Private _deMode As modNNMForms.FormModeEnum = modNNMForms.FormModeEnum.DisplayMode
     Private _singleSelectDefaultFontSize As Single = 8.25!
 
-    Private Property datePickerDate As DateTime
 
     Public Shared Function IsShowing() As Boolean
         ' Any open flowsheet counts, whatever infant it shows.
@@ -42,7 +41,6 @@ Partial Public Class frmFlowsheet
 #End Region
 
     Private Property ActiveAdmitIDUponEntering As Double = 0
-    Private Property currentGrid As FlowsheetGrid
     Public Property CurrentWorkingDateTime As DateTime
         Get
             Return _currentWorkingDateTime

@@ -15,7 +15,7 @@ Partial Public Class frmFlowsheet
     ''' Shared by every flowsheet grid. Only Special columns react. Each special type opens its own
     ''' helper dialog against the grid's current entry.
     ''' </summary>
-    Private Sub FlowsheetGrid_ButtonClick(ByVal sender As Object, ByVal e As ColEventArgs) Handles GridVitals.ButtonClick, GridO2.ButtonClick, GridMeds.ButtonClick, GridLabs.ButtonClick, GridIntakes.ButtonClick, GridRecorded.ButtonClick, GridCalculated.ButtonClick, gridMisc.ButtonClick, gridCustom.ButtonClick, gridExt.ButtonClick, gridModifiers.ButtonClick
+    Private Sub FlowsheetGrid_ButtonClick(ByVal sender As Object, ByVal e As ColEventArgs)
         Dim aGrid As FlowsheetGrid = sender
         ' SuppressButtonClick is one-shot. It swallows exactly one click and resets itself, so the
         ' next click is handled normally.
@@ -115,7 +115,7 @@ Partial Public Class frmFlowsheet
     ''' Any key except Tab opens the column's helper dialog, so Tab still moves between cells
     ''' without triggering it.
     ''' </summary>
-    Private Sub FlowsheetGrid_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles GridVitals.KeyPress, GridO2.KeyPress, GridMeds.KeyPress, GridLabs.KeyPress, GridIntakes.KeyPress, GridRecorded.KeyPress, GridCalculated.KeyPress, gridMisc.KeyPress, gridCustom.KeyPress, gridExt.KeyPress, gridModifiers.KeyPress
+    Private Sub FlowsheetGrid_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
         Dim aGrid As FlowsheetGrid = sender
         Dim aColumnDefinition = aGrid.CurrentColumn.Definition
         Select Case aColumnDefinition.DBColDef.Type

@@ -1,0 +1,61 @@
+Imports System.Data.Common
+
+Namespace Flowsheet
+''' <summary>
+''' Queries of the set-up and viewer forms written for the flowsheet: values go in as
+''' parameters @p0, @p1 ... on the shared connection (and its open transaction, if any).
+''' </summary>
+Friend Module FlowsheetSQL
+
+    Private Sub AddParameters(ByVal cmd As IDbCommand, ByVal values() As Object)
+        For i As Integer = 0 To values.Length - 1
+            Dim p As IDbDataParameter = cmd.CreateParameter()
+            p.ParameterName = "@p" & i
+            p.Value = If(values(i), DBNull.Value)
+            cmd.Parameters.Add(p)
+        Next
+    End Sub
+
+    ''' <summary>Rows of a query, read only.</summary>
+    Friend Function FillDt(ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
+        ICLADO.EnsureCnOpen()
+        Using cmd As IDbCommand = ICLADO.GetConnection().CreateCommand()
+            cmd.CommandText = sql
+            cmd.Transaction = ICLADO.CnGetTransaction()
+            AddParameters(cmd, values)
+            Dim dt As New DataTable
+            Using rdr As IDataReader = cmd.ExecuteReader()
+                dt.Load(rdr)
+            End Using
+            Return dt
+        End Using
+    End Function
+
+    ''' <summary>Runs one statement; returns the rows it touched.</summary>
+    Friend Function Exec(ByVal sql As String, ByVal ParamArray values() As Object) As Integer
+        ICLADO.EnsureCnOpen()
+        Using cmd As IDbCommand = ICLADO.GetConnection().CreateCommand()
+            cmd.CommandText = sql
+            cmd.Transaction = ICLADO.CnGetTransaction()
+            AddParameters(cmd, values)
+            Return cmd.ExecuteNonQuery()
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Rows of one table for editing: the adapter's insert, update and delete commands are the
+    ''' project's own (GenericADO.CreateDataAdapter); da.Update(dt) saves the edits.
+    ''' </summary>
+    Friend Function FillForEdit(ByVal tableName As String, ByVal whereAndOrder As String, ByRef da As DbDataAdapter, ByVal ParamArray values() As Object) As DataTable
+        ICLADO.EnsureCnOpen()
+        GenericADO.CreateDataAdapter(da, ICLADO.GetConnection(), ICLADO.CnGetTransaction(), "SELECT * FROM " & tableName & " WHERE 1 = 0", GenericADO.DaCommands.dacAll, True)
+        da.SelectCommand.CommandText = "SELECT * FROM " & tableName & " WHERE " & whereAndOrder
+        AddParameters(da.SelectCommand, values)
+        da.MissingSchemaAction = MissingSchemaAction.AddWithKey
+        Dim dt As New DataTable(tableName)
+        da.Fill(dt)
+        Return dt
+    End Function
+
+End Module
+End Namespace
