@@ -89,9 +89,9 @@ Namespace Flowsheet
         ''' Maps lower-case column names to the names shown in the audit. Tables not listed get an
         ''' empty dictionary.
         ''' </summary>
-        Public Overrides ReadOnly Property AuditRenamedColumns() As StringDictionary
+        Public Overrides ReadOnly Property AuditRenamedColumns() As Specialized.StringDictionary
             Get
-                Dim AuditRenamedColumnsBase As New StringDictionary
+                Dim AuditRenamedColumnsBase As New Specialized.StringDictionary
                 Select Case TableName
                     Case "InfantO2TherapyRunDetails"
                         AuditRenamedColumnsBase.Add("venttubetapedat", "ETTubeTapedAt")

@@ -11,7 +11,7 @@ Public Class mdlFlowsheetNursingCares
 
 
     Friend Sub New(ByVal UserID As String, _
-                ByVal Infant As NNM.IInfant, _
+                ByVal Infant As IInfant, _
                 ByVal Da As System.Data.Common.DbDataAdapter, _
                 ByVal DrEntry As DataRow, _
                 ByVal gd As mdlGridDefinition)
@@ -75,7 +75,7 @@ Public Class mdlFlowsheetNursingCares
     ''' <summary>
     ''' Returns Nothing when no row matches the where clause.
     ''' </summary>
-    Public Shared Function GetEntry(ByVal infant As NNM.IInfant, ByVal whereClause As String, ByVal gd As mdlGridDefinition) As mdlFlowsheetNursingCares
+    Public Shared Function GetEntry(ByVal infant As IInfant, ByVal whereClause As String, ByVal gd As mdlGridDefinition) As mdlFlowsheetNursingCares
         Dim msd As ModelDataSeed = ModelDataSeed.GetEntrySeedWhereNoRecordFoundIsOK(gd.DBTableName, whereClause, infant)
         If msd Is Nothing Then Return Nothing
         Return New mdlFlowsheetNursingCares(msd.UserID, msd.Infant, msd.Da, msd.Dr, gd)
@@ -86,7 +86,7 @@ End Class
 Public Class mstFlowsheetNursingCares
     Inherits mstFlowsheet
 
-    Public Sub New(ByVal Infant As NNM.IInfant, ByVal gridDef As mdlGridDefinition, ByVal flowsheetTimeframeSelect As String)
+    Public Sub New(ByVal Infant As IInfant, ByVal gridDef As mdlGridDefinition, ByVal flowsheetTimeframeSelect As String)
         MyBase.New(Infant, gridDef, flowsheetTimeframeSelect, True)
     End Sub
 

@@ -41,7 +41,7 @@ Namespace Flowsheet
         Friend Property Vitals1Record As mdlFlowsheetVitals1
 #End Region
 
-        Friend Sub New(UserID As String, Infant As CIC.IInfant, Da As DbDataAdapter, DrEntry As DataRow, gd As mdlGridDefinition, o2GridDef As mdlGridDefinition)
+        Friend Sub New(UserID As String, Infant As IInfant, Da As DbDataAdapter, DrEntry As DataRow, gd As mdlGridDefinition, o2GridDef As mdlGridDefinition)
             MyBase.New(UserID, Infant, Da, DrEntry, gd)
             Me.O2GridDef = o2GridDef
             LoadO2(O2GridDef)
@@ -49,7 +49,7 @@ Namespace Flowsheet
         Public Sub New(mds As ModelDataSeed, gd As mdlGridDefinition, o2GridDef As mdlGridDefinition)
             Me.New(mds.UserID, mds.Infant, mds.Da, mds.Dr, gd, o2GridDef)
         End Sub
-        Public Shared Function GetEntry(infant As CIC.IInfant, whereClause As String, gd As mdlGridDefinition, o2GridDef As mdlGridDefinition) As mdlFlowsheetVitals2
+        Public Shared Function GetEntry(infant As IInfant, whereClause As String, gd As mdlGridDefinition, o2GridDef As mdlGridDefinition) As mdlFlowsheetVitals2
             ' Returns Nothing rather than throwing when no row matches whereClause.
             Dim mds As ModelDataSeed = ModelDataSeed.GetEntrySeedWhereNoRecordFoundIsOK(gd.DBTableName, whereClause, infant)
             If mds Is Nothing Then
@@ -303,7 +303,7 @@ Namespace Flowsheet
 
 
         Public Property O2GridDef As mdlGridDefinition
-        Public Sub New(Infant As CIC.IInfant, gridDef As mdlGridDefinition, flowsheetTimeframeSelect As String, o2GridDef As mdlGridDefinition)
+        Public Sub New(Infant As IInfant, gridDef As mdlGridDefinition, flowsheetTimeframeSelect As String, o2GridDef As mdlGridDefinition)
             MyBase.New(Infant, gridDef, flowsheetTimeframeSelect, True)
             Me.O2GridDef = o2GridDef
         End Sub

@@ -16,7 +16,7 @@ Public Class mdlFlowsheetWounds
 
 
     Friend Sub New(ByVal UserID As String, _
-                ByVal Infant As NNM.IInfant, _
+                ByVal Infant As IInfant, _
                 ByVal Da As System.Data.Common.DbDataAdapter, _
                 ByVal DrEntry As DataRow, _
                 ByVal gd As mdlGridDefinition, _
@@ -111,7 +111,7 @@ Public Class mstFlowsheetWounds
         End Get
     End Property
 
-    Public Sub New(ByVal Infant As NNM.IInfant, ByVal gridDef As mdlGridDefinition, ByVal currentNursingCare As mdlFlowsheetNursingCares)
+    Public Sub New(ByVal Infant As IInfant, ByVal gridDef As mdlGridDefinition, ByVal currentNursingCare As mdlFlowsheetNursingCares)
         MyBase.New(Infant, gridDef, "", False)
         Me.myNursingCares = currentNursingCare
         ' The caption is set only once the grid is on a form. It is blank when there is no nursing
