@@ -108,7 +108,7 @@ Partial Public Class FlowsheetGrid
         Dim lastInHeaderRows As Integer = ht + grid.Splits(0).ColumnCaptionHeight
 
         ' Header clicks act only in normal mode, never while rows are being entered.
-        If Me.DEMode = modNNMForms.FormModeEnum.normal AndAlso e.Y > ht AndAlso e.Y < lastInHeaderRows Then
+        If Me.DEMode = modNNMForms.FormModeEnum.DisplayMode AndAlso e.Y > ht AndAlso e.Y < lastInHeaderRows Then
 
             Select Case e.Button
                 Case System.Windows.Forms.MouseButtons.Left
@@ -246,7 +246,7 @@ Partial Public Class FlowsheetGrid
         ' Outside normal mode the last row loses its bottom line, even when the rule above drew
         ' one.
         If e.Row = grid.Data.Count - 1 Then
-            If Not Me.DEMode = modNNMForms.FormModeEnum.normal Then
+            If Not Me.DEMode = modNNMForms.FormModeEnum.DisplayMode Then
                 e.CellStyle.Borders.Bottom = 0
             End If
         End If
@@ -376,7 +376,7 @@ Partial Public Class FlowsheetGrid
             If e.Y > ht AndAlso e.Y < headerHt AndAlso visIdx <> -1 Then
                 Dim clickColH As C1.Win.C1TrueDBGrid.C1DataColumn = Me.Splits(splitIdx).DisplayColumns(visIdx).DataColumn
                 ShowColumnHeaderTooltip(clickColH.Definition)
-            ElseIf Not Me.InDesignMode AndAlso Me.DEMode = modNNMForms.FormModeEnum.normal AndAlso rowIdx <> -1 AndAlso visIdx <> -1 Then
+            ElseIf Not Me.InDesignMode AndAlso Me.DEMode = modNNMForms.FormModeEnum.DisplayMode AndAlso rowIdx <> -1 AndAlso visIdx <> -1 Then
                 ' FB 15802 - don't show the data row tooltip if the mouse is over the header.
                 Dim clickColH As C1.Win.C1TrueDBGrid.C1DataColumn = Me.Splits(splitIdx).DisplayColumns(visIdx).DataColumn
                 Dim e2 As New FlowsheetGrid.TooltipEventArgs(rowIdx, visIdx, clickColH.Definition)

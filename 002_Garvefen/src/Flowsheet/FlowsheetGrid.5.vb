@@ -17,7 +17,7 @@ Namespace Flowsheet
         ''' </summary>
         Private Sub FlowsheetGrid_DoubleClick(sender As Object, e As EventArgs) Handles Me.DoubleClick
 
-            If DEMode = modNNMForms.FormModeEnum.NonActiveMode AndAlso (Data IsNot Nothing AndAlso Data.Count <> 0 AndAlso Not InDesignMode) AndAlso Definition.SupportsSummaryView AndAlso Definition.DBTableName <> "IntakeTotals" Then
+            If DEMode = modNNMForms.FormModeEnum.DisplayMode AndAlso (Data IsNot Nothing AndAlso Data.Count <> 0 AndAlso Not InDesignMode) AndAlso Definition.SupportsSummaryView AndAlso Definition.DBTableName <> "IntakeTotals" Then
                 ' RowContaining gives -1 outside data rows, so only a double-click on the current
                 ' row opens the summary.
                 Dim ClickedRow As Integer = Me.RowContaining(Me.PointToClient(MousePosition).Y)

@@ -56,7 +56,7 @@ Public Class FrmFlowsheetMultiSelect
         Me.Text = FormCaption
         lblHeader.Text = ColumnHeader
 
-        If DEMode = NNM.modNNMForms.FormModeEnum.ViewOnlyMode Then
+        If DEMode = NNM.modNNMForms.FormModeEnum.DisplayMode Then
             cmdOK.Visible = False
             cmdCancel.Text = "Close"
             ' Width / 2 is a Double and is rounded when stored, e.g. 263 - 103 / 2 = 211.5, which
@@ -86,7 +86,7 @@ Public Class FrmFlowsheetMultiSelect
     End Sub
 
     Private Sub GrdMultiSelect_BeforeColEdit(sender As Object, e As C1.Win.C1TrueDBGrid.BeforeColEditEventArgs) Handles GrdMultiSelect.BeforeColEdit
-        If DEMode = modNNMForms.FormModeEnum.ViewOnlyMode Then e.Cancel = True
+        If DEMode = modNNMForms.FormModeEnum.DisplayMode Then e.Cancel = True
     End Sub
 
     Private Sub GrdMultiSelect_KeyPress(sender As Object, e As KeyPressEventArgs) Handles GrdMultiSelect.KeyPress

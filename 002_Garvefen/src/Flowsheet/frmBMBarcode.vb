@@ -53,7 +53,7 @@ Public Class frmBMBarcode
         End With
         CtlManager.Entity = currentEntry
 
-        If editMode = NNM.modNNMForms.FormModeEnum.Show Then
+        If editMode = NNM.modNNMForms.FormModeEnum.DisplayMode Then
             CtlManager.DisableInputs()
             Me.CmdClose.Text = "Close"
             Me.CmdSaveandClose.Enabled = False

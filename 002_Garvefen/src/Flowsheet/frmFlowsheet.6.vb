@@ -531,7 +531,7 @@ Namespace Flowsheet
         Private Sub mnuInterfaceMonitors_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuInterfaceMonitors.Click
             ' Monitor data can only be imported while new entries are being created, and only for
             ' grids that have translate entries for their table.
-            If Me.DEMode = NNM.modNNMForms.FormModeEnum.View Then
+            If Me.DEMode = NNM.modNNMForms.FormModeEnum.DisplayMode Then
                 MsgBox("The monitors interface data is only available when you are creating new entries.", MsgBoxStyle.OkOnly, "Unavailable")
                 Exit Sub
             End If

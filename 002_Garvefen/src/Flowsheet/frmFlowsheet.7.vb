@@ -39,7 +39,7 @@ Partial Public Class frmFlowsheet
                         End If
                         ' In View mode StartDate is never written. The dialog still opens, using
                         ' whatever date the entry already holds.
-                        If DEMode <> modNNMForms.FormModeEnum.View Then
+                        If DEMode <> modNNMForms.FormModeEnum.DisplayMode Then
                             ' StartDate is taken from the flowsheet's first day when the IV time
                             ' is at or after the flowsheet start time, and from the next day
                             ' otherwise. With a 07:00 start on the 3rd, 09:00 gives the 3rd and
@@ -56,7 +56,7 @@ Partial Public Class frmFlowsheet
                             End If
                         End Using
                     Case GridSpecialColumnType.BagHungBy
-                        If aGrid.DEMode <> modNNMForms.FormModeEnum.View Then
+                        If aGrid.DEMode <> modNNMForms.FormModeEnum.DisplayMode Then
                             ' The staff lookup starts from the current user's staff ID. The row is
                             ' written only when the lookup returns OK.
                             Dim frmStaffID As New frmNNMMedStaffFindID(NNMGlobals.CurrentUser.MedicalStaffID, "N")
@@ -67,7 +67,7 @@ Partial Public Class frmFlowsheet
                     Case GridSpecialColumnType.O2Details
                         ' In View mode with no O2Mode there is nothing to display. In edit modes
                         ' the dialog opens even when empty so a record can be entered.
-                        If aGrid.DEMode = FormModeEnum.View And aGrid.Modelset.CurrentEntry("O2Mode").ToString() = "" Then
+                        If aGrid.DEMode = FormModeEnum.DisplayMode And aGrid.Modelset.CurrentEntry("O2Mode").ToString() = "" Then
                             Dim desc As String = "There is no o2 record to view"
                             MsgBox(desc, MsgBoxStyle.OkOnly, "No Data")
                             Exit Sub
@@ -84,7 +84,7 @@ Partial Public Class frmFlowsheet
                     Case GridSpecialColumnType.Diet
                         ' The formula chooser is edit-only. In View mode the handler returns
                         ' without refreshing the grid.
-                        If aGrid.DEMode <> modNNMForms.FormModeEnum.View Then
+                        If aGrid.DEMode <> modNNMForms.FormModeEnum.DisplayMode Then
                             ShowFormulaChooser(aGrid)
                             SetupIntakesGridLockedFields(GenericADO.DbStr(currentGrid.Data.Item(currentGrid.Row).Item("DietID")))
                         Else
@@ -131,7 +131,7 @@ Partial Public Class frmFlowsheet
                         If aGrid.Modelset.CurrentEntry Is Nothing OrElse e.KeyChar = ControlChars.Tab Then
                             Exit Sub
                         End If
-                        If aGrid.DEMode = FormModeEnum.View And aGrid.Modelset.CurrentEntry("O2Mode").ToString() = "" Then
+                        If aGrid.DEMode = FormModeEnum.DisplayMode And aGrid.Modelset.CurrentEntry("O2Mode").ToString() = "" Then
                             Exit Sub
                         End If
                         If aGrid.Modelset.CurrentEntry.FieldIsNullOrEmpty("DataTime") Then
@@ -141,7 +141,7 @@ Partial Public Class frmFlowsheet
                         ShowO2Details(aGrid, FlowsheetTimeFrameSelect, FlowsheetEndDateTime, CurrentWorkingDateTime, False)
                         aGrid.Refresh()
                     Case GridSpecialColumnType.Diet
-                        If aGrid.Modelset.CurrentEntry Is Nothing OrElse aGrid.DEMode = FormModeEnum.View OrElse e.KeyChar = ControlChars.Tab Then
+                        If aGrid.Modelset.CurrentEntry Is Nothing OrElse aGrid.DEMode = FormModeEnum.DisplayMode OrElse e.KeyChar = ControlChars.Tab Then
                             Exit Sub
                         End If
                         ShowFormulaChooser(aGrid)
@@ -155,7 +155,7 @@ Partial Public Class frmFlowsheet
                             MsgBox("You must first enter a start time for the IV", MsgBoxStyle.OkOnly, "Error")
                             Exit Sub
                         End If
-                        If DEMode <> modNNMForms.FormModeEnum.View Then
+                        If DEMode <> modNNMForms.FormModeEnum.DisplayMode Then
                             ' Same day-rollover rule as in the click handler. A start time before
                             ' the flowsheet start time is dated the following day.
                             If aGrid.Modelset.CurrentEntry.FieldDate("StartTime") >= FlowsheetStartTime Then
@@ -169,7 +169,7 @@ Partial Public Class frmFlowsheet
                             aGrid.Modelset.CurrentEntry.Item("ComponentsDescription") = frmIvComponents.ivComponentText
                         End Using
                     Case GridSpecialColumnType.BagHungBy
-                        If aGrid.Modelset.CurrentEntry Is Nothing OrElse e.KeyChar = ControlChars.Tab OrElse DEMode = FormModeEnum.View Then
+                        If aGrid.Modelset.CurrentEntry Is Nothing OrElse e.KeyChar = ControlChars.Tab OrElse DEMode = FormModeEnum.DisplayMode Then
                             Exit Sub
                         End If
                         Dim frmStaffID As New frmNNMMedStaffFindID(NNMGlobals.CurrentUser.MedicalStaffID, "N")
@@ -350,7 +350,7 @@ Partial Public Class frmFlowsheet
     Private Function FlowsheetUpdateInProgress(Optional ByVal suppressMessage As Boolean = False) As Boolean
         ' Any mode other than View counts as an update in progress. True tells the caller to stop
         ' until Save or Cancel.
-        If DEMode <> FormModeEnum.View Then
+        If DEMode <> FormModeEnum.DisplayMode Then
             If Not suppressMessage Then MsgBox("An update is in progress.  You must first press Save or Cancel.", MsgBoxStyle.OkOnly, "Update in Progress")
             FlowsheetUpdateInProgress = True
         Else

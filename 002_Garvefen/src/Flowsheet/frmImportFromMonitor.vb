@@ -39,7 +39,7 @@ Public Class frmImportFromMonitor
         Me.FlowsheetStartDateTime = fsStartDateTime
         Me.currentEntry = currentEntry
 
-        If editMode = NNM.modNNMForms.FormModeEnum.View Then
+        If editMode = NNM.modNNMForms.FormModeEnum.DisplayMode Then
             Me.CmdSaveandClose.Enabled = False
             Me.CmdClose.Text = "Close"
         End If

@@ -24,7 +24,7 @@ Public Class frmLotNumber
 
 
         ' In display mode the only way out returns Cancel.
-        If editMode = FormModeEnum.Display Then
+        If editMode = FormModeEnum.DisplayMode Then
             CtlManager.DisableInputs()
             CmdClose.Text = "Close"
             CmdSaveandClose.Enabled = False

@@ -57,7 +57,7 @@ Public Class frmO2Therapy
         ' View mode and revisions load the saved peripheral rows. A new entry gets blank
         ' peripheral records only for RT staff, and only when none are attached yet. Otherwise
         ' those records stay Nothing and their managers are left unbound.
-        If Me.DEMode = NNM.modNNMForms.FormModeEnum.FormMode_View Then
+        If Me.DEMode = NNM.modNNMForms.FormModeEnum.DisplayMode Then
             LoadPeripheralData()
         Else
             If Me.currentEntry.mdlBeingRevised Is Nothing Then
@@ -76,7 +76,7 @@ Public Class frmO2Therapy
 
         BindControlManagers()
 
-        If Me.DEMode = NNM.modNNMForms.FormModeEnum.FormMode_View Then
+        If Me.DEMode = NNM.modNNMForms.FormModeEnum.DisplayMode Then
             Me.cmdCancelAndClose.Text = "Close"
             Me.cmdSaveandClose.Enabled = False
             dynamicO2DetailsCtlMgr.DisableInputs()

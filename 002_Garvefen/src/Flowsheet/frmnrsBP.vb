@@ -52,7 +52,7 @@ Inherits frmNNMPtBase
         AddHandler txtUACMean.Validating, AddressOf TextboxValidating
 
         'If we are in view only mode, disable all inputs.
-        If editMode = modNNMForms.FormModeEnum.ViewOnly Then
+        If editMode = modNNMForms.FormModeEnum.DisplayMode Then
             CtlManager.DisableInputs()
             CmdClose.Text = "Close"
             ' Save is disabled too, so a view-only entry cannot be written back.
