@@ -413,7 +413,7 @@ Public Class FlowsheetBuilder
                       ")" &
                       " )")
 
-    If Not FieldExists("ValueRanges", "AbsoluteLowerLimit") Then
+    If Not ICLTables.FieldExists("ValueRanges", "AbsoluteLowerLimit") Then
       ICLADO.ExecNonQuery("ALTER TABLE ValueRanges ADD AbsoluteLowerLimit float, AbsoluteUpperLimit float")
     End If
 
@@ -433,7 +433,7 @@ Public Class FlowsheetBuilder
     ' IsVent is added NOT NULL with default 0, so existing modes get 0 before the listed ones are
     ' set to 1. ActiveDateHistory is added in the same block, so it is expected to be absent
     ' exactly when IsVent is.
-    If Not FieldExists("O2DeliveryModes", "IsVent") Then
+    If Not ICLTables.FieldExists("O2DeliveryModes", "IsVent") Then
       ExecScalar("ALTER TABLE O2DeliveryModes ADD IsVent bit DEFAULT 0 NOT NULL")
       ExecScalar("UPDATE O2DeliveryModes SET IsVent = 1 " &
                   "WHERE O2DeliveryModeID IN " &
@@ -656,14 +656,14 @@ Public Class FlowsheetBuilder
                ")")
 
     ' NrsWoundsUpdate fills this column when it links wounds to their care records.
-    If Not FieldExists("NrsWounds", "NrsNursingCaresID") Then
+    If Not ICLTables.FieldExists("NrsWounds", "NrsNursingCaresID") Then
       ExecScalar("ALTER TABLE NrsWounds ADD NrsNursingCaresID float NULL")
     End If
 
     ExecScalar("ALTER TABLE AuditTrail ALTER COLUMN TableKey varchar(150)")
     ExecScalar("ALTER TABLE AuditTrail ALTER COLUMN TableKeyLiterals varchar(450)")
 
-    If Not FieldExists("MedicalStaff", "FullNameLastFirstMiddle") Then
+    If Not ICLTables.FieldExists("MedicalStaff", "FullNameLastFirstMiddle") Then
       ' Example: with lastname 'L', firstname 'F' and a NULL middle name, FullNameLastFirstMiddle
       ' is "L, F " with a trailing space. FullNameFirstMiddleLast is "F L" once the double space
       ' is collapsed. A NULL first or last name makes both values NULL.
@@ -698,7 +698,7 @@ Public Class FlowsheetBuilder
     ' together. MDI and MedNeb are NOT NULL with default 0, which fills every existing row, and
     ' they run with a 600-second timeout. These columns receive the RTEntries data in
     ' MigrateRTEntries.
-    If Not FieldExists("InfantO2TherapyRunDetails", "AnteriorApicalLeft") Then
+    If Not ICLTables.FieldExists("InfantO2TherapyRunDetails", "AnteriorApicalLeft") Then
       ICLADO.ExecNonQuery("ALTER TABLE InfantO2TherapyRunDetails ADD AnteriorApicalLeft varchar(30)")
       ICLADO.ExecNonQuery("ALTER TABLE InfantO2TherapyRunDetails ADD AnteriorBasalLeft varchar(30)")
       ICLADO.ExecNonQuery("ALTER TABLE InfantO2TherapyRunDetails ADD PosteriorApicalLeft varchar(30)")
@@ -717,7 +717,7 @@ Public Class FlowsheetBuilder
 
     ' Added before the views below are recreated, because they select JetBackupPEEP.
     ' ConvertExistingFlowsheetData later moves the Jet Vent PEEP values into it.
-    If Not FieldExists("InfantO2TherapyRunDetails", "JetBackupPEEP") Then
+    If Not ICLTables.FieldExists("InfantO2TherapyRunDetails", "JetBackupPEEP") Then
       '  Jet backup PEEP field was missed when JetBackup PC fields were added. Add it to install from previous release.
       ICLADO.ExecNonQuery("ALTER TABLE InfantO2TherapyRunDetails ADD JetBackupPEEP real")
       UpdateO2Views("InfantO2TherapyRunDetails", "JetBackupPEEP")
@@ -1524,10 +1524,10 @@ Public Class FlowsheetBuilder
 
     ' These two Internal columns are added outside the grid loop and are guarded, so they may
     ' already exist.
-    If Not FieldExists("NeoProfile", "InternalGlucoseMethodID") Then
+    If Not ICLTables.FieldExists("NeoProfile", "InternalGlucoseMethodID") Then
       ICLADO.ExecNonQuery("ALTER TABLE NeoProfile ADD InternalGlucoseMethodID VARCHAR(500)")
     End If
-    If Not FieldExists("NrsIVs", "InternalBloodProduct") Then
+    If Not ICLTables.FieldExists("NrsIVs", "InternalBloodProduct") Then
       ICLADO.ExecNonQuery("ALTER TABLE NrsIVs ADD InternalBloodProduct VARCHAR(500)")
     End If
 
@@ -1535,7 +1535,7 @@ Public Class FlowsheetBuilder
     ' ListBloodGasesActive is refreshed first so it exposes the new InternalType column. Only then
     ' can UpdateO2Views append ListBloodGasesActive.InternalType to the views that join it. For
     ' this table name, UpdateO2Views skips ListInfantO2TherapyRuns.
-    If Not FieldExists("NrsBloodGases", "InternalType") Then
+    If Not ICLTables.FieldExists("NrsBloodGases", "InternalType") Then
       ICLADO.ExecNonQuery("ALTER TABLE NrsBloodGases ADD InternalType VARCHAR(500)")
       'Following RefreshO2View command will name all columns in view
       '  so any additional columns will show. Close your eyes when
@@ -1546,11 +1546,11 @@ Public Class FlowsheetBuilder
 
     '   Update Copy Forward Strategy for NrsIVEntries table in grid definitions
     ICLADO.ExecNonQuery("UPDATE GridDefinitions " &
-                        "SET CopyForwardStrategy = " & CInt(GridCopyForwardStrategy.AnyUser) &
+                        "SET CopyForwardStrategy = " & CInt(FlowsheetCopyForwardStrategy.Anyone) &
                         " WHERE TableName = " & SQLStr("NrsIVEntries"))
 
     ICLADO.ExecNonQuery("UPDATE GridDefinitionsDRAFT " &
-                        "SET CopyForwardStrategy = " & CInt(GridCopyForwardStrategy.AnyUser) &
+                        "SET CopyForwardStrategy = " & CInt(FlowsheetCopyForwardStrategy.Anyone) &
                         " WHERE TableName = " & SQLStr("NrsIVEntries"))
 
     '   Update Copy Forward Strategy for NrsAssessments table in grid definitions to default to 'No' if config setting indicates that we do not want to
@@ -1560,25 +1560,25 @@ Public Class FlowsheetBuilder
       Select Case AsmtSetting
         Case "From Any User"
           ICLADO.ExecNonQuery("UPDATE GridDefinitions " &
-                              "SET CopyForwardStrategy = " & CInt(GridCopyForwardStrategy.AnyUser) &
+                              "SET CopyForwardStrategy = " & CInt(FlowsheetCopyForwardStrategy.Anyone) &
                               " WHERE TableName IN (" &
                                    SQLStr("NrsAssessments") & "," &
                                    SQLStr("NrsAssessCVResps") & ")")
 
           ICLADO.ExecNonQuery("UPDATE GridDefinitionsDRAFT " &
-                              "SET CopyForwardStrategy = " & CInt(GridCopyForwardStrategy.AnyUser) &
+                              "SET CopyForwardStrategy = " & CInt(FlowsheetCopyForwardStrategy.Anyone) &
                               " WHERE TableName IN (" &
                                    SQLStr("NrsAssessments") & "," &
                                    SQLStr("NrsAssessCVResps") & ")")
         Case "From Current User"
           ICLADO.ExecNonQuery("UPDATE GridDefinitions " &
-                              "SET CopyForwardStrategy = " & CInt(GridCopyForwardStrategy.CurrentUser) &
+                              "SET CopyForwardStrategy = " & CInt(FlowsheetCopyForwardStrategy.MyOwn) &
                               " WHERE TableName IN (" &
                                    SQLStr("NrsAssessments") & "," &
                                    SQLStr("NrsAssessCVResps") & ")")
 
           ICLADO.ExecNonQuery("UPDATE GridDefinitionsDRAFT " &
-                              "SET CopyForwardStrategy = " & CInt(GridCopyForwardStrategy.CurrentUser) &
+                              "SET CopyForwardStrategy = " & CInt(FlowsheetCopyForwardStrategy.MyOwn) &
                               " WHERE TableName IN (" &
                                    SQLStr("NrsAssessments") & "," &
                                    SQLStr("NrsAssessCVResps") & ")")
@@ -1586,13 +1586,13 @@ Public Class FlowsheetBuilder
       End Select
     Else
       ICLADO.ExecNonQuery("UPDATE GridDefinitions " &
-                          "SET CopyForwardStrategy = " & CInt(GridCopyForwardStrategy.None) &
+                          "SET CopyForwardStrategy = " & CInt(FlowsheetCopyForwardStrategy.None) &
                           " WHERE TableName IN (" &
                                SQLStr("NrsAssessments") & "," &
                                SQLStr("NrsAssessCVResps") & ")")
 
       ICLADO.ExecNonQuery("UPDATE GridDefinitionsDRAFT " &
-                          "SET CopyForwardStrategy = " & CInt(GridCopyForwardStrategy.None) &
+                          "SET CopyForwardStrategy = " & CInt(FlowsheetCopyForwardStrategy.None) &
                           " WHERE TableName IN (" &
                                SQLStr("NrsAssessments") & "," &
                                SQLStr("NrsAssessCVResps") & ")")
@@ -1601,21 +1601,21 @@ Public Class FlowsheetBuilder
     ' Only a true setting changes the NrsIntakes strategy; otherwise it stays as it is.
     If DbBool(ICLADO.ExecScalar("SELECT CurrentValue FROM settings where setting='AllowIntakesDefault'")) Then
       ICLADO.ExecNonQuery("UPDATE GridDefinitions " &
-                          "SET CopyForwardStrategy = " & CInt(GridCopyForwardStrategy.AnyUser) &
+                          "SET CopyForwardStrategy = " & CInt(FlowsheetCopyForwardStrategy.Anyone) &
                           " WHERE TableName = " & SQLStr("NrsIntakes"))
 
       ICLADO.ExecNonQuery("UPDATE GridDefinitionsDRAFT " &
-                          "SET CopyForwardStrategy = " & CInt(GridCopyForwardStrategy.AnyUser) &
+                          "SET CopyForwardStrategy = " & CInt(FlowsheetCopyForwardStrategy.Anyone) &
                           " WHERE TableName = " & SQLStr("NrsIntakes"))
     End If
 
     If DbBool(ICLADO.ExecScalar("SELECT CurrentValue FROM settings where setting='AllowNursingCaresDefault'")) Then
       ICLADO.ExecNonQuery("UPDATE GridDefinitions " &
-                          "SET CopyForwardStrategy = " & CInt(GridCopyForwardStrategy.AnyUser) &
+                          "SET CopyForwardStrategy = " & CInt(FlowsheetCopyForwardStrategy.Anyone) &
                           " WHERE TableName = " & SQLStr("NrsNursingCares"))
 
       ICLADO.ExecNonQuery("UPDATE GridDefinitionsDRAFT " &
-                          "SET CopyForwardStrategy = " & CInt(GridCopyForwardStrategy.AnyUser) &
+                          "SET CopyForwardStrategy = " & CInt(FlowsheetCopyForwardStrategy.Anyone) &
                           " WHERE TableName = " & SQLStr("NrsNursingCares"))
     End If
 
@@ -1624,22 +1624,22 @@ Public Class FlowsheetBuilder
     Select Case CrossUserRevTypeSetting
       Case "Any User"
         ICLADO.ExecNonQuery("UPDATE GridDefinitions " &
-                            "SET RevisionLimitStrategy = " & CInt(GridRevisionLimitStrategy.AnyUser))
+                            "SET RevisionLimitStrategy = " & CInt(FlowsheetRevisionLimitStrategy.AnyUser))
 
         ICLADO.ExecNonQuery("UPDATE GridDefinitionsDRAFT " &
-                            "SET RevisionLimitStrategy = " & CInt(GridRevisionLimitStrategy.AnyUser))
+                            "SET RevisionLimitStrategy = " & CInt(FlowsheetRevisionLimitStrategy.AnyUser))
       Case "Any User With Same Staff Type"
         ICLADO.ExecNonQuery("UPDATE GridDefinitions " &
-                            "SET RevisionLimitStrategy = " & CInt(GridRevisionLimitStrategy.UserStaffType))
+                            "SET RevisionLimitStrategy = " & CInt(FlowsheetRevisionLimitStrategy.OnlyMyStaffType))
 
         ICLADO.ExecNonQuery("UPDATE GridDefinitionsDRAFT " &
-                            "SET RevisionLimitStrategy = " & CInt(GridRevisionLimitStrategy.UserStaffType))
+                            "SET RevisionLimitStrategy = " & CInt(FlowsheetRevisionLimitStrategy.OnlyMyStaffType))
       Case "Current User Only"
         ICLADO.ExecNonQuery("UPDATE GridDefinitions " &
-                            "SET RevisionLimitStrategy = " & CInt(GridRevisionLimitStrategy.CurrentUserOnly))
+                            "SET RevisionLimitStrategy = " & CInt(FlowsheetRevisionLimitStrategy.OnlyMyOwn))
 
         ICLADO.ExecNonQuery("UPDATE GridDefinitionsDRAFT " &
-                            "SET RevisionLimitStrategy = " & CInt(GridRevisionLimitStrategy.CurrentUserOnly))
+                            "SET RevisionLimitStrategy = " & CInt(FlowsheetRevisionLimitStrategy.OnlyMyOwn))
     End Select
 
     '
@@ -1922,21 +1922,21 @@ Public Class FlowsheetBuilder
       Case "NrsIVs"
         'Already done by P2K13244 db patch. Need for data mod before
         'Clean up components of that table at the end.
-        If Not FieldExists(tableName, "EntityID") Then
+        If Not ICLTables.FieldExists(tableName, "EntityID") Then
           ICLADO.ExecNonQuery("ALTER TABLE " & tableName & " ADD EntityID float", False)
         End If
-        If Not FieldExists(tableName, "EntityIVIDUserAssigned") Then
+        If Not ICLTables.FieldExists(tableName, "EntityIVIDUserAssigned") Then
           ICLADO.ExecNonQuery("ALTER TABLE " & tableName & " ADD EntityIVIDUserAssigned varchar(9)", False)
         End If
-        If Not FieldExists(tableName, "EntityDateTime") Then
+        If Not ICLTables.FieldExists(tableName, "EntityDateTime") Then
           ICLADO.ExecNonQuery("ALTER TABLE " & tableName & " ADD EntityDateTime datetime", False)
         End If
 
       Case "NrsIntakes"
-        If Not FieldExists(tableName, "EntityID") Then
+        If Not ICLTables.FieldExists(tableName, "EntityID") Then
           ICLADO.ExecNonQuery("exec sp_rename 'NrsIntakes.UniqueIntakesID','EntityID','COLUMN'", False)
         End If
-        If Not FieldExists(tableName, "EntityDateTime") Then
+        If Not ICLTables.FieldExists(tableName, "EntityDateTime") Then
           ICLADO.ExecNonQuery("ALTER TABLE " & tableName & " ADD EntityDateTime datetime", False)
         End If
         'NrsIntakes view might have been changed to exclude UniqueIntakesID column when column was renamed,
@@ -1959,15 +1959,15 @@ Public Class FlowsheetBuilder
                    "")
 
       Case "NrsWounds"
-        If Not FieldExists(tableName, "EntityID") Then
+        If Not ICLTables.FieldExists(tableName, "EntityID") Then
           ICLADO.ExecNonQuery("ALTER TABLE " & tableName & " ADD EntityID float", False)
         End If
 
       Case Else
-        If Not FieldExists(tableName, "EntityID") Then
+        If Not ICLTables.FieldExists(tableName, "EntityID") Then
           ICLADO.ExecNonQuery("ALTER TABLE " & tableName & " ADD EntityID float", False)
         End If
-        If Not FieldExists(tableName, "EntityDateTime") Then
+        If Not ICLTables.FieldExists(tableName, "EntityDateTime") Then
           ICLADO.ExecNonQuery("ALTER TABLE " & tableName & " ADD EntityDateTime datetime", False)
         End If
     End Select

@@ -71,9 +71,9 @@ Public Class FlowsheetDefaults
         ' split and column collection created by the Build routines goes through splitsDataAdapter
         ' or columnsDataAdapter. These calls must therefore come before InactiveColumnSplit and
         ' before any Build routine.
-        CreateDaAndFillDs(gridDataAdapter, "SELECT * FROM GridDefinitionsDRAFT WHERE GridID = -999", GenericADO.DaCommands.All, True, New DataTable, Nothing, False)
-        CreateDaAndFillDs(splitsDataAdapter, "SELECT * FROM GridSplitDefinitionsDRAFT WHERE GridID = -999", GenericADO.DaCommands.All, True, New DataTable, Nothing, False)
-        CreateDaAndFillDs(columnsDataAdapter, "SELECT * FROM GridColumnDefinitionsDRAFT WHERE GridID = -999", GenericADO.DaCommands.All, True, New DataTable, Nothing, False)
+        CreateDaAndFillDs(gridDataAdapter, "SELECT * FROM GridDefinitionsDRAFT WHERE GridID = -999", GenericADO.DaCommands.dacAll, True, New DataTable, Nothing, False)
+        CreateDaAndFillDs(splitsDataAdapter, "SELECT * FROM GridSplitDefinitionsDRAFT WHERE GridID = -999", GenericADO.DaCommands.dacAll, True, New DataTable, Nothing, False)
+        CreateDaAndFillDs(columnsDataAdapter, "SELECT * FROM GridColumnDefinitionsDRAFT WHERE GridID = -999", GenericADO.DaCommands.dacAll, True, New DataTable, Nothing, False)
 
         'Create the default inactive columns split based on the new standard architecture
         InactiveColumnSplit = CType(New mstGridSplitDefinition(splitsDataAdapter, True).NewEntry, mdlGridSplitDefinition)
@@ -1437,7 +1437,7 @@ Public Class FlowsheetDefaults
         Dim colList As String = ""
         ' Only the currently active columns go into the default order, in the sequence
         ' ColumnDefinitionsCurrentlyActive returns them. Deactivated columns are not listed.
-        For Each colDef As mdlGridColumnDefinition In defaultGrids(gridTable).ColumnDefinitionsCurrentlyActive
+        For Each colDef As mdlGridColumnDefinition In CType(defaultGrids(gridTable), mdlGridDefinition).ColumnDefinitionsCurrentlyActive
             colList = CCM(colList, colDef.DBColumnname, ",")
         Next
 

@@ -344,7 +344,7 @@ Public Class FlowsheetDocEngine
 
         ' A preview sends nothing, so it needs no send privilege.
         If _outputType = DocumentOutputTypeEnum.HL7Interface AndAlso Not Me.HL7Preview Then
-            If NNMPrivileges.GetNNMPrivilegeLevel("SendOutboundDocument") < NNMPrivilegeLevelEnum.plUseScreen Then
+            If NNMPrivileges.GetNNMPrivilegeLevel("SendOutboundDocument") < UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel Then
                 ' Cant send a note anyway, no need to check for permanent note
                 Me.SetError("You are not authorized to use the Send Outbound Documents feature." & vbNewLine & vbNewLine & _
                     "Please contact your administrator for assistance.", DocEngineErrType.MustExit)
@@ -764,7 +764,7 @@ Public Class FlowsheetDocEngine
                 newInfant = New NNMInfant(Me.OrgID, GenericADO.DbInt(.Item("PatientID")), "flowsheetdocengine.getpatientlist")
                 ' ActiveAdmission is set from the listed stay's AdmitID, so all later queries use
                 ' that admission.
-                newInfant.ActiveAdmission = newInfant.Admissions.get_AdmissionById(GenericADO.DbInt(.Item("AdmitID")))
+                newInfant.ActiveAdmission = newInfant.Admissions.AdmissionById(GenericADO.DbInt(.Item("AdmitID")))
                 _infantList(i) = newInfant
             End With
         Next

@@ -300,7 +300,7 @@ Partial Public Class FlowsheetGrid
                 ' The range is looked up here by the NNMTableName/NNMColumnName fields, not by
                 ' DBTableName/DBColumnname as when the value was entered.
                 Dim mk As NNM.ValueRangeEnum = NNM.NNMDataRangeChecking.GetValueRange(coldef.DBColDef.FieldStr("NNMTableName"), coldef.DBColDef.FieldStr("NNMColumnName"), CDbl(val))
-                If mk <> NNM.ValueRangeEnum.InRange Then e.CellStyle.BackColor = NNM.NNMDataRangeChecking.GetValueRangeColor(mk)
+                If mk <> NNM.ValueRangeEnum.Normal Then e.CellStyle.BackColor = NNM.NNMDataRangeChecking.GetValueRangeColor(mk)
             End If
         End If
     End Sub

@@ -393,7 +393,7 @@ Partial Public Class FlowsheetGrid
                             ShowSingleOrMultiSelectTooltip(clickColH.Definition, rowIdx)
                         End If
                         Select Case clickColH.Definition.DBColDef.Type
-                            Case GridColumnType.Description
+                            Case GridColumnType.Text
                                 ' FB 11030 - Don't show a hover hint for the Comments column of the FlowsheetComments table.
                                 If clickColH.Definition.DBColumnname <> "Comments" OrElse clickColH.Definition.DBTableName <> "FlowsheetComments" Then
                                     ' Determine if we need to show a hint- which would be here if we are not showing the full string

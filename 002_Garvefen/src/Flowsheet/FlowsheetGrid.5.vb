@@ -209,7 +209,7 @@ Namespace Flowsheet
                                         ' is inside all limits.
                                         If CBool(NNM.NNMConfig.NNMConfigItem("SummaryShowValueRangeWarnings")) Then
                                             Dim ValueIsOutOfRange = NNMDataRangeChecking.GetValueRange(ColDefn.DBTableName, ColDefn.DBColumnname, DbDbl(currentDataRow.Item(ColDefn.DBColumnname)))
-                                            If ValueIsOutOfRange <> ValueRangeEnum.None Then
+                                            If ValueIsOutOfRange <> ValueRangeEnum.Normal Then
                                                 Dim rowMDR = NNMDataRangeChecking.GetmdlDataRange(ColDefn.DBTableName, ColDefn.DBColumnname)
                                                 Select Case ValueIsOutOfRange
                                                     Case ValueRangeEnum.CriticalLowerLimit

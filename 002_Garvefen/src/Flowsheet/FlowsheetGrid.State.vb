@@ -54,7 +54,7 @@ Partial Public Class FlowsheetGrid
     Public Property Data As DataView
         Get
             If _data IsNot Nothing Then Return _data
-            If _modelset IsNot Nothing AndAlso _modelset.DataTable IsNot Nothing Then Return _modelset.DataView
+            If _modelset IsNot Nothing Then Return _modelset.DataView
             Return Nothing
         End Get
         Set(value As DataView)

@@ -85,7 +85,7 @@ Public Class FlowsheetGridDefinitions
             ' The DataSet tables hold every grid, so each grid filters its own splits and columns
             ' by GridID.
             For Each rowDef As DataRow In dsDefinitions.Tables("GridDefinitions").Rows
-                Dim gd As New mdlGridDefinition(rowDef, dbGD)
+                Dim gd As New mdlGridDefinition(rowDef, dbGD, False)
                 'Get the split definitons for this grid
                 Dim dvSplitDef As New DataView(dsDefinitions.Tables("GridSplitDefinitions"))
                 dvSplitDef.RowFilter = "GridID = " & DbInt(rowDef("GridID"))
@@ -96,14 +96,14 @@ Public Class FlowsheetGridDefinitions
                     ' A column belongs to a split only when both GridID and that split's SplitID
                     ' match.
                     dvColumnDef.RowFilter = "GridID = " & DbInt(rowDef("GridID")) & " AND SplitID = " & splitDef.FieldInt("SplitID")
-                    splitDef.Columns = New mstGridColumnDefinition(dbCD, dvColumnDef)
+                    splitDef.Columns = New mstGridColumnDefinition(dbCD, dvColumnDef, False)
                 Next
                 'Add columns with -1 split id
                 Dim dvNonSplitColumns As New DataView(dsDefinitions.Tables("GridColumnDefinitions"))
                 ' Columns stored with SplitID = -1 sit under no split and are kept apart as the
                 ' currently inactive columns.
                 dvNonSplitColumns.RowFilter = "GridID = " & DbInt(rowDef("GridID")) & " AND SplitID = -1"
-                gd.ColumnDefinitionsCurrentlyInactive = New mstGridColumnDefinition(dbCD, dvNonSplitColumns)
+                gd.ColumnDefinitionsCurrentlyInactive = New mstGridColumnDefinition(dbCD, dvNonSplitColumns, False)
 
                 ' Add throws if two grid rows share a TableName.
                 gridDefinitions.Add(DbStr(rowDef("TableName")), gd)

@@ -91,7 +91,7 @@ Partial Public Class FrmNrsIVComponents
 
         Me.currentEntry = currentEntry
 
-        Dim rowQuickEntryLipid As DataRowView = GetQuickEntryLipid()
+        Dim rowQuickEntryLipid As DataRowView = NursingFlowsheetCodes.GetQuickEntryLipid()
         If Not rowQuickEntryLipid Is Nothing Then
             Me.QuickEntryLipidID = DbStr(rowQuickEntryLipid("LipidsID"))
         Else
@@ -350,7 +350,7 @@ Partial Public Class FrmNrsIVComponents
                 currentEntry("LipidsID") = DBNull.Value
                 currentEntry("LipidsConcentrationPercentage") = DBNull.Value
             Else
-                Dim row As DataRowView = GetLipid(cmbLipids.Value.ToString)
+                Dim row As DataRowView = NursingFlowsheetCodes.GetLipid(cmbLipids.Value.ToString)
                 currentEntry("LipidsCaloriesPerMl") = DbDec(row("CaloriesPerMl"))
                 currentEntry("LipidsConcentrationPercentage") = DbDec(row("ConcentrationPercentage"))
             End If

@@ -26,7 +26,7 @@ Public Class MonitorTransferData
 
     Public Function Serialize() As String
         Serialize = ""
-        For Each data In Me.MonitorDataTransferred
+        For Each data As MonitorTransferDataPoint In Me.MonitorDataTransferred
             ' Every point is followed by "|", so the result always ends in "|", and it is "" when
             ' there are no points.
             Serialize += data.Serialize & CStr(DataPointSeparator)

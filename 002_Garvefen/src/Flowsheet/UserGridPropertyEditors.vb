@@ -200,7 +200,7 @@ Namespace Flowsheet
             Return UITypeEditorEditStyle.DropDown
         End Function
         Public Overrides Function EditValue(ByVal context As ITypeDescriptorContext, ByVal provider As IServiceProvider, ByVal value As Object) As Object
-            Return PickFromList(provider, value, "SELECT TaskCodeID FROM TaskCodes WHERE TaskType = " & GenericADO.SQLStr(TaskSettings.TypeToString(TaskSettings.TypeEnum.ScoreTree)) & " ORDER BY TaskCodeID")
+            Return PickFromList(provider, value, "SELECT TaskCodeID FROM TaskCodes WHERE TaskType = " & GenericADO.SQLStr(ChecklistTool.TaskSettings.TypeToString(ChecklistTool.TaskSettings.TypeEnum.ScoreTree)) & " ORDER BY TaskCodeID")
         End Function
     End Class
 
@@ -211,7 +211,7 @@ Namespace Flowsheet
             Return UITypeEditorEditStyle.DropDown
         End Function
         Public Overrides Function EditValue(ByVal context As ITypeDescriptorContext, ByVal provider As IServiceProvider, ByVal value As Object) As Object
-            Return PickFromList(provider, value, "SELECT TaskCodeID FROM TaskCodes WHERE TaskType = " & GenericADO.SQLStr(TaskSettings.TypeToString(TaskSettings.TypeEnum.ChecklistTree)) & " ORDER BY TaskCodeID")
+            Return PickFromList(provider, value, "SELECT TaskCodeID FROM TaskCodes WHERE TaskType = " & GenericADO.SQLStr(ChecklistTool.TaskSettings.TypeToString(ChecklistTool.TaskSettings.TypeEnum.ChecklistTree)) & " ORDER BY TaskCodeID")
         End Function
     End Class
 

@@ -14,7 +14,7 @@ Public Class ValueRangeUIEditor
     End Function
 
     Public Overrides Sub PaintValue(ByVal e As System.Drawing.Design.PaintValueEventArgs)
-        Dim valueOnCloudType As ValueRangeEnum = ValueRangeEnum.None
+        Dim valueOnCloudType As ValueRangeEnum = ValueRangeEnum.Normal
         ' The range kind is found by matching the property name against the ValueRangeEnum
         ' descriptions, so property names have to equal those descriptions.
         valueOnCloudType = modFlowsheetEnums.EnumExtensions.GetValueFromDescriptionISO(Of ValueRangeEnum)(e.Context.PropertyDescriptor.Name)

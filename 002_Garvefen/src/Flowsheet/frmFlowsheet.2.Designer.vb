@@ -789,38 +789,38 @@ Partial Class frmFlowsheet
     Friend WithEvents txtWeightCurrent As C1.Win.C1Input.C1TextBox
     Friend WithEvents IsoLabel8 As C1.Win.C1Input.C1Label
     Friend WithEvents grpTodayFluids As System.Windows.Forms.GroupBox
-    Private WithEvents lblNoWorkingWeight2 As C1.Win.C1Input.C1Label
-    Private WithEvents lblFluidTargetAsOf As C1.Win.C1Input.C1Label
-    Private WithEvents lblFluidTarget As C1.Win.C1Input.C1Label
-    Private WithEvents cmdRecordTarget As ISOButton
-    Private WithEvents txtFluidsTotal As C1.Win.C1Input.C1TextBox
+    Friend WithEvents lblNoWorkingWeight2 As C1.Win.C1Input.C1Label
+    Friend WithEvents lblFluidTargetAsOf As C1.Win.C1Input.C1Label
+    Friend WithEvents lblFluidTarget As C1.Win.C1Input.C1Label
+    Private WithEvents cmdRecordTarget As ISOFSButton
+    Friend WithEvents txtFluidsTotal As C1.Win.C1Input.C1TextBox
     Private WithEvents IsoLabel4 As C1.Win.C1Input.C1Label
-    Private WithEvents txtFluidsOral As C1.Win.C1Input.C1TextBox
+    Friend WithEvents txtFluidsOral As C1.Win.C1Input.C1TextBox
     Private WithEvents IsoLabel3 As C1.Win.C1Input.C1Label
-    Private WithEvents txtFluidsBloodProduct As C1.Win.C1Input.C1TextBox
+    Friend WithEvents txtFluidsBloodProduct As C1.Win.C1Input.C1TextBox
     Private WithEvents IsoLabel2 As C1.Win.C1Input.C1Label
-    Private WithEvents txtFluidsLipids As C1.Win.C1Input.C1TextBox
+    Friend WithEvents txtFluidsLipids As C1.Win.C1Input.C1TextBox
     Private WithEvents IsoLabel1 As C1.Win.C1Input.C1Label
-    Private WithEvents txtFluidsIVs As C1.Win.C1Input.C1TextBox
+    Friend WithEvents txtFluidsIVs As C1.Win.C1Input.C1TextBox
     Private WithEvents IsoLabel7 As C1.Win.C1Input.C1Label
     Private WithEvents grpNrsIVEntries As System.Windows.Forms.GroupBox
-    Private WithEvents grdDropDown As C1.Win.C1TrueDBGrid.C1TrueDBDropdown
+    Friend WithEvents grdDropDown As C1.Win.C1TrueDBGrid.C1TrueDBDropdown
     Private WithEvents lblNrsIVEntriesComments As C1.Win.C1Input.C1Label
-    Private WithEvents cmdViewCommentsNrsIVEntries As ISOButton
-    Private WithEvents cmdShowRevisedNrsIVEntries As ISOButton
-    Private WithEvents cmdCancelNrsIVEntries As ISOButton
-    Private WithEvents cmdSaveNrsIVEntries As ISOButton
-    Private WithEvents cmdReviseNrsIVEntries As ISOButton
-    Private WithEvents cmdNewNrsIVEntries As ISOButton
+    Private WithEvents cmdViewCommentsNrsIVEntries As ISOFSButton
+    Private WithEvents cmdShowRevisedNrsIVEntries As ISOFSButton
+    Private WithEvents cmdCancelNrsIVEntries As ISOFSButton
+    Private WithEvents cmdSaveNrsIVEntries As ISOFSButton
+    Private WithEvents cmdReviseNrsIVEntries As ISOFSButton
+    Private WithEvents cmdNewNrsIVEntries As ISOFSButton
     Private WithEvents txtCommentsNrsIVEntries As C1.Win.C1Input.C1TextBox
     Private WithEvents grpNrsIVs As System.Windows.Forms.GroupBox
-    Private WithEvents cmdViewCommentsNrsIVs As ISOButton
-    Private WithEvents cmdShowRevisedNrsIVs As ISOButton
-    Private WithEvents cmdSaveNrsIVs As ISOButton
-    Private WithEvents cmdCancelNrsIVs As ISOButton
-    Private WithEvents cmdStopIV As ISOButton
-    Private WithEvents cmdReviseNrsIVs As ISOButton
-    Private WithEvents cmdNewNrsIVs As ISOButton
+    Private WithEvents cmdViewCommentsNrsIVs As ISOFSButton
+    Private WithEvents cmdShowRevisedNrsIVs As ISOFSButton
+    Private WithEvents cmdSaveNrsIVs As ISOFSButton
+    Private WithEvents cmdCancelNrsIVs As ISOFSButton
+    Private WithEvents cmdStopIV As ISOFSButton
+    Private WithEvents cmdReviseNrsIVs As ISOFSButton
+    Private WithEvents cmdNewNrsIVs As ISOFSButton
     Private WithEvents txtCommentsNrsIVs As C1.Win.C1Input.C1TextBox
     Private WithEvents lblNrsIVsComments As C1.Win.C1Input.C1Label
     Private WithEvents tabNrsVitals1 As System.Windows.Forms.TabPage
@@ -828,12 +828,12 @@ Partial Class frmFlowsheet
     Private WithEvents CmdScorSum As Garvefen.ISOButton
     Private WithEvents lblNrsVitals1Comments As C1.Win.C1Input.C1Label
     Private WithEvents txtCommentsNrsVitals1 As C1.Win.C1Input.C1TextBox
-    Private WithEvents cmdCancelNrsVitals1 As ISOButton
-    Private WithEvents cmdSaveNrsVitals1 As ISOButton
-    Private WithEvents cmdReviseNrsVitals1 As ISOButton
-    Private WithEvents cmdNewNrsVitals1 As ISOButton
-    Private WithEvents cmdShowRevisedNrsVitals1 As ISOButton
-    Private WithEvents cmdViewCommentsNrsVitals1 As ISOButton
+    Private WithEvents cmdCancelNrsVitals1 As ISOFSButton
+    Private WithEvents cmdSaveNrsVitals1 As ISOFSButton
+    Private WithEvents cmdReviseNrsVitals1 As ISOFSButton
+    Private WithEvents cmdNewNrsVitals1 As ISOFSButton
+    Private WithEvents cmdShowRevisedNrsVitals1 As ISOFSButton
+    Private WithEvents cmdViewCommentsNrsVitals1 As ISOFSButton
 End Class
 
 End Namespace

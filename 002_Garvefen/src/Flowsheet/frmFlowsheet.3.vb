@@ -13,7 +13,7 @@ Partial Public Class frmFlowsheet
         InitializeFlowsheet()
 
         LoadReferences()
-        BuildClinicalDataMenus()
+        BuildClinicalDataMenusIsoITF()
 
         SetupFeedingMethodDropDown()
 

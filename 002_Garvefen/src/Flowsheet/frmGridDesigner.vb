@@ -61,7 +61,7 @@ Public Class frmGridDesigner
         Me.originalSplitHeadingColor = currentGrid.Splits(0).CaptionStyle.BackColor
         Me.originalGridHeadingColor = currentGrid.CaptionStyle.BackColor
         SetGridSelected()
-        Me.Text = "Grid Editor for " & Me.CurrentGridDef.FieldStr("Caption") & " Grid on " & Me.ParentTabDef.FieldStr("Caption") & " Tab  -  LOGGED IN USERID: " & UserID
+        Me.Text = "Grid Editor for " & Me.CurrentGridDef.FieldStr("Caption") & " Grid on " & Me.ParentTabDef.FieldStr("Caption") & " Tab  -  LOGGED IN USERID: " & NNM.NNMGlobals.CurrentUser.MedicalStaffID
     End Sub
 
     Private Sub InitVars()
@@ -1287,13 +1287,13 @@ Public Class frmGridDesigner
             Dim dtGridDefinitionsDRAFT As New DataTable()
             ' The adapters filled here are the ones the new split and column sets below are built
             ' on.
-            ICLADO.CreateDaAndFillDs(GDdraftdaccGridDefinitions, DTSelCommand, GenericADO.DaCommands.Select, True, dtGridDefinitionsDRAFT, myTxn, False)
+            ICLADO.CreateDaAndFillDs(GDdraftdaccGridDefinitions, DTSelCommand, GenericADO.DaCommands.dacNone, True, dtGridDefinitionsDRAFT, myTxn, False)
             DTSelCommand = "SELECT * FROM GridSplitDefinitionsDRAFT WHERE GridID = -999"
             Dim dtGridSplitDefinitionsDRAFT As New DataTable()
-            ICLADO.CreateDaAndFillDs(GDdraftdaccGridSplitDefinitions, DTSelCommand, GenericADO.DaCommands.Select, True, dtGridSplitDefinitionsDRAFT, myTxn, False)
+            ICLADO.CreateDaAndFillDs(GDdraftdaccGridSplitDefinitions, DTSelCommand, GenericADO.DaCommands.dacNone, True, dtGridSplitDefinitionsDRAFT, myTxn, False)
             DTSelCommand = "SELECT * FROM GridColumnDefinitionsDRAFT WHERE GridID = -999"
             Dim dtGridColumnDefinitionsDRAFT As New DataTable()
-            ICLADO.CreateDaAndFillDs(GDdraftdaccGridColumnDefinitions, DTSelCommand, GenericADO.DaCommands.Select, True, dtGridColumnDefinitionsDRAFT, myTxn, False)
+            ICLADO.CreateDaAndFillDs(GDdraftdaccGridColumnDefinitions, DTSelCommand, GenericADO.DaCommands.dacNone, True, dtGridColumnDefinitionsDRAFT, myTxn, False)
 
             ' Draft rows for this table are deleted first, so each draft table ends up holding
             ' only the production copy.
@@ -1318,11 +1318,11 @@ Public Class frmGridDesigner
                 End With
 
 
-                csdSource.CopyTo(csdDestinationDraft, "GridID", "SplitID")
+                csdSource.CopyTo(csdDestinationDraft, New String() {"GridID", "SplitID"})
 
                 For Each cc As mdlGridColumnDefinition In csdSource.Columns
                     Dim newDRAFTColumn As mdlGridColumnDefinition = CType(csdDestinationDraft, mdlGridSplitDefinition).CreateColumn
-                    cc.CopyTo(newDRAFTColumn, "GridID", "SplitID")
+                    cc.CopyTo(newDRAFTColumn, New String() {"GridID", "SplitID"})
 
                 Next
 

@@ -78,7 +78,7 @@ Public Class frmImportFromMonitor
                 includedFields = CCM(includedFields, SQLStr(DbStr(rowvw("OurTableName")) & "." & DbStr(rowvw("OurFieldName"))), ",")
             Next
 
-            If CBool(currentEntry("BPText")) Then
+            If CBool(currentEntry.Field("BPText")) Then
 
                 ' When BPText is set, all BP rows are included in addition to the translated
                 ' fields.
@@ -178,13 +178,13 @@ Public Class frmImportFromMonitor
 
         If TypeOf (currentEntry) Is NNM.EventFlowsheet.EventFlowsheetPseudoModel Then
             gdNRS = CType(currentEntry, NNM.EventFlowsheet.EventFlowsheetPseudoModel).EventFlowsheetGridDef
-            If CBool(currentEntry("BPText")) Then
-                gdBP = gridDefinitions("BP")
+            If CBool(currentEntry.Field("BPText")) Then
+                gdBP = FlowsheetGridDefinitions.gridDefinitions("BP")
             End If
         Else
-            gdNRS = gridDefinitions(tableName)
+            gdNRS = FlowsheetGridDefinitions.gridDefinitions(tableName)
             If currentEntry.TableName = "NrsVitals1" Then
-                gdBP = gridDefinitions("BP")
+                gdBP = FlowsheetGridDefinitions.gridDefinitions("BP")
             End If
         End If
 
@@ -468,7 +468,7 @@ Public Class frmImportFromMonitor
             Else
                 Dim vrValueShouldNotBe As ValueRangeEnum
                 vrValueShouldNotBe = NNMDataRangeChecking.GetValueRange(gdColDef.DBTableName, gdColDef.DBColumnname, CDbl(itm))
-                If vrValueShouldNotBe <> ValueRangeEnum.NotOutOfRange AndAlso CBool(NNMConfig.NNMConfigItem("GarvefenMonitorsShowValueRanges")) Then
+                If vrValueShouldNotBe <> ValueRangeEnum.Normal AndAlso CBool(NNMConfig.NNMConfigItem("GarvefenMonitorsShowValueRanges")) Then
                     e.CellStyle.BackColor = NNMDataRangeChecking.GetValueRangeColor(vrValueShouldNotBe)
                 End If
                 ' Absolute-limit values use the invalid colour and override the range colour set
@@ -519,7 +519,7 @@ Public Class frmImportFromMonitor
             ' DataTime is copied as its raw value. Every other selected column goes through
             ' numeric formatting below.
             If col.ColumnName = "DataTime" AndAlso Not col.ExtendedProperties("SelectedValue") Is Nothing AndAlso Not IsDBNull(col.ExtendedProperties("SelectedValue")) Then
-                currentEntry(col.ColumnName) = col.ExtendedProperties("SelectedValue")
+                currentEntry.Field(col.ColumnName) = col.ExtendedProperties("SelectedValue")
                 updatedData = True
             ElseIf Not col.ExtendedProperties("SelectedValue") Is Nothing Then
                 Dim tableName As String = currentEntry.TableName
@@ -536,13 +536,13 @@ Public Class frmImportFromMonitor
                     ' gives "0.##", and 1 gives "0.#", so 36.74 is written as "36.7".
                     Dim sFormat As String = "0.".PadRight(2 + coldef.FieldInt("NumDecimalPlaces"), "#"c)
                     Dim sValue As String = Format(CDec(col.ExtendedProperties("SelectedValue")), sFormat)
-                    currentEntry(col.ColumnName) = sValue
+                    currentEntry.Field(col.ColumnName) = sValue
                 Else
                     ' A blank selection is recorded with -999 as its value, and the entry field is
                     ' cleared.
                     Dim monitorTransferDataItem As New MonitorTransferData.MonitorTransferDataPoint(CDate(col.ExtendedProperties("SelectedDateTime")), -999, gdMonitorImport.Grid.Columns(col.ColumnName).Caption, tableName, col.ColumnName, currentEntry.FieldInt("Revision"))
                     thisDataPointTransfer.Add(monitorTransferDataItem)
-                    currentEntry(col.ColumnName) = Nothing
+                    currentEntry.Field(col.ColumnName) = Nothing
                 End If
                 updatedData = True
             End If
@@ -558,9 +558,9 @@ Public Class frmImportFromMonitor
 
         ' BP text is rebuilt from the vitals record only after the selected values have been
         ' written into the entry, so it reflects the transferred readings.
-        If TypeOf (Me.currentEntry) Is NNM.EventFlowsheet.EventFlowsheetPseudoModel AndAlso CBool(Me.currentEntry("BPText")) Then
+        If TypeOf (Me.currentEntry) Is NNM.EventFlowsheet.EventFlowsheetPseudoModel AndAlso CBool(Me.currentEntry.Field("BPText")) Then
             NrsVitals.modVitalsFunctions.FormatBPTextForVitalsRecord(CType(currentEntry, NNM.EventFlowsheet.EventflowsheetPseudoModel).modelMGR.CurrentModelCollection("NrsVitals1"))
-            Me.currentEntry("BPText") = CType(Me.currentEntry, NNM.EventFlowsheet.EventflowsheetPseudoModel).modelMGR.CurrentModelCollection("NrsVitals1").Item("BPText")
+            Me.currentEntry.Field("BPText") = CType(Me.currentEntry, NNM.EventFlowsheet.EventflowsheetPseudoModel).modelMGR.CurrentModelCollection("NrsVitals1").Item("BPText")
         End If
 
         If TypeOf (Me.currentEntry) Is mdlFlowsheet AndAlso Me.currentEntry.TableName = "NrsVitals1" Then

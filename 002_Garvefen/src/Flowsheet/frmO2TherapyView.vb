@@ -81,7 +81,7 @@ Public Class frmO2TherapyView
 
     Public ReadOnly Property FlowsheetTimeFrameSelect() As String
         Get
-            Return SQLTimeframe("DataDate", "DataTime", _
+            Return NDDateTime.SQLTimeframe("DataDate", "DataTime", _
                                 DbDateTimeCombine(dtStartDate.ValueAsDateTime.Date, tmStartTime.ValueAsDateTime), _
                                 DbDateTimeCombine(dtEndDate.ValueAsDateTime.Date, tmEndTime.ValueAsDateTime))
         End Get
@@ -145,9 +145,9 @@ Public Class frmO2TherapyView
         'Grid Initializations
 
         If CBool(NNMConfigItem("NursingFlowsheetEnabled")) Then
-            o2ViewGridDef = gridDefinitions.Item("O2View")
+            o2ViewGridDef = FlowsheetGridDefinitions.gridDefinitions.Item("O2View")
         Else
-            o2ViewGridDef = gridDefinitions.Item("O2ViewNursingOff")
+            o2ViewGridDef = FlowsheetGridDefinitions.gridDefinitions.Item("O2ViewNursingOff")
         End If
 
         o2ViewGridDef.Grid = Nothing

@@ -93,23 +93,23 @@ Public Class frmQuickViewDesigner
             Else
 
                 Select Case c1col.DBColDef.Type
-                    Case Enums.GridColumnType.Time
+                    Case modFlowsheetEnums.GridColumnType.Time
                         dtQuickView.Columns.Add(c1col.DBColumnname, GetType(DateTime))
-                    Case Enums.GridColumnType.Number
+                    Case modFlowsheetEnums.GridColumnType.Number
                         dtQuickView.Columns.Add(c1col.DBColumnname, GetType(Double))
-                    Case Enums.GridColumnType.SingleSelectList, Enums.GridColumnType.MultiSelectList
+                    Case modFlowsheetEnums.GridColumnType.SingleSelectList, modFlowsheetEnums.GridColumnType.MultiSelectList
                         dtQuickView.Columns.Add(c1col.DBColumnname, GetType(String))
                         ' List columns get a companion "Internal" column beside the displayed one.
                         ' Checklist special columns below get the same.
                         dtQuickView.Columns.Add("Internal" & c1col.DBColumnname, GetType(String))
-                    Case Enums.GridColumnType.Text
+                    Case modFlowsheetEnums.GridColumnType.Text
                         dtQuickView.Columns.Add(c1col.DBColumnname, GetType(String))
-                    Case Enums.GridColumnType.Boolean
+                    Case modFlowsheetEnums.GridColumnType.Boolean
                         dtQuickView.Columns.Add(c1col.DBColumnname, GetType(Boolean))
                         ' The False default keeps the sample row's check box unchecked instead of
                         ' null.
                         dtQuickView.Columns(c1col.DBColumnname).DefaultValue = False
-                    Case Enums.GridColumnType.Special
+                    Case modFlowsheetEnums.GridColumnType.Special
                         dtQuickView.Columns.Add(c1col.DBColumnname, GetType(String))
                         If c1col.DBColDef.SpecialType = GridSpecialColumnType.Checklist Then
                             dtQuickView.Columns.Add("Internal" & c1col.DBColumnname, GetType(String))
@@ -862,11 +862,11 @@ Public Class frmQuickViewDesigner
             '''          DRAFT        '''
             ''''''''''''''''''''''''''''''''
             'Load a blank row for each grid - all columns config, we could have done for each execept for active dates
-            ICLADO.CreateDaAndFillDs(GridsDA, "SELECT * FROM GridDefinitionsDRAFT WHERE GridID = -999", GenericADO.DaCommands.Update, True, New DataTable, t)
+            ICLADO.CreateDaAndFillDs(GridsDA, "SELECT * FROM GridDefinitionsDRAFT WHERE GridID = -999", GenericADO.DaCommands.dacUpdate, True, New DataTable, t)
             ' Like the grid adapter above, these adapters are created with update commands so the
             ' new split and column rows can be written through them.
-            ICLADO.CreateDaAndFillDs(SplitsDA, "SELECT * FROM GridSplitDefinitionsDRAFT WHERE GridID = -999", GenericADO.DaCommands.Update, True, New DataTable, t)
-            ICLADO.CreateDaAndFillDs(DisplayColumnsDA, "SELECT * FROM GridColumnDefinitionsDRAFT WHERE GridID = -999", GenericADO.DaCommands.Update, True, New DataTable, t)
+            ICLADO.CreateDaAndFillDs(SplitsDA, "SELECT * FROM GridSplitDefinitionsDRAFT WHERE GridID = -999", GenericADO.DaCommands.dacUpdate, True, New DataTable, t)
+            ICLADO.CreateDaAndFillDs(DisplayColumnsDA, "SELECT * FROM GridColumnDefinitionsDRAFT WHERE GridID = -999", GenericADO.DaCommands.dacUpdate, True, New DataTable, t)
 
 
             Dim NewDraft As mdlGridDefinition = CType(AllGrids.NewEntry, mdlGridDefinition)

@@ -200,9 +200,9 @@ Public Class frmRespiratoryTherapy
         End If
 
         Select Case e.Column.Definition.DBColDef.Type
-            Case Special
+            Case GridColumnType.Special
                 Select Case e.Column.Definition.DBColDef.SpecialType
-                    Case O2Details
+                    Case GridSpecialColumnType.O2Details
                         ' O2 details need the entry's time, so the dialog is refused while
                         ' DataTime is empty.
                         If dg.Modelset.CurrentEntry.FieldIsNullOrEmpty("DataTime") Then
@@ -314,7 +314,7 @@ Public Class frmRespiratoryTherapy
                     ' it.
                     If msEM.CurrentEntry.FieldIsNullOrEmpty("DataTime") Then
                         msEM.CurrentEntry.SetError("Time is required")
-                        MsgBox(msEM.CurrentEntry.Err.Description, vbOKOnly + vbExclamation, msEM.CurrentEntry.Err.Title)
+                        MsgBox(msEM.CurrentEntry.Err.Description, vbOKOnly Or vbExclamation, msEM.CurrentEntry.Err.Title)
                         Exit Sub
                     End If
                 End If
@@ -344,13 +344,13 @@ Public Class frmRespiratoryTherapy
                     gdRespiratoryTherapy.Grid.RebindGrid()
 
                 Else
-                    MsgBox(msEM.CurrentEntry.Err.Description + vbCrLf & vbCrLf & "Save Failed.", vbOKOnly +
+                    MsgBox(msEM.CurrentEntry.Err.Description + vbCrLf & vbCrLf & "Save Failed.", vbOKOnly Or
                            vbExclamation, msEM.CurrentEntry.Err.Title)
                     Me.Close()
                 End If
             Else
                 If msEM.CurrentEntry.HasError Then
-                    MsgBox(msEM.CurrentEntry.Err.Description, vbOKOnly + vbExclamation, msEM.CurrentEntry.Err.Title)
+                    MsgBox(msEM.CurrentEntry.Err.Description, vbOKOnly Or vbExclamation, msEM.CurrentEntry.Err.Title)
                     Exit Sub
                 Else
                     ' Validation that fails without setting an error is not expected, so it is
@@ -605,9 +605,9 @@ Public Class frmRespiratoryTherapy
 
         Dim colDef As mdlGridColumnDefinition = dg.CurrentColumn.Definition
         Select Case colDef.DBColDef.Type
-            Case Special
+            Case GridColumnType.Special
                 Select Case colDef.DBColDef.SpecialType
-                    Case O2Details
+                    Case GridSpecialColumnType.O2Details
                         ' Tab passes through so the user can leave the column without opening the
                         ' dialog.
                         If e.KeyChar = vbTab Then Exit Sub

@@ -26,7 +26,7 @@ Public Class mdlFlowsheetNursingCares
             "   This should not have happened.  Please contact Garvefen Technical Support and report this error.")
 
         'Create the Revised Model Set if needed.
-        If MeIsARevision Then
+        If Me.mdlBeingRevised IsNot Nothing Then
             ' The old entry's wounds are loaded including revised rows. The second set, for this
             ' entry, only receives the copies.
             Dim mstWoundsBeingRevised As New mstFlowsheetWounds(Me.mdlBeingRevised, Me.GridDef.ChildGridDef, True)
@@ -35,7 +35,7 @@ Public Class mdlFlowsheetNursingCares
             Dim entityIDUsed As Boolean = False
             'Setting the 4.0 version of "entityIDUsed" indicates we no longer use AdventageEntityID for the flowsheets.
             'If that's the case then we can't use that to track related entries.  So we just use ancestory to track the ID of the original entry.
-            If Me.GridDef.Grid.IsOnFlowsheet AndAlso FlowsheetUpgEnd > Me.GridDef.Grid.flowsheetEndDateTime Then entityIDUsed = True
+            If Me.GridDef.Grid.IsOnFlowsheet AndAlso NNM.FeatureImplementations.GetImplementationDate("FlowsheetUpgEnd") > Me.GridDef.Grid.flowsheetEndDateTime Then entityIDUsed = True
             Dim entityID As String = ""
             For Each mdlWound As mdlFlowsheetWounds In mstWoundsBeingRevised
                 Dim mdlNewWound As mdlFlowsheetWounds = mstWounds.NewEntry()

@@ -183,7 +183,7 @@ Public Class mstFlowsheetWounds
                 ' Same test the nursing care revision copy uses to clear EntityID on copied
                 ' wounds. There, EntityID cannot group revisions, so the order falls back to
                 ' Revised, Revision and NrsWoundsID.
-                If GridDef.Grid.IsOnFlowsheet AndAlso FlowsheetUpgEnd > GridDef.Grid.flowsheetEndDateTime Then
+                If GridDef.Grid.IsOnFlowsheet AndAlso NNM.FeatureImplementations.GetImplementationDate("FlowsheetUpgEnd") > GridDef.Grid.flowsheetEndDateTime Then
                     SelectQuery &= " ORDER BY Revised DESC, Revision, NrsWoundsID"
                 Else
                     SelectQuery &= " ORDER BY SortID, Revision"

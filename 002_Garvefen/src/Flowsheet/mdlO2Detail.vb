@@ -184,7 +184,7 @@ Public Class mdlO2Detail
 		Else
 
 			Dim dtmLastStartDate As Date
-			dr = dtRuns(dtRuns.Rows.Count - 1)
+			dr = dtRuns.Rows(dtRuns.Rows.Count - 1)
 			' The last run by start order is compared here. If that run is still open, no entry
 			' can be later than it.
 			If IsDBNull(dr("EndDate")) Then

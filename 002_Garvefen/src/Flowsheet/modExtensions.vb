@@ -10,6 +10,17 @@ Namespace Flowsheet
         ''' Compares the code that GetLCCode takes from the text, not the raw text, so any text
         ''' yielding the same code matches.
         ''' </summary>
+        ''' <summary>
+        ''' The code in a list text written "Description (CODE)": the text in its last
+        ''' parentheses, or the whole trimmed text when it has none.
+        ''' </summary>
+        Private Function GetLCCode(ByVal text As String) As String
+            Dim s As String = If(text, "").Trim
+            Dim open As Integer = s.LastIndexOf("("c)
+            If s.EndsWith(")") AndAlso open >= 0 Then Return s.Substring(open + 1, s.Length - open - 2).Trim
+            Return s
+        End Function
+
         <Runtime.CompilerServices.Extension()>
         Public Function IsMatch(tbox As TextBox, s As String) As Boolean
             Return GetLCCode(tbox.Text) = s
@@ -27,7 +38,7 @@ Namespace Flowsheet
         End Function
 
         <Runtime.CompilerServices.Extension()>
-        Public Sub Highlight(tbox As TextBox)
+        Public Sub Highlight(tbox As RichTextBox)
             ' SelectAll comes before SelectionColor so the color applies to the whole text, not
             ' just the current selection.
             If tbox.Enabled Then
@@ -38,7 +49,7 @@ Namespace Flowsheet
         End Sub
 
         <Runtime.CompilerServices.Extension()>
-        Public Sub RedToRedger(tbox As TextBox)
+        Public Sub RedToRedger(tbox As RichTextBox)
             ' A disabled box is left untouched; otherwise the whole text is colored RGB(0,200,0)
             ' and focused.
             If tbox.Enabled Then

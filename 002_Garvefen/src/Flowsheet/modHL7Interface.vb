@@ -50,7 +50,7 @@ Module modHL7Interface
 #Region "Show Interface Views and Logs"
     Public Sub Show_Flowsheet_Interface_Document_Log(ByVal infant As NNM.NNMInfant, ByVal FlowsheetDate As Date)
         ' Anything below full access on the log form is refused before any database work.
-        If NNM.NNMPrivileges.GetNNMPrivilegeLevel("frmInterfaceDocumentLog") < NNM.NNMPrivilegeLevels.PrivFullAccess Then
+        If NNM.NNMPrivileges.GetNNMPrivilegeLevel("frmInterfaceDocumentLog") < NNM.UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel Then
             NNM.NNMPrivileges.DisplayPermissionDenied("frmInterfaceDocumentLog")
             Return
         End If

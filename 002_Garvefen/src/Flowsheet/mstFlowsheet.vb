@@ -114,6 +114,13 @@ Public Class mstFlowsheet
     ''' Setting the current entry also loads its LongComments into the grid's comments box. The
     ''' label shows the entry's time unless the entry is new and uncommitted.
     ''' </summary>
+    ''' <summary>The entry at a row of the data view, as the flowsheet entry it is.</summary>
+    Default Public Shadows ReadOnly Property Item(ByVal Index As Integer) As mdlFlowsheet
+        Get
+            Return DirectCast(MyBase.Entry(Index), mdlFlowsheet)
+        End Get
+    End Property
+
     Friend Overloads Property CurrentEntry() As mdlFlowsheet
         Get
             Return MyBase.CurrentEntry
@@ -184,16 +191,16 @@ Public Class mstFlowsheet
                 copyForwardStrategy = CType(GridDef.FieldInt("CopyForwardStrategy"), modFlowsheetEnums.FlowsheetCopyForwardStrategy)
                 Select Case copyForwardStrategy
 
-                    Case Flowsheet.modFlowsheetEnums.FlowsheetCopyForwardStrategy.None
+                    Case modFlowsheetEnums.FlowsheetCopyForwardStrategy.None
                         NewEntry()
 
-                    Case Flowsheet.modFlowsheetEnums.FlowsheetCopyForwardStrategy.Anyone
+                    Case modFlowsheetEnums.FlowsheetCopyForwardStrategy.Anyone
                         ' The last row in view order is the latest entry, because the view is
                         ' sorted by date and time.
                         Dim copyingFrom As mdlFlowsheet = EntryViaDataViewIndex(Me.Count - 1)
                         Me.NewCopyForwardEntry(copyingFrom)
 
-                    Case Flowsheet.modFlowsheetEnums.FlowsheetCopyForwardStrategy.MyStaffType
+                    Case modFlowsheetEnums.FlowsheetCopyForwardStrategy.MyStaffType
                         ' Scans from newest to oldest and copies the first entry whose updater has
                         ' the current user's staff type. If none matches, a blank entry is
                         ' created.
@@ -206,7 +213,7 @@ Public Class mstFlowsheet
                         Next index
                         NewEntry()
 
-                    Case Flowsheet.modFlowsheetEnums.FlowsheetCopyForwardStrategy.MyOwn
+                    Case modFlowsheetEnums.FlowsheetCopyForwardStrategy.MyOwn
                         ' Same newest-first scan, matching on the current user's own staff ID.
                         For index As Integer = DataView.Count - 1 To 0 Step -1
                             If DataView(index)("UpdatedBy").ToString() = NNMGlobals.CurrentUser.MedicalStaffID Then
@@ -218,7 +225,7 @@ Public Class mstFlowsheet
                         Next index
                         NewEntry()
 
-                    Case Flowsheet.modFlowsheetEnums.FlowsheetCopyForwardStrategy.Prompt
+                    Case modFlowsheetEnums.FlowsheetCopyForwardStrategy.Prompt
                         ' The dialog chooses the source and creates the entry itself.
                         Using gef As New frmFlowsheetEntryCopyFromPrompt(Me, False, Nothing)
                             gef.ShowDialog()

@@ -90,7 +90,7 @@ Public Class mstFlowsheetIVs
         ' CDate throws if the config value is not a date. Only its time of day is compared.
         Dim ivContinuedTime As Date = CDate(NNM.NNMConfig.NNMConfigItem("IVContinuedTime"))
         'First check whether the working date is after the ivContinuedTime -- if not, just do the normal new entry process (don't look for a continued)
-        If PDateTime.TimeOfDay < ivContinuedTime.TimeOfDay Then
+        If ICLADO.SQLServerDateTime.TimeOfDay < ivContinuedTime.TimeOfDay Then
             Dim dt As DataTable = Nothing
             ' The window is the 24 hours ending at FlowsheetStartTime on workingDate, taken as a
             ' midnight date. With 07:00 on day D, it runs from D-1 07:00 up to, but not including,

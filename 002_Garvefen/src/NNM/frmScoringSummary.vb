@@ -21,7 +21,7 @@ Public Class frmScoringSummary
         _scores.Columns.Add("Date/Time", GetType(DateTime))
         _scores.Columns.Add("Task", GetType(String))
         _scores.Columns.Add("Score", GetType(String))
-        Dim scoreTree As String = TaskSettings.TypeToString(TaskSettings.TypeEnum.ScoreTree)
+        Dim scoreTree As String = ChecklistTool.TaskSettings.TypeToString(ChecklistTool.TaskSettings.TypeEnum.ScoreTree)
         For Each dr As DataRow In rows.Rows
             Dim at As DateTime = GenericADO.DbDateTimeCombine(dr("DataDate"), dr("DataTime"))
             If at < startDateTime OrElse at > endDateTime Then Continue For

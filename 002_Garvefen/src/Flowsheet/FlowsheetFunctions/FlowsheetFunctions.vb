@@ -573,10 +573,10 @@ Friend Module FlowsheetFunctions
         Dim daProdColOrder As System.Data.Common.DbDataAdapter = Nothing
         ' These adapters only back the production modelsets that receive the new grid, split,
         ' column and column-order rows.
-        ICLADO.CreateDaAndFillDs(daProdGrid, "SELECT * FROM GridDefinitions WHERE GridID = -999", GenericADO.DaCommands.SelectCommand, True, New DataTable, cnA, False)
-        ICLADO.CreateDaAndFillDs(daProdGridSplit, "SELECT * FROM GridSplitDefinitions WHERE GridID = -999", GenericADO.DaCommands.SelectCommand, True, New DataTable, cnA, False)
-        ICLADO.CreateDaAndFillDs(daProdGridCol, "SELECT * FROM GridColumnDefinitions WHERE GridID = -999", GenericADO.DaCommands.SelectCommand, True, New DataTable, cnA, False)
-        ICLADO.CreateDaAndFillDs(daProdColOrder, "SELECT * FROM GridColumnOrders WHERE GridTable = 'xx'", GenericADO.DaCommands.SelectCommand, True, New DataTable, cnA, False)
+        ICLADO.CreateDaAndFillDs(daProdGrid, "SELECT * FROM GridDefinitions WHERE GridID = -999", GenericADO.DaCommands.dacNone, True, New DataTable, cnA, False)
+        ICLADO.CreateDaAndFillDs(daProdGridSplit, "SELECT * FROM GridSplitDefinitions WHERE GridID = -999", GenericADO.DaCommands.dacNone, True, New DataTable, cnA, False)
+        ICLADO.CreateDaAndFillDs(daProdGridCol, "SELECT * FROM GridColumnDefinitions WHERE GridID = -999", GenericADO.DaCommands.dacNone, True, New DataTable, cnA, False)
+        ICLADO.CreateDaAndFillDs(daProdColOrder, "SELECT * FROM GridColumnOrders WHERE GridTable = 'xx'", GenericADO.DaCommands.dacNone, True, New DataTable, cnA, False)
 
         ' With tabID 0, or for IntakeTotals and O2View, no table is created here and no columns
         ' are added below. The new table gets fixed patient, revision and audit columns plus the
@@ -2154,6 +2154,7 @@ Friend Module FlowsheetFunctions
     End Sub
 
     ' also in Security Review form
+    <Runtime.CompilerServices.Extension()>
     Public Function DetermineFlowsheetStartDateTimeForDateTime(ByVal searchDateTime As DateTime) As DateTime
         ' Maps a moment to the start of the flowsheet day that holds it; only the time of day of
         ' FlowsheetStartTime matters. Example with a 07:00 start: 06:30 on day D gives 07:00 on

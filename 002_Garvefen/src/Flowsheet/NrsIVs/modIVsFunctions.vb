@@ -161,7 +161,7 @@ Namespace Flowsheet.NrsIVs
 
             ' While an IV is being added or edited, its entries are cleared and the caption goes
             ' back to the default.
-            If ivsGrid.DEMode <> modFlowsheetEnums.DataEntryMode.Display Then
+            If ivsGrid.DEMode <> modNNMForms.FormModeEnum.DisplayMode Then
                 fs.DisableAllButtons(ivEntriesGrid.Parent, ivEntriesGrid.Definition.DBTableName)
                 SetSplit1Caption(ivEntriesGrid, "") 'sets the caption back to default
                 ivEntriesGrid.Modelset = Nothing
@@ -371,7 +371,7 @@ Namespace Flowsheet.NrsIVs
             " from NrsIVEntries " & _
             " LEFT JOIN NrsIVs ON NrsIVEntries.NrsIVsID = NrsIVs.NrsIVsID " & _
             " where NrsIVEntries.OrgID = " & SQLStr(Infant.OrgID) & " and NRsIVEntries.PatientID = " & SQLInt(Infant.PatientID) & " " & _
-                SQLTimeframe("DataDate", "DataTime", StartDateTime, EndDateTime) & _
+                NDDateTime.SQLTimeframe("DataDate", "DataTime", StartDateTime, EndDateTime) & _
             " and NrsIVEntries.Revised = 0 " &
             " AND NrsIVs.Revised = 0 "
 

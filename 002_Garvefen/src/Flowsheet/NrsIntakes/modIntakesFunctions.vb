@@ -25,7 +25,7 @@ Module modIntakesFunctions
         ' equal times must be adjacent for the grouping below to merge them into one row.
         Dim Sql As String = "Select * from ListIntakes " & _
             " where OrgID = " & SQLStr(Infant.OrgID) & " and PatientID = " & SQLInt(Infant.PatientID) & " and Revised = 0 " & _
-            SQLTimeframe("DataDate", "DataTime", StartDateTime, EndDateTime) & _
+            NDDateTime.SQLTimeframe("DataDate", "DataTime", StartDateTime, EndDateTime) & _
             " order by DataDate, DataTime "
         Dim TotalsDt As DataTable = Nothing
         CreateAndFillDt(Sql, TotalsDt, Nothing)
@@ -157,7 +157,7 @@ Module modIntakesFunctions
             If F.ShowDialog() = DialogResult.OK Then
                 grid.CurrentColumn.Value = F.FormulaID
                 ' Checked after the new ID is stored, so it applies to the newly chosen formula.
-                Dim IsNPO As Boolean = IsFormulaSameAsNPO(grid.CurrentColumn.Value.ToString)
+                Dim IsNPO As Boolean = NursingFlowsheetCodes.IsFormulaSameAsNPO(grid.CurrentColumn.Value.ToString)
                 If IsNPO Then
                     Dim cdrv As Flowsheet.mdlFlowsheet = grid.Modelset.CurrentEntry
                     ' With restrictions enabled, an NPO entry keeps no volume, breastfeeding time,
@@ -174,7 +174,7 @@ Module modIntakesFunctions
 
                 ' A selected ID with no formula record stops here with an error rather than
                 ' leaving nutrient fields half copied.
-                Dim drv As DataRowView = GetFormula(grid.CurrentColumn.Value.ToString)
+                Dim drv As DataRowView = NursingFlowsheetCodes.GetFormula(grid.CurrentColumn.Value.ToString)
                 If drv Is Nothing Then
                     Throw New Exception("Formula with ID " & SQLStr(grid.CurrentColumn.Value.ToString) & " could not be found.   This should not have happened.  Please contact Garvefen Technical Support and report this error.")
                 End If

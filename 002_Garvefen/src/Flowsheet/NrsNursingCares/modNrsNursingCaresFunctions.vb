@@ -30,7 +30,7 @@ Module modNrsNursingCaresFunctions
         Else
             ' While a nursing-care row is being edited, the wounds grid is emptied and locked so
             ' wounds cannot be changed against an unsaved parent.
-            If nursingCaresGrid.DEMode <> FlowsheetGridDatasetDisplayMode.Display Then
+            If nursingCaresGrid.DEMode <> NNM.modNNMForms.FormModeEnum.DisplayMode Then
                 fs.DisableAllButtons(g.Parent, g.Definition.DBTableName)
                 SetSplit1Caption(g, "")
                 g.Modelset = Nothing

@@ -79,12 +79,12 @@ Module modNrsO2TherapyFunctions
 
         ' Copy forward is only for an entry being edited that has no O2 mode yet. Otherwise the
         ' dialog opens on the entry as it is.
-        If grid.DEMode = FlowsheetGridDatasetDisplayMode.Display OrElse DirectCast(grid.Modelset.CurrentEntry, mdlFlowsheetVitals2).FieldStr("O2Mode") <> "" Then GoTo ShowDisplay
+        If grid.DEMode = modNNMForms.FormModeEnum.DisplayMode OrElse DirectCast(grid.Modelset.CurrentEntry, mdlFlowsheetVitals2).FieldStr("O2Mode") <> "" Then GoTo ShowDisplay
 
         copyForward = FlowsheetGridDefinitions.gridDefinitions("NrsVitals").FieldInt("O2CopyForwardStrategy")
 
         ' Revisions never copy forward, so a revision keeps the O2 data of the entry it revises.
-        If copyForward = FlowsheetCopyForwardStrategy.No OrElse grid.Modelset.CurrentEntry.mdlBeingRevised IsNot Nothing Then GoTo ShowDisplay
+        If copyForward = FlowsheetCopyForwardStrategy.None OrElse grid.Modelset.CurrentEntry.mdlBeingRevised IsNot Nothing Then GoTo ShowDisplay
 
         Dim aVM As mdlFlowsheetVitals2 = Nothing
         Dim lVM As mdlFlowsheetVitals2 = Nothing
