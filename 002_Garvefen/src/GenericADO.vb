@@ -1362,7 +1362,7 @@ Imports System.Text
     ''' <param name="TItem">Item to convert to string.</param>
     ''' <returns>String representation of date replace may extra apostrophe's
     '''  or if date is null or less than null date otherwise 'NULL'.</returns>
-    Public Shared Function SQLDate(ByVal TItem As Object, ByVal isSQlProvider As Boolean) As String
+    Public Shared Function SQLDate(ByVal TItem As Object, Optional ByVal isSQlProvider As Boolean = True) As String
 
         ' Dates at or before NDDateTime.NullDate become NULL. This mirrors DbDate, which turns
         ' NULL into NullDate, so the sentinel makes a round trip back to NULL. A value that is not
@@ -1437,7 +1437,7 @@ Imports System.Text
     ''' <param name="TItem">Item to convert to string.</param>
     ''' <returns>String representation of date/time replace may extra apostrophe's
     '''  or if date/time is null or less than null date/time otherwise 'NULL'.</returns>
-    Public Shared Function SQLDateTime(ByVal TItem As Object, ByVal isSQlProvider As Boolean) As String
+    Public Shared Function SQLDateTime(ByVal TItem As Object, Optional ByVal isSQlProvider As Boolean = True) As String
 
         If IsDBNull(TItem) OrElse CDate(TItem) <= NDDateTime.NullDate Then
             Return "NULL"

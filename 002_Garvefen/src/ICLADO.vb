@@ -87,7 +87,7 @@ Public Class ICLADO
     ''' Unlike the other ExecNonQuery overloads, this one always passes True for rethrowing.
     ''' Failures therefore surface as exceptions and not only as a False result.
     ''' </summary>
-    Public Shared Overloads Function ExecNonQuery(ByVal SQL As String, ByVal trans As IDbTransaction, ByVal CommandTimeout As Integer, ByVal Msg As String) As Boolean
+    Public Shared Overloads Function ExecNonQuery(ByVal SQL As String, ByVal trans As IDbTransaction, ByVal CommandTimeout As Integer, Optional ByVal Msg As String = "") As Boolean
         Return GenericADO.ExecNonQuery(GlobalDbConnection, trans, SQL, True, 0, CommandTimeout, Msg)
     End Function
     Public Shared Overloads Function ExecScalar(ByVal SQL As String, Optional ByVal Trans As IDbTransaction = Nothing, Optional ByVal ReThrowException As Boolean = False) As Object

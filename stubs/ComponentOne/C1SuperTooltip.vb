@@ -8,6 +8,7 @@ Namespace C1.Win.C1SuperTooltip
 
     Public Class PopupEventArgs
         Inherits CancelEventArgs
+        Public Property Location As Point
     End Class
 
     Public Delegate Sub PopupEventHandler(sender As Object, e As PopupEventArgs)
