@@ -66,7 +66,7 @@ Partial Public Class FlowsheetGrid
     Public Property ParentFlowsheetForm As frmFlowsheet
 
     ''' <summary>The event flowsheet the grid is on (Nothing elsewhere).</summary>
-    Public Property ParentEventFlowsheetForm As NNM.EventFlowsheet.frmEventFlowsheet
+    Friend Property ParentEventFlowsheetForm As NNM.EventFlowsheet.frmEventFlowsheet
 
     Public ReadOnly Property IsOnFlowsheet As Boolean
         Get
