@@ -708,3 +708,310 @@ INSERT INTO ClinicalDataMenu (FormName, DisplayName, IsSpecial, AffectsReminders
 INSERT INTO ClinicalDataMenu (FormName, DisplayName, IsSpecial, AffectsReminders, AllClinicalDataSortOrder, LabsSortOrder, ExamsSortOrder, FlowsheetQuickLinksSortOrder, PatientCentralScreenButtonsSortOrder, AllowedOnAllClinicalData, AllowedOnLabs, AllowedOnExams, AllowedOnPatientCentralButtons, AllowedOnFlowsheetQuicklinks, RefreshPatientInfo) VALUES ('frmNutritionCalculations', 'Nutrition Calculator', 1, 0, NULL, NULL, NULL, NULL, NULL, 1, 1, 1, 1, 1, 0)
 INSERT INTO ClinicalDataMenu (FormName, DisplayName, IsSpecial, AffectsReminders, AllClinicalDataSortOrder, LabsSortOrder, ExamsSortOrder, FlowsheetQuickLinksSortOrder, PatientCentralScreenButtonsSortOrder, AllowedOnAllClinicalData, AllowedOnLabs, AllowedOnExams, AllowedOnPatientCentralButtons, AllowedOnFlowsheetQuicklinks, RefreshPatientInfo) VALUES ('frmScoringSummaryFlowsheet', 'General Tasks', 1, 0, NULL, NULL, NULL, 5, NULL, 0, 0, 0, 0, 1, 0)
 GO
+
+-- Nursing flowsheet (issue 16): the set-up tables FlowsheetBuilder.PopulateNewSetupTables fills (tabs, grids, splits,
+-- columns, column orders, column descriptions, value ranges, O2 delivery modes and their O2/RT fields, draft and
+-- production) and the Vitals 1 data table, with the columns FlowsheetBuilder gives them.
+ALTER TABLE GridDefinitions ADD IDColumnName nvarchar(50) NULL
+GO
+ALTER TABLE GridDefinitions ADD AllowDefaultColumnValues bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitions ADD AllowPersonalColumnOrder bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitions ADD CopyForwardStrategy int NULL
+GO
+ALTER TABLE GridDefinitions ADD RevisionLimitStrategy int NULL
+GO
+ALTER TABLE GridDefinitions ADD RequireCommentForRevision bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitions ADD LastMovedToProductionBy nvarchar(15) NULL
+GO
+ALTER TABLE GridDefinitions ADD LastMovedToProductionOn datetime NULL
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD IDColumnName nvarchar(50) NULL
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD AllowDefaultColumnValues bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD AllowPersonalColumnOrder bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD CopyForwardStrategy int NULL
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD RevisionLimitStrategy int NULL
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD RequireCommentForRevision bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD LastMovedToProductionBy nvarchar(15) NULL
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD LastMovedToProductionOn datetime NULL
+GO
+ALTER TABLE GridSplitDefinitions ADD Fixed bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridColumnDefinitions ADD DefaultValue nvarchar(20) NULL
+GO
+ALTER TABLE GridColumnDefinitions ADD ActiveDateHistory nvarchar(2000) NULL
+GO
+ALTER TABLE GridColumnDefinitions ADD SampleValue nvarchar(100) NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD NursingFlowsheetCodeType nvarchar(30) NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD UpdatedBy nvarchar(15) NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD UpdatedOn datetime NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD LOINC nvarchar(50) NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD RelatedfrmLabsColumnName nvarchar(50) NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD LabPanelResults nvarchar(1000) NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD ReferenceRange nvarchar(200) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD NursingFlowsheetCodeType nvarchar(30) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD UpdatedBy nvarchar(15) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD UpdatedOn datetime NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD LOINC nvarchar(50) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD RelatedfrmLabsColumnName nvarchar(50) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD LabPanelResults nvarchar(1000) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD ReferenceRange nvarchar(200) NULL
+GO
+
+CREATE TABLE TabDefinitions (
+    TabID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Caption nvarchar(50) NOT NULL,
+    TabTooltipText nvarchar(500) NULL,
+    PrimaryTable nvarchar(50) NULL,
+    SecondaryTable nvarchar(50) NULL,
+    ShowMostRecentTime bit NOT NULL DEFAULT 1,
+    SortOrder int NULL,
+    TabPrintCaption nvarchar(100) NULL,
+    IncludeOnPrint bit NOT NULL DEFAULT 1,
+    UserDefined bit NOT NULL DEFAULT 0,
+    SystemUse bit NOT NULL DEFAULT 0,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    LastMovedToProductionBy nvarchar(15) NULL,
+    LastMovedToProductionOn datetime NULL
+)
+
+CREATE TABLE TabDefinitionsDRAFT (
+    TabID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Caption nvarchar(50) NOT NULL,
+    TabTooltipText nvarchar(500) NULL,
+    PrimaryTable nvarchar(50) NULL,
+    SecondaryTable nvarchar(50) NULL,
+    ShowMostRecentTime bit NOT NULL DEFAULT 1,
+    SortOrder int NULL,
+    TabPrintCaption nvarchar(100) NULL,
+    IncludeOnPrint bit NOT NULL DEFAULT 1,
+    UserDefined bit NOT NULL DEFAULT 0,
+    SystemUse bit NOT NULL DEFAULT 0,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    LastMovedToProductionBy nvarchar(15) NULL,
+    LastMovedToProductionOn datetime NULL
+)
+
+CREATE TABLE GridSplitDefinitionsDRAFT (
+    SplitID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Caption nvarchar(50) NOT NULL,
+    SortOrder int NOT NULL,
+    Fixed bit NOT NULL DEFAULT 0,
+    GridID int NOT NULL,
+    GridTable nvarchar(50) NOT NULL,
+    ActiveDateHistory nvarchar(2000) NULL
+)
+
+CREATE TABLE GridColumnDefinitionsDRAFT (
+    GridColumnID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SplitIndex int NOT NULL,
+    GridID int NOT NULL,
+    SplitID int NOT NULL,
+    GridTable nvarchar(50) NOT NULL,
+    DBTableName nvarchar(50) NULL,
+    DBColumnName nvarchar(50) NOT NULL,
+    Caption nvarchar(50) NOT NULL,
+    SortOrder int NOT NULL,
+    UserConfigurable bit NOT NULL DEFAULT 1,
+    MinWidth int NOT NULL,
+    MaxWidth int NOT NULL,
+    Proportion int NOT NULL,
+    CopyForward bit NOT NULL DEFAULT 0,
+    DefaultValue nvarchar(20) NULL,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    SampleValue nvarchar(100) NULL
+)
+
+CREATE TABLE GridColumnOrders (
+    ColumnOrderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrderType int NULL,
+    ColOrder nvarchar(2000) NULL,
+    Modifier nvarchar(2000) NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    GridTable nvarchar(50) NULL
+)
+
+CREATE TABLE GridColumnOrdersDRAFT (
+    ColumnOrderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrderType int NULL,
+    ColOrder nvarchar(2000) NULL,
+    Modifier nvarchar(2000) NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    GridTable nvarchar(50) NULL
+)
+
+CREATE TABLE ValueRanges (
+    OrgID nvarchar(9) NOT NULL,
+    RangeTableName nvarchar(100) NOT NULL,
+    RangeColumnName nvarchar(100) NOT NULL,
+    WarningLowerLimit float NULL,
+    WarningUpperLimit float NULL,
+    CriticalLowerLimit float NULL,
+    CriticalUpperLimit float NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    AbsoluteLowerLimit float NULL,
+    AbsoluteUpperLimit float NULL,
+    PRIMARY KEY (OrgID, RangeTableName, RangeColumnName)
+)
+
+CREATE TABLE ValueRangesDRAFT (
+    OrgID nvarchar(9) NOT NULL,
+    RangeTableName nvarchar(100) NOT NULL,
+    RangeColumnName nvarchar(100) NOT NULL,
+    WarningLowerLimit float NULL,
+    WarningUpperLimit float NULL,
+    CriticalLowerLimit float NULL,
+    CriticalUpperLimit float NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    AbsoluteLowerLimit float NULL,
+    AbsoluteUpperLimit float NULL,
+    PRIMARY KEY (OrgID, RangeTableName, RangeColumnName)
+)
+
+CREATE TABLE O2DeliveryModes (
+    O2DeliveryModeID nvarchar(20) NOT NULL PRIMARY KEY,
+    Description nvarchar(100) NOT NULL,
+    Active bit NOT NULL DEFAULT 1,
+    SortSequence int NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    IsVent bit NOT NULL DEFAULT 0,
+    IsCPAP bit NOT NULL DEFAULT 0,
+    IsCannula bit NOT NULL DEFAULT 0,
+    IsHood bit NOT NULL DEFAULT 0,
+    ActiveDateHistory nvarchar(2000) NULL
+)
+
+CREATE TABLE O2DeliveryModesDRAFT (
+    O2DeliveryModeID nvarchar(20) NOT NULL PRIMARY KEY,
+    Description nvarchar(100) NOT NULL,
+    Active bit NOT NULL DEFAULT 1,
+    SortSequence int NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    IsVent bit NOT NULL DEFAULT 0,
+    IsCPAP bit NOT NULL DEFAULT 0,
+    IsCannula bit NOT NULL DEFAULT 0,
+    IsHood bit NOT NULL DEFAULT 0,
+    ActiveDateHistory nvarchar(2000) NULL
+)
+
+CREATE TABLE O2Relationships (
+    DeliveryMode nvarchar(20) NOT NULL,
+    ColumnName nvarchar(200) NOT NULL,
+    SortOrder int NOT NULL,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    PRIMARY KEY (DeliveryMode, ColumnName)
+)
+
+CREATE TABLE O2RelationshipsDRAFT (
+    DeliveryMode nvarchar(20) NOT NULL,
+    ColumnName nvarchar(200) NOT NULL,
+    SortOrder int NOT NULL,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    PRIMARY KEY (DeliveryMode, ColumnName)
+)
+
+CREATE TABLE RTRelationships (
+    DeliveryMode nvarchar(20) NOT NULL,
+    ColumnName nvarchar(200) NOT NULL,
+    SortOrder int NOT NULL,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    PRIMARY KEY (DeliveryMode, ColumnName)
+)
+
+CREATE TABLE RTRelationshipsDRAFT (
+    DeliveryMode nvarchar(20) NOT NULL,
+    ColumnName nvarchar(200) NOT NULL,
+    SortOrder int NOT NULL,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    PRIMARY KEY (DeliveryMode, ColumnName)
+)
+
+CREATE TABLE NursingFlowsheetCodeTypes (
+    TypeID nvarchar(30) NOT NULL PRIMARY KEY,
+    Description nvarchar(100) NULL,
+    UserMaintainable bit NOT NULL DEFAULT 1
+)
+
+CREATE TABLE NursingFlowsheetCodes (
+    NursingFlowsheetCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CodeType nvarchar(30) NOT NULL,
+    Code nvarchar(50) NULL,
+    CodeDescription nvarchar(200) NULL,
+    Active bit NOT NULL DEFAULT 1,
+    SortSequence int NULL
+)
+
+CREATE TABLE NrsVitals1 (
+    OrgID nvarchar(9) NOT NULL,
+    NrsVitals1ID float NOT NULL,
+    PatientID bigint NOT NULL,
+    AdmitID float NULL,
+    DataDate datetime NULL,
+    DataTime nvarchar(11) NULL,
+    Revision int NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    LongComments nvarchar(2000) NULL,
+    EntityID float NULL,
+    EntityDateTime datetime NULL,
+    MonitorAudit nvarchar(max) NULL,
+    EventFlowsheetID float NULL,
+    IDVerified bit NOT NULL DEFAULT 0,
+    TempPTUnspecified float NULL,
+    TempPTAxillary float NULL,
+    TempISC float NULL,
+    SetTempISC float NULL,
+    TempOfEnv float NULL,
+    TempEnvID nvarchar(500) NULL,
+    InternalTempEnvID nvarchar(500) NULL,
+    HeartRate float NULL,
+    Respirations float NULL,
+    BPText nvarchar(500) NULL,
+    PainScore float NULL,
+    SedationScore float NULL,
+    ComfortText nvarchar(500) NULL,
+    InternalComfortText nvarchar(500) NULL,
+    TempCoolingSet float NULL,
+    TempPtEsophagus float NULL,
+    TempPtScalp float NULL,
+    TempPtRectal float NULL,
+    PRIMARY KEY (OrgID, NrsVitals1ID)
+)
+GO
