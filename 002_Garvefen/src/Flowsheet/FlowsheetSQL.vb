@@ -1,5 +1,3 @@
-Imports System.Data.Common
-
 Namespace Flowsheet
 ''' <summary>
 ''' Queries of the set-up and viewer forms written for the flowsheet: values go in as
@@ -29,32 +27,6 @@ Friend Module FlowsheetSQL
             End Using
             Return dt
         End Using
-    End Function
-
-    ''' <summary>Runs one statement; returns the rows it touched.</summary>
-    Friend Function Exec(ByVal sql As String, ByVal ParamArray values() As Object) As Integer
-        ICLADO.EnsureCnOpen()
-        Using cmd As IDbCommand = ICLADO.GetConnection().CreateCommand()
-            cmd.CommandText = sql
-            cmd.Transaction = ICLADO.CnGetTransaction()
-            AddParameters(cmd, values)
-            Return cmd.ExecuteNonQuery()
-        End Using
-    End Function
-
-    ''' <summary>
-    ''' Rows of one table for editing: the adapter's insert, update and delete commands are the
-    ''' project's own (GenericADO.CreateDataAdapter); da.Update(dt) saves the edits.
-    ''' </summary>
-    Friend Function FillForEdit(ByVal tableName As String, ByVal whereAndOrder As String, ByRef da As DbDataAdapter, ByVal ParamArray values() As Object) As DataTable
-        ICLADO.EnsureCnOpen()
-        GenericADO.CreateDataAdapter(da, ICLADO.GetConnection(), ICLADO.CnGetTransaction(), "SELECT * FROM " & tableName & " WHERE 1 = 0", GenericADO.DaCommands.dacAll, True)
-        da.SelectCommand.CommandText = "SELECT * FROM " & tableName & " WHERE " & whereAndOrder
-        AddParameters(da.SelectCommand, values)
-        da.MissingSchemaAction = MissingSchemaAction.AddWithKey
-        Dim dt As New DataTable(tableName)
-        da.Fill(dt)
-        Return dt
     End Function
 
 End Module
