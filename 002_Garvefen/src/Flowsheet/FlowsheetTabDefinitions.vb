@@ -13,7 +13,7 @@ Public Class FlowsheetTabDefinitions
     Public Shared Property TabDefinitions() As mstTabDefinition
         Get
             If _TabDefinitions Is Nothing Then
-                _TabDefinitions = New mstTabDefinition("SELECT * FROM TabDefinitions", True)
+                _TabDefinitions = New mstTabDefinition("SELECT * FROM TabDefinitions", False)
             End If
             Return _TabDefinitions
         End Get
@@ -25,7 +25,7 @@ Public Class FlowsheetTabDefinitions
     Public Shared Property TabDefinitionsDRAFT() As mstTabDefinition
         Get
             If _TabDefinitionsDRAFT Is Nothing Then
-                _TabDefinitionsDRAFT = New mstTabDefinition("SELECT * FROM TabDefinitionsDRAFT", False)
+                _TabDefinitionsDRAFT = New mstTabDefinition("SELECT * FROM TabDefinitionsDRAFT", True)
             End If
             Return _TabDefinitionsDRAFT
         End Get
