@@ -11,7 +11,7 @@ Public Class mdlFlowsheetNursingCares
 
 
     Friend Sub New(ByVal UserID As String, _
-                ByVal Infant As NNM.IInfant, _
+                ByVal Infant As IInfant, _
                 ByVal Da As System.Data.Common.DbDataAdapter, _
                 ByVal DrEntry As DataRow, _
                 ByVal gd As mdlGridDefinition)
@@ -26,7 +26,7 @@ Public Class mdlFlowsheetNursingCares
             "   This should not have happened.  Please contact Garvefen Technical Support and report this error.")
 
         'Create the Revised Model Set if needed.
-        If MeIsARevision Then
+        If Me.mdlBeingRevised IsNot Nothing Then
             ' The old entry's wounds are loaded including revised rows. The second set, for this
             ' entry, only receives the copies.
             Dim mstWoundsBeingRevised As New mstFlowsheetWounds(Me.mdlBeingRevised, Me.GridDef.ChildGridDef, True)
@@ -35,7 +35,7 @@ Public Class mdlFlowsheetNursingCares
             Dim entityIDUsed As Boolean = False
             'Setting the 4.0 version of "entityIDUsed" indicates we no longer use AdventageEntityID for the flowsheets.
             'If that's the case then we can't use that to track related entries.  So we just use ancestory to track the ID of the original entry.
-            If Me.GridDef.Grid.IsOnFlowsheet AndAlso FlowsheetUpgEnd > Me.GridDef.Grid.flowsheetEndDateTime Then entityIDUsed = True
+            If Me.GridDef.Grid.IsOnFlowsheet AndAlso NNM.FeatureImplementations.GetImplementationDate("FlowsheetUpgEnd") > Me.GridDef.Grid.flowsheetEndDateTime Then entityIDUsed = True
             Dim entityID As String = ""
             For Each mdlWound As mdlFlowsheetWounds In mstWoundsBeingRevised
                 Dim mdlNewWound As mdlFlowsheetWounds = mstWounds.NewEntry()
@@ -75,7 +75,7 @@ Public Class mdlFlowsheetNursingCares
     ''' <summary>
     ''' Returns Nothing when no row matches the where clause.
     ''' </summary>
-    Public Shared Function GetEntry(ByVal infant As NNM.IInfant, ByVal whereClause As String, ByVal gd As mdlGridDefinition) As mdlFlowsheetNursingCares
+    Public Shared Function GetEntry(ByVal infant As IInfant, ByVal whereClause As String, ByVal gd As mdlGridDefinition) As mdlFlowsheetNursingCares
         Dim msd As ModelDataSeed = ModelDataSeed.GetEntrySeedWhereNoRecordFoundIsOK(gd.DBTableName, whereClause, infant)
         If msd Is Nothing Then Return Nothing
         Return New mdlFlowsheetNursingCares(msd.UserID, msd.Infant, msd.Da, msd.Dr, gd)
@@ -86,7 +86,7 @@ End Class
 Public Class mstFlowsheetNursingCares
     Inherits mstFlowsheet
 
-    Public Sub New(ByVal Infant As NNM.IInfant, ByVal gridDef As mdlGridDefinition, ByVal flowsheetTimeframeSelect As String)
+    Public Sub New(ByVal Infant As IInfant, ByVal gridDef As mdlGridDefinition, ByVal flowsheetTimeframeSelect As String)
         MyBase.New(Infant, gridDef, flowsheetTimeframeSelect, True)
     End Sub
 
