@@ -212,7 +212,7 @@ Public Module modADTInterface
                 If Me._isDate Then
                     v = ICLADO.SQLServerDateTime().Date
                 Else
-                    v = ICLADO.SQLServerDateTime().TimeOnly().ToStrISOTimeWSecondsFmt()
+                    v = NDDateTime.TimeOnly(ICLADO.SQLServerDateTime()).ToStrISOTimeWSecondsFmt()
                 End If
             Else
                 ' IIf evaluates both arguments, so AdmissionDate and AdmissionTime are both

@@ -9,7 +9,6 @@ Namespace NNM.ChecklistTool
 Partial Public Class FrmTask
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents cmbTaskName As ISOComboBox
     Friend WithEvents txtTaskCommentsScore As ISOTextBox
     Friend WithEvents tvScore As Infragistics.Win.UltraWinTree.UltraTree
     Friend WithEvents tvChecklist As Infragistics.Win.UltraWinTree.UltraTree
@@ -114,7 +113,7 @@ Partial Public Class FrmTask
         Get
             ' Nothing converts to False, so a missing infant counts as not discharged.
             If Infant Is Nothing Then Return Nothing
-            Return Infant.ActiveAdmission.IsDischarged
+            Return DirectCast(Infant, NNMInfant).ActiveAdmission.IsDischarged
         End Get
     End Property
 
