@@ -120,6 +120,27 @@ Public Class NDMeasurementDefinition
     End Sub
 
     ''' <summary>
+    ''' Reads a definition back from a DashboardMeasures row, as WriteMeasureToDB stored it.
+    ''' </summary>
+    Public Sub New(ByVal dr As DataRow)
+        Me.New(GenericADO.DbStr(dr("Label")), New Guid(GenericADO.DbStr(dr("MeasureGUID"))), CType(GenericADO.DbInt(dr("DataObjectType")), Interfaces.DataObjectTypeEnum), Nothing, GenericADO.DbStr(dr("SecondaryMeasures")), CType(GenericADO.DbInt(dr("InternalDataType")), MeasureInternalType), GenericADO.DbStr(dr("TableName")), GenericADO.DbStr(dr("FieldName")), GenericADO.DbStr(dr("PKFieldName")), GenericADO.DbStr(dr("CalculatedFieldName")))
+        FHIRResourceType = GenericADO.DbStr(dr("FHIRResourceType"))
+        CalculatedFieldIsPatientSpecific = GenericADO.DbBool(dr("CalculatedFieldIsPatientSpecific"))
+        If GenericADO.DbStr(dr("ExtraInformation")) <> "" Then ExtraInformation = GenericADO.DbStr(dr("ExtraInformation"))
+
+        Dim serializer As DataContractSerializer
+        Select Case InternalDataType
+            Case MeasureInternalType.Field, MeasureInternalType.CalculatedField
+                serializer = New DataContractSerializer(GetType(List(Of DataPublisherDataObjectSingleValue)))
+            Case Else
+                serializer = New DataContractSerializer(GetType(DataPublisherDataObjectTable), New Type() {GetType(DataPublisherDataObjectColumnHeaderDefinition), GetType(Interfaces.IColumnHeaderDefinition), GetType(List(Of DataPublisherDataObjectColumnHeaderDefinition)), GetType(List(Of Interfaces.IColumnHeaderDefinition))})
+        End Select
+        If GenericADO.DbStr(dr("SampleValue")) <> "" Then
+            _sampleValue = CType(serializer.ReadObject(Xml.XmlReader.Create(New StringReader(GenericADO.DbStr(dr("SampleValue"))))), Interfaces.IDataObject)
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Each call makes a new GUID, so two calls with the same label give two distinct measures. Use
     ''' the overload below to keep a stored ID.
     ''' </summary>
@@ -457,6 +478,13 @@ Public Class NDPanelClass
             Return _measures
         End Get
     End Property
+
+    ''' <summary>
+    ''' Reads a panel class back from a DashboardPanelClasses row.
+    ''' </summary>
+    Public Sub New(ByVal dr As DataRow)
+        Me.New(GenericADO.DbStr(dr("Name")), CType(GenericADO.DbInt(dr("PanelClassFlag")), Interfaces.PanelClassFlags), New Guid(GenericADO.DbStr(dr("PanelClassGUID"))))
+    End Sub
 
     Public Sub New(ByVal name As String, ByVal flags As Interfaces.PanelClassFlags, ByVal id As Guid)
         _name = name

@@ -7,6 +7,7 @@ Namespace Dashboard
 ''' NOTE THAT THE DATA PUBLISHER DATA PROVIDER INTERFACE IS TO MOVE AWAY FROM SINGLE ITEMS AND ANY SINGLE ITEMS SHOULD BE HANDLED AS 1x1 LISTS
 ''' </summary>
 <DataContract()> Public Class DataPublisherDataObjectSingleValue
+    Inherits DataPublisherDataObjectBase
     Implements ISingleValue
 
     <DataMember()> Public Property type As ValueTypeEnum Implements ISingleValue.type
@@ -34,6 +35,7 @@ Namespace Dashboard
 End Class
 
 <DataContract()> Public Class DataPublisherDataObjectTable
+    Inherits DataPublisherDataObjectBase
     Implements IObjectTable
 
     ''' <summary>

@@ -16,7 +16,7 @@ Public Class NDDashboardPlugin
     ''' </summary>
     Private _dataPub As NDDataPublisher
     Private _pluginConfig As IDashboardConfigCollection
-    Private _neodataConfig As NeoData.NDConfigDefinition
+    Private _neodataConfig As Garvefen.NeoData.NDConfigDefinition
 
     'IDashboardPlugin'
 
@@ -89,7 +89,7 @@ Public Class NDDashboardPlugin
 
     'NDDashboardPlugin'
 
-    Public ReadOnly Property NeoDataConfig As NeoData.NDConfigDefinition
+    Public ReadOnly Property NeoDataConfig As Garvefen.NeoData.NDConfigDefinition
         Get
             Return _neodataConfig
         End Get
@@ -147,7 +147,7 @@ Public Class NDDashboardPlugin
             Throw New InvalidOperationException(fileName & " does not exist.")
         End If
 
-        Dim cfg As New NeoData.NDConfigDefinition
+        Dim cfg As New Garvefen.NeoData.NDConfigDefinition
         cfg.Load(fileName)
         ' Assigned only after Load returns, so a failed load keeps the previous configuration.
         _neodataConfig = cfg

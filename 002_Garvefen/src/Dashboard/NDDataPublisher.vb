@@ -108,7 +108,7 @@ Namespace Dashboard
                 ' name a secondary measure defined later in the table.
                 For Each measureGUID In mDef.secondaryMeasuresGUIDList.Split(",")
                     If measureGUID <> "" Then
-                        Dim secondaryMDef As NDMeasurementDefinition = internalMeasurementDefinitions.FindObject("MeasureGUID='" & measureGUID & "'")
+                        Dim secondaryMDef As NDMeasurementDefinition = internalMeasurementDefinitions.FindObject("MeasurementDefID='" & measureGUID & "'")
                         mDef.AddSecondaryMeasure(secondaryMDef)
                     End If
 
@@ -542,9 +542,9 @@ Namespace Dashboard
         ''' resourceBundles maps a table name to Bundle documents, one per patient.
         ''' </summary>
         Public Class FHIRCache
-            Public patients As New isoCollection(Of Xml.XmlDocument)
-            Public observationBundles As New Dictionary(Of String, isoCollection(Of Xml.XmlDocument))
-            Public resourceBundles As New Dictionary(Of String, isoCollection(Of Xml.XmlDocument))
+            Public patients As New isoCollection(Of System.Xml.XmlDocument)
+            Public observationBundles As New Dictionary(Of String, isoCollection(Of System.Xml.XmlDocument))
+            Public resourceBundles As New Dictionary(Of String, isoCollection(Of System.Xml.XmlDocument))
 
             ' Searches for a specific fieldNode with the specified name (tag) name in the specified patient's FHIR Cache
             Public Function SearchFHIRCacheForObservationNode(tableName As String, fieldName As String, patientID As Integer) As FHIR.Observation
@@ -594,12 +594,12 @@ Namespace Dashboard
             ''' Finds the Bundle whose id equals pkValue in the table's list, creating the list and
             ''' the Bundle when absent. The search is linear over the table's documents.
             ''' </summary>
-            Private Function FindOrCreateResourceDocumentInFHIRCache(collection As Dictionary(Of String, isoCollection(Of Xml.XmlDocument)), tableName As String, pkValue As String) As System.Xml.XmlDocument
+            Private Function FindOrCreateResourceDocumentInFHIRCache(collection As Dictionary(Of String, isoCollection(Of System.Xml.XmlDocument)), tableName As String, pkValue As String) As System.Xml.XmlDocument
                 Dim docs As isoCollection(Of System.Xml.XmlDocument)
                 If collection.ContainsKey(tableName) Then
                     docs = collection(tableName)
                 Else
-                    docs = New isoCollection(Of Xml.XmlDocument)
+                    docs = New isoCollection(Of System.Xml.XmlDocument)
                     collection.Add(tableName, docs)
                 End If
                 Dim doc As System.Xml.XmlDocument

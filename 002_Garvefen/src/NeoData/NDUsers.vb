@@ -12,7 +12,7 @@ Module NDUsers
                 CreateDaAndFillDs(da, Cn, "SELECT Active FROM Users WHERE UserName = " & SQLStr(UserName), DaCommands.dacNone, True, dt, CnGetTransaction(Cn), False)
                 If dt.Rows.Count > 0 Then
                     ' Only the first matching row's Active value is used.
-                    Return New NDUser(UserName, DbBool(dt(0)("Active")))
+                    Return New NDUser(UserName, DbBool(dt.Rows(0)("Active")))
                 Else
                     Return Nothing
                 End If

@@ -140,6 +140,15 @@ Namespace cdaModule
             End If
         End Operator
 
+        ''' <summary>
+        ''' Lets a CDADateTime stand where a Date is expected (for example "x &lt;&gt; Nothing"), with
+        ''' the same date and time the comparison operators use. Nothing gives an unset Date.
+        ''' </summary>
+        Public Shared Widening Operator CType(ByVal value As CDADateTime) As Date
+            If value Is Nothing Then Return Nothing
+            Return (value.DateValue.Date).Add(value.TimeValue.TimeOfDay)
+        End Operator
+
         Public Sub New()
             Me.DateValue = Nothing
             ' The TimeValue setter turns HasTime on, so the reset below must stay after this call.

@@ -7,7 +7,7 @@ Public Class EntityName
     Implements IEntityName, IToXML
 
     Private _prefix As String
-    Friend Property Prefix As String
+    Friend Property Prefix As String Implements IEntityName.Prefix
         Get
             Return _prefix
         End Get
@@ -17,7 +17,7 @@ Public Class EntityName
     End Property
 
     Private _prefixQualifier As CDAEnumerations.NamePartQualifier
-    Friend Property PrefixQualifier As CDAEnumerations.NamePartQualifier
+    Friend Property PrefixQualifier As CDAEnumerations.NamePartQualifier Implements IEntityName.PrefixQualifier
         Get
             Return _prefixQualifier
         End Get
@@ -36,7 +36,7 @@ Public Class EntityName
     End Property
 
     Private _firstName As String
-    Friend Property FirstName As String
+    Friend Property FirstName As String Implements IEntityName.FirstName
         Get
             Return _firstName
         End Get
@@ -46,7 +46,7 @@ Public Class EntityName
     End Property
 
     Private _middleName As String
-    Friend Property MiddleName As String
+    Friend Property MiddleName As String Implements IEntityName.MiddleName
         Get
             Return _middleName
         End Get
@@ -56,7 +56,7 @@ Public Class EntityName
     End Property
 
     Private _lastName As String
-    Friend Property LastName As String
+    Friend Property LastName As String Implements IEntityName.LastName
         Get
             Return _lastName
         End Get
@@ -66,7 +66,7 @@ Public Class EntityName
     End Property
 
     Private _suffix As String
-    Friend Property Suffix As String
+    Friend Property Suffix As String Implements IEntityName.Suffix
         Get
             Return _suffix
         End Get
@@ -76,7 +76,7 @@ Public Class EntityName
     End Property
 
     Private _suffixQualifier As CDAEnumerations.NamePartQualifier
-    Friend Property SuffixQualifier As CDAEnumerations.NamePartQualifier
+    Friend Property SuffixQualifier As CDAEnumerations.NamePartQualifier Implements IEntityName.SuffixQualifier
         Get
             Return _suffixQualifier
         End Get

@@ -22,14 +22,14 @@ Public Interface Documents
         ''' VARIANT.
         ''' </summary>
         <System.Runtime.InteropServices.DispId(0)> _
-Default ReadOnly Property Item(<System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef Index As Object) As <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)> Document
+Default ReadOnly Property Item(<System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByVal Index As Object) As <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)> Document
 
         ''' <summary>
         ''' Only FileName is required. Because each ByRef VARIANT is marked [In], changes Word makes
         ''' to an argument are not copied back to the caller's variable.
         ''' </summary>
         <System.Runtime.InteropServices.DispId(18)> _
-Function Open(<System.Runtime.InteropServices.[In]()> <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef FileName As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef ConfirmConversions As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef [ReadOnly] As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef AddToRecentFiles As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef PasswordDocument As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef PasswordTemplate As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef Revert As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef WritePasswordDocument As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef WritePasswordTemplate As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef Format As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef Encoding As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef Visible As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef OpenAndRepair As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef DocumentDirection As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef NoEncodingDialog As Object) As <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)> Document
+Function Open(<System.Runtime.InteropServices.[In]()> <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef FileName As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef ConfirmConversions As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef [ReadOnly] As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef AddToRecentFiles As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef PasswordDocument As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef PasswordTemplate As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef Revert As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef WritePasswordDocument As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef WritePasswordTemplate As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef Format As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef Encoding As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef Visible As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef OpenAndRepair As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef DocumentDirection As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef NoEncodingDialog As Object = Nothing) As <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)> Document
     End Interface
 
     ''' <summary>
@@ -73,7 +73,7 @@ Public Interface _Application
         ''' do not clash. SaveChanges accepts WdSaveOptions values.
         ''' </summary>
         <System.Runtime.InteropServices.DispId(1105)> _
-        Sub Quit(<System.Runtime.InteropServices.[In]()> <System.Runtime.InteropServices.Optional()> <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef SaveChanges As Object, <System.Runtime.InteropServices.[In]()> <System.Runtime.InteropServices.Optional()> <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef OriginalFormat As Object, <System.Runtime.InteropServices.[In]()> <System.Runtime.InteropServices.Optional()> <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef RouteDocument As Object)
+        Sub Quit(<System.Runtime.InteropServices.[In]()> <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef SaveChanges As Object = Nothing, <System.Runtime.InteropServices.[In]()> <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef OriginalFormat As Object = Nothing, <System.Runtime.InteropServices.[In]()> <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef RouteDocument As Object = Nothing)
     End Interface
 
 
@@ -90,7 +90,7 @@ Public Interface _Document
         ''' Passing wdDoNotSaveChanges for SaveChanges closes the document without a save prompt.
         ''' </summary>
         <System.Runtime.InteropServices.DispId(1105)> _
-        Sub Close(<System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef SaveChanges As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef OriginalFormat As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef RouteDocument As Object)
+        Sub Close(<System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef SaveChanges As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef OriginalFormat As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef RouteDocument As Object = Nothing)
 
         ''' <summary>
         ''' With Background False the call returns only after Word finishes printing. With True it
@@ -98,7 +98,7 @@ Public Interface _Document
         ''' arguments are optional VARIANTs.
         ''' </summary>
         <System.Runtime.InteropServices.DispId(446)> _
-        Sub PrintOut(<System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef Background As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef Append As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef Range As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef OutputFileName As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef From As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef [To] As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef Item As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef Copies As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef Pages As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef PageType As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef PrintToFile As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef Collate As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef ActivePrinterMacGX As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef ManualDuplexPrint As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef PrintZoomColumn As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef PrintZoomRow As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef PrintZoomPaperWidth As Object, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.Optional(), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> ByRef PrintZoomPaperHeight As Object)
+        Sub PrintOut(<System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef Background As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef Append As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef Range As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef OutputFileName As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef From As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef [To] As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef Item As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef Copies As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef Pages As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef PageType As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef PrintToFile As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef Collate As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef ActivePrinterMacGX As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef ManualDuplexPrint As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef PrintZoomColumn As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef PrintZoomRow As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef PrintZoomPaperWidth As Object = Nothing, <System.Runtime.InteropServices.[In](), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)> Optional ByRef PrintZoomPaperHeight As Object = Nothing)
 
     End Interface
 
@@ -127,4 +127,114 @@ Public Enum WdSaveOptions
         wdPromptToSaveChanges = -2
 
     End Enum
+
+    ''' <summary>
+    ''' The document Documents.Open returns.
+    ''' </summary>
+    Public Interface Document
+        Inherits _Document
+    End Interface
+
+    ''' <summary>
+    ''' New Application makes an ApplicationClass, which starts the host registered as
+    ''' "Word.Application" through CreateObject.
+    ''' </summary>
+    <System.Runtime.InteropServices.CoClass(GetType(ApplicationClass))> _
+    Public Interface Application
+        Inherits _Application
+    End Interface
+
+    ''' <summary>
+    ''' Passes each call to the Word object made by CreateObject("Word.Application"), late bound.
+    ''' </summary>
+    Public Class ApplicationClass
+        Implements Application
+
+        Private _word As Object = CreateObject("Word.Application")
+
+        Public ReadOnly Property Name As String Implements _Application.Name
+            Get
+                Return _word.Name
+            End Get
+        End Property
+        Public ReadOnly Property Documents As Documents Implements _Application.Documents
+            Get
+                Return New DocumentsClass(_word.Documents)
+            End Get
+        End Property
+        Public Property Visible As Boolean Implements _Application.Visible
+            Get
+                Return _word.Visible
+            End Get
+            Set(value As Boolean)
+                _word.Visible = value
+            End Set
+        End Property
+        Public Property ActivePrinter As String Implements _Application.ActivePrinter
+            Get
+                Return _word.ActivePrinter
+            End Get
+            Set(value As String)
+                _word.ActivePrinter = value
+            End Set
+        End Property
+        Public ReadOnly Property BackgroundPrintingStatus As Integer Implements _Application.BackgroundPrintingStatus
+            Get
+                Return _word.BackgroundPrintingStatus
+            End Get
+        End Property
+        Public Property DisplayAlerts As WdAlertLevel Implements _Application.DisplayAlerts
+            Get
+                Return _word.DisplayAlerts
+            End Get
+            Set(value As WdAlertLevel)
+                _word.DisplayAlerts = value
+            End Set
+        End Property
+        Public Sub Quit(Optional ByRef SaveChanges As Object = Nothing, Optional ByRef OriginalFormat As Object = Nothing, Optional ByRef RouteDocument As Object = Nothing) Implements _Application.Quit
+            _word.Quit(SaveChanges, OriginalFormat, RouteDocument)
+        End Sub
+    End Class
+
+    Friend Class DocumentsClass
+        Implements Documents
+
+        Private _docs As Object
+
+        Public Sub New(docs As Object)
+            _docs = docs
+        End Sub
+        Default Public ReadOnly Property Item(Index As Object) As Document Implements Documents.Item
+            Get
+                Return New DocumentClass(_docs(Index))
+            End Get
+        End Property
+        Public Function Open(ByRef FileName As Object, Optional ByRef ConfirmConversions As Object = Nothing, Optional ByRef [ReadOnly] As Object = Nothing, Optional ByRef AddToRecentFiles As Object = Nothing, Optional ByRef PasswordDocument As Object = Nothing, Optional ByRef PasswordTemplate As Object = Nothing, Optional ByRef Revert As Object = Nothing, Optional ByRef WritePasswordDocument As Object = Nothing, Optional ByRef WritePasswordTemplate As Object = Nothing, Optional ByRef Format As Object = Nothing, Optional ByRef Encoding As Object = Nothing, Optional ByRef Visible As Object = Nothing, Optional ByRef OpenAndRepair As Object = Nothing, Optional ByRef DocumentDirection As Object = Nothing, Optional ByRef NoEncodingDialog As Object = Nothing) As Document Implements Documents.Open
+            Return New DocumentClass(_docs.Open(FileName, ConfirmConversions, [ReadOnly], AddToRecentFiles, PasswordDocument, PasswordTemplate, Revert, WritePasswordDocument, WritePasswordTemplate, Format, Encoding, Visible, OpenAndRepair, DocumentDirection, NoEncodingDialog))
+        End Function
+        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return _docs.GetEnumerator()
+        End Function
+    End Class
+
+    Friend Class DocumentClass
+        Implements Document
+
+        Private _doc As Object
+
+        Public Sub New(doc As Object)
+            _doc = doc
+        End Sub
+        Public ReadOnly Property Name As String Implements _Document.Name
+            Get
+                Return _doc.Name
+            End Get
+        End Property
+        Public Sub Close(Optional ByRef SaveChanges As Object = Nothing, Optional ByRef OriginalFormat As Object = Nothing, Optional ByRef RouteDocument As Object = Nothing) Implements _Document.Close
+            _doc.Close(SaveChanges, OriginalFormat, RouteDocument)
+        End Sub
+        Public Sub PrintOut(Optional ByRef Background As Object = Nothing, Optional ByRef Append As Object = Nothing, Optional ByRef Range As Object = Nothing, Optional ByRef OutputFileName As Object = Nothing, Optional ByRef From As Object = Nothing, Optional ByRef [To] As Object = Nothing, Optional ByRef Item As Object = Nothing, Optional ByRef Copies As Object = Nothing, Optional ByRef Pages As Object = Nothing, Optional ByRef PageType As Object = Nothing, Optional ByRef PrintToFile As Object = Nothing, Optional ByRef Collate As Object = Nothing, Optional ByRef ActivePrinterMacGX As Object = Nothing, Optional ByRef ManualDuplexPrint As Object = Nothing, Optional ByRef PrintZoomColumn As Object = Nothing, Optional ByRef PrintZoomRow As Object = Nothing, Optional ByRef PrintZoomPaperWidth As Object = Nothing, Optional ByRef PrintZoomPaperHeight As Object = Nothing) Implements _Document.PrintOut
+            _doc.PrintOut(Background, Append, Range, OutputFileName, From, [To], Item, Copies, Pages, PageType, PrintToFile, Collate, ActivePrinterMacGX, ManualDuplexPrint, PrintZoomColumn, PrintZoomRow, PrintZoomPaperWidth, PrintZoomPaperHeight)
+        End Sub
+    End Class
 End Namespace
