@@ -17,6 +17,7 @@ if [ "${1:-}" = "test" ]; then
   # The SQL Server stand-in, on a free port, with a database created from the schema script.
   sqldata=$(mktemp -d)
   mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe --data "$sqldata" --init Garvefen 002_Garvefen/src/Database/Schema.sql
+  mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe --data "$sqldata" --init neodata 002_Garvefen/src/Database/NeoData.sql
   export SQLSTANDIN_PORT=$(python3 -c 'import socket; s=socket.socket(); s.bind(("127.0.0.1", 0)); print(s.getsockname()[1])')
   export SQLSTANDIN_DATABASE=Garvefen
   mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe --port "$SQLSTANDIN_PORT" --data "$sqldata" > "$sqldata/server.log" 2>&1 &

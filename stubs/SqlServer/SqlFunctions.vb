@@ -453,3 +453,12 @@ Public Class FnDtSub : Inherits SqliteFunction
         Return DateStr(New Date(1900, 1, 1).AddDays(FnDtAdd.DayNumber(a(0)) - FnDtAdd.DayNumber(a(1))))
     End Function
 End Class
+
+' CHANGE_TRACKING_CURRENT_VERSION(): SQLite keeps no change tracking, so the answer is SQL Server's for a
+' database without it, NULL (the ALTER ... CHANGE_TRACKING statements are accepted and do nothing).
+<SqliteFunction(Name:="change_tracking_current_version", Arguments:=0, FuncType:=FunctionType.Scalar)>
+Public Class FnChangeTrackingCurrentVersion : Inherits SqliteFunction
+    Public Overrides Function Invoke(a As Object()) As Object
+        Return DBNull.Value
+    End Function
+End Class
