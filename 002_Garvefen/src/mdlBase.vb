@@ -53,7 +53,7 @@ Public MustInherit Class mdlBase : Implements IIsoDataObject
             Return _applicationDb
         End Get
     End Property
-    Public Overridable ReadOnly Property TableName As String
+    Public Overridable ReadOnly Property TableName As String Implements IIsoDataObject.TableName
         Get
             Return DrEntry.Table.TableName
         End Get
@@ -152,6 +152,33 @@ Public MustInherit Class mdlBase : Implements IIsoDataObject
                 'Set the value
                 DrEntry(FieldName) = value
             End If
+        End Set
+    End Property
+    ''' <summary>
+    ''' Item and Fields are other names for the default Field, so overrides of Field apply to them too.
+    ''' </summary>
+    Public Property Item(ByVal FieldName As String) As Object
+        Get
+            Return Me(FieldName)
+        End Get
+        Set(value As Object)
+            Me(FieldName) = value
+        End Set
+    End Property
+    Public Property Fields(ByVal FieldName As String) As Object
+        Get
+            Return Me(FieldName)
+        End Get
+        Set(value As Object)
+            Me(FieldName) = value
+        End Set
+    End Property
+    Public Property FieldObj(ByVal FieldName As String) As Object
+        Get
+            Return Me(FieldName)
+        End Get
+        Set(value As Object)
+            Me(FieldName) = value
         End Set
     End Property
     Public ReadOnly Property FieldIsNull(FieldName As String) As Boolean Implements IIsoDataObject.FieldIsNull
@@ -272,7 +299,7 @@ Public MustInherit Class mdlBase : Implements IIsoDataObject
             Return DbDbl(OriginalFieldValue(FieldName))
         End Get
     End Property
-    Public Overridable ReadOnly Property FieldExists(ByVal FieldName As String) As Boolean
+    Public Overridable ReadOnly Property FieldExists(ByVal FieldName As String) As Boolean Implements IIsoDataObject.FieldExists
         Get
             ' The computed "updatedbyfullname" is not reported as existing even though the indexer
             ' can read it.
@@ -311,7 +338,7 @@ Public MustInherit Class mdlBase : Implements IIsoDataObject
             Return PkValue.ToArray()
         End Get
     End Property
-    Public Overridable ReadOnly Property IsNewAndUncommited As Boolean
+    Public Overridable ReadOnly Property IsNewAndUncommited As Boolean Implements IIsoDataObject.IsNewAndUncommited
         Get
             If IsDeleted Then Return False
             ' A deleted entry never counts as new, even though its row may once have been Added.
@@ -971,11 +998,11 @@ Public MustInherit Class mdlBase : Implements IIsoDataObject
             If AdditionalWhereClause.Length > 0 Then SQL &= " " & AdditionalWhereClause
             'Fill Dataset with Fields if active
             Dim Dt As DataTable = Nothing
-            CreateDaAndFillDs(Nothing, Connection, SQL, DaCommands.None, False, Dt, CnGetTransaction(Connection), False)
+            CreateDaAndFillDs(Nothing, Connection, SQL, DaCommands.dacNone, False, Dt, CnGetTransaction(Connection), False)
             'Validate that only 1 field was passed.  If more than 1 fields are passed then Flag Error
             If Dt.Rows.Count > 0 Then
-                If Not DbBool(Dt(0)("Active")) Then
-                    SetError(CodeTypeDesc & " Inactive", "The " & CodeTypeDesc & " '" & DbStr(Dt(0)(DescColName)) & "' is not currently active and cannot be used.")
+                If Not DbBool(Dt.Rows(0)("Active")) Then
+                    SetError(CodeTypeDesc & " Inactive", "The " & CodeTypeDesc & " '" & DbStr(Dt.Rows(0)(DescColName)) & "' is not currently active and cannot be used.")
                     Err.FieldName = FieldName
                     Return False
                 Else
@@ -1008,7 +1035,7 @@ Public MustInherit Class mdlBase : Implements IIsoDataObject
             Dim ActiveDt As DataTable = Nothing
             ' All codes are loaded once and matched in memory with DataTable.Select, rather than
             ' one query per selected row.
-            CreateDaAndFillDs(Nothing, Connection, SQL, DaCommands.None, False, ActiveDt, CnGetTransaction(Connection), False)
+            CreateDaAndFillDs(Nothing, Connection, SQL, DaCommands.dacNone, False, ActiveDt, CnGetTransaction(Connection), False)
 
             'Loop through every value selected in the datatable and compare against the active datatable
             For Each ModifiedDr As DataRow In ModifiedDt.Rows
@@ -1558,14 +1585,14 @@ Public MustInherit Class mdlBase : Implements IIsoDataObject
         Dim Dt As DataTable = Nothing
         ' The adapter is built with prepared commands so the child table can be written back. The
         ' fill joins the connection's current transaction.
-        CreateDaAndFillDs(Da, Connection, SQL, DaCommands.Prepared, True, Dt, CnGetTransaction(Connection), False)
+        CreateDaAndFillDs(Da, Connection, SQL, DaCommands.dacAll, True, Dt, CnGetTransaction(Connection), False)
         Dim NewCF As New CustomFieldMultiSelect(Dt, Da)
         Return AddCustomField(FieldName, NewCF)
     End Function
     Protected Function AddCustomField_DataTable(FieldName As String, SQL As String) As CustomFieldDataTable
         Dim Da As Common.DbDataAdapter = Nothing
         Dim Dt As DataTable = Nothing
-        CreateDaAndFillDs(Da, Connection, SQL, DaCommands.Prepared, True, Dt, CnGetTransaction(Connection), False)
+        CreateDaAndFillDs(Da, Connection, SQL, DaCommands.dacAll, True, Dt, CnGetTransaction(Connection), False)
         Dim NewCF As New CustomFieldDataTable(Dt, Da)
         Return AddCustomField(FieldName, NewCF)
     End Function
