@@ -92,9 +92,11 @@ Imports System.Text
         ' Example: ("srv", "db", "u", "p") with the defaults gives "Data Source=srv;Initial
         ' Catalog=db;User ID=u;Password=p;Network Library=DBMSSOCN;Connection Timeout=60;". The
         ' ByRef arguments are only read.
+        ' TCP/IP (DBMSSOCN) is asked for with the tcp: prefix of the server name, which every SqlClient takes
+        ' (Mono's rejects the Network Library keyword); other libraries keep the keyword.
         SB.AppendFormat("Data Source={0};Initial Catalog={1};User ID={2};" & _
-                        "Password={3};Network Library={4};Connection Timeout={5};",
-                        serverName,
+                        "Password={3};" & If(NetLibrary = "DBMSSOCN", "", "Network Library={4};") & "Connection Timeout={5};",
+                        If(NetLibrary = "DBMSSOCN", "tcp:", "") & serverName,
                         Database,
                         userName,
                         password,

@@ -123,7 +123,7 @@ Public Class NDMeasurementDefinition
     ''' Reads a definition back from a DashboardMeasures row, as WriteMeasureToDB stored it.
     ''' </summary>
     Public Sub New(ByVal dr As DataRow)
-        Me.New(GenericADO.DbStr(dr("Label")), New Guid(GenericADO.DbStr(dr("MeasureGUID"))), CType(GenericADO.DbInt(dr("DataObjectType")), Interfaces.DataObjectTypeEnum), Nothing, GenericADO.DbStr(dr("SecondaryMeasures")), CType(GenericADO.DbInt(dr("InternalDataType")), MeasureInternalType), GenericADO.DbStr(dr("TableName")), GenericADO.DbStr(dr("FieldName")), GenericADO.DbStr(dr("PKFieldName")), GenericADO.DbStr(dr("CalculatedFieldName")))
+        Me.New(GenericADO.DbStr(dr("Label")), New Guid(dr("MeasureGUID").ToString), CType(GenericADO.DbInt(dr("DataObjectType")), Interfaces.DataObjectTypeEnum), Nothing, GenericADO.DbStr(dr("SecondaryMeasures")), CType(GenericADO.DbInt(dr("InternalDataType")), MeasureInternalType), GenericADO.DbStr(dr("TableName")), GenericADO.DbStr(dr("FieldName")), GenericADO.DbStr(dr("PKFieldName")), GenericADO.DbStr(dr("CalculatedFieldName")))
         FHIRResourceType = GenericADO.DbStr(dr("FHIRResourceType"))
         CalculatedFieldIsPatientSpecific = GenericADO.DbBool(dr("CalculatedFieldIsPatientSpecific"))
         If GenericADO.DbStr(dr("ExtraInformation")) <> "" Then ExtraInformation = GenericADO.DbStr(dr("ExtraInformation"))
@@ -483,7 +483,7 @@ Public Class NDPanelClass
     ''' Reads a panel class back from a DashboardPanelClasses row.
     ''' </summary>
     Public Sub New(ByVal dr As DataRow)
-        Me.New(GenericADO.DbStr(dr("Name")), CType(GenericADO.DbInt(dr("PanelClassFlag")), Interfaces.PanelClassFlags), New Guid(GenericADO.DbStr(dr("PanelClassGUID"))))
+        Me.New(GenericADO.DbStr(dr("Name")), CType(GenericADO.DbInt(dr("PanelClassFlag")), Interfaces.PanelClassFlags), New Guid(dr("PanelClassGUID").ToString))
     End Sub
 
     Public Sub New(ByVal name As String, ByVal flags As Interfaces.PanelClassFlags, ByVal id As Guid)
