@@ -28,16 +28,16 @@ Module Program
             plugin.StartPlugin()
             Dim pub As IDataPublisher = plugin.DataPublisher
 
-            Dim homeMeasures As New List(Of IMeasurementDefinition)
             For Each panel In pub.PanelClasses
                 Console.WriteLine("Panel: " & panel.Name & " (" & panel.PanelClassFlags.ToString() & ")")
                 For Each m In panel.Measurements
                     Console.WriteLine("    " & m.Label & " (" & m.DataObjectType.ToString() & ")")
-                    If panel.PanelClassFlags = PanelClassFlags.Home Then homeMeasures.Add(m)
                 Next
             Next
 
-            pub.SetSubscribedMeasurements(homeMeasures)
+            ' The layout holds every panel (the NICU overview and the patients' panels), so the plug-in polls
+            ' for all their measures; the example prints the home panels' data.
+            pub.SetSubscribedMeasurements(pub.MeasurementDefinitions)
             Dim session As New HostSession()
             Dim subscriptions As New List(Of IDataPublisherSubscription)
             For Each panel In pub.PanelClasses.Where(Function(p) p.PanelClassFlags = PanelClassFlags.Home)

@@ -366,10 +366,10 @@ Namespace Dashboard
 
                 ' This while loop cleans up any dangling subscriptions - we do that by periodically removing from our list of client 
                 ' subscriptions any that flag themselves as disposed.
+                ' A filter left by SetClientSubscriptionsChangeFlag is removed so the clean-up
+                ' sees every subscription (Count is that of the filtered view).
+                If CurrentSubscriptions IsNot Nothing AndAlso CurrentSubscriptions.Filter <> "" Then CurrentSubscriptions.RemoveFilter()
                 If CurrentSubscriptions IsNot Nothing AndAlso CurrentSubscriptions.Count > 0 Then
-                    ' A filter left by SetClientSubscriptionsChangeFlag is removed so the clean-up
-                    ' sees every subscription.
-                    If CurrentSubscriptions.Filter <> "" Then CurrentSubscriptions.RemoveFilter()
                     ' The loop runs backwards so RemoveAt does not shift entries that have not yet
                     ' been checked.
                     For i As Integer = CurrentSubscriptions.Count - 1 To 0 Step -1
