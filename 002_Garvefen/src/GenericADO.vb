@@ -92,9 +92,11 @@ Imports System.Text
         ' Example: ("srv", "db", "u", "p") with the defaults gives "Data Source=srv;Initial
         ' Catalog=db;User ID=u;Password=p;Network Library=DBMSSOCN;Connection Timeout=60;". The
         ' ByRef arguments are only read.
+        ' TCP/IP (DBMSSOCN) is asked for with the tcp: prefix of the server name, which every SqlClient takes
+        ' (Mono's rejects the Network Library keyword); other libraries keep the keyword.
         SB.AppendFormat("Data Source={0};Initial Catalog={1};User ID={2};" & _
-                        "Password={3};Network Library={4};Connection Timeout={5};",
-                        serverName,
+                        "Password={3};" & If(NetLibrary = "DBMSSOCN", "", "Network Library={4};") & "Connection Timeout={5};",
+                        If(NetLibrary = "DBMSSOCN", "tcp:", "") & serverName,
                         Database,
                         userName,
                         password,
@@ -1362,7 +1364,7 @@ Imports System.Text
     ''' <param name="TItem">Item to convert to string.</param>
     ''' <returns>String representation of date replace may extra apostrophe's
     '''  or if date is null or less than null date otherwise 'NULL'.</returns>
-    Public Shared Function SQLDate(ByVal TItem As Object, ByVal isSQlProvider As Boolean) As String
+    Public Shared Function SQLDate(ByVal TItem As Object, Optional ByVal isSQlProvider As Boolean = True) As String
 
         ' Dates at or before NDDateTime.NullDate become NULL. This mirrors DbDate, which turns
         ' NULL into NullDate, so the sentinel makes a round trip back to NULL. A value that is not
@@ -1437,7 +1439,7 @@ Imports System.Text
     ''' <param name="TItem">Item to convert to string.</param>
     ''' <returns>String representation of date/time replace may extra apostrophe's
     '''  or if date/time is null or less than null date/time otherwise 'NULL'.</returns>
-    Public Shared Function SQLDateTime(ByVal TItem As Object, ByVal isSQlProvider As Boolean) As String
+    Public Shared Function SQLDateTime(ByVal TItem As Object, Optional ByVal isSQlProvider As Boolean = True) As String
 
         If IsDBNull(TItem) OrElse CDate(TItem) <= NDDateTime.NullDate Then
             Return "NULL"

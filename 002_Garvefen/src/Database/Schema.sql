@@ -746,6 +746,128 @@ INSERT INTO ClinicalDataMenu (FormName, DisplayName, IsSpecial, AffectsReminders
 INSERT INTO ClinicalDataMenu (FormName, DisplayName, IsSpecial, AffectsReminders, AllClinicalDataSortOrder, LabsSortOrder, ExamsSortOrder, FlowsheetQuickLinksSortOrder, PatientCentralScreenButtonsSortOrder, AllowedOnAllClinicalData, AllowedOnLabs, AllowedOnExams, AllowedOnPatientCentralButtons, AllowedOnFlowsheetQuicklinks, RefreshPatientInfo) VALUES ('frmScoringSummaryFlowsheet', 'General Tasks', 1, 0, NULL, NULL, NULL, 5, NULL, 0, 0, 0, 0, 1, 0)
 GO
 
+-- Main window, logs and set-up (issue 17): the references menu, the System menu's logs, comments, user preferences.
+CREATE TABLE ReferenceSources (
+    ReferenceSourceID nvarchar(20) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(20) NULL,
+    ReferenceDescription nvarchar(100) NULL,
+    ReferenceLocation nvarchar(500) NULL,
+-- Checklist tool (general tasks), reminders and their rules, event flowsheet types (issue 18).
+
+CREATE TABLE TaskCodes (
+    TaskCodeID nvarchar(50) NOT NULL PRIMARY KEY,
+    TaskDescription nvarchar(200) NULL,
+    TaskType nvarchar(20) NULL,
+    EnableStartDateTime bit NOT NULL DEFAULT 0,
+    DischargePlanningTask bit NOT NULL DEFAULT 0,
+    SingleResultOnly bit NOT NULL DEFAULT 0,
+    RequiresResult bit NOT NULL DEFAULT 0,
+    SystemUse bit NOT NULL DEFAULT 0,
+    AllowAfterDischarge bit NOT NULL DEFAULT 0,
+    Active bit NOT NULL DEFAULT 1,
+    TriggerWarning bit NOT NULL DEFAULT 0,
+    RemindHoursBefore int NULL,
+    IncludeOnScoreSummary bit NOT NULL DEFAULT 0,
+    EventFlowsheetEnable bit NOT NULL DEFAULT 0,
+    VerifiedBy nvarchar(50) NULL,
+    VerifiedOn datetime NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE EventLog (
+    EventLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    EventDateTime datetime NULL,
+    UserID nvarchar(50) NULL,
+    [Type] nvarchar(20) NULL,
+    Description nvarchar(max) NULL
+)
+
+CREATE TABLE CriticalErrorLog (
+    CriticalErrorLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    UserID nvarchar(50) NULL,
+    ErrorDateTime datetime NULL,
+    ErrorMsg nvarchar(max) NULL
+)
+
+CREATE TABLE DatabaseUpdateHistory (
+    DatabaseUpdateHistoryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AppName nvarchar(50) NULL,
+    StartDateTime datetime NULL,
+    EndDateTime datetime NULL,
+    Workstation nvarchar(100) NULL,
+    StartVersion int NULL,
+    EndVersion int NULL,
+    NeoDataRequired int NULL,
+    HL7InterfaceRequired int NULL,
+    NNMRequired int NULL
+)
+
+CREATE TABLE NoteComments (
+    NoteCommentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CommentType nvarchar(50) NULL,
+    Comment nvarchar(max) NULL,
+    UserID nvarchar(50) NULL,
+    AllUsers bit NOT NULL DEFAULT 0,
+CREATE TABLE TaskResultCodes (
+    TaskResultCodeID int NOT NULL PRIMARY KEY,
+    TaskCodeID nvarchar(50) NOT NULL,
+    TaskResultDescription nvarchar(200) NULL,
+    SortOrder int NOT NULL DEFAULT 0,
+    ParentResultCode int NULL,
+    Score float NOT NULL DEFAULT 0,
+    Checkable bit NOT NULL DEFAULT 1,
+    ChildrenRadio bit NOT NULL DEFAULT 0,
+    AllowNA bit NOT NULL DEFAULT 1,
+    IsMultiAction bit NOT NULL DEFAULT 0,
+    Editable bit NOT NULL DEFAULT 0,
+    CollapseIfNA bit NOT NULL DEFAULT 0,
+    IndOfChildren bit NOT NULL DEFAULT 0,
+    AllowChildrenToMove bit NOT NULL DEFAULT 0,
+    PrintWithParent bit NOT NULL DEFAULT 0
+)
+
+CREATE TABLE TaskCodesForSystem (
+    TaskCodeID nvarchar(50) NOT NULL PRIMARY KEY,
+    TaskDescription nvarchar(200) NULL,
+    RemindHoursBefore int NULL,
+    DischargePlanningTask bit NOT NULL DEFAULT 0,
+    Active bit NOT NULL DEFAULT 1
+)
+
+CREATE TABLE TaskCodeOutlines (
+    TaskCodeID nvarchar(50) NOT NULL,
+    NoteLineCodeID nvarchar(50) NOT NULL,
+    OnlyIncludeWithinTimeframe bit NOT NULL DEFAULT 0,
+    PrintScoreOnly bit NOT NULL DEFAULT 0,
+    NodePrintStatusComplete int NOT NULL DEFAULT 0,
+    NodePrintStatusIncomplete int NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    PRIMARY KEY (TaskCodeID, NoteLineCodeID)
+)
+
+CREATE TABLE Tasks (
+    TaskID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(20) NOT NULL,
+    PatientID int NOT NULL,
+    AdmitID int NULL,
+    TaskCodeID nvarchar(50) NULL,
+    TaskDescription nvarchar(200) NULL,
+    TaskType nvarchar(20) NULL,
+    EnableStartDateTime bit NOT NULL DEFAULT 0,
+    SingleResultOnly bit NOT NULL DEFAULT 0,
+    RequiresResult bit NOT NULL DEFAULT 0,
+    DischargePlanningTask bit NOT NULL DEFAULT 0,
+    EventFlowsheetEnable bit NOT NULL DEFAULT 0,
+    DataDate datetime NULL,
+    DataTime nvarchar(8) NULL,
+    StartDate datetime NULL,
+    StartTime nvarchar(8) NULL,
+    PerformedByID nvarchar(50) NULL,
+    TaskComments nvarchar(max) NULL,
+    ResultsSummary nvarchar(max) NULL,
+    TotalScore float NULL,
 -- ======================================================================================================
 -- Clinical tables (issues 5, 7, 16, 18), derived from the model classes, the code-list definitions
 -- (clsListBase) and the SQL the code sends. Key columns: identity where the code leaves the ID to the
@@ -4484,6 +4606,342 @@ CREATE TABLE MedicationIntervals (
     UpdatedOn datetime NULL
 )
 
+CREATE TABLE UserPreferences (
+    UserID nvarchar(50) NOT NULL PRIMARY KEY,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+-- Nursing flowsheet (issue 16): the set-up tables FlowsheetBuilder.PopulateNewSetupTables fills (tabs, grids, splits,
+-- columns, column orders, column descriptions, value ranges, O2 delivery modes and their O2/RT fields, draft and
+-- production) and the Vitals 1 data table, with the columns FlowsheetBuilder gives them.
+ALTER TABLE GridDefinitions ADD IDColumnName nvarchar(50) NULL
+GO
+ALTER TABLE GridDefinitions ADD AllowDefaultColumnValues bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitions ADD AllowPersonalColumnOrder bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitions ADD CopyForwardStrategy int NULL
+GO
+ALTER TABLE GridDefinitions ADD RevisionLimitStrategy int NULL
+GO
+ALTER TABLE GridDefinitions ADD RequireCommentForRevision bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitions ADD LastMovedToProductionBy nvarchar(15) NULL
+GO
+ALTER TABLE GridDefinitions ADD LastMovedToProductionOn datetime NULL
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD IDColumnName nvarchar(50) NULL
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD AllowDefaultColumnValues bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD AllowPersonalColumnOrder bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD CopyForwardStrategy int NULL
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD RevisionLimitStrategy int NULL
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD RequireCommentForRevision bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD LastMovedToProductionBy nvarchar(15) NULL
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD LastMovedToProductionOn datetime NULL
+GO
+ALTER TABLE GridSplitDefinitions ADD Fixed bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridColumnDefinitions ADD DefaultValue nvarchar(20) NULL
+GO
+ALTER TABLE GridColumnDefinitions ADD ActiveDateHistory nvarchar(2000) NULL
+GO
+ALTER TABLE GridColumnDefinitions ADD SampleValue nvarchar(100) NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD NursingFlowsheetCodeType nvarchar(30) NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD UpdatedBy nvarchar(15) NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD UpdatedOn datetime NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD LOINC nvarchar(50) NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD RelatedfrmLabsColumnName nvarchar(50) NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD LabPanelResults nvarchar(1000) NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD ReferenceRange nvarchar(200) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD NursingFlowsheetCodeType nvarchar(30) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD UpdatedBy nvarchar(15) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD UpdatedOn datetime NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD LOINC nvarchar(50) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD RelatedfrmLabsColumnName nvarchar(50) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD LabPanelResults nvarchar(1000) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD ReferenceRange nvarchar(200) NULL
+GO
+
+CREATE TABLE TabDefinitions (
+    TabID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Caption nvarchar(50) NOT NULL,
+    TabTooltipText nvarchar(500) NULL,
+    PrimaryTable nvarchar(50) NULL,
+    SecondaryTable nvarchar(50) NULL,
+    ShowMostRecentTime bit NOT NULL DEFAULT 1,
+    SortOrder int NULL,
+    TabPrintCaption nvarchar(100) NULL,
+    IncludeOnPrint bit NOT NULL DEFAULT 1,
+    UserDefined bit NOT NULL DEFAULT 0,
+    SystemUse bit NOT NULL DEFAULT 0,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    LastMovedToProductionBy nvarchar(15) NULL,
+    LastMovedToProductionOn datetime NULL
+)
+
+CREATE TABLE TabDefinitionsDRAFT (
+    TabID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Caption nvarchar(50) NOT NULL,
+    TabTooltipText nvarchar(500) NULL,
+    PrimaryTable nvarchar(50) NULL,
+    SecondaryTable nvarchar(50) NULL,
+    ShowMostRecentTime bit NOT NULL DEFAULT 1,
+    SortOrder int NULL,
+    TabPrintCaption nvarchar(100) NULL,
+    IncludeOnPrint bit NOT NULL DEFAULT 1,
+    UserDefined bit NOT NULL DEFAULT 0,
+    SystemUse bit NOT NULL DEFAULT 0,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    LastMovedToProductionBy nvarchar(15) NULL,
+    LastMovedToProductionOn datetime NULL
+)
+
+CREATE TABLE GridSplitDefinitionsDRAFT (
+    SplitID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Caption nvarchar(50) NOT NULL,
+    SortOrder int NOT NULL,
+    Fixed bit NOT NULL DEFAULT 0,
+    GridID int NOT NULL,
+    GridTable nvarchar(50) NOT NULL,
+    ActiveDateHistory nvarchar(2000) NULL
+)
+
+CREATE TABLE GridColumnDefinitionsDRAFT (
+    GridColumnID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SplitIndex int NOT NULL,
+    GridID int NOT NULL,
+    SplitID int NOT NULL,
+    GridTable nvarchar(50) NOT NULL,
+    DBTableName nvarchar(50) NULL,
+    DBColumnName nvarchar(50) NOT NULL,
+    Caption nvarchar(50) NOT NULL,
+    SortOrder int NOT NULL,
+    UserConfigurable bit NOT NULL DEFAULT 1,
+    MinWidth int NOT NULL,
+    MaxWidth int NOT NULL,
+    Proportion int NOT NULL,
+    CopyForward bit NOT NULL DEFAULT 0,
+    DefaultValue nvarchar(20) NULL,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    SampleValue nvarchar(100) NULL
+)
+
+CREATE TABLE GridColumnOrders (
+    ColumnOrderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrderType int NULL,
+    ColOrder nvarchar(2000) NULL,
+    Modifier nvarchar(2000) NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    GridTable nvarchar(50) NULL
+)
+
+CREATE TABLE GridColumnOrdersDRAFT (
+    ColumnOrderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrderType int NULL,
+    ColOrder nvarchar(2000) NULL,
+    Modifier nvarchar(2000) NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    GridTable nvarchar(50) NULL
+)
+
+CREATE TABLE ValueRanges (
+    OrgID nvarchar(9) NOT NULL,
+    RangeTableName nvarchar(100) NOT NULL,
+    RangeColumnName nvarchar(100) NOT NULL,
+    WarningLowerLimit float NULL,
+    WarningUpperLimit float NULL,
+    CriticalLowerLimit float NULL,
+    CriticalUpperLimit float NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    AbsoluteLowerLimit float NULL,
+    AbsoluteUpperLimit float NULL,
+    PRIMARY KEY (OrgID, RangeTableName, RangeColumnName)
+)
+
+CREATE TABLE ValueRangesDRAFT (
+    OrgID nvarchar(9) NOT NULL,
+    RangeTableName nvarchar(100) NOT NULL,
+    RangeColumnName nvarchar(100) NOT NULL,
+    WarningLowerLimit float NULL,
+    WarningUpperLimit float NULL,
+    CriticalLowerLimit float NULL,
+    CriticalUpperLimit float NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    AbsoluteLowerLimit float NULL,
+    AbsoluteUpperLimit float NULL,
+    PRIMARY KEY (OrgID, RangeTableName, RangeColumnName)
+)
+
+CREATE TABLE O2DeliveryModes (
+    O2DeliveryModeID nvarchar(20) NOT NULL PRIMARY KEY,
+    Description nvarchar(100) NOT NULL,
+    Active bit NOT NULL DEFAULT 1,
+    SortSequence int NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    IsVent bit NOT NULL DEFAULT 0,
+    IsCPAP bit NOT NULL DEFAULT 0,
+    IsCannula bit NOT NULL DEFAULT 0,
+    IsHood bit NOT NULL DEFAULT 0,
+    ActiveDateHistory nvarchar(2000) NULL
+)
+
+CREATE TABLE O2DeliveryModesDRAFT (
+    O2DeliveryModeID nvarchar(20) NOT NULL PRIMARY KEY,
+    Description nvarchar(100) NOT NULL,
+    Active bit NOT NULL DEFAULT 1,
+    SortSequence int NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    IsVent bit NOT NULL DEFAULT 0,
+    IsCPAP bit NOT NULL DEFAULT 0,
+    IsCannula bit NOT NULL DEFAULT 0,
+    IsHood bit NOT NULL DEFAULT 0,
+    ActiveDateHistory nvarchar(2000) NULL
+)
+
+CREATE TABLE O2Relationships (
+    DeliveryMode nvarchar(20) NOT NULL,
+    ColumnName nvarchar(200) NOT NULL,
+    SortOrder int NOT NULL,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    PRIMARY KEY (DeliveryMode, ColumnName)
+)
+
+CREATE TABLE O2RelationshipsDRAFT (
+    DeliveryMode nvarchar(20) NOT NULL,
+    ColumnName nvarchar(200) NOT NULL,
+    SortOrder int NOT NULL,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    PRIMARY KEY (DeliveryMode, ColumnName)
+)
+
+CREATE TABLE RTRelationships (
+    DeliveryMode nvarchar(20) NOT NULL,
+    ColumnName nvarchar(200) NOT NULL,
+    SortOrder int NOT NULL,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    PRIMARY KEY (DeliveryMode, ColumnName)
+)
+
+CREATE TABLE RTRelationshipsDRAFT (
+    DeliveryMode nvarchar(20) NOT NULL,
+    ColumnName nvarchar(200) NOT NULL,
+    SortOrder int NOT NULL,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    PRIMARY KEY (DeliveryMode, ColumnName)
+)
+
+CREATE TABLE NursingFlowsheetCodeTypes (
+    TypeID nvarchar(30) NOT NULL PRIMARY KEY,
+    Description nvarchar(100) NULL,
+    UserMaintainable bit NOT NULL DEFAULT 1
+)
+
+CREATE TABLE NursingFlowsheetCodes (
+    NursingFlowsheetCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CodeType nvarchar(30) NOT NULL,
+    Code nvarchar(50) NULL,
+    CodeDescription nvarchar(200) NULL,
+    Active bit NOT NULL DEFAULT 1,
+    SortSequence int NULL
+)
+
+CREATE TABLE NrsVitals1 (
+    OrgID nvarchar(9) NOT NULL,
+    NrsVitals1ID float NOT NULL,
+    PatientID bigint NOT NULL,
+    AdmitID float NULL,
+    DataDate datetime NULL,
+    DataTime nvarchar(11) NULL,
+    Revision int NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    LongComments nvarchar(2000) NULL,
+    EntityID float NULL,
+    EntityDateTime datetime NULL,
+    MonitorAudit nvarchar(max) NULL,
+    EventFlowsheetID float NULL,
+    IDVerified bit NOT NULL DEFAULT 0,
+    TempPTUnspecified float NULL,
+    TempPTAxillary float NULL,
+    TempISC float NULL,
+    SetTempISC float NULL,
+    TempOfEnv float NULL,
+    TempEnvID nvarchar(500) NULL,
+    InternalTempEnvID nvarchar(500) NULL,
+    HeartRate float NULL,
+    Respirations float NULL,
+    BPText nvarchar(500) NULL,
+    PainScore float NULL,
+    SedationScore float NULL,
+    ComfortText nvarchar(500) NULL,
+    InternalComfortText nvarchar(500) NULL,
+    TempCoolingSet float NULL,
+    TempPtEsophagus float NULL,
+    TempPtScalp float NULL,
+    TempPtRectal float NULL,
+    PRIMARY KEY (OrgID, NrsVitals1ID)
+)
+CREATE TABLE TaskResults (
+    TaskResultID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(20) NOT NULL,
+    PatientID int NULL,
+    TaskID int NOT NULL,
+    TaskResultCodeID int NULL,
+    TaskResultDescription nvarchar(200) NULL,
+    CheckState nvarchar(10) NULL,
+    CurrentScore float NULL,
+    NodeScore float NULL,
+    ChecklistDate datetime NULL,
+    ChecklistTime nvarchar(8) NULL,
+    ChecklistComments nvarchar(max) NULL,
+    ChecklistUserID nvarchar(50) NULL,
+    TreeDepth int NOT NULL DEFAULT 0,
+    SortOrder int NOT NULL DEFAULT 0,
+    Checkable bit NOT NULL DEFAULT 1,
+    AllowNA bit NOT NULL DEFAULT 1,
+    HasChildren bit NOT NULL DEFAULT 0,
+    ChildrenRadio bit NOT NULL DEFAULT 0,
+    IsMultiAction bit NOT NULL DEFAULT 0,
+    IsActionNode bit NOT NULL DEFAULT 0,
+    Editable bit NOT NULL DEFAULT 0,
+    CollapseIfNA bit NOT NULL DEFAULT 0,
+    IndOfChildren bit NOT NULL DEFAULT 0,
+    AllowChildrenToMove bit NOT NULL DEFAULT 0,
+    PrintWithParent bit NOT NULL DEFAULT 0,
 CREATE TABLE MedicationRoutes (
     MedicationRouteID nvarchar(50) NOT NULL PRIMARY KEY,
     Description nvarchar(max) NULL,
@@ -4634,6 +5092,79 @@ CREATE TABLE Specialties (
     UpdatedOn datetime NULL
 )
 
+CREATE TABLE TaskReminderRules (
+    OrgID nvarchar(20) NOT NULL,
+    TaskReminderRuleID int NOT NULL,
+    RuleDescription nvarchar(200) NULL,
+    DisplayDescription nvarchar(200) NULL,
+    TaskCodeID nvarchar(50) NULL,
+    TaskCodeQualifierID nvarchar(50) NULL,
+    TriggerEventCodeID1 nvarchar(20) NULL,
+    TriggerEventCodeID2 nvarchar(20) NULL,
+    TriggerEventCodeID3 nvarchar(20) NULL,
+    TriggerEventCodeID4 nvarchar(20) NULL,
+    TriggerEventCodeID5 nvarchar(20) NULL,
+    GenOnlyOneReminder bit NOT NULL DEFAULT 0,
+    ReminderTargetQualifier nvarchar(50) NULL,
+    ReminderTargetDays int NULL,
+    RemindStaffTypeID nvarchar(20) NULL,
+    Active bit NOT NULL DEFAULT 1,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    PRIMARY KEY (OrgID, TaskReminderRuleID)
+)
+
+CREATE TABLE TaskReminderRuleParameters (
+    OrgID nvarchar(20) NOT NULL,
+    TaskReminderRuleParameterID int NOT NULL,
+    TaskReminderRuleID int NOT NULL,
+    EventNumber int NOT NULL,
+    SortOrder int NOT NULL DEFAULT 0,
+    MyField nvarchar(100) NULL,
+    MyOperator nvarchar(20) NULL,
+    Value1 nvarchar(200) NULL,
+    Value2 nvarchar(200) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    PRIMARY KEY (OrgID, TaskReminderRuleParameterID)
+)
+
+CREATE TABLE Reminders (
+    OrgID nvarchar(20) NOT NULL,
+    ReminderID int NOT NULL,
+    PatientID int NOT NULL,
+    AdmitID int NULL,
+    TaskCodeID nvarchar(50) NULL,
+    TaskCodeQualifierID nvarchar(50) NULL,
+    ReminderText nvarchar(200) NULL,
+    TargetDate datetime NULL,
+    ReminderTime nvarchar(8) NULL,
+    RemindHoursBefore int NULL,
+    RemindStaffTypeID nvarchar(20) NULL,
+    RemindUserID nvarchar(50) NULL,
+    DischargePlanningTask bit NOT NULL DEFAULT 0,
+    NotNeeded bit NOT NULL DEFAULT 0,
+    TriggerWarning bit NOT NULL DEFAULT 1,
+    GeneratingRule nvarchar(200) NULL,
+    GeneratingRuleID int NULL,
+    CompletedByID nvarchar(50) NULL,
+    CompletionDate datetime NULL,
+    CompletionTime nvarchar(8) NULL,
+    RelTableName nvarchar(100) NULL,
+    Comments nvarchar(max) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    PRIMARY KEY (OrgID, ReminderID)
+)
+
+CREATE TABLE EventFlowsheetCodes (
+    EventType nvarchar(20) NOT NULL PRIMARY KEY,
+    CodeDescription nvarchar(100) NULL,
+    AllowComments bit NOT NULL DEFAULT 0,
+    StoreComments nvarchar(100) NULL,
+    InactiveNotAllowed bit NOT NULL DEFAULT 0,
+    DeleteNotAllowed bit NOT NULL DEFAULT 0,
+    Active bit NOT NULL DEFAULT 1,
 CREATE TABLE StaffTypeSigningAuthorities (
     StaffTypeSigningAuthorityID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     OrgID nvarchar(50) NULL,
@@ -4664,6 +5195,14 @@ CREATE TABLE SupportServices (
     UpdatedOn datetime NULL
 )
 
+CREATE TABLE EventFlowsheetCodesDRAFT (
+    EventType nvarchar(20) NOT NULL PRIMARY KEY,
+    CodeDescription nvarchar(100) NULL,
+    AllowComments bit NOT NULL DEFAULT 0,
+    StoreComments nvarchar(100) NULL,
+    InactiveNotAllowed bit NOT NULL DEFAULT 0,
+    DeleteNotAllowed bit NOT NULL DEFAULT 0,
+    Active bit NOT NULL DEFAULT 1,
 CREATE TABLE ToxScreenCodes (
     ToxScreenCodeID nvarchar(50) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
@@ -4685,6 +5224,14 @@ CREATE TABLE UserReports (
     UpdatedOn datetime NULL
 )
 
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('ReminderGenerationEnabled', '1', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowRemiderDateChange', '0', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('RequireMRN', '1', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('requireBandNumber', '0', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('RequireEDC', '0', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('BandNumberLabel', 'Band Number', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('QuickAdmitFields', 'InfantGender;InfantFirstName;InfantLastName;DOB;InfantBirthWeight;GA;InfantMRN;UltimateDeliveryMethod;MotherFirstName;MotherLastName;AmDT;DeptID;AdmitDocID;AdmitWeight;AdmitWorkingWeight;Pedia;InfantReferredByAdmit', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('QuickAdmitFieldsDraft', 'InfantGender;InfantFirstName;InfantLastName;DOB;InfantBirthWeight;GA;InfantMRN;UltimateDeliveryMethod;MotherFirstName;MotherLastName;AmDT;DeptID;AdmitDocID;AdmitWeight;AdmitWorkingWeight;Pedia;InfantReferredByAdmit', 0)
 CREATE TABLE UserReportsJobCategories (
     UserReportsJobCategoryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     StaffTypeID nvarchar(50) NULL,

@@ -519,7 +519,7 @@ Public Class frmEventGridDesigner
                 Exit Sub
             End If
 
-            If currentGridDef.Splits.Count = 3 AndAlso currentGridDef.Splits(currentGrid.SplitIndex).Columns.Count = 1 Then
+            If currentGridDef.Splits.Count = 3 AndAlso DirectCast(currentGridDef.Splits(currentGrid.SplitIndex), mdlGridSplitDefinition).Columns.Count = 1 Then
                 MsgBox("You must have at least one column.", vbOKOnly, "Not Allowed")
                 Exit Sub
             End If
