@@ -752,25 +752,6 @@ CREATE TABLE ReferenceSources (
     OrgID nvarchar(20) NULL,
     ReferenceDescription nvarchar(100) NULL,
     ReferenceLocation nvarchar(500) NULL,
--- Checklist tool (general tasks), reminders and their rules, event flowsheet types (issue 18).
-
-CREATE TABLE TaskCodes (
-    TaskCodeID nvarchar(50) NOT NULL PRIMARY KEY,
-    TaskDescription nvarchar(200) NULL,
-    TaskType nvarchar(20) NULL,
-    EnableStartDateTime bit NOT NULL DEFAULT 0,
-    DischargePlanningTask bit NOT NULL DEFAULT 0,
-    SingleResultOnly bit NOT NULL DEFAULT 0,
-    RequiresResult bit NOT NULL DEFAULT 0,
-    SystemUse bit NOT NULL DEFAULT 0,
-    AllowAfterDischarge bit NOT NULL DEFAULT 0,
-    Active bit NOT NULL DEFAULT 1,
-    TriggerWarning bit NOT NULL DEFAULT 0,
-    RemindHoursBefore int NULL,
-    IncludeOnScoreSummary bit NOT NULL DEFAULT 0,
-    EventFlowsheetEnable bit NOT NULL DEFAULT 0,
-    VerifiedBy nvarchar(50) NULL,
-    VerifiedOn datetime NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
 )
@@ -809,6 +790,40 @@ CREATE TABLE NoteComments (
     Comment nvarchar(max) NULL,
     UserID nvarchar(50) NULL,
     AllUsers bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE UserPreferences (
+    UserID nvarchar(50) NOT NULL PRIMARY KEY,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+GO
+
+-- Checklist tool (general tasks), reminders and their rules, event flowsheet types (issue 18).
+
+CREATE TABLE TaskCodes (
+    TaskCodeID nvarchar(50) NOT NULL PRIMARY KEY,
+    TaskDescription nvarchar(200) NULL,
+    TaskType nvarchar(20) NULL,
+    EnableStartDateTime bit NOT NULL DEFAULT 0,
+    DischargePlanningTask bit NOT NULL DEFAULT 0,
+    SingleResultOnly bit NOT NULL DEFAULT 0,
+    RequiresResult bit NOT NULL DEFAULT 0,
+    SystemUse bit NOT NULL DEFAULT 0,
+    AllowAfterDischarge bit NOT NULL DEFAULT 0,
+    Active bit NOT NULL DEFAULT 1,
+    TriggerWarning bit NOT NULL DEFAULT 0,
+    RemindHoursBefore int NULL,
+    IncludeOnScoreSummary bit NOT NULL DEFAULT 0,
+    EventFlowsheetEnable bit NOT NULL DEFAULT 0,
+    VerifiedBy nvarchar(50) NULL,
+    VerifiedOn datetime NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
 CREATE TABLE TaskResultCodes (
     TaskResultCodeID int NOT NULL PRIMARY KEY,
     TaskCodeID nvarchar(50) NOT NULL,
@@ -868,6 +883,447 @@ CREATE TABLE Tasks (
     TaskComments nvarchar(max) NULL,
     ResultsSummary nvarchar(max) NULL,
     TotalScore float NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE TaskResults (
+    TaskResultID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(20) NOT NULL,
+    PatientID int NULL,
+    TaskID int NOT NULL,
+    TaskResultCodeID int NULL,
+    TaskResultDescription nvarchar(200) NULL,
+    CheckState nvarchar(10) NULL,
+    CurrentScore float NULL,
+    NodeScore float NULL,
+    ChecklistDate datetime NULL,
+    ChecklistTime nvarchar(8) NULL,
+    ChecklistComments nvarchar(max) NULL,
+    ChecklistUserID nvarchar(50) NULL,
+    TreeDepth int NOT NULL DEFAULT 0,
+    SortOrder int NOT NULL DEFAULT 0,
+    Checkable bit NOT NULL DEFAULT 1,
+    AllowNA bit NOT NULL DEFAULT 1,
+    HasChildren bit NOT NULL DEFAULT 0,
+    ChildrenRadio bit NOT NULL DEFAULT 0,
+    IsMultiAction bit NOT NULL DEFAULT 0,
+    IsActionNode bit NOT NULL DEFAULT 0,
+    Editable bit NOT NULL DEFAULT 0,
+    CollapseIfNA bit NOT NULL DEFAULT 0,
+    IndOfChildren bit NOT NULL DEFAULT 0,
+    AllowChildrenToMove bit NOT NULL DEFAULT 0,
+    PrintWithParent bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE TaskReminderRules (
+    OrgID nvarchar(20) NOT NULL,
+    TaskReminderRuleID int NOT NULL,
+    RuleDescription nvarchar(200) NULL,
+    DisplayDescription nvarchar(200) NULL,
+    TaskCodeID nvarchar(50) NULL,
+    TaskCodeQualifierID nvarchar(50) NULL,
+    TriggerEventCodeID1 nvarchar(20) NULL,
+    TriggerEventCodeID2 nvarchar(20) NULL,
+    TriggerEventCodeID3 nvarchar(20) NULL,
+    TriggerEventCodeID4 nvarchar(20) NULL,
+    TriggerEventCodeID5 nvarchar(20) NULL,
+    GenOnlyOneReminder bit NOT NULL DEFAULT 0,
+    ReminderTargetQualifier nvarchar(50) NULL,
+    ReminderTargetDays int NULL,
+    RemindStaffTypeID nvarchar(20) NULL,
+    Active bit NOT NULL DEFAULT 1,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    PRIMARY KEY (OrgID, TaskReminderRuleID)
+)
+
+CREATE TABLE TaskReminderRuleParameters (
+    OrgID nvarchar(20) NOT NULL,
+    TaskReminderRuleParameterID int NOT NULL,
+    TaskReminderRuleID int NOT NULL,
+    EventNumber int NOT NULL,
+    SortOrder int NOT NULL DEFAULT 0,
+    MyField nvarchar(100) NULL,
+    MyOperator nvarchar(20) NULL,
+    Value1 nvarchar(200) NULL,
+    Value2 nvarchar(200) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    PRIMARY KEY (OrgID, TaskReminderRuleParameterID)
+)
+
+CREATE TABLE Reminders (
+    OrgID nvarchar(20) NOT NULL,
+    ReminderID int NOT NULL,
+    PatientID int NOT NULL,
+    AdmitID int NULL,
+    TaskCodeID nvarchar(50) NULL,
+    TaskCodeQualifierID nvarchar(50) NULL,
+    ReminderText nvarchar(200) NULL,
+    TargetDate datetime NULL,
+    ReminderTime nvarchar(8) NULL,
+    RemindHoursBefore int NULL,
+    RemindStaffTypeID nvarchar(20) NULL,
+    RemindUserID nvarchar(50) NULL,
+    DischargePlanningTask bit NOT NULL DEFAULT 0,
+    NotNeeded bit NOT NULL DEFAULT 0,
+    TriggerWarning bit NOT NULL DEFAULT 1,
+    GeneratingRule nvarchar(200) NULL,
+    GeneratingRuleID int NULL,
+    CompletedByID nvarchar(50) NULL,
+    CompletionDate datetime NULL,
+    CompletionTime nvarchar(8) NULL,
+    RelTableName nvarchar(100) NULL,
+    Comments nvarchar(max) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    PRIMARY KEY (OrgID, ReminderID)
+)
+
+CREATE TABLE EventFlowsheetCodes (
+    EventType nvarchar(20) NOT NULL PRIMARY KEY,
+    CodeDescription nvarchar(100) NULL,
+    AllowComments bit NOT NULL DEFAULT 0,
+    StoreComments nvarchar(100) NULL,
+    InactiveNotAllowed bit NOT NULL DEFAULT 0,
+    DeleteNotAllowed bit NOT NULL DEFAULT 0,
+    Active bit NOT NULL DEFAULT 1,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE EventFlowsheetCodesDRAFT (
+    EventType nvarchar(20) NOT NULL PRIMARY KEY,
+    CodeDescription nvarchar(100) NULL,
+    AllowComments bit NOT NULL DEFAULT 0,
+    StoreComments nvarchar(100) NULL,
+    InactiveNotAllowed bit NOT NULL DEFAULT 0,
+    DeleteNotAllowed bit NOT NULL DEFAULT 0,
+    Active bit NOT NULL DEFAULT 1,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('ReminderGenerationEnabled', '1', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowRemiderDateChange', '0', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('RequireMRN', '1', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('requireBandNumber', '0', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('RequireEDC', '0', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('BandNumberLabel', 'Band Number', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('QuickAdmitFields', 'InfantGender;InfantFirstName;InfantLastName;DOB;InfantBirthWeight;GA;InfantMRN;UltimateDeliveryMethod;MotherFirstName;MotherLastName;AmDT;DeptID;AdmitDocID;AdmitWeight;AdmitWorkingWeight;Pedia;InfantReferredByAdmit', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('QuickAdmitFieldsDraft', 'InfantGender;InfantFirstName;InfantLastName;DOB;InfantBirthWeight;GA;InfantMRN;UltimateDeliveryMethod;MotherFirstName;MotherLastName;AmDT;DeptID;AdmitDocID;AdmitWeight;AdmitWorkingWeight;Pedia;InfantReferredByAdmit', 0)
+GO
+
+-- Nursing flowsheet (issue 16): the set-up tables FlowsheetBuilder.PopulateNewSetupTables fills (tabs, grids, splits,
+-- columns, column orders, column descriptions, value ranges, O2 delivery modes and their O2/RT fields, draft and
+-- production) and the Vitals 1 data table, with the columns FlowsheetBuilder gives them.
+ALTER TABLE GridDefinitions ADD IDColumnName nvarchar(50) NULL
+GO
+ALTER TABLE GridDefinitions ADD AllowDefaultColumnValues bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitions ADD AllowPersonalColumnOrder bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitions ADD CopyForwardStrategy int NULL
+GO
+ALTER TABLE GridDefinitions ADD RevisionLimitStrategy int NULL
+GO
+ALTER TABLE GridDefinitions ADD RequireCommentForRevision bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitions ADD LastMovedToProductionBy nvarchar(15) NULL
+GO
+ALTER TABLE GridDefinitions ADD LastMovedToProductionOn datetime NULL
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD IDColumnName nvarchar(50) NULL
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD AllowDefaultColumnValues bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD AllowPersonalColumnOrder bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD CopyForwardStrategy int NULL
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD RevisionLimitStrategy int NULL
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD RequireCommentForRevision bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD LastMovedToProductionBy nvarchar(15) NULL
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD LastMovedToProductionOn datetime NULL
+GO
+ALTER TABLE GridSplitDefinitions ADD Fixed bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridColumnDefinitions ADD DefaultValue nvarchar(20) NULL
+GO
+ALTER TABLE GridColumnDefinitions ADD ActiveDateHistory nvarchar(2000) NULL
+GO
+ALTER TABLE GridColumnDefinitions ADD SampleValue nvarchar(100) NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD NursingFlowsheetCodeType nvarchar(30) NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD UpdatedBy nvarchar(15) NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD UpdatedOn datetime NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD LOINC nvarchar(50) NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD RelatedfrmLabsColumnName nvarchar(50) NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD LabPanelResults nvarchar(1000) NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD ReferenceRange nvarchar(200) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD NursingFlowsheetCodeType nvarchar(30) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD UpdatedBy nvarchar(15) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD UpdatedOn datetime NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD LOINC nvarchar(50) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD RelatedfrmLabsColumnName nvarchar(50) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD LabPanelResults nvarchar(1000) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD ReferenceRange nvarchar(200) NULL
+GO
+
+CREATE TABLE TabDefinitions (
+    TabID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Caption nvarchar(50) NOT NULL,
+    TabTooltipText nvarchar(500) NULL,
+    PrimaryTable nvarchar(50) NULL,
+    SecondaryTable nvarchar(50) NULL,
+    ShowMostRecentTime bit NOT NULL DEFAULT 1,
+    SortOrder int NULL,
+    TabPrintCaption nvarchar(100) NULL,
+    IncludeOnPrint bit NOT NULL DEFAULT 1,
+    UserDefined bit NOT NULL DEFAULT 0,
+    SystemUse bit NOT NULL DEFAULT 0,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    LastMovedToProductionBy nvarchar(15) NULL,
+    LastMovedToProductionOn datetime NULL
+)
+
+CREATE TABLE TabDefinitionsDRAFT (
+    TabID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Caption nvarchar(50) NOT NULL,
+    TabTooltipText nvarchar(500) NULL,
+    PrimaryTable nvarchar(50) NULL,
+    SecondaryTable nvarchar(50) NULL,
+    ShowMostRecentTime bit NOT NULL DEFAULT 1,
+    SortOrder int NULL,
+    TabPrintCaption nvarchar(100) NULL,
+    IncludeOnPrint bit NOT NULL DEFAULT 1,
+    UserDefined bit NOT NULL DEFAULT 0,
+    SystemUse bit NOT NULL DEFAULT 0,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    LastMovedToProductionBy nvarchar(15) NULL,
+    LastMovedToProductionOn datetime NULL
+)
+
+CREATE TABLE GridSplitDefinitionsDRAFT (
+    SplitID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Caption nvarchar(50) NOT NULL,
+    SortOrder int NOT NULL,
+    Fixed bit NOT NULL DEFAULT 0,
+    GridID int NOT NULL,
+    GridTable nvarchar(50) NOT NULL,
+    ActiveDateHistory nvarchar(2000) NULL
+)
+
+CREATE TABLE GridColumnDefinitionsDRAFT (
+    GridColumnID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SplitIndex int NOT NULL,
+    GridID int NOT NULL,
+    SplitID int NOT NULL,
+    GridTable nvarchar(50) NOT NULL,
+    DBTableName nvarchar(50) NULL,
+    DBColumnName nvarchar(50) NOT NULL,
+    Caption nvarchar(50) NOT NULL,
+    SortOrder int NOT NULL,
+    UserConfigurable bit NOT NULL DEFAULT 1,
+    MinWidth int NOT NULL,
+    MaxWidth int NOT NULL,
+    Proportion int NOT NULL,
+    CopyForward bit NOT NULL DEFAULT 0,
+    DefaultValue nvarchar(20) NULL,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    SampleValue nvarchar(100) NULL
+)
+
+CREATE TABLE GridColumnOrders (
+    ColumnOrderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrderType int NULL,
+    ColOrder nvarchar(2000) NULL,
+    Modifier nvarchar(2000) NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    GridTable nvarchar(50) NULL
+)
+
+CREATE TABLE GridColumnOrdersDRAFT (
+    ColumnOrderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrderType int NULL,
+    ColOrder nvarchar(2000) NULL,
+    Modifier nvarchar(2000) NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    GridTable nvarchar(50) NULL
+)
+
+CREATE TABLE ValueRanges (
+    OrgID nvarchar(9) NOT NULL,
+    RangeTableName nvarchar(100) NOT NULL,
+    RangeColumnName nvarchar(100) NOT NULL,
+    WarningLowerLimit float NULL,
+    WarningUpperLimit float NULL,
+    CriticalLowerLimit float NULL,
+    CriticalUpperLimit float NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    AbsoluteLowerLimit float NULL,
+    AbsoluteUpperLimit float NULL,
+    PRIMARY KEY (OrgID, RangeTableName, RangeColumnName)
+)
+
+CREATE TABLE ValueRangesDRAFT (
+    OrgID nvarchar(9) NOT NULL,
+    RangeTableName nvarchar(100) NOT NULL,
+    RangeColumnName nvarchar(100) NOT NULL,
+    WarningLowerLimit float NULL,
+    WarningUpperLimit float NULL,
+    CriticalLowerLimit float NULL,
+    CriticalUpperLimit float NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    AbsoluteLowerLimit float NULL,
+    AbsoluteUpperLimit float NULL,
+    PRIMARY KEY (OrgID, RangeTableName, RangeColumnName)
+)
+
+CREATE TABLE O2DeliveryModes (
+    O2DeliveryModeID nvarchar(20) NOT NULL PRIMARY KEY,
+    Description nvarchar(100) NOT NULL,
+    Active bit NOT NULL DEFAULT 1,
+    SortSequence int NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    IsVent bit NOT NULL DEFAULT 0,
+    IsCPAP bit NOT NULL DEFAULT 0,
+    IsCannula bit NOT NULL DEFAULT 0,
+    IsHood bit NOT NULL DEFAULT 0,
+    ActiveDateHistory nvarchar(2000) NULL
+)
+
+CREATE TABLE O2DeliveryModesDRAFT (
+    O2DeliveryModeID nvarchar(20) NOT NULL PRIMARY KEY,
+    Description nvarchar(100) NOT NULL,
+    Active bit NOT NULL DEFAULT 1,
+    SortSequence int NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    IsVent bit NOT NULL DEFAULT 0,
+    IsCPAP bit NOT NULL DEFAULT 0,
+    IsCannula bit NOT NULL DEFAULT 0,
+    IsHood bit NOT NULL DEFAULT 0,
+    ActiveDateHistory nvarchar(2000) NULL
+)
+
+CREATE TABLE O2Relationships (
+    DeliveryMode nvarchar(20) NOT NULL,
+    ColumnName nvarchar(200) NOT NULL,
+    SortOrder int NOT NULL,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    PRIMARY KEY (DeliveryMode, ColumnName)
+)
+
+CREATE TABLE O2RelationshipsDRAFT (
+    DeliveryMode nvarchar(20) NOT NULL,
+    ColumnName nvarchar(200) NOT NULL,
+    SortOrder int NOT NULL,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    PRIMARY KEY (DeliveryMode, ColumnName)
+)
+
+CREATE TABLE RTRelationships (
+    DeliveryMode nvarchar(20) NOT NULL,
+    ColumnName nvarchar(200) NOT NULL,
+    SortOrder int NOT NULL,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    PRIMARY KEY (DeliveryMode, ColumnName)
+)
+
+CREATE TABLE RTRelationshipsDRAFT (
+    DeliveryMode nvarchar(20) NOT NULL,
+    ColumnName nvarchar(200) NOT NULL,
+    SortOrder int NOT NULL,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    PRIMARY KEY (DeliveryMode, ColumnName)
+)
+
+CREATE TABLE NursingFlowsheetCodeTypes (
+    TypeID nvarchar(30) NOT NULL PRIMARY KEY,
+    Description nvarchar(100) NULL,
+    UserMaintainable bit NOT NULL DEFAULT 1
+)
+
+CREATE TABLE NursingFlowsheetCodes (
+    NursingFlowsheetCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CodeType nvarchar(30) NOT NULL,
+    Code nvarchar(50) NULL,
+    CodeDescription nvarchar(200) NULL,
+    Active bit NOT NULL DEFAULT 1,
+    SortSequence int NULL
+)
+
+CREATE TABLE NrsVitals1 (
+    OrgID nvarchar(9) NOT NULL,
+    NrsVitals1ID float NOT NULL,
+    PatientID bigint NOT NULL,
+    AdmitID float NULL,
+    DataDate datetime NULL,
+    DataTime nvarchar(11) NULL,
+    Revision int NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    LongComments nvarchar(2000) NULL,
+    EntityID float NULL,
+    EntityDateTime datetime NULL,
+    MonitorAudit nvarchar(max) NULL,
+    EventFlowsheetID float NULL,
+    IDVerified bit NOT NULL DEFAULT 0,
+    TempPTUnspecified float NULL,
+    TempPTAxillary float NULL,
+    TempISC float NULL,
+    SetTempISC float NULL,
+    TempOfEnv float NULL,
+    TempEnvID nvarchar(500) NULL,
+    InternalTempEnvID nvarchar(500) NULL,
+    HeartRate float NULL,
+    Respirations float NULL,
+    BPText nvarchar(500) NULL,
+    PainScore float NULL,
+    SedationScore float NULL,
+    ComfortText nvarchar(500) NULL,
+    InternalComfortText nvarchar(500) NULL,
+    TempCoolingSet float NULL,
+    TempPtEsophagus float NULL,
+    TempPtScalp float NULL,
+    TempPtRectal float NULL,
+    PRIMARY KEY (OrgID, NrsVitals1ID)
+)
+GO
+
 -- ======================================================================================================
 -- Clinical tables (issues 5, 7, 16, 18), derived from the model classes, the code-list definitions
 -- (clsListBase) and the SQL the code sends. Key columns: identity where the code leaves the ID to the
@@ -1204,11 +1660,11 @@ CREATE TABLE Pregnancies (
     Active bit NOT NULL DEFAULT 1,
     AssignedEDC datetime NULL,
     AssignedEDCBasedOn datetime NULL,
-    AssistedFertilization nvarchar(255) NULL,
-    AutologousDonor nvarchar(255) NULL,
-    CareByCertifiedNurse nvarchar(255) NULL,
-    CareByFamilyPractice nvarchar(255) NULL,
-    CareByLayMidwife nvarchar(255) NULL,
+    AssistedFertilization bit NOT NULL DEFAULT 0,
+    AutologousDonor bit NOT NULL DEFAULT 0,
+    CareByCertifiedNurse bit NOT NULL DEFAULT 0,
+    CareByFamilyPractice bit NOT NULL DEFAULT 0,
+    CareByLayMidwife bit NOT NULL DEFAULT 0,
     DoctorIDPrimaryOB nvarchar(50) NULL,
     fatheralsoknownas nvarchar(255) NULL,
     FatherFirstName nvarchar(255) NULL,
@@ -1218,8 +1674,8 @@ CREATE TABLE Pregnancies (
     FirstBreastPumpDate datetime NULL,
     FirstBreastPumpTime varchar(11) NULL,
     FullTerms int NULL,
-    HistoryOfLostCustody nvarchar(255) NULL,
-    InterestedInVBAC nvarchar(255) NULL,
+    HistoryOfLostCustody bit NOT NULL DEFAULT 0,
+    InterestedInVBAC bit NOT NULL DEFAULT 0,
     InternalFeedingPrefCode nvarchar(255) NULL,
     LastMenstrualPeriodDate datetime NULL,
     LivingChildren int NULL,
@@ -1228,18 +1684,18 @@ CREATE TABLE Pregnancies (
     MotherID int NULL,
     MotherLastName nvarchar(255) NULL,
     MotherMiddleName nvarchar(255) NULL,
-    PlannedPlaceForAdoption nvarchar(255) NULL,
+    PlannedPlaceForAdoption bit NOT NULL DEFAULT 0,
     Pregnancies int NULL,
-    PregnancyNumHere nvarchar(255) NULL,
+    PregnancyNumHere bit NOT NULL DEFAULT 0,
     Prematures int NULL,
     PrenatalCare bit NOT NULL DEFAULT 0,
-    PrevPlacedForAdoption nvarchar(255) NULL,
+    PrevPlacedForAdoption bit NOT NULL DEFAULT 0,
     PriorCsection bit NOT NULL DEFAULT 0,
-    PriorHospitalizations nvarchar(255) NULL,
+    PriorHospitalizations bit NOT NULL DEFAULT 0,
     ReferredToNeonatolgistBy nvarchar(50) NULL,
-    ReleasedForReporting nvarchar(255) NULL,
+    ReleasedForReporting bit NOT NULL DEFAULT 0,
     TubalLigationDate datetime NULL,
-    VBACPriorAttempt nvarchar(255) NULL
+    VBACPriorAttempt bit NOT NULL DEFAULT 0
 )
 
 CREATE TABLE PregnancyComments (
@@ -1343,28 +1799,13 @@ CREATE TABLE NoteCommentGroups (
     UserID nvarchar(50) NULL
 )
 
-CREATE TABLE NoteComments (
-    Mykey int NOT NULL PRIMARY KEY,
-    AllUsers bit NOT NULL DEFAULT 0,
-    AutoLoadIntoNote nvarchar(max) NULL,
-    Comment nvarchar(max) NULL,
-    CommentType nvarchar(255) NULL,
-    CommentTypeDefault nvarchar(255) NULL,
-    DischargeComment int NULL,
-    SortSeq float NULL,
-    TypicallyPlanComment nvarchar(max) NULL,
-    UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL,
-    UserID nvarchar(50) NULL
-)
-
 CREATE TABLE NoteLineCodes (
     NoteLineCodeid nvarchar(50) NOT NULL PRIMARY KEY,
     ClinicalDataRetrieved bit NOT NULL DEFAULT 0,
-    GeneralTaskDataRetrieved nvarchar(255) NULL,
+    GeneralTaskDataRetrieved bit NOT NULL DEFAULT 0,
     HelpDescription nvarchar(max) NULL,
     NoteLineDescription nvarchar(max) NULL,
-    Sortseq float NULL
+    Sortseq int NULL
 )
 
 CREATE TABLE NoteMiscLines (
@@ -1419,7 +1860,7 @@ CREATE TABLE PatientNoteLineComments (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     CommentNumber nvarchar(255) NULL,
-    dischargecomment int NULL,
+    dischargecomment bit NOT NULL DEFAULT 0,
     PatientNoteComment nvarchar(max) NULL,
     PatientNoteID int NULL,
     PatientNoteLineID int NULL,
@@ -1538,169 +1979,7 @@ CREATE TABLE PatientResources (
     ResourceFilePath nvarchar(255) NULL
 )
 
-CREATE TABLE Reminders (
-    ReminderID int NOT NULL PRIMARY KEY,
-    AdmitID int NULL,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    Comments nvarchar(max) NULL,
-    CompletionDate datetime NULL,
-    CompletionTime varchar(11) NULL,
-    DischargePlanningTask bit NOT NULL DEFAULT 0,
-    GeneratingRule nvarchar(255) NULL,
-    GeneratingRuleID int NULL,
-    NotNeeded bit NOT NULL DEFAULT 0,
-    RelTableName nvarchar(255) NULL,
-    ReminderText nvarchar(max) NULL,
-    ReminderTime datetime NULL,
-    RemindHoursBefore int NULL,
-    RemindStaffTypeID nvarchar(50) NULL,
-    RemindUserID nvarchar(50) NULL,
-    Targetdate datetime NULL,
-    TaskCodeID nvarchar(50) NULL,
-    TaskCodeQualifierID nvarchar(50) NULL,
-    TaskQualDesc nvarchar(max) NULL,
-    TriggerWarning bit NOT NULL DEFAULT 0,
-    UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
-)
-
-CREATE TABLE TaskCodesForSystem (
-    TaskCodesForSystemID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    DischargePlanningTask bit NOT NULL DEFAULT 0,
-    RelatedForm nvarchar(255) NULL,
-    RemindHoursBefore int NULL,
-    TaskCodeID nvarchar(50) NULL,
-    TaskDescription nvarchar(max) NULL,
-    TriggerWarning bit NOT NULL DEFAULT 0
-)
-
-CREATE TABLE TaskReminderRuleParameters (
-    TaskReminderRuleParameterID nvarchar(50) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
-    EventNumber int NULL,
-    Operator nvarchar(255) NULL,
-    SortOrder int NULL,
-    TaskReminderRuleid int NULL,
-    Value1 nvarchar(255) NULL,
-    Value2 float NULL
-)
-
-CREATE TABLE TaskReminderRules (
-    TaskReminderRuleID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
-    ReminderTargetDays int NULL,
-    RuleDescription nvarchar(max) NULL,
-    TaskCodeID nvarchar(50) NULL,
-    TaskCodeQualifierID nvarchar(50) NULL,
-    TriggerEventCodeID1 nvarchar(255) NULL
-)
-
--- Checklist tasks
-CREATE TABLE TaskCodeOutlines (
-    TaskCodeID nvarchar(50) NOT NULL,
-    NoteLineCodeID nvarchar(50) NOT NULL,
-    OnlyIncludeWithinTimeframe bit NOT NULL DEFAULT 0,
-    PrintScoreOnly bit NOT NULL DEFAULT 0,
-    NodePrintStatusComplete int NULL,
-    NodePrintStatusIncomplete int NULL,
-    UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL,
-    EventFlowsheetPrint bit NOT NULL DEFAULT 0,
-    EventFlowsheetPrintIncomplete bit NOT NULL DEFAULT 0,
-    PRIMARY KEY (TaskCodeID, NoteLineCodeID)
-)
-
-CREATE TABLE TaskCodes (
-    TaskCodeID nvarchar(50) NOT NULL PRIMARY KEY,
-    Active bit NOT NULL DEFAULT 1,
-    AllowAfterDischarge bit NOT NULL DEFAULT 0,
-    AssociatedFlowsheetField nvarchar(255) NULL,
-    DischargePlanningTask bit NOT NULL DEFAULT 0,
-    EnableStartDateTime bit NOT NULL DEFAULT 0,
-    EventFlowsheetEnable bit NOT NULL DEFAULT 0,
-    IncludeOnScoreSummary bit NOT NULL DEFAULT 0,
-    RemindHoursBefore int NULL,
-    RequiresResult bit NOT NULL DEFAULT 0,
-    SingleResultOnly bit NOT NULL DEFAULT 0,
-    SystemUse bit NOT NULL DEFAULT 0,
-    TaskDescription nvarchar(max) NULL,
-    TaskType nvarchar(255) NULL,
-    TriggerWarning bit NOT NULL DEFAULT 0,
-    UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
-)
-
-CREATE TABLE TaskResultCodes (
-    TaskResultCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    AllowChildrenToMove bit NOT NULL DEFAULT 0,
-    AllowNA bit NOT NULL DEFAULT 0,
-    Checkable bit NOT NULL DEFAULT 0,
-    ChildrenRadio bit NOT NULL DEFAULT 0,
-    CollapseIfNA bit NOT NULL DEFAULT 0,
-    Description nvarchar(max) NULL,
-    Editable bit NOT NULL DEFAULT 0,
-    IndOfChildren bit NOT NULL DEFAULT 0,
-    IsActionNode bit NOT NULL DEFAULT 0,
-    IsMultiAction bit NOT NULL DEFAULT 0,
-    ParentResultCode nvarchar(255) NULL,
-    PrintWithParent bit NOT NULL DEFAULT 0,
-    Score int NULL,
-    SortOrder int NULL,
-    TaskCodeID nvarchar(50) NULL,
-    TaskResultDescription nvarchar(max) NULL,
-    UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
-)
-
-CREATE TABLE TaskResults (
-    TaskResultID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
-    ChecklistComments nvarchar(max) NULL,
-    ChecklistDate datetime NULL,
-    ChecklistTime varchar(11) NULL,
-    ChecklistUserID nvarchar(50) NULL,
-    CheckState nvarchar(255) NULL,
-    CurrentScore float NULL,
-    NodeScore float NULL,
-    TaskID int NULL,
-    TaskResultCodeID int NULL,
-    UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
-)
-
-CREATE TABLE Tasks (
-    TaskID int NOT NULL PRIMARY KEY,
-    AdmitID int NULL,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    DataDate datetime NULL,
-    DataTime varchar(11) NULL,
-    DischargePlanningTask bit NOT NULL DEFAULT 0,
-    EnableStartDateTime bit NOT NULL DEFAULT 0,
-    EventFlowsheetEnable bit NOT NULL DEFAULT 0,
-    PerformedByID nvarchar(50) NULL,
-    RequiresResult bit NOT NULL DEFAULT 0,
-    ResultsSummary nvarchar(max) NULL,
-    SingleResultOnly bit NOT NULL DEFAULT 0,
-    StartDate datetime NULL,
-    StartTime varchar(11) NULL,
-    TaskCodeID nvarchar(50) NULL,
-    TaskComments nvarchar(max) NULL,
-    TaskDescription nvarchar(max) NULL,
-    TaskType nvarchar(255) NULL,
-    UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
-)
-
 -- Event flowsheets
-CREATE TABLE EventFlowsheetCodes (
-    EventFlowsheetCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Active bit NOT NULL DEFAULT 1,
-    CodeDescription nvarchar(max) NULL,
-    EventType nvarchar(255) NULL
-)
-
 CREATE TABLE EventFlowsheetReportRecords (
     EventFlowsheetReportRecordID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     OrgID nvarchar(50) NULL,
@@ -1934,61 +2213,6 @@ CREATE TABLE Formulas (
     SystemUse bit NOT NULL DEFAULT 0
 )
 
-CREATE TABLE GridColumnDefinitionsDRAFT (
-    GridColumnID int IDENTITY(1,1) NOT NULL,
-    SplitIndex int NOT NULL,
-    GridID int NOT NULL,
-    SplitID int NOT NULL,
-    GridTable varchar(50) NOT NULL,
-    DBTableName varchar(50) NULL,
-    DbColumnName varchar(50) NOT NULL,
-    Caption varchar(50) NOT NULL,
-    SortOrder int NOT NULL,
-    UserConfigurable bit DEFAULT 1 NOT NULL,
-    MinWidth int NOT NULL,
-    MaxWidth int NOT NULL,
-    Proportion int NOT NULL,
-    CopyForward bit DEFAULT 0 NOT NULL,
-    DefaultValue varchar(20) NULL,
-    CurrentlyActive bit DEFAULT 1 NOT NULL,
-    ActiveDateHistory varchar(2000) NULL,
-    SampleValue varchar(100) NULL,
-    PRIMARY KEY (GridColumnID)
-)
-
-CREATE TABLE GridColumnOrders (
-    ColumnOrderID int IDENTITY(1,1) NOT NULL,
-    OrderType int NULL,
-    ColOrder varchar(2000) NULL,
-    Modifier varchar(2000) NULL,
-    UpdatedBy varchar(15) NULL,
-    UpdatedOn datetime NULL,
-    GridTable varchar(50) NULL,
-    PRIMARY KEY (ColumnOrderID)
-)
-
-CREATE TABLE GridColumnOrdersDRAFT (
-    ColumnOrderID int IDENTITY(1,1) NOT NULL,
-    OrderType int NULL,
-    ColOrder varchar(2000) NULL,
-    Modifier varchar(2000) NULL,
-    UpdatedBy varchar(15) NULL,
-    UpdatedOn datetime NULL,
-    GridTable varchar(50) NULL,
-    PRIMARY KEY (ColumnOrderID)
-)
-
-CREATE TABLE GridSplitDefinitionsDRAFT (
-    SplitID int IDENTITY(1,1) NOT NULL,
-    Caption varchar(50) NOT NULL,
-    SortOrder int NOT NULL,
-    Fixed bit DEFAULT 0 NOT NULL,
-    GridID int NOT NULL,
-    GridTable varchar(50) NOT NULL,
-    ActiveDateHistory datetime NULL,
-    PRIMARY KEY (SplitID)
-)
-
 CREATE TABLE InfantLines (
     InfantLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     AdmitID int NULL,
@@ -2136,7 +2360,7 @@ CREATE TABLE InfantO2TherapyRuns (
     MaxPEEPEver float NULL,
     MaxPercentEver float NULL,
     MaxRateEver float NULL,
-    NitricOxide nvarchar(255) NULL,
+    NitricOxide bit NOT NULL DEFAULT 0,
     PATIENTIDS nvarchar(255) NULL,
     RunComplete bit NOT NULL DEFAULT 0,
     ShortProngsEver bit NOT NULL DEFAULT 0,
@@ -2169,26 +2393,26 @@ CREATE TABLE NrsABs (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     Activity nvarchar(255) NULL,
-    Color nvarchar(255) NULL,
+    Color bit NOT NULL DEFAULT 0,
     DataDate datetime NULL,
     DataTime varchar(11) NULL,
     EntityDateTime datetime NULL,
     EntityID float NULL,
     EntryType nvarchar(255) NULL,
     EventFlowsheetID int NULL,
-    HR nvarchar(255) NULL,
+    HR bit NOT NULL DEFAULT 0,
     InternalActivity nvarchar(255) NULL,
     InternalObservation nvarchar(255) NULL,
     InternalRespPattern nvarchar(255) NULL,
-    LengthOfBrady nvarchar(255) NULL,
+    LengthOfBrady bit NOT NULL DEFAULT 0,
     LongComments nvarchar(max) NULL,
     MonitorAudit nvarchar(255) NULL,
-    Observation nvarchar(255) NULL,
-    RespPattern nvarchar(255) NULL,
+    Observation bit NOT NULL DEFAULT 0,
+    RespPattern bit NOT NULL DEFAULT 0,
     Revised bit NOT NULL DEFAULT 0,
     Revision int NULL,
-    SaO2 nvarchar(255) NULL,
-    Stimulation nvarchar(255) NULL,
+    SaO2 bit NOT NULL DEFAULT 0,
+    Stimulation bit NOT NULL DEFAULT 0,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
 )
@@ -2377,11 +2601,11 @@ CREATE TABLE NrsIVs (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
-    Albumin float NULL,
+    Albumin bit NOT NULL DEFAULT 0,
     BagHungBy nvarchar(50) NULL,
-    BloodProduct nvarchar(255) NULL,
+    BloodProduct bit NOT NULL DEFAULT 0,
     BloodUnitNumber nvarchar(255) NULL,
-    CalciumGluconate float NULL,
+    CalciumGluconate bit NOT NULL DEFAULT 0,
     CalciumGluconateUnit nvarchar(50) NULL,
     ComponentsDescription nvarchar(max) NULL,
     continuedfromid nvarchar(50) NULL,
@@ -2390,33 +2614,33 @@ CREATE TABLE NrsIVs (
     EntityDateTime datetime NULL,
     EntityID float NULL,
     EventFlowsheetID int NULL,
-    Heparin float NULL,
-    HyperalBagVolume float NULL,
-    HyperalDextrosePct float NULL,
-    HyperalHeparin float NULL,
-    HyperalProteinGrams float NULL,
+    Heparin bit NOT NULL DEFAULT 0,
+    HyperalBagVolume bit NOT NULL DEFAULT 0,
+    HyperalDextrosePct bit NOT NULL DEFAULT 0,
+    HyperalHeparin bit NOT NULL DEFAULT 0,
+    HyperalProteinGrams bit NOT NULL DEFAULT 0,
     InternalBloodProduct nvarchar(255) NULL,
     IVIDUserAssigned nvarchar(255) NULL,
-    KAcetate float NULL,
+    KAcetate bit NOT NULL DEFAULT 0,
     KAcetateUnit nvarchar(50) NULL,
-    KCL float NULL,
+    KCL bit NOT NULL DEFAULT 0,
     KCLUnit nvarchar(50) NULL,
-    LipidsID nvarchar(50) NULL,
+    LipidsID bit NOT NULL DEFAULT 0,
     LongComments nvarchar(max) NULL,
-    MedicationConcentration float NULL,
+    MedicationConcentration bit NOT NULL DEFAULT 0,
     MedicationConcentrationUOM nvarchar(50) NULL,
     MedicationGivenID int NULL,
     MedicationGivenIDs nvarchar(255) NULL,
     MonitorAudit nvarchar(255) NULL,
-    NaAcetate float NULL,
+    NaAcetate bit NOT NULL DEFAULT 0,
     NaAcetateUnit nvarchar(50) NULL,
-    NaCL float NULL,
+    NaCL bit NOT NULL DEFAULT 0,
     NaCLUnit nvarchar(50) NULL,
     NormalSaline nvarchar(255) NULL,
     ResetBloodBalance nvarchar(255) NULL,
     Revised bit NOT NULL DEFAULT 0,
     Revision int NULL,
-    SolutionDextrosePct float NULL,
+    SolutionDextrosePct bit NOT NULL DEFAULT 0,
     StartDate datetime NULL,
     StartTime varchar(11) NULL,
     StopDate datetime NULL,
@@ -2549,49 +2773,6 @@ CREATE TABLE NrsVitals (
     UpdatedOn datetime NULL
 )
 
-CREATE TABLE NrsVitals1 (
-    NrsVitals1ID int NOT NULL PRIMARY KEY,
-    AdmitID int NULL,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    ArtCalib bit NOT NULL DEFAULT 0,
-    ArtDias int NULL,
-    ArtMean float NULL,
-    ArtSiteID nvarchar(50) NULL,
-    ArtSyst int NULL,
-    BPText nvarchar(max) NULL,
-    CuffDias int NULL,
-    CuffMean float NULL,
-    CuffSiteID nvarchar(50) NULL,
-    CuffSyst int NULL,
-    DataDate datetime NULL,
-    DataTime varchar(11) NULL,
-    EntityDateTime datetime NULL,
-    EntityID float NULL,
-    EventFlowsheetID int NULL,
-    HeartRate float NULL,
-    InternalTempEnvID nvarchar(50) NULL,
-    LongComments nvarchar(max) NULL,
-    MonitorAudit nvarchar(255) NULL,
-    ObsID nvarchar(50) NULL,
-    PainScore float NULL,
-    Respirations float NULL,
-    Revised bit NOT NULL DEFAULT 0,
-    Revision int NULL,
-    SedationScore float NULL,
-    TempEnvID nvarchar(50) NULL,
-    TempISC float NULL,
-    TempOfEnv float NULL,
-    TempPTAxillary float NULL,
-    TempPTUnspecified float NULL,
-    UACCalib bit NOT NULL DEFAULT 0,
-    UACDias int NULL,
-    UACMean float NULL,
-    UACSyst int NULL,
-    UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
-)
-
 CREATE TABLE NrsWounds (
     NrsWoundsID int NOT NULL PRIMARY KEY,
     AdmitID int NULL,
@@ -2612,136 +2793,12 @@ CREATE TABLE NrsWounds (
     UpdatedOn datetime NULL
 )
 
-CREATE TABLE NursingFlowsheetCodes (
-    NursingFlowsheetCodeID int NOT NULL PRIMARY KEY,
-    Active bit NOT NULL DEFAULT 1,
-    Code nvarchar(255) NULL,
-    CodeDescription nvarchar(max) NULL,
-    CodeType nvarchar(255) NULL,
-    DeleteNotAllowed bit NOT NULL DEFAULT 0,
-    Description nvarchar(max) NULL,
-    InactiveNotAllowed bit NOT NULL DEFAULT 0,
-    SortSequence int NULL,
-    WorkingSelectFlag bit NOT NULL DEFAULT 0
-)
-
-CREATE TABLE NursingFlowsheetCodeTypes (
-    NursingFlowsheetCodeTypeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    CodeType nvarchar(255) NULL,
-    TypeID nvarchar(50) NULL,
-    UserMaintainable nvarchar(255) NULL
-)
-
-CREATE TABLE O2DeliveryModes (
-    O2DeliveryModeID varchar(20) NOT NULL,
-    Description varchar(100) NOT NULL,
-    Active bit NOT NULL DEFAULT 1,
-    SortSequence int NULL,
-    UpdatedBy varchar(15) NULL,
-    UpdatedOn datetime NULL,
-    IsVent bit NULL,
-    ActiveDateHistory varchar(2000) NULL,
-    IsCannula bit NOT NULL DEFAULT 0,
-    IsCPAP bit NOT NULL DEFAULT 0,
-    IsHood bit NOT NULL DEFAULT 0,
-    PRIMARY KEY (O2DeliveryModeID)
-)
-
-CREATE TABLE O2DeliveryModesDRAFT (
-    O2DeliveryModeID varchar(20) NOT NULL,
-    Description varchar(100) NOT NULL,
-    Active bit NOT NULL DEFAULT 1,
-    SortSequence int NULL,
-    UpdatedBy varchar(15) NULL,
-    UpdatedOn datetime NULL,
-    IsVent bit NULL,
-    ActiveDateHistory varchar(2000) NULL,
-    IsCannula bit NOT NULL DEFAULT 0,
-    IsCPAP bit NOT NULL DEFAULT 0,
-    IsHood bit NOT NULL DEFAULT 0,
-    PRIMARY KEY (O2DeliveryModeID)
-)
-
-CREATE TABLE O2Relationships (
-    DeliveryMode varchar(20) NOT NULL,
-    ColumnName varchar(200) NOT NULL,
-    SortOrder int NOT NULL,
-    CurrentlyActive bit DEFAULT 1 NOT NULL,
-    ActiveDateHistory varchar(2000) NULL,
-    PRIMARY KEY (DeliveryMode, ColumnName)
-)
-
-CREATE TABLE O2RelationshipsDRAFT (
-    DeliveryMode varchar(20) NOT NULL,
-    ColumnName varchar(200) NOT NULL,
-    SortOrder int NOT NULL,
-    CurrentlyActive bit DEFAULT 1 NOT NULL,
-    ActiveDateHistory varchar(2000) NULL,
-    PRIMARY KEY (DeliveryMode, ColumnName)
-)
-
 CREATE TABLE RTEntries (
     RTEntryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     DataDate datetime NULL,
     DataTime varchar(11) NULL,
-    Migrated nvarchar(255) NULL,
+    Migrated bit NOT NULL DEFAULT 0,
     Revision int NULL
-)
-
-CREATE TABLE RTRelationships (
-    DeliveryMode varchar(20) NOT NULL,
-    ColumnName varchar(200) NOT NULL,
-    SortOrder int NOT NULL,
-    CurrentlyActive bit DEFAULT 1 NOT NULL,
-    ActiveDateHistory varchar(2000) NULL,
-    PRIMARY KEY (DeliveryMode, ColumnName)
-)
-
-CREATE TABLE RTRelationshipsDRAFT (
-    DeliveryMode varchar(20) NOT NULL,
-    ColumnName varchar(200) NOT NULL,
-    SortOrder int NOT NULL,
-    CurrentlyActive bit DEFAULT 1 NOT NULL,
-    ActiveDateHistory varchar(2000) NULL,
-    PRIMARY KEY (DeliveryMode, ColumnName)
-)
-
-CREATE TABLE TabDefinitions (
-    TabID int IDENTITY(1,1) NOT NULL,
-    Caption varchar(50) NOT NULL,
-    TabTooltipText varchar(500) NULL,
-    PrimaryTable varchar(50) NULL,
-    SecondaryTable varchar(50) NULL,
-    ShowMostRecentTime bit DEFAULT 1 NOT NULL,
-    SortOrder int NULL,
-    TabPrintCaption varchar(100) NULL,
-    IncludeOnPrint bit DEFAULT 1 NOT NULL,
-    UserDefined bit DEFAULT 0 NOT NULL,
-    SystemUse bit DEFAULT 0 NOT NULL,
-    CurrentlyActive bit DEFAULT 1 NOT NULL,
-    ActiveDateHistory varchar(2000) NULL,
-    LastMovedToProductionBy varchar(15) NULL,
-    LastMovedToProductionOn datetime NULL,
-    PRIMARY KEY (TabID)
-)
-
-CREATE TABLE TabDefinitionsDRAFT (
-    TabID int IDENTITY(1,1) NOT NULL,
-    Caption varchar(50) NOT NULL,
-    TabTooltipText varchar(500) NULL,
-    PrimaryTable varchar(50) NULL,
-    SecondaryTable varchar(50) NULL,
-    ShowMostRecentTime bit DEFAULT 1 NOT NULL,
-    SortOrder int NULL,
-    TabPrintCaption varchar(100) NULL,
-    IncludeOnPrint bit DEFAULT 1 NOT NULL,
-    UserDefined bit DEFAULT 0 NOT NULL,
-    SystemUse bit DEFAULT 0 NOT NULL,
-    CurrentlyActive bit DEFAULT 1 NOT NULL,
-    ActiveDateHistory varchar(2000) NULL,
-    LastMovedToProductionBy varchar(15) NULL,
-    LastMovedToProductionOn datetime NULL,
-    PRIMARY KEY (TabID)
 )
 
 CREATE TABLE Transfusions (
@@ -2749,32 +2806,9 @@ CREATE TABLE Transfusions (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
-    BloodProduct nvarchar(255) NULL,
+    BloodProduct bit NOT NULL DEFAULT 0,
     DataDate datetime NULL,
     DataTime varchar(11) NULL
-)
-
-CREATE TABLE ValueRanges (
-    ValueRangeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
-    AbsoluteLowerLimit float NULL,
-    RangeColumnName nvarchar(255) NULL,
-    RangeTableName nvarchar(255) NULL
-)
-
-CREATE TABLE ValueRangesDRAFT (
-    OrgID varchar(9) NOT NULL,
-    RangeTableName varchar(100) NOT NULL,
-    RangeColumnName varchar(100) NOT NULL,
-    WarningLowerLimit float NULL,
-    WarningUpperLimit float NULL,
-    CriticalLowerLimit float NULL,
-    CriticalUpperLimit float NULL,
-    UpdatedBy varchar(15) NULL,
-    UpdatedOn datetime NULL,
-    AbsoluteLowerLimit float NULL,
-    AbsoluteUpperLimit float NULL,
-    PRIMARY KEY (OrgID, RangeTableName, RangeColumnName)
 )
 
 CREATE TABLE Vitals (
@@ -2811,7 +2845,7 @@ CREATE TABLE DataExtractDataPoints (
     AltAbbreviation nvarchar(255) NULL,
     DataExtractID int NULL,
     DataPointCodeID nvarchar(50) NULL,
-    SortSeq float NULL
+    SortSeq int NULL
 )
 
 CREATE TABLE DataExtractRuleParameters (
@@ -2900,30 +2934,6 @@ CREATE TABLE AuditTrailReportRecords (
     ReportUserID nvarchar(50) NULL
 )
 
-CREATE TABLE DatabaseUpdateHistory (
-    DatabaseUpdateHistoryID int IDENTITY(1,1) NOT NULL,
-    AppName varchar(50) NOT NULL,
-    StartDateTime datetime NULL,
-    EndDateTime datetime NULL,
-    Workstation varchar(255) NULL,
-    StartVersion int NULL,
-    EndVersion int NULL,
-    NeoDataRequired int NULL,
-    NNMRequired int NULL,
-    HL7InterfaceRequired int NULL,
-    PRIMARY KEY (DatabaseUpdateHistoryID)
-)
-
-CREATE TABLE EventLog (
-    MyKey int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Description nvarchar(max) NULL,
-    EventDateTime datetime NULL,
-    EventID nvarchar(50) NULL,
-    Type int NULL,
-    UserID nvarchar(50) NULL,
-    Workstation nvarchar(50) NULL
-)
-
 CREATE TABLE PatientAccessLog (
     PatientAccessLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     orgid nvarchar(50) NULL,
@@ -2948,13 +2958,6 @@ CREATE TABLE UpgradeEvents (
 
 CREATE TABLE UpgradeFailure (
     err varchar(2000) NULL
-)
-
-CREATE TABLE CriticalErrorLog (
-    CriticalErrorLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    UserID nvarchar(50) NULL,
-    ErrorDateTime datetime NULL,
-    ErrorMsg nvarchar(max) NULL
 )
 
 CREATE TABLE DistReportingCriticalErrorLog (
@@ -3155,11 +3158,15 @@ CREATE TABLE InterfaceOutboundBillingDiagnosis (
 CREATE TABLE InterfaceOutboundDocumentLines (
     InterfaceOutboundDocumentLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     DocumentID int NULL,
-    OutboundDocumentLineID int NULL
+    LineText nvarchar(max) NULL,
+    OutboundDocumentLineID int NULL,
+    Revision int NULL,
+    SortOrder int NULL
 )
 
 CREATE TABLE InterfaceOutboundDocuments (
     InterfaceOutboundDocumentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PatientID int NULL,
     DepartmentID nvarchar(50) NULL,
     DictationDateTime datetime NULL,
     DocumentCompletionStatus nvarchar(255) NULL,
@@ -3168,6 +3175,7 @@ CREATE TABLE InterfaceOutboundDocuments (
     DocumentType nvarchar(255) NULL,
     InterfaceStatus int NULL,
     LastTransmittedByUserName nvarchar(50) NULL,
+    LastTransmittedByUserNameDateTime datetime NULL,
     LastTransmittedDateTime datetime NULL,
     MessageControlID nvarchar(50) NULL,
     Recipient nvarchar(255) NULL,
@@ -3854,7 +3862,7 @@ CREATE TABLE FamilyHealthHistory (
     FHHRelativeListID int NULL,
     FHHStatusListID int NULL,
     ProblemOnset datetime NULL,
-    ProblemResolved datetime NULL
+    ProblemResolved bit NOT NULL DEFAULT 0
 )
 
 CREATE TABLE HeadUltrasound (
@@ -4606,342 +4614,6 @@ CREATE TABLE MedicationIntervals (
     UpdatedOn datetime NULL
 )
 
-CREATE TABLE UserPreferences (
-    UserID nvarchar(50) NOT NULL PRIMARY KEY,
-    UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
--- Nursing flowsheet (issue 16): the set-up tables FlowsheetBuilder.PopulateNewSetupTables fills (tabs, grids, splits,
--- columns, column orders, column descriptions, value ranges, O2 delivery modes and their O2/RT fields, draft and
--- production) and the Vitals 1 data table, with the columns FlowsheetBuilder gives them.
-ALTER TABLE GridDefinitions ADD IDColumnName nvarchar(50) NULL
-GO
-ALTER TABLE GridDefinitions ADD AllowDefaultColumnValues bit NOT NULL DEFAULT 0
-GO
-ALTER TABLE GridDefinitions ADD AllowPersonalColumnOrder bit NOT NULL DEFAULT 0
-GO
-ALTER TABLE GridDefinitions ADD CopyForwardStrategy int NULL
-GO
-ALTER TABLE GridDefinitions ADD RevisionLimitStrategy int NULL
-GO
-ALTER TABLE GridDefinitions ADD RequireCommentForRevision bit NOT NULL DEFAULT 0
-GO
-ALTER TABLE GridDefinitions ADD LastMovedToProductionBy nvarchar(15) NULL
-GO
-ALTER TABLE GridDefinitions ADD LastMovedToProductionOn datetime NULL
-GO
-ALTER TABLE GridDefinitionsDRAFT ADD IDColumnName nvarchar(50) NULL
-GO
-ALTER TABLE GridDefinitionsDRAFT ADD AllowDefaultColumnValues bit NOT NULL DEFAULT 0
-GO
-ALTER TABLE GridDefinitionsDRAFT ADD AllowPersonalColumnOrder bit NOT NULL DEFAULT 0
-GO
-ALTER TABLE GridDefinitionsDRAFT ADD CopyForwardStrategy int NULL
-GO
-ALTER TABLE GridDefinitionsDRAFT ADD RevisionLimitStrategy int NULL
-GO
-ALTER TABLE GridDefinitionsDRAFT ADD RequireCommentForRevision bit NOT NULL DEFAULT 0
-GO
-ALTER TABLE GridDefinitionsDRAFT ADD LastMovedToProductionBy nvarchar(15) NULL
-GO
-ALTER TABLE GridDefinitionsDRAFT ADD LastMovedToProductionOn datetime NULL
-GO
-ALTER TABLE GridSplitDefinitions ADD Fixed bit NOT NULL DEFAULT 0
-GO
-ALTER TABLE GridColumnDefinitions ADD DefaultValue nvarchar(20) NULL
-GO
-ALTER TABLE GridColumnDefinitions ADD ActiveDateHistory nvarchar(2000) NULL
-GO
-ALTER TABLE GridColumnDefinitions ADD SampleValue nvarchar(100) NULL
-GO
-ALTER TABLE NNMColumnDescriptions ADD NursingFlowsheetCodeType nvarchar(30) NULL
-GO
-ALTER TABLE NNMColumnDescriptions ADD UpdatedBy nvarchar(15) NULL
-GO
-ALTER TABLE NNMColumnDescriptions ADD UpdatedOn datetime NULL
-GO
-ALTER TABLE NNMColumnDescriptions ADD LOINC nvarchar(50) NULL
-GO
-ALTER TABLE NNMColumnDescriptions ADD RelatedfrmLabsColumnName nvarchar(50) NULL
-GO
-ALTER TABLE NNMColumnDescriptions ADD LabPanelResults nvarchar(1000) NULL
-GO
-ALTER TABLE NNMColumnDescriptions ADD ReferenceRange nvarchar(200) NULL
-GO
-ALTER TABLE NNMColumnDescriptionsDRAFT ADD NursingFlowsheetCodeType nvarchar(30) NULL
-GO
-ALTER TABLE NNMColumnDescriptionsDRAFT ADD UpdatedBy nvarchar(15) NULL
-GO
-ALTER TABLE NNMColumnDescriptionsDRAFT ADD UpdatedOn datetime NULL
-GO
-ALTER TABLE NNMColumnDescriptionsDRAFT ADD LOINC nvarchar(50) NULL
-GO
-ALTER TABLE NNMColumnDescriptionsDRAFT ADD RelatedfrmLabsColumnName nvarchar(50) NULL
-GO
-ALTER TABLE NNMColumnDescriptionsDRAFT ADD LabPanelResults nvarchar(1000) NULL
-GO
-ALTER TABLE NNMColumnDescriptionsDRAFT ADD ReferenceRange nvarchar(200) NULL
-GO
-
-CREATE TABLE TabDefinitions (
-    TabID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Caption nvarchar(50) NOT NULL,
-    TabTooltipText nvarchar(500) NULL,
-    PrimaryTable nvarchar(50) NULL,
-    SecondaryTable nvarchar(50) NULL,
-    ShowMostRecentTime bit NOT NULL DEFAULT 1,
-    SortOrder int NULL,
-    TabPrintCaption nvarchar(100) NULL,
-    IncludeOnPrint bit NOT NULL DEFAULT 1,
-    UserDefined bit NOT NULL DEFAULT 0,
-    SystemUse bit NOT NULL DEFAULT 0,
-    CurrentlyActive bit NOT NULL DEFAULT 1,
-    ActiveDateHistory nvarchar(2000) NULL,
-    LastMovedToProductionBy nvarchar(15) NULL,
-    LastMovedToProductionOn datetime NULL
-)
-
-CREATE TABLE TabDefinitionsDRAFT (
-    TabID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Caption nvarchar(50) NOT NULL,
-    TabTooltipText nvarchar(500) NULL,
-    PrimaryTable nvarchar(50) NULL,
-    SecondaryTable nvarchar(50) NULL,
-    ShowMostRecentTime bit NOT NULL DEFAULT 1,
-    SortOrder int NULL,
-    TabPrintCaption nvarchar(100) NULL,
-    IncludeOnPrint bit NOT NULL DEFAULT 1,
-    UserDefined bit NOT NULL DEFAULT 0,
-    SystemUse bit NOT NULL DEFAULT 0,
-    CurrentlyActive bit NOT NULL DEFAULT 1,
-    ActiveDateHistory nvarchar(2000) NULL,
-    LastMovedToProductionBy nvarchar(15) NULL,
-    LastMovedToProductionOn datetime NULL
-)
-
-CREATE TABLE GridSplitDefinitionsDRAFT (
-    SplitID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Caption nvarchar(50) NOT NULL,
-    SortOrder int NOT NULL,
-    Fixed bit NOT NULL DEFAULT 0,
-    GridID int NOT NULL,
-    GridTable nvarchar(50) NOT NULL,
-    ActiveDateHistory nvarchar(2000) NULL
-)
-
-CREATE TABLE GridColumnDefinitionsDRAFT (
-    GridColumnID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    SplitIndex int NOT NULL,
-    GridID int NOT NULL,
-    SplitID int NOT NULL,
-    GridTable nvarchar(50) NOT NULL,
-    DBTableName nvarchar(50) NULL,
-    DBColumnName nvarchar(50) NOT NULL,
-    Caption nvarchar(50) NOT NULL,
-    SortOrder int NOT NULL,
-    UserConfigurable bit NOT NULL DEFAULT 1,
-    MinWidth int NOT NULL,
-    MaxWidth int NOT NULL,
-    Proportion int NOT NULL,
-    CopyForward bit NOT NULL DEFAULT 0,
-    DefaultValue nvarchar(20) NULL,
-    CurrentlyActive bit NOT NULL DEFAULT 1,
-    ActiveDateHistory nvarchar(2000) NULL,
-    SampleValue nvarchar(100) NULL
-)
-
-CREATE TABLE GridColumnOrders (
-    ColumnOrderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrderType int NULL,
-    ColOrder nvarchar(2000) NULL,
-    Modifier nvarchar(2000) NULL,
-    UpdatedBy nvarchar(15) NULL,
-    UpdatedOn datetime NULL,
-    GridTable nvarchar(50) NULL
-)
-
-CREATE TABLE GridColumnOrdersDRAFT (
-    ColumnOrderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrderType int NULL,
-    ColOrder nvarchar(2000) NULL,
-    Modifier nvarchar(2000) NULL,
-    UpdatedBy nvarchar(15) NULL,
-    UpdatedOn datetime NULL,
-    GridTable nvarchar(50) NULL
-)
-
-CREATE TABLE ValueRanges (
-    OrgID nvarchar(9) NOT NULL,
-    RangeTableName nvarchar(100) NOT NULL,
-    RangeColumnName nvarchar(100) NOT NULL,
-    WarningLowerLimit float NULL,
-    WarningUpperLimit float NULL,
-    CriticalLowerLimit float NULL,
-    CriticalUpperLimit float NULL,
-    UpdatedBy nvarchar(15) NULL,
-    UpdatedOn datetime NULL,
-    AbsoluteLowerLimit float NULL,
-    AbsoluteUpperLimit float NULL,
-    PRIMARY KEY (OrgID, RangeTableName, RangeColumnName)
-)
-
-CREATE TABLE ValueRangesDRAFT (
-    OrgID nvarchar(9) NOT NULL,
-    RangeTableName nvarchar(100) NOT NULL,
-    RangeColumnName nvarchar(100) NOT NULL,
-    WarningLowerLimit float NULL,
-    WarningUpperLimit float NULL,
-    CriticalLowerLimit float NULL,
-    CriticalUpperLimit float NULL,
-    UpdatedBy nvarchar(15) NULL,
-    UpdatedOn datetime NULL,
-    AbsoluteLowerLimit float NULL,
-    AbsoluteUpperLimit float NULL,
-    PRIMARY KEY (OrgID, RangeTableName, RangeColumnName)
-)
-
-CREATE TABLE O2DeliveryModes (
-    O2DeliveryModeID nvarchar(20) NOT NULL PRIMARY KEY,
-    Description nvarchar(100) NOT NULL,
-    Active bit NOT NULL DEFAULT 1,
-    SortSequence int NULL,
-    UpdatedBy nvarchar(15) NULL,
-    UpdatedOn datetime NULL,
-    IsVent bit NOT NULL DEFAULT 0,
-    IsCPAP bit NOT NULL DEFAULT 0,
-    IsCannula bit NOT NULL DEFAULT 0,
-    IsHood bit NOT NULL DEFAULT 0,
-    ActiveDateHistory nvarchar(2000) NULL
-)
-
-CREATE TABLE O2DeliveryModesDRAFT (
-    O2DeliveryModeID nvarchar(20) NOT NULL PRIMARY KEY,
-    Description nvarchar(100) NOT NULL,
-    Active bit NOT NULL DEFAULT 1,
-    SortSequence int NULL,
-    UpdatedBy nvarchar(15) NULL,
-    UpdatedOn datetime NULL,
-    IsVent bit NOT NULL DEFAULT 0,
-    IsCPAP bit NOT NULL DEFAULT 0,
-    IsCannula bit NOT NULL DEFAULT 0,
-    IsHood bit NOT NULL DEFAULT 0,
-    ActiveDateHistory nvarchar(2000) NULL
-)
-
-CREATE TABLE O2Relationships (
-    DeliveryMode nvarchar(20) NOT NULL,
-    ColumnName nvarchar(200) NOT NULL,
-    SortOrder int NOT NULL,
-    CurrentlyActive bit NOT NULL DEFAULT 1,
-    ActiveDateHistory nvarchar(2000) NULL,
-    PRIMARY KEY (DeliveryMode, ColumnName)
-)
-
-CREATE TABLE O2RelationshipsDRAFT (
-    DeliveryMode nvarchar(20) NOT NULL,
-    ColumnName nvarchar(200) NOT NULL,
-    SortOrder int NOT NULL,
-    CurrentlyActive bit NOT NULL DEFAULT 1,
-    ActiveDateHistory nvarchar(2000) NULL,
-    PRIMARY KEY (DeliveryMode, ColumnName)
-)
-
-CREATE TABLE RTRelationships (
-    DeliveryMode nvarchar(20) NOT NULL,
-    ColumnName nvarchar(200) NOT NULL,
-    SortOrder int NOT NULL,
-    CurrentlyActive bit NOT NULL DEFAULT 1,
-    ActiveDateHistory nvarchar(2000) NULL,
-    PRIMARY KEY (DeliveryMode, ColumnName)
-)
-
-CREATE TABLE RTRelationshipsDRAFT (
-    DeliveryMode nvarchar(20) NOT NULL,
-    ColumnName nvarchar(200) NOT NULL,
-    SortOrder int NOT NULL,
-    CurrentlyActive bit NOT NULL DEFAULT 1,
-    ActiveDateHistory nvarchar(2000) NULL,
-    PRIMARY KEY (DeliveryMode, ColumnName)
-)
-
-CREATE TABLE NursingFlowsheetCodeTypes (
-    TypeID nvarchar(30) NOT NULL PRIMARY KEY,
-    Description nvarchar(100) NULL,
-    UserMaintainable bit NOT NULL DEFAULT 1
-)
-
-CREATE TABLE NursingFlowsheetCodes (
-    NursingFlowsheetCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    CodeType nvarchar(30) NOT NULL,
-    Code nvarchar(50) NULL,
-    CodeDescription nvarchar(200) NULL,
-    Active bit NOT NULL DEFAULT 1,
-    SortSequence int NULL
-)
-
-CREATE TABLE NrsVitals1 (
-    OrgID nvarchar(9) NOT NULL,
-    NrsVitals1ID float NOT NULL,
-    PatientID bigint NOT NULL,
-    AdmitID float NULL,
-    DataDate datetime NULL,
-    DataTime nvarchar(11) NULL,
-    Revision int NULL,
-    Revised bit NOT NULL DEFAULT 0,
-    UpdatedBy nvarchar(15) NULL,
-    UpdatedOn datetime NULL,
-    LongComments nvarchar(2000) NULL,
-    EntityID float NULL,
-    EntityDateTime datetime NULL,
-    MonitorAudit nvarchar(max) NULL,
-    EventFlowsheetID float NULL,
-    IDVerified bit NOT NULL DEFAULT 0,
-    TempPTUnspecified float NULL,
-    TempPTAxillary float NULL,
-    TempISC float NULL,
-    SetTempISC float NULL,
-    TempOfEnv float NULL,
-    TempEnvID nvarchar(500) NULL,
-    InternalTempEnvID nvarchar(500) NULL,
-    HeartRate float NULL,
-    Respirations float NULL,
-    BPText nvarchar(500) NULL,
-    PainScore float NULL,
-    SedationScore float NULL,
-    ComfortText nvarchar(500) NULL,
-    InternalComfortText nvarchar(500) NULL,
-    TempCoolingSet float NULL,
-    TempPtEsophagus float NULL,
-    TempPtScalp float NULL,
-    TempPtRectal float NULL,
-    PRIMARY KEY (OrgID, NrsVitals1ID)
-)
-CREATE TABLE TaskResults (
-    TaskResultID int NOT NULL PRIMARY KEY,
-    OrgID nvarchar(20) NOT NULL,
-    PatientID int NULL,
-    TaskID int NOT NULL,
-    TaskResultCodeID int NULL,
-    TaskResultDescription nvarchar(200) NULL,
-    CheckState nvarchar(10) NULL,
-    CurrentScore float NULL,
-    NodeScore float NULL,
-    ChecklistDate datetime NULL,
-    ChecklistTime nvarchar(8) NULL,
-    ChecklistComments nvarchar(max) NULL,
-    ChecklistUserID nvarchar(50) NULL,
-    TreeDepth int NOT NULL DEFAULT 0,
-    SortOrder int NOT NULL DEFAULT 0,
-    Checkable bit NOT NULL DEFAULT 1,
-    AllowNA bit NOT NULL DEFAULT 1,
-    HasChildren bit NOT NULL DEFAULT 0,
-    ChildrenRadio bit NOT NULL DEFAULT 0,
-    IsMultiAction bit NOT NULL DEFAULT 0,
-    IsActionNode bit NOT NULL DEFAULT 0,
-    Editable bit NOT NULL DEFAULT 0,
-    CollapseIfNA bit NOT NULL DEFAULT 0,
-    IndOfChildren bit NOT NULL DEFAULT 0,
-    AllowChildrenToMove bit NOT NULL DEFAULT 0,
-    PrintWithParent bit NOT NULL DEFAULT 0,
 CREATE TABLE MedicationRoutes (
     MedicationRouteID nvarchar(50) NOT NULL PRIMARY KEY,
     Description nvarchar(max) NULL,
@@ -5004,6 +4676,10 @@ CREATE TABLE PayorTypes (
     UpdatedOn datetime NULL
 )
 
+CREATE TABLE place (
+    placeID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+
 CREATE TABLE ProblemCodes (
     ProblemCodeID nvarchar(50) NOT NULL PRIMARY KEY,
     AgeAllowedHighLimit float NULL,
@@ -5021,7 +4697,7 @@ CREATE TABLE ProcedureCodes (
     ProcedureCodeID nvarchar(50) NOT NULL PRIMARY KEY,
     CPTCode nvarchar(255) NULL,
     Description nvarchar(max) NULL,
-    EventFlowsheetPrint nvarchar(255) NULL,
+    EventFlowsheetPrint bit NOT NULL DEFAULT 0,
     GeneralProcedureID nvarchar(50) NULL,
     ICD9Code nvarchar(255) NULL,
     InfantTreatment bit NOT NULL DEFAULT 0,
@@ -5044,14 +4720,6 @@ CREATE TABLE Races (
     Description nvarchar(max) NULL,
     MUCode nvarchar(255) NULL,
     RaceName nvarchar(255) NULL
-)
-
-CREATE TABLE ReferenceSources (
-    ReferenceSourceID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
-    Description nvarchar(max) NULL,
-    ReferenceDescription nvarchar(max) NULL,
-    ReferenceLocation nvarchar(255) NULL
 )
 
 CREATE TABLE Religions (
@@ -5092,79 +4760,6 @@ CREATE TABLE Specialties (
     UpdatedOn datetime NULL
 )
 
-CREATE TABLE TaskReminderRules (
-    OrgID nvarchar(20) NOT NULL,
-    TaskReminderRuleID int NOT NULL,
-    RuleDescription nvarchar(200) NULL,
-    DisplayDescription nvarchar(200) NULL,
-    TaskCodeID nvarchar(50) NULL,
-    TaskCodeQualifierID nvarchar(50) NULL,
-    TriggerEventCodeID1 nvarchar(20) NULL,
-    TriggerEventCodeID2 nvarchar(20) NULL,
-    TriggerEventCodeID3 nvarchar(20) NULL,
-    TriggerEventCodeID4 nvarchar(20) NULL,
-    TriggerEventCodeID5 nvarchar(20) NULL,
-    GenOnlyOneReminder bit NOT NULL DEFAULT 0,
-    ReminderTargetQualifier nvarchar(50) NULL,
-    ReminderTargetDays int NULL,
-    RemindStaffTypeID nvarchar(20) NULL,
-    Active bit NOT NULL DEFAULT 1,
-    UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL,
-    PRIMARY KEY (OrgID, TaskReminderRuleID)
-)
-
-CREATE TABLE TaskReminderRuleParameters (
-    OrgID nvarchar(20) NOT NULL,
-    TaskReminderRuleParameterID int NOT NULL,
-    TaskReminderRuleID int NOT NULL,
-    EventNumber int NOT NULL,
-    SortOrder int NOT NULL DEFAULT 0,
-    MyField nvarchar(100) NULL,
-    MyOperator nvarchar(20) NULL,
-    Value1 nvarchar(200) NULL,
-    Value2 nvarchar(200) NULL,
-    UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL,
-    PRIMARY KEY (OrgID, TaskReminderRuleParameterID)
-)
-
-CREATE TABLE Reminders (
-    OrgID nvarchar(20) NOT NULL,
-    ReminderID int NOT NULL,
-    PatientID int NOT NULL,
-    AdmitID int NULL,
-    TaskCodeID nvarchar(50) NULL,
-    TaskCodeQualifierID nvarchar(50) NULL,
-    ReminderText nvarchar(200) NULL,
-    TargetDate datetime NULL,
-    ReminderTime nvarchar(8) NULL,
-    RemindHoursBefore int NULL,
-    RemindStaffTypeID nvarchar(20) NULL,
-    RemindUserID nvarchar(50) NULL,
-    DischargePlanningTask bit NOT NULL DEFAULT 0,
-    NotNeeded bit NOT NULL DEFAULT 0,
-    TriggerWarning bit NOT NULL DEFAULT 1,
-    GeneratingRule nvarchar(200) NULL,
-    GeneratingRuleID int NULL,
-    CompletedByID nvarchar(50) NULL,
-    CompletionDate datetime NULL,
-    CompletionTime nvarchar(8) NULL,
-    RelTableName nvarchar(100) NULL,
-    Comments nvarchar(max) NULL,
-    UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL,
-    PRIMARY KEY (OrgID, ReminderID)
-)
-
-CREATE TABLE EventFlowsheetCodes (
-    EventType nvarchar(20) NOT NULL PRIMARY KEY,
-    CodeDescription nvarchar(100) NULL,
-    AllowComments bit NOT NULL DEFAULT 0,
-    StoreComments nvarchar(100) NULL,
-    InactiveNotAllowed bit NOT NULL DEFAULT 0,
-    DeleteNotAllowed bit NOT NULL DEFAULT 0,
-    Active bit NOT NULL DEFAULT 1,
 CREATE TABLE StaffTypeSigningAuthorities (
     StaffTypeSigningAuthorityID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     OrgID nvarchar(50) NULL,
@@ -5195,14 +4790,6 @@ CREATE TABLE SupportServices (
     UpdatedOn datetime NULL
 )
 
-CREATE TABLE EventFlowsheetCodesDRAFT (
-    EventType nvarchar(20) NOT NULL PRIMARY KEY,
-    CodeDescription nvarchar(100) NULL,
-    AllowComments bit NOT NULL DEFAULT 0,
-    StoreComments nvarchar(100) NULL,
-    InactiveNotAllowed bit NOT NULL DEFAULT 0,
-    DeleteNotAllowed bit NOT NULL DEFAULT 0,
-    Active bit NOT NULL DEFAULT 1,
 CREATE TABLE ToxScreenCodes (
     ToxScreenCodeID nvarchar(50) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
@@ -5210,9 +4797,8 @@ CREATE TABLE ToxScreenCodes (
     Toxicology nvarchar(255) NULL
 )
 
-CREATE TABLE UserPreferences (
-    UserPreferenceID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    UserID nvarchar(50) NULL
+CREATE TABLE user (
+    userID nvarchar(50) NOT NULL PRIMARY KEY
 )
 
 CREATE TABLE UserReports (
@@ -5224,14 +4810,6 @@ CREATE TABLE UserReports (
     UpdatedOn datetime NULL
 )
 
-INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('ReminderGenerationEnabled', '1', 0)
-INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowRemiderDateChange', '0', 0)
-INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('RequireMRN', '1', 0)
-INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('requireBandNumber', '0', 0)
-INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('RequireEDC', '0', 0)
-INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('BandNumberLabel', 'Band Number', 0)
-INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('QuickAdmitFields', 'InfantGender;InfantFirstName;InfantLastName;DOB;InfantBirthWeight;GA;InfantMRN;UltimateDeliveryMethod;MotherFirstName;MotherLastName;AmDT;DeptID;AdmitDocID;AdmitWeight;AdmitWorkingWeight;Pedia;InfantReferredByAdmit', 0)
-INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('QuickAdmitFieldsDraft', 'InfantGender;InfantFirstName;InfantLastName;DOB;InfantBirthWeight;GA;InfantMRN;UltimateDeliveryMethod;MotherFirstName;MotherLastName;AmDT;DeptID;AdmitDocID;AdmitWeight;AdmitWorkingWeight;Pedia;InfantReferredByAdmit', 0)
 CREATE TABLE UserReportsJobCategories (
     UserReportsJobCategoryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     StaffTypeID nvarchar(50) NULL,
@@ -5253,29 +4831,35 @@ CREATE TABLE XMedicalStaffSpecialty (
 
 GO
 
--- Columns the code reads or writes on tables of the sections above (for the grid, tab and column description tables,
+-- Columns the code reads or writes on tables defined further up (for the grid, tab and column description tables,
 -- the columns of the code's own CREATE TABLE statements in FlowsheetBuilder)
-ALTER TABLE GridColumnDefinitions ADD DefaultValue varchar(20) NULL, ActiveDateHistory varchar(2000) NULL, SampleValue varchar(100) NULL
+ALTER TABLE EventLog ADD EventID nvarchar(50) NULL, Workstation nvarchar(50) NULL
 GO
-ALTER TABLE GridDefinitions ADD IDColumnName varchar(50) NULL, AllowDefaultColumnValues bit DEFAULT 0 NOT NULL, AllowPersonalColumnOrder bit DEFAULT 0 NOT NULL, CopyForwardStrategy int NULL, RevisionLimitStrategy int NULL, RequireCommentForRevision bit DEFAULT 0 NOT NULL, LastMovedToProductionBy varchar(15) NULL, LastMovedToProductionOn datetime NULL
+ALTER TABLE Hospitals ADD AddressLine1 nvarchar(255) NULL, AddressLine2 nvarchar(255) NULL, City nvarchar(255) NULL, ContactName nvarchar(255) NULL, CountyCode nvarchar(255) NULL, DirectionsTo nvarchar(255) NULL, Fax nvarchar(255) NULL, LDContact nvarchar(255) NULL, LDDeptPhone nvarchar(255) NULL, NeonatologyContact nvarchar(255) NULL, NICUDeptPhone nvarchar(255) NULL, NursuryContact nvarchar(255) NULL, NursuryDeptPhone nvarchar(255) NULL, OurGroup bit NULL, PerinatologyContact nvarchar(255) NULL, PerinatologyDeptPhone nvarchar(255) NULL, Phone nvarchar(255) NULL, PostPartumContact nvarchar(255) NULL, PostPartumDeptPhone nvarchar(255) NULL, RegionServed nvarchar(255) NULL, StateCode nvarchar(255) NULL, StateHospitalCode nvarchar(255) NULL, UpdatedBy nvarchar(50) NULL, UpdatedOn datetime NULL, WebSite nvarchar(255) NULL, Zip4 nvarchar(255) NULL, Zip5 nvarchar(255) NULL
 GO
-ALTER TABLE GridDefinitionsDRAFT ADD IDColumnName varchar(50) NULL, AllowDefaultColumnValues bit DEFAULT 0 NOT NULL, AllowPersonalColumnOrder bit DEFAULT 0 NOT NULL, CopyForwardStrategy int NULL, RevisionLimitStrategy int NULL, RequireCommentForRevision bit DEFAULT 0 NOT NULL, LastMovedToProductionBy varchar(15) NULL, LastMovedToProductionOn datetime NULL
+ALTER TABLE InterfaceMaps ADD MessageType nvarchar(255) NULL
 GO
-ALTER TABLE GridSplitDefinitions ADD Fixed bit DEFAULT 0 NOT NULL
+ALTER TABLE NoteComments ADD AutoLoadIntoNote bit NULL, CommentTypeDefault bit NULL, DischargeComment bit NULL, Mykey int NULL, SortSeq int NULL, TypicallyPlanComment bit NULL
 GO
-ALTER TABLE NNMColumnDescriptions ADD NursingFlowsheetCodeType varchar(30) NULL, UpdatedBy varchar(15) NULL, UpdatedOn datetime NULL, LOINC varchar(50) NULL, RelatedfrmLabsColumnName varchar(50) NULL, LabPanelResults varchar(1000) NULL, ReferenceRange varchar(200) NULL
+ALTER TABLE NrsVitals1 ADD ArtCalib bit NULL, ArtDias int NULL, ArtMean float NULL, ArtSiteID nvarchar(50) NULL, ArtSyst int NULL, CuffDias int NULL, CuffMean float NULL, CuffSiteID nvarchar(50) NULL, CuffSyst int NULL, ObsID nvarchar(50) NULL, UACCalib bit NULL, UACDias int NULL, UACMean float NULL, UACSyst int NULL
 GO
-ALTER TABLE NNMColumnDescriptionsDRAFT ADD NursingFlowsheetCodeType varchar(30) NULL, UpdatedBy varchar(15) NULL, UpdatedOn datetime NULL, LOINC varchar(50) NULL, RelatedfrmLabsColumnName varchar(50) NULL, LabPanelResults varchar(1000) NULL, ReferenceRange varchar(200) NULL
+ALTER TABLE NursingFlowsheetCodes ADD DeleteNotAllowed bit NULL, InactiveNotAllowed bit NULL, WorkingSelectFlag bit NULL
 GO
-ALTER TABLE Hospitals ADD AddressLine1 nvarchar(255) NULL, AddressLine2 nvarchar(255) NULL, City nvarchar(255) NULL, ContactName nvarchar(255) NULL, DirectionsTo nvarchar(255) NULL, Fax nvarchar(255) NULL, LDContact nvarchar(255) NULL, LDDeptPhone nvarchar(255) NULL, NICUDeptPhone nvarchar(255) NULL, NeonatologyContact nvarchar(255) NULL, NursuryContact nvarchar(255) NULL, NursuryDeptPhone nvarchar(255) NULL, OurGroup bit NULL, PerinatologyContact nvarchar(255) NULL, PerinatologyDeptPhone nvarchar(255) NULL, Phone nvarchar(255) NULL, PostPartumContact nvarchar(255) NULL, PostPartumDeptPhone nvarchar(255) NULL, RegionServed nvarchar(255) NULL, StateCode nvarchar(255) NULL, StateHospitalCode nvarchar(255) NULL, UpdatedBy nvarchar(50) NULL, UpdatedOn datetime NULL, WebSite nvarchar(255) NULL, Zip4 nvarchar(255) NULL, Zip5 nvarchar(255) NULL
+ALTER TABLE NursingFlowsheetCodeTypes ADD CodeType nvarchar(255) NULL
+GO
+ALTER TABLE Reminders ADD TaskQualDesc nvarchar(max) NULL
 GO
 ALTER TABLE Settings ADD UpdatedBy nvarchar(50) NULL, UpdatedOn datetime NULL
 GO
-ALTER TABLE Hospitals ADD CountyCode nvarchar(20) NULL
+ALTER TABLE TaskCodes ADD AssociatedFlowsheetField nvarchar(255) NULL
 GO
-ALTER TABLE InterfaceMaps ADD MessageType nvarchar(20) NULL
+ALTER TABLE TaskCodesForSystem ADD RelatedForm nvarchar(255) NULL, TriggerWarning bit NULL
 GO
--- The staff's full names the reports and flowsheets read
+ALTER TABLE TaskReminderRuleParameters ADD Operator nvarchar(255) NULL
+GO
+ALTER TABLE TaskResultCodes ADD IsActionNode bit NULL, UpdatedBy nvarchar(50) NULL, UpdatedOn datetime NULL
+GO
+-- The staff's full names the reports and flowsheets read (as FlowsheetBuilder adds them)
 ALTER TABLE MedicalStaff ADD FullNameLastFirstMiddle AS (((([lastname]+', ')+[firstname])+' ')+isnull([middlename],''))
 GO
 ALTER TABLE MedicalStaff ADD FullNameFirstMiddleLast AS (replace(((([firstname]+' ')+isnull([middlename],''))+' ')+[lastname],'  ',' '))
