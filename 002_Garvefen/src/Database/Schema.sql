@@ -1524,6 +1524,7 @@ CREATE TABLE InfantReferrals (
     ReferenceID int NULL,
     ReferralOrder nvarchar(255) NULL,
     ReferralType nvarchar(255) NULL,
+    ReminderIDFullfilled int NULL,
     SupportServiceID nvarchar(50) NULL,
     TimeDuration datetime NULL,
     TimeUnits nvarchar(255) NULL,
@@ -1923,6 +1924,8 @@ CREATE TABLE PatientNotes (
     Revised bit NOT NULL DEFAULT 0,
     Revision int NULL,
     SignedByUserID nvarchar(50) NULL,
+    SignedDate datetime NULL,
+    SignedTime varchar(11) NULL,
     TransmitErrorMessage nvarchar(max) NULL,
     VoidOn datetime NULL,
     VoidReason nvarchar(255) NULL,
@@ -2484,14 +2487,22 @@ CREATE TABLE NrsBloodGases (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
+    Base float NULL,
+    BaseValue float NULL,
     Bedside nvarchar(255) NULL,
+    CO2 float NULL,
     DataDate datetime NULL,
     DataTime varchar(11) NULL,
+    HCO3 float NULL,
     O2 float NULL,
     Ph float NULL,
     Revised bit NOT NULL DEFAULT 0,
     Revision int NULL,
-    Type int NULL
+    Type int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    VerifiedBy nvarchar(50) NULL,
+    VerifiedOn datetime NULL
 )
 
 CREATE TABLE NrsEnvironments (
@@ -3387,32 +3398,10 @@ CREATE TABLE Patients (
     PregnancyID int NULL
 )
 
--- Lists the code reads as views (List...): kept as plain tables with the columns the code reads
+-- Other lists the code reads (List...): views over the patient tables in the product, kept here as plain tables with the columns the code reads (the views at the end cover the main ones)
 CREATE TABLE ListAllLabs (
     ListAllLabID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     LabName nvarchar(255) NULL
-)
-
-CREATE TABLE ListBloodGasesActive (
-    ListBloodGasesActiveID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    AdmitID int NULL,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    Base float NULL,
-    BaseValue float NULL,
-    CO2 float NULL,
-    DataDate datetime NULL,
-    DataTime varchar(11) NULL,
-    HCO3 float NULL,
-    O2 float NULL,
-    Ph float NULL,
-    Revised bit NOT NULL DEFAULT 0,
-    Revision int NULL,
-    Type int NULL,
-    UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL,
-    VerifiedBy nvarchar(50) NULL,
-    VerifiedOn datetime NULL
 )
 
 CREATE TABLE ListDocuments (
@@ -3434,51 +3423,9 @@ CREATE TABLE ListDocuments (
     SignedByUserID nvarchar(50) NULL
 )
 
-CREATE TABLE ListFirstInfantHospitalStay (
-    ListFirstInfantHospitalStayID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    FirstInfantAdmitDateTime datetime NULL
-)
-
 CREATE TABLE ListInfantDataForADT (
     ListInfantDataForADTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     InfantMRN nvarchar(255) NULL
-)
-
-CREATE TABLE ListInfantDepartmentStays (
-    ListInfantDepartmentStayID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    AdmitID int NULL,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    AdmitDate datetime NULL,
-    AdmitTime varchar(11) NULL,
-    DateEnded datetime NULL,
-    DateStarted datetime NULL,
-    DepartmentID nvarchar(50) NULL,
-    DeptName nvarchar(255) NULL,
-    FirstName nvarchar(255) NULL,
-    LastName nvarchar(255) NULL,
-    OurService nvarchar(255) NULL,
-    TimeEnded varchar(11) NULL,
-    TimeStarted varchar(11) NULL
-)
-
-CREATE TABLE ListInfantDischargeDetail (
-    ListInfantDischargeDetailID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL
-)
-
-CREATE TABLE ListInfantHospitalStays (
-    ListInfantHospitalStayID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    AdmitID int NULL,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    AdmitDate datetime NULL,
-    AdmitDateTime datetime NULL,
-    AdmitTime varchar(11) NULL,
-    DischargeDate datetime NULL,
-    DischargeTime varchar(11) NULL
 )
 
 CREATE TABLE ListInfantMedicationsOrdered (
@@ -3510,96 +3457,6 @@ CREATE TABLE ListInfantMotherBirth (
     OutOfTotalBirths int NULL
 )
 
-CREATE TABLE ListInfantProblems (
-    ListInfantProblemID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    AdmitID int NULL,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    BillingPriority nvarchar(255) NULL,
-    DateIdentified datetime NULL,
-    DateResolved datetime NULL,
-    Description nvarchar(max) NULL,
-    DiagnosisStatuscodeID nvarchar(50) NULL,
-    ProblemCodeID nvarchar(50) NULL,
-    TimeIdentified varchar(11) NULL,
-    TimeResolved varchar(11) NULL
-)
-
-CREATE TABLE ListInfantProcedures (
-    ListInfantProcedureID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    AdmitID int NULL,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    DateEnded datetime NULL,
-    DateStarted datetime NULL,
-    Description nvarchar(max) NULL,
-    InfantProcedureID int NULL,
-    InternalProcVerifyMethodID int NULL,
-    ProcedureCodeID nvarchar(50) NULL,
-    ProcedureOrder nvarchar(255) NULL,
-    ProcedureType nvarchar(255) NULL,
-    ProcVerifiedByStaffID nvarchar(50) NULL,
-    TimeEnded varchar(11) NULL,
-    TimeStarted varchar(11) NULL
-)
-
-CREATE TABLE ListInfantProceduresWorking (
-    ListInfantProceduresWorkingID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    AdmitID int NULL,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    DateStarted datetime NULL,
-    TimeStarted varchar(11) NULL
-)
-
-CREATE TABLE ListInfantReferrals (
-    ListInfantReferralID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    AdmitID int NULL,
-    orgid nvarchar(50) NULL,
-    PatientID int NULL,
-    ApptDate datetime NULL,
-    ApptTime varchar(11) NULL,
-    DoctorID nvarchar(50) NULL,
-    DoctorName nvarchar(255) NULL,
-    InfantReferralID int NULL,
-    LongTermProviderID nvarchar(50) NULL,
-    LongTermProviderName nvarchar(255) NULL,
-    ReferralOrder nvarchar(255) NULL,
-    ReminderIDFullfilled int NULL
-)
-
-CREATE TABLE ListInfantsIncludingDeleted (
-    ListInfantsIncludingDeletedID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
-    patientid int NULL,
-    FirstName nvarchar(255) NULL,
-    LastName nvarchar(255) NULL,
-    MedicalRecordNumber nvarchar(50) NULL,
-    MiddleName nvarchar(255) NULL
-)
-
-CREATE TABLE ListIntakes (
-    ListIntakeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    Amount float NULL,
-    BreastMinutes float NULL,
-    CaloriesPerOunce float NULL,
-    DataDate datetime NULL,
-    DataTime varchar(11) NULL,
-    Description nvarchar(max) NULL,
-    DietID nvarchar(50) NULL,
-    DonorMilkPercent float NULL,
-    FatGramsPerDeciliter float NULL,
-    FormulaName nvarchar(255) NULL,
-    FormulaPercent float NULL,
-    MethodID nvarchar(50) NULL,
-    MotherMilkPercent int NULL,
-    ProteinGramsPerDeciliter float NULL,
-    Revised bit NOT NULL DEFAULT 0,
-    Type int NULL
-)
-
 CREATE TABLE ListLastHeadCircForDate (
     ListLastHeadCircForDateID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     OrgID nvarchar(50) NULL,
@@ -3616,29 +3473,9 @@ CREATE TABLE ListLastWeightForDate (
     Weight float NULL
 )
 
-CREATE TABLE ListLongTermProviders (
-    ListLongTermProviderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Active bit NOT NULL DEFAULT 1,
-    LongTermProviderID nvarchar(50) NULL,
-    Name nvarchar(255) NULL
-)
-
 CREATE TABLE ListMedicalStaffWithAuthorities (
     ListMedicalStaffWithAuthorityID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     MedicalStaffID nvarchar(50) NULL
-)
-
-CREATE TABLE ListMedicalStaffWithSpecialties (
-    ListMedicalStaffWithSpecialtyID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Active bit NOT NULL DEFAULT 1,
-    FirstName nvarchar(255) NULL,
-    LastName nvarchar(255) NULL,
-    MedicalStaffID nvarchar(50) NULL,
-    MiddleName nvarchar(255) NULL,
-    Name nvarchar(255) NULL,
-    SpecialtyID nvarchar(50) NULL,
-    StaffCategory nvarchar(255) NULL,
-    StaffTypeID nvarchar(50) NULL
 )
 
 CREATE TABLE ListNrsInfantMedications (
@@ -3674,58 +3511,6 @@ CREATE TABLE ListOutboundDocuments (
     MDMInterfaceState int NULL,
     PrimarySignerUserID nvarchar(50) NULL,
     Revision int NULL
-)
-
-CREATE TABLE ListPatientNoteLineComments (
-    ListPatientNoteLineCommentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    orgid nvarchar(50) NULL,
-    PatientID int NULL,
-    NoteLineCodeID nvarchar(50) NULL,
-    PatientNoteID int NULL,
-    PlanFlag bit NOT NULL DEFAULT 0,
-    PlanSectionCommentNumber nvarchar(255) NULL
-)
-
-CREATE TABLE ListPatientNoteLines (
-    ListPatientNoteLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    PatientNoteID int NULL,
-    ProblemNumber int NULL
-)
-
-CREATE TABLE ListPatientNotes (
-    ListPatientNoteID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    AdmitID int NULL,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    CreatedFor nvarchar(255) NULL,
-    NoteDate datetime NULL,
-    NoteTime varchar(11) NULL,
-    NoteTypeDescription nvarchar(max) NULL,
-    Revised bit NOT NULL DEFAULT 0,
-    SignedDate datetime NULL,
-    SignedTime varchar(11) NULL
-)
-
-CREATE TABLE ListReminders (
-    ListReminderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    AdmitID int NULL,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    CompletionDate datetime NULL,
-    CompletionDateTime datetime NULL,
-    DischargePlanningTask bit NOT NULL DEFAULT 0,
-    NotNeeded bit NOT NULL DEFAULT 0,
-    ReminderID int NULL,
-    ReminderText nvarchar(max) NULL,
-    ReminderTime datetime NULL,
-    RemindStaffTypeID nvarchar(50) NULL,
-    RemindUserID nvarchar(50) NULL,
-    TargetDate datetime NULL,
-    TargetDateTime datetime NULL,
-    TaskCodeID nvarchar(50) NULL,
-    TaskCodeQualifierID nvarchar(50) NULL
 )
 
 -- Clinical entries: physical exam, consults, blood draws, labs, cultures, procedures, diagnoses, medications, allergies, immunizations, images, exams
@@ -4863,4 +4648,78 @@ GO
 ALTER TABLE MedicalStaff ADD FullNameLastFirstMiddle AS (((([lastname]+', ')+[firstname])+' ')+isnull([middlename],''))
 GO
 ALTER TABLE MedicalStaff ADD FullNameFirstMiddleLast AS (replace(((([firstname]+' ')+isnull([middlename],''))+' ')+[lastname],'  ',' '))
+GO
+
+-- Lists the code reads as views (List...): the view over the tables they list, with the columns the code reads
+CREATE VIEW ListInfantHospitalStays AS
+SELECT a.OrgID, a.PatientID, a.AdmitID, a.AdmitDate, a.AdmitTime, a.AdmitDate + a.AdmitTime AS AdmitDateTime, d.DischargeDate, d.DischargeTime
+FROM InfantAdmits a LEFT JOIN InfantDischarges d ON d.OrgID = a.OrgID AND d.PatientID = a.PatientID AND d.AdmitID = a.AdmitID
+GO
+CREATE VIEW ListFirstInfantHospitalStay AS
+SELECT OrgID, PatientID, MIN(AdmitDate + AdmitTime) AS FirstInfantAdmitDateTime FROM InfantAdmits GROUP BY OrgID, PatientID
+GO
+CREATE VIEW ListInfantDischargeDetail AS
+SELECT d.* FROM InfantDischarges d
+GO
+CREATE VIEW ListInfantsIncludingDeleted AS
+SELECT i.* FROM Infants i
+GO
+CREATE VIEW ListLongTermProviders AS
+SELECT l.* FROM LongTermProviders l
+GO
+CREATE VIEW ListMedicalStaffWithSpecialties AS
+SELECT ms.*, x.SpecialtyID, s.Name, si.StaffTypeID
+FROM MedicalStaff ms LEFT JOIN XMedicalStaffSpecialty x ON x.MedicalStaffID = ms.MedicalStaffID
+     LEFT JOIN Specialties s ON s.SpecialtyID = x.SpecialtyID
+     LEFT JOIN SecurityInfo si ON si.MedStaffID = ms.MedicalStaffID
+GO
+CREATE VIEW ListInfantDepartmentStays AS
+SELECT s.*, d.DeptName, d.OurService, a.AdmitDate, a.AdmitTime, i.FirstName, i.LastName, dis.DischargeDate
+FROM InfantDepartmentStays s LEFT JOIN Departments d ON d.OrgID = s.OrgID AND d.DepartmentID = s.DepartmentID
+     LEFT JOIN InfantAdmits a ON a.AdmitID = s.AdmitID
+     LEFT JOIN Infants i ON i.OrgID = s.OrgID AND i.PatientID = s.PatientID
+     LEFT JOIN InfantDischarges dis ON dis.AdmitID = s.AdmitID
+GO
+CREATE VIEW ListPatientNotes AS
+SELECT n.*, t.NoteTypeDescription, cf.FullNameLastFirstMiddle AS CreatedFor
+FROM PatientNotes n LEFT JOIN NoteTypes t ON t.NoteTypeID = n.NoteTypeID
+     LEFT JOIN MedicalStaff cf ON cf.MedicalStaffID = n.CreatedForUserID
+GO
+CREATE VIEW ListPatientNoteLines AS
+SELECT l.*, c.NoteLineDescription
+FROM PatientNoteLines l LEFT JOIN NoteLineCodes c ON c.NoteLineCodeID = l.NoteLineCodeID
+GO
+CREATE VIEW ListPatientNoteLineComments AS
+SELECT c.*, l.NoteLineCodeID, l.PatientID
+FROM PatientNoteLineComments c LEFT JOIN PatientNoteLines l ON l.PatientNoteLineID = c.PatientNoteLineID
+GO
+CREATE VIEW ListReminders AS
+SELECT r.*, r.TargetDate + r.ReminderTime AS TargetDateTime, r.CompletionDate + r.CompletionTime AS CompletionDateTime
+FROM Reminders r
+GO
+CREATE VIEW ListInfantProblems AS
+SELECT p.*, c.Description
+FROM InfantProblems p LEFT JOIN ProblemCodes c ON c.ProblemCodeID = p.ProblemCodeID
+GO
+CREATE VIEW ListInfantProcedures AS
+SELECT p.*, c.Description, c.ProcedureType
+FROM InfantProcedures p LEFT JOIN ProcedureCodes c ON c.ProcedureCodeID = p.ProcedureCodeID
+GO
+CREATE VIEW ListInfantProceduresWorking AS
+SELECT p.*, c.Description, c.ProcedureType
+FROM InfantProcedures p LEFT JOIN ProcedureCodes c ON c.ProcedureCodeID = p.ProcedureCodeID
+GO
+CREATE VIEW ListIntakes AS
+SELECT i.*, f.FormulaName, f.MotherMilkPercent, f.DonorMilkPercent, f.FormulaPercent, m.Description, m.Type
+FROM NrsIntakes i LEFT JOIN Formulas f ON f.FormulaID = i.DietID
+     LEFT JOIN FeedingMethods m ON m.FeedingMethodID = i.MethodID
+GO
+CREATE VIEW ListInfantReferrals AS
+SELECT r.*, ms.FullNameLastFirstMiddle AS DoctorName, l.Name AS LongTermProviderName, ss.Name AS SupportServiceName
+FROM InfantReferrals r LEFT JOIN MedicalStaff ms ON ms.MedicalStaffID = r.DoctorID
+     LEFT JOIN LongTermProviders l ON l.LongTermProviderID = r.LongTermProviderID
+     LEFT JOIN SupportServices ss ON ss.SupportServiceID = l.SupportServiceID
+GO
+CREATE VIEW ListBloodGasesActive AS
+SELECT g.* FROM NrsBloodGases g WHERE g.Revised = 0
 GO
