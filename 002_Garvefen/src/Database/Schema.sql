@@ -1488,7 +1488,6 @@ CREATE TABLE InfantLiveBirths (
     BirthWeight float NULL,
     ChestGirth float NULL,
     CordVesselsCount float NULL,
-    d nvarchar(255) NULL,
     GestationalAgeDaysAdd int NULL,
     GestationalAgeWeeks int NULL,
     HeadCirc float NULL,
@@ -2019,7 +2018,6 @@ CREATE TABLE CodeClassifiers (
     MaternalComplications nvarchar(255) NULL,
     MaternalMedications nvarchar(255) NULL,
     MedicationCodes nvarchar(255) NULL,
-    medicationroutes nvarchar(255) NULL,
     ProblemCodes nvarchar(255) NULL,
     ProcedureCodes nvarchar(255) NULL,
     SystemUse bit NOT NULL DEFAULT 0
@@ -4393,8 +4391,8 @@ CREATE TABLE MedicationIntervals (
     MedicationIntervalCode nvarchar(100) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     Description nvarchar(100) NULL,
-    manytime datetime NULL,
-    onetime datetime NULL,
+    manytime bit NOT NULL DEFAULT 0,
+    onetime bit NOT NULL DEFAULT 0,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
 )
