@@ -2012,14 +2012,15 @@ CREATE TABLE CodeClassifiers (
     Active bit NOT NULL DEFAULT 1,
     Description nvarchar(max) NULL,
     ExtractNoForVON nvarchar(255) NULL,
-    Formulas nvarchar(255) NULL,
-    InfantAdmitResuscitations nvarchar(255) NULL,
-    Infants nvarchar(255) NULL,
-    MaternalComplications nvarchar(255) NULL,
-    MaternalMedications nvarchar(255) NULL,
-    MedicationCodes nvarchar(255) NULL,
-    ProblemCodes nvarchar(255) NULL,
-    ProcedureCodes nvarchar(255) NULL,
+    Formulas bit NOT NULL DEFAULT 0,
+    InfantAdmitResuscitations bit NOT NULL DEFAULT 0,
+    Infants bit NOT NULL DEFAULT 0,
+    MaternalComplications bit NOT NULL DEFAULT 0,
+    MaternalMedications bit NOT NULL DEFAULT 0,
+    MedicationCodes bit NOT NULL DEFAULT 0,
+    medicationroutes bit NOT NULL DEFAULT 0,
+    ProblemCodes bit NOT NULL DEFAULT 0,
+    ProcedureCodes bit NOT NULL DEFAULT 0,
     SystemUse bit NOT NULL DEFAULT 0
 )
 
