@@ -2979,7 +2979,44 @@ CREATE TABLE DistReportingCriticalErrorLog (
 -- Interfaces: ADT, birth, lab and monitor data, outbound documents and billing
 CREATE TABLE ADTData (
     ADTDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmissionDate datetime NULL,
+    AdmissionTime varchar(11) NULL,
+    AssignedLocation nvarchar(255) NULL,
+    AssignedLocation1 nvarchar(255) NULL,
+    AssignedLocation2 nvarchar(255) NULL,
+    AssignedRoom nvarchar(255) NULL,
+    BandNumber nvarchar(255) NULL,
+    BirthDate datetime NULL,
+    BirthOrder int NULL,
+    BirthTime varchar(11) NULL,
+    FirstName nvarchar(255) NULL,
+    HospitalID nvarchar(50) NULL,
+    LastName nvarchar(255) NULL,
+    MedRecID nvarchar(50) NULL,
+    MessageControlID nvarchar(50) NULL,
+    MiddleName nvarchar(255) NULL,
+    MotherAddress nvarchar(255) NULL,
+    MotherAddress2 nvarchar(255) NULL,
+    MotherBirthDate datetime NULL,
+    MotherCity nvarchar(255) NULL,
+    MotherCountry nvarchar(255) NULL,
+    MotherFirstName nvarchar(255) NULL,
+    MotherHospitalID nvarchar(50) NULL,
+    MotherLastName nvarchar(255) NULL,
+    MotherMiddleName nvarchar(255) NULL,
+    MotherMRN nvarchar(255) NULL,
+    MotherPhone nvarchar(255) NULL,
+    MotherSSN nvarchar(255) NULL,
+    MotherState nvarchar(255) NULL,
+    MotherZip nvarchar(255) NULL,
+    MsgDate datetime NULL,
+    MsgTime varchar(11) NULL,
+    MultipleBirth nvarchar(255) NULL,
+    PriorLocation nvarchar(255) NULL,
+    PriorRoom nvarchar(255) NULL,
     Reviewed nvarchar(255) NULL,
+    SecondaryID nvarchar(50) NULL,
+    Sex nvarchar(255) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
 )
@@ -3003,16 +3040,42 @@ CREATE TABLE AuxInterfaceLog (
 )
 
 CREATE TABLE BirthData (
-    BirthDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+    BirthDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AbnormalFlags nvarchar(255) NULL,
+    Comments nvarchar(max) NULL,
+    DateTimeReceived datetime NULL,
+    HospCode nvarchar(255) NULL,
+    HospitalID nvarchar(50) NULL,
+    MedRecID nvarchar(50) NULL,
+    MessageControlID nvarchar(50) NULL,
+    ReferenceRange nvarchar(255) NULL,
+    ResultStatus nvarchar(255) NULL,
+    Reviewed nvarchar(255) NULL,
+    SentDate datetime NULL,
+    SentTime varchar(11) NULL,
+    Units nvarchar(255) NULL,
+    Value nvarchar(255) NULL
 )
 
 CREATE TABLE BirthDataSupplemental (
-    BirthDataSupplementalID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+    BirthDataSupplementalID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Comments nvarchar(max) NULL,
+    DateTimeReceived datetime NULL,
+    MedRecID nvarchar(50) NULL,
+    MessageControlID nvarchar(50) NULL,
+    PhysicianName nvarchar(255) NULL,
+    ReportReleaseDate datetime NULL
 )
 
 CREATE TABLE DailyInterfaceData (
     DailyInterfaceDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    ObservationDateTime datetime NULL
+    DateTimeReceived datetime NULL,
+    HospitalID nvarchar(50) NULL,
+    MedRecID nvarchar(50) NULL,
+    MessageControlID nvarchar(50) NULL,
+    NDField nvarchar(255) NULL,
+    ObservationDateTime datetime NULL,
+    Result nvarchar(255) NULL
 )
 
 CREATE TABLE DocumentASCII (
@@ -3233,11 +3296,13 @@ CREATE TABLE LabData (
     AbnormalFlags nvarchar(255) NULL,
     Comments nvarchar(max) NULL,
     DateTimeReceived datetime NULL,
+    HospitalID nvarchar(50) NULL,
     LabDate datetime NULL,
     LabDescr nvarchar(255) NULL,
     LabTable nvarchar(255) NULL,
     LabTime varchar(11) NULL,
     LabType nvarchar(255) NULL,
+    MedRecID nvarchar(50) NULL,
     MessageControlID nvarchar(50) NULL,
     PerformingLabMnemonic nvarchar(255) NULL,
     ReferenceRange nvarchar(255) NULL,
@@ -3262,8 +3327,14 @@ CREATE TABLE LabDataComplete (
 CREATE TABLE LabDataSupplemental (
     LabDataSupplementalID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PatientID int NULL,
+    Comments nvarchar(max) NULL,
+    MessageControlID nvarchar(50) NULL,
+    PhysicianName nvarchar(255) NULL,
+    ReportReleaseDate datetime NULL,
     Reviewed nvarchar(255) NULL,
     SessionNum nvarchar(255) NULL,
+    SpecimenCollectDate datetime NULL,
+    SpecimenSource nvarchar(255) NULL,
     SuppID int NULL,
     TestingLabAddress1 nvarchar(255) NULL,
     TestingLabAddress2 nvarchar(255) NULL,
@@ -3291,7 +3362,15 @@ CREATE TABLE LabPanels (
 
 CREATE TABLE MonitorData (
     MonitorDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    ObservationDateTime datetime NULL
+    DateTimeReceived datetime NULL,
+    HospitalID nvarchar(50) NULL,
+    MedRecID nvarchar(50) NULL,
+    MessageControlID nvarchar(50) NULL,
+    ObservationDateTime datetime NULL,
+    ObservationIdentifier nvarchar(255) NULL,
+    OurFieldName nvarchar(255) NULL,
+    OurTableName nvarchar(255) NULL,
+    Result nvarchar(255) NULL
 )
 
 CREATE TABLE tblEnicqInfant (
@@ -4204,7 +4283,14 @@ CREATE TABLE GroupFields (
 )
 
 CREATE TABLE HeadCircChart (
-    HeadCircChartID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+    Gender nvarchar(1) NOT NULL,
+    Week int NOT NULL,
+    Percent10 float NULL,
+    Percent50 float NULL,
+    Percent90 float NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    PRIMARY KEY (Gender, Week)
 )
 
 CREATE TABLE ImmunizationCodes (
@@ -4245,7 +4331,14 @@ CREATE TABLE Languages (
 )
 
 CREATE TABLE LengthChart (
-    LengthChartID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+    Gender nvarchar(1) NOT NULL,
+    Week int NOT NULL,
+    Percent10 float NULL,
+    Percent50 float NULL,
+    Percent90 float NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    PRIMARY KEY (Gender, Week)
 )
 
 CREATE TABLE Lipids (
@@ -4460,10 +4553,6 @@ CREATE TABLE PayorTypes (
     UpdatedOn datetime NULL
 )
 
-CREATE TABLE place (
-    placeID int IDENTITY(1,1) NOT NULL PRIMARY KEY
-)
-
 CREATE TABLE ProblemCodes (
     ProblemCodeID nvarchar(50) NOT NULL PRIMARY KEY,
     AgeAllowedHighLimit float NULL,
@@ -4581,10 +4670,6 @@ CREATE TABLE ToxScreenCodes (
     Toxicology nvarchar(255) NULL
 )
 
-CREATE TABLE user (
-    userID nvarchar(50) NOT NULL PRIMARY KEY
-)
-
 CREATE TABLE UserReports (
     UserReportsID int NOT NULL PRIMARY KEY,
     OrgID nvarchar(50) NULL,
@@ -4611,6 +4696,17 @@ CREATE TABLE XMedicalStaffSpecialty (
     XMedicalStaffSpecialtyID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     MedicalStaffID nvarchar(50) NULL,
     SpecialtyID nvarchar(50) NULL
+)
+
+CREATE TABLE WeightChart (
+    Gender nvarchar(1) NOT NULL,
+    Week int NOT NULL,
+    Percent10 float NULL,
+    Percent50 float NULL,
+    Percent90 float NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    PRIMARY KEY (Gender, Week)
 )
 
 GO
