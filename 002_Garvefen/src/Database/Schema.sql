@@ -2269,7 +2269,7 @@ CREATE TABLE InfantO2TherapyRunDetails (
     Intubated bit NOT NULL DEFAULT 0,
     IntubatedReason nvarchar(255) NULL,
     IP nvarchar(255) NULL,
-    ITimePercent datetime NULL,
+    ITimePercent float NULL,
     JetBackupIERatio nvarchar(255) NULL,
     JetBackupItime datetime NULL,
     JetBackupPEEP nvarchar(255) NULL,
@@ -2901,9 +2901,8 @@ CREATE TABLE DataPointTranslations (
 
 -- Audit trail and logs
 CREATE TABLE AuditPatientDataEvents (
-    AuditPatientDataEventID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AuditID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     AuditDate datetime NULL,
-    AuditID int NULL,
     AuditNNMUser nvarchar(255) NULL,
     AuditType nvarchar(255) NULL,
     AuditWorkstation nvarchar(50) NULL,
@@ -2913,29 +2912,28 @@ CREATE TABLE AuditPatientDataEvents (
 )
 
 CREATE TABLE AuditPatientDataEvents_Hash (
-    AuditPatientDataEvents_HashID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Hash nvarchar(255) NULL
+    RowID varbinary(20) NOT NULL PRIMARY KEY,
+    Hash varbinary(20) NULL
 )
 
 CREATE TABLE AuditTrail (
     MyKey int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PatientID int NULL,
-    ListChanges nvarchar(255) NULL,
+    ListChanges nvarchar(max) NULL,
     ParentTableKey nvarchar(255) NULL,
     ParentTableName nvarchar(255) NULL,
-    TableKey nvarchar(255) NULL,
-    TableKeyLiterals nvarchar(255) NULL,
+    TableKey varchar(150) NULL,
+    TableKeyLiterals varchar(450) NULL,
     TableName nvarchar(255) NULL,
     UpdateDateTime datetime NULL,
     UpdateType nvarchar(255) NULL,
-    UpdateUser datetime NULL,
+    UpdateUser nvarchar(50) NULL,
     Workstation nvarchar(50) NULL
 )
 
 CREATE TABLE AuditTrail_Hash (
-    AuditTrail_HashID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Hash nvarchar(255) NULL,
-    RowID int NULL
+    RowID varbinary(20) NOT NULL PRIMARY KEY,
+    Hash varbinary(20) NULL
 )
 
 CREATE TABLE AuditTrailReportRecords (
