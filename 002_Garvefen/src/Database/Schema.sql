@@ -2942,6 +2942,12 @@ CREATE TABLE AuditTrailReportRecords (
     ReportUserID nvarchar(50) NULL
 )
 
+CREATE TABLE DistReportingCriticalErrorLog (
+    DistReportingCriticalErrorLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ErrorDateTime datetime NULL,
+    ErrorMsg nvarchar(max) NULL
+)
+
 CREATE TABLE PatientAccessLog (
     PatientAccessLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     orgid nvarchar(50) NULL,
@@ -2966,12 +2972,6 @@ CREATE TABLE UpgradeEvents (
 
 CREATE TABLE UpgradeFailure (
     err varchar(2000) NULL
-)
-
-CREATE TABLE DistReportingCriticalErrorLog (
-    DistReportingCriticalErrorLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    ErrorDateTime datetime NULL,
-    ErrorMsg nvarchar(max) NULL
 )
 
 -- Interfaces: ADT, birth, lab and monitor data, outbound documents and billing
