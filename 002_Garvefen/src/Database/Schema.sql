@@ -18,14 +18,43 @@ CREATE TABLE VersionMatrix (
 CREATE TABLE Settings (
     Setting nvarchar(100) NOT NULL PRIMARY KEY,
     CurrentValue nvarchar(max) NULL,
-    Attributes int NOT NULL DEFAULT 0
+    Attributes int NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE Hospitals (
     HospitalID nvarchar(20) NOT NULL PRIMARY KEY,
     Name nvarchar(100) NULL,
     VermontOxCode nvarchar(20) NULL,
-    Active bit NOT NULL DEFAULT 1
+    Active bit NOT NULL DEFAULT 1,
+    AddressLine1 nvarchar(255) NULL,
+    AddressLine2 nvarchar(255) NULL,
+    City nvarchar(255) NULL,
+    ContactName nvarchar(255) NULL,
+    DirectionsTo nvarchar(255) NULL,
+    Fax nvarchar(255) NULL,
+    LDContact nvarchar(255) NULL,
+    LDDeptPhone nvarchar(255) NULL,
+    NICUDeptPhone nvarchar(255) NULL,
+    NeonatologyContact nvarchar(255) NULL,
+    NursuryContact nvarchar(255) NULL,
+    NursuryDeptPhone nvarchar(255) NULL,
+    OurGroup bit NULL,
+    PerinatologyContact nvarchar(255) NULL,
+    PerinatologyDeptPhone nvarchar(255) NULL,
+    Phone nvarchar(255) NULL,
+    PostPartumContact nvarchar(255) NULL,
+    PostPartumDeptPhone nvarchar(255) NULL,
+    RegionServed nvarchar(255) NULL,
+    StateCode nvarchar(255) NULL,
+    StateHospitalCode nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    WebSite nvarchar(255) NULL,
+    Zip4 nvarchar(255) NULL,
+    Zip5 nvarchar(255) NULL,
+    CountyCode nvarchar(20) NULL
 )
 
 CREATE TABLE StaffTypes (
@@ -76,7 +105,9 @@ CREATE TABLE MedicalStaff (
     DictationCode nvarchar(20) NULL,
     NPI nvarchar(20) NULL,
     UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
+    UpdatedOn datetime NULL,
+    FullNameLastFirstMiddle AS (((([lastname]+', ')+[firstname])+' ')+isnull([middlename],'')),
+    FullNameFirstMiddleLast AS (replace(((([firstname]+' ')+isnull([middlename],''))+' ')+[lastname],'  ',' '))
 )
 
 CREATE TABLE SecurityInfo (
@@ -187,7 +218,15 @@ CREATE TABLE GridDefinitions (
     MinWidth int NULL,
     MaxWidth int NULL,
     Proportion float NULL,
-    ActiveDateHistory nvarchar(max) NULL
+    ActiveDateHistory nvarchar(max) NULL,
+    IDColumnName nvarchar(50) NULL,
+    AllowDefaultColumnValues bit NOT NULL DEFAULT 0,
+    AllowPersonalColumnOrder bit NOT NULL DEFAULT 0,
+    CopyForwardStrategy int NULL,
+    RevisionLimitStrategy int NULL,
+    RequireCommentForRevision bit NOT NULL DEFAULT 0,
+    LastMovedToProductionBy nvarchar(15) NULL,
+    LastMovedToProductionOn datetime NULL
 )
 
 CREATE TABLE GridSplitDefinitions (
@@ -196,7 +235,8 @@ CREATE TABLE GridSplitDefinitions (
     SortOrder int NULL,
     Caption nvarchar(100) NULL,
     GridTable nvarchar(100) NULL,
-    ActiveDateHistory nvarchar(max) NULL
+    ActiveDateHistory nvarchar(max) NULL,
+    Fixed bit NOT NULL DEFAULT 0
 )
 
 CREATE TABLE GridColumnDefinitions (
@@ -214,7 +254,10 @@ CREATE TABLE GridColumnDefinitions (
     Proportion float NULL,
     CopyForward bit NOT NULL DEFAULT 0,
     CurrentlyActive bit NOT NULL DEFAULT 1,
-    UserConfigurable bit NOT NULL DEFAULT 1
+    UserConfigurable bit NOT NULL DEFAULT 1,
+    DefaultValue nvarchar(20) NULL,
+    ActiveDateHistory nvarchar(2000) NULL,
+    SampleValue nvarchar(100) NULL
 )
 
 CREATE TABLE GridDefinitionsDRAFT (
@@ -228,7 +271,15 @@ CREATE TABLE GridDefinitionsDRAFT (
     MinWidth int NULL,
     MaxWidth int NULL,
     Proportion float NULL,
-    ActiveDateHistory nvarchar(max) NULL
+    ActiveDateHistory nvarchar(max) NULL,
+    IDColumnName nvarchar(50) NULL,
+    AllowDefaultColumnValues bit NOT NULL DEFAULT 0,
+    AllowPersonalColumnOrder bit NOT NULL DEFAULT 0,
+    CopyForwardStrategy int NULL,
+    RevisionLimitStrategy int NULL,
+    RequireCommentForRevision bit NOT NULL DEFAULT 0,
+    LastMovedToProductionBy nvarchar(15) NULL,
+    LastMovedToProductionOn datetime NULL
 )
 
 CREATE TABLE NNMColumnDescriptions (
@@ -244,6 +295,13 @@ CREATE TABLE NNMColumnDescriptions (
     MaxTextLength int NULL,
     NumDecimalPlaces int NULL,
     UOM nvarchar(50) NULL,
+    NursingFlowsheetCodeType nvarchar(30) NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    LOINC nvarchar(50) NULL,
+    RelatedfrmLabsColumnName nvarchar(50) NULL,
+    LabPanelResults nvarchar(1000) NULL,
+    ReferenceRange nvarchar(200) NULL,
     PRIMARY KEY (OrgID, NNMTableName, NNMColumnName)
 )
 
@@ -260,6 +318,13 @@ CREATE TABLE NNMColumnDescriptionsDRAFT (
     MaxTextLength int NULL,
     NumDecimalPlaces int NULL,
     UOM nvarchar(50) NULL,
+    NursingFlowsheetCodeType nvarchar(30) NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    LOINC nvarchar(50) NULL,
+    RelatedfrmLabsColumnName nvarchar(50) NULL,
+    LabPanelResults nvarchar(1000) NULL,
+    ReferenceRange nvarchar(200) NULL,
     PRIMARY KEY (OrgID, NNMTableName, NNMColumnName)
 )
 GO
@@ -278,7 +343,8 @@ CREATE TABLE InterfaceMaps (
     HospitalId nvarchar(50) NOT NULL,
     Name nvarchar(100) NOT NULL,
     HL7Version nvarchar(10) NULL,
-    TransmitterID nvarchar(50) NULL
+    TransmitterID nvarchar(50) NULL,
+    MessageType nvarchar(20) NULL
 )
 
 CREATE TABLE InterfaceMapLines (
@@ -752,27 +818,9 @@ CREATE TABLE ReferenceSources (
     OrgID nvarchar(20) NULL,
     ReferenceDescription nvarchar(100) NULL,
     ReferenceLocation nvarchar(500) NULL,
--- Checklist tool (general tasks), reminders and their rules, event flowsheet types (issue 18).
-
-CREATE TABLE TaskCodes (
-    TaskCodeID nvarchar(50) NOT NULL PRIMARY KEY,
-    TaskDescription nvarchar(200) NULL,
-    TaskType nvarchar(20) NULL,
-    EnableStartDateTime bit NOT NULL DEFAULT 0,
-    DischargePlanningTask bit NOT NULL DEFAULT 0,
-    SingleResultOnly bit NOT NULL DEFAULT 0,
-    RequiresResult bit NOT NULL DEFAULT 0,
-    SystemUse bit NOT NULL DEFAULT 0,
-    AllowAfterDischarge bit NOT NULL DEFAULT 0,
-    Active bit NOT NULL DEFAULT 1,
-    TriggerWarning bit NOT NULL DEFAULT 0,
-    RemindHoursBefore int NULL,
-    IncludeOnScoreSummary bit NOT NULL DEFAULT 0,
-    EventFlowsheetEnable bit NOT NULL DEFAULT 0,
-    VerifiedBy nvarchar(50) NULL,
-    VerifiedOn datetime NULL,
     UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
+    UpdatedOn datetime NULL,
+    Description nvarchar(max) NULL
 )
 
 CREATE TABLE EventLog (
@@ -780,7 +828,9 @@ CREATE TABLE EventLog (
     EventDateTime datetime NULL,
     UserID nvarchar(50) NULL,
     [Type] nvarchar(20) NULL,
-    Description nvarchar(max) NULL
+    Description nvarchar(max) NULL,
+    EventID nvarchar(50) NULL,
+    Workstation nvarchar(50) NULL
 )
 
 CREATE TABLE CriticalErrorLog (
@@ -809,6 +859,74 @@ CREATE TABLE NoteComments (
     Comment nvarchar(max) NULL,
     UserID nvarchar(50) NULL,
     AllUsers bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    AutoLoadIntoNote nvarchar(max) NULL,
+    CommentTypeDefault nvarchar(255) NULL,
+    SortSeq float NULL
+)
+
+CREATE TABLE UserPreferences (
+    UserID nvarchar(50) NOT NULL PRIMARY KEY,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+GO
+
+-- Garvefen database schema, SQL Server dialect (plainest working form), with the seed a first start needs.
+-- Create a database from it on the SQL Server stand-in:
+--   mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe --data DIR --init Garvefen 002_Garvefen/src/Database/Schema.sql
+-- Tables come first for startup and login (NNMInterop, Logins, NNMConfig, LoadCache, FeatureLocks); each later
+-- job adds the tables it uses.
+
+GO
+
+-- Flowsheet grid definitions and column descriptions that LoadCache reads (empty here; the flowsheet jobs fill them).
+
+GO
+
+-- HL7 interface: settings, a hospital's maps and map lines, translate tables (HL7ADO, Hospital, HL7Receiver)
+
+-- Seed
+
+-- Administrator with the Administrator role. Salt and PasswordHash stay empty until NNMEncryption.GeneratePasswordHash
+-- (not in the repository yet) can make them: the hash of Salt + password, as Logins.ValidPassword checks it.
+GO
+
+-- Every privilege of NNMPrivilegeCollection at full access for the Administrator role
+GO
+
+-- Settings the program reads (NNMConfig.DBValue / NNMConfigItem)
+GO
+
+-- Clinical data menu (as NNMUpdate.PopulateClinicalDataMenuItems writes it)
+GO
+
+-- Main window, logs and set-up (issue 17): the references menu, the System menu's logs, comments, user preferences.
+-- Checklist tool (general tasks), reminders and their rules, event flowsheet types (issue 18).
+
+CREATE TABLE TaskCodes (
+    TaskCodeID nvarchar(50) NOT NULL PRIMARY KEY,
+    TaskDescription nvarchar(200) NULL,
+    TaskType nvarchar(20) NULL,
+    EnableStartDateTime bit NOT NULL DEFAULT 0,
+    DischargePlanningTask bit NOT NULL DEFAULT 0,
+    SingleResultOnly bit NOT NULL DEFAULT 0,
+    RequiresResult bit NOT NULL DEFAULT 0,
+    SystemUse bit NOT NULL DEFAULT 0,
+    AllowAfterDischarge bit NOT NULL DEFAULT 0,
+    Active bit NOT NULL DEFAULT 1,
+    TriggerWarning bit NOT NULL DEFAULT 0,
+    RemindHoursBefore int NULL,
+    IncludeOnScoreSummary bit NOT NULL DEFAULT 0,
+    EventFlowsheetEnable bit NOT NULL DEFAULT 0,
+    VerifiedBy nvarchar(50) NULL,
+    VerifiedOn datetime NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    AssociatedFlowsheetField nvarchar(255) NULL
+)
+
 CREATE TABLE TaskResultCodes (
     TaskResultCodeID int NOT NULL PRIMARY KEY,
     TaskCodeID nvarchar(50) NOT NULL,
@@ -824,7 +942,8 @@ CREATE TABLE TaskResultCodes (
     CollapseIfNA bit NOT NULL DEFAULT 0,
     IndOfChildren bit NOT NULL DEFAULT 0,
     AllowChildrenToMove bit NOT NULL DEFAULT 0,
-    PrintWithParent bit NOT NULL DEFAULT 0
+    PrintWithParent bit NOT NULL DEFAULT 0,
+    Description nvarchar(max) NULL
 )
 
 CREATE TABLE TaskCodesForSystem (
@@ -832,7 +951,9 @@ CREATE TABLE TaskCodesForSystem (
     TaskDescription nvarchar(200) NULL,
     RemindHoursBefore int NULL,
     DischargePlanningTask bit NOT NULL DEFAULT 0,
-    Active bit NOT NULL DEFAULT 1
+    Active bit NOT NULL DEFAULT 1,
+    RelatedForm nvarchar(255) NULL,
+    TriggerWarning bit NOT NULL DEFAULT 0
 )
 
 CREATE TABLE TaskCodeOutlines (
@@ -844,6 +965,8 @@ CREATE TABLE TaskCodeOutlines (
     NodePrintStatusIncomplete int NOT NULL DEFAULT 0,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL,
+    EventFlowsheetPrint bit NOT NULL DEFAULT 0,
+    EventFlowsheetPrintIncomplete bit NOT NULL DEFAULT 0,
     PRIMARY KEY (TaskCodeID, NoteLineCodeID)
 )
 
@@ -868,6 +991,10 @@ CREATE TABLE Tasks (
     TaskComments nvarchar(max) NULL,
     ResultsSummary nvarchar(max) NULL,
     TotalScore float NULL,
+    DescriptionDateTime datetime NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
 -- ======================================================================================================
 -- Clinical tables (issues 5, 7, 16, 18), derived from the model classes, the code-list definitions
 -- (clsListBase) and the SQL the code sends. Key columns: identity where the code leaves the ID to the
@@ -1343,17 +1470,6 @@ CREATE TABLE NoteCommentGroups (
     UserID nvarchar(50) NULL
 )
 
-CREATE TABLE NoteComments (
-    Mykey int NOT NULL PRIMARY KEY,
-    AllUsers bit NOT NULL DEFAULT 0,
-    AutoLoadIntoNote nvarchar(max) NULL,
-    Comment nvarchar(max) NULL,
-    CommentType nvarchar(255) NULL,
-    CommentTypeDefault nvarchar(255) NULL,
-    SortSeq float NULL,
-    UserID nvarchar(50) NULL
-)
-
 CREATE TABLE NoteLineCodes (
     NoteLineCodeid nvarchar(50) NOT NULL PRIMARY KEY,
     ClinicalDataRetrieved bit NOT NULL DEFAULT 0,
@@ -1556,17 +1672,8 @@ CREATE TABLE Reminders (
     TaskQualDesc nvarchar(max) NULL,
     TriggerWarning bit NOT NULL DEFAULT 0,
     UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
-)
-
-CREATE TABLE TaskCodesForSystem (
-    TaskCodesForSystemID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    DischargePlanningTask bit NOT NULL DEFAULT 0,
-    RelatedForm nvarchar(255) NULL,
-    RemindHoursBefore int NULL,
-    TaskCodeID nvarchar(50) NULL,
-    TaskDescription nvarchar(max) NULL,
-    TriggerWarning bit NOT NULL DEFAULT 0
+    UpdatedOn datetime NULL,
+    CompletedByID nvarchar(50) NULL
 )
 
 CREATE TABLE TaskReminderRuleParameters (
@@ -1577,7 +1684,11 @@ CREATE TABLE TaskReminderRuleParameters (
     SortOrder int NULL,
     TaskReminderRuleid int NULL,
     Value1 nvarchar(255) NULL,
-    Value2 float NULL
+    Value2 float NULL,
+    MyField nvarchar(100) NULL,
+    MyOperator nvarchar(20) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE TaskReminderRules (
@@ -1587,40 +1698,21 @@ CREATE TABLE TaskReminderRules (
     RuleDescription nvarchar(max) NULL,
     TaskCodeID nvarchar(50) NULL,
     TaskCodeQualifierID nvarchar(50) NULL,
-    TriggerEventCodeID1 nvarchar(255) NULL
+    TriggerEventCodeID1 nvarchar(255) NULL,
+    DisplayDescription nvarchar(200) NULL,
+    TriggerEventCodeID2 nvarchar(20) NULL,
+    TriggerEventCodeID3 nvarchar(20) NULL,
+    TriggerEventCodeID4 nvarchar(20) NULL,
+    TriggerEventCodeID5 nvarchar(20) NULL,
+    GenOnlyOneReminder bit NOT NULL DEFAULT 0,
+    ReminderTargetQualifier nvarchar(50) NULL,
+    RemindStaffTypeID nvarchar(20) NULL,
+    Active bit NOT NULL DEFAULT 1,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 -- Checklist tasks
-CREATE TABLE TaskCodeOutlines (
-    TaskCodeID nvarchar(50) NOT NULL,
-    NoteLineCodeID nvarchar(50) NOT NULL,
-    OnlyIncludeWithinTimeframe bit NOT NULL DEFAULT 0,
-    PrintScoreOnly bit NOT NULL DEFAULT 0,
-    NodePrintStatusComplete int NULL,
-    NodePrintStatusIncomplete int NULL,
-    UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL,
-    EventFlowsheetPrint bit NOT NULL DEFAULT 0,
-    EventFlowsheetPrintIncomplete bit NOT NULL DEFAULT 0,
-    PRIMARY KEY (TaskCodeID, NoteLineCodeID)
-)
-
-CREATE TABLE TaskCodes (
-    TaskCodeID nvarchar(50) NOT NULL PRIMARY KEY,
-    Active bit NOT NULL DEFAULT 1,
-    AssociatedFlowsheetField nvarchar(255) NULL,
-    DischargePlanningTask bit NOT NULL DEFAULT 0,
-    RemindHoursBefore int NULL,
-    SystemUse bit NOT NULL DEFAULT 0,
-    TaskDescription nvarchar(max) NULL
-)
-
-CREATE TABLE TaskResultCodes (
-    TaskResultCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Description nvarchar(max) NULL,
-    SortOrder int NULL,
-    TaskCodeID nvarchar(50) NULL
-)
 
 CREATE TABLE TaskResults (
     TaskResultID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
@@ -1628,24 +1720,29 @@ CREATE TABLE TaskResults (
     ChecklistUserID nvarchar(50) NULL,
     CurrentScore float NULL,
     TaskID int NULL,
-    TaskResultCodeID int NULL
-)
-
-CREATE TABLE Tasks (
-    TaskID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    AdmitID int NULL,
-    OrgID nvarchar(50) NULL,
+    TaskResultCodeID int NULL,
     PatientID int NULL,
-    DataDate datetime NULL,
-    DataTime datetime NULL,
-    DescriptionDateTime datetime NULL,
-    EnableStartDateTime datetime NULL,
-    PerformedByID nvarchar(50) NULL,
-    StartDate datetime NULL,
-    StartTime datetime NULL,
-    TaskCodeID nvarchar(50) NULL,
-    TaskDescription nvarchar(max) NULL,
-    TaskType nvarchar(255) NULL
+    TaskResultDescription nvarchar(200) NULL,
+    CheckState nvarchar(10) NULL,
+    NodeScore float NULL,
+    ChecklistDate datetime NULL,
+    ChecklistTime nvarchar(8) NULL,
+    ChecklistComments nvarchar(max) NULL,
+    TreeDepth int NOT NULL DEFAULT 0,
+    SortOrder int NOT NULL DEFAULT 0,
+    Checkable bit NOT NULL DEFAULT 1,
+    AllowNA bit NOT NULL DEFAULT 1,
+    HasChildren bit NOT NULL DEFAULT 0,
+    ChildrenRadio bit NOT NULL DEFAULT 0,
+    IsMultiAction bit NOT NULL DEFAULT 0,
+    IsActionNode bit NOT NULL DEFAULT 0,
+    Editable bit NOT NULL DEFAULT 0,
+    CollapseIfNA bit NOT NULL DEFAULT 0,
+    IndOfChildren bit NOT NULL DEFAULT 0,
+    AllowChildrenToMove bit NOT NULL DEFAULT 0,
+    PrintWithParent bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 -- Event flowsheets
@@ -1653,7 +1750,13 @@ CREATE TABLE EventFlowsheetCodes (
     EventFlowsheetCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     CodeDescription nvarchar(max) NULL,
-    EventType nvarchar(255) NULL
+    EventType nvarchar(255) NULL,
+    AllowComments bit NOT NULL DEFAULT 0,
+    StoreComments nvarchar(100) NULL,
+    InactiveNotAllowed bit NOT NULL DEFAULT 0,
+    DeleteNotAllowed bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE EventFlowsheetReportRecords (
@@ -2536,7 +2639,15 @@ CREATE TABLE NrsVitals1 (
     UACMean float NULL,
     UACSyst int NULL,
     UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
+    UpdatedOn datetime NULL,
+    IDVerified bit NOT NULL DEFAULT 0,
+    SetTempISC float NULL,
+    ComfortText nvarchar(500) NULL,
+    InternalComfortText nvarchar(500) NULL,
+    TempCoolingSet float NULL,
+    TempPtEsophagus float NULL,
+    TempPtScalp float NULL,
+    TempPtRectal float NULL
 )
 
 CREATE TABLE NrsWounds (
@@ -2576,7 +2687,8 @@ CREATE TABLE NursingFlowsheetCodeTypes (
     NursingFlowsheetCodeTypeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     CodeType nvarchar(255) NULL,
     TypeID nvarchar(50) NULL,
-    UserMaintainable nvarchar(255) NULL
+    UserMaintainable nvarchar(255) NULL,
+    Description nvarchar(100) NULL
 )
 
 CREATE TABLE O2DeliveryModes (
@@ -2706,7 +2818,14 @@ CREATE TABLE ValueRanges (
     OrgID nvarchar(50) NULL,
     AbsoluteLowerLimit float NULL,
     RangeColumnName nvarchar(255) NULL,
-    RangeTableName nvarchar(255) NULL
+    RangeTableName nvarchar(255) NULL,
+    WarningLowerLimit float NULL,
+    WarningUpperLimit float NULL,
+    CriticalLowerLimit float NULL,
+    CriticalUpperLimit float NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    AbsoluteUpperLimit float NULL
 )
 
 CREATE TABLE ValueRangesDRAFT (
@@ -2841,30 +2960,6 @@ CREATE TABLE AuditTrailReportRecords (
     ReportUserID nvarchar(50) NULL
 )
 
-CREATE TABLE DatabaseUpdateHistory (
-    DatabaseUpdateHistoryID int IDENTITY(1,1) NOT NULL,
-    AppName varchar(50) NOT NULL,
-    StartDateTime datetime NULL,
-    EndDateTime datetime NULL,
-    Workstation varchar(255) NULL,
-    StartVersion int NULL,
-    EndVersion int NULL,
-    NeoDataRequired int NULL,
-    NNMRequired int NULL,
-    HL7InterfaceRequired int NULL,
-    PRIMARY KEY (DatabaseUpdateHistoryID)
-)
-
-CREATE TABLE EventLog (
-    MyKey int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Description nvarchar(max) NULL,
-    EventDateTime datetime NULL,
-    EventID nvarchar(50) NULL,
-    Type int NULL,
-    UserID nvarchar(50) NULL,
-    Workstation nvarchar(50) NULL
-)
-
 CREATE TABLE PatientAccessLog (
     PatientAccessLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     orgid nvarchar(50) NULL,
@@ -2889,13 +2984,6 @@ CREATE TABLE UpgradeEvents (
 
 CREATE TABLE UpgradeFailure (
     err varchar(2000) NULL
-)
-
-CREATE TABLE CriticalErrorLog (
-    CriticalErrorLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    UserID nvarchar(50) NULL,
-    ErrorDateTime datetime NULL,
-    ErrorMsg nvarchar(max) NULL
 )
 
 CREATE TABLE DistReportingCriticalErrorLog (
@@ -4543,342 +4631,10 @@ CREATE TABLE MedicationIntervals (
     UpdatedOn datetime NULL
 )
 
-CREATE TABLE UserPreferences (
-    UserID nvarchar(50) NOT NULL PRIMARY KEY,
-    UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
 -- Nursing flowsheet (issue 16): the set-up tables FlowsheetBuilder.PopulateNewSetupTables fills (tabs, grids, splits,
 -- columns, column orders, column descriptions, value ranges, O2 delivery modes and their O2/RT fields, draft and
 -- production) and the Vitals 1 data table, with the columns FlowsheetBuilder gives them.
-ALTER TABLE GridDefinitions ADD IDColumnName nvarchar(50) NULL
 GO
-ALTER TABLE GridDefinitions ADD AllowDefaultColumnValues bit NOT NULL DEFAULT 0
-GO
-ALTER TABLE GridDefinitions ADD AllowPersonalColumnOrder bit NOT NULL DEFAULT 0
-GO
-ALTER TABLE GridDefinitions ADD CopyForwardStrategy int NULL
-GO
-ALTER TABLE GridDefinitions ADD RevisionLimitStrategy int NULL
-GO
-ALTER TABLE GridDefinitions ADD RequireCommentForRevision bit NOT NULL DEFAULT 0
-GO
-ALTER TABLE GridDefinitions ADD LastMovedToProductionBy nvarchar(15) NULL
-GO
-ALTER TABLE GridDefinitions ADD LastMovedToProductionOn datetime NULL
-GO
-ALTER TABLE GridDefinitionsDRAFT ADD IDColumnName nvarchar(50) NULL
-GO
-ALTER TABLE GridDefinitionsDRAFT ADD AllowDefaultColumnValues bit NOT NULL DEFAULT 0
-GO
-ALTER TABLE GridDefinitionsDRAFT ADD AllowPersonalColumnOrder bit NOT NULL DEFAULT 0
-GO
-ALTER TABLE GridDefinitionsDRAFT ADD CopyForwardStrategy int NULL
-GO
-ALTER TABLE GridDefinitionsDRAFT ADD RevisionLimitStrategy int NULL
-GO
-ALTER TABLE GridDefinitionsDRAFT ADD RequireCommentForRevision bit NOT NULL DEFAULT 0
-GO
-ALTER TABLE GridDefinitionsDRAFT ADD LastMovedToProductionBy nvarchar(15) NULL
-GO
-ALTER TABLE GridDefinitionsDRAFT ADD LastMovedToProductionOn datetime NULL
-GO
-ALTER TABLE GridSplitDefinitions ADD Fixed bit NOT NULL DEFAULT 0
-GO
-ALTER TABLE GridColumnDefinitions ADD DefaultValue nvarchar(20) NULL
-GO
-ALTER TABLE GridColumnDefinitions ADD ActiveDateHistory nvarchar(2000) NULL
-GO
-ALTER TABLE GridColumnDefinitions ADD SampleValue nvarchar(100) NULL
-GO
-ALTER TABLE NNMColumnDescriptions ADD NursingFlowsheetCodeType nvarchar(30) NULL
-GO
-ALTER TABLE NNMColumnDescriptions ADD UpdatedBy nvarchar(15) NULL
-GO
-ALTER TABLE NNMColumnDescriptions ADD UpdatedOn datetime NULL
-GO
-ALTER TABLE NNMColumnDescriptions ADD LOINC nvarchar(50) NULL
-GO
-ALTER TABLE NNMColumnDescriptions ADD RelatedfrmLabsColumnName nvarchar(50) NULL
-GO
-ALTER TABLE NNMColumnDescriptions ADD LabPanelResults nvarchar(1000) NULL
-GO
-ALTER TABLE NNMColumnDescriptions ADD ReferenceRange nvarchar(200) NULL
-GO
-ALTER TABLE NNMColumnDescriptionsDRAFT ADD NursingFlowsheetCodeType nvarchar(30) NULL
-GO
-ALTER TABLE NNMColumnDescriptionsDRAFT ADD UpdatedBy nvarchar(15) NULL
-GO
-ALTER TABLE NNMColumnDescriptionsDRAFT ADD UpdatedOn datetime NULL
-GO
-ALTER TABLE NNMColumnDescriptionsDRAFT ADD LOINC nvarchar(50) NULL
-GO
-ALTER TABLE NNMColumnDescriptionsDRAFT ADD RelatedfrmLabsColumnName nvarchar(50) NULL
-GO
-ALTER TABLE NNMColumnDescriptionsDRAFT ADD LabPanelResults nvarchar(1000) NULL
-GO
-ALTER TABLE NNMColumnDescriptionsDRAFT ADD ReferenceRange nvarchar(200) NULL
-GO
-
-CREATE TABLE TabDefinitions (
-    TabID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Caption nvarchar(50) NOT NULL,
-    TabTooltipText nvarchar(500) NULL,
-    PrimaryTable nvarchar(50) NULL,
-    SecondaryTable nvarchar(50) NULL,
-    ShowMostRecentTime bit NOT NULL DEFAULT 1,
-    SortOrder int NULL,
-    TabPrintCaption nvarchar(100) NULL,
-    IncludeOnPrint bit NOT NULL DEFAULT 1,
-    UserDefined bit NOT NULL DEFAULT 0,
-    SystemUse bit NOT NULL DEFAULT 0,
-    CurrentlyActive bit NOT NULL DEFAULT 1,
-    ActiveDateHistory nvarchar(2000) NULL,
-    LastMovedToProductionBy nvarchar(15) NULL,
-    LastMovedToProductionOn datetime NULL
-)
-
-CREATE TABLE TabDefinitionsDRAFT (
-    TabID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Caption nvarchar(50) NOT NULL,
-    TabTooltipText nvarchar(500) NULL,
-    PrimaryTable nvarchar(50) NULL,
-    SecondaryTable nvarchar(50) NULL,
-    ShowMostRecentTime bit NOT NULL DEFAULT 1,
-    SortOrder int NULL,
-    TabPrintCaption nvarchar(100) NULL,
-    IncludeOnPrint bit NOT NULL DEFAULT 1,
-    UserDefined bit NOT NULL DEFAULT 0,
-    SystemUse bit NOT NULL DEFAULT 0,
-    CurrentlyActive bit NOT NULL DEFAULT 1,
-    ActiveDateHistory nvarchar(2000) NULL,
-    LastMovedToProductionBy nvarchar(15) NULL,
-    LastMovedToProductionOn datetime NULL
-)
-
-CREATE TABLE GridSplitDefinitionsDRAFT (
-    SplitID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Caption nvarchar(50) NOT NULL,
-    SortOrder int NOT NULL,
-    Fixed bit NOT NULL DEFAULT 0,
-    GridID int NOT NULL,
-    GridTable nvarchar(50) NOT NULL,
-    ActiveDateHistory nvarchar(2000) NULL
-)
-
-CREATE TABLE GridColumnDefinitionsDRAFT (
-    GridColumnID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    SplitIndex int NOT NULL,
-    GridID int NOT NULL,
-    SplitID int NOT NULL,
-    GridTable nvarchar(50) NOT NULL,
-    DBTableName nvarchar(50) NULL,
-    DBColumnName nvarchar(50) NOT NULL,
-    Caption nvarchar(50) NOT NULL,
-    SortOrder int NOT NULL,
-    UserConfigurable bit NOT NULL DEFAULT 1,
-    MinWidth int NOT NULL,
-    MaxWidth int NOT NULL,
-    Proportion int NOT NULL,
-    CopyForward bit NOT NULL DEFAULT 0,
-    DefaultValue nvarchar(20) NULL,
-    CurrentlyActive bit NOT NULL DEFAULT 1,
-    ActiveDateHistory nvarchar(2000) NULL,
-    SampleValue nvarchar(100) NULL
-)
-
-CREATE TABLE GridColumnOrders (
-    ColumnOrderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrderType int NULL,
-    ColOrder nvarchar(2000) NULL,
-    Modifier nvarchar(2000) NULL,
-    UpdatedBy nvarchar(15) NULL,
-    UpdatedOn datetime NULL,
-    GridTable nvarchar(50) NULL
-)
-
-CREATE TABLE GridColumnOrdersDRAFT (
-    ColumnOrderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrderType int NULL,
-    ColOrder nvarchar(2000) NULL,
-    Modifier nvarchar(2000) NULL,
-    UpdatedBy nvarchar(15) NULL,
-    UpdatedOn datetime NULL,
-    GridTable nvarchar(50) NULL
-)
-
-CREATE TABLE ValueRanges (
-    OrgID nvarchar(9) NOT NULL,
-    RangeTableName nvarchar(100) NOT NULL,
-    RangeColumnName nvarchar(100) NOT NULL,
-    WarningLowerLimit float NULL,
-    WarningUpperLimit float NULL,
-    CriticalLowerLimit float NULL,
-    CriticalUpperLimit float NULL,
-    UpdatedBy nvarchar(15) NULL,
-    UpdatedOn datetime NULL,
-    AbsoluteLowerLimit float NULL,
-    AbsoluteUpperLimit float NULL,
-    PRIMARY KEY (OrgID, RangeTableName, RangeColumnName)
-)
-
-CREATE TABLE ValueRangesDRAFT (
-    OrgID nvarchar(9) NOT NULL,
-    RangeTableName nvarchar(100) NOT NULL,
-    RangeColumnName nvarchar(100) NOT NULL,
-    WarningLowerLimit float NULL,
-    WarningUpperLimit float NULL,
-    CriticalLowerLimit float NULL,
-    CriticalUpperLimit float NULL,
-    UpdatedBy nvarchar(15) NULL,
-    UpdatedOn datetime NULL,
-    AbsoluteLowerLimit float NULL,
-    AbsoluteUpperLimit float NULL,
-    PRIMARY KEY (OrgID, RangeTableName, RangeColumnName)
-)
-
-CREATE TABLE O2DeliveryModes (
-    O2DeliveryModeID nvarchar(20) NOT NULL PRIMARY KEY,
-    Description nvarchar(100) NOT NULL,
-    Active bit NOT NULL DEFAULT 1,
-    SortSequence int NULL,
-    UpdatedBy nvarchar(15) NULL,
-    UpdatedOn datetime NULL,
-    IsVent bit NOT NULL DEFAULT 0,
-    IsCPAP bit NOT NULL DEFAULT 0,
-    IsCannula bit NOT NULL DEFAULT 0,
-    IsHood bit NOT NULL DEFAULT 0,
-    ActiveDateHistory nvarchar(2000) NULL
-)
-
-CREATE TABLE O2DeliveryModesDRAFT (
-    O2DeliveryModeID nvarchar(20) NOT NULL PRIMARY KEY,
-    Description nvarchar(100) NOT NULL,
-    Active bit NOT NULL DEFAULT 1,
-    SortSequence int NULL,
-    UpdatedBy nvarchar(15) NULL,
-    UpdatedOn datetime NULL,
-    IsVent bit NOT NULL DEFAULT 0,
-    IsCPAP bit NOT NULL DEFAULT 0,
-    IsCannula bit NOT NULL DEFAULT 0,
-    IsHood bit NOT NULL DEFAULT 0,
-    ActiveDateHistory nvarchar(2000) NULL
-)
-
-CREATE TABLE O2Relationships (
-    DeliveryMode nvarchar(20) NOT NULL,
-    ColumnName nvarchar(200) NOT NULL,
-    SortOrder int NOT NULL,
-    CurrentlyActive bit NOT NULL DEFAULT 1,
-    ActiveDateHistory nvarchar(2000) NULL,
-    PRIMARY KEY (DeliveryMode, ColumnName)
-)
-
-CREATE TABLE O2RelationshipsDRAFT (
-    DeliveryMode nvarchar(20) NOT NULL,
-    ColumnName nvarchar(200) NOT NULL,
-    SortOrder int NOT NULL,
-    CurrentlyActive bit NOT NULL DEFAULT 1,
-    ActiveDateHistory nvarchar(2000) NULL,
-    PRIMARY KEY (DeliveryMode, ColumnName)
-)
-
-CREATE TABLE RTRelationships (
-    DeliveryMode nvarchar(20) NOT NULL,
-    ColumnName nvarchar(200) NOT NULL,
-    SortOrder int NOT NULL,
-    CurrentlyActive bit NOT NULL DEFAULT 1,
-    ActiveDateHistory nvarchar(2000) NULL,
-    PRIMARY KEY (DeliveryMode, ColumnName)
-)
-
-CREATE TABLE RTRelationshipsDRAFT (
-    DeliveryMode nvarchar(20) NOT NULL,
-    ColumnName nvarchar(200) NOT NULL,
-    SortOrder int NOT NULL,
-    CurrentlyActive bit NOT NULL DEFAULT 1,
-    ActiveDateHistory nvarchar(2000) NULL,
-    PRIMARY KEY (DeliveryMode, ColumnName)
-)
-
-CREATE TABLE NursingFlowsheetCodeTypes (
-    TypeID nvarchar(30) NOT NULL PRIMARY KEY,
-    Description nvarchar(100) NULL,
-    UserMaintainable bit NOT NULL DEFAULT 1
-)
-
-CREATE TABLE NursingFlowsheetCodes (
-    NursingFlowsheetCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    CodeType nvarchar(30) NOT NULL,
-    Code nvarchar(50) NULL,
-    CodeDescription nvarchar(200) NULL,
-    Active bit NOT NULL DEFAULT 1,
-    SortSequence int NULL
-)
-
-CREATE TABLE NrsVitals1 (
-    OrgID nvarchar(9) NOT NULL,
-    NrsVitals1ID float NOT NULL,
-    PatientID bigint NOT NULL,
-    AdmitID float NULL,
-    DataDate datetime NULL,
-    DataTime nvarchar(11) NULL,
-    Revision int NULL,
-    Revised bit NOT NULL DEFAULT 0,
-    UpdatedBy nvarchar(15) NULL,
-    UpdatedOn datetime NULL,
-    LongComments nvarchar(2000) NULL,
-    EntityID float NULL,
-    EntityDateTime datetime NULL,
-    MonitorAudit nvarchar(max) NULL,
-    EventFlowsheetID float NULL,
-    IDVerified bit NOT NULL DEFAULT 0,
-    TempPTUnspecified float NULL,
-    TempPTAxillary float NULL,
-    TempISC float NULL,
-    SetTempISC float NULL,
-    TempOfEnv float NULL,
-    TempEnvID nvarchar(500) NULL,
-    InternalTempEnvID nvarchar(500) NULL,
-    HeartRate float NULL,
-    Respirations float NULL,
-    BPText nvarchar(500) NULL,
-    PainScore float NULL,
-    SedationScore float NULL,
-    ComfortText nvarchar(500) NULL,
-    InternalComfortText nvarchar(500) NULL,
-    TempCoolingSet float NULL,
-    TempPtEsophagus float NULL,
-    TempPtScalp float NULL,
-    TempPtRectal float NULL,
-    PRIMARY KEY (OrgID, NrsVitals1ID)
-)
-CREATE TABLE TaskResults (
-    TaskResultID int NOT NULL PRIMARY KEY,
-    OrgID nvarchar(20) NOT NULL,
-    PatientID int NULL,
-    TaskID int NOT NULL,
-    TaskResultCodeID int NULL,
-    TaskResultDescription nvarchar(200) NULL,
-    CheckState nvarchar(10) NULL,
-    CurrentScore float NULL,
-    NodeScore float NULL,
-    ChecklistDate datetime NULL,
-    ChecklistTime nvarchar(8) NULL,
-    ChecklistComments nvarchar(max) NULL,
-    ChecklistUserID nvarchar(50) NULL,
-    TreeDepth int NOT NULL DEFAULT 0,
-    SortOrder int NOT NULL DEFAULT 0,
-    Checkable bit NOT NULL DEFAULT 1,
-    AllowNA bit NOT NULL DEFAULT 1,
-    HasChildren bit NOT NULL DEFAULT 0,
-    ChildrenRadio bit NOT NULL DEFAULT 0,
-    IsMultiAction bit NOT NULL DEFAULT 0,
-    IsActionNode bit NOT NULL DEFAULT 0,
-    Editable bit NOT NULL DEFAULT 0,
-    CollapseIfNA bit NOT NULL DEFAULT 0,
-    IndOfChildren bit NOT NULL DEFAULT 0,
-    AllowChildrenToMove bit NOT NULL DEFAULT 0,
-    PrintWithParent bit NOT NULL DEFAULT 0,
 CREATE TABLE MedicationRoutes (
     MedicationRouteID nvarchar(50) NOT NULL PRIMARY KEY,
     Description nvarchar(max) NULL,
@@ -4983,14 +4739,6 @@ CREATE TABLE Races (
     RaceName nvarchar(255) NULL
 )
 
-CREATE TABLE ReferenceSources (
-    ReferenceSourceID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
-    Description nvarchar(max) NULL,
-    ReferenceDescription nvarchar(max) NULL,
-    ReferenceLocation nvarchar(255) NULL
-)
-
 CREATE TABLE Religions (
     ReligionID nvarchar(100) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
@@ -5029,79 +4777,6 @@ CREATE TABLE Specialties (
     UpdatedOn datetime NULL
 )
 
-CREATE TABLE TaskReminderRules (
-    OrgID nvarchar(20) NOT NULL,
-    TaskReminderRuleID int NOT NULL,
-    RuleDescription nvarchar(200) NULL,
-    DisplayDescription nvarchar(200) NULL,
-    TaskCodeID nvarchar(50) NULL,
-    TaskCodeQualifierID nvarchar(50) NULL,
-    TriggerEventCodeID1 nvarchar(20) NULL,
-    TriggerEventCodeID2 nvarchar(20) NULL,
-    TriggerEventCodeID3 nvarchar(20) NULL,
-    TriggerEventCodeID4 nvarchar(20) NULL,
-    TriggerEventCodeID5 nvarchar(20) NULL,
-    GenOnlyOneReminder bit NOT NULL DEFAULT 0,
-    ReminderTargetQualifier nvarchar(50) NULL,
-    ReminderTargetDays int NULL,
-    RemindStaffTypeID nvarchar(20) NULL,
-    Active bit NOT NULL DEFAULT 1,
-    UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL,
-    PRIMARY KEY (OrgID, TaskReminderRuleID)
-)
-
-CREATE TABLE TaskReminderRuleParameters (
-    OrgID nvarchar(20) NOT NULL,
-    TaskReminderRuleParameterID int NOT NULL,
-    TaskReminderRuleID int NOT NULL,
-    EventNumber int NOT NULL,
-    SortOrder int NOT NULL DEFAULT 0,
-    MyField nvarchar(100) NULL,
-    MyOperator nvarchar(20) NULL,
-    Value1 nvarchar(200) NULL,
-    Value2 nvarchar(200) NULL,
-    UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL,
-    PRIMARY KEY (OrgID, TaskReminderRuleParameterID)
-)
-
-CREATE TABLE Reminders (
-    OrgID nvarchar(20) NOT NULL,
-    ReminderID int NOT NULL,
-    PatientID int NOT NULL,
-    AdmitID int NULL,
-    TaskCodeID nvarchar(50) NULL,
-    TaskCodeQualifierID nvarchar(50) NULL,
-    ReminderText nvarchar(200) NULL,
-    TargetDate datetime NULL,
-    ReminderTime nvarchar(8) NULL,
-    RemindHoursBefore int NULL,
-    RemindStaffTypeID nvarchar(20) NULL,
-    RemindUserID nvarchar(50) NULL,
-    DischargePlanningTask bit NOT NULL DEFAULT 0,
-    NotNeeded bit NOT NULL DEFAULT 0,
-    TriggerWarning bit NOT NULL DEFAULT 1,
-    GeneratingRule nvarchar(200) NULL,
-    GeneratingRuleID int NULL,
-    CompletedByID nvarchar(50) NULL,
-    CompletionDate datetime NULL,
-    CompletionTime nvarchar(8) NULL,
-    RelTableName nvarchar(100) NULL,
-    Comments nvarchar(max) NULL,
-    UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL,
-    PRIMARY KEY (OrgID, ReminderID)
-)
-
-CREATE TABLE EventFlowsheetCodes (
-    EventType nvarchar(20) NOT NULL PRIMARY KEY,
-    CodeDescription nvarchar(100) NULL,
-    AllowComments bit NOT NULL DEFAULT 0,
-    StoreComments nvarchar(100) NULL,
-    InactiveNotAllowed bit NOT NULL DEFAULT 0,
-    DeleteNotAllowed bit NOT NULL DEFAULT 0,
-    Active bit NOT NULL DEFAULT 1,
 CREATE TABLE StaffTypeSigningAuthorities (
     StaffTypeSigningAuthorityID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     OrgID nvarchar(50) NULL,
@@ -5140,16 +4815,14 @@ CREATE TABLE EventFlowsheetCodesDRAFT (
     InactiveNotAllowed bit NOT NULL DEFAULT 0,
     DeleteNotAllowed bit NOT NULL DEFAULT 0,
     Active bit NOT NULL DEFAULT 1,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
 CREATE TABLE ToxScreenCodes (
     ToxScreenCodeID nvarchar(50) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     Description nvarchar(max) NULL,
     Toxicology nvarchar(255) NULL
-)
-
-CREATE TABLE UserPreferences (
-    UserPreferenceID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    UserID nvarchar(50) NULL
 )
 
 CREATE TABLE UserReports (
@@ -5192,28 +4865,132 @@ GO
 
 -- Columns the code reads or writes on tables of the sections above (for the grid, tab and column description tables,
 -- the columns of the code's own CREATE TABLE statements in FlowsheetBuilder)
-ALTER TABLE GridColumnDefinitions ADD DefaultValue varchar(20) NULL, ActiveDateHistory varchar(2000) NULL, SampleValue varchar(100) NULL
-GO
-ALTER TABLE GridDefinitions ADD IDColumnName varchar(50) NULL, AllowDefaultColumnValues bit DEFAULT 0 NOT NULL, AllowPersonalColumnOrder bit DEFAULT 0 NOT NULL, CopyForwardStrategy int NULL, RevisionLimitStrategy int NULL, RequireCommentForRevision bit DEFAULT 0 NOT NULL, LastMovedToProductionBy varchar(15) NULL, LastMovedToProductionOn datetime NULL
-GO
-ALTER TABLE GridDefinitionsDRAFT ADD IDColumnName varchar(50) NULL, AllowDefaultColumnValues bit DEFAULT 0 NOT NULL, AllowPersonalColumnOrder bit DEFAULT 0 NOT NULL, CopyForwardStrategy int NULL, RevisionLimitStrategy int NULL, RequireCommentForRevision bit DEFAULT 0 NOT NULL, LastMovedToProductionBy varchar(15) NULL, LastMovedToProductionOn datetime NULL
-GO
-ALTER TABLE GridSplitDefinitions ADD Fixed bit DEFAULT 0 NOT NULL
-GO
-ALTER TABLE NNMColumnDescriptions ADD NursingFlowsheetCodeType varchar(30) NULL, UpdatedBy varchar(15) NULL, UpdatedOn datetime NULL, LOINC varchar(50) NULL, RelatedfrmLabsColumnName varchar(50) NULL, LabPanelResults varchar(1000) NULL, ReferenceRange varchar(200) NULL
-GO
-ALTER TABLE NNMColumnDescriptionsDRAFT ADD NursingFlowsheetCodeType varchar(30) NULL, UpdatedBy varchar(15) NULL, UpdatedOn datetime NULL, LOINC varchar(50) NULL, RelatedfrmLabsColumnName varchar(50) NULL, LabPanelResults varchar(1000) NULL, ReferenceRange varchar(200) NULL
-GO
-ALTER TABLE Hospitals ADD AddressLine1 nvarchar(255) NULL, AddressLine2 nvarchar(255) NULL, City nvarchar(255) NULL, ContactName nvarchar(255) NULL, DirectionsTo nvarchar(255) NULL, Fax nvarchar(255) NULL, LDContact nvarchar(255) NULL, LDDeptPhone nvarchar(255) NULL, NICUDeptPhone nvarchar(255) NULL, NeonatologyContact nvarchar(255) NULL, NursuryContact nvarchar(255) NULL, NursuryDeptPhone nvarchar(255) NULL, OurGroup bit NULL, PerinatologyContact nvarchar(255) NULL, PerinatologyDeptPhone nvarchar(255) NULL, Phone nvarchar(255) NULL, PostPartumContact nvarchar(255) NULL, PostPartumDeptPhone nvarchar(255) NULL, RegionServed nvarchar(255) NULL, StateCode nvarchar(255) NULL, StateHospitalCode nvarchar(255) NULL, UpdatedBy nvarchar(50) NULL, UpdatedOn datetime NULL, WebSite nvarchar(255) NULL, Zip4 nvarchar(255) NULL, Zip5 nvarchar(255) NULL
-GO
-ALTER TABLE Settings ADD UpdatedBy nvarchar(50) NULL, UpdatedOn datetime NULL
-GO
-ALTER TABLE Hospitals ADD CountyCode nvarchar(20) NULL
-GO
-ALTER TABLE InterfaceMaps ADD MessageType nvarchar(20) NULL
 GO
 -- The staff's full names the reports and flowsheets read
-ALTER TABLE MedicalStaff ADD FullNameLastFirstMiddle AS (((([lastname]+', ')+[firstname])+' ')+isnull([middlename],''))
 GO
-ALTER TABLE MedicalStaff ADD FullNameFirstMiddleLast AS (replace(((([firstname]+' ')+isnull([middlename],''))+' ')+[lastname],'  ',' '))
+-- Garvefen database schema, SQL Server dialect (plainest working form), with the seed a first start needs.
+-- Create a database from it on the SQL Server stand-in:
+--   mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe --data DIR --init Garvefen 002_Garvefen/src/Database/Schema.sql
+-- Tables come first for startup and login (NNMInterop, Logins, NNMConfig, LoadCache, FeatureLocks); each later
+-- job adds the tables it uses.
+
+GO
+
+-- Flowsheet grid definitions and column descriptions that LoadCache reads (empty here; the flowsheet jobs fill them).
+
+GO
+
+-- Seed
+
+-- Administrator with the Administrator role. Salt and PasswordHash stay empty until NNMEncryption.GeneratePasswordHash
+-- (not in the repository yet) can make them: the hash of Salt + password, as Logins.ValidPassword checks it.
+GO
+
+-- Every privilege of NNMPrivilegeCollection at full access for the Administrator role
+GO
+
+-- Settings the program reads (NNMConfig.DBValue / NNMConfigItem)
+GO
+
+-- Clinical data menu (as NNMUpdate.PopulateClinicalDataMenuItems writes it)
+GO
+
+-- Checklist tool (general tasks), reminders and their rules, event flowsheet types (issue 18).
+
+GO
+
+-- Garvefen database schema, SQL Server dialect (plainest working form), with the seed a first start needs.
+-- Create a database from it on the SQL Server stand-in:
+--   mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe --data DIR --init Garvefen 002_Garvefen/src/Database/Schema.sql
+-- Tables come first for startup and login (NNMInterop, Logins, NNMConfig, LoadCache, FeatureLocks); each later
+-- job adds the tables it uses.
+
+GO
+
+-- Flowsheet grid definitions and column descriptions that LoadCache reads (empty here; the flowsheet jobs fill them).
+
+GO
+
+-- Seed
+
+-- Administrator with the Administrator role. Salt and PasswordHash stay empty until NNMEncryption.GeneratePasswordHash
+-- (not in the repository yet) can make them: the hash of Salt + password, as Logins.ValidPassword checks it.
+GO
+
+-- Every privilege of NNMPrivilegeCollection at full access for the Administrator role
+GO
+
+-- Settings the program reads (NNMConfig.DBValue / NNMConfigItem)
+GO
+
+-- Clinical data menu (as NNMUpdate.PopulateClinicalDataMenuItems writes it)
+GO
+
+-- Garvefen database schema, SQL Server dialect (plainest working form), with the seed a first start needs.
+-- Create a database from it on the SQL Server stand-in:
+--   mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe --data DIR --init Garvefen 002_Garvefen/src/Database/Schema.sql
+-- Tables come first for startup and login (NNMInterop, Logins, NNMConfig, LoadCache, FeatureLocks); each later
+-- job adds the tables it uses.
+
+GO
+
+-- Flowsheet grid definitions and column descriptions that LoadCache reads (empty here; the flowsheet jobs fill them).
+
+GO
+
+-- HL7 interface: settings, a hospital's maps and map lines, translate tables (HL7ADO, Hospital, HL7Receiver)
+
+-- Seed
+
+-- Administrator with the Administrator role. Salt and PasswordHash stay empty until NNMEncryption.GeneratePasswordHash
+-- (not in the repository yet) can make them: the hash of Salt + password, as Logins.ValidPassword checks it.
+GO
+
+-- Every privilege of NNMPrivilegeCollection at full access for the Administrator role
+GO
+
+-- Settings the program reads (NNMConfig.DBValue / NNMConfigItem)
+GO
+
+-- Clinical data menu (as NNMUpdate.PopulateClinicalDataMenuItems writes it)
+GO
+
+-- ======================================================================================================
+-- Clinical tables (issues 5, 7, 16, 18), derived from the model classes, the code-list definitions
+-- (clsListBase) and the SQL the code sends. Key columns: identity where the code leaves the ID to the
+-- database, a plain int key where it sets the ID itself (CommitEntryWithManualID, SetManualIDCol).
+-- ======================================================================================================
+
+-- Patients and admissions: infants, admissions, discharges, department stays and locations, mothers, pregnancies, births
+
+-- Notes: patient notes and lines, note templates, outline topics (NoteLineCodes), comments, comment groups, text comment templates
+
+-- Reminders, their generation rules and patient education resources
+
+-- Checklist tasks
+
+-- Event flowsheets
+
+-- Nursing flowsheet: flowsheets, grid and tab definitions, vitals, IVs, intakes, outputs, O2 therapy, nursing codes, value ranges
+
+-- Data extracts
+
+-- Audit trail and logs
+
+-- Interfaces: ADT, birth, lab and monitor data, outbound documents and billing
+
+-- NeoData and dashboard
+
+-- Lists the code reads as views (List...): kept as plain tables with the columns the code reads
+
+-- Clinical entries: physical exam, consults, blood draws, labs, cultures, procedures, diagnoses, medications, allergies, immunizations, images, exams
+
+-- Code lists (frmNNMListCfg, the code-list editors and the clinical screens' pick lists)
+
+GO
+
+-- Columns the code reads or writes on tables of the sections above (for the grid, tab and column description tables,
+-- the columns of the code's own CREATE TABLE statements in FlowsheetBuilder)
+GO
+-- The staff's full names the reports and flowsheets read
 GO
