@@ -7,6 +7,11 @@ Namespace SQLExtensions
 Public Module modSQLExtensions
 
     <Runtime.CompilerServices.Extension()> _
+    Public Function DbBool(ByVal value As String) As Boolean
+        Return GenericADO.DbBool(value)
+    End Function
+
+    <Runtime.CompilerServices.Extension()> _
     Public Function SQLStr(ByVal value As String) As String
         Return GenericADO.SQLStr(value)
     End Function

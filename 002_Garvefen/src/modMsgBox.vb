@@ -9,6 +9,13 @@ Module modMsgBox
     End Function
 
     ''' <summary>
+    ''' Styles added together (vbExclamation + vbOKOnly) are an Integer.
+    ''' </summary>
+    Friend Function MsgBox(Prompt As String, Button As Integer, Title As String) As MsgBoxResult
+        Return Microsoft.VisualBasic.MsgBox(Prompt, CType(Button, MsgBoxStyle), Title)
+    End Function
+
+    ''' <summary>
     ''' Object arguments are passed through unchanged to the runtime MsgBox.
     ''' </summary>
     <Obsolete("This is obsolete.  Use the one with two parameters - message, title instead")>

@@ -1,5 +1,5 @@
 Public Module modStringFunctions
-  Public Function CCM(ByVal Str1 As String, ByVal Str2 As String, ByVal Str3 As String) As String
+  <Runtime.CompilerServices.Extension()> Public Function CCM(ByVal Str1 As String, ByVal Str2 As String, ByVal Str3 As String) As String
     ' The separator is added only when both parts are non-empty, so CCM("a", "b", ", ") gives "a,
     ' b" and CCM("", "b", ", ") gives "b".
     If Str1 <> "" And Str2 <> "" Then
@@ -9,7 +9,7 @@ Public Module modStringFunctions
     End If
   End Function
 
-  Public Function CC(ByVal Str1 As String, ByVal Str2 As String) As String
+  <Runtime.CompilerServices.Extension()> Public Function CC(ByVal Str1 As String, ByVal Str2 As String) As String
     ' Only the first part loses trailing spaces, so CC("a  ", "b") gives "a b".
     Str1 = Str1.TrimEnd
     If Str1 <> "" And Str2 <> "" Then

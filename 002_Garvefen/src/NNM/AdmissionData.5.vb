@@ -1,6 +1,5 @@
 Imports System.Data.SqlClient
 Imports Garvefen.NNM
-Imports Garvefen.GenericADO
 Imports Garvefen.ICLADO
 Imports Garvefen.ICLNNM
 Imports C1.Win.C1TrueDBGrid

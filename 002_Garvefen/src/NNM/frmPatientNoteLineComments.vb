@@ -1,7 +1,6 @@
 Imports C1.Win.C1TrueDBGrid
 Imports System.ComponentModel
 
-Imports Garvefen.GenericADO
 Imports Garvefen.ICLADO
 
 Namespace NNM
