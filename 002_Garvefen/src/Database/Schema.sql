@@ -264,6 +264,43 @@ CREATE TABLE NNMColumnDescriptionsDRAFT (
 )
 GO
 
+-- HL7 interface: settings, a hospital's maps and map lines, translate tables (HL7ADO, Hospital, HL7Receiver)
+CREATE TABLE InterfaceSettings (
+    optionField nvarchar(100) NOT NULL PRIMARY KEY,
+    optionValue nvarchar(max) NULL
+)
+
+CREATE TABLE InterfaceMaps (
+    InterfaceMapID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    TransmissionType int NOT NULL,
+    Direction int NOT NULL,
+    SegmentList nvarchar(255) NULL,
+    HospitalId nvarchar(50) NOT NULL,
+    Name nvarchar(100) NOT NULL,
+    HL7Version nvarchar(10) NULL,
+    TransmitterID nvarchar(50) NULL
+)
+
+CREATE TABLE InterfaceMapLines (
+    InterfaceMapLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    MapID int NOT NULL,
+    Segment nvarchar(10) NULL,
+    Field int NULL,
+    Component int NULL,
+    SubComponent int NULL,
+    Arguments nvarchar(max) NULL,
+    OutputFieldName nvarchar(100) NULL
+)
+
+CREATE TABLE InterfaceCodesTranslateTable (
+    InterfaceCodesTranslateTableID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    HospitalID nvarchar(50) NOT NULL,
+    MapID int NOT NULL,
+    ApplicationFieldName nvarchar(100) NOT NULL,
+    InputValue nvarchar(255) NULL,
+    OutputValue nvarchar(255) NULL
+)
+
 -- Seed
 INSERT INTO VersionMatrix (AppName, CurrRevision, NeoDataRequired, NNMRequired, HL7InterfaceRequired) VALUES ('NNM', 1626, 0, 0, 0)
 INSERT INTO VersionMatrix (AppName, CurrRevision, NeoDataRequired, NNMRequired, HL7InterfaceRequired) VALUES ('HL7Interface3', 5652, 0, 0, 0)
@@ -709,6 +746,61 @@ INSERT INTO ClinicalDataMenu (FormName, DisplayName, IsSpecial, AffectsReminders
 INSERT INTO ClinicalDataMenu (FormName, DisplayName, IsSpecial, AffectsReminders, AllClinicalDataSortOrder, LabsSortOrder, ExamsSortOrder, FlowsheetQuickLinksSortOrder, PatientCentralScreenButtonsSortOrder, AllowedOnAllClinicalData, AllowedOnLabs, AllowedOnExams, AllowedOnPatientCentralButtons, AllowedOnFlowsheetQuicklinks, RefreshPatientInfo) VALUES ('frmScoringSummaryFlowsheet', 'General Tasks', 1, 0, NULL, NULL, NULL, 5, NULL, 0, 0, 0, 0, 1, 0)
 GO
 
+-- Main window, logs and set-up (issue 17): the references menu, the System menu's logs, comments, user preferences.
+CREATE TABLE ReferenceSources (
+    ReferenceSourceID nvarchar(20) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(20) NULL,
+    ReferenceDescription nvarchar(100) NULL,
+    ReferenceLocation nvarchar(500) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE EventLog (
+    EventLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    EventDateTime datetime NULL,
+    UserID nvarchar(50) NULL,
+    [Type] nvarchar(20) NULL,
+    Description nvarchar(max) NULL
+)
+
+CREATE TABLE CriticalErrorLog (
+    CriticalErrorLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    UserID nvarchar(50) NULL,
+    ErrorDateTime datetime NULL,
+    ErrorMsg nvarchar(max) NULL
+)
+
+CREATE TABLE DatabaseUpdateHistory (
+    DatabaseUpdateHistoryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AppName nvarchar(50) NULL,
+    StartDateTime datetime NULL,
+    EndDateTime datetime NULL,
+    Workstation nvarchar(100) NULL,
+    StartVersion int NULL,
+    EndVersion int NULL,
+    NeoDataRequired int NULL,
+    HL7InterfaceRequired int NULL,
+    NNMRequired int NULL
+)
+
+CREATE TABLE NoteComments (
+    NoteCommentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CommentType nvarchar(50) NULL,
+    Comment nvarchar(max) NULL,
+    UserID nvarchar(50) NULL,
+    AllUsers bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE UserPreferences (
+    UserID nvarchar(50) NOT NULL PRIMARY KEY,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+GO
+
 -- Checklist tool (general tasks), reminders and their rules, event flowsheet types (issue 18).
 
 CREATE TABLE TaskCodes (
@@ -941,4 +1033,3804 @@ INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('RequireEDC', '
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('BandNumberLabel', 'Band Number', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('QuickAdmitFields', 'InfantGender;InfantFirstName;InfantLastName;DOB;InfantBirthWeight;GA;InfantMRN;UltimateDeliveryMethod;MotherFirstName;MotherLastName;AmDT;DeptID;AdmitDocID;AdmitWeight;AdmitWorkingWeight;Pedia;InfantReferredByAdmit', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('QuickAdmitFieldsDraft', 'InfantGender;InfantFirstName;InfantLastName;DOB;InfantBirthWeight;GA;InfantMRN;UltimateDeliveryMethod;MotherFirstName;MotherLastName;AmDT;DeptID;AdmitDocID;AdmitWeight;AdmitWorkingWeight;Pedia;InfantReferredByAdmit', 0)
+GO
+
+-- Nursing flowsheet (issue 16): the set-up tables FlowsheetBuilder.PopulateNewSetupTables fills (tabs, grids, splits,
+-- columns, column orders, column descriptions, value ranges, O2 delivery modes and their O2/RT fields, draft and
+-- production) and the Vitals 1 data table, with the columns FlowsheetBuilder gives them.
+ALTER TABLE GridDefinitions ADD IDColumnName nvarchar(50) NULL
+GO
+ALTER TABLE GridDefinitions ADD AllowDefaultColumnValues bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitions ADD AllowPersonalColumnOrder bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitions ADD CopyForwardStrategy int NULL
+GO
+ALTER TABLE GridDefinitions ADD RevisionLimitStrategy int NULL
+GO
+ALTER TABLE GridDefinitions ADD RequireCommentForRevision bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitions ADD LastMovedToProductionBy nvarchar(15) NULL
+GO
+ALTER TABLE GridDefinitions ADD LastMovedToProductionOn datetime NULL
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD IDColumnName nvarchar(50) NULL
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD AllowDefaultColumnValues bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD AllowPersonalColumnOrder bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD CopyForwardStrategy int NULL
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD RevisionLimitStrategy int NULL
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD RequireCommentForRevision bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD LastMovedToProductionBy nvarchar(15) NULL
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD LastMovedToProductionOn datetime NULL
+GO
+ALTER TABLE GridSplitDefinitions ADD Fixed bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridColumnDefinitions ADD DefaultValue nvarchar(20) NULL
+GO
+ALTER TABLE GridColumnDefinitions ADD ActiveDateHistory nvarchar(2000) NULL
+GO
+ALTER TABLE GridColumnDefinitions ADD SampleValue nvarchar(100) NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD NursingFlowsheetCodeType nvarchar(30) NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD UpdatedBy nvarchar(15) NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD UpdatedOn datetime NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD LOINC nvarchar(50) NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD RelatedfrmLabsColumnName nvarchar(50) NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD LabPanelResults nvarchar(1000) NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD ReferenceRange nvarchar(200) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD NursingFlowsheetCodeType nvarchar(30) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD UpdatedBy nvarchar(15) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD UpdatedOn datetime NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD LOINC nvarchar(50) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD RelatedfrmLabsColumnName nvarchar(50) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD LabPanelResults nvarchar(1000) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD ReferenceRange nvarchar(200) NULL
+GO
+
+CREATE TABLE TabDefinitions (
+    TabID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Caption nvarchar(50) NOT NULL,
+    TabTooltipText nvarchar(500) NULL,
+    PrimaryTable nvarchar(50) NULL,
+    SecondaryTable nvarchar(50) NULL,
+    ShowMostRecentTime bit NOT NULL DEFAULT 1,
+    SortOrder int NULL,
+    TabPrintCaption nvarchar(100) NULL,
+    IncludeOnPrint bit NOT NULL DEFAULT 1,
+    UserDefined bit NOT NULL DEFAULT 0,
+    SystemUse bit NOT NULL DEFAULT 0,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    LastMovedToProductionBy nvarchar(15) NULL,
+    LastMovedToProductionOn datetime NULL
+)
+
+CREATE TABLE TabDefinitionsDRAFT (
+    TabID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Caption nvarchar(50) NOT NULL,
+    TabTooltipText nvarchar(500) NULL,
+    PrimaryTable nvarchar(50) NULL,
+    SecondaryTable nvarchar(50) NULL,
+    ShowMostRecentTime bit NOT NULL DEFAULT 1,
+    SortOrder int NULL,
+    TabPrintCaption nvarchar(100) NULL,
+    IncludeOnPrint bit NOT NULL DEFAULT 1,
+    UserDefined bit NOT NULL DEFAULT 0,
+    SystemUse bit NOT NULL DEFAULT 0,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    LastMovedToProductionBy nvarchar(15) NULL,
+    LastMovedToProductionOn datetime NULL
+)
+
+CREATE TABLE GridSplitDefinitionsDRAFT (
+    SplitID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Caption nvarchar(50) NOT NULL,
+    SortOrder int NOT NULL,
+    Fixed bit NOT NULL DEFAULT 0,
+    GridID int NOT NULL,
+    GridTable nvarchar(50) NOT NULL,
+    ActiveDateHistory nvarchar(2000) NULL
+)
+
+CREATE TABLE GridColumnDefinitionsDRAFT (
+    GridColumnID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SplitIndex int NOT NULL,
+    GridID int NOT NULL,
+    SplitID int NOT NULL,
+    GridTable nvarchar(50) NOT NULL,
+    DBTableName nvarchar(50) NULL,
+    DBColumnName nvarchar(50) NOT NULL,
+    Caption nvarchar(50) NOT NULL,
+    SortOrder int NOT NULL,
+    UserConfigurable bit NOT NULL DEFAULT 1,
+    MinWidth int NOT NULL,
+    MaxWidth int NOT NULL,
+    Proportion int NOT NULL,
+    CopyForward bit NOT NULL DEFAULT 0,
+    DefaultValue nvarchar(20) NULL,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    SampleValue nvarchar(100) NULL
+)
+
+CREATE TABLE GridColumnOrders (
+    ColumnOrderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrderType int NULL,
+    ColOrder nvarchar(2000) NULL,
+    Modifier nvarchar(2000) NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    GridTable nvarchar(50) NULL
+)
+
+CREATE TABLE GridColumnOrdersDRAFT (
+    ColumnOrderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrderType int NULL,
+    ColOrder nvarchar(2000) NULL,
+    Modifier nvarchar(2000) NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    GridTable nvarchar(50) NULL
+)
+
+CREATE TABLE ValueRanges (
+    OrgID nvarchar(9) NOT NULL,
+    RangeTableName nvarchar(100) NOT NULL,
+    RangeColumnName nvarchar(100) NOT NULL,
+    WarningLowerLimit float NULL,
+    WarningUpperLimit float NULL,
+    CriticalLowerLimit float NULL,
+    CriticalUpperLimit float NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    AbsoluteLowerLimit float NULL,
+    AbsoluteUpperLimit float NULL,
+    PRIMARY KEY (OrgID, RangeTableName, RangeColumnName)
+)
+
+CREATE TABLE ValueRangesDRAFT (
+    OrgID nvarchar(9) NOT NULL,
+    RangeTableName nvarchar(100) NOT NULL,
+    RangeColumnName nvarchar(100) NOT NULL,
+    WarningLowerLimit float NULL,
+    WarningUpperLimit float NULL,
+    CriticalLowerLimit float NULL,
+    CriticalUpperLimit float NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    AbsoluteLowerLimit float NULL,
+    AbsoluteUpperLimit float NULL,
+    PRIMARY KEY (OrgID, RangeTableName, RangeColumnName)
+)
+
+CREATE TABLE O2DeliveryModes (
+    O2DeliveryModeID nvarchar(20) NOT NULL PRIMARY KEY,
+    Description nvarchar(100) NOT NULL,
+    Active bit NOT NULL DEFAULT 1,
+    SortSequence int NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    IsVent bit NOT NULL DEFAULT 0,
+    IsCPAP bit NOT NULL DEFAULT 0,
+    IsCannula bit NOT NULL DEFAULT 0,
+    IsHood bit NOT NULL DEFAULT 0,
+    ActiveDateHistory nvarchar(2000) NULL
+)
+
+CREATE TABLE O2DeliveryModesDRAFT (
+    O2DeliveryModeID nvarchar(20) NOT NULL PRIMARY KEY,
+    Description nvarchar(100) NOT NULL,
+    Active bit NOT NULL DEFAULT 1,
+    SortSequence int NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    IsVent bit NOT NULL DEFAULT 0,
+    IsCPAP bit NOT NULL DEFAULT 0,
+    IsCannula bit NOT NULL DEFAULT 0,
+    IsHood bit NOT NULL DEFAULT 0,
+    ActiveDateHistory nvarchar(2000) NULL
+)
+
+CREATE TABLE O2Relationships (
+    DeliveryMode nvarchar(20) NOT NULL,
+    ColumnName nvarchar(200) NOT NULL,
+    SortOrder int NOT NULL,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    PRIMARY KEY (DeliveryMode, ColumnName)
+)
+
+CREATE TABLE O2RelationshipsDRAFT (
+    DeliveryMode nvarchar(20) NOT NULL,
+    ColumnName nvarchar(200) NOT NULL,
+    SortOrder int NOT NULL,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    PRIMARY KEY (DeliveryMode, ColumnName)
+)
+
+CREATE TABLE RTRelationships (
+    DeliveryMode nvarchar(20) NOT NULL,
+    ColumnName nvarchar(200) NOT NULL,
+    SortOrder int NOT NULL,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    PRIMARY KEY (DeliveryMode, ColumnName)
+)
+
+CREATE TABLE RTRelationshipsDRAFT (
+    DeliveryMode nvarchar(20) NOT NULL,
+    ColumnName nvarchar(200) NOT NULL,
+    SortOrder int NOT NULL,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    PRIMARY KEY (DeliveryMode, ColumnName)
+)
+
+CREATE TABLE NursingFlowsheetCodeTypes (
+    TypeID nvarchar(30) NOT NULL PRIMARY KEY,
+    Description nvarchar(100) NULL,
+    UserMaintainable bit NOT NULL DEFAULT 1
+)
+
+CREATE TABLE NursingFlowsheetCodes (
+    NursingFlowsheetCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CodeType nvarchar(30) NOT NULL,
+    Code nvarchar(50) NULL,
+    CodeDescription nvarchar(200) NULL,
+    Active bit NOT NULL DEFAULT 1,
+    SortSequence int NULL
+)
+
+CREATE TABLE NrsVitals1 (
+    OrgID nvarchar(9) NOT NULL,
+    NrsVitals1ID float NOT NULL,
+    PatientID bigint NOT NULL,
+    AdmitID float NULL,
+    DataDate datetime NULL,
+    DataTime nvarchar(11) NULL,
+    Revision int NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    LongComments nvarchar(2000) NULL,
+    EntityID float NULL,
+    EntityDateTime datetime NULL,
+    MonitorAudit nvarchar(max) NULL,
+    EventFlowsheetID float NULL,
+    IDVerified bit NOT NULL DEFAULT 0,
+    TempPTUnspecified float NULL,
+    TempPTAxillary float NULL,
+    TempISC float NULL,
+    SetTempISC float NULL,
+    TempOfEnv float NULL,
+    TempEnvID nvarchar(500) NULL,
+    InternalTempEnvID nvarchar(500) NULL,
+    HeartRate float NULL,
+    Respirations float NULL,
+    BPText nvarchar(500) NULL,
+    PainScore float NULL,
+    SedationScore float NULL,
+    ComfortText nvarchar(500) NULL,
+    InternalComfortText nvarchar(500) NULL,
+    TempCoolingSet float NULL,
+    TempPtEsophagus float NULL,
+    TempPtScalp float NULL,
+    TempPtRectal float NULL,
+    PRIMARY KEY (OrgID, NrsVitals1ID)
+)
+GO
+
+-- ======================================================================================================
+-- Clinical tables (issues 5, 7, 16, 18), derived from the model classes, the code-list definitions
+-- (clsListBase) and the SQL the code sends. Key columns: identity where the code leaves the ID to the
+-- database, a plain int key where it sets the ID itself (CommitEntryWithManualID, SetManualIDCol).
+-- ======================================================================================================
+
+-- Patients and admissions: infants, admissions, discharges, department stays and locations, mothers, pregnancies, births
+CREATE TABLE AdmissionDataForDate (
+    AdmissionDataForDateID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DoctorIDPrimary nvarchar(50) NULL,
+    Residentid nvarchar(50) NULL
+)
+
+CREATE TABLE AdmitData (
+    AdmitDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    orgid nvarchar(50) NULL,
+    PatientID int NULL,
+    AdmitDate datetime NULL,
+    AdmitTime varchar(11) NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    GeneralComments nvarchar(max) NULL
+)
+
+CREATE TABLE DemographicDataVerifications (
+    VerifiedBy nvarchar(50) NOT NULL,
+    VerifiedOn datetime NOT NULL,
+    OrgID nvarchar(20) NOT NULL,
+    PatientID int NOT NULL,
+    PRIMARY KEY (OrgID, PatientID, VerifiedOn)
+)
+
+CREATE TABLE DischargeInformation (
+    DischargeInformationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    AdoptionInfoPublishPermitted bit NOT NULL DEFAULT 0,
+    AdoptionType nvarchar(255) NULL,
+    AdoptiveMotherName nvarchar(255) NULL,
+    AdoptiveMotherPhone nvarchar(255) NULL,
+    AltContactAddr1 nvarchar(255) NULL,
+    AltContactAddr2 nvarchar(255) NULL,
+    AltContactCity nvarchar(255) NULL,
+    AltContactName nvarchar(255) NULL,
+    AltContactPhone nvarchar(255) NULL,
+    AltContactRelationshipID nvarchar(50) NULL,
+    AltContactState nvarchar(255) NULL,
+    AltContactZip4 nvarchar(255) NULL,
+    AltContactZip5 nvarchar(255) NULL,
+    BottleFeed bit NOT NULL DEFAULT 0,
+    BreastFeed bit NOT NULL DEFAULT 0,
+    DischargeFormula nvarchar(255) NULL,
+    EstimatedDischargeDate datetime NULL,
+    FamilyInformedOfLHN bit NOT NULL DEFAULT 0,
+    FormulaAmount float NULL,
+    FormulaFrequency nvarchar(255) NULL,
+    LHNAgencyID nvarchar(50) NULL,
+    NurseIDforRNcontact nvarchar(50) NULL,
+    PlacedForAdoption bit NOT NULL DEFAULT 0,
+    TreatmentPlan nvarchar(255) NULL,
+    TubeFeed bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE DischargePlanMinutes (
+    DischargePlanMinuteID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    orgid nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL
+)
+
+CREATE TABLE Fetuses (
+    FetusID int NOT NULL PRIMARY KEY,
+    MembraneRuptureDate datetime NULL,
+    MembraneRuptureTime varchar(11) NULL
+)
+
+CREATE TABLE InfantAdmitResuscitations (
+    InfantAdmitResuscitationID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    InfantAdmitResuscitationCodeID nvarchar(50) NULL
+)
+
+CREATE TABLE InfantAdmits (
+    AdmitID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    AccountNumber nvarchar(50) NULL,
+    AdmitDate datetime NULL,
+    AdmitTime varchar(11) NULL,
+    AdmitTypeID nvarchar(50) NULL,
+    BandNumber nvarchar(255) NULL,
+    Comments nvarchar(max) NULL,
+    CompletedByID nvarchar(50) NULL,
+    CompletionDate datetime NULL,
+    CompletionTime varchar(11) NULL,
+    DoctorIDAdmit nvarchar(50) NULL,
+    DoctorIDPediatrician nvarchar(50) NULL,
+    DoctorIDPrimary nvarchar(50) NULL,
+    HospitalIDTransferedFrom nvarchar(50) NULL,
+    ReferredBy nvarchar(50) NULL,
+    RelTableName nvarchar(255) NULL,
+    ReminderIDFullfilled int NULL,
+    ResidentID nvarchar(50) NULL,
+    Weight float NULL,
+    WorkingWeight float NULL
+)
+
+CREATE TABLE InfantDepartmentStays (
+    InfantDepartmentStayID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DateEnded datetime NULL,
+    DateStarted datetime NULL,
+    DepartmentID nvarchar(50) NULL,
+    TimeEnded varchar(11) NULL,
+    TimeStarted varchar(11) NULL
+)
+
+CREATE TABLE InfantDischarges (
+    InfantDischargeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    AgencyContactName nvarchar(255) NULL,
+    AgencyContactPhone nvarchar(255) NULL,
+    CauseOfDeath nvarchar(255) NULL,
+    DischargeDate datetime NULL,
+    DischargeDispositionCodeID nvarchar(50) NULL,
+    DischargedToDeptID nvarchar(50) NULL,
+    DischargeTime varchar(11) NULL,
+    DoctorIDDischarge nvarchar(50) NULL,
+    HospitalIDTransferedTo nvarchar(50) NULL,
+    TransLTcareProviderID nvarchar(50) NULL,
+    TransOtherAgencyID nvarchar(50) NULL
+)
+
+CREATE TABLE InfantLiveBirths (
+    InfantLiveBirthID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    AbdominalGirth float NULL,
+    ApgarScore10Min int NULL,
+    ApgarScore1Min int NULL,
+    ApgarScore5Min int NULL,
+    BandNumber nvarchar(255) NULL,
+    BandNumberLabel nvarchar(255) NULL,
+    BasisOfGestationalAge nvarchar(255) NULL,
+    Birthdate datetime NULL,
+    BirthOrder int NULL,
+    BirthTime varchar(11) NULL,
+    BirthWeight float NULL,
+    ChestGirth float NULL,
+    CordVesselsCount float NULL,
+    GestationalAgeDaysAdd int NULL,
+    GestationalAgeWeeks int NULL,
+    HeadCirc float NULL,
+    HospitalID nvarchar(50) NULL,
+    Length float NULL,
+    MotherAdmitID int NULL,
+    MotherTransportedFromHospitalID nvarchar(50) NULL,
+    OutOfTotalBirths int NULL,
+    ParentsRequestedSSN nvarchar(255) NULL,
+    PregnancyID int NULL,
+    SizeVSGestationalAge nvarchar(255) NULL,
+    UltimateDeliveryMethod nvarchar(255) NULL
+)
+
+CREATE TABLE InfantRaces (
+    InfantRaceID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    InfantRaceCodeID nvarchar(50) NULL
+)
+
+CREATE TABLE InfantReferrals (
+    InfantReferralID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    ApptDate datetime NULL,
+    ApptKept nvarchar(255) NULL,
+    ApptMade bit NOT NULL DEFAULT 0,
+    ApptTime varchar(11) NULL,
+    DoctorID nvarchar(50) NULL,
+    LongTermProviderID nvarchar(50) NULL,
+    ReferenceID int NULL,
+    ReferralOrder nvarchar(255) NULL,
+    ReferralType nvarchar(255) NULL,
+    ReminderIDFullfilled int NULL,
+    SupportServiceID nvarchar(50) NULL,
+    TimeDuration datetime NULL,
+    TimeUnits nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE Infants (
+    PatientID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    AlsoKnownAs nvarchar(255) NULL,
+    AlternateID nvarchar(50) NULL,
+    AlternateIDLabel nvarchar(255) NULL,
+    APORSPrinted datetime NULL,
+    assignednurseid nvarchar(50) NULL,
+    BloodRh nvarchar(255) NULL,
+    BloodType nvarchar(255) NULL,
+    DataReviewSuccessfull datetime NULL,
+    EligibleForAPORS bit NOT NULL DEFAULT 0,
+    EligibleForISQC bit NOT NULL DEFAULT 0,
+    EthnicID nvarchar(50) NULL,
+    fatheremail nvarchar(255) NULL,
+    FatherFirstName nvarchar(255) NULL,
+    fatherhomephone nvarchar(255) NULL,
+    FatherLastName nvarchar(255) NULL,
+    FetusID int NULL,
+    FirstName nvarchar(255) NULL,
+    Gender nvarchar(255) NULL,
+    GenderCodeID nvarchar(50) NULL,
+    InfantClassUpdatedBy nvarchar(50) NULL,
+    InfantClassUpdatedOn datetime NULL,
+    InfantLanguageID nvarchar(50) NULL,
+    InsPlanIDPrimary nvarchar(50) NULL,
+    InsPlanIDSecondary nvarchar(50) NULL,
+    ISQCPrinted datetime NULL,
+    LastName nvarchar(255) NULL,
+    MedicalRecordNumber nvarchar(50) NULL,
+    MiddleName nvarchar(255) NULL,
+    MotherID int NULL,
+    nationalityid int NULL,
+    NoAllergies bit NOT NULL DEFAULT 0,
+    NoMeds bit NOT NULL DEFAULT 0,
+    NoProblems bit NOT NULL DEFAULT 0,
+    O2MaxValueAnalysisDone bit NOT NULL DEFAULT 0,
+    PregnancyID int NULL,
+    raceid nvarchar(50) NULL,
+    ReferredBy nvarchar(50) NULL,
+    ShowMonitorsInterface bit NOT NULL DEFAULT 0,
+    SSN nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE InfMaternalComps (
+    InfMaternalCompID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    MaternalComplicationsID nvarchar(50) NULL,
+    MotherID int NULL,
+    PregnancyID int NULL
+)
+
+CREATE TABLE InfMaternalMeds (
+    InfMaternalMedID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    MaternalMedicationID nvarchar(50) NULL,
+    MotherID int NULL,
+    pregnancyid int NULL
+)
+
+CREATE TABLE InfMaternalRisks (
+    InfMaternalRiskID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    MaternalRiskFactorsID nvarchar(50) NULL,
+    MotherID int NULL,
+    PregnancyID int NULL
+)
+
+CREATE TABLE InfMaternalScreens (
+    InfMaternalScreenID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    MaternalScreensID nvarchar(50) NULL,
+    MotherID int NULL,
+    PregnancyID int NULL,
+    ResultID nvarchar(50) NULL
+)
+
+CREATE TABLE InterfaceIDReservation (
+    InterfaceID int NOT NULL PRIMARY KEY
+)
+
+CREATE TABLE LocationsHistory (
+    LocationsHistoryID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    CurrentLocation1ID nvarchar(50) NULL,
+    CurrentLocation2ID nvarchar(50) NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    Location1Label nvarchar(255) NULL,
+    Location2Label nvarchar(255) NULL
+)
+
+CREATE TABLE Mothers (
+    MotherID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    Active bit NOT NULL DEFAULT 1,
+    BloodRH nvarchar(255) NULL,
+    BloodType nvarchar(255) NULL,
+    CurrentFirstName nvarchar(255) NULL,
+    CurrentLastName nvarchar(255) NULL,
+    CurrentMiddleName nvarchar(255) NULL,
+    DateOfBirth datetime NULL,
+    MaidenLastName nvarchar(255) NULL,
+    MedicalRecordNumber nvarchar(50) NULL,
+    Mother nvarchar(255) NULL,
+    NumberUDF1 nvarchar(255) NULL,
+    NumberUDF2 nvarchar(255) NULL,
+    NumberUDF3 nvarchar(255) NULL,
+    NumberUDF4 nvarchar(255) NULL,
+    SSN nvarchar(255) NULL
+)
+
+CREATE TABLE PatientDataForDate (
+    PatientDataForDateID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL
+)
+
+CREATE TABLE Pregnancies (
+    PregnancyID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    Abortions int NULL,
+    Active bit NOT NULL DEFAULT 1,
+    AssignedEDC datetime NULL,
+    AssignedEDCBasedOn datetime NULL,
+    AssistedFertilization bit NOT NULL DEFAULT 0,
+    AutologousDonor bit NOT NULL DEFAULT 0,
+    CareByCertifiedNurse bit NOT NULL DEFAULT 0,
+    CareByFamilyPractice bit NOT NULL DEFAULT 0,
+    CareByLayMidwife bit NOT NULL DEFAULT 0,
+    DoctorIDPrimaryOB nvarchar(50) NULL,
+    fatheralsoknownas nvarchar(255) NULL,
+    FatherFirstName nvarchar(255) NULL,
+    FatherLastName nvarchar(255) NULL,
+    fathermiddlename nvarchar(255) NULL,
+    FeedingPrefCode nvarchar(255) NULL,
+    FirstBreastPumpDate datetime NULL,
+    FirstBreastPumpTime varchar(11) NULL,
+    FullTerms int NULL,
+    HistoryOfLostCustody bit NOT NULL DEFAULT 0,
+    InterestedInVBAC bit NOT NULL DEFAULT 0,
+    InternalFeedingPrefCode nvarchar(255) NULL,
+    LastMenstrualPeriodDate datetime NULL,
+    LivingChildren int NULL,
+    MotherAlsoKnownAs nvarchar(255) NULL,
+    MotherFirstName nvarchar(255) NULL,
+    MotherID int NULL,
+    MotherLastName nvarchar(255) NULL,
+    MotherMiddleName nvarchar(255) NULL,
+    PlannedPlaceForAdoption bit NOT NULL DEFAULT 0,
+    Pregnancies int NULL,
+    PregnancyNumHere bit NOT NULL DEFAULT 0,
+    Prematures int NULL,
+    PrenatalCare bit NOT NULL DEFAULT 0,
+    PrevPlacedForAdoption bit NOT NULL DEFAULT 0,
+    PriorCsection bit NOT NULL DEFAULT 0,
+    PriorHospitalizations bit NOT NULL DEFAULT 0,
+    ReferredToNeonatolgistBy nvarchar(50) NULL,
+    ReleasedForReporting bit NOT NULL DEFAULT 0,
+    TubalLigationDate datetime NULL,
+    VBACPriorAttempt bit NOT NULL DEFAULT 0
+)
+
+CREATE TABLE PregnancyComments (
+    PregnancyCommentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    orgID nvarchar(50) NULL,
+    comments nvarchar(max) NULL,
+    MotherID int NULL,
+    PregnancyID int NULL
+)
+
+CREATE TABLE PregnancyDeliveryStatistics (
+    PregnancyDeliveryStatisticID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DeliveredHere bit NOT NULL DEFAULT 0,
+    doctorgroupiddelivering nvarchar(255) NULL,
+    DoctorIDDelivering nvarchar(50) NULL,
+    laborcompletetime datetime NULL,
+    LaborOnsetDate datetime NULL,
+    LaborOnsetTime varchar(11) NULL,
+    MotherAge int NULL,
+    PregnancyID int NULL,
+    TriedVBAC bit NOT NULL DEFAULT 0,
+    UltimateDeliveryMethod nvarchar(255) NULL
+)
+
+CREATE TABLE PregnancyMotherDemog (
+    PregnancyMotherDemogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    InsPlanIDPrimary nvarchar(50) NULL,
+    InsPlanIDSecondary nvarchar(50) NULL,
+    motheraddrapptnumber nvarchar(255) NULL,
+    motheraddrcity nvarchar(255) NULL,
+    MotherAddrCounty nvarchar(255) NULL,
+    motheraddrdir1 nvarchar(255) NULL,
+    motheraddrdir2 nvarchar(255) NULL,
+    MotherAddressCountryID nvarchar(50) NULL,
+    motheraddrnumber nvarchar(255) NULL,
+    MotherAddrState nvarchar(255) NULL,
+    motheraddrstreet nvarchar(255) NULL,
+    motheraddrzipcode4 nvarchar(255) NULL,
+    motheraddrzipcode5 nvarchar(255) NULL,
+    motheralternatephone nvarchar(255) NULL,
+    motheremail nvarchar(255) NULL,
+    motheremployer nvarchar(255) NULL,
+    motherfax nvarchar(255) NULL,
+    motherhosproomphone nvarchar(255) NULL,
+    MotherIndustryID nvarchar(50) NULL,
+    MotherMaritalStatusID nvarchar(50) NULL,
+    MotherOccupationID nvarchar(50) NULL,
+    motherphone nvarchar(255) NULL,
+    MotherPrimaryLanguageID nvarchar(50) NULL,
+    MotherReligionID nvarchar(50) NULL,
+    MotherSecondLanguageID nvarchar(50) NULL,
+    motherwebsite nvarchar(255) NULL,
+    MotherYearsOfEducation int NULL,
+    PregnancyID int NULL
+)
+
+CREATE TABLE ReservedIDs (
+    ReservedIDID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    nnmID int NULL,
+    nnmTableName nvarchar(255) NULL
+)
+
+-- Notes: patient notes and lines, note templates, outline topics (NoteLineCodes), comments, comment groups, text comment templates
+CREATE TABLE ConsultComments (
+    ConsultCommentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Comments nvarchar(max) NULL,
+    ConsultType nvarchar(255) NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    Image nvarchar(255) NULL,
+    PerformedBy nvarchar(50) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE GeneralComments (
+    GeneralCommentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    CommentsByStaffID nvarchar(50) NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL
+)
+
+CREATE TABLE NoteCommentGroupDetails (
+    NoteCommentGroupDetailID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CommentID int NULL,
+    CommentSortOrder nvarchar(255) NULL,
+    NoteCommentGroupID int NULL
+)
+
+CREATE TABLE NoteCommentGroups (
+    NoteCommentGroupID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AllUsers bit NOT NULL DEFAULT 0,
+    Description nvarchar(max) NULL,
+    OutlineTopicID nvarchar(50) NULL,
+    UserID nvarchar(50) NULL
+)
+
+CREATE TABLE NoteLineCodes (
+    NoteLineCodeid nvarchar(50) NOT NULL PRIMARY KEY,
+    ClinicalDataRetrieved bit NOT NULL DEFAULT 0,
+    GeneralTaskDataRetrieved bit NOT NULL DEFAULT 0,
+    HelpDescription nvarchar(max) NULL,
+    NoteLineDescription nvarchar(max) NULL,
+    Sortseq int NULL
+)
+
+CREATE TABLE NoteMiscLines (
+    NoteMiscLineID nvarchar(50) NOT NULL PRIMARY KEY,
+    LineText nvarchar(max) NULL,
+    NoteMiscLineType nvarchar(255) NULL,
+    UserID nvarchar(50) NULL
+)
+
+CREATE TABLE NoteTemplateHeaders (
+    NoteTemplateHeaderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AllUsers bit NOT NULL DEFAULT 0,
+    TemplateDescription nvarchar(max) NULL,
+    TemplateID int NULL,
+    UserID nvarchar(50) NULL
+)
+
+CREATE TABLE NoteTemplateLineComments (
+    NoteTemplateLineCommentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    orgid nvarchar(50) NULL,
+    TemplateID int NULL,
+    TemplateLineID int NULL
+)
+
+CREATE TABLE NoteTemplateLines (
+    NoteTemplateLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    NoteLineCodeID nvarchar(50) NULL,
+    ProblemNumber int NULL,
+    TemplateID int NULL,
+    TemplateLineID int NULL
+)
+
+CREATE TABLE NoteTypes (
+    NoteTypeID nvarchar(9) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    NoteTypeDescription nvarchar(30) NULL,
+    SortOrder int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE OutlineTopicJobCategories (
+    OutlineTopicJobCategoryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    NoteLineCodeID nvarchar(50) NULL,
+    StaffTypeID nvarchar(50) NULL,
+    TopicAuthorized bit NOT NULL DEFAULT 0
+)
+
+CREATE TABLE PatientNoteLineComments (
+    PatientNoteLineCommentID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    CommentNumber nvarchar(255) NULL,
+    dischargecomment bit NOT NULL DEFAULT 0,
+    PatientNoteComment nvarchar(max) NULL,
+    PatientNoteID int NULL,
+    PatientNoteLineID int NULL,
+    PlanFlag bit NOT NULL DEFAULT 0,
+    PlanSectionCommentNumber nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE PatientNoteLines (
+    PatientNoteLineID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    NoteLineCodeID nvarchar(50) NULL,
+    PatientNoteID int NULL,
+    ProblemNumber int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE PatientNotes (
+    PatientNoteID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    AccountNum nvarchar(50) NULL,
+    AlternateID nvarchar(50) NULL,
+    CreatedByUserID nvarchar(50) NULL,
+    CreatedForUserID nvarchar(50) NULL,
+    CreationDate datetime NULL,
+    CreationDateTime datetime NULL,
+    CreationTime varchar(11) NULL,
+    CurrAttendingFirstName nvarchar(255) NULL,
+    CurrAttendingLastName nvarchar(255) NULL,
+    DailyID int NULL,
+    EditNowByID nvarchar(50) NULL,
+    EditStartedOn datetime NULL,
+    FirstName nvarchar(255) NULL,
+    InterfaceID int NULL,
+    InterfaceNoteID int NULL,
+    LastName nvarchar(255) NULL,
+    LastTransmittedDateTime datetime NULL,
+    MDMInterfaceState int NULL,
+    MedRecId nvarchar(50) NULL,
+    MedRecNum nvarchar(50) NULL,
+    MessageControlID nvarchar(50) NULL,
+    MiddleName nvarchar(255) NULL,
+    NoteDate datetime NULL,
+    NoteDateTime datetime NULL,
+    NoteStatus int NULL,
+    NoteTime varchar(11) NULL,
+    NoteType nvarchar(255) NULL,
+    NoteTypeID nvarchar(50) NULL,
+    PatientFirstName nvarchar(255) NULL,
+    PatientLastName nvarchar(255) NULL,
+    PrimAttendingFirstName nvarchar(255) NULL,
+    PrimAttendingLastName nvarchar(255) NULL,
+    PrintDailyAttending bit NOT NULL DEFAULT 0,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    SignedByUserID nvarchar(50) NULL,
+    SignedDate datetime NULL,
+    SignedTime varchar(11) NULL,
+    TransmitErrorMessage nvarchar(max) NULL,
+    VoidOn datetime NULL,
+    VoidReason nvarchar(255) NULL,
+    VoidUserID nvarchar(50) NULL
+)
+
+CREATE TABLE ProcedureComments (
+    ProcedureCommentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    Comment nvarchar(max) NULL,
+    CommentsByStaffID nvarchar(50) NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    InfantProcedureID int NULL
+)
+
+CREATE TABLE ProcedureText (
+    ProcedureTextID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    ProcedureCodeID nvarchar(50) NULL,
+    ProcedureText nvarchar(max) NULL,
+    UserID nvarchar(50) NULL
+)
+
+CREATE TABLE ProgressNoteLines (
+    ProgressNoteLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CreatedByUserID nvarchar(50) NULL
+)
+
+CREATE TABLE TextCommentTemplates (
+    TextCommentTemplatesID int NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
+    TextBlock nvarchar(max) NULL,
+    UserID nvarchar(50) NULL
+)
+
+-- Reminders, their generation rules and patient education resources
+CREATE TABLE PatientResourceParmRules (
+    PatientResourceParmRuleID nvarchar(50) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    IsCustomField bit NOT NULL DEFAULT 0,
+    Operator nvarchar(255) NULL,
+    PatientResourceRuleID int NULL,
+    Value1 nvarchar(255) NULL,
+    Value2 float NULL
+)
+
+CREATE TABLE PatientResources (
+    PatientResourceID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    FilePath nvarchar(255) NULL,
+    PatientResourceRuleID int NULL,
+    ResourceDescription nvarchar(max) NULL,
+    ResourceFilePath nvarchar(255) NULL
+)
+
+-- Event flowsheets
+CREATE TABLE EventFlowsheetReportRecords (
+    EventFlowsheetReportRecordID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    CreatedByUserID nvarchar(50) NULL
+)
+
+CREATE TABLE EventFlowsheets (
+    EventFlowsheetID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgId nvarchar(50) NULL,
+    PatientID int NULL,
+    EventType nvarchar(255) NULL,
+    LinkedID nvarchar(50) NULL,
+    StartDate datetime NULL,
+    StartTime varchar(11) NULL
+)
+
+-- Nursing flowsheet: flowsheets, grid and tab definitions, vitals, IVs, intakes, outputs, O2 therapy, nursing codes, value ranges
+CREATE TABLE CodeClassifications (
+    CodeClassificationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CodeClassifierID nvarchar(50) NULL,
+    CodeType nvarchar(255) NULL,
+    CodeValue nvarchar(255) NULL
+)
+
+CREATE TABLE CodeClassifiers (
+    CodeClassifierID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(max) NULL,
+    ExtractNoForVON nvarchar(255) NULL,
+    Formulas bit NOT NULL DEFAULT 0,
+    InfantAdmitResuscitations bit NOT NULL DEFAULT 0,
+    Infants bit NOT NULL DEFAULT 0,
+    MaternalComplications bit NOT NULL DEFAULT 0,
+    MaternalMedications bit NOT NULL DEFAULT 0,
+    MedicationCodes bit NOT NULL DEFAULT 0,
+    medicationroutes bit NOT NULL DEFAULT 0,
+    ProblemCodes bit NOT NULL DEFAULT 0,
+    ProcedureCodes bit NOT NULL DEFAULT 0,
+    SystemUse bit NOT NULL DEFAULT 0
+)
+
+CREATE TABLE FeedingMethods (
+    FeedingMethodID nvarchar(50) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
+    Intakes nvarchar(255) NULL,
+    Type int NULL
+)
+
+CREATE TABLE FlowsheetReportRecords (
+    OrgID varchar(9) NOT NULL,
+    PatientID bigint NOT NULL,
+    FlowsheetStartDateTime datetime NOT NULL,
+    GeneratedByUserID varchar(15) NOT NULL,
+    SortOrder int NOT NULL,
+    GeneratedDateTime datetime NOT NULL,
+    EntryType varchar(50) NULL,
+    EntityID float NOT NULL,
+    EntryByUserID varchar(15) NULL,
+    EntryByUserName varchar(100) NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    Revision int NULL,
+    LineLevel int NOT NULL,
+    EntityDateTime datetime NULL,
+    DataText varchar(5000) NULL,
+    CommentText varchar(2500) NULL,
+    Revised bit NULL,
+    DataText2 varchar(2500) NULL,
+    PRIMARY KEY (OrgID, PatientID, FlowsheetStartDateTime, GeneratedByUserID, SortOrder)
+)
+
+CREATE TABLE FlowsheetReportRecordsFluidTotals (
+    OrgID varchar(9) NOT NULL,
+    PatientID bigint NOT NULL,
+    FlowsheetStartDateTime datetime NOT NULL,
+    GeneratedByUserID varchar(15) NOT NULL,
+    SortOrder int NOT NULL,
+    GeneratedDateTime datetime NOT NULL,
+    DataText varchar(5000) NULL,
+    SectionNum int NULL,
+    PRIMARY KEY (OrgID, PatientID, FlowsheetStartDateTime, GeneratedByUserID, SortOrder)
+)
+
+CREATE TABLE FlowsheetReportRecordsIntakes (
+    OrgID varchar(9) NOT NULL,
+    PatientID bigint NOT NULL,
+    FlowsheetStartDateTime datetime NOT NULL,
+    GeneratedByUserID varchar(15) NOT NULL,
+    SortOrder int NOT NULL,
+    GeneratedDateTime datetime NOT NULL,
+    EntryType varchar(50) NULL,
+    EntityID float NOT NULL,
+    EntryByUserID varchar(15) NULL,
+    EntryByUserName varchar(100) NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    Revision int NULL,
+    LineLevel int NOT NULL,
+    EntityDateTime datetime NULL,
+    DataText varchar(5000) NULL,
+    CommentText varchar(2500) NULL,
+    Revised bit NULL,
+    TextLine2 varchar(500) NULL,
+    PRIMARY KEY (OrgID, PatientID, FlowsheetStartDateTime, GeneratedByUserID, SortOrder)
+)
+
+CREATE TABLE FlowsheetReportRecordsIVs (
+    OrgID varchar(9) NOT NULL,
+    PatientID bigint NOT NULL,
+    FlowsheetStartDateTime datetime NOT NULL,
+    GeneratedByUserID varchar(15) NOT NULL,
+    SortOrder int NOT NULL,
+    GeneratedDateTime datetime NOT NULL,
+    EntryType varchar(50) NULL,
+    EntryByUserID varchar(15) NULL,
+    EntryByUserName varchar(100) NULL,
+    IVIDUserAssigned varchar(9) NULL,
+    StartDate datetime NULL,
+    StartTime varchar(11) NULL,
+    Revision int NULL,
+    LineLevel int NOT NULL,
+    EntityDateTime datetime NULL,
+    EntityIVIDUserAssigned varchar(9) NULL,
+    DataText varchar(5000) NULL,
+    CommentText varchar(2500) NULL,
+    Revised bit NULL,
+    NrsIVsID float NULL,
+    EntrEntityID float NULL,
+    EntrEntryByUserName varchar(100) NULL,
+    EntrDataDate datetime NULL,
+    EntrDataTime varchar(11) NULL,
+    EntrRevision int NULL,
+    EntrLineLevel int NULL,
+    EntrEntityDateTime datetime NULL,
+    EntrDataText varchar(500) NULL,
+    EntrCommentText varchar(500) NULL,
+    EntrRevised bit NULL,
+    EntrNrsIVEntriesID float NULL,
+    PRIMARY KEY (OrgID, PatientID, FlowsheetStartDateTime, GeneratedByUserID, SortOrder)
+)
+
+CREATE TABLE FlowsheetReportRecordsNursingCares (
+    OrgID varchar(9) NOT NULL,
+    PatientID bigint NOT NULL,
+    FlowsheetStartDateTime datetime NOT NULL,
+    GeneratedByUserID varchar(15) NOT NULL,
+    SortOrder int NOT NULL,
+    GeneratedDateTime datetime NOT NULL,
+    EntryType varchar(50) NULL,
+    EntityID float NOT NULL,
+    EntryByUserID varchar(15) NULL,
+    EntryByUserName varchar(100) NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    Revision int NULL,
+    LineLevel int NOT NULL,
+    EntityDateTime datetime NULL,
+    DataText varchar(5000) NULL,
+    CommentText varchar(2500) NULL,
+    Revised bit NULL,
+    NrsNursingCaresID float NULL,
+    WndEntityID float NULL,
+    WndEntryByUserName varchar(100) NULL,
+    WndRevision int NULL,
+    WndLineLevel int NULL,
+    WndDataText varchar(500) NULL,
+    WndCommentText varchar(500) NULL,
+    WndRevised bit NULL,
+    WndNrsWoundsID float NULL,
+    PRIMARY KEY (OrgID, PatientID, FlowsheetStartDateTime, GeneratedByUserID, SortOrder)
+)
+
+CREATE TABLE Flowsheets (
+    FlowsheetID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    AccountNum nvarchar(50) NULL,
+    FirstName nvarchar(255) NULL,
+    FlowsheetDate datetime NULL,
+    InterfaceID int NULL,
+    LastName nvarchar(255) NULL,
+    MDMInterfaceState int NULL,
+    MedRecId nvarchar(50) NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE FluidNutrition (
+    FluidNutritionID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    BreastMilkDayVolume float NULL,
+    BreastMilkFeedingVolume float NULL,
+    BreastMilkFrequency nvarchar(255) NULL,
+    BreastMilkPOFrequency nvarchar(255) NULL,
+    BreastMilkRoute nvarchar(255) NULL,
+    BreastMilkStrength nvarchar(255) NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    FormulaDayVolume float NULL,
+    FormulaFeedingVolume float NULL,
+    FormulaFrequency nvarchar(255) NULL,
+    FormulaID nvarchar(50) NULL,
+    FormulaPOFrequency nvarchar(255) NULL,
+    FormulaRoute nvarchar(255) NULL,
+    FormulaStrength nvarchar(255) NULL
+)
+
+CREATE TABLE FluidTargets (
+    FluidTargetID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    MlPerHour float NULL,
+    MlPerKgPerDay float NULL
+)
+
+CREATE TABLE Formulas (
+    FormulaID nvarchar(50) NOT NULL PRIMARY KEY,
+    DonorMilkPercent float NULL,
+    FormulaName nvarchar(255) NULL,
+    FormulaPercent float NULL,
+    MotherMilkPercent int NULL,
+    SystemUse bit NOT NULL DEFAULT 0
+)
+
+CREATE TABLE InfantLines (
+    InfantLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DateStarted datetime NULL,
+    DateStopped datetime NULL,
+    linetypeid int NULL,
+    TimeStarted varchar(11) NULL,
+    TimeStopped varchar(11) NULL
+)
+
+CREATE TABLE InfantO2TherapyRunDetails (
+    InfantO2TherapyRunDetailsID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    AnteriorApicalLeft nvarchar(255) NULL,
+    AnteriorApicalRight nvarchar(255) NULL,
+    AnteriorBasalLeft nvarchar(255) NULL,
+    AnteriorBasalRight nvarchar(255) NULL,
+    ApneaTime float NULL,
+    BagPresent nvarchar(255) NULL,
+    ByBagMask nvarchar(255) NULL,
+    CircuitChangeDate datetime NULL,
+    Comments nvarchar(max) NULL,
+    CPAPBackgroundRate nvarchar(255) NULL,
+    CPAPNasalProngsLength nvarchar(255) NULL,
+    DataDate datetime NULL,
+    DataDateTime datetime NULL,
+    DataTime varchar(11) NULL,
+    DeliveryMode nvarchar(255) NULL,
+    EDICatheter nvarchar(255) NULL,
+    EdiCatheterLocation nvarchar(255) NULL,
+    EdiMin nvarchar(255) NULL,
+    EdiPeak nvarchar(255) NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    ETtubeRetaped bit NOT NULL DEFAULT 0,
+    ETtubeRetapeReasonID nvarchar(50) NULL,
+    EventFlowsheetID int NULL,
+    ExpiratoryTime float NULL,
+    FiO2Analyzed nvarchar(255) NULL,
+    FiO2Calibration nvarchar(255) NULL,
+    FiO2High nvarchar(255) NULL,
+    FiO2Low nvarchar(255) NULL,
+    Flow nvarchar(255) NULL,
+    FlowRate float NULL,
+    FlowRateID int NULL,
+    GasTemp nvarchar(255) NULL,
+    InfantO2TherapyRunID int NULL,
+    Intubated bit NOT NULL DEFAULT 0,
+    IntubatedReason nvarchar(255) NULL,
+    IP nvarchar(255) NULL,
+    ITimePercent float NULL,
+    JetBackupIERatio nvarchar(255) NULL,
+    JetBackupItime datetime NULL,
+    JetBackupPEEP nvarchar(255) NULL,
+    JetBackupPIP float NULL,
+    JetBackupRate float NULL,
+    JetBackupTemperature nvarchar(255) NULL,
+    LeakPercent nvarchar(255) NULL,
+    LongComments nvarchar(max) NULL,
+    MAP float NULL,
+    MapHigh nvarchar(255) NULL,
+    MapLow nvarchar(255) NULL,
+    MaskSizeID int NULL,
+    MeanPressure nvarchar(255) NULL,
+    MethHGBLevel float NULL,
+    MinuteVolume nvarchar(255) NULL,
+    MonitorAudit nvarchar(255) NULL,
+    NasalCannulaType nvarchar(255) NULL,
+    NasalProngColor nvarchar(255) NULL,
+    NasalProngsSize nvarchar(255) NULL,
+    NAVALevel nvarchar(255) NULL,
+    NextRTCheckIn nvarchar(255) NULL,
+    NO2Analyzed float NULL,
+    NOAnalyzed float NULL,
+    NOOrdered float NULL,
+    NrsVitalsID int NULL,
+    O2CPAPValue float NULL,
+    O2Percent float NULL,
+    OperationalVerification nvarchar(255) NULL,
+    PeakPressure nvarchar(255) NULL,
+    PeepHigh nvarchar(255) NULL,
+    PeepLow nvarchar(255) NULL,
+    PlateauPressure nvarchar(255) NULL,
+    PosteriorApicalLeft nvarchar(255) NULL,
+    PosteriorApicalRight nvarchar(255) NULL,
+    PosteriorBasalLeft nvarchar(255) NULL,
+    PosteriorBasalRight nvarchar(255) NULL,
+    PressureLimitHigh nvarchar(255) NULL,
+    PressureLimitLow nvarchar(255) NULL,
+    PressureSupport float NULL,
+    Respirations float NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    SecretionsAmount nvarchar(255) NULL,
+    SecretionsColor nvarchar(255) NULL,
+    SecretionsConsistancy nvarchar(255) NULL,
+    Sensitivity nvarchar(255) NULL,
+    ServoHigh nvarchar(255) NULL,
+    ServoLow nvarchar(255) NULL,
+    TotalRate nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    VentDeltaP float NULL,
+    VentHertz float NULL,
+    VentIERatio nvarchar(255) NULL,
+    VentItime datetime NULL,
+    VentMinVolume nvarchar(255) NULL,
+    VentMinVolumeHighAlarm nvarchar(255) NULL,
+    VentMinVolumeLowAlarm nvarchar(255) NULL,
+    VentPEEP float NULL,
+    VentPIP float NULL,
+    VentRate float NULL,
+    VentServo nvarchar(255) NULL,
+    VentSN nvarchar(255) NULL,
+    VentTemp float NULL,
+    VentTidalVolume float NULL,
+    VentTubeSize float NULL,
+    VentTubeTapedAt float NULL,
+    Venttype nvarchar(255) NULL,
+    VentWiggle nvarchar(255) NULL,
+    VerifiedBy nvarchar(50) NULL,
+    VerifiedOn datetime NULL,
+    VerifyNoLeak nvarchar(255) NULL,
+    VTExhaled nvarchar(255) NULL,
+    VTExpCalc nvarchar(255) NULL,
+    VTSpontaneous nvarchar(255) NULL
+)
+
+CREATE TABLE InfantO2TherapyRuns (
+    InfantO2TherapyRunID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DeliveryMode nvarchar(255) NULL,
+    EndDate datetime NULL,
+    EndTime varchar(11) NULL,
+    InlineSuctionEver bit NOT NULL DEFAULT 0,
+    LongProngsEver bit NOT NULL DEFAULT 0,
+    MaxMAPEver float NULL,
+    MaxPeakPressureEver float NULL,
+    MaxPEEPEver float NULL,
+    MaxPercentEver float NULL,
+    MaxRateEver float NULL,
+    NitricOxide bit NOT NULL DEFAULT 0,
+    PATIENTIDS nvarchar(255) NULL,
+    RunComplete bit NOT NULL DEFAULT 0,
+    ShortProngsEver bit NOT NULL DEFAULT 0,
+    StartDate datetime NULL,
+    StartTime varchar(11) NULL
+)
+
+CREATE TABLE IVDetailsTemplate (
+    IVDetailsTemplateID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    IVDetailTemplateID nvarchar(50) NULL,
+    Name nvarchar(255) NULL,
+    Template nvarchar(255) NULL,
+    TemplateName nvarchar(255) NULL,
+    TemplateType nvarchar(255) NULL
+)
+
+CREATE TABLE IVFluids (
+    IVFluidsID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    InterfaceStatus int NULL
+)
+
+CREATE TABLE LineTypes (
+    linetypeid int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL
+)
+
+CREATE TABLE NrsABs (
+    NrsABsID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Activity nvarchar(255) NULL,
+    Color bit NOT NULL DEFAULT 0,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EntryType nvarchar(255) NULL,
+    EventFlowsheetID int NULL,
+    HR bit NOT NULL DEFAULT 0,
+    InternalActivity nvarchar(255) NULL,
+    InternalObservation nvarchar(255) NULL,
+    InternalRespPattern nvarchar(255) NULL,
+    LengthOfBrady bit NOT NULL DEFAULT 0,
+    LongComments nvarchar(max) NULL,
+    MonitorAudit nvarchar(255) NULL,
+    Observation bit NOT NULL DEFAULT 0,
+    RespPattern bit NOT NULL DEFAULT 0,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    SaO2 bit NOT NULL DEFAULT 0,
+    Stimulation bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE NrsAssessCVResps (
+    NrsAssessCVRespsID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
+    LongComments nvarchar(max) NULL,
+    MonitorAudit nvarchar(255) NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE NrsAssessments (
+    NrsAssessmentsID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Barcode nvarchar(255) NULL,
+    BarcodeVerified bit NOT NULL DEFAULT 0,
+    BPText nvarchar(max) NULL,
+    Caption nvarchar(255) NULL,
+    CopyForward bit NOT NULL DEFAULT 0,
+    DataDate datetime NULL,
+    DataDateTime datetime NULL,
+    DataTime varchar(11) NULL,
+    DeliveryMode nvarchar(255) NULL,
+    DietID nvarchar(50) NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EntityIVIDUserAssigned nvarchar(255) NULL,
+    EventFlowsheetID int NULL,
+    IDColumnName nvarchar(255) NULL,
+    InfantO2TherapyRunID int NULL,
+    InternalGIAbdomen nvarchar(255) NULL,
+    InternalIntBreakdownText nvarchar(max) NULL,
+    InternalIntRashText nvarchar(max) NULL,
+    IntHeadCirc float NULL,
+    IntLength float NULL,
+    IVIDUserAssigned nvarchar(255) NULL,
+    LongComments nvarchar(max) NULL,
+    LotNumber nvarchar(255) NULL,
+    LotNumber1 nvarchar(255) NULL,
+    LotNumber2 nvarchar(255) NULL,
+    MethodID nvarchar(50) NULL,
+    MonitorAudit nvarchar(255) NULL,
+    NrsIVsID int NULL,
+    NrsNursingCaresID int NULL,
+    O2Mode nvarchar(255) NULL,
+    RequireCommentForRevision bit NOT NULL DEFAULT 0,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    StartTime datetime NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE NrsBloodGases (
+    NrsBloodGasesID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Base float NULL,
+    BaseValue float NULL,
+    Bedside nvarchar(255) NULL,
+    CO2 float NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    HCO3 float NULL,
+    O2 float NULL,
+    Ph float NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    Type int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    VerifiedBy nvarchar(50) NULL,
+    VerifiedOn datetime NULL
+)
+
+CREATE TABLE NrsEnvironments (
+    NrsEnvironmentsID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
+    EyesCovered bit NOT NULL DEFAULT 0,
+    InternalLights nvarchar(255) NULL,
+    InternalPhotoTherapyText nvarchar(max) NULL,
+    Lights nvarchar(255) NULL,
+    LongComments nvarchar(max) NULL,
+    Lumens float NULL,
+    MonitorAudit nvarchar(255) NULL,
+    phototherapytext nvarchar(max) NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE NrsIntakes (
+    NrsIntakesID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Amount float NULL,
+    Barcode nvarchar(255) NULL,
+    BarcodeVerified bit NOT NULL DEFAULT 0,
+    BreastMinutes float NULL,
+    CalciumMgPerDeciliter nvarchar(255) NULL,
+    caloriesperounce float NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    Diet nvarchar(255) NULL,
+    DietID nvarchar(50) NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
+    FatGramsPerDeciliter float NULL,
+    InternalResidualsText nvarchar(max) NULL,
+    IronMgPerDeciliter nvarchar(255) NULL,
+    LongComments nvarchar(max) NULL,
+    LotNumber1 nvarchar(255) NULL,
+    LotNumber2 nvarchar(255) NULL,
+    MagnesiumMgPerDeciliter nvarchar(255) NULL,
+    MethodID nvarchar(50) NULL,
+    MonitorAudit nvarchar(255) NULL,
+    PhosphorusMgPerDeciliter nvarchar(255) NULL,
+    ProteinGramsPerDeciliter float NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    VitaminAIUsPerDeciliter nvarchar(255) NULL,
+    VitaminDIUsPerDeciliter nvarchar(255) NULL,
+    ZincMgPerDeciliter nvarchar(255) NULL
+)
+
+CREATE TABLE NrsIVEntries (
+    NrsIVEntriesID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    AmtInfusedLastHr float NULL,
+    AmtOnPump float NULL,
+    ContinuedFromID nvarchar(50) NULL,
+    DataDate datetime NULL,
+    DataDateTime datetime NULL,
+    DataTime varchar(11) NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
+    InternalSite nvarchar(255) NULL,
+    IVIDUserAssigned nvarchar(255) NULL,
+    LongComments nvarchar(max) NULL,
+    MonitorAudit nvarchar(255) NULL,
+    NrsIVsID int NULL,
+    PumpZeroed bit NOT NULL DEFAULT 0,
+    Rate nvarchar(255) NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    Site nvarchar(255) NULL,
+    SiteCheck nvarchar(255) NULL,
+    StartDate datetime NULL,
+    StartTime varchar(11) NULL,
+    StopDate datetime NULL,
+    StopTime varchar(11) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE NrsIVMedications (
+    NrsIVMedicationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    MedicationGivenID int NULL,
+    NrsIVsID int NULL
+)
+
+CREATE TABLE NrsIVs (
+    NrsIVsID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Albumin bit NOT NULL DEFAULT 0,
+    BagHungBy nvarchar(50) NULL,
+    BloodProduct bit NOT NULL DEFAULT 0,
+    BloodUnitNumber nvarchar(255) NULL,
+    CalciumGluconate bit NOT NULL DEFAULT 0,
+    CalciumGluconateUnit nvarchar(50) NULL,
+    ComponentsDescription nvarchar(max) NULL,
+    continuedfromid nvarchar(50) NULL,
+    DataDateTime datetime NULL,
+    EarlyHyperal bit NOT NULL DEFAULT 0,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
+    Heparin bit NOT NULL DEFAULT 0,
+    HyperalBagVolume bit NOT NULL DEFAULT 0,
+    HyperalDextrosePct bit NOT NULL DEFAULT 0,
+    HyperalHeparin bit NOT NULL DEFAULT 0,
+    HyperalProteinGrams bit NOT NULL DEFAULT 0,
+    InternalBloodProduct nvarchar(255) NULL,
+    IVIDUserAssigned nvarchar(255) NULL,
+    KAcetate bit NOT NULL DEFAULT 0,
+    KAcetateUnit nvarchar(50) NULL,
+    KCL bit NOT NULL DEFAULT 0,
+    KCLUnit nvarchar(50) NULL,
+    LipidsID bit NOT NULL DEFAULT 0,
+    LongComments nvarchar(max) NULL,
+    MedicationConcentration bit NOT NULL DEFAULT 0,
+    MedicationConcentrationUOM nvarchar(50) NULL,
+    MedicationGivenID int NULL,
+    MedicationGivenIDs nvarchar(255) NULL,
+    MonitorAudit nvarchar(255) NULL,
+    NaAcetate bit NOT NULL DEFAULT 0,
+    NaAcetateUnit nvarchar(50) NULL,
+    NaCL bit NOT NULL DEFAULT 0,
+    NaCLUnit nvarchar(50) NULL,
+    NormalSaline nvarchar(255) NULL,
+    ResetBloodBalance nvarchar(255) NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    SolutionDextrosePct bit NOT NULL DEFAULT 0,
+    StartDate datetime NULL,
+    StartTime varchar(11) NULL,
+    StopDate datetime NULL,
+    StopTime varchar(11) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE NrsMonitors (
+    NrsMonitorsID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
+    LongComments nvarchar(max) NULL,
+    MonitorAudit nvarchar(255) NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE NrsNursingCares (
+    NrsNursingCaresID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
+    LongComments nvarchar(max) NULL,
+    MonitorAudit nvarchar(255) NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    SortDateTime datetime NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE NrsOutputs (
+    NrsOutputsID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
+    FlowsheetDate datetime NULL,
+    FSCodeID int NULL,
+    InternalEmesisType nvarchar(255) NULL,
+    InternalStoolType nvarchar(255) NULL,
+    LongComments nvarchar(max) NULL,
+    MonitorAudit nvarchar(255) NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    UrineCC float NULL
+)
+
+CREATE TABLE NrsParentCares (
+    NrsParentCaresID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
+    InternalParentProvidedsText nvarchar(max) NULL,
+    InternalPerson nvarchar(255) NULL,
+    InteventionLength float NULL,
+    LongComments nvarchar(max) NULL,
+    MonitorAudit nvarchar(255) NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE NrsTempEnvs (
+    NrsTempEnvID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    NrsVitalsID int NULL,
+    TempEnvCodeID int NULL
+)
+
+CREATE TABLE NrsVitals (
+    NrsVitalsID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    ConchaTempBed float NULL,
+    DataDate datetime NULL,
+    DataDateTime datetime NULL,
+    DataTime varchar(11) NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
+    HeartRate float NULL,
+    InfantO2TherapyRunDetailsID int NULL,
+    InternalNasalAssessmentsID nvarchar(50) NULL,
+    LongComments nvarchar(max) NULL,
+    MonitorAudit nvarchar(255) NULL,
+    NasalAssessmentsID int NULL,
+    NeuroActivity nvarchar(255) NULL,
+    O2Mode nvarchar(255) NULL,
+    O2Percent float NULL,
+    O2SatPost float NULL,
+    O2SatPre float NULL,
+    RespColor nvarchar(255) NULL,
+    Respirations float NULL,
+    RespRetractions nvarchar(255) NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    SuctionLocation nvarchar(255) NULL,
+    SuctionMethod nvarchar(255) NULL,
+    SuctionResultsID int NULL,
+    TransCO2 float NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE NrsWounds (
+    NrsWoundsID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Caption nvarchar(255) NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
+    InternalLocation nvarchar(255) NULL,
+    LongComments nvarchar(max) NULL,
+    MonitorAudit nvarchar(255) NULL,
+    NrsNursingCaresID int NULL,
+    RequireCommentForRevision bit NOT NULL DEFAULT 0,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE RTEntries (
+    RTEntryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    Migrated bit NOT NULL DEFAULT 0,
+    Revision int NULL
+)
+
+CREATE TABLE Transfusions (
+    TransfusionID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    BloodProduct bit NOT NULL DEFAULT 0,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL
+)
+
+CREATE TABLE Vitals (
+    VitalID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    BPdiast float NULL,
+    BPsyst float NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    HeadCirc float NULL,
+    HeartRate float NULL,
+    Length float NULL,
+    O2Sat float NULL,
+    Respirations float NULL,
+    Tempr float NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    Weight float NULL,
+    WorkingWeight float NULL
+)
+
+-- Data extracts
+CREATE TABLE DailyExtractLog (
+    DailyExtractLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    EntryDateTime datetime NULL,
+    EntryID int NULL,
+    EntryText nvarchar(max) NULL
+)
+
+CREATE TABLE DataExtractDataPoints (
+    DataExtractDataPointID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AltAbbreviation nvarchar(255) NULL,
+    DataExtractID int NULL,
+    DataPointCodeID nvarchar(50) NULL,
+    SortSeq int NULL
+)
+
+CREATE TABLE DataExtractRuleParameters (
+    DataExtractRuleParameterID nvarchar(50) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    DataExtractDataPointID int NULL,
+    DataExtractID int NULL,
+    ExtractRuleType nvarchar(255) NULL,
+    Operator nvarchar(255) NULL,
+    SortOrder int NULL,
+    Value1 nvarchar(255) NULL,
+    Value2 float NULL
+)
+
+CREATE TABLE DataExtracts (
+    DataExtractID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    DefaultFileName nvarchar(255) NULL,
+    ExtractDescription nvarchar(max) NULL,
+    LastRunByUserID nvarchar(50) NULL,
+    LastRunTime datetime NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE DataPointCodes (
+    DataPointCodeID nvarchar(50) NOT NULL PRIMARY KEY,
+    DataPointDescription nvarchar(max) NULL
+)
+
+CREATE TABLE DataPointTranslations (
+    DataPointTranslationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Category nvarchar(255) NULL,
+    CategoryID nvarchar(50) NULL,
+    Code nvarchar(255) NULL,
+    DataPointCodeID nvarchar(50) NULL,
+    GridColumn nvarchar(255) NULL,
+    NursingFlowsheetCodeID int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+-- Audit trail and logs
+CREATE TABLE AuditPatientDataEvents (
+    AuditID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AuditDate datetime NULL,
+    AuditNNMUser nvarchar(255) NULL,
+    AuditType nvarchar(255) NULL,
+    AuditWorkstation nvarchar(50) NULL,
+    DataDescription nvarchar(max) NULL,
+    IncludesMultPts nvarchar(255) NULL,
+    ORGPTPATIENTID int NULL
+)
+
+CREATE TABLE AuditPatientDataEvents_Hash (
+    RowID varbinary(20) NOT NULL PRIMARY KEY,
+    Hash varbinary(20) NULL
+)
+
+CREATE TABLE AuditTrail (
+    MyKey int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PatientID int NULL,
+    ListChanges nvarchar(max) NULL,
+    ParentTableKey nvarchar(255) NULL,
+    ParentTableName nvarchar(255) NULL,
+    TableKey varchar(150) NULL,
+    TableKeyLiterals varchar(450) NULL,
+    TableName nvarchar(255) NULL,
+    UpdateDateTime datetime NULL,
+    UpdateType nvarchar(255) NULL,
+    UpdateUser nvarchar(50) NULL,
+    Workstation nvarchar(50) NULL
+)
+
+CREATE TABLE AuditTrail_Hash (
+    RowID varbinary(20) NOT NULL PRIMARY KEY,
+    Hash varbinary(20) NULL
+)
+
+CREATE TABLE AuditTrailReportRecords (
+    AuditTrailReportRecordID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    MyKey int NULL,
+    ReportUserID nvarchar(50) NULL
+)
+
+CREATE TABLE DistReportingCriticalErrorLog (
+    DistReportingCriticalErrorLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ErrorDateTime datetime NULL,
+    ErrorMsg nvarchar(max) NULL
+)
+
+CREATE TABLE PatientAccessLog (
+    PatientAccessLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    orgid nvarchar(50) NULL,
+    PatientID int NULL,
+    AccessDate datetime NULL,
+    AccessUserID nvarchar(50) NULL
+)
+
+CREATE TABLE SecureFileTransferLog (
+    SecureFileTransferLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    FileName nvarchar(255) NULL,
+    HashValue nvarchar(255) NULL,
+    TransmittedDateTime datetime NULL,
+    VPNName nvarchar(255) NULL
+)
+
+CREATE TABLE UpgradeEvents (
+    UpgradeEventID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    EventDesc nvarchar(max) NULL,
+    EventType nvarchar(255) NULL
+)
+
+CREATE TABLE UpgradeFailure (
+    err varchar(2000) NULL
+)
+
+-- Interfaces: ADT, birth, lab and monitor data, outbound documents and billing
+CREATE TABLE ADTData (
+    ADTDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmissionDate datetime NULL,
+    AdmissionTime varchar(11) NULL,
+    AssignedLocation nvarchar(255) NULL,
+    AssignedLocation1 nvarchar(255) NULL,
+    AssignedLocation2 nvarchar(255) NULL,
+    AssignedRoom nvarchar(255) NULL,
+    BandNumber nvarchar(255) NULL,
+    BirthDate datetime NULL,
+    BirthOrder int NULL,
+    BirthTime varchar(11) NULL,
+    FirstName nvarchar(255) NULL,
+    HospitalID nvarchar(50) NULL,
+    LastName nvarchar(255) NULL,
+    MedRecID nvarchar(50) NULL,
+    MessageControlID nvarchar(50) NULL,
+    MiddleName nvarchar(255) NULL,
+    MotherAddress nvarchar(255) NULL,
+    MotherAddress2 nvarchar(255) NULL,
+    MotherBirthDate datetime NULL,
+    MotherCity nvarchar(255) NULL,
+    MotherCountry nvarchar(255) NULL,
+    MotherFirstName nvarchar(255) NULL,
+    MotherHospitalID nvarchar(50) NULL,
+    MotherLastName nvarchar(255) NULL,
+    MotherMiddleName nvarchar(255) NULL,
+    MotherMRN nvarchar(255) NULL,
+    MotherPhone nvarchar(255) NULL,
+    MotherSSN nvarchar(255) NULL,
+    MotherState nvarchar(255) NULL,
+    MotherZip nvarchar(255) NULL,
+    MsgDate datetime NULL,
+    MsgTime varchar(11) NULL,
+    MultipleBirth nvarchar(255) NULL,
+    PriorLocation nvarchar(255) NULL,
+    PriorRoom nvarchar(255) NULL,
+    Reviewed nvarchar(255) NULL,
+    SecondaryID nvarchar(50) NULL,
+    Sex nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE AuxInterfaceLog (
+    InterfaceLogID int IDENTITY (1,1) NOT NULL PRIMARY KEY,
+    TransactionDateTime datetime NULL,
+    MsgType nvarchar(3) NULL,
+    TriggerEvent nvarchar(3) NULL,
+    Direction int NULL,
+    Status int NULL,
+    Error nvarchar(255) NULL,
+    FKField nvarchar(255) NULL,
+    HL7Data nvarchar(max) NULL,
+    MedRecNum nvarchar(60) NULL,
+    HospitalID nvarchar(60) NULL,
+    MessageControlID nvarchar(50) NULL,
+    TransmitterID nvarchar(50) NULL,
+    TransmissionType int NULL,
+    InterfaceGUID nvarchar(40) NOT NULL
+)
+
+CREATE TABLE BirthData (
+    BirthDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AbnormalFlags nvarchar(255) NULL,
+    Comments nvarchar(max) NULL,
+    DateTimeReceived datetime NULL,
+    HospCode nvarchar(255) NULL,
+    HospitalID nvarchar(50) NULL,
+    MedRecID nvarchar(50) NULL,
+    MessageControlID nvarchar(50) NULL,
+    ReferenceRange nvarchar(255) NULL,
+    ResultStatus nvarchar(255) NULL,
+    Reviewed nvarchar(255) NULL,
+    SentDate datetime NULL,
+    SentTime varchar(11) NULL,
+    Units nvarchar(255) NULL,
+    Value nvarchar(255) NULL
+)
+
+CREATE TABLE BirthDataSupplemental (
+    BirthDataSupplementalID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Comments nvarchar(max) NULL,
+    DateTimeReceived datetime NULL,
+    MedRecID nvarchar(50) NULL,
+    MessageControlID nvarchar(50) NULL,
+    PhysicianName nvarchar(255) NULL,
+    ReportReleaseDate datetime NULL
+)
+
+CREATE TABLE DailyInterfaceData (
+    DailyInterfaceDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DateTimeReceived datetime NULL,
+    HospitalID nvarchar(50) NULL,
+    MedRecID nvarchar(50) NULL,
+    MessageControlID nvarchar(50) NULL,
+    NDField nvarchar(255) NULL,
+    ObservationDateTime datetime NULL,
+    Result nvarchar(255) NULL
+)
+
+CREATE TABLE DocumentASCII (
+    DocumentASCIIId int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DocumentID int NULL
+)
+
+CREATE TABLE DocumentsHeader (
+    DocumentsHeaderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PatientID int NULL,
+    AdmitAttendingDictationCode nvarchar(255) NULL,
+    AdmitAttendingFirstName nvarchar(255) NULL,
+    AdmitAttendingFullName nvarchar(255) NULL,
+    AdmitAttendingLastName nvarchar(255) NULL,
+    AdmitAttendingNPI nvarchar(255) NULL,
+    AdmitAttendingUserID nvarchar(50) NULL,
+    BirthDate datetime NULL,
+    CreationDateTime datetime NULL,
+    CurrentAttendingDictationCode nvarchar(255) NULL,
+    CurrentAttendingFirstName nvarchar(255) NULL,
+    CurrentAttendingFullName nvarchar(255) NULL,
+    CurrentAttendingLastName nvarchar(255) NULL,
+    CurrentAttendingNPI nvarchar(255) NULL,
+    CurrentAttendingUserID nvarchar(50) NULL,
+    DailyAttendingDictationCode nvarchar(255) NULL,
+    DailyAttendingFirstName nvarchar(255) NULL,
+    DailyAttendingFullName nvarchar(255) NULL,
+    DailyAttendingLastName nvarchar(255) NULL,
+    DailyAttendingNPI nvarchar(255) NULL,
+    DailyAttendingUserID nvarchar(50) NULL,
+    DischargeAttendingDictationCode nvarchar(255) NULL,
+    DischargeAttendingFirstName nvarchar(255) NULL,
+    DischargeAttendingFullName nvarchar(255) NULL,
+    DischargeAttendingLastName nvarchar(255) NULL,
+    DischargeAttendingNPI nvarchar(255) NULL,
+    DischargeAttendingUserID nvarchar(50) NULL,
+    DocumentDate datetime NULL,
+    DocumentID int NULL,
+    DocumentTime varchar(11) NULL,
+    InterfaceDocumentID int NULL,
+    InterfaceStatus int NULL,
+    PatientAdmissionID int NULL,
+    PatientFirstName nvarchar(255) NULL,
+    PatientLastName nvarchar(255) NULL,
+    PatientMiddleName nvarchar(255) NULL,
+    PatientMRN nvarchar(255) NULL,
+    PatientSecondaryID int NULL,
+    PreparerDictationCode nvarchar(255) NULL,
+    PreparerFirstName nvarchar(255) NULL,
+    PreparerFullName nvarchar(255) NULL,
+    PreparerLastName nvarchar(255) NULL,
+    PreparerNPI nvarchar(255) NULL,
+    PreparerUserID nvarchar(50) NULL,
+    PrimarySignedOn datetime NULL,
+    PrimarySignerDictationCode nvarchar(255) NULL,
+    PrimarySignerFirstName nvarchar(255) NULL,
+    PrimarySignerFullName nvarchar(255) NULL,
+    PrimarySignerLastName nvarchar(255) NULL,
+    PrimarySignerNPI nvarchar(255) NULL,
+    PrimarySignerUserID nvarchar(50) NULL,
+    Revision int NULL,
+    SecondarySignedOn datetime NULL,
+    SecondarySignerDictationCode nvarchar(255) NULL,
+    SecondarySignerFirstName nvarchar(255) NULL,
+    SecondarySignerFullName nvarchar(255) NULL,
+    SecondarySignerLastName nvarchar(255) NULL,
+    SecondarySignerNPI nvarchar(255) NULL,
+    SecondarySignerUserID nvarchar(50) NULL,
+    Sex nvarchar(255) NULL
+)
+
+CREATE TABLE InterfaceBirthDataTrans (
+    InterfaceBirthDataTranID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    HospCode nvarchar(255) NULL,
+    NDField nvarchar(255) NULL
+)
+
+CREATE TABLE InterfaceDailyDataTrans (
+    InterfaceDailyDataTranID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+
+CREATE TABLE InterfaceDBInfo (
+    InterfaceDBInfoID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Flags int NULL,
+    MajorVersion int NULL,
+    MinorVersion int NULL,
+    Revision int NULL
+)
+
+CREATE TABLE InterfaceDocTypes (
+    InterfaceDocTypeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DocTypeCode nvarchar(255) NULL,
+    DocTypeDesc nvarchar(max) NULL,
+    Enabled nvarchar(255) NULL,
+    FooterEnabled bit NOT NULL DEFAULT 0,
+    FooterTemplate nvarchar(255) NULL,
+    HeaderEnabled bit NOT NULL DEFAULT 0,
+    HeaderTemplate nvarchar(255) NULL,
+    NoteTypeID nvarchar(50) NULL
+)
+
+CREATE TABLE InterfaceLabNameTrans (
+    InterfaceLabNameTranID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ForeignLabID nvarchar(50) NULL,
+    LabTable nvarchar(255) NULL,
+    NeoDataValue nvarchar(255) NULL
+)
+
+CREATE TABLE InterfaceLog (
+    InterfaceLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    direction int NULL,
+    EntryDateTime datetime NULL,
+    Error nvarchar(255) NULL,
+    EventSource nvarchar(255) NULL,
+    hl7Data nvarchar(255) NULL,
+    HospitalID nvarchar(50) NULL,
+    MedRecNum nvarchar(50) NULL,
+    MessageControlID nvarchar(50) NULL,
+    MessageEntry nvarchar(255) NULL,
+    MessageText nvarchar(max) NULL,
+    SequenceNum int NULL,
+    Status nvarchar(255) NULL,
+    TransactionDateTime datetime NULL,
+    TransmissionType int NULL,
+    TriggerEvent nvarchar(255) NULL,
+    Verbose nvarchar(255) NULL
+)
+
+CREATE TABLE InterfaceMonitorTrans (
+    InterfaceMonitorTranID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Field nvarchar(255) NULL,
+    HospCode nvarchar(255) NULL,
+    MonitorEntryID nvarchar(50) NULL,
+    OurFieldName nvarchar(255) NULL,
+    OurTableName nvarchar(255) NULL
+)
+
+CREATE TABLE InterfaceOutboundBilling (
+    InterfaceOutboundBillingID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AutoRuleName nvarchar(255) NULL,
+    BillCode nvarchar(255) NULL,
+    ChargeDate datetime NULL,
+    InterfaceStatus int NULL,
+    LastTransmittedDateTime datetime NULL,
+    MedRecNum nvarchar(50) NULL
+)
+
+CREATE TABLE InterfaceOutboundBillingDiagnosis (
+    InterfaceOutboundBillingDiagnosiID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    InterfaceOutboundBillingID int NULL
+)
+
+CREATE TABLE InterfaceOutboundDocumentLines (
+    InterfaceOutboundDocumentLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DocumentID int NULL,
+    LineText nvarchar(max) NULL,
+    OutboundDocumentLineID int NULL,
+    Revision int NULL,
+    SortOrder int NULL
+)
+
+CREATE TABLE InterfaceOutboundDocuments (
+    InterfaceOutboundDocumentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PatientID int NULL,
+    DepartmentID nvarchar(50) NULL,
+    DictationDateTime datetime NULL,
+    DocumentCompletionStatus nvarchar(255) NULL,
+    DocumentID int NULL,
+    DocumentIDFinal nvarchar(255) NULL,
+    DocumentType nvarchar(255) NULL,
+    InterfaceStatus int NULL,
+    LastTransmittedByUserName nvarchar(50) NULL,
+    LastTransmittedByUserNameDateTime datetime NULL,
+    LastTransmittedDateTime datetime NULL,
+    MessageControlID nvarchar(50) NULL,
+    Recipient nvarchar(255) NULL,
+    Revision int NULL,
+    ServiceDateTime datetime NULL,
+    TranscriptionDateTime datetime NULL,
+    TranscriptionistID int NULL,
+    TransmitErrorMessage nvarchar(max) NULL
+)
+
+CREATE TABLE InterfaceOutboundRecipients (
+    InterfaceOutboundRecipientID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    HospitalID nvarchar(50) NULL
+)
+
+CREATE TABLE InterfaceOutboundTPNElements (
+    InterfaceOutboundTPNElementID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    TPNTransID int NULL
+)
+
+CREATE TABLE InterfaceStandardFields (
+    InterfaceStandardFieldID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+
+CREATE TABLE InterfaceStatus (
+    InterfaceStatuID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ActiveConnections int NULL,
+    HL7Interface nvarchar(255) NULL,
+    LastUpdateDateTime datetime NULL,
+    MessagesProcessed int NULL,
+    NeedsReset bit NOT NULL DEFAULT 0,
+    StartTime datetime NULL
+)
+
+CREATE TABLE LabCodePanelDetail (
+    LabCodePanelDetailID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    LabPanelID int NULL,
+    NNMColumnName nvarchar(255) NULL,
+    NNMTableName nvarchar(255) NULL
+)
+
+CREATE TABLE LabData (
+    LabDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PatientID int NULL,
+    AbnormalFlags nvarchar(255) NULL,
+    Comments nvarchar(max) NULL,
+    DateTimeReceived datetime NULL,
+    HospitalID nvarchar(50) NULL,
+    LabDate datetime NULL,
+    LabDescr nvarchar(255) NULL,
+    LabTable nvarchar(255) NULL,
+    LabTime varchar(11) NULL,
+    LabType nvarchar(255) NULL,
+    MedRecID nvarchar(50) NULL,
+    MessageControlID nvarchar(50) NULL,
+    PerformingLabMnemonic nvarchar(255) NULL,
+    ReferenceRange nvarchar(255) NULL,
+    Result nvarchar(255) NULL,
+    ResultStatus nvarchar(255) NULL,
+    Reviewed nvarchar(255) NULL,
+    SessionNum nvarchar(255) NULL,
+    SortOrder int NULL,
+    SpecType nvarchar(255) NULL,
+    Units nvarchar(255) NULL
+)
+
+CREATE TABLE LabDataComplete (
+    LabDataCompleteID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PatientID int NULL,
+    LabDate datetime NULL,
+    LabTime varchar(11) NULL,
+    SessionNum nvarchar(255) NULL,
+    SpecType nvarchar(255) NULL
+)
+
+CREATE TABLE LabDataSupplemental (
+    LabDataSupplementalID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PatientID int NULL,
+    Comments nvarchar(max) NULL,
+    MessageControlID nvarchar(50) NULL,
+    PhysicianName nvarchar(255) NULL,
+    ReportReleaseDate datetime NULL,
+    Reviewed nvarchar(255) NULL,
+    SessionNum nvarchar(255) NULL,
+    SpecimenCollectDate datetime NULL,
+    SpecimenSource nvarchar(255) NULL,
+    SuppID int NULL,
+    TestingLabAddress1 nvarchar(255) NULL,
+    TestingLabAddress2 nvarchar(255) NULL,
+    TestingLabCity nvarchar(255) NULL,
+    TestingLabMnemonic nvarchar(255) NULL,
+    TestingLabName nvarchar(255) NULL,
+    TestingLabPhone nvarchar(255) NULL,
+    TestingLabState nvarchar(255) NULL,
+    TestingLabZip nvarchar(255) NULL
+)
+
+CREATE TABLE LabNames (
+    LabNameID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    LabName nvarchar(255) NULL,
+    LabTable nvarchar(255) NULL,
+    LabType nvarchar(255) NULL
+)
+
+CREATE TABLE LabPanels (
+    LabPanelID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(max) NULL,
+    LOINC nvarchar(255) NULL
+)
+
+CREATE TABLE MonitorData (
+    MonitorDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DateTimeReceived datetime NULL,
+    HospitalID nvarchar(50) NULL,
+    MedRecID nvarchar(50) NULL,
+    MessageControlID nvarchar(50) NULL,
+    ObservationDateTime datetime NULL,
+    ObservationIdentifier nvarchar(255) NULL,
+    OurFieldName nvarchar(255) NULL,
+    OurTableName nvarchar(255) NULL,
+    Result nvarchar(255) NULL
+)
+
+CREATE TABLE tblEnicqInfant (
+    tblEnicqInfantID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    VONInfantID nvarchar(50) NULL,
+    CenterID nvarchar(50) NULL,
+    PatientLastName nvarchar(100) NULL,
+    PatientFirstName nvarchar(100) NULL,
+    MRN nvarchar(50) NULL,
+    DOB datetime NULL,
+    BWgt float NULL,
+    DelDie int NULL,
+    FDISP int NULL
+)
+
+CREATE TABLE tblExternalData (
+    tblExternalDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Created nvarchar(255) NULL,
+    Data nvarchar(max) NULL,
+    ID nvarchar(50) NULL,
+    ImportConnectionID int NULL
+)
+
+-- NeoData and dashboard
+CREATE TABLE Admissions (
+    AdmissionID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    PatientID int NULL,
+    AdmitDate datetime NULL,
+    DischargeDate datetime NULL
+)
+
+CREATE TABLE CodeSystems (
+    CodeSystemID nvarchar(50) NOT NULL PRIMARY KEY,
+    OID int NULL
+)
+
+CREATE TABLE CurrentPatients (
+    CurrentPatientID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL
+)
+
+CREATE TABLE DailyInfo (
+    DailyInfoID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    Weight float NULL
+)
+
+CREATE TABLE DashboardMeasures (
+    InternalMeasureID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    MeasureGUID uniqueidentifier NULL,
+    Label varchar(500) NULL,
+    DataObjectType int NULL,
+    SecondaryMeasures varchar(500) NULL,
+    InternalDataType int NULL,
+    TableName varchar(100) NULL,
+    FieldName varchar(100) NULL,
+    PKFieldName varchar(100) NULL,
+    CalculatedFieldName varchar(200) NULL,
+    ExtraInformation varchar(5000) NULL,
+    FHIRResourceType varchar(200) NULL,
+    CalculatedFieldIsPatientSpecific bit NULL,
+    SampleValue varchar(5000) NULL
+)
+
+CREATE TABLE DashboardPanelClasses (
+    PanelClassGUID uniqueidentifier NOT NULL PRIMARY KEY,
+    PanelClassFlag int NULL,
+    Name varchar(500) NULL
+)
+
+CREATE TABLE DashboardPanelDefinitionMappings (
+    PanelClassID uniqueidentifier NULL,
+    MeasurementID uniqueidentifier NULL
+)
+
+CREATE TABLE Diagnoses (
+    DiagnoseID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PatientID int NULL,
+    DiagnosisID nvarchar(50) NULL,
+    StartDate datetime NULL,
+    System nvarchar(255) NULL
+)
+
+CREATE TABLE MeasuresReportLines (
+    MeasuresReportLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+
+CREATE TABLE Medications (
+    MedicationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PatientID int NULL
+)
+
+CREATE TABLE Patients (
+    PatientID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    BirthDate datetime NULL,
+    FirstName nvarchar(255) NULL,
+    LastName nvarchar(255) NULL,
+    MedRecNum nvarchar(50) NULL,
+    PregnancyID int NULL
+)
+
+-- Other lists the code reads (List...): views over the patient tables in the product, kept here as plain tables with the columns the code reads (the views at the end cover the main ones)
+CREATE TABLE ListAllLabs (
+    ListAllLabID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    LabName nvarchar(255) NULL
+)
+
+CREATE TABLE ListDocuments (
+    ListDocumentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    CreationDateTime datetime NULL,
+    DocTypeID nvarchar(50) NULL,
+    DocumentDate datetime NULL,
+    DocumentID int NULL,
+    FullName nvarchar(255) NULL,
+    InternalDocID int NULL,
+    LastName nvarchar(255) NULL,
+    MDMInterfaceState int NULL,
+    MedRecID nvarchar(50) NULL,
+    Revision int NULL,
+    Sex nvarchar(255) NULL,
+    SignedByUserID nvarchar(50) NULL
+)
+
+CREATE TABLE ListInfantDataForADT (
+    ListInfantDataForADTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    InfantMRN nvarchar(255) NULL
+)
+
+CREATE TABLE ListInfantMedicationsOrdered (
+    ListInfantMedicationsOrderedID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    ContinueAfterDischarge nvarchar(255) NULL,
+    DateEnded datetime NULL,
+    generalmedicationid nvarchar(50) NULL,
+    GenericName nvarchar(255) NULL,
+    MedicationGivenID int NULL,
+    MedName nvarchar(255) NULL,
+    OrderDetails nvarchar(max) NULL
+)
+
+CREATE TABLE ListInfantMotherBirth (
+    ListInfantMotherBirthID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    BirthDate datetime NULL,
+    BirthHospitalID nvarchar(50) NULL,
+    BirthOrder int NULL,
+    BirthWeight float NULL,
+    FirstName nvarchar(255) NULL,
+    InfantMedRecordNum nvarchar(255) NULL,
+    LastName nvarchar(255) NULL,
+    MotherID int NULL,
+    OutOfTotalBirths int NULL
+)
+
+CREATE TABLE ListLastHeadCircForDate (
+    ListLastHeadCircForDateID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    IntHeadCirc float NULL
+)
+
+CREATE TABLE ListLastWeightForDate (
+    ListLastWeightForDateID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    Weight float NULL
+)
+
+CREATE TABLE ListMedicalStaffWithAuthorities (
+    ListMedicalStaffWithAuthorityID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    MedicalStaffID nvarchar(50) NULL
+)
+
+CREATE TABLE ListNrsInfantMedications (
+    ListNrsInfantMedicationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    orgid nvarchar(50) NULL,
+    PatientID int NULL,
+    DateStarted datetime NULL,
+    MedicationGivenID int NULL,
+    OrderedDate datetime NULL,
+    OrderedTime varchar(11) NULL,
+    TimeStarted varchar(11) NULL
+)
+
+CREATE TABLE ListNrsIVMedications (
+    ListNrsIVMedicationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    BrandName nvarchar(255) NULL,
+    GenericName nvarchar(255) NULL,
+    MedicationGivenID int NULL,
+    NrsIVsID int NULL,
+    OrderDetails nvarchar(max) NULL
+)
+
+CREATE TABLE ListOutboundDocuments (
+    ListOutboundDocumentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    PatientID int NULL,
+    DocTypeId nvarchar(50) NULL,
+    DocumentDateTime datetime NULL,
+    DocumentID int NULL,
+    InterfaceStatus int NULL,
+    MDMInterfaceState int NULL,
+    PrimarySignerUserID nvarchar(50) NULL,
+    Revision int NULL
+)
+
+-- Clinical entries: physical exam, consults, blood draws, labs, cultures, procedures, diagnoses, medications, allergies, immunizations, images, exams
+CREATE TABLE ABs (
+    ABID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    orgid nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    datatime varchar(11) NULL,
+    SignificantEvents float NULL
+)
+
+CREATE TABLE Bili (
+    BiliID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    Direct float NULL,
+    PhotoTherapyAtAllToday nvarchar(255) NULL,
+    RiskID nvarchar(50) NULL,
+    TCValue float NULL,
+    Total float NULL
+)
+
+CREATE TABLE BloodCulture (
+    BloodCultureID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    BloodTaken float NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    LabText nvarchar(max) NULL,
+    Result nvarchar(255) NULL,
+    ResultSummary nvarchar(max) NULL,
+    Site nvarchar(255) NULL
+)
+
+CREATE TABLE BloodCultureResults (
+    BloodCultureResultsID int NOT NULL PRIMARY KEY,
+    BloodCultureID int NULL,
+    PathogenID nvarchar(50) NULL
+)
+
+CREATE TABLE BloodDraw (
+    BloodDrawID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    BloodTaken float NULL,
+    Comments nvarchar(max) NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    DrawReasonID nvarchar(50) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE CBC (
+    CBCID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    bands float NULL,
+    base float NULL,
+    Bedside nvarchar(255) NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    eosino float NULL,
+    lymphs float NULL,
+    meta float NULL,
+    monos float NULL,
+    segs float NULL
+)
+
+CREATE TABLE CTScans (
+    CTScanID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    ExamType nvarchar(255) NULL,
+    LeftResult nvarchar(255) NULL,
+    NextExamIn int NULL,
+    NextExamUOM nvarchar(255) NULL,
+    PVL bit NOT NULL DEFAULT 0,
+    RightResult nvarchar(255) NULL
+)
+
+CREATE TABLE DrugScreen (
+    DrugScreenID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    ResultSummary nvarchar(max) NULL,
+    Source nvarchar(255) NULL
+)
+
+CREATE TABLE DrugScreenDetails (
+    DrugScreenDetailsID int NOT NULL PRIMARY KEY,
+    DrugScreenID int NULL,
+    ToxScreenCodeID nvarchar(50) NULL
+)
+
+CREATE TABLE EyeExam (
+    EyeExamID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    LDetailsAbnormal nvarchar(255) NULL,
+    LDetailsNormal nvarchar(255) NULL,
+    LeftStage nvarchar(255) NULL,
+    NextExamIn int NULL,
+    NextExamUOM nvarchar(255) NULL,
+    RDetailsAbnormal nvarchar(255) NULL,
+    RDetailsNormal nvarchar(255) NULL,
+    RightStage nvarchar(255) NULL
+)
+
+CREATE TABLE FamilyHealthHistory (
+    FamilyHealthHistoryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PatientID int NULL,
+    Comments nvarchar(max) NULL,
+    FHHProblemListID int NULL,
+    FHHProblemStatusListID int NULL,
+    FHHRelativeListID int NULL,
+    FHHStatusListID int NULL,
+    ProblemOnset datetime NULL,
+    ProblemResolved bit NOT NULL DEFAULT 0
+)
+
+CREATE TABLE HeadUltrasound (
+    HeadUltrasoundID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    LeftHydrocephalus bit NOT NULL DEFAULT 0,
+    LeftResult nvarchar(255) NULL,
+    LeftSidePVLCaudothalamic bit NOT NULL DEFAULT 0,
+    LeftSidePVLFrontal bit NOT NULL DEFAULT 0,
+    LeftSidePVLOccipital bit NOT NULL DEFAULT 0,
+    LeftSidePVLParietal bit NOT NULL DEFAULT 0,
+    LeftSidePVLResult nvarchar(255) NULL,
+    NextExamIn int NULL,
+    NextExamUOM nvarchar(255) NULL,
+    RightHydrocephalus bit NOT NULL DEFAULT 0,
+    RightResult nvarchar(255) NULL,
+    RightSidePVLCaudothalamic bit NOT NULL DEFAULT 0,
+    RightSidePVLFrontal bit NOT NULL DEFAULT 0,
+    RightSidePVLOccipital bit NOT NULL DEFAULT 0,
+    RightSidePVLParietal bit NOT NULL DEFAULT 0,
+    RightSidePVLResult nvarchar(255) NULL
+)
+
+CREATE TABLE HearingTest (
+    HearingTestID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    NextExamIn int NULL,
+    NextExamUOM nvarchar(255) NULL
+)
+
+CREATE TABLE Images (
+    ImageID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    Description nvarchar(max) NULL,
+    FileName nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE Immunizations2 (
+    Immunizations2ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Amount float NULL,
+    CVXCode nvarchar(255) NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    ImmunizationCodeID nvarchar(50) NULL,
+    LotNumber nvarchar(255) NULL,
+    ManufacturerCode nvarchar(255) NULL,
+    ManufacturerName nvarchar(255) NULL,
+    Units nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE InfantBloodScreenDetails (
+    InfantBloodScreenDetailsID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    BloodScreenCodeID nvarchar(50) NULL,
+    InfantBloodScreenID int NULL
+)
+
+CREATE TABLE InfantBloodScreens (
+    InfantBloodScreenID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DoctorID nvarchar(50) NULL,
+    NextExamIn int NULL,
+    NextExamUOM nvarchar(255) NULL,
+    ResultsSummary nvarchar(max) NULL,
+    ScreenAtOtherHospitalID nvarchar(50) NULL,
+    ScreenAtOurHospitalOutsideNICU bit NOT NULL DEFAULT 0,
+    SpecimanDate datetime NULL,
+    SpecimanTime varchar(11) NULL
+)
+
+CREATE TABLE InfantMedications (
+    MedicationGivenID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DateEnded datetime NULL,
+    DateStarted datetime NULL,
+    DoctorID nvarchar(50) NULL,
+    MedicationCodeID nvarchar(50) NULL,
+    MedicationFormID nvarchar(50) NULL,
+    MedicationFrequencyID nvarchar(50) NULL,
+    MedicationRouteID nvarchar(50) NULL,
+    OrderedDate datetime NULL,
+    OrderedTime varchar(11) NULL,
+    PlannedDays int NULL,
+    TimeStarted varchar(11) NULL,
+    UnitOfMeasureID nvarchar(50) NULL
+)
+
+CREATE TABLE InfantProblems (
+    InfantProblemID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    BillingPriority nvarchar(255) NULL,
+    DateIdentified datetime NULL,
+    DateResolved datetime NULL,
+    DiagnosisStatusCodeID nvarchar(50) NULL,
+    ProblemCodeID nvarchar(50) NULL,
+    StageOrGrade int NULL,
+    Status nvarchar(255) NULL,
+    TimeIdentified varchar(11) NULL,
+    TimeResolved varchar(11) NULL,
+    YesNoField1 nvarchar(255) NULL,
+    YesNoField2 nvarchar(255) NULL,
+    YesNoField3 nvarchar(255) NULL
+)
+
+CREATE TABLE InfantProcedures (
+    InfantProcedureID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    CompletedByStaffID nvarchar(50) NULL,
+    ContinueAfterDischarge nvarchar(255) NULL,
+    DateEnded datetime NULL,
+    DateStarted datetime NULL,
+    EventFlowsheetEnable bit NOT NULL DEFAULT 0,
+    InfantProblemID int NULL,
+    InternalProcVerifyMethodID int NULL,
+    NumberField1 nvarchar(255) NULL,
+    NumberField2 nvarchar(255) NULL,
+    NumberField3 nvarchar(255) NULL,
+    PerformedByStaffID nvarchar(50) NULL,
+    ProcedureCodeID nvarchar(50) NULL,
+    ProcedureOrder nvarchar(255) NULL,
+    ProcVerifiedByStaffID nvarchar(50) NULL,
+    ProcVerifyMethodID int NULL,
+    ReasonForDiagnosisCodeID int NULL,
+    ReminderIDFullfilled int NULL,
+    TimeEnded varchar(11) NULL,
+    TimeStarted varchar(11) NULL,
+    YesNoField1 nvarchar(255) NULL,
+    YesNoField2 nvarchar(255) NULL,
+    YesNoField3 nvarchar(255) NULL
+)
+
+CREATE TABLE InformationEvents (
+    InformationEventID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    AmendmentText nvarchar(max) NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    EventDetail nvarchar(255) NULL,
+    EventID nvarchar(50) NULL,
+    RequestedBy nvarchar(50) NULL,
+    Status nvarchar(255) NULL,
+    StatusDeterminedBy nvarchar(50) NULL,
+    StatusDeterminedDate datetime NULL,
+    StatusDeterminedTime varchar(11) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE LFTs (
+    LFTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    Date datetime NULL,
+    Time varchar(11) NULL
+)
+
+CREATE TABLE MedicationAllergies (
+    MedicationAllergyID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    InactiveDate datetime NULL,
+    MedicationCodeGeneralCode nvarchar(255) NULL,
+    ReactionListID int NULL,
+    SeverityListID int NULL,
+    StartDate datetime NULL
+)
+
+CREATE TABLE MedLevel (
+    MedLevelID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    ValueSummary nvarchar(max) NULL
+)
+
+CREATE TABLE MedLevelDetails (
+    MedLevelDetailsID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    MedicationCodeID nvarchar(50) NULL,
+    MedLevelID int NULL,
+    Result nvarchar(255) NULL,
+    Timing nvarchar(255) NULL
+)
+
+CREATE TABLE NasalCulture (
+    NasalCultureID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    LabText nvarchar(max) NULL,
+    Result nvarchar(255) NULL,
+    ResultSummary nvarchar(max) NULL
+)
+
+CREATE TABLE NasalCultureResults (
+    NasalCultureResultsID int NOT NULL PRIMARY KEY,
+    NasalCultureID int NULL
+)
+
+CREATE TABLE NeoProfile (
+    NeoProfileID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Bedside nvarchar(255) NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    Glucose float NULL,
+    InternalGlucoseMethodID nvarchar(50) NULL,
+    Na float NULL
+)
+
+CREATE TABLE NewBallard (
+    NewBallardID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL
+)
+
+CREATE TABLE NNMTemplateTest (
+    NNMTemplateTestID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    NextExamIn int NULL,
+    NextExamUOM nvarchar(255) NULL
+)
+
+CREATE TABLE PhysicalExam (
+    PhysicalExamID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Abdomen nvarchar(255) NULL,
+    Anus nvarchar(255) NULL,
+    Chest nvarchar(255) NULL,
+    Comments nvarchar(max) NULL,
+    Cry nvarchar(255) NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    Ears nvarchar(255) NULL,
+    Extremities nvarchar(255) NULL,
+    Eyes nvarchar(255) NULL,
+    Genitalia nvarchar(255) NULL,
+    Grasp nvarchar(255) NULL,
+    Head nvarchar(255) NULL,
+    Heart nvarchar(255) NULL,
+    Hips nvarchar(255) NULL,
+    Moro nvarchar(255) NULL,
+    Neck nvarchar(255) NULL,
+    Nose nvarchar(255) NULL,
+    PerformedByStaffID nvarchar(50) NULL,
+    Skin int NULL,
+    Suck nvarchar(255) NULL,
+    Throat nvarchar(255) NULL,
+    Tone nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE SpecialExam (
+    LabID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Comments nvarchar(max) NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    LabName nvarchar(255) NULL,
+    Normal bit NOT NULL DEFAULT 0,
+    Positive bit NOT NULL DEFAULT 0,
+    ReminderIDFullfilled int NULL
+)
+
+CREATE TABLE SpinalFluidCulture (
+    SpinalFluidCultureID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    LabText nvarchar(max) NULL,
+    Result nvarchar(255) NULL
+)
+
+CREATE TABLE SpinalFluidCultureResults (
+    SpinalFluidCultureResultID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PathogenID nvarchar(50) NULL,
+    SpinalFluidCultureID int NULL
+)
+
+CREATE TABLE TrachealAspirateCulture (
+    TrachealAspirateCultureID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    LabText nvarchar(max) NULL,
+    Result nvarchar(255) NULL,
+    ResultSummary nvarchar(max) NULL
+)
+
+CREATE TABLE TrachealAspirateCultureResults (
+    TrachealAspirateCultureResultID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PathogenID nvarchar(50) NULL,
+    TrachealAspirateCultureID int NULL
+)
+
+CREATE TABLE Urinalysis (
+    UrinalysiID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL
+)
+
+CREATE TABLE UrineCulture (
+    UrineCultureID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    LabText nvarchar(max) NULL,
+    Method nvarchar(255) NULL,
+    Result nvarchar(255) NULL,
+    ResultSummary nvarchar(max) NULL
+)
+
+CREATE TABLE UrineCultureResults (
+    UrineCultureResultID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PathogenID nvarchar(50) NULL,
+    UrineCultureID int NULL
+)
+
+-- Code lists (frmNNMListCfg, the code-list editors and the clinical screens' pick lists)
+CREATE TABLE AdmitTypes (
+    AdmitTypeid nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(max) NULL
+)
+
+CREATE TABLE BiliRiskCodes (
+    RiskID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE BloodDrawnCodes (
+    BloodDrawnCodeID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE BloodScreenCodes (
+    BloodScreenCodeID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE ClinicalCategories (
+    ClinicalCategoryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CategoryDesc nvarchar(max) NULL,
+    CategoryID nvarchar(50) NULL
+)
+
+CREATE TABLE copyfields (
+    copyfieldID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CopyField nvarchar(255) NULL,
+    CopyTable nvarchar(255) NULL
+)
+
+CREATE TABLE Countries (
+    CountryID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE CountyCodes (
+    CountyCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    CountyID nvarchar(50) NULL,
+    CountyName nvarchar(255) NULL,
+    State nvarchar(255) NULL,
+    StateID nvarchar(50) NULL
+)
+
+CREATE TABLE Departments (
+    DepartmentID nvarchar(50) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    Active bit NOT NULL DEFAULT 1,
+    DeptName nvarchar(255) NULL,
+    OurService nvarchar(255) NULL,
+    sortorder int NULL
+)
+
+CREATE TABLE DiagnosisStatusCodes (
+    DiagnosisStatusCodeID nvarchar(50) NOT NULL PRIMARY KEY,
+    DiagnosisStatusDescription nvarchar(max) NULL
+)
+
+CREATE TABLE DischargeDispositionCodes (
+    DischargeDispositionCodeID nvarchar(50) NOT NULL PRIMARY KEY,
+    DispositionDescription nvarchar(max) NULL
+)
+
+CREATE TABLE DoctorGroupTypes (
+    DoctorGroupTypeID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE DrugTypeList (
+    DrugTypeListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
+    DrugType nvarchar(255) NULL
+)
+
+CREATE TABLE EmployeeClasses (
+    EmployeeClassID nvarchar(100) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE EmployeeTypes (
+    EmployeeTypeID nvarchar(100) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE Ethnics (
+    EthnicID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(max) NULL,
+    Ethnic nvarchar(255) NULL,
+    EthnicName nvarchar(255) NULL,
+    MUcode nvarchar(255) NULL
+)
+
+CREATE TABLE FHHProblemList (
+    FHHProblemListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    FHHProblem nvarchar(255) NULL,
+    ListID int NULL
+)
+
+CREATE TABLE FHHProblemStatusList (
+    FHHProblemStatusListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    FHHProblemStatus nvarchar(55) NULL,
+    ListID int NULL,
+    SNOMED nvarchar(20) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE FHHRelativeList (
+    FHHRelativeListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    FHHRelative nvarchar(55) NULL,
+    ListID int NULL,
+    RelationDegree float NULL,
+    SNOMED nvarchar(20) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE FHHStatusList (
+    FHHStatusListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    FHHStatus nvarchar(55) NULL,
+    ListID int NULL,
+    SNOMED nvarchar(20) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE FieldParams (
+    FieldParamID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    FieldLabel nvarchar(255) NULL,
+    FieldName nvarchar(255) NULL,
+    FieldType nvarchar(255) NULL,
+    NumberFormat nvarchar(255) NULL
+)
+
+CREATE TABLE GenderCodes (
+    GenderCodeID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    GenderName nvarchar(255) NULL
+)
+
+CREATE TABLE GroupFields (
+    GroupFieldID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    FieldName nvarchar(255) NULL,
+    FieldOrder nvarchar(255) NULL,
+    FormName nvarchar(255) NULL,
+    FormType nvarchar(255) NULL,
+    GroupName nvarchar(255) NULL,
+    Width int NULL
+)
+
+CREATE TABLE HeadCircChart (
+    Gender nvarchar(1) NOT NULL,
+    Week int NOT NULL,
+    Percent10 float NULL,
+    Percent50 float NULL,
+    Percent90 float NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    PRIMARY KEY (Gender, Week)
+)
+
+CREATE TABLE ImmunizationCodes (
+    ImmunizationCodeID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE Industries (
+    IndustryID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE InteropSettings (
+    InteropSettingID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CurrentValue bit NOT NULL DEFAULT 0,
+    Setting nvarchar(255) NULL
+)
+
+CREATE TABLE LabTypeList (
+    LabTypeListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
+    LabType nvarchar(255) NULL
+)
+
+CREATE TABLE Languages (
+    LanguageID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    LanguageCode nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE LengthChart (
+    Gender nvarchar(1) NOT NULL,
+    Week int NOT NULL,
+    Percent10 float NULL,
+    Percent50 float NULL,
+    Percent90 float NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    PRIMARY KEY (Gender, Week)
+)
+
+CREATE TABLE Lipids (
+    LipidID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(max) NULL
+)
+
+CREATE TABLE Locations1 (
+    Location1ID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE Locations2 (
+    Location2ID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE LongTermProviders (
+    LongTermProviderID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    AddressLine1 nvarchar(255) NULL,
+    AddressLine2 nvarchar(255) NULL,
+    City nvarchar(255) NULL,
+    ContactName nvarchar(255) NULL,
+    CountyCode nvarchar(255) NULL,
+    DirectionsTo nvarchar(255) NULL,
+    Email nvarchar(255) NULL,
+    Fax nvarchar(255) NULL,
+    Name nvarchar(255) NULL,
+    Phone nvarchar(255) NULL,
+    RegionServed nvarchar(255) NULL,
+    StateCode nvarchar(255) NULL,
+    SupportServiceID nvarchar(50) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    VermontOxCode nvarchar(255) NULL,
+    WebSite nvarchar(255) NULL,
+    Zip4 nvarchar(255) NULL,
+    Zip5 nvarchar(255) NULL
+)
+
+CREATE TABLE MaritalStatuses (
+    MaritalStatusID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL
+)
+
+CREATE TABLE MaternalComplications (
+    MaternalComplicationsID nvarchar(50) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
+    MaternalComplication nvarchar(255) NULL
+)
+
+CREATE TABLE MaternalMedications (
+    MaternalMedicationsID nvarchar(50) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
+    MaternalMedication nvarchar(255) NULL
+)
+
+CREATE TABLE MaternalRiskFactors (
+    MaternalRiskFactorsID nvarchar(50) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL
+)
+
+CREATE TABLE MaternalScreenResults (
+    MatScreenResultsID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    IncludeOnNote bit NOT NULL DEFAULT 0,
+    SortOrder int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE MaternalScreens (
+    MaternalScreensID nvarchar(50) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
+    MaternalScreen nvarchar(255) NULL
+)
+
+CREATE TABLE MedicalGroups (
+    MedicalGroupID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    DoctorGroupTypeID nvarchar(50) NULL,
+    GroupType nvarchar(255) NULL,
+    Name nvarchar(255) NULL
+)
+
+CREATE TABLE MedicationAllergyReactionList (
+    MedicationAllergyReactionListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    ListID int NULL,
+    Reaction nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE MedicationAllergySeverityList (
+    MedicationAllergySeverityListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    ListID int NULL,
+    Severity nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE MedicationCodes (
+    MedicationCodeID nvarchar(50) NOT NULL PRIMARY KEY,
+    BrandName nvarchar(255) NULL,
+    DispenseUOMID nvarchar(50) NULL,
+    DoseFormID nvarchar(50) NULL,
+    GeneralMedicationID nvarchar(50) NULL,
+    GenericName nvarchar(255) NULL,
+    InfantMed bit NOT NULL DEFAULT 0,
+    Medication nvarchar(255) NULL,
+    StrengthUOMID nvarchar(50) NULL
+)
+
+CREATE TABLE MedicationCodesGeneral (
+    Code int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    CodeDescription nvarchar(max) NULL,
+    DeleteNotAllowed bit NOT NULL DEFAULT 0,
+    Description nvarchar(max) NULL,
+    SortSequence int NULL
+)
+
+CREATE TABLE MedicationForms (
+    MedicationFormCode nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE MedicationIntervals (
+    MedicationIntervalCode nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    manytime bit NOT NULL DEFAULT 0,
+    onetime bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE MedicationRoutes (
+    MedicationRouteID nvarchar(50) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
+    MedicationRoute nvarchar(255) NULL,
+    MedicationRouteCode nvarchar(255) NULL
+)
+
+CREATE TABLE MedicationUnitofMeasure (
+    MedicationUnitCode nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE Occupations (
+    OccupationID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE OtherAgencies (
+    OtherAgencyID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    City nvarchar(255) NULL,
+    Discharges nvarchar(255) NULL,
+    HeathDeptAgency bit NOT NULL DEFAULT 0,
+    Name nvarchar(255) NULL,
+    StateAgencyCode nvarchar(255) NULL,
+    VermontOxCode nvarchar(255) NULL
+)
+
+CREATE TABLE OtherIndividuals (
+    OtherIndividualID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(max) NULL
+)
+
+CREATE TABLE Pathogens (
+    PathogenID nvarchar(50) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL
+)
+
+CREATE TABLE Payors (
+    PayorID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    PayorTypeID nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE PayorTypes (
+    PayorTypeID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE ProblemCodes (
+    ProblemCodeID nvarchar(50) NOT NULL PRIMARY KEY,
+    AgeAllowedHighLimit float NULL,
+    AgeAllowedLowLimit float NULL,
+    Description nvarchar(max) NULL,
+    Diagnosis nvarchar(255) NULL,
+    ICD10Code nvarchar(255) NULL,
+    ICD9Code nvarchar(255) NULL,
+    SNOMED nvarchar(255) NULL,
+    VONBirthDefectCode nvarchar(255) NULL,
+    VONCongenInfCode nvarchar(255) NULL
+)
+
+CREATE TABLE ProcedureCodes (
+    ProcedureCodeID nvarchar(50) NOT NULL PRIMARY KEY,
+    CPTCode nvarchar(255) NULL,
+    Description nvarchar(max) NULL,
+    EventFlowsheetPrint bit NOT NULL DEFAULT 0,
+    GeneralProcedureID nvarchar(50) NULL,
+    ICD9Code nvarchar(255) NULL,
+    InfantTreatment bit NOT NULL DEFAULT 0,
+    ProcedureType nvarchar(255) NULL,
+    VONSurgeryCode nvarchar(255) NULL
+)
+
+CREATE TABLE ProductionCodesGeneral (
+    ProductionCodesGeneralID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Code nvarchar(255) NULL,
+    CodeDescription nvarchar(max) NULL,
+    DeleteNotAllowed bit NOT NULL DEFAULT 0,
+    Description nvarchar(max) NULL,
+    SortSequence int NULL
+)
+
+CREATE TABLE Races (
+    RaceID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(max) NULL,
+    MUCode nvarchar(255) NULL,
+    RaceName nvarchar(255) NULL
+)
+
+CREATE TABLE Religions (
+    ReligionID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE ResuscitationProcedures (
+    ResuscitationProcedureID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
+    ResuscitationProcID nvarchar(50) NULL
+)
+
+CREATE TABLE SecurityAccessKeys (
+    SecurityAccessKeyID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AccessKey nvarchar(255) NULL,
+    KeyTime datetime NULL,
+    UserID nvarchar(50) NULL
+)
+
+CREATE TABLE SpecialLabExamCodes (
+    SpecialLabExamCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    IncludeOnNote nvarchar(max) NULL,
+    ShowOnLabView nvarchar(255) NULL,
+    SpecialExamID nvarchar(50) NULL,
+    SpecialExamName nvarchar(255) NULL
+)
+
+CREATE TABLE Specialties (
+    SpecialtyID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Name nvarchar(255) NULL,
+    StaffCategory nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE StaffTypeSigningAuthorities (
+    StaffTypeSigningAuthorityID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    Active bit NOT NULL DEFAULT 1,
+    CanSignForStaffTypeID nvarchar(50) NULL,
+    StaffTypeID nvarchar(50) NULL
+)
+
+CREATE TABLE standardlists (
+    standardlistID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
+    ListName nvarchar(255) NULL,
+    ListValue nvarchar(255) NULL
+)
+
+CREATE TABLE States (
+    StateID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    StateName nvarchar(255) NULL
+)
+
+CREATE TABLE SupportServices (
+    SupportServiceID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    APORSCodeID int NULL,
+    Name nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE ToxScreenCodes (
+    ToxScreenCodeID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(max) NULL,
+    Toxicology nvarchar(255) NULL
+)
+
+CREATE TABLE UserReports (
+    UserReportsID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    FileName nvarchar(255) NULL,
+    ReportDescription nvarchar(max) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE UserReportsJobCategories (
+    UserReportsJobCategoryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    StaffTypeID nvarchar(50) NULL,
+    topicauthorized bit NOT NULL DEFAULT 0,
+    UserReportsID int NULL
+)
+
+CREATE TABLE Users (
+    UserID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    UserName nvarchar(50) NULL
+)
+
+CREATE TABLE XMedicalStaffSpecialty (
+    XMedicalStaffSpecialtyID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    MedicalStaffID nvarchar(50) NULL,
+    SpecialtyID nvarchar(50) NULL
+)
+
+CREATE TABLE WeightChart (
+    Gender nvarchar(1) NOT NULL,
+    Week int NOT NULL,
+    Percent10 float NULL,
+    Percent50 float NULL,
+    Percent90 float NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    PRIMARY KEY (Gender, Week)
+)
+
+GO
+
+-- Columns the code reads or writes on tables defined further up (for the grid, tab and column description tables,
+-- the columns of the code's own CREATE TABLE statements in FlowsheetBuilder)
+ALTER TABLE EventLog ADD EventID nvarchar(50) NULL, Workstation nvarchar(50) NULL
+GO
+ALTER TABLE Hospitals ADD AddressLine1 nvarchar(255) NULL, AddressLine2 nvarchar(255) NULL, City nvarchar(255) NULL, ContactName nvarchar(255) NULL, CountyCode nvarchar(255) NULL, DirectionsTo nvarchar(255) NULL, Fax nvarchar(255) NULL, LDContact nvarchar(255) NULL, LDDeptPhone nvarchar(255) NULL, NeonatologyContact nvarchar(255) NULL, NICUDeptPhone nvarchar(255) NULL, NursuryContact nvarchar(255) NULL, NursuryDeptPhone nvarchar(255) NULL, OurGroup bit NULL, PerinatologyContact nvarchar(255) NULL, PerinatologyDeptPhone nvarchar(255) NULL, Phone nvarchar(255) NULL, PostPartumContact nvarchar(255) NULL, PostPartumDeptPhone nvarchar(255) NULL, RegionServed nvarchar(255) NULL, StateCode nvarchar(255) NULL, StateHospitalCode nvarchar(255) NULL, UpdatedBy nvarchar(50) NULL, UpdatedOn datetime NULL, WebSite nvarchar(255) NULL, Zip4 nvarchar(255) NULL, Zip5 nvarchar(255) NULL
+GO
+ALTER TABLE InterfaceMaps ADD MessageType nvarchar(255) NULL
+GO
+ALTER TABLE NoteComments ADD AutoLoadIntoNote bit NULL, CommentTypeDefault bit NULL, DischargeComment bit NULL, Mykey int NULL, SortSeq int NULL, TypicallyPlanComment bit NULL
+GO
+ALTER TABLE NrsVitals1 ADD ArtCalib bit NULL, ArtDias int NULL, ArtMean float NULL, ArtSiteID nvarchar(50) NULL, ArtSyst int NULL, CuffDias int NULL, CuffMean float NULL, CuffSiteID nvarchar(50) NULL, CuffSyst int NULL, ObsID nvarchar(50) NULL, UACCalib bit NULL, UACDias int NULL, UACMean float NULL, UACSyst int NULL
+GO
+ALTER TABLE NursingFlowsheetCodes ADD DeleteNotAllowed bit NULL, InactiveNotAllowed bit NULL, WorkingSelectFlag bit NULL
+GO
+ALTER TABLE NursingFlowsheetCodeTypes ADD CodeType nvarchar(255) NULL
+GO
+ALTER TABLE Reminders ADD TaskQualDesc nvarchar(max) NULL
+GO
+ALTER TABLE Settings ADD UpdatedBy nvarchar(50) NULL, UpdatedOn datetime NULL
+GO
+ALTER TABLE TaskCodes ADD AssociatedFlowsheetField nvarchar(255) NULL
+GO
+ALTER TABLE TaskCodesForSystem ADD RelatedForm nvarchar(255) NULL, TriggerWarning bit NULL
+GO
+ALTER TABLE TaskReminderRuleParameters ADD Operator nvarchar(255) NULL
+GO
+ALTER TABLE TaskResultCodes ADD IsActionNode bit NULL, UpdatedBy nvarchar(50) NULL, UpdatedOn datetime NULL
+GO
+-- The staff's full names the reports and flowsheets read (as FlowsheetBuilder adds them)
+ALTER TABLE MedicalStaff ADD FullNameLastFirstMiddle AS (((([lastname]+', ')+[firstname])+' ')+isnull([middlename],''))
+GO
+ALTER TABLE MedicalStaff ADD FullNameFirstMiddleLast AS (replace(((([firstname]+' ')+isnull([middlename],''))+' ')+[lastname],'  ',' '))
+GO
+
+-- Lists the code reads as views (List...): the view over the tables they list, with the columns the code reads
+CREATE VIEW ListInfantHospitalStays AS
+SELECT a.OrgID, a.PatientID, a.AdmitID, a.AdmitDate, a.AdmitTime, a.AdmitDate + a.AdmitTime AS AdmitDateTime, d.DischargeDate, d.DischargeTime
+FROM InfantAdmits a LEFT JOIN InfantDischarges d ON d.OrgID = a.OrgID AND d.PatientID = a.PatientID AND d.AdmitID = a.AdmitID
+GO
+CREATE VIEW ListFirstInfantHospitalStay AS
+SELECT OrgID, PatientID, MIN(AdmitDate + AdmitTime) AS FirstInfantAdmitDateTime FROM InfantAdmits GROUP BY OrgID, PatientID
+GO
+CREATE VIEW ListInfantDischargeDetail AS
+SELECT d.* FROM InfantDischarges d
+GO
+CREATE VIEW ListInfantsIncludingDeleted AS
+SELECT i.* FROM Infants i
+GO
+CREATE VIEW ListLongTermProviders AS
+SELECT l.* FROM LongTermProviders l
+GO
+CREATE VIEW ListMedicalStaffWithSpecialties AS
+SELECT ms.*, x.SpecialtyID, s.Name, si.StaffTypeID
+FROM MedicalStaff ms LEFT JOIN XMedicalStaffSpecialty x ON x.MedicalStaffID = ms.MedicalStaffID
+     LEFT JOIN Specialties s ON s.SpecialtyID = x.SpecialtyID
+     LEFT JOIN SecurityInfo si ON si.MedStaffID = ms.MedicalStaffID
+GO
+CREATE VIEW ListInfantDepartmentStays AS
+SELECT s.*, d.DeptName, d.OurService, a.AdmitDate, a.AdmitTime, i.FirstName, i.LastName, dis.DischargeDate
+FROM InfantDepartmentStays s LEFT JOIN Departments d ON d.OrgID = s.OrgID AND d.DepartmentID = s.DepartmentID
+     LEFT JOIN InfantAdmits a ON a.AdmitID = s.AdmitID
+     LEFT JOIN Infants i ON i.OrgID = s.OrgID AND i.PatientID = s.PatientID
+     LEFT JOIN InfantDischarges dis ON dis.AdmitID = s.AdmitID
+GO
+CREATE VIEW ListPatientNotes AS
+SELECT n.*, t.NoteTypeDescription, cf.FullNameLastFirstMiddle AS CreatedFor
+FROM PatientNotes n LEFT JOIN NoteTypes t ON t.NoteTypeID = n.NoteTypeID
+     LEFT JOIN MedicalStaff cf ON cf.MedicalStaffID = n.CreatedForUserID
+GO
+CREATE VIEW ListPatientNoteLines AS
+SELECT l.*, c.NoteLineDescription
+FROM PatientNoteLines l LEFT JOIN NoteLineCodes c ON c.NoteLineCodeID = l.NoteLineCodeID
+GO
+CREATE VIEW ListPatientNoteLineComments AS
+SELECT c.*, l.NoteLineCodeID, l.PatientID
+FROM PatientNoteLineComments c LEFT JOIN PatientNoteLines l ON l.PatientNoteLineID = c.PatientNoteLineID
+GO
+CREATE VIEW ListReminders AS
+SELECT r.*, r.TargetDate + r.ReminderTime AS TargetDateTime, r.CompletionDate + r.CompletionTime AS CompletionDateTime
+FROM Reminders r
+GO
+CREATE VIEW ListInfantProblems AS
+SELECT p.*, c.Description
+FROM InfantProblems p LEFT JOIN ProblemCodes c ON c.ProblemCodeID = p.ProblemCodeID
+GO
+CREATE VIEW ListInfantProcedures AS
+SELECT p.*, c.Description, c.ProcedureType
+FROM InfantProcedures p LEFT JOIN ProcedureCodes c ON c.ProcedureCodeID = p.ProcedureCodeID
+GO
+CREATE VIEW ListInfantProceduresWorking AS
+SELECT p.*, c.Description, c.ProcedureType
+FROM InfantProcedures p LEFT JOIN ProcedureCodes c ON c.ProcedureCodeID = p.ProcedureCodeID
+GO
+CREATE VIEW ListIntakes AS
+SELECT i.*, f.FormulaName, f.MotherMilkPercent, f.DonorMilkPercent, f.FormulaPercent, m.Description, m.Type
+FROM NrsIntakes i LEFT JOIN Formulas f ON f.FormulaID = i.DietID
+     LEFT JOIN FeedingMethods m ON m.FeedingMethodID = i.MethodID
+GO
+CREATE VIEW ListInfantReferrals AS
+SELECT r.*, ms.FullNameLastFirstMiddle AS DoctorName, l.Name AS LongTermProviderName, ss.Name AS SupportServiceName
+FROM InfantReferrals r LEFT JOIN MedicalStaff ms ON ms.MedicalStaffID = r.DoctorID
+     LEFT JOIN LongTermProviders l ON l.LongTermProviderID = r.LongTermProviderID
+     LEFT JOIN SupportServices ss ON ss.SupportServiceID = l.SupportServiceID
+GO
+CREATE VIEW ListBloodGasesActive AS
+SELECT g.* FROM NrsBloodGases g WHERE g.Revised = 0
 GO

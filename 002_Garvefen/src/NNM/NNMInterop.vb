@@ -248,7 +248,7 @@ Public Class NNMInterop
         Catch ex As Exception
             frmFSUpgraderWaitScreen.CloseThreadedDialog()
             GenericErrorPrompt(ex)
-            Return FormatErrorText(ex)
+            Return FormatErrorText(ex, "")
         End Try
     End Function
 
@@ -324,7 +324,7 @@ Public Class NNMInterop
 
 
     Public Function O2TherapySummary() As String
-        Return modFNMisc.O2TherapySummary(GetInfant, True)
+        Return modFNMisc.O2TherapySummary(GetInfant, True, False)
     End Function
 
 #End Region
@@ -431,7 +431,7 @@ Public Class NNMInterop
             If dt.Rows.Count <> 1 Then
                 Throw New Exception("Expected to find 1 O2 Therapy Run with ID: " & runID & " and instead found: " & dt.Rows.Count & " in NNMInterop.Update_O2_Max_Values.     This should not have happened.  Please contact Garvefen Technical Support and report this error.")
             End If
-            O2Calcs.Update_O2_Max_Values_If_Needed(dt(0))
+            O2Calcs.Update_O2_Max_Values_If_Needed(dt.Rows(0))
 
             ' The adapter writes back whatever Update_O2_Max_Values_If_Needed changed in the row.
             da.Update(dt)
@@ -653,7 +653,7 @@ Public Class NNMInterop
             Dim ddt As DataTable = Nothing
             Dim dda As System.Data.Common.DbDataAdapter = Nothing
             'Grab the details
-            ICLADO.CreateDaAndFillDs(dda, "SELECT * FROM InfantO2TherapyRunDetails WHERE OrgID = " & SQLStr(NNMGlobals.CurrentUser.OrgID) & " AND InfantO2TherapyRunDetailsID = " & DbInt(ID), , True, ddt)
+            ICLADO.CreateDaAndFillDs(dda, "SELECT * FROM InfantO2TherapyRunDetails WHERE OrgID = " & SQLStr(NNMGlobals.CurrentUser.OrgID) & " AND InfantO2TherapyRunDetailsID = " & DbInt(ID), GenericADO.DaCommands.dacAll, True, ddt)
 
             Dim drBase As DataRow = ddt.Rows(0)
             Dim oInfant As New NNMInfant(NNMGlobals.CurrentUser.OrgID, DbInt(drBase("PatientID")), "o2detailfixprogram")
