@@ -983,22 +983,6 @@ CREATE TABLE Reminders (
     PRIMARY KEY (OrgID, ReminderID)
 )
 
--- The audit trail that clsNNMAudit writes for each committed record (a reminder's, a task's ...).
-CREATE TABLE AuditTrail (
-    MyKey int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    TableName nvarchar(100) NULL,
-    TableKey nvarchar(400) NULL,
-    TableKeyLiterals nvarchar(400) NULL,
-    UpdateDateTime datetime NULL,
-    UpdateUser nvarchar(50) NULL,
-    UpdateType nvarchar(20) NULL,
-    ListChanges nvarchar(max) NULL,
-    PatientID int NULL,
-    ParentTableName nvarchar(100) NULL,
-    ParentTableKey nvarchar(400) NULL,
-    WorkStation nvarchar(100) NULL
-)
-
 CREATE TABLE EventFlowsheetCodes (
     EventType nvarchar(20) NOT NULL PRIMARY KEY,
     CodeDescription nvarchar(100) NULL,
