@@ -1565,7 +1565,7 @@ CREATE TABLE Infants (
     MedicalRecordNumber nvarchar(50) NULL,
     MiddleName nvarchar(255) NULL,
     MotherID int NULL,
-    nationalityid int NULL,
+    nationalityid nvarchar(50) NULL,
     NoAllergies bit NOT NULL DEFAULT 0,
     NoMeds bit NOT NULL DEFAULT 0,
     NoProblems bit NOT NULL DEFAULT 0,
@@ -4817,4 +4817,8 @@ FROM InfantReferrals r LEFT JOIN MedicalStaff ms ON ms.MedicalStaffID = r.Doctor
 GO
 CREATE VIEW ListBloodGasesActive AS
 SELECT g.* FROM NrsBloodGases g WHERE g.Revised = 0
+GO
+
+-- Columns a new Quick Admit infant and admission write that the tables above lack (issue 18).
+ALTER TABLE DischargeInformation ADD PatientID int NULL
 GO
