@@ -1,0 +1,44 @@
+Imports System.Data.SqlClient
+Imports Garvefen
+Imports Garvefen.Dashboard.FHIR
+
+' Runs against the SQL Server stand-in that build.sh starts (SQLSTANDIN_PORT), in its neodata database, created
+' from 002_Garvefen/src/Database/NeoData.sql.
+Public Class DashboardTests
+
+    <Fact>
+    Public Sub BundleHoldsPatientAndObservationReadFromTheDatabase()
+        Dim cn As IDbConnection = Nothing
+        Dim err As String = ""
+        Assert.True(GenericADO.CnCreateAndOpen(cn, GenericADO.BuildConnectionStringSQL("127.0.0.1," & Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"), "neodata", "sa", "x"), True, err), err)
+        Dim ins As New SqlCommand("INSERT INTO Patients (MedRecNum, LastName, FirstName, Sex, Twin, BirthDate, Address1, Address2, City, State, Zip, County) VALUES (@mrn, @last, @first, @sex, '', @dob, '1 Main St', '', 'Provo', 'UT', '84601', '')", CType(cn, SqlConnection))
+        ins.Parameters.AddWithValue("@mrn", "FHIR-0042")
+        ins.Parameters.AddWithValue("@last", "Smith")
+        ins.Parameters.AddWithValue("@first", "Anne")
+        ins.Parameters.AddWithValue("@sex", "Female")
+        ins.Parameters.AddWithValue("@dob", New Date(2026, 12, 1))
+        ins.ExecuteNonQuery()
+        Dim id As Integer = GenericADO.DbInt(GenericADO.ExecScalar(cn, "SELECT PatientID FROM Patients WHERE MedRecNum = 'FHIR-0042'"))
+        Dim daily As New SqlCommand("INSERT INTO DailyInfo (PatientID, [Date], DailyWeight) VALUES (@id, @d, 1.45)", CType(cn, SqlConnection))
+        daily.Parameters.AddWithValue("@id", id)
+        daily.Parameters.AddWithValue("@d", New Date(2026, 12, 14))
+        daily.ExecuteNonQuery()
+
+        Dim dtPatient As DataTable = Nothing, dtDaily As DataTable = Nothing
+        GenericADO.CreateAndFillDt(cn, "SELECT * FROM Patients LEFT JOIN Pregnancies ON Patients.PregnancyID = Pregnancies.PregnancyID WHERE Patients.PatientID IN (" & id & ")", dtPatient)
+        GenericADO.CreateAndFillDt(cn, "SELECT * FROM DailyInfo WHERE PatientID = " & id, dtDaily)
+        Dim bundle As New Bundle With {.id = StringType.BuildString(id.ToString), .type = New Code(Of BundleType)(BundleType.Collection)}
+        bundle.AddResource(NeoDataFunctions.BuildPatient(dtPatient.Rows(0)))
+        bundle.AddResource(NeoDataFunctions.BuildObservation(Guid.NewGuid.ToString, GenericADO.DbStr(dtDaily.Rows(0)("DailyWeight")), id.ToString, GenericADO.DbDate(dtDaily.Rows(0)("Date")), "Weight", "DailyWeight"))
+        GenericADO.CnClose(cn)
+
+        Dim doc = FHIRUtilities.SerializeResourceToXMLDoc(bundle, GetType(Bundle))
+        Assert.Equal("Smith", FHIRUtilities.SearchForStringValue(doc, "/Bundle/entry/resource/Patient/name/family"))
+        Assert.Equal("female", FHIRUtilities.SearchForStringValue(doc, "/Bundle/entry/resource/Patient/gender"))
+        Assert.Equal("FHIR-0042", FHIRUtilities.SearchForStringValue(doc, "/Bundle/entry/resource/Patient/identifier/value"))
+        Assert.Equal("1.45", Bundle.GetObservationValue(doc, "DailyWeight"))
+        Assert.True(Bundle.IsForPatient(doc, id))
+        Assert.Equal(2, CType(FHIRUtilities.DeserializeFromXML(doc.OuterXml, GetType(Bundle)), Bundle).entry.Length)
+    End Sub
+
+End Class
