@@ -4482,7 +4482,7 @@ CREATE TABLE LengthChart (
 )
 
 CREATE TABLE Lipids (
-    LipidID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    LipidsID nvarchar(20) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     Description nvarchar(max) NULL
 )
@@ -4636,10 +4636,10 @@ CREATE TABLE MedicationIntervals (
 -- production) and the Vitals 1 data table, with the columns FlowsheetBuilder gives them.
 GO
 CREATE TABLE MedicationRoutes (
-    MedicationRouteID nvarchar(50) NOT NULL PRIMARY KEY,
+    MedicationRouteID nvarchar(50) NULL,
     Description nvarchar(max) NULL,
     MedicationRoute nvarchar(255) NULL,
-    MedicationRouteCode nvarchar(255) NULL
+    MedicationRouteCode nvarchar(255) NOT NULL PRIMARY KEY
 )
 
 CREATE TABLE MedicationUnitofMeasure (

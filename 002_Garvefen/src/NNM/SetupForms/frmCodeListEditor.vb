@@ -37,7 +37,13 @@ Public Class frmCodeListEditor
         Controls.Add(grdList)
         Controls.Add(buttons)
         AddHandler cmdNew.Click, Sub() AddRow()
-        AddHandler cmdSave.Click, Sub() If SaveList() Then MsgBox("Saved.", MsgBoxStyle.Information, Text)
+        AddHandler cmdSave.Click, Sub()
+                                      Try
+                                          If SaveList() Then MsgBox("Saved.", MsgBoxStyle.Information, Text)
+                                      Catch ex As Exception
+                                          MsgBox(ex.Message, MsgBoxStyle.Exclamation, Text)
+                                      End Try
+                                  End Sub
         AddHandler cmdClose.Click, Sub() Close()
         AddHandler Load, Sub() LoadList()
     End Sub
@@ -122,6 +128,7 @@ Public Class frmCodeListEditor
             For Each c As DataColumn In _dt.Columns
                 If Not c.AutoIncrement AndAlso Not (row.RowState = DataRowState.Added AndAlso IsDBNull(row(c))) Then cols.Add(c)
             Next
+            If cols.Count = 0 Then Continue For
             Dim cmd As IDbCommand
             If row.RowState = DataRowState.Added Then
                 cmd = NewCommand("INSERT INTO " & TableName & " (" & String.Join(", ", cols.Select(Function(c) c.ColumnName)) &
@@ -136,8 +143,8 @@ Public Class frmCodeListEditor
                 AddParameter(cmd, "@p" & c.Ordinal, row(c))
             Next
             cmd.ExecuteNonQuery()
+            row.AcceptChanges()
         Next
-        _dt.AcceptChanges()
         Return True
     End Function
 
