@@ -22,12 +22,6 @@ Public Class frmDataExtractEnterID
     End Sub
 End Class
 
-Public Class frmDataRangeEnterID
-    Inherits frmCodeListEditor
-    Public Sub New()
-        MyBase.New("ValueRanges", "ValueRangeID", "Data Field Limits")
-    End Sub
-End Class
 
 Public Class frmDepartmentEnterID
     Inherits frmCodeListEditor
@@ -194,6 +188,14 @@ Public Class frmToxScreenEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("ToxScreenCodes", "ToxScreenCodeID", "Toxicology Screen Codes")
+    End Sub
+End Class
+
+''' <summary>The data field limits of this site (ValueRanges of the SiteOrgID), one row a table column.</summary>
+Public Class frmDataRangeEnterID
+    Inherits frmCodeListEditor
+    Public Sub New()
+        MyBase.New("ValueRanges", "RangeTableName, RangeColumnName", "Data Field Limits", "OrgID", NNMConfig.NNMConfigItem("SiteOrgID"))
     End Sub
 End Class
 

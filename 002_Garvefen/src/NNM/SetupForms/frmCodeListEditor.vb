@@ -2,7 +2,8 @@ Namespace NNM
 ''' <summary>
 ''' A code list in its plainest form: a grid over one table (optionally the rows of one column value), with New,
 ''' Save and Close. The frm...EnterID editors of the Setup menus derive from it and name their table and key.
-''' New rows are inserted and changed rows updated by their key; values go as parameters.
+''' New rows are inserted and changed rows updated by their key (one column, or several joined by commas); values go
+''' as parameters.
 ''' </summary>
 Public Class frmCodeListEditor
     Inherits Form
@@ -108,6 +109,8 @@ Public Class frmCodeListEditor
         For Each c As DataColumn In _dt.Columns
             If c.DataType Is GetType(Boolean) Then row(c) = (c.ColumnName = "Active")
         Next
+        ' New entries belong to this site, as the list models' defaults set them.
+        If _dt.Columns.Contains("OrgID") Then row("OrgID") = NNMConfig.NNMConfigItem("SiteOrgID")
         If _filterColumn <> "" Then row(_filterColumn) = _filterValue
         _dt.Rows.Add(row)
         Return row
@@ -116,12 +119,15 @@ Public Class frmCodeListEditor
     ''' <summary>Writes the new and changed rows; a row without its key is refused.</summary>
     Public Function SaveList() As Boolean
         grdList.EndEdit()
+        Dim keys() As String = KeyColumn.Split(","c).Select(Function(k) k.Trim()).ToArray()
         For Each row As DataRow In _dt.Rows
             If row.RowState <> DataRowState.Added AndAlso row.RowState <> DataRowState.Modified Then Continue For
-            If Not _dt.Columns(KeyColumn).AutoIncrement AndAlso Trim(GenericADO.DbStr(row(KeyColumn))) = "" Then
-                MsgBox(KeyColumn & " must be entered.", MsgBoxStyle.Exclamation, Text)
-                Return False
-            End If
+            For Each k As String In keys
+                If Not _dt.Columns(k).AutoIncrement AndAlso Trim(GenericADO.DbStr(row(k))) = "" Then
+                    MsgBox(k & " must be entered.", MsgBoxStyle.Exclamation, Text)
+                    Return False
+                End If
+            Next
             If _dt.Columns.Contains("UpdatedBy") AndAlso NNMGlobals.CurrentUser IsNot Nothing Then row("UpdatedBy") = NNMGlobals.CurrentUser.MedicalStaffID
             If _dt.Columns.Contains("UpdatedOn") Then row("UpdatedOn") = Now
             Dim cols As New List(Of DataColumn)
@@ -135,8 +141,10 @@ Public Class frmCodeListEditor
                                  ") VALUES (" & String.Join(", ", cols.Select(Function(c) "@p" & c.Ordinal)) & ")")
             Else
                 cmd = NewCommand("UPDATE " & TableName & " SET " & String.Join(", ", cols.Select(Function(c) c.ColumnName & " = @p" & c.Ordinal)) &
-                                 " WHERE " & KeyColumn & " = @key" & If(_filterColumn = "", "", " AND " & _filterColumn & " = @f"))
-                AddParameter(cmd, "@key", row(KeyColumn, DataRowVersion.Original))
+                                 " WHERE " & String.Join(" AND ", keys.Select(Function(k, i) k & " = @key" & i)) & If(_filterColumn = "", "", " AND " & _filterColumn & " = @f"))
+                For i As Integer = 0 To keys.Length - 1
+                    AddParameter(cmd, "@key" & i, row(keys(i), DataRowVersion.Original))
+                Next
                 If _filterColumn <> "" Then AddParameter(cmd, "@f", _filterValue)
             End If
             For Each c As DataColumn In cols
