@@ -10,7 +10,7 @@ Imports Garvefen.NNM
 Public Class LoginTests
 
     Private Const UserID As String = "admin"
-    Private Const Password As String = "Neonate#7"
+    Private Const Password As String = "neonate#7"
 
     Private Shared Sub Connect()
         Dim err As String = ""
@@ -44,7 +44,7 @@ Public Class LoginTests
 
     Private Shared Sub SetPassword()
         Dim salt As String = NNMEncryption.GenerateSalt()
-        Exec("UPDATE SecurityInfo SET Salt = " & GenericADO.SQLStr(salt) & ", PasswordHash = " & GenericADO.SQLStr(NNMEncryption.GeneratePasswordHash(salt & LCase(Password))) &
+        Exec("UPDATE SecurityInfo SET Salt = " & GenericADO.SQLStr(salt) & ", PasswordHash = " & GenericADO.SQLStr(NNMEncryption.GeneratePasswordHash(salt & Password)) &
              ", UserPassword = NULL, NumberFailedLogins = 0, FirstFailedLoginTime = NULL, LockedOut = 0, ActiveFlag = 1 WHERE MedStaffID = " & GenericADO.SQLStr(UserID))
     End Sub
 

@@ -540,7 +540,7 @@ INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowGlobalTem
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowGlobalTextCommentTemplates', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowInsertAppendForPhysicalExams', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('allownotecopy', '0', 0)
-INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowOneLogin', '', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowOneLogin', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowPersonalNoteLineComments', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowPersonalPhysicalExamComments', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowPersonalProcedureComments', '0', 0)
