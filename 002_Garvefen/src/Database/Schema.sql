@@ -540,7 +540,7 @@ INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowGlobalTem
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowGlobalTextCommentTemplates', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowInsertAppendForPhysicalExams', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('allownotecopy', '0', 0)
-INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowOneLogin', '', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowOneLogin', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowPersonalNoteLineComments', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowPersonalPhysicalExamComments', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowPersonalProcedureComments', '0', 0)
@@ -4340,7 +4340,7 @@ CREATE TABLE LengthChart (
 )
 
 CREATE TABLE Lipids (
-    LipidID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    LipidsID nvarchar(20) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     Description nvarchar(max) NULL
 )
@@ -4490,10 +4490,10 @@ CREATE TABLE MedicationIntervals (
 )
 
 CREATE TABLE MedicationRoutes (
-    MedicationRouteID nvarchar(50) NOT NULL PRIMARY KEY,
+    MedicationRouteID nvarchar(50) NULL,
     Description nvarchar(max) NULL,
     MedicationRoute nvarchar(255) NULL,
-    MedicationRouteCode nvarchar(255) NULL
+    MedicationRouteCode nvarchar(255) NOT NULL PRIMARY KEY
 )
 
 CREATE TABLE MedicationUnitofMeasure (
