@@ -1007,6 +1007,8 @@ CREATE TABLE EventFlowsheetCodesDRAFT (
     UpdatedOn datetime NULL
 )
 
+INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('frmEventFlowsheetsSetup', 'Event Flowsheet Setup', 0, 0)
+INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('frmNMMQuickAdmitSetup', 'Quick Admission Setup', 0, 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('ReminderGenerationEnabled', '1', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowRemiderDateChange', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('RequireMRN', '1', 0)
