@@ -413,7 +413,7 @@ End Function
                 End If
 
                 If rptTrue.HasFormulaField("FluidNutritionSummary") Then
-                    Dim sFluidNutritionSummary As String = FluidNutritionSummary(CurrentInfant)
+                    Dim sFluidNutritionSummary As String = FNCalcs.FluidNutritionSummary(CurrentInfant)
                     rptTrue.SetOptionalFormulaField("FluidNutritionSummary", CrystalReport.CRFormulaStr(sFluidNutritionSummary))
                 End If
 

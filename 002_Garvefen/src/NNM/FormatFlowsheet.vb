@@ -439,7 +439,7 @@ Public Class FormatFlowsheet
                 Else
                     ColumnValue = "No"
                 End If
-            Case GridColumnType.DoubleNO
+            Case GridColumnType.CalculatedField
                 If Not IsDBNull(drFSData(NNMColumnName)) Then
                     ' This ID column prints as its stored text rather than as a formatted number.
                     If NNMColumnName.ToLower = "nrsivs_continuedfromid" Then
@@ -448,7 +448,7 @@ Public Class FormatFlowsheet
                         ColumnValue = GenericADO.DbDbl(drFSData(NNMColumnName)).ToStrISODecimalPlaces(5)
                     End If
                 End If
-            Case GridColumnType.DoubleTR
+            Case GridColumnType.Number
                 If Not IsDBNull(drFSData(NNMColumnName)) Then
                     Dim ColumnNameForFormat = ""
 
@@ -465,11 +465,11 @@ Public Class FormatFlowsheet
 
                 End If
 
-            Case GridColumnType.DateTR
+            Case GridColumnType.Date
                 If Not IsDBNull(drFSData(NNMColumnName)) Then
                     ColumnValue = GenericADO.DbDate(drFSData(NNMColumnName)).ToStrISODateFmt
                 End If
-            Case GridColumnType.FSCodesSelectMultiple, GridColumnType.FSCodesSelectTR
+            Case GridColumnType.MultiSelectList, GridColumnType.SingleSelectList
                 If (NNMColumnName).Contains("_") Then
                     ' Code lists are read from a companion column: "NrsWounds_Site" reads
                     ' "NrsWounds_InternalSite", and an unprefixed "Site" reads "InternalSite".
@@ -478,7 +478,7 @@ Public Class FormatFlowsheet
                 Else
                     ColumnValue = NursingFlowsheetCodes.GetEntriesSTRINGFromFlowsheetCodeIDList(GenericADO.DbStr(drFSData("Internal" & NNMColumnName)))
                 End If
-            Case GridColumnType.Memo
+            Case GridColumnType.Text
                 ColumnValue = GenericADO.DbStr(drFSData(NNMColumnName))
             Case GridColumnType.Special
                 ' DirectCast from the boxed column value to the enum succeeds only when the stored
@@ -519,12 +519,12 @@ Public Class FormatFlowsheet
                 End Select
 
 
-            Case GridColumnType.TimeTR
+            Case GridColumnType.Time
                 If GenericADO.DbStr(drFSData(NNMColumnName)) <> "" Then
                     ColumnValue = GenericADO.DbDate(drFSData(NNMColumnName)).ToStrISOTimeFmt
                 End If
             ' Visual headers produce no text, so they get no label either.
-            Case GridColumnType.VisualHeader
+            Case GridColumnType.ManualID
 
             Case Else
                 ' An unknown type aborts the whole run. By then this user's old report rows have

@@ -130,7 +130,7 @@ Namespace NNM
             Trans = CnGetTransaction(Connection)
             ' A transaction is begun, committed and rolled back here only when none is open;
             ' otherwise the caller's transaction is left to the caller.
-            If Trans Is Nothing Then TransOpen = True : Trans = Connection.CnBeginTransaction()
+            If Trans Is Nothing Then TransOpen = True : Trans = CnBeginTransaction(Connection)
             If Not MyBase.Delete Then
                 If TransOpen Then Trans.Rollback()
                 Return False
