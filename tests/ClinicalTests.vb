@@ -28,24 +28,34 @@ Public Class ClinicalTests
 
     ''' <summary>A new infant born two days ago, with no admission.</summary>
     Private Shared Function NewInfant(ByVal orgID As String) As NNMInfant
-        For Each t As String In {"InfantDischarges", "AdmissionDataForDate", "InfantDepartmentStays", "LocationsHistory", "AdmitData", "PatientNoteLines", "PatientNotes", "Bili", "Infants"}
+        Exec("DELETE FROM PatientNoteLineComments WHERE PatientNoteID IN (SELECT PatientNoteID FROM PatientNotes WHERE PatientID = " & PatientID & ")")
+        For Each t As String In {"InfantDischarges", "AdmissionDataForDate", "InfantDepartmentStays", "LocationsHistory", "InfantAdmits", "PatientNoteLines", "PatientNotes", "InfantLiveBirths", "Infants"}
             Exec("DELETE FROM " & t & " WHERE PatientID = " & PatientID)
         Next
         Dim born As Date = Date.Today.AddDays(-2)
-        Exec("INSERT INTO Infants (OrgID, PatientID, MedicalRecordNumber, LastName, FirstName, GenderCodeID, BirthDate, BirthTime) VALUES (" &
-             GenericADO.SQLStr(orgID) & ", " & PatientID & ", 'MR9001', 'Test', 'Baby', 'F', " & GenericADO.SQLDate(born, True) & ", '1900-01-01 08:00')")
+        Exec("INSERT INTO Infants (OrgID, PatientID, MedicalRecordNumber, LastName, FirstName, GenderCodeID) VALUES (" &
+             GenericADO.SQLStr(orgID) & ", " & PatientID & ", 'MR9001', 'Test', 'Baby', 'F')")
+        Exec("INSERT INTO InfantLiveBirths (OrgID, PatientID, BirthDate, BirthTime, BirthWeight) VALUES (" &
+             GenericADO.SQLStr(orgID) & ", " & PatientID & ", " & GenericADO.SQLDate(born, True) & ", '08:00:00', 2500)")
         Return New NNMInfant(orgID, PatientID, "frminitialentry.load_patient_info")
     End Function
 
     ''' <summary>Admits the infant yesterday at 09:00 into the first department and returns the admission.</summary>
     Private Shared Function Admit(ByVal infant As NNMInfant) As AdmissionData
+        infant.BirthAdmitVitals.Mode = BirthAdmitVitals.CommitMode.AdmissionOnly
         Dim adm As AdmissionData = infant.Admissions.CreateAdmission()
         adm.InfantAdmitModel("AdmitDate") = Date.Today.AddDays(-1)
         adm.InfantAdmitModel("AdmitTime") = #9:00:00 AM#
         adm.InfantAdmitModel("DoctorIDAdmit") = UserID
         adm.InfantAdmitModel("DoctorIDPrimary") = UserID
+        adm.InfantAdmitModel("DoctorIDPediatrician") = UserID
+        adm.InfantAdmitModel("ReferredBy") = "P"
+        adm.InfantAdmitModel("Weight") = 2500
+        adm.InfantAdmitModel("WorkingWeight") = 2500
         Dim aux As AdmissionData.AuxilaryDataObj = adm.Admission_GetAuxData()
-        aux("DepartmentID") = ICLADO.ExecScalar("SELECT TOP 1 DepartmentID FROM Departments ORDER BY DepartmentID")
+        Exec("DELETE FROM Departments WHERE DepartmentID = 'T9001'")
+        Exec("INSERT INTO Departments (DepartmentID, OrgID, Active, DeptName, OurService) VALUES ('T9001', " & GenericADO.SQLStr(infant.OrgID) & ", 1, 'Test NICU', 'Y')")
+        aux("DepartmentID") = "T9001"
         Assert.True(adm.Admission_ValidateForCommit(aux), If(adm.Err Is Nothing, "", adm.Err.Description))
         Assert.True(adm.Admission_Commit(), If(adm.Err Is Nothing, "", adm.Err.Description))
         Return adm

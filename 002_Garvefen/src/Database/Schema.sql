@@ -4816,3 +4816,7 @@ GO
 CREATE VIEW ListBloodGasesActive AS
 SELECT g.* FROM NrsBloodGases g WHERE g.Revised = 0
 GO
+
+-- Clinical jobs (issue 7): columns the admission, discharge and note code reads on tables defined further up
+ALTER TABLE DischargeInformation ADD PatientID int NULL
+GO
