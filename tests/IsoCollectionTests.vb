@@ -35,11 +35,13 @@ Public Class IsoCollectionTests
     End Sub
 
     <Fact>
-    Public Sub SortOrdersByEachNamedPropertyAndKeepsTheFilter()
+    Public Sub SortOrdersByEachNamedPropertyUntilRemoveSort()
         Dim c = Defs()
         c.Filter = "Field = 3"
         c.Sort = "Segment, Component DESC"
         Assert.Equal({"PID2", "PID1", "PID0", "PV11"}, c.Select(Function(d) d.Segment & d.Component).ToArray())
+        c.RemoveSort()
+        Assert.Equal({"PV11", "PID0", "PID2", "PID1"}, c.Select(Function(d) d.Segment & d.Component).ToArray())
     End Sub
 
     <Fact>

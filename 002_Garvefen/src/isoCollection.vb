@@ -3,7 +3,8 @@ Imports System.ComponentModel
 ''' <summary>
 ''' A bindable list of objects that can be filtered and sorted with DataView-style expressions over
 ''' the items' properties, such as "Segment = 'PID'" or "HL7Version, Segment DESC". Each Filter set
-''' narrows the visible items further until RemoveFilter; SetAsNewCollection drops the hidden items.
+''' narrows the visible items further until RemoveFilter, and the sort holds until RemoveSort (items
+''' added meanwhile go last until the view is rebuilt); SetAsNewCollection drops the hidden items.
 ''' </summary>
 Public Class isoCollection(Of T)
     Inherits BindingList(Of T)
@@ -54,10 +55,17 @@ Public Class isoCollection(Of T)
         End Get
         Set(value As String)
             _sort = If(value, "").Trim
-            If _sort <> "" Then _allItems = SortItems(_allItems, _sort)
             Rebuild()
         End Set
     End Property
+
+    ''' <summary>
+    ''' The items go back to the order they were added in.
+    ''' </summary>
+    Public Sub RemoveSort()
+        _sort = ""
+        Rebuild()
+    End Sub
 
     ''' <summary>
     ''' The visible (filtered) items become the whole collection; filters are cleared.
@@ -87,8 +95,10 @@ Public Class isoCollection(Of T)
         RaiseListChangedEvents = False
         Try
             Me.Items.Clear()
-            For Each item As T In _allItems
-                If _filters.TrueForAll(Function(f) Matches(item, f)) Then Me.Items.Add(item)
+            Dim visible As List(Of T) = _allItems.FindAll(Function(item) _filters.TrueForAll(Function(f) Matches(item, f)))
+            If _sort <> "" Then visible = SortItems(visible, _sort)
+            For Each item As T In visible
+                Me.Items.Add(item)
             Next
         Finally
             _rebuilding = False

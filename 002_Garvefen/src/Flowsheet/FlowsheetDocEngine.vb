@@ -764,7 +764,7 @@ Public Class FlowsheetDocEngine
                 newInfant = New NNMInfant(Me.OrgID, GenericADO.DbInt(.Item("PatientID")), "flowsheetdocengine.getpatientlist")
                 ' ActiveAdmission is set from the listed stay's AdmitID, so all later queries use
                 ' that admission.
-                newInfant.ActiveAdmission = newInfant.Admissions.get_AdmissionById(GenericADO.DbInt(.Item("AdmitID")))
+                newInfant.ActiveAdmission = newInfant.Admissions.AdmissionById(GenericADO.DbInt(.Item("AdmitID")))
                 _infantList(i) = newInfant
             End With
         Next
