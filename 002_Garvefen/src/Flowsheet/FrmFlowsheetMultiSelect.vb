@@ -36,7 +36,7 @@ Public Class FrmFlowsheetMultiSelect
             rowBind = dtBindToGrid.NewRow()
             ' This is an exact string match against the trimmed ID, so a token such as "07" does
             ' not tick ID 7.
-            If arrCodes.Contains(Garvefen.NNM.GenericADO.DbStr(dvSelectionList(intCounter)("NursingFlowsheetCodeID")).Trim) Then
+            If arrCodes.Contains(Garvefen.GenericADO.DbStr(dvSelectionList(intCounter)("NursingFlowsheetCodeID")).Trim) Then
                 rowBind("Selected") = True
             Else
                 rowBind("Selected") = False

@@ -2,7 +2,7 @@ Option Explicit On
 Imports [Global] = Garvefen.NNM.NNMGlobals
 Imports CDS = Garvefen.NNM.ClinDocStructure
 Imports ICLADO = Garvefen.NNM.IsoClinADO
-Imports GenericADO = Garvefen.NNM.GenericADO
+Imports GenericADO = Garvefen.GenericADO
 Imports System.Windows.Forms
 Imports GrowthRuleEngine = Garvefen.NNM.InfantGrowthRule
 Imports C1.Win.C1SuperTooltip

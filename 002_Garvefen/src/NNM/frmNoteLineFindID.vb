@@ -52,11 +52,11 @@ Public Class frmNoteLineFindID
 
 		' From and To are inclusive bounds on the description, and either one may be blank.
 		If Not String.IsNullOrWhiteSpace(Me.txtNameFrom.Text) Then
-			result = "notelinecodes.notelinedescription >= " & Garvefen.NNM.GenericADO.SQLStr(Me.txtNameFrom.Text)
+			result = "notelinecodes.notelinedescription >= " & Garvefen.GenericADO.SQLStr(Me.txtNameFrom.Text)
 		End If
 
 		If Not String.IsNullOrWhiteSpace(Me.txtNameTo.Text) Then
-			result = CCM(result, "notelinecodes.notelinedescription <= " & Garvefen.NNM.GenericADO.SQLStr(Me.txtNameTo.Text), " and ")
+			result = CCM(result, "notelinecodes.notelinedescription <= " & Garvefen.GenericADO.SQLStr(Me.txtNameTo.Text), " and ")
 		End If
 
 		Return result
@@ -120,7 +120,7 @@ Public Class frmNoteLineFindID
 
 		Dim dt As DataTable = Nothing
 		' After the add dialog closes, the grid shows only the code that was last changed.
-		ICLADO.CreateAndFillDt("select * from notelinecodes where notelineCodeid = " & Garvefen.NNM.GenericADO.SQLStr(frm.LastIDChanged), dt, Nothing)
+		ICLADO.CreateAndFillDt("select * from notelinecodes where notelineCodeid = " & Garvefen.GenericADO.SQLStr(frm.LastIDChanged), dt, Nothing)
 		Me._dvNoteLineCodes = New DataView(dt)
 		Me.grdNoteLines.SetDataBinding(dt, "", True)
 	End Sub
@@ -142,7 +142,7 @@ Public Class frmNoteLineFindID
 
 		' SelectedID must be set before DialogResult, because setting DialogResult closes a modal
 		' dialog.
-		Me.SelectedID = Garvefen.NNM.GenericADO.DbStr(Me._dvNoteLineCodes(Me.grdNoteLines.Row)("NoteLineCodeID"))
+		Me.SelectedID = Garvefen.GenericADO.DbStr(Me._dvNoteLineCodes(Me.grdNoteLines.Row)("NoteLineCodeID"))
 		Me.DialogResult = DialogResult.OK
 	End Sub
 
