@@ -540,7 +540,7 @@ INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowGlobalTem
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowGlobalTextCommentTemplates', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowInsertAppendForPhysicalExams', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('allownotecopy', '0', 0)
-INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowOneLogin', '', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowOneLogin', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowPersonalNoteLineComments', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowPersonalPhysicalExamComments', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowPersonalProcedureComments', '0', 0)
@@ -4342,7 +4342,7 @@ CREATE TABLE LengthChart (
 )
 
 CREATE TABLE Lipids (
-    LipidID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    LipidsID nvarchar(20) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     Description nvarchar(max) NULL
 )
@@ -4492,10 +4492,10 @@ CREATE TABLE MedicationIntervals (
 )
 
 CREATE TABLE MedicationRoutes (
-    MedicationRouteID nvarchar(50) NOT NULL PRIMARY KEY,
+    MedicationRouteID nvarchar(50) NULL,
     Description nvarchar(max) NULL,
     MedicationRoute nvarchar(255) NULL,
-    MedicationRouteCode nvarchar(255) NULL
+    MedicationRouteCode nvarchar(255) NOT NULL PRIMARY KEY
 )
 
 CREATE TABLE MedicationUnitofMeasure (
@@ -4819,6 +4819,6 @@ CREATE VIEW ListBloodGasesActive AS
 SELECT g.* FROM NrsBloodGases g WHERE g.Revised = 0
 GO
 
--- Columns a new Quick Admit infant and admission write that the tables above lack (issue 18).
+-- Clinical jobs (issue 7): columns the admission, discharge and note code reads on tables defined further up
 ALTER TABLE DischargeInformation ADD PatientID int NULL
 GO
