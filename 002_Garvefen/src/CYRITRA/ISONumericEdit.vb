@@ -17,6 +17,13 @@ Namespace NNM
         Public Property FieldBoundTo As String
 
         ''' <summary>
+        ''' Empties the box (its value becomes DBNull).
+        ''' </summary>
+        Public Sub ClearValue()
+            Value = DBNull.Value
+        End Sub
+
+        ''' <summary>
         ''' Shows or hides the up/down buttons.
         ''' </summary>
         <System.ComponentModel.DefaultValue(False)>

@@ -649,7 +649,7 @@ Public Class CtlStrategyTime
       ' it is stored as a time-only date.
       If Entity.FieldMaxLen(FieldName) > 0 Then
         ' char colum
-        Entity.FieldStr(FieldName) = Ctl("HH:mm:ss")
+        Entity.FieldStr(FieldName) = Ctl.ValueText("HH:mm:ss")
       Else
         Entity.FieldDate(FieldName) = NDDateTime.TimeOnly(CDate(Ctl.Value))
       End If

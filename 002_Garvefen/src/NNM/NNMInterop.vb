@@ -5,6 +5,9 @@ Imports Garvefen.NeoData
 Imports Garvefen.NNM
 Imports Garvefen.Flowsheet
 Imports Garvefen.Flowsheet.FlowsheetFunctions
+Imports Garvefen.Flowsheet.FlowsheetBuilder
+Imports Garvefen.Flowsheet.FlowsheetDefaults
+Imports Garvefen.NNM.NNMDataRangeChecking
 Imports Infragistics.Shared
 Imports System.Text
 Imports System.Threading
@@ -306,7 +309,7 @@ Public Class NNMInterop
         ' The active admission is switched only for the build. It is restored on a wrapper infant,
         ' and a temporary infant is cleaned up instead.
         Dim OldAdmit As AdmissionData = OInfant.ActiveAdmission
-        OInfant.ActiveAdmission = OInfant.Admissions(AdmitID)
+        OInfant.ActiveAdmission = OInfant.Admissions.AdmissionById(AdmitID)
         Dim bPreview As Boolean = modHL7Interface.Make_One_Flowsheet(OutputType, FlowsheetDate, OInfant, Preview, ErrorMessage, ContentPreview)
         If GetInfant() Is Nothing Then
             OInfant.CleanUp()
