@@ -7,6 +7,7 @@ PROJECTS=(
   stubs/SqlServer/SqlServer.vbproj
   002_Garvefen/src/Garvefen.vbproj
   001_InterfaceManager/src/InterfaceManager.vbproj
+  002_Garvefen/DashboardHost/DashboardHost.vbproj
   tests/Tests.vbproj
 )
 for p in "${PROJECTS[@]}"; do
