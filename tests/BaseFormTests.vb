@@ -3,7 +3,7 @@ Imports Garvefen
 Imports Garvefen.NNM
 
 ''' <summary>
-''' One form of each base form, opened without a database.
+''' One form of each base form.
 ''' </summary>
 Public Class BaseFormTests
 
@@ -18,21 +18,24 @@ Public Class BaseFormTests
     End Sub
 
     <Fact>
-    Public Sub ConfigFormSelectsTheInitialValue()
-        ' frmMultiSelect derives from frmNNMCfgBase.
-        Dim dt As New DataTable
-        dt.Columns.Add("ID", GetType(Integer))
-        dt.Columns.Add("Name", GetType(String))
-        dt.Rows.Add(1, "One")
-        dt.Rows.Add(2, "Two")
-        Using frm As New frmMultiSelect("Pick", "Entry", dt, "Name", "ID", False, 2)
+    Public Sub ConfigFormShowsNoneForAnEmptyReport()
+        ' frmCompareTabs derives from frmNNMCfgBase.
+        Using frm As New Garvefen.Flowsheet.frmCompareTabs("  ", New DataTable, Garvefen.Flowsheet.frmCompareTabs.CompareOrPromote.Compare)
             frm.Show()
-            Assert.Equal(2, CInt(frm.Value))
+            Assert.Equal("(None)", frm.Controls.Find("txtChangeReport", True)(0).Text)
+            Assert.False(frm.Controls.Find("cmdCancel", True)(0).Visible)
         End Using
     End Sub
 
     <Fact>
     Public Sub StandardExamStartsOnTheLatestExamAndStepsBack()
+        ' The exams are in memory; only the control manager's site setting comes from the
+        ' database (the SQL Server stand-in that build.sh starts).
+        Dim err As String = ""
+        Assert.True(ICLADO.CnCreateAndOpen(String.Format("Data Source=127.0.0.1,{0};Initial Catalog={1};User ID=sa;Password=x",
+                                                        Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"),
+                                                        Environment.GetEnvironmentVariable("SQLSTANDIN_DATABASE")), True, err), err)
+        NNMConfig.ClearCachedConfiguration()
         Dim dt As New DataTable("Exams")
         dt.Columns.Add("ExamID", GetType(Integer))
         dt.Columns.Add("DataDate", GetType(Date))
