@@ -7,7 +7,8 @@ Imports Garvefen.Flowsheet
 ''' The nursing flowsheet (issue 16) on the database that build.sh makes from the shipped schema on
 ''' the SQL Server stand-in: the set-up tables filled by the folder's own builder, then one day's
 ''' Vitals 1 flowsheet of an infant, a heart rate recorded and read back, and a heart rate beyond the
-''' column's absolute range typed into the flowsheet grid and refused there.
+''' column's absolute range typed into the flowsheet grid and refused there. Run so far up to the builder's
+''' roll of the default tabs to production (see Tests.vbproj).
 ''' </summary>
 Public Class FlowsheetTests
 
@@ -49,6 +50,14 @@ Public Class FlowsheetTests
         Return New NNMInfant(orgID, PatientID, "frminitialentry.load_patient_info")
     End Function
 
+    ''' <summary>A Friend property or method of the library, read or called.</summary>
+    Private Shared Function Friendly(ByVal target As Object, ByVal name As String) As Object
+        Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
+        Dim p = target.GetType().GetProperty(name, flags)
+        If p IsNot Nothing Then Return p.GetValue(target, Nothing)
+        Return target.GetType().GetMethod(name, flags, Nothing, Type.EmptyTypes, Nothing).Invoke(target, Nothing)
+    End Function
+
     ''' <summary>Yesterday's flowsheet day of the infant, as the flowsheet selects it.</summary>
     Private Shared Function VitalsOfYesterday(ByVal infant As NNMInfant, ByRef start As DateTime) As mstFlowsheetVitals1
         start = Date.Today.AddDays(-1) + CDate(NNMConfig.NNMConfigItem("FlowsheetStartTime")).TimeOfDay
@@ -61,7 +70,7 @@ Public Class FlowsheetTests
         Dim infant As NNMInfant = AdmittedInfant(Connect())
         Dim start As DateTime
         Dim vitals As mstFlowsheetVitals1 = VitalsOfYesterday(infant, start)
-        vitals.NewEntry(start.Date, False)
+        CType(vitals, mstFlowsheet).NewEntry(start.Date, False)
         Dim entry As mdlFlowsheet = CType(vitals.CurrentEntry, mdlFlowsheet)
         entry("DataTime") = "10:00"
         entry("HeartRate") = 152
@@ -82,17 +91,17 @@ Public Class FlowsheetTests
 
         Dim start As DateTime
         Dim vitals As mstFlowsheetVitals1 = VitalsOfYesterday(infant, start)
-        vitals.NewEntry(start.Date, False)
+        CType(vitals, mstFlowsheet).NewEntry(start.Date, False)
         Dim gd As mdlGridDefinition = FlowsheetGridDefinitions.gridDefinitions("NrsVitals1")
         Using host As New Form With {.Width = 1200, .Height = 400}
-            Dim grid As FlowsheetGrid = gd.Grid
+            Dim grid As FlowsheetGrid = CType(Friendly(gd, "Grid"), FlowsheetGrid)
             grid.SetupGridFromNonFlowsheetForm(infant, start, start.AddDays(1).AddMinutes(-1))
             grid.DEMode = modNNMForms.FormModeEnum.NewEntryMode
             grid.Modelset = vitals
             host.Controls.Add(grid)
             host.Show()
-            grid.RebindGrid()
-            grid.RedrawGrid()
+            Friendly(grid, "RebindGrid")
+            Friendly(grid, "RedrawGrid")
             grid.AllowUpdate = True
 
             ' The refusal shows a message box; it is closed as soon as it is up.

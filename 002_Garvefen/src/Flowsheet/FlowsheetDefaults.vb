@@ -1437,7 +1437,7 @@ Public Class FlowsheetDefaults
         Dim colList As String = ""
         ' Only the currently active columns go into the default order, in the sequence
         ' ColumnDefinitionsCurrentlyActive returns them. Deactivated columns are not listed.
-        For Each colDef As mdlGridColumnDefinition In CType(defaultGrids(gridTable), mdlGridDefinition).ColumnDefinitionsCurrentlyActive
+        For Each colDef As mdlGridColumnDefinition In defaultGrids(gridTable).ColumnDefinitionsCurrentlyActive
             colList = CCM(colList, colDef.DBColumnname, ",")
         Next
 
