@@ -1,6 +1,7 @@
 ' Stands in for System.ServiceProcess.ServiceController (the Windows service control manager), which Mono does
-' not implement. A service here is the program <ServiceName>.exe in the application's folder, run with
-' mono-service, whose lock file (in the temporary folder, named after the service) holds the process id.
+' not implement. The service here is the Interface Processor, InterfaceProcessor.exe in the application's folder, run
+' with mono-service, whose lock file (in the temporary folder, named after the service without its spaces: the
+' mono-service script splits its arguments at spaces) holds the process id.
 Imports System.IO
 
 Namespace System.ServiceProcess
@@ -19,7 +20,7 @@ Namespace System.ServiceProcess
 
         Private ReadOnly Property LockFile As String
             Get
-                Return Path.Combine(Path.GetTempPath(), ServiceName & ".lock")
+                Return Path.Combine(Path.GetTempPath(), ServiceName.Replace(" ", "") & ".lock")
             End Get
         End Property
 
@@ -39,9 +40,9 @@ Namespace System.ServiceProcess
         End Sub
 
         Public Sub Start()
-            Dim program As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, ServiceName & ".exe")
+            Dim program As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "InterfaceProcessor.exe")
             If Not File.Exists(program) Then Throw New InvalidOperationException("Cannot start service " & ServiceName & " on computer '.'.")
-            Process.Start("mono-service", String.Format("-l:""{0}"" -n:""{1}"" ""{2}""", LockFile, ServiceName, program)).WaitForExit()
+            Process.Start("mono-service", String.Format("-l:{0} -d:{1} {2}", LockFile, AppDomain.CurrentDomain.BaseDirectory, program)).WaitForExit()
         End Sub
 
         ''' <summary>
