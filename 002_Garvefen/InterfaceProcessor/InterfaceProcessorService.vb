@@ -1,3 +1,4 @@
+Imports System.Diagnostics
 Imports System.IO
 Imports System.Reflection
 Imports System.Runtime.Remoting
@@ -38,7 +39,7 @@ Public Class InterfaceProcessorService
         Dim channel = DirectCast(ChannelServices.RegisteredChannels.First(Function(c) TypeOf c Is IChannelReceiver), IChannelReceiver)
         RemotingHelper.LoadRemotingObjects(New Uri(channel.GetUrlsForUri("")(0)).Port)
 
-        modGlobals.ShutdownInterfaceProcess = AddressOf [Stop]
+        modGlobals.ShutdownInterfaceProcess = AddressOf ShutdownProcess
 
         Dim errorMessage As String = ""
         If Not Config.LoadConfigFile(errorMessage) Then Throw New Exception(errorMessage)
@@ -47,6 +48,15 @@ Public Class InterfaceProcessorService
 
         _hospitalManager = DirectCast(RemoteSingletonObjectsList.Instance.GetRemoteSingletonObject(GetType(HospitalManager)), HospitalManager)
         _hospitalManager.SetupHospitals()
+    End Sub
+
+    ''' <summary>
+    ''' An interface's critical error ends the service. Under mono-service, ServiceBase.Stop only runs
+    ''' OnStop and leaves the process running, so mono-service is asked to stop it (SIGTERM), as the
+    ''' service controller does.
+    ''' </summary>
+    Private Sub ShutdownProcess()
+        Process.Start("kill", Process.GetCurrentProcess().Id.ToString())
     End Sub
 
     ''' <summary>
