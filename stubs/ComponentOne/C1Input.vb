@@ -293,10 +293,13 @@ Namespace C1.Win.C1Input
             End Set
         End Property
 
-        Public ReadOnly Property ValueIsDbNull As Boolean
+        Public Property ValueIsDbNull As Boolean
             Get
                 Return IsDBNull(_value)
             End Get
+            Set(value As Boolean)
+                If value Then Me.Value = DBNull.Value
+            End Set
         End Property
 
         Public Overrides Property Text As String
@@ -734,10 +737,13 @@ Namespace C1.Win.C1Input
             End Set
         End Property
 
-        Public ReadOnly Property SelectedItem As Object
+        Public Property SelectedItem As Object
             Get
                 Return If(_selectedIndex >= 0 AndAlso _selectedIndex < SourceList().Count, SourceList()(_selectedIndex), Nothing)
             End Get
+            Set(value As Object)
+                SelectedIndex = If(value Is Nothing, -1, SourceList().IndexOf(value))
+            End Set
         End Property
 
         Protected Overridable Sub OnSelectedIndexChanged()
@@ -789,10 +795,13 @@ Namespace C1.Win.C1Input
         Public Property TextDetached As Boolean
         Public Property UserCultureOverride As Boolean
 
-        Public ReadOnly Property ValueIsDbNull As Boolean
+        Public Property ValueIsDbNull As Boolean
             Get
                 Return IsDBNull(_value)
             End Get
+            Set(value As Boolean)
+                If value Then Me.Value = DBNull.Value
+            End Set
         End Property
 
         Public Property Value As Object

@@ -18,14 +18,43 @@ CREATE TABLE VersionMatrix (
 CREATE TABLE Settings (
     Setting nvarchar(100) NOT NULL PRIMARY KEY,
     CurrentValue nvarchar(max) NULL,
-    Attributes int NOT NULL DEFAULT 0
+    Attributes int NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE Hospitals (
     HospitalID nvarchar(20) NOT NULL PRIMARY KEY,
     Name nvarchar(100) NULL,
     VermontOxCode nvarchar(20) NULL,
-    Active bit NOT NULL DEFAULT 1
+    Active bit NOT NULL DEFAULT 1,
+    AddressLine1 nvarchar(255) NULL,
+    AddressLine2 nvarchar(255) NULL,
+    City nvarchar(255) NULL,
+    ContactName nvarchar(255) NULL,
+    DirectionsTo nvarchar(255) NULL,
+    Fax nvarchar(255) NULL,
+    LDContact nvarchar(255) NULL,
+    LDDeptPhone nvarchar(255) NULL,
+    NICUDeptPhone nvarchar(255) NULL,
+    NeonatologyContact nvarchar(255) NULL,
+    NursuryContact nvarchar(255) NULL,
+    NursuryDeptPhone nvarchar(255) NULL,
+    OurGroup bit NULL,
+    PerinatologyContact nvarchar(255) NULL,
+    PerinatologyDeptPhone nvarchar(255) NULL,
+    Phone nvarchar(255) NULL,
+    PostPartumContact nvarchar(255) NULL,
+    PostPartumDeptPhone nvarchar(255) NULL,
+    RegionServed nvarchar(255) NULL,
+    StateCode nvarchar(255) NULL,
+    StateHospitalCode nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    WebSite nvarchar(255) NULL,
+    Zip4 nvarchar(255) NULL,
+    Zip5 nvarchar(255) NULL,
+    CountyCode nvarchar(20) NULL
 )
 
 CREATE TABLE StaffTypes (
@@ -76,7 +105,9 @@ CREATE TABLE MedicalStaff (
     DictationCode nvarchar(20) NULL,
     NPI nvarchar(20) NULL,
     UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
+    UpdatedOn datetime NULL,
+    FullNameLastFirstMiddle AS (((([lastname]+', ')+[firstname])+' ')+isnull([middlename],'')),
+    FullNameFirstMiddleLast AS (replace(((([firstname]+' ')+isnull([middlename],''))+' ')+[lastname],'  ',' '))
 )
 
 CREATE TABLE SecurityInfo (
@@ -187,7 +218,15 @@ CREATE TABLE GridDefinitions (
     MinWidth int NULL,
     MaxWidth int NULL,
     Proportion float NULL,
-    ActiveDateHistory nvarchar(max) NULL
+    ActiveDateHistory nvarchar(max) NULL,
+    IDColumnName nvarchar(50) NULL,
+    AllowDefaultColumnValues bit NOT NULL DEFAULT 0,
+    AllowPersonalColumnOrder bit NOT NULL DEFAULT 0,
+    CopyForwardStrategy int NULL,
+    RevisionLimitStrategy int NULL,
+    RequireCommentForRevision bit NOT NULL DEFAULT 0,
+    LastMovedToProductionBy nvarchar(15) NULL,
+    LastMovedToProductionOn datetime NULL
 )
 
 CREATE TABLE GridSplitDefinitions (
@@ -196,7 +235,8 @@ CREATE TABLE GridSplitDefinitions (
     SortOrder int NULL,
     Caption nvarchar(100) NULL,
     GridTable nvarchar(100) NULL,
-    ActiveDateHistory nvarchar(max) NULL
+    ActiveDateHistory nvarchar(max) NULL,
+    Fixed bit NOT NULL DEFAULT 0
 )
 
 CREATE TABLE GridColumnDefinitions (
@@ -214,7 +254,10 @@ CREATE TABLE GridColumnDefinitions (
     Proportion float NULL,
     CopyForward bit NOT NULL DEFAULT 0,
     CurrentlyActive bit NOT NULL DEFAULT 1,
-    UserConfigurable bit NOT NULL DEFAULT 1
+    UserConfigurable bit NOT NULL DEFAULT 1,
+    DefaultValue nvarchar(20) NULL,
+    ActiveDateHistory nvarchar(2000) NULL,
+    SampleValue nvarchar(100) NULL
 )
 
 CREATE TABLE GridDefinitionsDRAFT (
@@ -228,7 +271,15 @@ CREATE TABLE GridDefinitionsDRAFT (
     MinWidth int NULL,
     MaxWidth int NULL,
     Proportion float NULL,
-    ActiveDateHistory nvarchar(max) NULL
+    ActiveDateHistory nvarchar(max) NULL,
+    IDColumnName nvarchar(50) NULL,
+    AllowDefaultColumnValues bit NOT NULL DEFAULT 0,
+    AllowPersonalColumnOrder bit NOT NULL DEFAULT 0,
+    CopyForwardStrategy int NULL,
+    RevisionLimitStrategy int NULL,
+    RequireCommentForRevision bit NOT NULL DEFAULT 0,
+    LastMovedToProductionBy nvarchar(15) NULL,
+    LastMovedToProductionOn datetime NULL
 )
 
 CREATE TABLE NNMColumnDescriptions (
@@ -244,6 +295,13 @@ CREATE TABLE NNMColumnDescriptions (
     MaxTextLength int NULL,
     NumDecimalPlaces int NULL,
     UOM nvarchar(50) NULL,
+    NursingFlowsheetCodeType nvarchar(30) NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    LOINC nvarchar(50) NULL,
+    RelatedfrmLabsColumnName nvarchar(50) NULL,
+    LabPanelResults nvarchar(1000) NULL,
+    ReferenceRange nvarchar(200) NULL,
     PRIMARY KEY (OrgID, NNMTableName, NNMColumnName)
 )
 
@@ -260,6 +318,13 @@ CREATE TABLE NNMColumnDescriptionsDRAFT (
     MaxTextLength int NULL,
     NumDecimalPlaces int NULL,
     UOM nvarchar(50) NULL,
+    NursingFlowsheetCodeType nvarchar(30) NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    LOINC nvarchar(50) NULL,
+    RelatedfrmLabsColumnName nvarchar(50) NULL,
+    LabPanelResults nvarchar(1000) NULL,
+    ReferenceRange nvarchar(200) NULL,
     PRIMARY KEY (OrgID, NNMTableName, NNMColumnName)
 )
 GO
@@ -278,7 +343,8 @@ CREATE TABLE InterfaceMaps (
     HospitalId nvarchar(50) NOT NULL,
     Name nvarchar(100) NOT NULL,
     HL7Version nvarchar(10) NULL,
-    TransmitterID nvarchar(50) NULL
+    TransmitterID nvarchar(50) NULL,
+    MessageType nvarchar(20) NULL
 )
 
 CREATE TABLE InterfaceMapLines (
@@ -753,7 +819,8 @@ CREATE TABLE ReferenceSources (
     ReferenceDescription nvarchar(100) NULL,
     ReferenceLocation nvarchar(500) NULL,
     UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
+    UpdatedOn datetime NULL,
+    Description nvarchar(max) NULL
 )
 
 CREATE TABLE EventLog (
@@ -761,7 +828,9 @@ CREATE TABLE EventLog (
     EventDateTime datetime NULL,
     UserID nvarchar(50) NULL,
     [Type] nvarchar(20) NULL,
-    Description nvarchar(max) NULL
+    Description nvarchar(max) NULL,
+    EventID nvarchar(50) NULL,
+    Workstation nvarchar(50) NULL
 )
 
 CREATE TABLE CriticalErrorLog (
@@ -791,316 +860,4137 @@ CREATE TABLE NoteComments (
     UserID nvarchar(50) NULL,
     AllUsers bit NOT NULL DEFAULT 0,
     UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
+    UpdatedOn datetime NULL,
+    AutoLoadIntoNote nvarchar(max) NULL,
+    CommentTypeDefault nvarchar(255) NULL,
+    SortSeq float NULL
 )
 
 CREATE TABLE UserPreferences (
     UserID nvarchar(50) NOT NULL PRIMARY KEY,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
--- Nursing flowsheet (issue 16): the set-up tables FlowsheetBuilder.PopulateNewSetupTables fills (tabs, grids, splits,
--- columns, column orders, column descriptions, value ranges, O2 delivery modes and their O2/RT fields, draft and
--- production) and the Vitals 1 data table, with the columns FlowsheetBuilder gives them.
-ALTER TABLE GridDefinitions ADD IDColumnName nvarchar(50) NULL
-GO
-ALTER TABLE GridDefinitions ADD AllowDefaultColumnValues bit NOT NULL DEFAULT 0
-GO
-ALTER TABLE GridDefinitions ADD AllowPersonalColumnOrder bit NOT NULL DEFAULT 0
-GO
-ALTER TABLE GridDefinitions ADD CopyForwardStrategy int NULL
-GO
-ALTER TABLE GridDefinitions ADD RevisionLimitStrategy int NULL
-GO
-ALTER TABLE GridDefinitions ADD RequireCommentForRevision bit NOT NULL DEFAULT 0
-GO
-ALTER TABLE GridDefinitions ADD LastMovedToProductionBy nvarchar(15) NULL
-GO
-ALTER TABLE GridDefinitions ADD LastMovedToProductionOn datetime NULL
-GO
-ALTER TABLE GridDefinitionsDRAFT ADD IDColumnName nvarchar(50) NULL
-GO
-ALTER TABLE GridDefinitionsDRAFT ADD AllowDefaultColumnValues bit NOT NULL DEFAULT 0
-GO
-ALTER TABLE GridDefinitionsDRAFT ADD AllowPersonalColumnOrder bit NOT NULL DEFAULT 0
-GO
-ALTER TABLE GridDefinitionsDRAFT ADD CopyForwardStrategy int NULL
-GO
-ALTER TABLE GridDefinitionsDRAFT ADD RevisionLimitStrategy int NULL
-GO
-ALTER TABLE GridDefinitionsDRAFT ADD RequireCommentForRevision bit NOT NULL DEFAULT 0
-GO
-ALTER TABLE GridDefinitionsDRAFT ADD LastMovedToProductionBy nvarchar(15) NULL
-GO
-ALTER TABLE GridDefinitionsDRAFT ADD LastMovedToProductionOn datetime NULL
-GO
-ALTER TABLE GridSplitDefinitions ADD Fixed bit NOT NULL DEFAULT 0
-GO
-ALTER TABLE GridColumnDefinitions ADD DefaultValue nvarchar(20) NULL
-GO
-ALTER TABLE GridColumnDefinitions ADD ActiveDateHistory nvarchar(2000) NULL
-GO
-ALTER TABLE GridColumnDefinitions ADD SampleValue nvarchar(100) NULL
-GO
-ALTER TABLE NNMColumnDescriptions ADD NursingFlowsheetCodeType nvarchar(30) NULL
-GO
-ALTER TABLE NNMColumnDescriptions ADD UpdatedBy nvarchar(15) NULL
-GO
-ALTER TABLE NNMColumnDescriptions ADD UpdatedOn datetime NULL
-GO
-ALTER TABLE NNMColumnDescriptions ADD LOINC nvarchar(50) NULL
-GO
-ALTER TABLE NNMColumnDescriptions ADD RelatedfrmLabsColumnName nvarchar(50) NULL
-GO
-ALTER TABLE NNMColumnDescriptions ADD LabPanelResults nvarchar(1000) NULL
-GO
-ALTER TABLE NNMColumnDescriptions ADD ReferenceRange nvarchar(200) NULL
-GO
-ALTER TABLE NNMColumnDescriptionsDRAFT ADD NursingFlowsheetCodeType nvarchar(30) NULL
-GO
-ALTER TABLE NNMColumnDescriptionsDRAFT ADD UpdatedBy nvarchar(15) NULL
-GO
-ALTER TABLE NNMColumnDescriptionsDRAFT ADD UpdatedOn datetime NULL
-GO
-ALTER TABLE NNMColumnDescriptionsDRAFT ADD LOINC nvarchar(50) NULL
-GO
-ALTER TABLE NNMColumnDescriptionsDRAFT ADD RelatedfrmLabsColumnName nvarchar(50) NULL
-GO
-ALTER TABLE NNMColumnDescriptionsDRAFT ADD LabPanelResults nvarchar(1000) NULL
-GO
-ALTER TABLE NNMColumnDescriptionsDRAFT ADD ReferenceRange nvarchar(200) NULL
+)
 GO
 
-CREATE TABLE TabDefinitions (
-    TabID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Caption nvarchar(50) NOT NULL,
-    TabTooltipText nvarchar(500) NULL,
-    PrimaryTable nvarchar(50) NULL,
-    SecondaryTable nvarchar(50) NULL,
-    ShowMostRecentTime bit NOT NULL DEFAULT 1,
-    SortOrder int NULL,
-    TabPrintCaption nvarchar(100) NULL,
-    IncludeOnPrint bit NOT NULL DEFAULT 1,
-    UserDefined bit NOT NULL DEFAULT 0,
+-- Garvefen database schema, SQL Server dialect (plainest working form), with the seed a first start needs.
+-- Create a database from it on the SQL Server stand-in:
+--   mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe --data DIR --init Garvefen 002_Garvefen/src/Database/Schema.sql
+-- Tables come first for startup and login (NNMInterop, Logins, NNMConfig, LoadCache, FeatureLocks); each later
+-- job adds the tables it uses.
+
+GO
+
+-- Flowsheet grid definitions and column descriptions that LoadCache reads (empty here; the flowsheet jobs fill them).
+
+GO
+
+-- HL7 interface: settings, a hospital's maps and map lines, translate tables (HL7ADO, Hospital, HL7Receiver)
+
+-- Seed
+
+-- Administrator with the Administrator role. Salt and PasswordHash stay empty until NNMEncryption.GeneratePasswordHash
+-- (not in the repository yet) can make them: the hash of Salt + password, as Logins.ValidPassword checks it.
+GO
+
+-- Every privilege of NNMPrivilegeCollection at full access for the Administrator role
+GO
+
+-- Settings the program reads (NNMConfig.DBValue / NNMConfigItem)
+GO
+
+-- Clinical data menu (as NNMUpdate.PopulateClinicalDataMenuItems writes it)
+GO
+
+-- Main window, logs and set-up (issue 17): the references menu, the System menu's logs, comments, user preferences.
+-- Checklist tool (general tasks), reminders and their rules, event flowsheet types (issue 18).
+
+CREATE TABLE TaskCodes (
+    TaskCodeID nvarchar(50) NOT NULL PRIMARY KEY,
+    TaskDescription nvarchar(200) NULL,
+    TaskType nvarchar(20) NULL,
+    EnableStartDateTime bit NOT NULL DEFAULT 0,
+    DischargePlanningTask bit NOT NULL DEFAULT 0,
+    SingleResultOnly bit NOT NULL DEFAULT 0,
+    RequiresResult bit NOT NULL DEFAULT 0,
     SystemUse bit NOT NULL DEFAULT 0,
-    CurrentlyActive bit NOT NULL DEFAULT 1,
-    ActiveDateHistory nvarchar(2000) NULL,
-    LastMovedToProductionBy nvarchar(15) NULL,
-    LastMovedToProductionOn datetime NULL
+    AllowAfterDischarge bit NOT NULL DEFAULT 0,
+    Active bit NOT NULL DEFAULT 1,
+    TriggerWarning bit NOT NULL DEFAULT 0,
+    RemindHoursBefore int NULL,
+    IncludeOnScoreSummary bit NOT NULL DEFAULT 0,
+    EventFlowsheetEnable bit NOT NULL DEFAULT 0,
+    VerifiedBy nvarchar(50) NULL,
+    VerifiedOn datetime NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    AssociatedFlowsheetField nvarchar(255) NULL
 )
 
-CREATE TABLE TabDefinitionsDRAFT (
-    TabID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Caption nvarchar(50) NOT NULL,
-    TabTooltipText nvarchar(500) NULL,
-    PrimaryTable nvarchar(50) NULL,
-    SecondaryTable nvarchar(50) NULL,
-    ShowMostRecentTime bit NOT NULL DEFAULT 1,
-    SortOrder int NULL,
-    TabPrintCaption nvarchar(100) NULL,
-    IncludeOnPrint bit NOT NULL DEFAULT 1,
-    UserDefined bit NOT NULL DEFAULT 0,
-    SystemUse bit NOT NULL DEFAULT 0,
-    CurrentlyActive bit NOT NULL DEFAULT 1,
-    ActiveDateHistory nvarchar(2000) NULL,
-    LastMovedToProductionBy nvarchar(15) NULL,
-    LastMovedToProductionOn datetime NULL
+CREATE TABLE TaskResultCodes (
+    TaskResultCodeID int NOT NULL PRIMARY KEY,
+    TaskCodeID nvarchar(50) NOT NULL,
+    TaskResultDescription nvarchar(200) NULL,
+    SortOrder int NOT NULL DEFAULT 0,
+    ParentResultCode int NULL,
+    Score float NOT NULL DEFAULT 0,
+    Checkable bit NOT NULL DEFAULT 1,
+    ChildrenRadio bit NOT NULL DEFAULT 0,
+    AllowNA bit NOT NULL DEFAULT 1,
+    IsMultiAction bit NOT NULL DEFAULT 0,
+    Editable bit NOT NULL DEFAULT 0,
+    CollapseIfNA bit NOT NULL DEFAULT 0,
+    IndOfChildren bit NOT NULL DEFAULT 0,
+    AllowChildrenToMove bit NOT NULL DEFAULT 0,
+    PrintWithParent bit NOT NULL DEFAULT 0,
+    Description nvarchar(max) NULL
 )
 
-CREATE TABLE GridSplitDefinitionsDRAFT (
-    SplitID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Caption nvarchar(50) NOT NULL,
+CREATE TABLE TaskCodesForSystem (
+    TaskCodeID nvarchar(50) NOT NULL PRIMARY KEY,
+    TaskDescription nvarchar(200) NULL,
+    RemindHoursBefore int NULL,
+    DischargePlanningTask bit NOT NULL DEFAULT 0,
+    Active bit NOT NULL DEFAULT 1,
+    RelatedForm nvarchar(255) NULL,
+    TriggerWarning bit NOT NULL DEFAULT 0
+)
+
+CREATE TABLE TaskCodeOutlines (
+    TaskCodeID nvarchar(50) NOT NULL,
+    NoteLineCodeID nvarchar(50) NOT NULL,
+    OnlyIncludeWithinTimeframe bit NOT NULL DEFAULT 0,
+    PrintScoreOnly bit NOT NULL DEFAULT 0,
+    NodePrintStatusComplete int NOT NULL DEFAULT 0,
+    NodePrintStatusIncomplete int NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    EventFlowsheetPrint bit NOT NULL DEFAULT 0,
+    EventFlowsheetPrintIncomplete bit NOT NULL DEFAULT 0,
+    PRIMARY KEY (TaskCodeID, NoteLineCodeID)
+)
+
+CREATE TABLE Tasks (
+    TaskID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(20) NOT NULL,
+    PatientID int NOT NULL,
+    AdmitID int NULL,
+    TaskCodeID nvarchar(50) NULL,
+    TaskDescription nvarchar(200) NULL,
+    TaskType nvarchar(20) NULL,
+    EnableStartDateTime bit NOT NULL DEFAULT 0,
+    SingleResultOnly bit NOT NULL DEFAULT 0,
+    RequiresResult bit NOT NULL DEFAULT 0,
+    DischargePlanningTask bit NOT NULL DEFAULT 0,
+    EventFlowsheetEnable bit NOT NULL DEFAULT 0,
+    DataDate datetime NULL,
+    DataTime nvarchar(8) NULL,
+    StartDate datetime NULL,
+    StartTime nvarchar(8) NULL,
+    PerformedByID nvarchar(50) NULL,
+    TaskComments nvarchar(max) NULL,
+    ResultsSummary nvarchar(max) NULL,
+    TotalScore float NULL,
+    DescriptionDateTime datetime NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+-- ======================================================================================================
+-- Clinical tables (issues 5, 7, 16, 18), derived from the model classes, the code-list definitions
+-- (clsListBase) and the SQL the code sends. Key columns: identity where the code leaves the ID to the
+-- database, a plain int key where it sets the ID itself (CommitEntryWithManualID, SetManualIDCol).
+-- ======================================================================================================
+
+-- Patients and admissions: infants, admissions, discharges, department stays and locations, mothers, pregnancies, births
+CREATE TABLE AdmissionDataForDate (
+    AdmissionDataForDateID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DoctorIDPrimary nvarchar(50) NULL,
+    Residentid nvarchar(50) NULL
+)
+
+CREATE TABLE AdmitData (
+    AdmitDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    orgid nvarchar(50) NULL,
+    PatientID int NULL,
+    AdmitDate datetime NULL,
+    AdmitTime datetime NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    GeneralComments nvarchar(max) NULL
+)
+
+CREATE TABLE DemographicDataVerifications (
+    VerifiedBy nvarchar(50) NOT NULL,
+    VerifiedOn datetime NOT NULL,
+    OrgID nvarchar(20) NOT NULL,
+    PatientID int NOT NULL,
+    PRIMARY KEY (OrgID, PatientID, VerifiedOn)
+)
+
+CREATE TABLE DischargeInformation (
+    DischargeInformationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    AdoptionInfoPublishPermitted bit NOT NULL DEFAULT 0,
+    AdoptionType nvarchar(255) NULL,
+    AdoptiveMotherName nvarchar(255) NULL,
+    AdoptiveMotherPhone nvarchar(255) NULL,
+    AltContactAddr1 nvarchar(255) NULL,
+    AltContactAddr2 nvarchar(255) NULL,
+    AltContactCity nvarchar(255) NULL,
+    AltContactName nvarchar(255) NULL,
+    AltContactPhone nvarchar(255) NULL,
+    AltContactRelationshipID nvarchar(50) NULL,
+    AltContactState nvarchar(255) NULL,
+    AltContactZip4 nvarchar(255) NULL,
+    AltContactZip5 nvarchar(255) NULL,
+    BottleFeed bit NOT NULL DEFAULT 0,
+    BreastFeed bit NOT NULL DEFAULT 0,
+    DischargeFormula nvarchar(255) NULL,
+    EstimatedDischargeDate datetime NULL,
+    FamilyInformedOfLHN bit NOT NULL DEFAULT 0,
+    FormulaAmount float NULL,
+    FormulaFrequency nvarchar(255) NULL,
+    LHNAgencyID nvarchar(50) NULL,
+    NurseIDforRNcontact nvarchar(50) NULL,
+    PlacedForAdoption bit NOT NULL DEFAULT 0,
+    TreatmentPlan nvarchar(255) NULL,
+    TubeFeed bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE DischargePlanMinutes (
+    DischargePlanMinuteID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    orgid nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL
+)
+
+CREATE TABLE Fetuses (
+    FetusID int NOT NULL PRIMARY KEY,
+    MembraneRuptureDate datetime NULL,
+    MembraneRuptureTime datetime NULL
+)
+
+CREATE TABLE InfantAdmitResuscitations (
+    InfantAdmitResuscitationID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    InfantAdmitResuscitationCodeID nvarchar(50) NULL
+)
+
+CREATE TABLE InfantAdmits (
+    AdmitID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    AccountNumber nvarchar(50) NULL,
+    AdmitDate datetime NULL,
+    AdmitTime datetime NULL,
+    AdmitTypeID nvarchar(50) NULL,
+    BandNumber nvarchar(255) NULL,
+    Comments nvarchar(max) NULL,
+    CompletedByID nvarchar(50) NULL,
+    CompletionDate datetime NULL,
+    CompletionTime datetime NULL,
+    DoctorIDAdmit nvarchar(50) NULL,
+    DoctorIDPediatrician nvarchar(50) NULL,
+    DoctorIDPrimary nvarchar(50) NULL,
+    HospitalIDTransferedFrom nvarchar(50) NULL,
+    ReferredBy nvarchar(50) NULL,
+    RelTableName nvarchar(255) NULL,
+    ReminderIDFullfilled int NULL,
+    ResidentID nvarchar(50) NULL,
+    Weight float NULL,
+    WorkingWeight float NULL
+)
+
+CREATE TABLE InfantDepartmentStays (
+    InfantDepartmentStayID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DateEnded datetime NULL,
+    DateStarted datetime NULL,
+    DepartmentID nvarchar(50) NULL,
+    TimeEnded datetime NULL,
+    TimeStarted datetime NULL
+)
+
+CREATE TABLE InfantDischarges (
+    InfantDischargeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    AgencyContactName nvarchar(255) NULL,
+    AgencyContactPhone nvarchar(255) NULL,
+    CauseOfDeath nvarchar(255) NULL,
+    DischargeDate datetime NULL,
+    DischargeDispositionCodeID nvarchar(50) NULL,
+    DischargedToDeptID nvarchar(50) NULL,
+    DischargeTime datetime NULL,
+    DoctorIDDischarge nvarchar(50) NULL,
+    HospitalIDTransferedTo nvarchar(50) NULL,
+    TransLTcareProviderID nvarchar(50) NULL,
+    TransOtherAgencyID nvarchar(50) NULL
+)
+
+CREATE TABLE InfantLiveBirths (
+    InfantLiveBirthID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    AbdominalGirth float NULL,
+    ApgarScore10Min int NULL,
+    ApgarScore1Min int NULL,
+    ApgarScore5Min int NULL,
+    BandNumber nvarchar(255) NULL,
+    BandNumberLabel nvarchar(255) NULL,
+    BasisOfGestationalAge nvarchar(255) NULL,
+    Birthdate datetime NULL,
+    BirthOrder int NULL,
+    BirthTime datetime NULL,
+    BirthWeight float NULL,
+    ChestGirth float NULL,
+    CordVesselsCount float NULL,
+    d nvarchar(255) NULL,
+    GestationalAgeDaysAdd int NULL,
+    GestationalAgeWeeks int NULL,
+    HeadCirc float NULL,
+    HospitalID nvarchar(50) NULL,
+    Length float NULL,
+    MotherAdmitID int NULL,
+    MotherTransportedFromHospitalID nvarchar(50) NULL,
+    OutOfTotalBirths int NULL,
+    ParentsRequestedSSN nvarchar(255) NULL,
+    PregnancyID int NULL,
+    SizeVSGestationalAge nvarchar(255) NULL,
+    UltimateDeliveryMethod nvarchar(255) NULL
+)
+
+CREATE TABLE InfantRaces (
+    InfantRaceID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    InfantRaceCodeID nvarchar(50) NULL
+)
+
+CREATE TABLE InfantReferrals (
+    InfantReferralID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    ApptDate datetime NULL,
+    ApptKept nvarchar(255) NULL,
+    ApptMade bit NOT NULL DEFAULT 0,
+    ApptTime datetime NULL,
+    DoctorID nvarchar(50) NULL,
+    LongTermProviderID nvarchar(50) NULL,
+    ReferenceID int NULL,
+    ReferralOrder nvarchar(255) NULL,
+    ReferralType nvarchar(255) NULL,
+    SupportServiceID nvarchar(50) NULL,
+    TimeDuration datetime NULL,
+    TimeUnits nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE Infants (
+    PatientID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    AlsoKnownAs nvarchar(255) NULL,
+    AlternateID nvarchar(50) NULL,
+    AlternateIDLabel nvarchar(255) NULL,
+    APORSPrinted datetime NULL,
+    assignednurseid nvarchar(50) NULL,
+    BloodRh nvarchar(255) NULL,
+    BloodType nvarchar(255) NULL,
+    DataReviewSuccessfull datetime NULL,
+    EligibleForAPORS bit NOT NULL DEFAULT 0,
+    EligibleForISQC bit NOT NULL DEFAULT 0,
+    EthnicID nvarchar(50) NULL,
+    fatheremail nvarchar(255) NULL,
+    FatherFirstName nvarchar(255) NULL,
+    fatherhomephone nvarchar(255) NULL,
+    FatherLastName nvarchar(255) NULL,
+    FetusID int NULL,
+    FirstName nvarchar(255) NULL,
+    Gender nvarchar(255) NULL,
+    GenderCodeID nvarchar(50) NULL,
+    InfantClassUpdatedBy nvarchar(50) NULL,
+    InfantClassUpdatedOn datetime NULL,
+    InfantLanguageID nvarchar(50) NULL,
+    InsPlanIDPrimary nvarchar(50) NULL,
+    InsPlanIDSecondary nvarchar(50) NULL,
+    ISQCPrinted datetime NULL,
+    LastName nvarchar(255) NULL,
+    MedicalRecordNumber nvarchar(50) NULL,
+    MiddleName nvarchar(255) NULL,
+    MotherID int NULL,
+    nationalityid int NULL,
+    NoAllergies bit NOT NULL DEFAULT 0,
+    NoMeds bit NOT NULL DEFAULT 0,
+    NoProblems bit NOT NULL DEFAULT 0,
+    O2MaxValueAnalysisDone bit NOT NULL DEFAULT 0,
+    PregnancyID int NULL,
+    raceid nvarchar(50) NULL,
+    ReferredBy nvarchar(50) NULL,
+    ShowMonitorsInterface bit NOT NULL DEFAULT 0,
+    SSN nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE InfMaternalComps (
+    InfMaternalCompID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    MaternalComplicationsID nvarchar(50) NULL,
+    MotherID int NULL,
+    PregnancyID int NULL
+)
+
+CREATE TABLE InfMaternalMeds (
+    InfMaternalMedID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    MaternalMedicationID nvarchar(50) NULL,
+    MotherID int NULL,
+    pregnancyid int NULL
+)
+
+CREATE TABLE InfMaternalRisks (
+    InfMaternalRiskID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    MaternalRiskFactorsID nvarchar(50) NULL,
+    MotherID int NULL,
+    PregnancyID int NULL
+)
+
+CREATE TABLE InfMaternalScreens (
+    InfMaternalScreenID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    MaternalScreensID nvarchar(50) NULL,
+    MotherID int NULL,
+    PregnancyID int NULL,
+    ResultID nvarchar(50) NULL
+)
+
+CREATE TABLE InterfaceIDReservation (
+    InterfaceID int NOT NULL PRIMARY KEY
+)
+
+CREATE TABLE LocationsHistory (
+    LocationsHistoryID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    CurrentLocation1ID nvarchar(50) NULL,
+    CurrentLocation2ID nvarchar(50) NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    Location1Label nvarchar(255) NULL,
+    Location2Label nvarchar(255) NULL
+)
+
+CREATE TABLE Mothers (
+    MotherID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    Active bit NOT NULL DEFAULT 1,
+    BloodRH nvarchar(255) NULL,
+    BloodType nvarchar(255) NULL,
+    CurrentFirstName nvarchar(255) NULL,
+    CurrentLastName nvarchar(255) NULL,
+    CurrentMiddleName nvarchar(255) NULL,
+    DateOfBirth datetime NULL,
+    MaidenLastName nvarchar(255) NULL,
+    MedicalRecordNumber nvarchar(50) NULL,
+    Mother nvarchar(255) NULL,
+    NumberUDF1 nvarchar(255) NULL,
+    NumberUDF2 nvarchar(255) NULL,
+    NumberUDF3 nvarchar(255) NULL,
+    NumberUDF4 nvarchar(255) NULL,
+    SSN nvarchar(255) NULL
+)
+
+CREATE TABLE PatientDataForDate (
+    PatientDataForDateID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL
+)
+
+CREATE TABLE Pregnancies (
+    PregnancyID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    Abortions int NULL,
+    Active bit NOT NULL DEFAULT 1,
+    AssignedEDC datetime NULL,
+    AssignedEDCBasedOn datetime NULL,
+    AssistedFertilization nvarchar(255) NULL,
+    AutologousDonor nvarchar(255) NULL,
+    CareByCertifiedNurse nvarchar(255) NULL,
+    CareByFamilyPractice nvarchar(255) NULL,
+    CareByLayMidwife nvarchar(255) NULL,
+    DoctorIDPrimaryOB nvarchar(50) NULL,
+    fatheralsoknownas nvarchar(255) NULL,
+    FatherFirstName nvarchar(255) NULL,
+    FatherLastName nvarchar(255) NULL,
+    fathermiddlename nvarchar(255) NULL,
+    FeedingPrefCode nvarchar(255) NULL,
+    FirstBreastPumpDate datetime NULL,
+    FirstBreastPumpTime datetime NULL,
+    FullTerms int NULL,
+    HistoryOfLostCustody nvarchar(255) NULL,
+    InterestedInVBAC nvarchar(255) NULL,
+    InternalFeedingPrefCode nvarchar(255) NULL,
+    LastMenstrualPeriodDate datetime NULL,
+    LivingChildren int NULL,
+    MotherAlsoKnownAs nvarchar(255) NULL,
+    MotherFirstName nvarchar(255) NULL,
+    MotherID int NULL,
+    MotherLastName nvarchar(255) NULL,
+    MotherMiddleName nvarchar(255) NULL,
+    PlannedPlaceForAdoption nvarchar(255) NULL,
+    Pregnancies int NULL,
+    PregnancyNumHere nvarchar(255) NULL,
+    Prematures int NULL,
+    PrenatalCare bit NOT NULL DEFAULT 0,
+    PrevPlacedForAdoption nvarchar(255) NULL,
+    PriorCsection bit NOT NULL DEFAULT 0,
+    PriorHospitalizations nvarchar(255) NULL,
+    ReferredToNeonatolgistBy nvarchar(50) NULL,
+    ReleasedForReporting nvarchar(255) NULL,
+    TubalLigationDate datetime NULL,
+    VBACPriorAttempt nvarchar(255) NULL
+)
+
+CREATE TABLE PregnancyComments (
+    PregnancyCommentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    orgID nvarchar(50) NULL,
+    comments nvarchar(max) NULL,
+    MotherID int NULL,
+    PregnancyID int NULL
+)
+
+CREATE TABLE PregnancyDeliveryStatistics (
+    PregnancyDeliveryStatisticID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DeliveredHere bit NOT NULL DEFAULT 0,
+    doctorgroupiddelivering nvarchar(255) NULL,
+    DoctorIDDelivering nvarchar(50) NULL,
+    laborcompletetime datetime NULL,
+    LaborOnsetDate datetime NULL,
+    LaborOnsetTime datetime NULL,
+    MotherAge int NULL,
+    PregnancyID int NULL,
+    TriedVBAC bit NOT NULL DEFAULT 0,
+    UltimateDeliveryMethod nvarchar(255) NULL
+)
+
+CREATE TABLE PregnancyMotherDemog (
+    PregnancyMotherDemogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    InsPlanIDPrimary nvarchar(50) NULL,
+    InsPlanIDSecondary nvarchar(50) NULL,
+    motheraddrapptnumber nvarchar(255) NULL,
+    motheraddrcity nvarchar(255) NULL,
+    MotherAddrCounty nvarchar(255) NULL,
+    motheraddrdir1 nvarchar(255) NULL,
+    motheraddrdir2 nvarchar(255) NULL,
+    MotherAddressCountryID nvarchar(50) NULL,
+    motheraddrnumber nvarchar(255) NULL,
+    MotherAddrState nvarchar(255) NULL,
+    motheraddrstreet nvarchar(255) NULL,
+    motheraddrzipcode4 nvarchar(255) NULL,
+    motheraddrzipcode5 nvarchar(255) NULL,
+    motheralternatephone nvarchar(255) NULL,
+    motheremail nvarchar(255) NULL,
+    motheremployer nvarchar(255) NULL,
+    motherfax nvarchar(255) NULL,
+    motherhosproomphone nvarchar(255) NULL,
+    MotherIndustryID nvarchar(50) NULL,
+    MotherMaritalStatusID nvarchar(50) NULL,
+    MotherOccupationID nvarchar(50) NULL,
+    motherphone nvarchar(255) NULL,
+    MotherPrimaryLanguageID nvarchar(50) NULL,
+    MotherReligionID nvarchar(50) NULL,
+    MotherSecondLanguageID nvarchar(50) NULL,
+    motherwebsite nvarchar(255) NULL,
+    MotherYearsOfEducation int NULL,
+    PregnancyID int NULL
+)
+
+CREATE TABLE ReservedIDs (
+    ReservedIDID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    nnmID int NULL,
+    nnmTableName nvarchar(255) NULL
+)
+
+-- Notes: patient notes and lines, note templates, outline topics (NoteLineCodes), comments, comment groups, text comment templates
+CREATE TABLE ConsultComments (
+    ConsultCommentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Comments nvarchar(max) NULL,
+    ConsultType nvarchar(255) NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    Image nvarchar(255) NULL,
+    PerformedBy nvarchar(50) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE GeneralComments (
+    GeneralCommentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    CommentsByStaffID nvarchar(50) NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL
+)
+
+CREATE TABLE NoteCommentGroupDetails (
+    NoteCommentGroupDetailID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CommentID int NULL,
+    CommentSortOrder nvarchar(255) NULL,
+    NoteCommentGroupID int NULL
+)
+
+CREATE TABLE NoteCommentGroups (
+    NoteCommentGroupID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AllUsers bit NOT NULL DEFAULT 0,
+    Description nvarchar(max) NULL,
+    OutlineTopicID nvarchar(50) NULL,
+    UserID nvarchar(50) NULL
+)
+
+CREATE TABLE NoteLineCodes (
+    NoteLineCodeid nvarchar(50) NOT NULL PRIMARY KEY,
+    ClinicalDataRetrieved bit NOT NULL DEFAULT 0,
+    GeneralTaskDataRetrieved nvarchar(255) NULL,
+    NoteLineDescription nvarchar(max) NULL,
+    Sortseq float NULL
+)
+
+CREATE TABLE NoteMiscLines (
+    NoteMiscLineID nvarchar(50) NOT NULL PRIMARY KEY,
+    LineText nvarchar(max) NULL,
+    NoteMiscLineType nvarchar(255) NULL,
+    UserID nvarchar(50) NULL
+)
+
+CREATE TABLE NoteTemplateHeaders (
+    NoteTemplateHeaderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AllUsers bit NOT NULL DEFAULT 0,
+    TemplateDescription nvarchar(max) NULL,
+    TemplateID int NULL,
+    UserID nvarchar(50) NULL
+)
+
+CREATE TABLE NoteTemplateLineComments (
+    NoteTemplateLineCommentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    orgid nvarchar(50) NULL,
+    TemplateID int NULL,
+    TemplateLineID int NULL
+)
+
+CREATE TABLE NoteTemplateLines (
+    NoteTemplateLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    NoteLineCodeID nvarchar(50) NULL,
+    ProblemNumber int NULL,
+    TemplateID int NULL,
+    TemplateLineID int NULL
+)
+
+CREATE TABLE NoteTypes (
+    NoteTypeID nvarchar(9) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    NoteTypeDescription nvarchar(30) NULL,
+    SortOrder int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE OutlineTopicJobCategories (
+    OutlineTopicJobCategoryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    NoteLineCodeID nvarchar(50) NULL,
+    StaffTypeID nvarchar(50) NULL,
+    TopicAuthorized bit NOT NULL DEFAULT 0
+)
+
+CREATE TABLE PatientNoteLineComments (
+    PatientNoteLineCommentID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    CommentNumber nvarchar(255) NULL,
+    dischargecomment int NULL,
+    PatientNoteComment nvarchar(max) NULL,
+    PatientNoteID int NULL,
+    PatientNoteLineID int NULL,
+    PlanFlag bit NOT NULL DEFAULT 0,
+    PlanSectionCommentNumber nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE PatientNoteLines (
+    PatientNoteLineID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    NoteLineCodeID nvarchar(50) NULL,
+    PatientNoteID int NULL,
+    ProblemNumber int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE PatientNotes (
+    PatientNoteID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    AccountNum nvarchar(50) NULL,
+    AlternateID nvarchar(50) NULL,
+    CreatedByUserID nvarchar(50) NULL,
+    CreatedForUserID nvarchar(50) NULL,
+    CreationDate datetime NULL,
+    CreationDateTime datetime NULL,
+    CreationTime datetime NULL,
+    CurrAttendingFirstName nvarchar(255) NULL,
+    CurrAttendingLastName nvarchar(255) NULL,
+    DailyID int NULL,
+    EditNowByID nvarchar(50) NULL,
+    EditStartedOn datetime NULL,
+    FirstName nvarchar(255) NULL,
+    InterfaceID int NULL,
+    InterfaceNoteID int NULL,
+    LastName nvarchar(255) NULL,
+    LastTransmittedDateTime datetime NULL,
+    MDMInterfaceState int NULL,
+    MedRecId nvarchar(50) NULL,
+    MedRecNum nvarchar(50) NULL,
+    MessageControlID nvarchar(50) NULL,
+    MiddleName nvarchar(255) NULL,
+    NoteDate datetime NULL,
+    NoteDateTime datetime NULL,
+    NoteStatus int NULL,
+    NoteTime datetime NULL,
+    NoteType nvarchar(255) NULL,
+    NoteTypeID nvarchar(50) NULL,
+    PatientFirstName nvarchar(255) NULL,
+    PatientLastName nvarchar(255) NULL,
+    PrimAttendingFirstName nvarchar(255) NULL,
+    PrimAttendingLastName nvarchar(255) NULL,
+    PrintDailyAttending bit NOT NULL DEFAULT 0,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    SignedByUserID nvarchar(50) NULL,
+    TransmitErrorMessage nvarchar(max) NULL,
+    VoidOn datetime NULL,
+    VoidReason nvarchar(255) NULL,
+    VoidUserID nvarchar(50) NULL
+)
+
+CREATE TABLE ProcedureComments (
+    ProcedureCommentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    Comment nvarchar(max) NULL,
+    CommentsByStaffID nvarchar(50) NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    InfantProcedureID int NULL
+)
+
+CREATE TABLE ProcedureText (
+    ProcedureTextID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    ProcedureCodeID nvarchar(50) NULL,
+    ProcedureText nvarchar(max) NULL,
+    UserID nvarchar(50) NULL
+)
+
+CREATE TABLE ProgressNoteLines (
+    ProgressNoteLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CreatedByUserID nvarchar(50) NULL
+)
+
+CREATE TABLE TextCommentTemplates (
+    TextCommentTemplatesID int NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
+    TextBlock nvarchar(max) NULL,
+    UserID nvarchar(50) NULL
+)
+
+-- Reminders, their generation rules and patient education resources
+CREATE TABLE PatientResourceParmRules (
+    PatientResourceParmRuleID nvarchar(50) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    IsCustomField bit NOT NULL DEFAULT 0,
+    Operator nvarchar(255) NULL,
+    PatientResourceRuleID int NULL,
+    Value1 nvarchar(255) NULL,
+    Value2 float NULL
+)
+
+CREATE TABLE PatientResources (
+    PatientResourceID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    FilePath nvarchar(255) NULL,
+    PatientResourceRuleID int NULL,
+    ResourceDescription nvarchar(max) NULL
+)
+
+CREATE TABLE Reminders (
+    ReminderID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Comments nvarchar(max) NULL,
+    CompletionDate datetime NULL,
+    CompletionTime datetime NULL,
+    DischargePlanningTask bit NOT NULL DEFAULT 0,
+    GeneratingRule nvarchar(255) NULL,
+    GeneratingRuleID int NULL,
+    NotNeeded bit NOT NULL DEFAULT 0,
+    RelTableName nvarchar(255) NULL,
+    ReminderText nvarchar(max) NULL,
+    ReminderTime datetime NULL,
+    RemindHoursBefore int NULL,
+    RemindStaffTypeID nvarchar(50) NULL,
+    RemindUserID nvarchar(50) NULL,
+    Targetdate datetime NULL,
+    TaskCodeID nvarchar(50) NULL,
+    TaskCodeQualifierID nvarchar(50) NULL,
+    TaskQualDesc nvarchar(max) NULL,
+    TriggerWarning bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    CompletedByID nvarchar(50) NULL
+)
+
+CREATE TABLE TaskReminderRuleParameters (
+    TaskReminderRuleParameterID nvarchar(50) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    EventNumber int NULL,
+    Operator nvarchar(255) NULL,
+    SortOrder int NULL,
+    TaskReminderRuleid int NULL,
+    Value1 nvarchar(255) NULL,
+    Value2 float NULL,
+    MyField nvarchar(100) NULL,
+    MyOperator nvarchar(20) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE TaskReminderRules (
+    TaskReminderRuleID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    ReminderTargetDays int NULL,
+    RuleDescription nvarchar(max) NULL,
+    TaskCodeID nvarchar(50) NULL,
+    TaskCodeQualifierID nvarchar(50) NULL,
+    TriggerEventCodeID1 nvarchar(255) NULL,
+    DisplayDescription nvarchar(200) NULL,
+    TriggerEventCodeID2 nvarchar(20) NULL,
+    TriggerEventCodeID3 nvarchar(20) NULL,
+    TriggerEventCodeID4 nvarchar(20) NULL,
+    TriggerEventCodeID5 nvarchar(20) NULL,
+    GenOnlyOneReminder bit NOT NULL DEFAULT 0,
+    ReminderTargetQualifier nvarchar(50) NULL,
+    RemindStaffTypeID nvarchar(20) NULL,
+    Active bit NOT NULL DEFAULT 1,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+-- Checklist tasks
+
+CREATE TABLE TaskResults (
+    TaskResultID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    orgid nvarchar(50) NULL,
+    ChecklistUserID nvarchar(50) NULL,
+    CurrentScore float NULL,
+    TaskID int NULL,
+    TaskResultCodeID int NULL,
+    PatientID int NULL,
+    TaskResultDescription nvarchar(200) NULL,
+    CheckState nvarchar(10) NULL,
+    NodeScore float NULL,
+    ChecklistDate datetime NULL,
+    ChecklistTime nvarchar(8) NULL,
+    ChecklistComments nvarchar(max) NULL,
+    TreeDepth int NOT NULL DEFAULT 0,
+    SortOrder int NOT NULL DEFAULT 0,
+    Checkable bit NOT NULL DEFAULT 1,
+    AllowNA bit NOT NULL DEFAULT 1,
+    HasChildren bit NOT NULL DEFAULT 0,
+    ChildrenRadio bit NOT NULL DEFAULT 0,
+    IsMultiAction bit NOT NULL DEFAULT 0,
+    IsActionNode bit NOT NULL DEFAULT 0,
+    Editable bit NOT NULL DEFAULT 0,
+    CollapseIfNA bit NOT NULL DEFAULT 0,
+    IndOfChildren bit NOT NULL DEFAULT 0,
+    AllowChildrenToMove bit NOT NULL DEFAULT 0,
+    PrintWithParent bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+-- Event flowsheets
+CREATE TABLE EventFlowsheetCodes (
+    EventFlowsheetCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    CodeDescription nvarchar(max) NULL,
+    EventType nvarchar(255) NULL,
+    AllowComments bit NOT NULL DEFAULT 0,
+    StoreComments nvarchar(100) NULL,
+    InactiveNotAllowed bit NOT NULL DEFAULT 0,
+    DeleteNotAllowed bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE EventFlowsheetReportRecords (
+    EventFlowsheetReportRecordID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    CreatedByUserID nvarchar(50) NULL
+)
+
+CREATE TABLE EventFlowsheets (
+    EventFlowsheetID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgId nvarchar(50) NULL,
+    PatientID int NULL,
+    EventType nvarchar(255) NULL,
+    LinkedID nvarchar(50) NULL,
+    StartDate datetime NULL,
+    StartTime datetime NULL
+)
+
+-- Nursing flowsheet: flowsheets, grid and tab definitions, vitals, IVs, intakes, outputs, O2 therapy, nursing codes, value ranges
+CREATE TABLE CodeClassifications (
+    CodeClassificationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CodeClassifierID nvarchar(50) NULL,
+    CodeType nvarchar(255) NULL,
+    CodeValue nvarchar(255) NULL
+)
+
+CREATE TABLE CodeClassifiers (
+    CodeClassifierID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(max) NULL,
+    ExtractNoForVON nvarchar(255) NULL,
+    Formulas nvarchar(255) NULL,
+    InfantAdmitResuscitations nvarchar(255) NULL,
+    Infants nvarchar(255) NULL,
+    MaternalComplications nvarchar(255) NULL,
+    MaternalMedications nvarchar(255) NULL,
+    MedicationCodes nvarchar(255) NULL,
+    medicationroutes nvarchar(255) NULL,
+    ProblemCodes nvarchar(255) NULL,
+    ProcedureCodes nvarchar(255) NULL,
+    SystemUse bit NOT NULL DEFAULT 0
+)
+
+CREATE TABLE FeedingMethods (
+    FeedingMethodID nvarchar(50) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
+    Intakes nvarchar(255) NULL,
+    Type int NULL
+)
+
+CREATE TABLE FlowsheetReportRecords (
+    OrgID varchar(9) NOT NULL,
+    PatientID bigint NOT NULL,
+    FlowsheetStartDateTime datetime NOT NULL,
+    GeneratedByUserID varchar(15) NOT NULL,
     SortOrder int NOT NULL,
-    Fixed bit NOT NULL DEFAULT 0,
-    GridID int NOT NULL,
-    GridTable nvarchar(50) NOT NULL,
-    ActiveDateHistory nvarchar(2000) NULL
+    GeneratedDateTime datetime NOT NULL,
+    EntryType varchar(50) NULL,
+    EntityID float NOT NULL,
+    EntryByUserID varchar(15) NULL,
+    EntryByUserName varchar(100) NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    Revision int NULL,
+    LineLevel int NOT NULL,
+    EntityDateTime datetime NULL,
+    DataText varchar(5000) NULL,
+    CommentText varchar(2500) NULL,
+    Revised bit NULL,
+    DataText2 varchar(2500) NULL,
+    PRIMARY KEY (OrgID, PatientID, FlowsheetStartDateTime, GeneratedByUserID, SortOrder)
+)
+
+CREATE TABLE FlowsheetReportRecordsFluidTotals (
+    OrgID varchar(9) NOT NULL,
+    PatientID bigint NOT NULL,
+    FlowsheetStartDateTime datetime NOT NULL,
+    GeneratedByUserID varchar(15) NOT NULL,
+    SortOrder int NOT NULL,
+    GeneratedDateTime datetime NOT NULL,
+    DataText varchar(5000) NULL,
+    SectionNum int NULL,
+    PRIMARY KEY (OrgID, PatientID, FlowsheetStartDateTime, GeneratedByUserID, SortOrder)
+)
+
+CREATE TABLE FlowsheetReportRecordsIntakes (
+    OrgID varchar(9) NOT NULL,
+    PatientID bigint NOT NULL,
+    FlowsheetStartDateTime datetime NOT NULL,
+    GeneratedByUserID varchar(15) NOT NULL,
+    SortOrder int NOT NULL,
+    GeneratedDateTime datetime NOT NULL,
+    EntryType varchar(50) NULL,
+    EntityID float NOT NULL,
+    EntryByUserID varchar(15) NULL,
+    EntryByUserName varchar(100) NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    Revision int NULL,
+    LineLevel int NOT NULL,
+    EntityDateTime datetime NULL,
+    DataText varchar(5000) NULL,
+    CommentText varchar(2500) NULL,
+    Revised bit NULL,
+    TextLine2 varchar(500) NULL,
+    PRIMARY KEY (OrgID, PatientID, FlowsheetStartDateTime, GeneratedByUserID, SortOrder)
+)
+
+CREATE TABLE FlowsheetReportRecordsIVs (
+    OrgID varchar(9) NOT NULL,
+    PatientID bigint NOT NULL,
+    FlowsheetStartDateTime datetime NOT NULL,
+    GeneratedByUserID varchar(15) NOT NULL,
+    SortOrder int NOT NULL,
+    GeneratedDateTime datetime NOT NULL,
+    EntryType varchar(50) NULL,
+    EntryByUserID varchar(15) NULL,
+    EntryByUserName varchar(100) NULL,
+    IVIDUserAssigned varchar(9) NULL,
+    StartDate datetime NULL,
+    StartTime varchar(11) NULL,
+    Revision int NULL,
+    LineLevel int NOT NULL,
+    EntityDateTime datetime NULL,
+    EntityIVIDUserAssigned varchar(9) NULL,
+    DataText varchar(5000) NULL,
+    CommentText varchar(2500) NULL,
+    Revised bit NULL,
+    NrsIVsID float NULL,
+    EntrEntityID float NULL,
+    EntrEntryByUserName varchar(100) NULL,
+    EntrDataDate datetime NULL,
+    EntrDataTime varchar(11) NULL,
+    EntrRevision int NULL,
+    EntrLineLevel int NULL,
+    EntrEntityDateTime datetime NULL,
+    EntrDataText varchar(500) NULL,
+    EntrCommentText varchar(500) NULL,
+    EntrRevised bit NULL,
+    EntrNrsIVEntriesID float NULL,
+    PRIMARY KEY (OrgID, PatientID, FlowsheetStartDateTime, GeneratedByUserID, SortOrder)
+)
+
+CREATE TABLE FlowsheetReportRecordsNursingCares (
+    OrgID varchar(9) NOT NULL,
+    PatientID bigint NOT NULL,
+    FlowsheetStartDateTime datetime NOT NULL,
+    GeneratedByUserID varchar(15) NOT NULL,
+    SortOrder int NOT NULL,
+    GeneratedDateTime datetime NOT NULL,
+    EntryType varchar(50) NULL,
+    EntityID float NOT NULL,
+    EntryByUserID varchar(15) NULL,
+    EntryByUserName varchar(100) NULL,
+    DataDate datetime NULL,
+    DataTime varchar(11) NULL,
+    Revision int NULL,
+    LineLevel int NOT NULL,
+    EntityDateTime datetime NULL,
+    DataText varchar(5000) NULL,
+    CommentText varchar(2500) NULL,
+    Revised bit NULL,
+    NrsNursingCaresID float NULL,
+    WndEntityID float NULL,
+    WndEntryByUserName varchar(100) NULL,
+    WndRevision int NULL,
+    WndLineLevel int NULL,
+    WndDataText varchar(500) NULL,
+    WndCommentText varchar(500) NULL,
+    WndRevised bit NULL,
+    WndNrsWoundsID float NULL,
+    PRIMARY KEY (OrgID, PatientID, FlowsheetStartDateTime, GeneratedByUserID, SortOrder)
+)
+
+CREATE TABLE Flowsheets (
+    FlowsheetID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    AccountNum nvarchar(50) NULL,
+    FirstName nvarchar(255) NULL,
+    FlowsheetDate datetime NULL,
+    InterfaceID int NULL,
+    LastName nvarchar(255) NULL,
+    MDMInterfaceState int NULL,
+    MedRecId nvarchar(50) NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE FluidNutrition (
+    FluidNutritionID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    BreastMilkDayVolume float NULL,
+    BreastMilkFeedingVolume float NULL,
+    BreastMilkFrequency nvarchar(255) NULL,
+    BreastMilkPOFrequency nvarchar(255) NULL,
+    BreastMilkRoute nvarchar(255) NULL,
+    BreastMilkStrength nvarchar(255) NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    FormulaDayVolume float NULL,
+    FormulaFeedingVolume float NULL,
+    FormulaFrequency nvarchar(255) NULL,
+    FormulaID nvarchar(50) NULL,
+    FormulaPOFrequency nvarchar(255) NULL,
+    FormulaRoute nvarchar(255) NULL,
+    FormulaStrength nvarchar(255) NULL
+)
+
+CREATE TABLE FluidTargets (
+    FluidTargetID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    MlPerHour float NULL,
+    MlPerKgPerDay float NULL
+)
+
+CREATE TABLE Formulas (
+    FormulaID nvarchar(50) NOT NULL PRIMARY KEY,
+    DonorMilkPercent float NULL,
+    FormulaName nvarchar(255) NULL,
+    FormulaPercent float NULL,
+    MotherMilkPercent int NULL,
+    SystemUse bit NOT NULL DEFAULT 0
 )
 
 CREATE TABLE GridColumnDefinitionsDRAFT (
-    GridColumnID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    GridColumnID int IDENTITY(1,1) NOT NULL,
     SplitIndex int NOT NULL,
     GridID int NOT NULL,
     SplitID int NOT NULL,
-    GridTable nvarchar(50) NOT NULL,
-    DBTableName nvarchar(50) NULL,
-    DBColumnName nvarchar(50) NOT NULL,
-    Caption nvarchar(50) NOT NULL,
+    GridTable varchar(50) NOT NULL,
+    DBTableName varchar(50) NULL,
+    DbColumnName varchar(50) NOT NULL,
+    Caption varchar(50) NOT NULL,
     SortOrder int NOT NULL,
-    UserConfigurable bit NOT NULL DEFAULT 1,
+    UserConfigurable bit DEFAULT 1 NOT NULL,
     MinWidth int NOT NULL,
     MaxWidth int NOT NULL,
     Proportion int NOT NULL,
-    CopyForward bit NOT NULL DEFAULT 0,
-    DefaultValue nvarchar(20) NULL,
-    CurrentlyActive bit NOT NULL DEFAULT 1,
-    ActiveDateHistory nvarchar(2000) NULL,
-    SampleValue nvarchar(100) NULL
+    CopyForward bit DEFAULT 0 NOT NULL,
+    DefaultValue varchar(20) NULL,
+    CurrentlyActive bit DEFAULT 1 NOT NULL,
+    ActiveDateHistory varchar(2000) NULL,
+    SampleValue varchar(100) NULL,
+    PRIMARY KEY (GridColumnID)
 )
 
 CREATE TABLE GridColumnOrders (
-    ColumnOrderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ColumnOrderID int IDENTITY(1,1) NOT NULL,
     OrderType int NULL,
-    ColOrder nvarchar(2000) NULL,
-    Modifier nvarchar(2000) NULL,
-    UpdatedBy nvarchar(15) NULL,
+    ColOrder varchar(2000) NULL,
+    Modifier varchar(2000) NULL,
+    UpdatedBy varchar(15) NULL,
     UpdatedOn datetime NULL,
-    GridTable nvarchar(50) NULL
+    GridTable varchar(50) NULL,
+    PRIMARY KEY (ColumnOrderID)
 )
 
 CREATE TABLE GridColumnOrdersDRAFT (
-    ColumnOrderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ColumnOrderID int IDENTITY(1,1) NOT NULL,
     OrderType int NULL,
-    ColOrder nvarchar(2000) NULL,
-    Modifier nvarchar(2000) NULL,
-    UpdatedBy nvarchar(15) NULL,
+    ColOrder varchar(2000) NULL,
+    Modifier varchar(2000) NULL,
+    UpdatedBy varchar(15) NULL,
     UpdatedOn datetime NULL,
-    GridTable nvarchar(50) NULL
+    GridTable varchar(50) NULL,
+    PRIMARY KEY (ColumnOrderID)
 )
 
-CREATE TABLE ValueRanges (
-    OrgID nvarchar(9) NOT NULL,
-    RangeTableName nvarchar(100) NOT NULL,
-    RangeColumnName nvarchar(100) NOT NULL,
-    WarningLowerLimit float NULL,
-    WarningUpperLimit float NULL,
-    CriticalLowerLimit float NULL,
-    CriticalUpperLimit float NULL,
-    UpdatedBy nvarchar(15) NULL,
-    UpdatedOn datetime NULL,
-    AbsoluteLowerLimit float NULL,
-    AbsoluteUpperLimit float NULL,
-    PRIMARY KEY (OrgID, RangeTableName, RangeColumnName)
-)
-
-CREATE TABLE ValueRangesDRAFT (
-    OrgID nvarchar(9) NOT NULL,
-    RangeTableName nvarchar(100) NOT NULL,
-    RangeColumnName nvarchar(100) NOT NULL,
-    WarningLowerLimit float NULL,
-    WarningUpperLimit float NULL,
-    CriticalLowerLimit float NULL,
-    CriticalUpperLimit float NULL,
-    UpdatedBy nvarchar(15) NULL,
-    UpdatedOn datetime NULL,
-    AbsoluteLowerLimit float NULL,
-    AbsoluteUpperLimit float NULL,
-    PRIMARY KEY (OrgID, RangeTableName, RangeColumnName)
-)
-
-CREATE TABLE O2DeliveryModes (
-    O2DeliveryModeID nvarchar(20) NOT NULL PRIMARY KEY,
-    Description nvarchar(100) NOT NULL,
-    Active bit NOT NULL DEFAULT 1,
-    SortSequence int NULL,
-    UpdatedBy nvarchar(15) NULL,
-    UpdatedOn datetime NULL,
-    IsVent bit NOT NULL DEFAULT 0,
-    IsCPAP bit NOT NULL DEFAULT 0,
-    IsCannula bit NOT NULL DEFAULT 0,
-    IsHood bit NOT NULL DEFAULT 0,
-    ActiveDateHistory nvarchar(2000) NULL
-)
-
-CREATE TABLE O2DeliveryModesDRAFT (
-    O2DeliveryModeID nvarchar(20) NOT NULL PRIMARY KEY,
-    Description nvarchar(100) NOT NULL,
-    Active bit NOT NULL DEFAULT 1,
-    SortSequence int NULL,
-    UpdatedBy nvarchar(15) NULL,
-    UpdatedOn datetime NULL,
-    IsVent bit NOT NULL DEFAULT 0,
-    IsCPAP bit NOT NULL DEFAULT 0,
-    IsCannula bit NOT NULL DEFAULT 0,
-    IsHood bit NOT NULL DEFAULT 0,
-    ActiveDateHistory nvarchar(2000) NULL
-)
-
-CREATE TABLE O2Relationships (
-    DeliveryMode nvarchar(20) NOT NULL,
-    ColumnName nvarchar(200) NOT NULL,
+CREATE TABLE GridSplitDefinitionsDRAFT (
+    SplitID int IDENTITY(1,1) NOT NULL,
+    Caption varchar(50) NOT NULL,
     SortOrder int NOT NULL,
-    CurrentlyActive bit NOT NULL DEFAULT 1,
-    ActiveDateHistory nvarchar(2000) NULL,
-    PRIMARY KEY (DeliveryMode, ColumnName)
+    Fixed bit DEFAULT 0 NOT NULL,
+    GridID int NOT NULL,
+    GridTable varchar(50) NOT NULL,
+    ActiveDateHistory datetime NULL,
+    PRIMARY KEY (SplitID)
 )
 
-CREATE TABLE O2RelationshipsDRAFT (
-    DeliveryMode nvarchar(20) NOT NULL,
-    ColumnName nvarchar(200) NOT NULL,
-    SortOrder int NOT NULL,
-    CurrentlyActive bit NOT NULL DEFAULT 1,
-    ActiveDateHistory nvarchar(2000) NULL,
-    PRIMARY KEY (DeliveryMode, ColumnName)
+CREATE TABLE InfantLines (
+    InfantLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DateStarted datetime NULL,
+    DateStopped datetime NULL,
+    linetypeid int NULL,
+    TimeStarted datetime NULL,
+    TimeStopped datetime NULL
 )
 
-CREATE TABLE RTRelationships (
-    DeliveryMode nvarchar(20) NOT NULL,
-    ColumnName nvarchar(200) NOT NULL,
-    SortOrder int NOT NULL,
-    CurrentlyActive bit NOT NULL DEFAULT 1,
-    ActiveDateHistory nvarchar(2000) NULL,
-    PRIMARY KEY (DeliveryMode, ColumnName)
+CREATE TABLE InfantO2TherapyRunDetails (
+    InfantO2TherapyRunDetailsID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    AnteriorApicalLeft nvarchar(255) NULL,
+    AnteriorApicalRight nvarchar(255) NULL,
+    AnteriorBasalLeft nvarchar(255) NULL,
+    AnteriorBasalRight nvarchar(255) NULL,
+    ApneaTime datetime NULL,
+    BagPresent nvarchar(255) NULL,
+    ByBagMask nvarchar(255) NULL,
+    CircuitChangeDate datetime NULL,
+    Comments nvarchar(max) NULL,
+    CPAPBackgroundRate nvarchar(255) NULL,
+    CPAPNasalProngsLength nvarchar(255) NULL,
+    DataDate datetime NULL,
+    DataDateTime datetime NULL,
+    DataTime datetime NULL,
+    DeliveryMode nvarchar(255) NULL,
+    EDICatheter nvarchar(255) NULL,
+    EdiCatheterLocation nvarchar(255) NULL,
+    EdiMin nvarchar(255) NULL,
+    EdiPeak nvarchar(255) NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    ETtubeRetaped bit NOT NULL DEFAULT 0,
+    ETtubeRetapeReasonID nvarchar(50) NULL,
+    EventFlowsheetID int NULL,
+    ExpiratoryTime datetime NULL,
+    FiO2Analyzed nvarchar(255) NULL,
+    FiO2Calibration nvarchar(255) NULL,
+    FiO2High nvarchar(255) NULL,
+    FiO2Low nvarchar(255) NULL,
+    Flow nvarchar(255) NULL,
+    FlowRate float NULL,
+    FlowRateID int NULL,
+    GasTemp nvarchar(255) NULL,
+    InfantO2TherapyRunID int NULL,
+    Intubated bit NOT NULL DEFAULT 0,
+    IntubatedReason nvarchar(255) NULL,
+    IP nvarchar(255) NULL,
+    ITimePercent datetime NULL,
+    JetBackupIERatio nvarchar(255) NULL,
+    JetBackupItime datetime NULL,
+    JetBackupPEEP nvarchar(255) NULL,
+    JetBackupPIP float NULL,
+    JetBackupRate float NULL,
+    JetBackupTemperature nvarchar(255) NULL,
+    LeakPercent nvarchar(255) NULL,
+    LongComments nvarchar(max) NULL,
+    MAP float NULL,
+    MapHigh nvarchar(255) NULL,
+    MapLow nvarchar(255) NULL,
+    MaskSizeID int NULL,
+    MeanPressure nvarchar(255) NULL,
+    MethHGBLevel float NULL,
+    MinuteVolume nvarchar(255) NULL,
+    MonitorAudit nvarchar(255) NULL,
+    NasalCannulaType nvarchar(255) NULL,
+    NasalProngColor nvarchar(255) NULL,
+    NasalProngsSize nvarchar(255) NULL,
+    NAVALevel nvarchar(255) NULL,
+    NextRTCheckIn nvarchar(255) NULL,
+    NO2Analyzed float NULL,
+    NOAnalyzed float NULL,
+    NOOrdered float NULL,
+    NrsVitalsID int NULL,
+    O2CPAPValue float NULL,
+    O2Percent float NULL,
+    OperationalVerification nvarchar(255) NULL,
+    PeakPressure nvarchar(255) NULL,
+    PeepHigh nvarchar(255) NULL,
+    PeepLow nvarchar(255) NULL,
+    PlateauPressure nvarchar(255) NULL,
+    PosteriorApicalLeft nvarchar(255) NULL,
+    PosteriorApicalRight nvarchar(255) NULL,
+    PosteriorBasalLeft nvarchar(255) NULL,
+    PosteriorBasalRight nvarchar(255) NULL,
+    PressureLimitHigh nvarchar(255) NULL,
+    PressureLimitLow nvarchar(255) NULL,
+    PressureSupport float NULL,
+    Respirations float NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    SecretionsAmount nvarchar(255) NULL,
+    SecretionsColor nvarchar(255) NULL,
+    SecretionsConsistancy nvarchar(255) NULL,
+    Sensitivity nvarchar(255) NULL,
+    ServoHigh nvarchar(255) NULL,
+    ServoLow nvarchar(255) NULL,
+    TotalRate nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    VentDeltaP float NULL,
+    VentHertz float NULL,
+    VentIERatio nvarchar(255) NULL,
+    VentItime datetime NULL,
+    VentMinVolume nvarchar(255) NULL,
+    VentMinVolumeHighAlarm nvarchar(255) NULL,
+    VentMinVolumeLowAlarm nvarchar(255) NULL,
+    VentPEEP float NULL,
+    VentPIP float NULL,
+    VentRate float NULL,
+    VentServo nvarchar(255) NULL,
+    VentSN nvarchar(255) NULL,
+    VentTemp float NULL,
+    VentTidalVolume float NULL,
+    VentTubeSize float NULL,
+    VentTubeTapedAt float NULL,
+    Venttype nvarchar(255) NULL,
+    VentWiggle nvarchar(255) NULL,
+    VerifiedBy nvarchar(50) NULL,
+    VerifiedOn datetime NULL,
+    VerifyNoLeak nvarchar(255) NULL,
+    VTExhaled nvarchar(255) NULL,
+    VTExpCalc nvarchar(255) NULL,
+    VTSpontaneous nvarchar(255) NULL
 )
 
-CREATE TABLE RTRelationshipsDRAFT (
-    DeliveryMode nvarchar(20) NOT NULL,
-    ColumnName nvarchar(200) NOT NULL,
-    SortOrder int NOT NULL,
-    CurrentlyActive bit NOT NULL DEFAULT 1,
-    ActiveDateHistory nvarchar(2000) NULL,
-    PRIMARY KEY (DeliveryMode, ColumnName)
+CREATE TABLE InfantO2TherapyRuns (
+    InfantO2TherapyRunID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DeliveryMode nvarchar(255) NULL,
+    EndDate datetime NULL,
+    EndTime datetime NULL,
+    NitricOxide nvarchar(255) NULL,
+    PATIENTIDS nvarchar(255) NULL,
+    RunComplete bit NOT NULL DEFAULT 0,
+    StartDate datetime NULL,
+    StartTime datetime NULL
 )
 
-CREATE TABLE NursingFlowsheetCodeTypes (
-    TypeID nvarchar(30) NOT NULL PRIMARY KEY,
-    Description nvarchar(100) NULL,
-    UserMaintainable bit NOT NULL DEFAULT 1
+CREATE TABLE IVDetailsTemplate (
+    IVDetailsTemplateID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    IVDetailTemplateID nvarchar(50) NULL,
+    Name nvarchar(255) NULL,
+    Template nvarchar(255) NULL,
+    TemplateName nvarchar(255) NULL,
+    TemplateType nvarchar(255) NULL
 )
 
-CREATE TABLE NursingFlowsheetCodes (
-    NursingFlowsheetCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    CodeType nvarchar(30) NOT NULL,
-    Code nvarchar(50) NULL,
-    CodeDescription nvarchar(200) NULL,
-    Active bit NOT NULL DEFAULT 1,
-    SortSequence int NULL
+CREATE TABLE IVFluids (
+    IVFluidsID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    InterfaceStatus int NULL
+)
+
+CREATE TABLE LineTypes (
+    linetypeid int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL
+)
+
+CREATE TABLE NrsABs (
+    NrsABsID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Activity nvarchar(255) NULL,
+    Color nvarchar(255) NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EntryType nvarchar(255) NULL,
+    EventFlowsheetID int NULL,
+    HR nvarchar(255) NULL,
+    InternalActivity nvarchar(255) NULL,
+    InternalObservation nvarchar(255) NULL,
+    InternalRespPattern nvarchar(255) NULL,
+    LengthOfBrady nvarchar(255) NULL,
+    LongComments nvarchar(max) NULL,
+    MonitorAudit nvarchar(255) NULL,
+    Observation nvarchar(255) NULL,
+    RespPattern nvarchar(255) NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    SaO2 nvarchar(255) NULL,
+    Stimulation nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE NrsAssessCVResps (
+    NrsAssessCVRespsID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
+    LongComments nvarchar(max) NULL,
+    MonitorAudit nvarchar(255) NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE NrsAssessments (
+    NrsAssessmentsID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Barcode nvarchar(255) NULL,
+    BarcodeVerified bit NOT NULL DEFAULT 0,
+    BPText nvarchar(max) NULL,
+    Caption nvarchar(255) NULL,
+    CopyForward bit NOT NULL DEFAULT 0,
+    DataDate datetime NULL,
+    DataDateTime datetime NULL,
+    DataTime datetime NULL,
+    DeliveryMode nvarchar(255) NULL,
+    DietID nvarchar(50) NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EntityIVIDUserAssigned nvarchar(255) NULL,
+    EventFlowsheetID int NULL,
+    IDColumnName nvarchar(255) NULL,
+    InfantO2TherapyRunID int NULL,
+    InternalGIAbdomen nvarchar(255) NULL,
+    InternalIntBreakdownText nvarchar(max) NULL,
+    InternalIntRashText nvarchar(max) NULL,
+    IntHeadCirc float NULL,
+    IntLength float NULL,
+    IVIDUserAssigned nvarchar(255) NULL,
+    LongComments nvarchar(max) NULL,
+    LotNumber nvarchar(255) NULL,
+    LotNumber1 nvarchar(255) NULL,
+    LotNumber2 nvarchar(255) NULL,
+    MethodID nvarchar(50) NULL,
+    MonitorAudit nvarchar(255) NULL,
+    NrsIVsID int NULL,
+    NrsNursingCaresID int NULL,
+    O2Mode nvarchar(255) NULL,
+    RequireCommentForRevision bit NOT NULL DEFAULT 0,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    StartTime datetime NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE NrsBloodGases (
+    NrsBloodGasesID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Bedside nvarchar(255) NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    O2 float NULL,
+    Ph float NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    Type int NULL
+)
+
+CREATE TABLE NrsEnvironments (
+    NrsEnvironmentsID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
+    EyesCovered bit NOT NULL DEFAULT 0,
+    InternalLights nvarchar(255) NULL,
+    InternalPhotoTherapyText nvarchar(max) NULL,
+    Lights nvarchar(255) NULL,
+    LongComments nvarchar(max) NULL,
+    Lumens float NULL,
+    MonitorAudit nvarchar(255) NULL,
+    phototherapytext nvarchar(max) NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE NrsIntakes (
+    NrsIntakesID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Amount float NULL,
+    Barcode nvarchar(255) NULL,
+    BarcodeVerified bit NOT NULL DEFAULT 0,
+    BreastMinutes float NULL,
+    CalciumMgPerDeciliter nvarchar(255) NULL,
+    caloriesperounce float NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    Diet nvarchar(255) NULL,
+    DietID nvarchar(50) NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
+    FatGramsPerDeciliter float NULL,
+    InternalResidualsText nvarchar(max) NULL,
+    IronMgPerDeciliter nvarchar(255) NULL,
+    LongComments nvarchar(max) NULL,
+    LotNumber1 nvarchar(255) NULL,
+    LotNumber2 nvarchar(255) NULL,
+    MagnesiumMgPerDeciliter nvarchar(255) NULL,
+    MethodID nvarchar(50) NULL,
+    MonitorAudit nvarchar(255) NULL,
+    PhosphorusMgPerDeciliter nvarchar(255) NULL,
+    ProteinGramsPerDeciliter float NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    VitaminAIUsPerDeciliter nvarchar(255) NULL,
+    VitaminDIUsPerDeciliter nvarchar(255) NULL,
+    ZincMgPerDeciliter nvarchar(255) NULL
+)
+
+CREATE TABLE NrsIVEntries (
+    NrsIVEntriesID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    AmtInfusedLastHr float NULL,
+    AmtOnPump float NULL,
+    ContinuedFromID nvarchar(50) NULL,
+    DataDate datetime NULL,
+    DataDateTime datetime NULL,
+    DataTime datetime NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
+    InternalSite nvarchar(255) NULL,
+    IVIDUserAssigned nvarchar(255) NULL,
+    LongComments nvarchar(max) NULL,
+    MonitorAudit nvarchar(255) NULL,
+    NrsIVsID int NULL,
+    PumpZeroed bit NOT NULL DEFAULT 0,
+    Rate nvarchar(255) NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    Site nvarchar(255) NULL,
+    SiteCheck nvarchar(255) NULL,
+    StartDate datetime NULL,
+    StartTime datetime NULL,
+    StopDate datetime NULL,
+    StopTime datetime NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE NrsIVMedications (
+    NrsIVMedicationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    MedicationGivenID int NULL,
+    NrsIVsID int NULL
+)
+
+CREATE TABLE NrsIVs (
+    NrsIVsID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Albumin float NULL,
+    BagHungBy nvarchar(50) NULL,
+    BloodProduct nvarchar(255) NULL,
+    BloodUnitNumber nvarchar(255) NULL,
+    CalciumGluconate float NULL,
+    CalciumGluconateUnit nvarchar(50) NULL,
+    ComponentsDescription nvarchar(max) NULL,
+    continuedfromid nvarchar(50) NULL,
+    DataDateTime datetime NULL,
+    EarlyHyperal bit NOT NULL DEFAULT 0,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
+    Heparin float NULL,
+    HyperalBagVolume float NULL,
+    HyperalDextrosePct float NULL,
+    HyperalHeparin float NULL,
+    HyperalProteinGrams float NULL,
+    InternalBloodProduct nvarchar(255) NULL,
+    IVIDUserAssigned nvarchar(255) NULL,
+    KAcetate float NULL,
+    KAcetateUnit nvarchar(50) NULL,
+    KCL float NULL,
+    KCLUnit nvarchar(50) NULL,
+    LipidsID nvarchar(50) NULL,
+    LongComments nvarchar(max) NULL,
+    MedicationConcentration float NULL,
+    MedicationConcentrationUOM nvarchar(50) NULL,
+    MedicationGivenID int NULL,
+    MedicationGivenIDs nvarchar(255) NULL,
+    MonitorAudit nvarchar(255) NULL,
+    NaAcetate float NULL,
+    NaAcetateUnit nvarchar(50) NULL,
+    NaCL float NULL,
+    NaCLUnit nvarchar(50) NULL,
+    NormalSaline nvarchar(255) NULL,
+    ResetBloodBalance nvarchar(255) NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    SolutionDextrosePct float NULL,
+    StartDate datetime NULL,
+    StartTime datetime NULL,
+    StopDate datetime NULL,
+    StopTime datetime NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE NrsMonitors (
+    NrsMonitorsID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
+    LongComments nvarchar(max) NULL,
+    MonitorAudit nvarchar(255) NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE NrsNursingCares (
+    NrsNursingCaresID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
+    LongComments nvarchar(max) NULL,
+    MonitorAudit nvarchar(255) NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    SortDateTime datetime NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE NrsOutputs (
+    NrsOutputsID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
+    FlowsheetDate datetime NULL,
+    FSCodeID int NULL,
+    InternalEmesisType nvarchar(255) NULL,
+    InternalStoolType nvarchar(255) NULL,
+    LongComments nvarchar(max) NULL,
+    MonitorAudit nvarchar(255) NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    UrineCC float NULL
+)
+
+CREATE TABLE NrsParentCares (
+    NrsParentCaresID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
+    InternalParentProvidedsText nvarchar(max) NULL,
+    InternalPerson nvarchar(255) NULL,
+    InteventionLength float NULL,
+    LongComments nvarchar(max) NULL,
+    MonitorAudit nvarchar(255) NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE NrsTempEnvs (
+    NrsTempEnvID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    NrsVitalsID int NULL,
+    TempEnvCodeID int NULL
+)
+
+CREATE TABLE NrsVitals (
+    NrsVitalsID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    ConchaTempBed float NULL,
+    DataDate datetime NULL,
+    DataDateTime datetime NULL,
+    DataTime datetime NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
+    HeartRate float NULL,
+    InfantO2TherapyRunDetailsID int NULL,
+    InternalNasalAssessmentsID nvarchar(50) NULL,
+    LongComments nvarchar(max) NULL,
+    MonitorAudit nvarchar(255) NULL,
+    NasalAssessmentsID int NULL,
+    NeuroActivity nvarchar(255) NULL,
+    O2Mode nvarchar(255) NULL,
+    O2Percent float NULL,
+    O2SatPost float NULL,
+    O2SatPre float NULL,
+    RespColor nvarchar(255) NULL,
+    Respirations float NULL,
+    RespRetractions nvarchar(255) NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    SuctionLocation nvarchar(255) NULL,
+    SuctionMethod nvarchar(255) NULL,
+    SuctionResultsID int NULL,
+    TransCO2 float NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE NrsVitals1 (
-    OrgID nvarchar(9) NOT NULL,
-    NrsVitals1ID float NOT NULL,
-    PatientID bigint NOT NULL,
-    AdmitID float NULL,
+    NrsVitals1ID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    ArtCalib bit NOT NULL DEFAULT 0,
+    ArtDias int NULL,
+    ArtMean float NULL,
+    ArtSiteID nvarchar(50) NULL,
+    ArtSyst int NULL,
+    BPText nvarchar(max) NULL,
+    CuffDias int NULL,
+    CuffMean float NULL,
+    CuffSiteID nvarchar(50) NULL,
+    CuffSyst int NULL,
     DataDate datetime NULL,
-    DataTime nvarchar(11) NULL,
-    Revision int NULL,
-    Revised bit NOT NULL DEFAULT 0,
-    UpdatedBy nvarchar(15) NULL,
-    UpdatedOn datetime NULL,
-    LongComments nvarchar(2000) NULL,
-    EntityID float NULL,
+    DataTime datetime NULL,
     EntityDateTime datetime NULL,
-    MonitorAudit nvarchar(max) NULL,
-    EventFlowsheetID float NULL,
-    IDVerified bit NOT NULL DEFAULT 0,
-    TempPTUnspecified float NULL,
-    TempPTAxillary float NULL,
-    TempISC float NULL,
-    SetTempISC float NULL,
-    TempOfEnv float NULL,
-    TempEnvID nvarchar(500) NULL,
-    InternalTempEnvID nvarchar(500) NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
     HeartRate float NULL,
-    Respirations float NULL,
-    BPText nvarchar(500) NULL,
+    InternalTempEnvID nvarchar(50) NULL,
+    LongComments nvarchar(max) NULL,
+    MonitorAudit nvarchar(255) NULL,
+    ObsID nvarchar(50) NULL,
     PainScore float NULL,
+    Respirations float NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
     SedationScore float NULL,
+    TempEnvID nvarchar(50) NULL,
+    TempISC float NULL,
+    TempOfEnv float NULL,
+    TempPTAxillary float NULL,
+    TempPTUnspecified float NULL,
+    UACCalib bit NOT NULL DEFAULT 0,
+    UACDias int NULL,
+    UACMean float NULL,
+    UACSyst int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    IDVerified bit NOT NULL DEFAULT 0,
+    SetTempISC float NULL,
     ComfortText nvarchar(500) NULL,
     InternalComfortText nvarchar(500) NULL,
     TempCoolingSet float NULL,
     TempPtEsophagus float NULL,
     TempPtScalp float NULL,
-    TempPtRectal float NULL,
-    PRIMARY KEY (OrgID, NrsVitals1ID)
+    TempPtRectal float NULL
 )
+
+CREATE TABLE NrsWounds (
+    NrsWoundsID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Caption nvarchar(255) NULL,
+    EntityDateTime datetime NULL,
+    EntityID float NULL,
+    EventFlowsheetID int NULL,
+    InternalLocation nvarchar(255) NULL,
+    LongComments nvarchar(max) NULL,
+    MonitorAudit nvarchar(255) NULL,
+    NrsNursingCaresID int NULL,
+    RequireCommentForRevision bit NOT NULL DEFAULT 0,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE NursingFlowsheetCodes (
+    NursingFlowsheetCodeID int NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Code nvarchar(255) NULL,
+    CodeDescription nvarchar(max) NULL,
+    CodeType nvarchar(255) NULL,
+    DeleteNotAllowed bit NOT NULL DEFAULT 0,
+    Description nvarchar(max) NULL,
+    InactiveNotAllowed bit NOT NULL DEFAULT 0,
+    SortSequence int NULL,
+    WorkingSelectFlag bit NOT NULL DEFAULT 0
+)
+
+CREATE TABLE NursingFlowsheetCodeTypes (
+    NursingFlowsheetCodeTypeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CodeType nvarchar(255) NULL,
+    TypeID nvarchar(50) NULL,
+    UserMaintainable nvarchar(255) NULL,
+    Description nvarchar(100) NULL
+)
+
+CREATE TABLE O2DeliveryModes (
+    O2DeliveryModeID varchar(20) NOT NULL,
+    Description varchar(100) NOT NULL,
+    Active bit NOT NULL DEFAULT 1,
+    SortSequence int NULL,
+    UpdatedBy varchar(15) NULL,
+    UpdatedOn datetime NULL,
+    IsVent bit NULL,
+    ActiveDateHistory varchar(2000) NULL,
+    IsCannula bit NOT NULL DEFAULT 0,
+    IsCPAP bit NOT NULL DEFAULT 0,
+    IsHood bit NOT NULL DEFAULT 0,
+    PRIMARY KEY (O2DeliveryModeID)
+)
+
+CREATE TABLE O2DeliveryModesDRAFT (
+    O2DeliveryModeID varchar(20) NOT NULL,
+    Description varchar(100) NOT NULL,
+    Active bit NOT NULL DEFAULT 1,
+    SortSequence int NULL,
+    UpdatedBy varchar(15) NULL,
+    UpdatedOn datetime NULL,
+    IsVent bit NULL,
+    ActiveDateHistory varchar(2000) NULL,
+    IsCannula bit NOT NULL DEFAULT 0,
+    IsCPAP bit NOT NULL DEFAULT 0,
+    IsHood bit NOT NULL DEFAULT 0,
+    PRIMARY KEY (O2DeliveryModeID)
+)
+
+CREATE TABLE O2Relationships (
+    DeliveryMode varchar(20) NOT NULL,
+    ColumnName varchar(200) NOT NULL,
+    SortOrder int NOT NULL,
+    CurrentlyActive bit DEFAULT 1 NOT NULL,
+    ActiveDateHistory varchar(2000) NULL,
+    PRIMARY KEY (DeliveryMode, ColumnName)
+)
+
+CREATE TABLE O2RelationshipsDRAFT (
+    DeliveryMode varchar(20) NOT NULL,
+    ColumnName varchar(200) NOT NULL,
+    SortOrder int NOT NULL,
+    CurrentlyActive bit DEFAULT 1 NOT NULL,
+    ActiveDateHistory varchar(2000) NULL,
+    PRIMARY KEY (DeliveryMode, ColumnName)
+)
+
+CREATE TABLE RTEntries (
+    RTEntryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    Migrated nvarchar(255) NULL,
+    Revision int NULL
+)
+
+CREATE TABLE RTRelationships (
+    DeliveryMode varchar(20) NOT NULL,
+    ColumnName varchar(200) NOT NULL,
+    SortOrder int NOT NULL,
+    CurrentlyActive bit DEFAULT 1 NOT NULL,
+    ActiveDateHistory varchar(2000) NULL,
+    PRIMARY KEY (DeliveryMode, ColumnName)
+)
+
+CREATE TABLE RTRelationshipsDRAFT (
+    DeliveryMode varchar(20) NOT NULL,
+    ColumnName varchar(200) NOT NULL,
+    SortOrder int NOT NULL,
+    CurrentlyActive bit DEFAULT 1 NOT NULL,
+    ActiveDateHistory varchar(2000) NULL,
+    PRIMARY KEY (DeliveryMode, ColumnName)
+)
+
+CREATE TABLE TabDefinitions (
+    TabID int IDENTITY(1,1) NOT NULL,
+    Caption varchar(50) NOT NULL,
+    TabTooltipText varchar(500) NULL,
+    PrimaryTable varchar(50) NULL,
+    SecondaryTable varchar(50) NULL,
+    ShowMostRecentTime bit DEFAULT 1 NOT NULL,
+    SortOrder int NULL,
+    TabPrintCaption varchar(100) NULL,
+    IncludeOnPrint bit DEFAULT 1 NOT NULL,
+    UserDefined bit DEFAULT 0 NOT NULL,
+    SystemUse bit DEFAULT 0 NOT NULL,
+    CurrentlyActive bit DEFAULT 1 NOT NULL,
+    ActiveDateHistory varchar(2000) NULL,
+    LastMovedToProductionBy varchar(15) NULL,
+    LastMovedToProductionOn datetime NULL,
+    PRIMARY KEY (TabID)
+)
+
+CREATE TABLE TabDefinitionsDRAFT (
+    TabID int IDENTITY(1,1) NOT NULL,
+    Caption varchar(50) NOT NULL,
+    TabTooltipText varchar(500) NULL,
+    PrimaryTable varchar(50) NULL,
+    SecondaryTable varchar(50) NULL,
+    ShowMostRecentTime bit DEFAULT 1 NOT NULL,
+    SortOrder int NULL,
+    TabPrintCaption varchar(100) NULL,
+    IncludeOnPrint bit DEFAULT 1 NOT NULL,
+    UserDefined bit DEFAULT 0 NOT NULL,
+    SystemUse bit DEFAULT 0 NOT NULL,
+    CurrentlyActive bit DEFAULT 1 NOT NULL,
+    ActiveDateHistory varchar(2000) NULL,
+    LastMovedToProductionBy varchar(15) NULL,
+    LastMovedToProductionOn datetime NULL,
+    PRIMARY KEY (TabID)
+)
+
+CREATE TABLE Transfusions (
+    TransfusionID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    BloodProduct nvarchar(255) NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL
+)
+
+CREATE TABLE ValueRanges (
+    ValueRangeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    AbsoluteLowerLimit float NULL,
+    RangeColumnName nvarchar(255) NULL,
+    RangeTableName nvarchar(255) NULL,
+    WarningLowerLimit float NULL,
+    WarningUpperLimit float NULL,
+    CriticalLowerLimit float NULL,
+    CriticalUpperLimit float NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    AbsoluteUpperLimit float NULL
+)
+
+CREATE TABLE ValueRangesDRAFT (
+    OrgID varchar(9) NOT NULL,
+    RangeTableName varchar(100) NOT NULL,
+    RangeColumnName varchar(100) NOT NULL,
+    WarningLowerLimit float NULL,
+    WarningUpperLimit float NULL,
+    CriticalLowerLimit float NULL,
+    CriticalUpperLimit float NULL,
+    UpdatedBy varchar(15) NULL,
+    UpdatedOn datetime NULL,
+    AbsoluteLowerLimit float NULL,
+    AbsoluteUpperLimit float NULL,
+    PRIMARY KEY (OrgID, RangeTableName, RangeColumnName)
+)
+
+CREATE TABLE Vitals (
+    VitalID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    BPdiast float NULL,
+    BPsyst float NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    HeadCirc float NULL,
+    HeartRate float NULL,
+    Length float NULL,
+    O2Sat float NULL,
+    Respirations float NULL,
+    Tempr float NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    Weight float NULL,
+    WorkingWeight float NULL
+)
+
+-- Data extracts
+CREATE TABLE DailyExtractLog (
+    DailyExtractLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    EntryDateTime datetime NULL,
+    EntryID int NULL,
+    EntryText nvarchar(max) NULL
+)
+
+CREATE TABLE DataExtractDataPoints (
+    DataExtractDataPointID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AltAbbreviation nvarchar(255) NULL,
+    DataExtractID int NULL,
+    DataPointCodeID nvarchar(50) NULL,
+    SortSeq float NULL
+)
+
+CREATE TABLE DataExtractRuleParameters (
+    DataExtractRuleParameterID nvarchar(50) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    DataExtractDataPointID int NULL,
+    DataExtractID int NULL,
+    ExtractRuleType nvarchar(255) NULL,
+    Operator nvarchar(255) NULL,
+    SortOrder int NULL,
+    Value1 nvarchar(255) NULL,
+    Value2 float NULL
+)
+
+CREATE TABLE DataExtracts (
+    DataExtractID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    DefaultFileName nvarchar(255) NULL,
+    ExtractDescription nvarchar(max) NULL,
+    LastRunByUserID nvarchar(50) NULL,
+    LastRunTime datetime NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE DataPointCodes (
+    DataPointCodeID nvarchar(50) NOT NULL PRIMARY KEY,
+    DataPointDescription nvarchar(max) NULL
+)
+
+CREATE TABLE DataPointTranslations (
+    DataPointTranslationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CategoryID nvarchar(50) NULL,
+    DataPointCodeID nvarchar(50) NULL,
+    NursingFlowsheetCodeID int NULL
+)
+
+-- Audit trail and logs
+CREATE TABLE AuditPatientDataEvents (
+    AuditPatientDataEventID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AuditDate datetime NULL,
+    AuditID int NULL,
+    AuditNNMUser nvarchar(255) NULL,
+    AuditType nvarchar(255) NULL,
+    AuditWorkstation nvarchar(50) NULL,
+    DataDescription nvarchar(max) NULL,
+    IncludesMultPts nvarchar(255) NULL,
+    ORGPTPATIENTID int NULL
+)
+
+CREATE TABLE AuditPatientDataEvents_Hash (
+    AuditPatientDataEvents_HashID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Hash nvarchar(255) NULL
+)
+
+CREATE TABLE AuditTrail (
+    MyKey int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PatientID int NULL,
+    ListChanges nvarchar(255) NULL,
+    ParentTableKey nvarchar(255) NULL,
+    ParentTableName nvarchar(255) NULL,
+    TableKey nvarchar(255) NULL,
+    TableKeyLiterals nvarchar(255) NULL,
+    TableName nvarchar(255) NULL,
+    UpdateDateTime datetime NULL,
+    UpdateType nvarchar(255) NULL,
+    UpdateUser datetime NULL,
+    Workstation nvarchar(50) NULL
+)
+
+CREATE TABLE AuditTrail_Hash (
+    AuditTrail_HashID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Hash nvarchar(255) NULL,
+    RowID int NULL
+)
+
+CREATE TABLE AuditTrailReportRecords (
+    AuditTrailReportRecordID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    MyKey int NULL,
+    ReportUserID nvarchar(50) NULL
+)
+
+CREATE TABLE PatientAccessLog (
+    PatientAccessLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    orgid nvarchar(50) NULL,
+    PatientID int NULL,
+    AccessDate datetime NULL,
+    AccessUserID nvarchar(50) NULL
+)
+
+CREATE TABLE SecureFileTransferLog (
+    SecureFileTransferLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    FileName nvarchar(255) NULL,
+    HashValue nvarchar(255) NULL,
+    TransmittedDateTime datetime NULL,
+    VPNName nvarchar(255) NULL
+)
+
+CREATE TABLE UpgradeEvents (
+    UpgradeEventID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    EventDesc nvarchar(max) NULL,
+    EventType nvarchar(255) NULL
+)
+
+CREATE TABLE UpgradeFailure (
+    err varchar(2000) NULL
+)
+
+CREATE TABLE DistReportingCriticalErrorLog (
+    DistReportingCriticalErrorLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ErrorDateTime datetime NULL,
+    ErrorMsg nvarchar(max) NULL
+)
+
+-- Interfaces: ADT, birth, lab and monitor data, outbound documents and billing
+CREATE TABLE ADTData (
+    ADTDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Reviewed nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE AuxInterfaceLog (
+    InterfaceLogID int IDENTITY (1,1) NOT NULL PRIMARY KEY,
+    TransactionDateTime datetime NULL,
+    MsgType nvarchar(3) NULL,
+    TriggerEvent nvarchar(3) NULL,
+    Direction int NULL,
+    Status int NULL,
+    Error nvarchar(255) NULL,
+    FKField nvarchar(255) NULL,
+    HL7Data nvarchar(max) NULL,
+    MedRecNum nvarchar(60) NULL,
+    HospitalID nvarchar(60) NULL,
+    MessageControlID nvarchar(50) NULL,
+    TransmitterID nvarchar(50) NULL,
+    TransmissionType int NULL,
+    InterfaceGUID nvarchar(40) NOT NULL
+)
+
+CREATE TABLE BirthData (
+    BirthDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+
+CREATE TABLE BirthDataSupplemental (
+    BirthDataSupplementalID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+
+CREATE TABLE DailyInterfaceData (
+    DailyInterfaceDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ObservationDateTime datetime NULL
+)
+
+CREATE TABLE DocumentASCII (
+    DocumentASCIIId int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DocumentID int NULL
+)
+
+CREATE TABLE DocumentsHeader (
+    DocumentsHeaderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PatientID int NULL,
+    AdmitAttendingDictationCode nvarchar(255) NULL,
+    AdmitAttendingFirstName nvarchar(255) NULL,
+    AdmitAttendingFullName nvarchar(255) NULL,
+    AdmitAttendingLastName nvarchar(255) NULL,
+    AdmitAttendingNPI nvarchar(255) NULL,
+    AdmitAttendingUserID nvarchar(50) NULL,
+    BirthDate datetime NULL,
+    CreationDateTime datetime NULL,
+    CurrentAttendingDictationCode nvarchar(255) NULL,
+    CurrentAttendingFirstName nvarchar(255) NULL,
+    CurrentAttendingFullName nvarchar(255) NULL,
+    CurrentAttendingLastName nvarchar(255) NULL,
+    CurrentAttendingNPI nvarchar(255) NULL,
+    CurrentAttendingUserID nvarchar(50) NULL,
+    DailyAttendingDictationCode nvarchar(255) NULL,
+    DailyAttendingFirstName nvarchar(255) NULL,
+    DailyAttendingFullName nvarchar(255) NULL,
+    DailyAttendingLastName nvarchar(255) NULL,
+    DailyAttendingNPI nvarchar(255) NULL,
+    DailyAttendingUserID nvarchar(50) NULL,
+    DischargeAttendingDictationCode nvarchar(255) NULL,
+    DischargeAttendingFirstName nvarchar(255) NULL,
+    DischargeAttendingFullName nvarchar(255) NULL,
+    DischargeAttendingLastName nvarchar(255) NULL,
+    DischargeAttendingNPI nvarchar(255) NULL,
+    DischargeAttendingUserID nvarchar(50) NULL,
+    DocumentDate datetime NULL,
+    DocumentID int NULL,
+    DocumentTime datetime NULL,
+    InterfaceDocumentID int NULL,
+    InterfaceStatus int NULL,
+    PatientAdmissionID int NULL,
+    PatientFirstName nvarchar(255) NULL,
+    PatientLastName nvarchar(255) NULL,
+    PatientMiddleName nvarchar(255) NULL,
+    PatientMRN nvarchar(255) NULL,
+    PatientSecondaryID int NULL,
+    PreparerDictationCode nvarchar(255) NULL,
+    PreparerFirstName nvarchar(255) NULL,
+    PreparerFullName nvarchar(255) NULL,
+    PreparerLastName nvarchar(255) NULL,
+    PreparerNPI nvarchar(255) NULL,
+    PreparerUserID nvarchar(50) NULL,
+    PrimarySignedOn datetime NULL,
+    PrimarySignerDictationCode nvarchar(255) NULL,
+    PrimarySignerFirstName nvarchar(255) NULL,
+    PrimarySignerFullName nvarchar(255) NULL,
+    PrimarySignerLastName nvarchar(255) NULL,
+    PrimarySignerNPI nvarchar(255) NULL,
+    PrimarySignerUserID nvarchar(50) NULL,
+    Revision int NULL,
+    SecondarySignedOn datetime NULL,
+    SecondarySignerDictationCode nvarchar(255) NULL,
+    SecondarySignerFirstName nvarchar(255) NULL,
+    SecondarySignerFullName nvarchar(255) NULL,
+    SecondarySignerLastName nvarchar(255) NULL,
+    SecondarySignerNPI nvarchar(255) NULL,
+    SecondarySignerUserID nvarchar(50) NULL,
+    Sex nvarchar(255) NULL
+)
+
+CREATE TABLE InterfaceBirthDataTrans (
+    InterfaceBirthDataTranID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    HospCode nvarchar(255) NULL,
+    NDField nvarchar(255) NULL
+)
+
+CREATE TABLE InterfaceDailyDataTrans (
+    InterfaceDailyDataTranID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+
+CREATE TABLE InterfaceDBInfo (
+    InterfaceDBInfoID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Flags int NULL,
+    MajorVersion int NULL,
+    MinorVersion int NULL,
+    Revision int NULL
+)
+
+CREATE TABLE InterfaceDocTypes (
+    InterfaceDocTypeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DocTypeCode nvarchar(255) NULL,
+    DocTypeDesc nvarchar(max) NULL,
+    Enabled nvarchar(255) NULL,
+    FooterEnabled bit NOT NULL DEFAULT 0,
+    FooterTemplate nvarchar(255) NULL,
+    HeaderEnabled bit NOT NULL DEFAULT 0,
+    HeaderTemplate nvarchar(255) NULL,
+    NoteTypeID nvarchar(50) NULL
+)
+
+CREATE TABLE InterfaceLabNameTrans (
+    InterfaceLabNameTranID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ForeignLabID nvarchar(50) NULL,
+    LabTable nvarchar(255) NULL,
+    NeoDataValue nvarchar(255) NULL
+)
+
+CREATE TABLE InterfaceLog (
+    InterfaceLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    direction int NULL,
+    EntryDateTime datetime NULL,
+    Error nvarchar(255) NULL,
+    EventSource nvarchar(255) NULL,
+    hl7Data nvarchar(255) NULL,
+    HospitalID nvarchar(50) NULL,
+    MedRecNum nvarchar(50) NULL,
+    MessageControlID nvarchar(50) NULL,
+    MessageEntry nvarchar(255) NULL,
+    MessageText nvarchar(max) NULL,
+    SequenceNum int NULL,
+    Status nvarchar(255) NULL,
+    TransactionDateTime datetime NULL,
+    TransmissionType int NULL,
+    TriggerEvent nvarchar(255) NULL,
+    Verbose nvarchar(255) NULL
+)
+
+CREATE TABLE InterfaceMonitorTrans (
+    InterfaceMonitorTranID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Field nvarchar(255) NULL,
+    HospCode nvarchar(255) NULL,
+    MonitorEntryID nvarchar(50) NULL,
+    OurFieldName nvarchar(255) NULL,
+    OurTableName nvarchar(255) NULL
+)
+
+CREATE TABLE InterfaceOutboundBilling (
+    InterfaceOutboundBillingID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AutoRuleName nvarchar(255) NULL,
+    BillCode nvarchar(255) NULL,
+    ChargeDate datetime NULL,
+    InterfaceStatus int NULL,
+    LastTransmittedDateTime datetime NULL,
+    MedRecNum nvarchar(50) NULL
+)
+
+CREATE TABLE InterfaceOutboundBillingDiagnosis (
+    InterfaceOutboundBillingDiagnosiID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    InterfaceOutboundBillingID int NULL
+)
+
+CREATE TABLE InterfaceOutboundDocumentLines (
+    InterfaceOutboundDocumentLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DocumentID int NULL,
+    OutboundDocumentLineID int NULL
+)
+
+CREATE TABLE InterfaceOutboundDocuments (
+    InterfaceOutboundDocumentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DepartmentID nvarchar(50) NULL,
+    DictationDateTime datetime NULL,
+    DocumentCompletionStatus nvarchar(255) NULL,
+    DocumentID int NULL,
+    DocumentIDFinal nvarchar(255) NULL,
+    DocumentType nvarchar(255) NULL,
+    InterfaceStatus int NULL,
+    LastTransmittedByUserName nvarchar(50) NULL,
+    LastTransmittedDateTime datetime NULL,
+    MessageControlID nvarchar(50) NULL,
+    Recipient nvarchar(255) NULL,
+    Revision int NULL,
+    ServiceDateTime datetime NULL,
+    TranscriptionDateTime datetime NULL,
+    TranscriptionistID int NULL,
+    TransmitErrorMessage nvarchar(max) NULL
+)
+
+CREATE TABLE InterfaceOutboundRecipients (
+    InterfaceOutboundRecipientID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    HospitalID nvarchar(50) NULL
+)
+
+CREATE TABLE InterfaceOutboundTPNElements (
+    InterfaceOutboundTPNElementID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    TPNTransID int NULL
+)
+
+CREATE TABLE InterfaceStandardFields (
+    InterfaceStandardFieldID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+
+CREATE TABLE InterfaceStatus (
+    InterfaceStatuID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    HL7Interface nvarchar(255) NULL,
+    NeedsReset bit NOT NULL DEFAULT 0
+)
+
+CREATE TABLE LabCodePanelDetail (
+    LabCodePanelDetailID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    LabPanelID int NULL,
+    NNMColumnName nvarchar(255) NULL,
+    NNMTableName nvarchar(255) NULL
+)
+
+CREATE TABLE LabData (
+    LabDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PatientID int NULL,
+    AbnormalFlags nvarchar(255) NULL,
+    Comments nvarchar(max) NULL,
+    DateTimeReceived datetime NULL,
+    LabDate datetime NULL,
+    LabDescr nvarchar(255) NULL,
+    LabTable nvarchar(255) NULL,
+    LabTime datetime NULL,
+    LabType nvarchar(255) NULL,
+    MessageControlID nvarchar(50) NULL,
+    PerformingLabMnemonic nvarchar(255) NULL,
+    ReferenceRange nvarchar(255) NULL,
+    Result nvarchar(255) NULL,
+    ResultStatus nvarchar(255) NULL,
+    Reviewed nvarchar(255) NULL,
+    SessionNum nvarchar(255) NULL,
+    SortOrder int NULL,
+    SpecType nvarchar(255) NULL,
+    Units nvarchar(255) NULL
+)
+
+CREATE TABLE LabDataComplete (
+    LabDataCompleteID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PatientID int NULL,
+    LabDate datetime NULL,
+    LabTime datetime NULL,
+    SessionNum nvarchar(255) NULL,
+    SpecType nvarchar(255) NULL
+)
+
+CREATE TABLE LabDataSupplemental (
+    LabDataSupplementalID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PatientID int NULL,
+    Reviewed nvarchar(255) NULL,
+    SessionNum nvarchar(255) NULL,
+    SuppID int NULL,
+    TestingLabAddress1 nvarchar(255) NULL,
+    TestingLabAddress2 nvarchar(255) NULL,
+    TestingLabCity nvarchar(255) NULL,
+    TestingLabMnemonic nvarchar(255) NULL,
+    TestingLabName nvarchar(255) NULL,
+    TestingLabPhone nvarchar(255) NULL,
+    TestingLabState nvarchar(255) NULL,
+    TestingLabZip nvarchar(255) NULL
+)
+
+CREATE TABLE LabNames (
+    LabNameID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    LabName nvarchar(255) NULL,
+    LabTable nvarchar(255) NULL,
+    LabType nvarchar(255) NULL
+)
+
+CREATE TABLE LabPanels (
+    LabPanelID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(max) NULL,
+    LOINC nvarchar(255) NULL
+)
+
+CREATE TABLE MonitorData (
+    MonitorDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ObservationDateTime datetime NULL
+)
+
+CREATE TABLE tblEnicqInfant (
+    tblEnicqInfantID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    VONInfantID nvarchar(50) NULL,
+    CenterID nvarchar(50) NULL,
+    PatientLastName nvarchar(100) NULL,
+    PatientFirstName nvarchar(100) NULL,
+    MRN nvarchar(50) NULL,
+    DOB datetime NULL,
+    BWgt float NULL,
+    DelDie int NULL,
+    FDISP int NULL
+)
+
+CREATE TABLE tblExternalData (
+    tblExternalDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Created nvarchar(255) NULL,
+    Data nvarchar(max) NULL,
+    ID nvarchar(50) NULL,
+    ImportConnectionID int NULL
+)
+
+-- NeoData and dashboard
+CREATE TABLE Admissions (
+    AdmissionID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    PatientID int NULL,
+    AdmitDate datetime NULL,
+    DischargeDate datetime NULL
+)
+
+CREATE TABLE CodeSystems (
+    CodeSystemID nvarchar(50) NOT NULL PRIMARY KEY,
+    OID int NULL
+)
+
+CREATE TABLE CurrentPatients (
+    CurrentPatientID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL
+)
+
+CREATE TABLE DailyInfo (
+    DailyInfoID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    Weight float NULL
+)
+
+CREATE TABLE DashboardMeasures (
+    InternalMeasureID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    MeasureGUID uniqueidentifier NULL,
+    Label varchar(500) NULL,
+    DataObjectType int NULL,
+    SecondaryMeasures varchar(500) NULL,
+    InternalDataType int NULL,
+    TableName varchar(100) NULL,
+    FieldName varchar(100) NULL,
+    PKFieldName varchar(100) NULL,
+    CalculatedFieldName varchar(200) NULL,
+    ExtraInformation varchar(5000) NULL,
+    FHIRResourceType varchar(200) NULL,
+    CalculatedFieldIsPatientSpecific bit NULL,
+    SampleValue varchar(5000) NULL
+)
+
+CREATE TABLE DashboardPanelClasses (
+    PanelClassGUID uniqueidentifier NOT NULL PRIMARY KEY,
+    PanelClassFlag int NULL,
+    Name varchar(500) NULL
+)
+
+CREATE TABLE DashboardPanelDefinitionMappings (
+    PanelClassID uniqueidentifier NULL,
+    MeasurementID uniqueidentifier NULL
+)
+
+CREATE TABLE Diagnoses (
+    DiagnoseID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PatientID int NULL,
+    DiagnosisID nvarchar(50) NULL,
+    StartDate datetime NULL,
+    System nvarchar(255) NULL
+)
+
+CREATE TABLE MeasuresReportLines (
+    MeasuresReportLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+
+CREATE TABLE Medications (
+    MedicationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PatientID int NULL
+)
+
+CREATE TABLE Patients (
+    PatientID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    BirthDate datetime NULL,
+    FirstName nvarchar(255) NULL,
+    LastName nvarchar(255) NULL,
+    MedRecNum nvarchar(50) NULL,
+    PregnancyID int NULL
+)
+
+-- Lists the code reads as views (List...): kept as plain tables with the columns the code reads
+CREATE TABLE ListAllLabs (
+    ListAllLabID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    LabName nvarchar(255) NULL
+)
+
+CREATE TABLE ListBloodGasesActive (
+    ListBloodGasesActiveID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Base float NULL,
+    BaseValue float NULL,
+    CO2 float NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    HCO3 float NULL,
+    O2 float NULL,
+    Ph float NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Revision int NULL,
+    Type int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    VerifiedBy nvarchar(50) NULL,
+    VerifiedOn datetime NULL
+)
+
+CREATE TABLE ListDocuments (
+    ListDocumentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    CreationDateTime datetime NULL,
+    DocTypeID nvarchar(50) NULL,
+    DocumentDate datetime NULL,
+    DocumentID int NULL,
+    FullName nvarchar(255) NULL,
+    InternalDocID int NULL,
+    LastName nvarchar(255) NULL,
+    MDMInterfaceState int NULL,
+    MedRecID nvarchar(50) NULL,
+    Revision int NULL,
+    Sex nvarchar(255) NULL,
+    SignedByUserID nvarchar(50) NULL
+)
+
+CREATE TABLE ListFirstInfantHospitalStay (
+    ListFirstInfantHospitalStayID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    FirstInfantAdmitDateTime datetime NULL
+)
+
+CREATE TABLE ListInfantDataForADT (
+    ListInfantDataForADTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    InfantMRN nvarchar(255) NULL
+)
+
+CREATE TABLE ListInfantDepartmentStays (
+    ListInfantDepartmentStayID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    AdmitDate datetime NULL,
+    AdmitTime datetime NULL,
+    DateEnded datetime NULL,
+    DateStarted datetime NULL,
+    DepartmentID nvarchar(50) NULL,
+    DeptName nvarchar(255) NULL,
+    FirstName nvarchar(255) NULL,
+    LastName nvarchar(255) NULL,
+    OurService nvarchar(255) NULL,
+    TimeEnded datetime NULL,
+    TimeStarted datetime NULL
+)
+
+CREATE TABLE ListInfantDischargeDetail (
+    ListInfantDischargeDetailID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL
+)
+
+CREATE TABLE ListInfantHospitalStays (
+    ListInfantHospitalStayID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    AdmitDate datetime NULL,
+    AdmitDateTime datetime NULL,
+    AdmitTime datetime NULL,
+    DischargeDate datetime NULL,
+    DischargeTime datetime NULL
+)
+
+CREATE TABLE ListInfantMedicationsOrdered (
+    ListInfantMedicationsOrderedID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    ContinueAfterDischarge nvarchar(255) NULL,
+    DateEnded datetime NULL,
+    generalmedicationid nvarchar(50) NULL,
+    GenericName nvarchar(255) NULL,
+    MedicationGivenID int NULL,
+    MedName nvarchar(255) NULL,
+    OrderDetails nvarchar(max) NULL
+)
+
+CREATE TABLE ListInfantMotherBirth (
+    ListInfantMotherBirthID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    BirthDate datetime NULL,
+    BirthHospitalID nvarchar(50) NULL,
+    BirthOrder int NULL,
+    BirthWeight float NULL,
+    FirstName nvarchar(255) NULL,
+    InfantMedRecordNum nvarchar(255) NULL,
+    LastName nvarchar(255) NULL,
+    MotherID int NULL,
+    OutOfTotalBirths int NULL
+)
+
+CREATE TABLE ListInfantProblems (
+    ListInfantProblemID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    BillingPriority nvarchar(255) NULL,
+    DateIdentified datetime NULL,
+    DateResolved datetime NULL,
+    Description nvarchar(max) NULL,
+    DiagnosisStatuscodeID nvarchar(50) NULL,
+    ProblemCodeID nvarchar(50) NULL,
+    TimeIdentified datetime NULL,
+    TimeResolved datetime NULL
+)
+
+CREATE TABLE ListInfantProcedures (
+    ListInfantProcedureID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DateEnded datetime NULL,
+    DateStarted datetime NULL,
+    Description nvarchar(max) NULL,
+    InfantProcedureID int NULL,
+    InternalProcVerifyMethodID int NULL,
+    ProcedureCodeID nvarchar(50) NULL,
+    ProcedureOrder nvarchar(255) NULL,
+    ProcedureType nvarchar(255) NULL,
+    ProcVerifiedByStaffID nvarchar(50) NULL,
+    TimeEnded datetime NULL,
+    TimeStarted datetime NULL
+)
+
+CREATE TABLE ListInfantProceduresWorking (
+    ListInfantProceduresWorkingID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DateStarted datetime NULL,
+    TimeStarted datetime NULL
+)
+
+CREATE TABLE ListInfantReferrals (
+    ListInfantReferralID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    orgid nvarchar(50) NULL,
+    PatientID int NULL,
+    ApptDate datetime NULL,
+    ApptTime datetime NULL,
+    DoctorID nvarchar(50) NULL,
+    DoctorName nvarchar(255) NULL,
+    InfantReferralID int NULL,
+    LongTermProviderID nvarchar(50) NULL,
+    LongTermProviderName nvarchar(255) NULL,
+    ReferralOrder nvarchar(255) NULL,
+    ReminderIDFullfilled int NULL
+)
+
+CREATE TABLE ListInfantsIncludingDeleted (
+    ListInfantsIncludingDeletedID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    patientid int NULL,
+    FirstName nvarchar(255) NULL,
+    LastName nvarchar(255) NULL,
+    MedicalRecordNumber nvarchar(50) NULL,
+    MiddleName nvarchar(255) NULL
+)
+
+CREATE TABLE ListIntakes (
+    ListIntakeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Amount float NULL,
+    BreastMinutes float NULL,
+    CaloriesPerOunce float NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    Description nvarchar(max) NULL,
+    DietID nvarchar(50) NULL,
+    DonorMilkPercent float NULL,
+    FatGramsPerDeciliter float NULL,
+    FormulaName nvarchar(255) NULL,
+    FormulaPercent float NULL,
+    MethodID nvarchar(50) NULL,
+    MotherMilkPercent int NULL,
+    ProteinGramsPerDeciliter float NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    Type int NULL
+)
+
+CREATE TABLE ListLastHeadCircForDate (
+    ListLastHeadCircForDateID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    IntHeadCirc float NULL
+)
+
+CREATE TABLE ListLastWeightForDate (
+    ListLastWeightForDateID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    Weight float NULL
+)
+
+CREATE TABLE ListLongTermProviders (
+    ListLongTermProviderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    LongTermProviderID nvarchar(50) NULL,
+    Name nvarchar(255) NULL
+)
+
+CREATE TABLE ListMedicalStaffWithAuthorities (
+    ListMedicalStaffWithAuthorityID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    MedicalStaffID nvarchar(50) NULL
+)
+
+CREATE TABLE ListMedicalStaffWithSpecialties (
+    ListMedicalStaffWithSpecialtyID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    FirstName nvarchar(255) NULL,
+    LastName nvarchar(255) NULL,
+    MedicalStaffID nvarchar(50) NULL,
+    MiddleName nvarchar(255) NULL,
+    Name nvarchar(255) NULL,
+    SpecialtyID nvarchar(50) NULL,
+    StaffCategory nvarchar(255) NULL,
+    StaffTypeID nvarchar(50) NULL
+)
+
+CREATE TABLE ListNrsInfantMedications (
+    ListNrsInfantMedicationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    orgid nvarchar(50) NULL,
+    PatientID int NULL,
+    DateStarted datetime NULL,
+    MedicationGivenID int NULL,
+    OrderedDate datetime NULL,
+    OrderedTime datetime NULL,
+    TimeStarted datetime NULL
+)
+
+CREATE TABLE ListNrsIVMedications (
+    ListNrsIVMedicationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    BrandName nvarchar(255) NULL,
+    GenericName nvarchar(255) NULL,
+    MedicationGivenID int NULL,
+    NrsIVsID int NULL,
+    OrderDetails nvarchar(max) NULL
+)
+
+CREATE TABLE ListOutboundDocuments (
+    ListOutboundDocumentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    PatientID int NULL,
+    DocTypeId nvarchar(50) NULL,
+    DocumentDateTime datetime NULL,
+    DocumentID int NULL,
+    InterfaceStatus int NULL,
+    MDMInterfaceState int NULL,
+    PrimarySignerUserID nvarchar(50) NULL,
+    Revision int NULL
+)
+
+CREATE TABLE ListPatientNoteLineComments (
+    ListPatientNoteLineCommentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    orgid nvarchar(50) NULL,
+    PatientID int NULL,
+    NoteLineCodeID nvarchar(50) NULL,
+    PatientNoteID int NULL,
+    PlanFlag bit NOT NULL DEFAULT 0,
+    PlanSectionCommentNumber nvarchar(255) NULL
+)
+
+CREATE TABLE ListPatientNoteLines (
+    ListPatientNoteLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    PatientNoteID int NULL,
+    ProblemNumber int NULL
+)
+
+CREATE TABLE ListPatientNotes (
+    ListPatientNoteID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    CreatedFor nvarchar(255) NULL,
+    NoteDate datetime NULL,
+    NoteTime datetime NULL,
+    NoteTypeDescription nvarchar(max) NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    SignedDate datetime NULL,
+    SignedTime datetime NULL
+)
+
+CREATE TABLE ListReminders (
+    ListReminderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    CompletionDate datetime NULL,
+    CompletionDateTime datetime NULL,
+    DischargePlanningTask bit NOT NULL DEFAULT 0,
+    NotNeeded bit NOT NULL DEFAULT 0,
+    ReminderID int NULL,
+    ReminderText nvarchar(max) NULL,
+    ReminderTime datetime NULL,
+    RemindStaffTypeID nvarchar(50) NULL,
+    RemindUserID nvarchar(50) NULL,
+    TargetDate datetime NULL,
+    TargetDateTime datetime NULL,
+    TaskCodeID nvarchar(50) NULL,
+    TaskCodeQualifierID nvarchar(50) NULL
+)
+
+-- Clinical entries: physical exam, consults, blood draws, labs, cultures, procedures, diagnoses, medications, allergies, immunizations, images, exams
+CREATE TABLE ABs (
+    ABID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    orgid nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    datatime datetime NULL,
+    SignificantEvents float NULL
+)
+
+CREATE TABLE Bili (
+    BiliID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    Direct float NULL,
+    PhotoTherapyAtAllToday nvarchar(255) NULL,
+    RiskID nvarchar(50) NULL,
+    TCValue float NULL,
+    Total float NULL
+)
+
+CREATE TABLE BloodCulture (
+    BloodCultureID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    BloodTaken float NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    LabText nvarchar(max) NULL,
+    Result nvarchar(255) NULL,
+    ResultSummary nvarchar(max) NULL,
+    Site nvarchar(255) NULL
+)
+
+CREATE TABLE BloodCultureResults (
+    BloodCultureResultsID int NOT NULL PRIMARY KEY,
+    BloodCultureID int NULL,
+    PathogenID nvarchar(50) NULL
+)
+
+CREATE TABLE BloodDraw (
+    BloodDrawID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    BloodTaken float NULL,
+    Comments nvarchar(max) NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    DrawReasonID nvarchar(50) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE CBC (
+    CBCID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    bands float NULL,
+    base float NULL,
+    Bedside nvarchar(255) NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    eosino float NULL,
+    lymphs float NULL,
+    meta float NULL,
+    monos float NULL,
+    segs float NULL
+)
+
+CREATE TABLE CTScans (
+    CTScanID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    ExamType nvarchar(255) NULL,
+    LeftResult nvarchar(255) NULL,
+    NextExamIn int NULL,
+    NextExamUOM nvarchar(255) NULL,
+    PVL bit NOT NULL DEFAULT 0,
+    RightResult nvarchar(255) NULL
+)
+
+CREATE TABLE DrugScreen (
+    DrugScreenID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    ResultSummary nvarchar(max) NULL,
+    Source nvarchar(255) NULL
+)
+
+CREATE TABLE DrugScreenDetails (
+    DrugScreenDetailsID int NOT NULL PRIMARY KEY,
+    DrugScreenID int NULL,
+    ToxScreenCodeID nvarchar(50) NULL
+)
+
+CREATE TABLE EyeExam (
+    EyeExamID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    LDetailsAbnormal nvarchar(255) NULL,
+    LDetailsNormal nvarchar(255) NULL,
+    LeftStage nvarchar(255) NULL,
+    NextExamIn int NULL,
+    NextExamUOM nvarchar(255) NULL,
+    RDetailsAbnormal nvarchar(255) NULL,
+    RDetailsNormal nvarchar(255) NULL,
+    RightStage nvarchar(255) NULL
+)
+
+CREATE TABLE FamilyHealthHistory (
+    FamilyHealthHistoryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PatientID int NULL,
+    Comments nvarchar(max) NULL,
+    FHHProblemListID int NULL,
+    FHHProblemStatusListID int NULL,
+    FHHRelativeListID int NULL,
+    FHHStatusListID int NULL,
+    ProblemOnset datetime NULL,
+    ProblemResolved datetime NULL
+)
+
+CREATE TABLE HeadUltrasound (
+    HeadUltrasoundID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    LeftHydrocephalus bit NOT NULL DEFAULT 0,
+    LeftResult nvarchar(255) NULL,
+    LeftSidePVLCaudothalamic bit NOT NULL DEFAULT 0,
+    LeftSidePVLFrontal bit NOT NULL DEFAULT 0,
+    LeftSidePVLOccipital bit NOT NULL DEFAULT 0,
+    LeftSidePVLParietal bit NOT NULL DEFAULT 0,
+    LeftSidePVLResult nvarchar(255) NULL,
+    NextExamIn int NULL,
+    NextExamUOM nvarchar(255) NULL,
+    RightHydrocephalus bit NOT NULL DEFAULT 0,
+    RightResult nvarchar(255) NULL,
+    RightSidePVLCaudothalamic bit NOT NULL DEFAULT 0,
+    RightSidePVLFrontal bit NOT NULL DEFAULT 0,
+    RightSidePVLOccipital bit NOT NULL DEFAULT 0,
+    RightSidePVLParietal bit NOT NULL DEFAULT 0,
+    RightSidePVLResult nvarchar(255) NULL
+)
+
+CREATE TABLE HearingTest (
+    HearingTestID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    NextExamIn int NULL,
+    NextExamUOM nvarchar(255) NULL
+)
+
+CREATE TABLE Images (
+    ImageID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    Description nvarchar(max) NULL,
+    FileName nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE Immunizations2 (
+    Immunizations2ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Amount float NULL,
+    CVXCode nvarchar(255) NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    ImmunizationCodeID nvarchar(50) NULL,
+    LotNumber nvarchar(255) NULL,
+    ManufacturerCode nvarchar(255) NULL,
+    ManufacturerName nvarchar(255) NULL,
+    Units nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE InfantBloodScreenDetails (
+    InfantBloodScreenDetailsID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    BloodScreenCodeID nvarchar(50) NULL,
+    InfantBloodScreenID int NULL
+)
+
+CREATE TABLE InfantBloodScreens (
+    InfantBloodScreenID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DoctorID nvarchar(50) NULL,
+    NextExamIn int NULL,
+    NextExamUOM nvarchar(255) NULL,
+    ResultsSummary nvarchar(max) NULL,
+    ScreenAtOtherHospitalID nvarchar(50) NULL,
+    ScreenAtOurHospitalOutsideNICU bit NOT NULL DEFAULT 0,
+    SpecimanDate datetime NULL,
+    SpecimanTime datetime NULL
+)
+
+CREATE TABLE InfantMedications (
+    MedicationGivenID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DateEnded datetime NULL,
+    DateStarted datetime NULL,
+    DoctorID nvarchar(50) NULL,
+    MedicationCodeID nvarchar(50) NULL,
+    MedicationFormID nvarchar(50) NULL,
+    MedicationFrequencyID nvarchar(50) NULL,
+    MedicationRouteID nvarchar(50) NULL,
+    OrderedDate datetime NULL,
+    OrderedTime datetime NULL,
+    PlannedDays int NULL,
+    TimeStarted datetime NULL,
+    UnitOfMeasureID nvarchar(50) NULL
+)
+
+CREATE TABLE InfantProblems (
+    InfantProblemID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    BillingPriority nvarchar(255) NULL,
+    DateIdentified datetime NULL,
+    DateResolved datetime NULL,
+    DiagnosisStatusCodeID nvarchar(50) NULL,
+    ProblemCodeID nvarchar(50) NULL,
+    StageOrGrade int NULL,
+    Status nvarchar(255) NULL,
+    TimeIdentified datetime NULL,
+    TimeResolved datetime NULL,
+    YesNoField1 nvarchar(255) NULL,
+    YesNoField2 nvarchar(255) NULL,
+    YesNoField3 nvarchar(255) NULL
+)
+
+CREATE TABLE InfantProcedures (
+    InfantProcedureID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    CompletedByStaffID nvarchar(50) NULL,
+    ContinueAfterDischarge nvarchar(255) NULL,
+    DateEnded datetime NULL,
+    DateStarted datetime NULL,
+    EventFlowsheetEnable bit NOT NULL DEFAULT 0,
+    InfantProblemID int NULL,
+    InternalProcVerifyMethodID int NULL,
+    NumberField1 nvarchar(255) NULL,
+    NumberField2 nvarchar(255) NULL,
+    NumberField3 nvarchar(255) NULL,
+    PerformedByStaffID nvarchar(50) NULL,
+    ProcedureCodeID nvarchar(50) NULL,
+    ProcedureOrder nvarchar(255) NULL,
+    ProcVerifiedByStaffID nvarchar(50) NULL,
+    ProcVerifyMethodID int NULL,
+    ReasonForDiagnosisCodeID int NULL,
+    ReminderIDFullfilled int NULL,
+    TimeEnded datetime NULL,
+    TimeStarted datetime NULL,
+    YesNoField1 nvarchar(255) NULL,
+    YesNoField2 nvarchar(255) NULL,
+    YesNoField3 nvarchar(255) NULL
+)
+
+CREATE TABLE InformationEvents (
+    InformationEventID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    AmendmentText nvarchar(max) NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    EventDetail nvarchar(255) NULL,
+    EventID nvarchar(50) NULL,
+    RequestedBy nvarchar(50) NULL,
+    Status nvarchar(255) NULL,
+    StatusDeterminedBy nvarchar(50) NULL,
+    StatusDeterminedDate datetime NULL,
+    StatusDeterminedTime datetime NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE LFTs (
+    LFTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    Date datetime NULL,
+    Time datetime NULL
+)
+
+CREATE TABLE MedicationAllergies (
+    MedicationAllergyID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    InactiveDate datetime NULL,
+    MedicationCodeGeneralCode nvarchar(255) NULL,
+    ReactionListID int NULL,
+    SeverityListID int NULL,
+    StartDate datetime NULL
+)
+
+CREATE TABLE MedLevel (
+    MedLevelID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    ValueSummary nvarchar(max) NULL
+)
+
+CREATE TABLE MedLevelDetails (
+    MedLevelDetailsID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    MedicationCodeID nvarchar(50) NULL,
+    MedLevelID int NULL,
+    Result nvarchar(255) NULL,
+    Timing nvarchar(255) NULL
+)
+
+CREATE TABLE NasalCulture (
+    NasalCultureID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    LabText nvarchar(max) NULL,
+    Result nvarchar(255) NULL,
+    ResultSummary nvarchar(max) NULL
+)
+
+CREATE TABLE NasalCultureResults (
+    NasalCultureResultsID int NOT NULL PRIMARY KEY,
+    NasalCultureID int NULL
+)
+
+CREATE TABLE NeoProfile (
+    NeoProfileID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Bedside nvarchar(255) NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    Glucose float NULL,
+    InternalGlucoseMethodID nvarchar(50) NULL,
+    Na float NULL
+)
+
+CREATE TABLE NewBallard (
+    NewBallardID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL
+)
+
+CREATE TABLE NNMTemplateTest (
+    NNMTemplateTestID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    NextExamIn int NULL,
+    NextExamUOM nvarchar(255) NULL
+)
+
+CREATE TABLE PhysicalExam (
+    PhysicalExamID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Abdomen nvarchar(255) NULL,
+    Anus nvarchar(255) NULL,
+    Chest nvarchar(255) NULL,
+    Comments nvarchar(max) NULL,
+    Cry nvarchar(255) NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    Ears nvarchar(255) NULL,
+    Extremities nvarchar(255) NULL,
+    Eyes nvarchar(255) NULL,
+    Genitalia nvarchar(255) NULL,
+    Grasp nvarchar(255) NULL,
+    Head nvarchar(255) NULL,
+    Heart nvarchar(255) NULL,
+    Hips nvarchar(255) NULL,
+    Moro nvarchar(255) NULL,
+    Neck nvarchar(255) NULL,
+    Nose nvarchar(255) NULL,
+    PerformedByStaffID nvarchar(50) NULL,
+    Skin int NULL,
+    Suck nvarchar(255) NULL,
+    Throat nvarchar(255) NULL,
+    Tone nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE SpecialExam (
+    LabID int NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    Comments nvarchar(max) NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    LabName nvarchar(255) NULL,
+    Normal bit NOT NULL DEFAULT 0,
+    Positive bit NOT NULL DEFAULT 0,
+    ReminderIDFullfilled int NULL
+)
+
+CREATE TABLE SpinalFluidCulture (
+    SpinalFluidCultureID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    LabText nvarchar(max) NULL,
+    Result nvarchar(255) NULL
+)
+
+CREATE TABLE SpinalFluidCultureResults (
+    SpinalFluidCultureResultID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PathogenID nvarchar(50) NULL,
+    SpinalFluidCultureID int NULL
+)
+
+CREATE TABLE TrachealAspirateCulture (
+    TrachealAspirateCultureID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    LabText nvarchar(max) NULL,
+    Result nvarchar(255) NULL,
+    ResultSummary nvarchar(max) NULL
+)
+
+CREATE TABLE TrachealAspirateCultureResults (
+    TrachealAspirateCultureResultID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PathogenID nvarchar(50) NULL,
+    TrachealAspirateCultureID int NULL
+)
+
+CREATE TABLE Urinalysis (
+    UrinalysiID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL
+)
+
+CREATE TABLE UrineCulture (
+    UrineCultureID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
+    OrgID nvarchar(50) NULL,
+    PatientID int NULL,
+    DataDate datetime NULL,
+    DataTime datetime NULL,
+    LabText nvarchar(max) NULL,
+    Method nvarchar(255) NULL,
+    Result nvarchar(255) NULL,
+    ResultSummary nvarchar(max) NULL
+)
+
+CREATE TABLE UrineCultureResults (
+    UrineCultureResultID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PathogenID nvarchar(50) NULL,
+    UrineCultureID int NULL
+)
+
+-- Code lists (frmNNMListCfg, the code-list editors and the clinical screens' pick lists)
+CREATE TABLE AdmitTypes (
+    AdmitTypeid nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(max) NULL
+)
+
+CREATE TABLE BiliRiskCodes (
+    RiskID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE BloodDrawnCodes (
+    BloodDrawnCodeID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE BloodScreenCodes (
+    BloodScreenCodeID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE ClinicalCategories (
+    ClinicalCategoryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CategoryDesc nvarchar(max) NULL,
+    CategoryID nvarchar(50) NULL
+)
+
+CREATE TABLE copyfields (
+    copyfieldID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CopyField nvarchar(255) NULL,
+    CopyTable nvarchar(255) NULL
+)
+
+CREATE TABLE Countries (
+    CountryID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE CountyCodes (
+    CountyCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    CountyID nvarchar(50) NULL,
+    CountyName nvarchar(255) NULL,
+    State nvarchar(255) NULL,
+    StateID nvarchar(50) NULL
+)
+
+CREATE TABLE Departments (
+    DepartmentID nvarchar(50) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    Active bit NOT NULL DEFAULT 1,
+    DeptName nvarchar(255) NULL,
+    OurService nvarchar(255) NULL,
+    sortorder int NULL
+)
+
+CREATE TABLE DiagnosisStatusCodes (
+    DiagnosisStatusCodeID nvarchar(50) NOT NULL PRIMARY KEY,
+    DiagnosisStatusDescription nvarchar(max) NULL
+)
+
+CREATE TABLE DischargeDispositionCodes (
+    DischargeDispositionCodeID nvarchar(50) NOT NULL PRIMARY KEY,
+    DispositionDescription nvarchar(max) NULL
+)
+
+CREATE TABLE DoctorGroupTypes (
+    DoctorGroupTypeID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE DrugTypeList (
+    DrugTypeListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
+    DrugType nvarchar(255) NULL
+)
+
+CREATE TABLE EmployeeClasses (
+    EmployeeClassID nvarchar(100) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE EmployeeTypes (
+    EmployeeTypeID nvarchar(100) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE Ethnics (
+    EthnicID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(max) NULL,
+    Ethnic nvarchar(255) NULL,
+    EthnicName nvarchar(255) NULL,
+    MUcode nvarchar(255) NULL
+)
+
+CREATE TABLE FHHProblemList (
+    FHHProblemListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    FHHProblem nvarchar(255) NULL,
+    ListID int NULL
+)
+
+CREATE TABLE FHHProblemStatusList (
+    FHHProblemStatusListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    FHHProblemStatus nvarchar(55) NULL,
+    ListID int NULL,
+    SNOMED nvarchar(20) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE FHHRelativeList (
+    FHHRelativeListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    FHHRelative nvarchar(55) NULL,
+    ListID int NULL,
+    RelationDegree float NULL,
+    SNOMED nvarchar(20) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE FHHStatusList (
+    FHHStatusListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    FHHStatus nvarchar(55) NULL,
+    ListID int NULL,
+    SNOMED nvarchar(20) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE FieldParams (
+    FieldParamID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    FieldLabel nvarchar(255) NULL,
+    FieldName nvarchar(255) NULL,
+    FieldType nvarchar(255) NULL,
+    NumberFormat nvarchar(255) NULL
+)
+
+CREATE TABLE GenderCodes (
+    GenderCodeID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    GenderName nvarchar(255) NULL
+)
+
+CREATE TABLE GroupFields (
+    GroupFieldID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    FieldName nvarchar(255) NULL,
+    FieldOrder nvarchar(255) NULL,
+    FormName nvarchar(255) NULL,
+    FormType nvarchar(255) NULL,
+    GroupName nvarchar(255) NULL,
+    Width int NULL
+)
+
+CREATE TABLE HeadCircChart (
+    HeadCircChartID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+
+CREATE TABLE ImmunizationCodes (
+    ImmunizationCodeID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE Industries (
+    IndustryID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE InteropSettings (
+    InteropSettingID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CurrentValue bit NOT NULL DEFAULT 0,
+    Setting nvarchar(255) NULL
+)
+
+CREATE TABLE LabTypeList (
+    LabTypeListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
+    LabType nvarchar(255) NULL
+)
+
+CREATE TABLE Languages (
+    LanguageID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    LanguageCode nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE LengthChart (
+    LengthChartID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+)
+
+CREATE TABLE Lipids (
+    LipidID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(max) NULL
+)
+
+CREATE TABLE Locations1 (
+    Location1ID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE Locations2 (
+    Location2ID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE LongTermProviders (
+    LongTermProviderID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    AddressLine1 nvarchar(255) NULL,
+    AddressLine2 nvarchar(255) NULL,
+    City nvarchar(255) NULL,
+    ContactName nvarchar(255) NULL,
+    CountyCode nvarchar(255) NULL,
+    DirectionsTo nvarchar(255) NULL,
+    Email nvarchar(255) NULL,
+    Fax nvarchar(255) NULL,
+    Name nvarchar(255) NULL,
+    Phone nvarchar(255) NULL,
+    RegionServed nvarchar(255) NULL,
+    StateCode nvarchar(255) NULL,
+    SupportServiceID nvarchar(50) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    VermontOxCode nvarchar(255) NULL,
+    WebSite nvarchar(255) NULL,
+    Zip4 nvarchar(255) NULL,
+    Zip5 nvarchar(255) NULL
+)
+
+CREATE TABLE MaritalStatuses (
+    MaritalStatusID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL
+)
+
+CREATE TABLE MaternalComplications (
+    MaternalComplicationsID nvarchar(50) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
+    MaternalComplication nvarchar(255) NULL
+)
+
+CREATE TABLE MaternalMedications (
+    MaternalMedicationsID nvarchar(50) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
+    MaternalMedication nvarchar(255) NULL
+)
+
+CREATE TABLE MaternalRiskFactors (
+    MaternalRiskFactorsID nvarchar(50) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL
+)
+
+CREATE TABLE MaternalScreenResults (
+    MatScreenResultsID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    IncludeOnNote bit NOT NULL DEFAULT 0,
+    SortOrder int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE MaternalScreens (
+    MaternalScreensID nvarchar(50) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
+    MaternalScreen nvarchar(255) NULL
+)
+
+CREATE TABLE MedicalGroups (
+    MedicalGroupID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    DoctorGroupTypeID nvarchar(50) NULL,
+    GroupType nvarchar(255) NULL,
+    Name nvarchar(255) NULL
+)
+
+CREATE TABLE MedicationAllergyReactionList (
+    MedicationAllergyReactionListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    ListID int NULL,
+    Reaction nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE MedicationAllergySeverityList (
+    MedicationAllergySeverityListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    ListID int NULL,
+    Severity nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE MedicationCodes (
+    MedicationCodeID nvarchar(50) NOT NULL PRIMARY KEY,
+    BrandName nvarchar(255) NULL,
+    DispenseUOMID nvarchar(50) NULL,
+    DoseFormID nvarchar(50) NULL,
+    GeneralMedicationID nvarchar(50) NULL,
+    GenericName nvarchar(255) NULL,
+    InfantMed bit NOT NULL DEFAULT 0,
+    Medication nvarchar(255) NULL,
+    StrengthUOMID nvarchar(50) NULL
+)
+
+CREATE TABLE MedicationCodesGeneral (
+    Code int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    CodeDescription nvarchar(max) NULL,
+    DeleteNotAllowed bit NOT NULL DEFAULT 0,
+    Description nvarchar(max) NULL,
+    SortSequence int NULL
+)
+
+CREATE TABLE MedicationForms (
+    MedicationFormCode nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE MedicationIntervals (
+    MedicationIntervalCode nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    manytime datetime NULL,
+    onetime datetime NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+-- Nursing flowsheet (issue 16): the set-up tables FlowsheetBuilder.PopulateNewSetupTables fills (tabs, grids, splits,
+-- columns, column orders, column descriptions, value ranges, O2 delivery modes and their O2/RT fields, draft and
+-- production) and the Vitals 1 data table, with the columns FlowsheetBuilder gives them.
+GO
+CREATE TABLE MedicationRoutes (
+    MedicationRouteID nvarchar(50) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
+    MedicationRoute nvarchar(255) NULL,
+    MedicationRouteCode nvarchar(255) NULL
+)
+
+CREATE TABLE MedicationUnitofMeasure (
+    MedicationUnitCode nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE Occupations (
+    OccupationID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE OtherAgencies (
+    OtherAgencyID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    City nvarchar(255) NULL,
+    Discharges nvarchar(255) NULL,
+    HeathDeptAgency bit NOT NULL DEFAULT 0,
+    Name nvarchar(255) NULL,
+    StateAgencyCode nvarchar(255) NULL,
+    VermontOxCode nvarchar(255) NULL
+)
+
+CREATE TABLE OtherIndividuals (
+    OtherIndividualID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(max) NULL
+)
+
+CREATE TABLE Pathogens (
+    PathogenID nvarchar(50) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL
+)
+
+CREATE TABLE Payors (
+    PayorID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    PayorTypeID nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE PayorTypes (
+    PayorTypeID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE ProblemCodes (
+    ProblemCodeID nvarchar(50) NOT NULL PRIMARY KEY,
+    AgeAllowedHighLimit float NULL,
+    AgeAllowedLowLimit float NULL,
+    Description nvarchar(max) NULL,
+    Diagnosis nvarchar(255) NULL,
+    ICD10Code nvarchar(255) NULL,
+    ICD9Code nvarchar(255) NULL,
+    SNOMED nvarchar(255) NULL,
+    VONBirthDefectCode nvarchar(255) NULL,
+    VONCongenInfCode nvarchar(255) NULL
+)
+
+CREATE TABLE ProcedureCodes (
+    ProcedureCodeID nvarchar(50) NOT NULL PRIMARY KEY,
+    CPTCode nvarchar(255) NULL,
+    Description nvarchar(max) NULL,
+    EventFlowsheetPrint nvarchar(255) NULL,
+    GeneralProcedureID nvarchar(50) NULL,
+    ICD9Code nvarchar(255) NULL,
+    InfantTreatment bit NOT NULL DEFAULT 0,
+    ProcedureType nvarchar(255) NULL,
+    VONSurgeryCode nvarchar(255) NULL
+)
+
+CREATE TABLE ProductionCodesGeneral (
+    ProductionCodesGeneralID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Code nvarchar(255) NULL,
+    CodeDescription nvarchar(max) NULL,
+    DeleteNotAllowed bit NOT NULL DEFAULT 0,
+    Description nvarchar(max) NULL,
+    SortSequence int NULL
+)
+
+CREATE TABLE Races (
+    RaceID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(max) NULL,
+    MUCode nvarchar(255) NULL,
+    RaceName nvarchar(255) NULL
+)
+
+CREATE TABLE Religions (
+    ReligionID nvarchar(100) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(100) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE ResuscitationProcedures (
+    ResuscitationProcedureID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
+    ResuscitationProcID nvarchar(50) NULL
+)
+
+CREATE TABLE SecurityAccessKeys (
+    SecurityAccessKeyID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AccessKey nvarchar(255) NULL,
+    KeyTime datetime NULL,
+    UserID nvarchar(50) NULL
+)
+
+CREATE TABLE SpecialLabExamCodes (
+    SpecialLabExamCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    IncludeOnNote nvarchar(max) NULL,
+    ShowOnLabView nvarchar(255) NULL,
+    SpecialExamID nvarchar(50) NULL,
+    SpecialExamName nvarchar(255) NULL
+)
+
+CREATE TABLE Specialties (
+    SpecialtyID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Name nvarchar(255) NULL,
+    StaffCategory nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE StaffTypeSigningAuthorities (
+    StaffTypeSigningAuthorityID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    Active bit NOT NULL DEFAULT 1,
+    CanSignForStaffTypeID nvarchar(50) NULL,
+    StaffTypeID nvarchar(50) NULL
+)
+
+CREATE TABLE standardlists (
+    standardlistID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Description nvarchar(max) NULL,
+    ListName nvarchar(255) NULL,
+    ListValue nvarchar(255) NULL
+)
+
+CREATE TABLE States (
+    StateID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    StateName nvarchar(255) NULL
+)
+
+CREATE TABLE SupportServices (
+    SupportServiceID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    APORSCodeID int NULL,
+    Name nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE EventFlowsheetCodesDRAFT (
+    EventType nvarchar(20) NOT NULL PRIMARY KEY,
+    CodeDescription nvarchar(100) NULL,
+    AllowComments bit NOT NULL DEFAULT 0,
+    StoreComments nvarchar(100) NULL,
+    InactiveNotAllowed bit NOT NULL DEFAULT 0,
+    DeleteNotAllowed bit NOT NULL DEFAULT 0,
+    Active bit NOT NULL DEFAULT 1,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+CREATE TABLE ToxScreenCodes (
+    ToxScreenCodeID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Description nvarchar(max) NULL,
+    Toxicology nvarchar(255) NULL
+)
+
+CREATE TABLE UserReports (
+    UserReportsID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
+    FileName nvarchar(255) NULL,
+    ReportDescription nvarchar(max) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('ReminderGenerationEnabled', '1', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowRemiderDateChange', '0', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('RequireMRN', '1', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('requireBandNumber', '0', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('RequireEDC', '0', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('BandNumberLabel', 'Band Number', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('QuickAdmitFields', 'InfantGender;InfantFirstName;InfantLastName;DOB;InfantBirthWeight;GA;InfantMRN;UltimateDeliveryMethod;MotherFirstName;MotherLastName;AmDT;DeptID;AdmitDocID;AdmitWeight;AdmitWorkingWeight;Pedia;InfantReferredByAdmit', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('QuickAdmitFieldsDraft', 'InfantGender;InfantFirstName;InfantLastName;DOB;InfantBirthWeight;GA;InfantMRN;UltimateDeliveryMethod;MotherFirstName;MotherLastName;AmDT;DeptID;AdmitDocID;AdmitWeight;AdmitWorkingWeight;Pedia;InfantReferredByAdmit', 0)
+CREATE TABLE UserReportsJobCategories (
+    UserReportsJobCategoryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    StaffTypeID nvarchar(50) NULL,
+    topicauthorized bit NOT NULL DEFAULT 0,
+    UserReportsID int NULL
+)
+
+CREATE TABLE Users (
+    UserID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    UserName nvarchar(50) NULL
+)
+
+CREATE TABLE XMedicalStaffSpecialty (
+    XMedicalStaffSpecialtyID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    MedicalStaffID nvarchar(50) NULL,
+    SpecialtyID nvarchar(50) NULL
+)
+
+GO
+
+-- Columns the code reads or writes on tables of the sections above (for the grid, tab and column description tables,
+-- the columns of the code's own CREATE TABLE statements in FlowsheetBuilder)
+GO
+-- The staff's full names the reports and flowsheets read
+GO
+-- Garvefen database schema, SQL Server dialect (plainest working form), with the seed a first start needs.
+-- Create a database from it on the SQL Server stand-in:
+--   mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe --data DIR --init Garvefen 002_Garvefen/src/Database/Schema.sql
+-- Tables come first for startup and login (NNMInterop, Logins, NNMConfig, LoadCache, FeatureLocks); each later
+-- job adds the tables it uses.
+
+GO
+
+-- Flowsheet grid definitions and column descriptions that LoadCache reads (empty here; the flowsheet jobs fill them).
+
+GO
+
+-- Seed
+
+-- Administrator with the Administrator role. Salt and PasswordHash stay empty until NNMEncryption.GeneratePasswordHash
+-- (not in the repository yet) can make them: the hash of Salt + password, as Logins.ValidPassword checks it.
+GO
+
+-- Every privilege of NNMPrivilegeCollection at full access for the Administrator role
+GO
+
+-- Settings the program reads (NNMConfig.DBValue / NNMConfigItem)
+GO
+
+-- Clinical data menu (as NNMUpdate.PopulateClinicalDataMenuItems writes it)
+GO
+
+-- Checklist tool (general tasks), reminders and their rules, event flowsheet types (issue 18).
+
+GO
+
+-- Garvefen database schema, SQL Server dialect (plainest working form), with the seed a first start needs.
+-- Create a database from it on the SQL Server stand-in:
+--   mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe --data DIR --init Garvefen 002_Garvefen/src/Database/Schema.sql
+-- Tables come first for startup and login (NNMInterop, Logins, NNMConfig, LoadCache, FeatureLocks); each later
+-- job adds the tables it uses.
+
+GO
+
+-- Flowsheet grid definitions and column descriptions that LoadCache reads (empty here; the flowsheet jobs fill them).
+
+GO
+
+-- Seed
+
+-- Administrator with the Administrator role. Salt and PasswordHash stay empty until NNMEncryption.GeneratePasswordHash
+-- (not in the repository yet) can make them: the hash of Salt + password, as Logins.ValidPassword checks it.
+GO
+
+-- Every privilege of NNMPrivilegeCollection at full access for the Administrator role
+GO
+
+-- Settings the program reads (NNMConfig.DBValue / NNMConfigItem)
+GO
+
+-- Clinical data menu (as NNMUpdate.PopulateClinicalDataMenuItems writes it)
+GO
+
+-- Garvefen database schema, SQL Server dialect (plainest working form), with the seed a first start needs.
+-- Create a database from it on the SQL Server stand-in:
+--   mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe --data DIR --init Garvefen 002_Garvefen/src/Database/Schema.sql
+-- Tables come first for startup and login (NNMInterop, Logins, NNMConfig, LoadCache, FeatureLocks); each later
+-- job adds the tables it uses.
+
+GO
+
+-- Flowsheet grid definitions and column descriptions that LoadCache reads (empty here; the flowsheet jobs fill them).
+
+GO
+
+-- HL7 interface: settings, a hospital's maps and map lines, translate tables (HL7ADO, Hospital, HL7Receiver)
+
+-- Seed
+
+-- Administrator with the Administrator role. Salt and PasswordHash stay empty until NNMEncryption.GeneratePasswordHash
+-- (not in the repository yet) can make them: the hash of Salt + password, as Logins.ValidPassword checks it.
+GO
+
+-- Every privilege of NNMPrivilegeCollection at full access for the Administrator role
+GO
+
+-- Settings the program reads (NNMConfig.DBValue / NNMConfigItem)
+GO
+
+-- Clinical data menu (as NNMUpdate.PopulateClinicalDataMenuItems writes it)
+GO
+
+-- ======================================================================================================
+-- Clinical tables (issues 5, 7, 16, 18), derived from the model classes, the code-list definitions
+-- (clsListBase) and the SQL the code sends. Key columns: identity where the code leaves the ID to the
+-- database, a plain int key where it sets the ID itself (CommitEntryWithManualID, SetManualIDCol).
+-- ======================================================================================================
+
+-- Patients and admissions: infants, admissions, discharges, department stays and locations, mothers, pregnancies, births
+
+-- Notes: patient notes and lines, note templates, outline topics (NoteLineCodes), comments, comment groups, text comment templates
+
+-- Reminders, their generation rules and patient education resources
+
+-- Checklist tasks
+
+-- Event flowsheets
+
+-- Nursing flowsheet: flowsheets, grid and tab definitions, vitals, IVs, intakes, outputs, O2 therapy, nursing codes, value ranges
+
+-- Data extracts
+
+-- Audit trail and logs
+
+-- Interfaces: ADT, birth, lab and monitor data, outbound documents and billing
+
+-- NeoData and dashboard
+
+-- Lists the code reads as views (List...): kept as plain tables with the columns the code reads
+
+-- Clinical entries: physical exam, consults, blood draws, labs, cultures, procedures, diagnoses, medications, allergies, immunizations, images, exams
+
+-- Code lists (frmNNMListCfg, the code-list editors and the clinical screens' pick lists)
+
+GO
+
+-- Columns the code reads or writes on tables of the sections above (for the grid, tab and column description tables,
+-- the columns of the code's own CREATE TABLE statements in FlowsheetBuilder)
+GO
+-- The staff's full names the reports and flowsheets read
 GO
