@@ -19,6 +19,16 @@ Public Class InterfaceProcessorTests
         End Sub
     End Class
 
+    ' mono-service sets its handler of the stop signal (SIGTERM) once the service's OnStart has returned.
+    Private Shared Function ServiceStarted(lockFile As String) As Boolean
+        Try
+            Dim caught As String = IO.File.ReadAllLines("/proc/" & IO.File.ReadAllText(lockFile).Trim() & "/status").First(Function(l) l.StartsWith("SigCgt:"))
+            Return (Convert.ToInt64(caught.Substring(7).Trim(), 16) And &H4000) <> 0
+        Catch ex As IOException
+            Return False
+        End Try
+    End Function
+
     <Fact>
     Public Sub InterfaceManagerReachesTheServiceHospitalsAndLog()
         Dim bin As String = AppDomain.CurrentDomain.BaseDirectory
@@ -40,14 +50,9 @@ Public Class InterfaceProcessorTests
         Dim lockFile As String = Path.Combine(folder, "service.lock")
         Process.Start("mono-service", String.Format("-l:{0} -d:{1} {1}/InterfaceProcessor.exe", lockFile, folder)).WaitForExit()
         Try
-            For i = 1 To 100
-                Try
-                    Using New TcpClient("127.0.0.1", CInt(port))
-                    End Using
-                    Exit For
-                Catch ex As SocketException
-                    Threading.Thread.Sleep(100)
-                End Try
+            For i = 1 To 200
+                If ServiceStarted(lockFile) Then Exit For
+                Threading.Thread.Sleep(100)
             Next
 
             RemotingConfiguration.Configure(Path.Combine(folder, "remoting.config"), False)

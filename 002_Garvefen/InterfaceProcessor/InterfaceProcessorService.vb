@@ -39,7 +39,7 @@ Public Class InterfaceProcessorService
         Dim channel = DirectCast(ChannelServices.RegisteredChannels.First(Function(c) TypeOf c Is IChannelReceiver), IChannelReceiver)
         RemotingHelper.LoadRemotingObjects(New Uri(channel.GetUrlsForUri("")(0)).Port)
 
-        modGlobals.ShutdownInterfaceProcess = AddressOf ShutdownProcess
+        HL7.modGlobals.ShutdownInterfaceProcess = AddressOf ShutdownProcess
 
         Dim errorMessage As String = ""
         If Not Config.LoadConfigFile(errorMessage) Then Throw New Exception(errorMessage)

@@ -1565,7 +1565,7 @@ CREATE TABLE Infants (
     MedicalRecordNumber nvarchar(50) NULL,
     MiddleName nvarchar(255) NULL,
     MotherID int NULL,
-    nationalityid int NULL,
+    nationalityid nvarchar(50) NULL,
     NoAllergies bit NOT NULL DEFAULT 0,
     NoMeds bit NOT NULL DEFAULT 0,
     NoProblems bit NOT NULL DEFAULT 0,
