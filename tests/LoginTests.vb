@@ -70,6 +70,10 @@ Public Class LoginTests
         End Try
     End Sub
 
+    Private Shared Function MenuItem(ByVal frm As frmMain, ByVal name As String) As ToolStripMenuItem
+        Return DirectCast(GetType(frmMain).GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(frm), ToolStripMenuItem)
+    End Function
+
     <Fact>
     Public Sub MainWindowLoginProcessLoadsTheReferencesMenu()
         Connect()
@@ -81,11 +85,11 @@ Public Class LoginTests
         Using frm As New frmMain
             frm.Show()
             GetType(frmMain).GetMethod("LoginProcess", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, Nothing)
-            Dim refs = DirectCast(frm.MainMenuStrip.Items.Find("mnuReferences", True)(0), ToolStripMenuItem)
+            Dim refs = MenuItem(frm, "mnuReferences")
             Assert.True(refs.Enabled)
             Assert.Equal({"Neonatal handbook"}, refs.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text).ToArray())
             Assert.Equal("handbook.pdf", refs.DropDownItems(0).Tag)
-            Assert.False(frm.MainMenuStrip.Items.Find("mnuInterface", True)(0).Enabled)
+            Assert.False(MenuItem(frm, "mnuInterface").Enabled)
         End Using
     End Sub
 
