@@ -1284,7 +1284,11 @@ CREATE TABLE NursingFlowsheetCodes (
     Code nvarchar(50) NULL,
     CodeDescription nvarchar(200) NULL,
     Active bit NOT NULL DEFAULT 1,
-    SortSequence int NULL
+    SortSequence int NULL,
+    ResetBloodBalance bit NOT NULL DEFAULT 0,
+    NNMClassification nvarchar(50) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE NrsVitals1 (

@@ -553,7 +553,7 @@ Public Class clsListBase
             ' columns added later get no definition. Reading this before DataTable is filled
             ' throws.
             If _dictFieldDefs Is Nothing Then
-                _dictFieldDefs = New Dictionary(Of String, clsListFieldDefinition)
+                _dictFieldDefs = New Dictionary(Of String, clsListFieldDefinition)(StringComparer.OrdinalIgnoreCase)
                 For Each dc As DataColumn In DataTable.Columns
                     _dictFieldDefs.Add(dc.ColumnName, _
                                        New clsListFieldDefinition(dc))
