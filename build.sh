@@ -8,6 +8,7 @@ PROJECTS=(
   002_Garvefen/src/Garvefen.vbproj
   002_Garvefen/InterfaceProcessor/InterfaceProcessor.vbproj
   001_InterfaceManager/src/InterfaceManager.vbproj
+  002_Garvefen/DashboardHost/DashboardHost.vbproj
   tests/Tests.vbproj
 )
 for p in "${PROJECTS[@]}"; do
