@@ -74,8 +74,9 @@ Public Class InterfaceProcessorTests
                 If Not IO.File.Exists(lockFile) Then Exit For
                 Threading.Thread.Sleep(100)
             Next
-            Assert.False(IO.File.Exists(lockFile))
+            Dim stopped As Boolean = Not IO.File.Exists(lockFile)
             Directory.Delete(folder, True)
+            Assert.True(stopped)
         End Try
     End Sub
 
