@@ -6,6 +6,7 @@ export MONO_IOMAP=all
 PROJECTS=(
   stubs/SqlServer/SqlServer.vbproj
   002_Garvefen/src/Garvefen.vbproj
+  002_Garvefen/InterfaceProcessor/InterfaceProcessor.vbproj
   001_InterfaceManager/src/InterfaceManager.vbproj
   002_Garvefen/DashboardHost/DashboardHost.vbproj
   tests/Tests.vbproj
