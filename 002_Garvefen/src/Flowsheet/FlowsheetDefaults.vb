@@ -1423,13 +1423,13 @@ Public Class FlowsheetDefaults
         ExecNonQuery("DELETE FROM GridColumnDefinitionsDRAFT WHERE GridTable = " & SQLStr(gridTable), "")
 
         'Now roll a copy of the grid out of the NDM and into the definition table
-        defaultGrids(gridTable).Item("TabID") = DbInt(ExecScalar("SELECT TOP 1 TabID FROM TabDefinitionsDRAFT WHERE PrimaryTable = " & SQLStr(defaultGrids(gridTable).Item("TableName")) & " OR SecondaryTable = " & SQLStr(defaultGrids(gridTable).Item("TableName")), Nothing, False))
+        defaultGrids.Entry(gridTable).Item("TabID") = DbInt(ExecScalar("SELECT TOP 1 TabID FROM TabDefinitionsDRAFT WHERE PrimaryTable = " & SQLStr(defaultGrids.Entry(gridTable).Item("TableName")) & " OR SecondaryTable = " & SQLStr(defaultGrids.Entry(gridTable).Item("TableName")), Nothing, False))
         ' The TabID assigned just above is written onto the shared object in defaultGrids, so it
         ' stays on the default grid after this call and later callers see it. The lookup reads
         ' TabDefinitionsDRAFT, so the draft tabs must be in place first. It matches the grid's
         ' table against PrimaryTable or SecondaryTable. Grids whose table is on no default tab
         ' (QuickView, BP, EventsGrid and the other pseudogrids) find no row there.
-        defaultGrids(gridTable).Commit()
+        defaultGrids.Entry(gridTable).Commit()
 
         'Remove the user col ordering information
         ExecNonQuery("DELETE FROM GridColumnOrdersDRAFT WHERE GridTable = " & SQLStr(gridTable), "")
@@ -1437,7 +1437,7 @@ Public Class FlowsheetDefaults
         Dim colList As String = ""
         ' Only the currently active columns go into the default order, in the sequence
         ' ColumnDefinitionsCurrentlyActive returns them. Deactivated columns are not listed.
-        For Each colDef As mdlGridColumnDefinition In defaultGrids(gridTable).ColumnDefinitionsCurrentlyActive
+        For Each colDef As mdlGridColumnDefinition In defaultGrids.Entry(gridTable).ColumnDefinitionsCurrentlyActive
             colList = CCM(colList, colDef.DBColumnname, ",")
         Next
 

@@ -558,7 +558,7 @@ Namespace Flowsheet
 
 #Region "Properties"
 
-        Default Public Overloads ReadOnly Property Entry(ByVal gridTableName As String) As mdlGridDefinition
+        Public ReadOnly Property Entry(ByVal gridTableName As String) As mdlGridDefinition
             Get
                 For Each g As mdlGridDefinition In Me
                     ' This is an exact, case-sensitive match on the stored TableName rather than
