@@ -23,9 +23,10 @@ Public Class FlowsheetTests
                                                         Environment.GetEnvironmentVariable("SQLSTANDIN_DATABASE")), True, err), err)
         NNMConfig.ClearCachedConfiguration()
         NNMGlobals.CurrentUser = New NNMUser(UserID)
+        ' The set-up tables are filled once per run (the builder expects them empty).
         If Not _setupBuilt Then
-            FlowsheetBuilder.PopulateNewSetupTables()
             _setupBuilt = True
+            FlowsheetBuilder.PopulateNewSetupTables()
         End If
         FlowsheetGridDefinitions.ClearDefinitions()
         Return NNMConfig.NNMConfigItem("SiteOrgID")
