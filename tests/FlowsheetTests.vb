@@ -32,13 +32,13 @@ Public Class FlowsheetTests
         Return NNMConfig.NNMConfigItem("SiteOrgID")
     End Function
 
-    ''' <summary>A new infant born three days ago, admitted two days ago at 09:00.</summary>
+    ''' <summary>A new infant, admitted two days ago at 09:00.</summary>
     Private Shared Function AdmittedInfant(ByVal orgID As String) As NNMInfant
         For Each t As String In {"NrsVitals1", "InfantDepartmentStays", "AdmissionDataForDate", "LocationsHistory", "AdmitData", "Infants"}
             Assert.True(ICLADO.ExecNonQuery("DELETE FROM " & t & " WHERE PatientID = " & PatientID, True, ""))
         Next
-        Assert.True(ICLADO.ExecNonQuery("INSERT INTO Infants (OrgID, PatientID, MedicalRecordNumber, LastName, FirstName, GenderCodeID, BirthDate, BirthTime) VALUES (" &
-             GenericADO.SQLStr(orgID) & ", " & PatientID & ", 'MR9101', 'Flow', 'Baby', 'M', " & GenericADO.SQLDate(Date.Today.AddDays(-3), True) & ", '1900-01-01 08:00')", True, ""))
+        Assert.True(ICLADO.ExecNonQuery("INSERT INTO Infants (OrgID, PatientID, MedicalRecordNumber, LastName, FirstName, GenderCodeID) VALUES (" &
+             GenericADO.SQLStr(orgID) & ", " & PatientID & ", 'MR9101', 'Flow', 'Baby', 'M')", True, ""))
         Dim infant As New NNMInfant(orgID, PatientID, "frminitialentry.load_patient_info")
         Dim adm As AdmissionData = infant.Admissions.CreateAdmission()
         adm.InfantAdmitModel("AdmitDate") = Date.Today.AddDays(-2)

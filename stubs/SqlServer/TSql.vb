@@ -491,8 +491,33 @@ Public Module TSql
         For Each s In stringy
             t(s) = New Tok(TK.Op, "||")
         Next
+        ' CROSS APPLY over the flowsheet's list-splitting table functions (created by FlowsheetBuilder, skipped here)
+        ' -> a join on the rows whose ID is an item of the comma-separated list.
+        For k = t.Count - 4 To 0 Step -1
+            If t(k).IsWord("CROSS") AndAlso t(k + 1).IsWord("APPLY") AndAlso ListFunctions.ContainsKey(t(k + 2).Text) AndAlso t(k + 3).IsOp("(") Then
+                Dim close = MatchParen(t, k + 3)
+                Dim comma = k + 4, d = 0
+                While Not (d = 0 AndAlso t(comma).IsOp(","))
+                    If t(comma).IsOp("(") Then d += 1
+                    If t(comma).IsOp(")") Then d -= 1
+                    comma += 1
+                End While
+                Dim aliasAt = If(t(close + 1).IsWord("AS"), close + 2, close + 1)
+                Dim sql = String.Format(ListFunctions(t(k + 2).Text), t(aliasAt).ToString(), Join(t.GetRange(k + 4, comma - k - 4)), Join(t.GetRange(comma + 1, close - comma - 1)))
+                t.RemoveRange(k, aliasAt - k + 1)
+                t.InsertRange(k, Tokenize(sql))
+            End If
+        Next
         Return t
     End Function
+
+    ' {0} the alias, {1} the first argument, {2} the list.
+    Private ReadOnly ListFunctions As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase) From {
+        {"BuildNrsChildTable", "JOIN (SELECT NursingFlowsheetCodeID AS FSCodeID, Code AS FSCode, CodeDescription AS FSDescription, CodeType AS FSCodeType FROM NursingFlowSheetCodes) AS {0} " &
+                               "ON {0}.FSCodeType = {1} AND ',' || replace({2}, ' ', '') || ',' LIKE '%,' || {0}.FSCodeID || ',%'"},
+        {"BuildNrsIVMedicationsChildTable", "JOIN (SELECT InfantMedications.OrgID AS FSOrgID, InfantMedications.MedicationGivenID, MedicationCodes.MedicationCodeID, MedicationCodes.BrandName, MedicationCodes.GenericName " &
+                               "FROM InfantMedications LEFT JOIN MedicationCodes ON InfantMedications.MedicationCodeID = MedicationCodes.MedicationCodeID) AS {0} " &
+                               "ON {0}.FSOrgID = {1} AND ',' || replace({2}, ' ', '') || ',' LIKE '%,' || CAST({0}.MedicationGivenID AS INTEGER) || ',%'"}}
 
     Private Function IsOperandEnd(p As Tok) As Boolean
         Return p.IsOp(")") OrElse p.Kind = TK.Str OrElse p.Kind = TK.Num OrElse p.Kind = TK.Var OrElse p.Kind = TK.Ident OrElse
