@@ -32,21 +32,30 @@ Public Class FlowsheetTests
         Return NNMConfig.NNMConfigItem("SiteOrgID")
     End Function
 
-    ''' <summary>A new infant, admitted two days ago at 09:00.</summary>
+    ''' <summary>A new infant born three days ago, admitted two days ago at 09:00.</summary>
     Private Shared Function AdmittedInfant(ByVal orgID As String) As NNMInfant
-        For Each t As String In {"NrsVitals1", "InfantDepartmentStays", "AdmissionDataForDate", "LocationsHistory", "AdmitData", "Infants"}
+        For Each t As String In {"NrsVitals1", "InfantDepartmentStays", "AdmissionDataForDate", "LocationsHistory", "InfantAdmits", "InfantLiveBirths", "Infants"}
             Assert.True(ICLADO.ExecNonQuery("DELETE FROM " & t & " WHERE PatientID = " & PatientID, True, ""))
         Next
         Assert.True(ICLADO.ExecNonQuery("INSERT INTO Infants (OrgID, PatientID, MedicalRecordNumber, LastName, FirstName, GenderCodeID) VALUES (" &
              GenericADO.SQLStr(orgID) & ", " & PatientID & ", 'MR9101', 'Flow', 'Baby', 'M')", True, ""))
+        Assert.True(ICLADO.ExecNonQuery("INSERT INTO InfantLiveBirths (OrgID, PatientID, BirthDate, BirthTime, BirthWeight) VALUES (" &
+             GenericADO.SQLStr(orgID) & ", " & PatientID & ", " & GenericADO.SQLDate(Date.Today.AddDays(-3), True) & ", '08:00:00', 2500)", True, ""))
+        ICLADO.ExecNonQuery("DELETE FROM Departments WHERE DepartmentID = 'T9101'", True, "")
+        ICLADO.ExecNonQuery("INSERT INTO Departments (DepartmentID, OrgID, Active, DeptName, OurService) VALUES ('T9101', " & GenericADO.SQLStr(orgID) & ", 1, 'Flowsheet NICU', 'Y')", True, "")
         Dim infant As New NNMInfant(orgID, PatientID, "frminitialentry.load_patient_info")
+        infant.BirthAdmitVitals.Mode = BirthAdmitVitals.CommitMode.AdmissionOnly
         Dim adm As AdmissionData = infant.Admissions.CreateAdmission()
         adm.InfantAdmitModel("AdmitDate") = Date.Today.AddDays(-2)
         adm.InfantAdmitModel("AdmitTime") = #9:00:00 AM#
-        adm.InfantAdmitModel("DoctorIDAdmit") = UserID
-        adm.InfantAdmitModel("DoctorIDPrimary") = UserID
+        For Each doctor As String In {"DoctorIDAdmit", "DoctorIDPrimary", "DoctorIDPediatrician"}
+            adm.InfantAdmitModel(doctor) = UserID
+        Next
+        adm.InfantAdmitModel("ReferredBy") = "P"
+        adm.InfantAdmitModel("Weight") = 2500
+        adm.InfantAdmitModel("WorkingWeight") = 2500
         Dim aux As AdmissionData.AuxilaryDataObj = adm.Admission_GetAuxData()
-        aux("DepartmentID") = ICLADO.ExecScalar("SELECT TOP 1 DepartmentID FROM Departments ORDER BY DepartmentID")
+        aux("DepartmentID") = "T9101"
         Assert.True(adm.Admission_ValidateForCommit(aux) AndAlso adm.Admission_Commit(), If(adm.Err Is Nothing, "", adm.Err.Description))
         Return New NNMInfant(orgID, PatientID, "frminitialentry.load_patient_info")
     End Function

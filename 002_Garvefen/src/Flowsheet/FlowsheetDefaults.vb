@@ -1493,13 +1493,13 @@ Public Class FlowsheetDefaults
 
 
         'Roll our default pseudogrids into production
-        RollNewGridIntoProduction(defaultGrids("QuickView"), 0)
+        RollNewGridIntoProduction(defaultGrids.Entry("QuickView"), 0)
         ' None of these four tables (QuickView is rolled on the line above) is the primary or
         ' secondary table of a default tab. The tab roll above therefore never reaches them, and
         ' each one is rolled on its own.
-        RollNewGridIntoProduction(defaultGrids("RespiratoryTherapy"), 0)
-        RollNewGridIntoProduction(defaultGrids("FlowsheetComments"), 0)
-        RollNewGridIntoProduction(defaultGrids("EventsGrid"), 0)
+        RollNewGridIntoProduction(defaultGrids.Entry("RespiratoryTherapy"), 0)
+        RollNewGridIntoProduction(defaultGrids.Entry("FlowsheetComments"), 0)
+        RollNewGridIntoProduction(defaultGrids.Entry("EventsGrid"), 0)
 
     End Sub
 
