@@ -57,7 +57,9 @@ Public Class FlowsheetTests
         Dim aux As AdmissionData.AuxilaryDataObj = adm.Admission_GetAuxData()
         aux("DepartmentID") = "T9101"
         Assert.True(adm.Admission_ValidateForCommit(aux) AndAlso adm.Admission_Commit(), If(adm.Err Is Nothing, "", adm.Err.Description))
-        Return New NNMInfant(orgID, PatientID, "frminitialentry.load_patient_info")
+        infant = New NNMInfant(orgID, PatientID, "frminitialentry.load_patient_info")
+        infant.ActiveAdmission = infant.LastAdmission
+        Return infant
     End Function
 
     ''' <summary>A Friend property or method of the library, read or called.</summary>
@@ -94,9 +96,10 @@ Public Class FlowsheetTests
     <Fact>
     Public Sub HeartRateBeyondItsAbsoluteRangeIsRefusedByTheGrid()
         Dim infant As NNMInfant = AdmittedInfant(Connect())
-        Dim ranges As New FlowsheetFunctions.FlowsheetInactiveColumnBuilder()
-        ranges.AddValueRange("NrsVitals1", "HeartRate", 40, 60, 80, 200, 220, 300)
-        ranges.Commit()
+        Dim range As mdlDataRange = NNMDataRangeChecking.msDataRanges.CreateDataRange("NrsVitals1", "HeartRate")
+        range.FieldDouble("AbsoluteLowerLimit") = 40
+        range.FieldDouble("AbsoluteUpperLimit") = 300
+        Assert.True(range.Commit())
         NNMDataRangeChecking.SetupAndLoadDataRanges()
 
         Dim start As DateTime
