@@ -96,10 +96,10 @@ Public Class FlowsheetTests
     <Fact>
     Public Sub HeartRateBeyondItsAbsoluteRangeIsRefusedByTheGrid()
         Dim infant As NNMInfant = AdmittedInfant(Connect())
-        Dim range As mdlDataRange = NNMDataRangeChecking.msDataRanges.CreateDataRange("NrsVitals1", "HeartRate")
+        Dim range As mdlDataRange = NNMDataRangeChecking.GetmdlDataRange("NrsVitals1", "HeartRate")
         range.FieldDouble("AbsoluteLowerLimit") = 40
         range.FieldDouble("AbsoluteUpperLimit") = 300
-        Assert.True(range.Commit())
+        Assert.True(range.Commit(), If(range.Err Is Nothing, "", range.Err.Description))
         NNMDataRangeChecking.SetupAndLoadDataRanges()
 
         Dim start As DateTime

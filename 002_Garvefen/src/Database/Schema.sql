@@ -4835,3 +4835,7 @@ GO
 -- Clinical jobs (issue 7): columns the admission, discharge and note code reads on tables defined further up
 ALTER TABLE DischargeInformation ADD PatientID int NULL
 GO
+
+-- Nursing flowsheet (issue 16): the flowsheet's note type among the interface document types (a saved flowsheet day
+-- asks whether its type may be sent; not sent until an interface enables it)
+INSERT INTO InterfaceDocTypes (DocTypeCode, DocTypeDesc, Enabled, NoteTypeID) VALUES ('FS', 'Flowsheet', '0', 'FS')
