@@ -67,7 +67,8 @@ Public Class ClinicalTests
         Admit(NewInfant(orgID))
 
         Dim infant As New NNMInfant(orgID, PatientID, "frminitialentry.load_patient_info")
-        Dim adm As AdmissionData = infant.Admissions.LastAdmission
+        infant.ActiveAdmission = infant.AdmissionAsOf(Date.Now)
+        Dim adm As AdmissionData = infant.ActiveAdmission
         Assert.Equal(Date.Today.AddDays(-1).AddHours(9), adm.AdmitDateTime.Value)
         Assert.False(adm.IsDischarged)
 
@@ -89,14 +90,16 @@ Public Class ClinicalTests
         Dim infant As NNMInfant = NewInfant(orgID)
         Dim adm As AdmissionData = Admit(infant)
         infant.ActiveAdmission = adm
-        Exec("INSERT INTO PatientNotes (OrgID, PatientID, AdmitID, NoteTypeID, NoteDate, NoteTime, DailyID, Revision, Revised, CreatedBy) VALUES (" &
-             GenericADO.SQLStr(orgID) & ", " & PatientID & ", " & adm.AdmitID & ", 'PROG', " & GenericADO.SQLDate(Date.Today, True) & ", '1900-01-01 11:00', 1, 0, 0, 'admin')")
-        Dim oldID As Integer = CInt(ICLADO.ExecScalar("SELECT MAX(PatientNoteID) FROM PatientNotes WHERE PatientID = " & PatientID))
-        Exec("INSERT INTO PatientNoteLines (OrgID, PatientID, PatientNoteID, ProblemNumber, NoteLineCodeID, NoteLineText) VALUES (" &
-             GenericADO.SQLStr(orgID) & ", " & PatientID & ", " & oldID & ", 1, 'RESP', 'Breathing comfortably in room air')")
+        Dim oldID As Integer = 9001
+        Exec("INSERT INTO PatientNotes (PatientNoteID, OrgID, PatientID, AdmitID, NoteTypeID, NoteDate, NoteTime, DailyID, Revision, CreatedByUserID) VALUES (" &
+             oldID & ", " & GenericADO.SQLStr(orgID) & ", " & PatientID & ", " & adm.AdmitID & ", 'A', " & GenericADO.SQLDate(Date.Today, True) & ", '11:00:00', 1, 0, 'admin')")
+        Exec("INSERT INTO PatientNoteLines (PatientNoteLineID, OrgID, PatientID, AdmitID, PatientNoteID, ProblemNumber, NoteLineCodeID, PrintOnNote, PrintDescriptionFrom) VALUES (9001, " &
+             GenericADO.SQLStr(orgID) & ", " & PatientID & ", " & adm.AdmitID & ", " & oldID & ", 1, 'RESP', 'Yes', 'Note Line Text')")
+        Exec("INSERT INTO PatientNoteLineComments (PatientNoteLineCommentID, OrgID, AdmitID, PatientNoteID, PatientNoteLineID, CommentNumber, PatientNoteComment, LineLevel) VALUES (9001, " &
+             GenericADO.SQLStr(orgID) & ", " & adm.AdmitID & ", " & oldID & ", 9001, '1', 'Breathing comfortably in room air', 3)")
 
         Dim helper As New clsCreateNoteHelper(infant, Date.Today.AddHours(11))
-        Dim newID As Integer = helper.CopyNoteHelper(oldID, False, "PROG", Date.Today, #11:30:00 AM#, Date.Today, #12:00:00 AM#, Date.Today, #11:30:00 AM#, UserID)
+        Dim newID As Integer = helper.CopyNoteHelper(oldID, False, "A", Date.Today, #11:30:00 AM#, Date.Today, #12:00:00 AM#, Date.Today, #11:30:00 AM#, UserID)
         Assert.True(newID > oldID)
 
         Dim fmt As New clsFormatNotes(infant, newID)

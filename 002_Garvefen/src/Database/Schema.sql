@@ -1391,7 +1391,8 @@ CREATE TABLE DischargeInformation (
     TreatmentPlan nvarchar(255) NULL,
     TubeFeed bit NOT NULL DEFAULT 0,
     UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
+    UpdatedOn datetime NULL,
+    PatientID int NULL
 )
 
 CREATE TABLE DischargePlanMinutes (
@@ -1867,7 +1868,9 @@ CREATE TABLE PatientNoteLineComments (
     PlanFlag bit NOT NULL DEFAULT 0,
     PlanSectionCommentNumber nvarchar(255) NULL,
     UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
+    UpdatedOn datetime NULL,
+    AutoBuiltFromClinicalData bit NOT NULL DEFAULT 0,
+    LineLevel int NULL
 )
 
 CREATE TABLE PatientNoteLines (
@@ -1879,7 +1882,11 @@ CREATE TABLE PatientNoteLines (
     PatientNoteID int NULL,
     ProblemNumber int NULL,
     UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
+    UpdatedOn datetime NULL,
+    InfantProblemID int NULL,
+    PrintDescriptionFrom nvarchar(255) NULL,
+    PrintNumber bit NOT NULL DEFAULT 0,
+    PrintOnNote nvarchar(10) NULL
 )
 
 CREATE TABLE PatientNotes (
@@ -1928,7 +1935,16 @@ CREATE TABLE PatientNotes (
     TransmitErrorMessage nvarchar(max) NULL,
     VoidOn datetime NULL,
     VoidReason nvarchar(255) NULL,
-    VoidUserID nvarchar(50) NULL
+    VoidUserID nvarchar(50) NULL,
+    DataRetrieveStartDate datetime NULL,
+    DataRetrieveStartTime varchar(11) NULL,
+    DataRetrievalEndDate datetime NULL,
+    DataRetrievalEndTime varchar(11) NULL,
+    InfantProcedureID int NULL,
+    NoteComplete bit NOT NULL DEFAULT 0,
+    Sex nvarchar(50) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE ProcedureComments (
@@ -4169,7 +4185,8 @@ CREATE TABLE Departments (
 
 CREATE TABLE DiagnosisStatusCodes (
     DiagnosisStatusCodeID nvarchar(50) NOT NULL PRIMARY KEY,
-    DiagnosisStatusDescription nvarchar(max) NULL
+    DiagnosisStatusDescription nvarchar(max) NULL,
+    Active bit NOT NULL DEFAULT 1
 )
 
 CREATE TABLE DischargeDispositionCodes (
@@ -4779,8 +4796,9 @@ FROM PatientNotes n LEFT JOIN NoteTypes t ON t.NoteTypeID = n.NoteTypeID
      LEFT JOIN MedicalStaff cf ON cf.MedicalStaffID = n.CreatedForUserID
 GO
 CREATE VIEW ListPatientNoteLines AS
-SELECT l.*, c.NoteLineDescription
+SELECT l.*, c.NoteLineDescription, pc.Description
 FROM PatientNoteLines l LEFT JOIN NoteLineCodes c ON c.NoteLineCodeID = l.NoteLineCodeID
+     LEFT JOIN InfantProblems p ON p.InfantProblemID = l.InfantProblemID LEFT JOIN ProblemCodes pc ON pc.ProblemCodeID = p.ProblemCodeID
 GO
 CREATE VIEW ListPatientNoteLineComments AS
 SELECT c.*, l.NoteLineCodeID, l.PatientID
@@ -4817,6 +4835,13 @@ CREATE VIEW ListBloodGasesActive AS
 SELECT g.* FROM NrsBloodGases g WHERE g.Revised = 0
 GO
 
--- Clinical jobs (issue 7): columns the admission, discharge and note code reads on tables defined further up
-ALTER TABLE DischargeInformation ADD PatientID int NULL
+-- Seed the clinical jobs need on a first start (issue 7): the note types and diagnosis statuses the code names
+INSERT INTO NoteTypes (NoteTypeID, Active, NoteTypeDescription, SortOrder) VALUES ('A', 1, 'Admission Note', 1)
+INSERT INTO NoteTypes (NoteTypeID, Active, NoteTypeDescription, SortOrder) VALUES ('D', 1, 'Discharge Summary', 2)
+INSERT INTO NoteTypes (NoteTypeID, Active, NoteTypeDescription, SortOrder) VALUES ('FS', 1, 'Flowsheet', 3)
+INSERT INTO DiagnosisStatusCodes (DiagnosisStatusCodeID, DiagnosisStatusDescription, Active) VALUES ('Active', 'Active', 1)
+INSERT INTO DiagnosisStatusCodes (DiagnosisStatusCodeID, DiagnosisStatusDescription, Active) VALUES ('EntryErr', 'Entry Error', 1)
+INSERT INTO DiagnosisStatusCodes (DiagnosisStatusCodeID, DiagnosisStatusDescription, Active) VALUES ('Incorect', 'Incorrect Diagnosis', 1)
+INSERT INTO DiagnosisStatusCodes (DiagnosisStatusCodeID, DiagnosisStatusDescription, Active) VALUES ('Resolved', 'Resolved', 1)
+INSERT INTO DiagnosisStatusCodes (DiagnosisStatusCodeID, DiagnosisStatusDescription, Active) VALUES ('Further', 'Further Specified', 1)
 GO
