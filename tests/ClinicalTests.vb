@@ -74,7 +74,7 @@ Public Class ClinicalTests
 
         adm.DischargeCreate()
         adm.InfantDischargeModel("DischargeDate") = Date.Today
-        adm.InfantDischargeModel("DischargeTime") = #10:00:00 AM#
+        adm.InfantDischargeModel("DischargeTime") = "10:00:00"
         adm.InfantDischargeModel("DoctorIDDischarge") = UserID
         adm.InfantDischargeModel("DischargeDispositionCodeID") = "Home"
         Assert.True(adm.Discharge_ValidateForCommit() AndAlso adm.Discharge_Commit(), If(adm.Err Is Nothing, "", adm.Err.Description))

@@ -2855,7 +2855,8 @@ CREATE TABLE Vitals (
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL,
     Weight float NULL,
-    WorkingWeight float NULL
+    WorkingWeight float NULL,
+    Comments nvarchar(max) NULL
 )
 
 -- Data extracts
@@ -3787,7 +3788,8 @@ CREATE TABLE Images (
     Description nvarchar(max) NULL,
     FileName nvarchar(255) NULL,
     UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
+    UpdatedOn datetime NULL,
+    AdmitID int NULL
 )
 
 CREATE TABLE Immunizations2 (
@@ -3804,7 +3806,8 @@ CREATE TABLE Immunizations2 (
     ManufacturerName nvarchar(255) NULL,
     Units nvarchar(255) NULL,
     UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
+    UpdatedOn datetime NULL,
+    AdmitID int NULL
 )
 
 CREATE TABLE InfantBloodScreenDetails (
