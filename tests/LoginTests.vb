@@ -10,7 +10,7 @@ Imports Garvefen.NNM
 Public Class LoginTests
 
     Private Const UserID As String = "admin"
-    Private Const Password As String = "Neonate#7"
+    Private Const Password As String = "neonate#7"
 
     Private Shared Sub Connect()
         Dim err As String = ""
@@ -44,7 +44,7 @@ Public Class LoginTests
 
     Private Shared Sub SetPassword()
         Dim salt As String = NNMEncryption.GenerateSalt()
-        Exec("UPDATE SecurityInfo SET Salt = " & GenericADO.SQLStr(salt) & ", PasswordHash = " & GenericADO.SQLStr(NNMEncryption.GeneratePasswordHash(salt & LCase(Password))) &
+        Exec("UPDATE SecurityInfo SET Salt = " & GenericADO.SQLStr(salt) & ", PasswordHash = " & GenericADO.SQLStr(NNMEncryption.GeneratePasswordHash(salt & Password)) &
              ", UserPassword = NULL, NumberFailedLogins = 0, FirstFailedLoginTime = NULL, LockedOut = 0, ActiveFlag = 1 WHERE MedStaffID = " & GenericADO.SQLStr(UserID))
     End Sub
 
@@ -70,6 +70,10 @@ Public Class LoginTests
         End Try
     End Sub
 
+    Private Shared Function MenuItem(ByVal frm As frmMain, ByVal name As String) As ToolStripMenuItem
+        Return DirectCast(GetType(frmMain).GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(frm), ToolStripMenuItem)
+    End Function
+
     <Fact>
     Public Sub MainWindowLoginProcessLoadsTheReferencesMenu()
         Connect()
@@ -81,11 +85,11 @@ Public Class LoginTests
         Using frm As New frmMain
             frm.Show()
             GetType(frmMain).GetMethod("LoginProcess", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, Nothing)
-            Dim refs = DirectCast(frm.MainMenuStrip.Items.Find("mnuReferences", True)(0), ToolStripMenuItem)
+            Dim refs = MenuItem(frm, "mnuReferences")
             Assert.True(refs.Enabled)
             Assert.Equal({"Neonatal handbook"}, refs.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text).ToArray())
             Assert.Equal("handbook.pdf", refs.DropDownItems(0).Tag)
-            Assert.False(frm.MainMenuStrip.Items.Find("mnuInterface", True)(0).Enabled)
+            Assert.False(MenuItem(frm, "mnuInterface").Enabled)
         End Using
     End Sub
 

@@ -540,7 +540,7 @@ INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowGlobalTem
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowGlobalTextCommentTemplates', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowInsertAppendForPhysicalExams', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('allownotecopy', '0', 0)
-INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowOneLogin', '', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowOneLogin', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowPersonalNoteLineComments', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowPersonalPhysicalExamComments', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowPersonalProcedureComments', '0', 0)
@@ -1007,6 +1007,8 @@ CREATE TABLE EventFlowsheetCodesDRAFT (
     UpdatedOn datetime NULL
 )
 
+INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('frmEventFlowsheetsSetup', 'Event Flowsheet Setup', 0, 0)
+INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('frmNMMQuickAdmitSetup', 'Quick Admission Setup', 0, 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('ReminderGenerationEnabled', '1', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowRemiderDateChange', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('RequireMRN', '1', 0)
@@ -1282,7 +1284,11 @@ CREATE TABLE NursingFlowsheetCodes (
     Code nvarchar(50) NULL,
     CodeDescription nvarchar(200) NULL,
     Active bit NOT NULL DEFAULT 1,
-    SortSequence int NULL
+    SortSequence int NULL,
+    ResetBloodBalance bit NOT NULL DEFAULT 0,
+    NNMClassification nvarchar(50) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE NrsVitals1 (
@@ -1564,7 +1570,7 @@ CREATE TABLE Infants (
     MedicalRecordNumber nvarchar(50) NULL,
     MiddleName nvarchar(255) NULL,
     MotherID int NULL,
-    nationalityid int NULL,
+    nationalityid nvarchar(50) NULL,
     NoAllergies bit NOT NULL DEFAULT 0,
     NoMeds bit NOT NULL DEFAULT 0,
     NoProblems bit NOT NULL DEFAULT 0,
@@ -4360,7 +4366,7 @@ CREATE TABLE LengthChart (
 )
 
 CREATE TABLE Lipids (
-    LipidID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    LipidsID nvarchar(20) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     Description nvarchar(max) NULL
 )
@@ -4510,10 +4516,10 @@ CREATE TABLE MedicationIntervals (
 )
 
 CREATE TABLE MedicationRoutes (
-    MedicationRouteID nvarchar(50) NOT NULL PRIMARY KEY,
+    MedicationRouteID nvarchar(50) NULL,
     Description nvarchar(max) NULL,
     MedicationRoute nvarchar(255) NULL,
-    MedicationRouteCode nvarchar(255) NULL
+    MedicationRouteCode nvarchar(255) NOT NULL PRIMARY KEY
 )
 
 CREATE TABLE MedicationUnitofMeasure (
