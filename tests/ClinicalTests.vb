@@ -40,7 +40,7 @@ Public Class ClinicalTests
         Return New NNMInfant(orgID, PatientID, "frminitialentry.load_patient_info")
     End Function
 
-    ''' <summary>Admits the infant yesterday at 09:00 into the first department and returns the admission.</summary>
+    ''' <summary>Admits the infant yesterday at 09:00 into a test department and returns the admission.</summary>
     Private Shared Function Admit(ByVal infant As NNMInfant) As AdmissionData
         infant.BirthAdmitVitals.Mode = BirthAdmitVitals.CommitMode.AdmissionOnly
         Dim adm As AdmissionData = infant.Admissions.CreateAdmission()
@@ -73,7 +73,7 @@ Public Class ClinicalTests
         Assert.False(adm.IsDischarged)
 
         adm.DischargeCreate()
-        adm.InfantDischargeModel("DischargeDate") = Date.Today
+        adm.InfantDischargeModel("DischargeDate") = Date.Today.AddDays(-1)
         adm.InfantDischargeModel("DischargeTime") = "10:00:00"
         adm.InfantDischargeModel("DoctorIDDischarge") = UserID
         adm.InfantDischargeModel("DischargeDispositionCodeID") = "Home"
@@ -81,7 +81,7 @@ Public Class ClinicalTests
 
         Dim reread As New NNMInfant(orgID, PatientID, "frminitialentry.load_patient_info")
         Assert.True(reread.Admissions.LastAdmission.IsDischarged)
-        Assert.Equal(Date.Today.AddHours(10), reread.Admissions.LastAdmission.DischargeDateTime.Value)
+        Assert.Equal(Date.Today.AddDays(-1).AddHours(10), reread.Admissions.LastAdmission.DischargeDateTime.Value)
     End Sub
 
     <Fact>
@@ -92,14 +92,14 @@ Public Class ClinicalTests
         infant.ActiveAdmission = adm
         Dim oldID As Integer = 9001
         Exec("INSERT INTO PatientNotes (PatientNoteID, OrgID, PatientID, AdmitID, NoteTypeID, NoteDate, NoteTime, DailyID, Revision, CreatedByUserID) VALUES (" &
-             oldID & ", " & GenericADO.SQLStr(orgID) & ", " & PatientID & ", " & adm.AdmitID & ", 'A', " & GenericADO.SQLDate(Date.Today, True) & ", '11:00:00', 1, 0, 'admin')")
+             oldID & ", " & GenericADO.SQLStr(orgID) & ", " & PatientID & ", " & adm.AdmitID & ", 'A', " & GenericADO.SQLDate(Date.Today.AddDays(-1), True) & ", '11:00:00', 1, 0, 'admin')")
         Exec("INSERT INTO PatientNoteLines (PatientNoteLineID, OrgID, PatientID, AdmitID, PatientNoteID, ProblemNumber, NoteLineCodeID, PrintOnNote, PrintDescriptionFrom) VALUES (9001, " &
              GenericADO.SQLStr(orgID) & ", " & PatientID & ", " & adm.AdmitID & ", " & oldID & ", 1, 'RESP', 'Yes', 'Note Line Text')")
         Exec("INSERT INTO PatientNoteLineComments (PatientNoteLineCommentID, OrgID, AdmitID, PatientNoteID, PatientNoteLineID, CommentNumber, PatientNoteComment, LineLevel) VALUES (9001, " &
              GenericADO.SQLStr(orgID) & ", " & adm.AdmitID & ", " & oldID & ", 9001, '1', 'Breathing comfortably in room air', 3)")
 
-        Dim helper As New clsCreateNoteHelper(infant, Date.Today.AddHours(11))
-        Dim newID As Integer = helper.CopyNoteHelper(oldID, False, "A", Date.Today, #11:30:00 AM#, Date.Today, #12:00:00 AM#, Date.Today, #11:30:00 AM#, UserID)
+        Dim helper As New clsCreateNoteHelper(infant, Date.Today.AddDays(-1).AddHours(11))
+        Dim newID As Integer = helper.CopyNoteHelper(oldID, False, "A", Date.Today.AddDays(-1), #11:30:00 AM#, Date.Today.AddDays(-1), #12:00:00 AM#, Date.Today.AddDays(-1), #11:30:00 AM#, UserID)
         Assert.True(newID > oldID)
 
         Dim fmt As New clsFormatNotes(infant, newID)
