@@ -310,11 +310,11 @@ INSERT INTO Hospitals (HospitalID, Name, Active) VALUES ('GARV', 'Garvefen Hospi
 
 INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('DemographicData', 'Demographic data commit', 0, 0)
 
--- Administrator with the Administrator role. Salt and PasswordHash stay empty until NNMEncryption.GeneratePasswordHash
--- (not in the repository yet) can make them: the hash of Salt + password, as Logins.ValidPassword checks it.
+-- Administrator with the Administrator role; password Neonatal1. Salt is NNMEncryption.GenerateSalt() and PasswordHash
+-- NNMEncryption.GeneratePasswordHash(Salt & "Neonatal1"), as Logins.ValidPassword checks it.
 INSERT INTO UserRoleDefinitions (RoleID, Name) VALUES (1, 'Administrator')
 INSERT INTO MedicalStaff (MedicalStaffID, StaffCategory, LastName, FirstName, Active) VALUES ('admin', 'D', 'Administrator', 'System', 1)
-INSERT INTO SecurityInfo (MedStaffID, PrimaryOrgID, ActiveFlag, NumberFailedLogins, LockedOut, NormalRoleID) VALUES ('admin', 'GARV', 1, 0, 0, 1)
+INSERT INTO SecurityInfo (MedStaffID, PrimaryOrgID, ActiveFlag, NumberFailedLogins, LockedOut, NormalRoleID, Salt, PasswordHash) VALUES ('admin', 'GARV', 1, 0, 0, 1, 'xI17k5m52/RpDGkd0NUYPA==', 'wQSpP/dUtMsgOyo7xfp7U5OVV1ZsKpohaDMy58zaPYs=')
 GO
 
 -- Every privilege of NNMPrivilegeCollection at full access for the Administrator role

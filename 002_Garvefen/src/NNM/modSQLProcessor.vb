@@ -1,5 +1,5 @@
 Namespace NNM
-Module modSQLProcessor
+Public Module modSQLProcessor
     Private _DatabaseConfigFilePath As String
     Private _SQLServerName As String
     Private _DatabaseName As String
