@@ -18,43 +18,14 @@ CREATE TABLE VersionMatrix (
 CREATE TABLE Settings (
     Setting nvarchar(100) NOT NULL PRIMARY KEY,
     CurrentValue nvarchar(max) NULL,
-    Attributes int NOT NULL DEFAULT 0,
-    UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
+    Attributes int NOT NULL DEFAULT 0
 )
 
 CREATE TABLE Hospitals (
     HospitalID nvarchar(20) NOT NULL PRIMARY KEY,
     Name nvarchar(100) NULL,
     VermontOxCode nvarchar(20) NULL,
-    Active bit NOT NULL DEFAULT 1,
-    AddressLine1 nvarchar(255) NULL,
-    AddressLine2 nvarchar(255) NULL,
-    City nvarchar(255) NULL,
-    ContactName nvarchar(255) NULL,
-    DirectionsTo nvarchar(255) NULL,
-    Fax nvarchar(255) NULL,
-    LDContact nvarchar(255) NULL,
-    LDDeptPhone nvarchar(255) NULL,
-    NICUDeptPhone nvarchar(255) NULL,
-    NeonatologyContact nvarchar(255) NULL,
-    NursuryContact nvarchar(255) NULL,
-    NursuryDeptPhone nvarchar(255) NULL,
-    OurGroup bit NULL,
-    PerinatologyContact nvarchar(255) NULL,
-    PerinatologyDeptPhone nvarchar(255) NULL,
-    Phone nvarchar(255) NULL,
-    PostPartumContact nvarchar(255) NULL,
-    PostPartumDeptPhone nvarchar(255) NULL,
-    RegionServed nvarchar(255) NULL,
-    StateCode nvarchar(255) NULL,
-    StateHospitalCode nvarchar(255) NULL,
-    UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL,
-    WebSite nvarchar(255) NULL,
-    Zip4 nvarchar(255) NULL,
-    Zip5 nvarchar(255) NULL,
-    CountyCode nvarchar(20) NULL
+    Active bit NOT NULL DEFAULT 1
 )
 
 CREATE TABLE StaffTypes (
@@ -105,9 +76,7 @@ CREATE TABLE MedicalStaff (
     DictationCode nvarchar(20) NULL,
     NPI nvarchar(20) NULL,
     UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL,
-    FullNameLastFirstMiddle AS (((([lastname]+', ')+[firstname])+' ')+isnull([middlename],'')),
-    FullNameFirstMiddleLast AS (replace(((([firstname]+' ')+isnull([middlename],''))+' ')+[lastname],'  ',' '))
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE SecurityInfo (
@@ -218,15 +187,7 @@ CREATE TABLE GridDefinitions (
     MinWidth int NULL,
     MaxWidth int NULL,
     Proportion float NULL,
-    ActiveDateHistory nvarchar(max) NULL,
-    IDColumnName nvarchar(50) NULL,
-    AllowDefaultColumnValues bit NOT NULL DEFAULT 0,
-    AllowPersonalColumnOrder bit NOT NULL DEFAULT 0,
-    CopyForwardStrategy int NULL,
-    RevisionLimitStrategy int NULL,
-    RequireCommentForRevision bit NOT NULL DEFAULT 0,
-    LastMovedToProductionBy nvarchar(15) NULL,
-    LastMovedToProductionOn datetime NULL
+    ActiveDateHistory nvarchar(max) NULL
 )
 
 CREATE TABLE GridSplitDefinitions (
@@ -235,8 +196,7 @@ CREATE TABLE GridSplitDefinitions (
     SortOrder int NULL,
     Caption nvarchar(100) NULL,
     GridTable nvarchar(100) NULL,
-    ActiveDateHistory nvarchar(max) NULL,
-    Fixed bit NOT NULL DEFAULT 0
+    ActiveDateHistory nvarchar(max) NULL
 )
 
 CREATE TABLE GridColumnDefinitions (
@@ -254,10 +214,7 @@ CREATE TABLE GridColumnDefinitions (
     Proportion float NULL,
     CopyForward bit NOT NULL DEFAULT 0,
     CurrentlyActive bit NOT NULL DEFAULT 1,
-    UserConfigurable bit NOT NULL DEFAULT 1,
-    DefaultValue nvarchar(20) NULL,
-    ActiveDateHistory nvarchar(2000) NULL,
-    SampleValue nvarchar(100) NULL
+    UserConfigurable bit NOT NULL DEFAULT 1
 )
 
 CREATE TABLE GridDefinitionsDRAFT (
@@ -271,15 +228,7 @@ CREATE TABLE GridDefinitionsDRAFT (
     MinWidth int NULL,
     MaxWidth int NULL,
     Proportion float NULL,
-    ActiveDateHistory nvarchar(max) NULL,
-    IDColumnName nvarchar(50) NULL,
-    AllowDefaultColumnValues bit NOT NULL DEFAULT 0,
-    AllowPersonalColumnOrder bit NOT NULL DEFAULT 0,
-    CopyForwardStrategy int NULL,
-    RevisionLimitStrategy int NULL,
-    RequireCommentForRevision bit NOT NULL DEFAULT 0,
-    LastMovedToProductionBy nvarchar(15) NULL,
-    LastMovedToProductionOn datetime NULL
+    ActiveDateHistory nvarchar(max) NULL
 )
 
 CREATE TABLE NNMColumnDescriptions (
@@ -295,13 +244,6 @@ CREATE TABLE NNMColumnDescriptions (
     MaxTextLength int NULL,
     NumDecimalPlaces int NULL,
     UOM nvarchar(50) NULL,
-    NursingFlowsheetCodeType nvarchar(30) NULL,
-    UpdatedBy nvarchar(15) NULL,
-    UpdatedOn datetime NULL,
-    LOINC nvarchar(50) NULL,
-    RelatedfrmLabsColumnName nvarchar(50) NULL,
-    LabPanelResults nvarchar(1000) NULL,
-    ReferenceRange nvarchar(200) NULL,
     PRIMARY KEY (OrgID, NNMTableName, NNMColumnName)
 )
 
@@ -318,13 +260,6 @@ CREATE TABLE NNMColumnDescriptionsDRAFT (
     MaxTextLength int NULL,
     NumDecimalPlaces int NULL,
     UOM nvarchar(50) NULL,
-    NursingFlowsheetCodeType nvarchar(30) NULL,
-    UpdatedBy nvarchar(15) NULL,
-    UpdatedOn datetime NULL,
-    LOINC nvarchar(50) NULL,
-    RelatedfrmLabsColumnName nvarchar(50) NULL,
-    LabPanelResults nvarchar(1000) NULL,
-    ReferenceRange nvarchar(200) NULL,
     PRIMARY KEY (OrgID, NNMTableName, NNMColumnName)
 )
 GO
@@ -343,8 +278,7 @@ CREATE TABLE InterfaceMaps (
     HospitalId nvarchar(50) NOT NULL,
     Name nvarchar(100) NOT NULL,
     HL7Version nvarchar(10) NULL,
-    TransmitterID nvarchar(50) NULL,
-    MessageType nvarchar(20) NULL
+    TransmitterID nvarchar(50) NULL
 )
 
 CREATE TABLE InterfaceMapLines (
@@ -819,8 +753,7 @@ CREATE TABLE ReferenceSources (
     ReferenceDescription nvarchar(100) NULL,
     ReferenceLocation nvarchar(500) NULL,
     UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL,
-    Description nvarchar(max) NULL
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE EventLog (
@@ -828,9 +761,7 @@ CREATE TABLE EventLog (
     EventDateTime datetime NULL,
     UserID nvarchar(50) NULL,
     [Type] nvarchar(20) NULL,
-    Description nvarchar(max) NULL,
-    EventID nvarchar(50) NULL,
-    Workstation nvarchar(50) NULL
+    Description nvarchar(max) NULL
 )
 
 CREATE TABLE CriticalErrorLog (
@@ -860,10 +791,7 @@ CREATE TABLE NoteComments (
     UserID nvarchar(50) NULL,
     AllUsers bit NOT NULL DEFAULT 0,
     UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL,
-    AutoLoadIntoNote nvarchar(max) NULL,
-    CommentTypeDefault nvarchar(255) NULL,
-    SortSeq float NULL
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE UserPreferences (
@@ -873,36 +801,6 @@ CREATE TABLE UserPreferences (
 )
 GO
 
--- Garvefen database schema, SQL Server dialect (plainest working form), with the seed a first start needs.
--- Create a database from it on the SQL Server stand-in:
---   mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe --data DIR --init Garvefen 002_Garvefen/src/Database/Schema.sql
--- Tables come first for startup and login (NNMInterop, Logins, NNMConfig, LoadCache, FeatureLocks); each later
--- job adds the tables it uses.
-
-GO
-
--- Flowsheet grid definitions and column descriptions that LoadCache reads (empty here; the flowsheet jobs fill them).
-
-GO
-
--- HL7 interface: settings, a hospital's maps and map lines, translate tables (HL7ADO, Hospital, HL7Receiver)
-
--- Seed
-
--- Administrator with the Administrator role. Salt and PasswordHash stay empty until NNMEncryption.GeneratePasswordHash
--- (not in the repository yet) can make them: the hash of Salt + password, as Logins.ValidPassword checks it.
-GO
-
--- Every privilege of NNMPrivilegeCollection at full access for the Administrator role
-GO
-
--- Settings the program reads (NNMConfig.DBValue / NNMConfigItem)
-GO
-
--- Clinical data menu (as NNMUpdate.PopulateClinicalDataMenuItems writes it)
-GO
-
--- Main window, logs and set-up (issue 17): the references menu, the System menu's logs, comments, user preferences.
 -- Checklist tool (general tasks), reminders and their rules, event flowsheet types (issue 18).
 
 CREATE TABLE TaskCodes (
@@ -923,8 +821,7 @@ CREATE TABLE TaskCodes (
     VerifiedBy nvarchar(50) NULL,
     VerifiedOn datetime NULL,
     UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL,
-    AssociatedFlowsheetField nvarchar(255) NULL
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE TaskResultCodes (
@@ -942,8 +839,7 @@ CREATE TABLE TaskResultCodes (
     CollapseIfNA bit NOT NULL DEFAULT 0,
     IndOfChildren bit NOT NULL DEFAULT 0,
     AllowChildrenToMove bit NOT NULL DEFAULT 0,
-    PrintWithParent bit NOT NULL DEFAULT 0,
-    Description nvarchar(max) NULL
+    PrintWithParent bit NOT NULL DEFAULT 0
 )
 
 CREATE TABLE TaskCodesForSystem (
@@ -951,9 +847,7 @@ CREATE TABLE TaskCodesForSystem (
     TaskDescription nvarchar(200) NULL,
     RemindHoursBefore int NULL,
     DischargePlanningTask bit NOT NULL DEFAULT 0,
-    Active bit NOT NULL DEFAULT 1,
-    RelatedForm nvarchar(255) NULL,
-    TriggerWarning bit NOT NULL DEFAULT 0
+    Active bit NOT NULL DEFAULT 1
 )
 
 CREATE TABLE TaskCodeOutlines (
@@ -965,8 +859,6 @@ CREATE TABLE TaskCodeOutlines (
     NodePrintStatusIncomplete int NOT NULL DEFAULT 0,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL,
-    EventFlowsheetPrint bit NOT NULL DEFAULT 0,
-    EventFlowsheetPrintIncomplete bit NOT NULL DEFAULT 0,
     PRIMARY KEY (TaskCodeID, NoteLineCodeID)
 )
 
@@ -991,10 +883,447 @@ CREATE TABLE Tasks (
     TaskComments nvarchar(max) NULL,
     ResultsSummary nvarchar(max) NULL,
     TotalScore float NULL,
-    DescriptionDateTime datetime NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
 )
+
+CREATE TABLE TaskResults (
+    TaskResultID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(20) NOT NULL,
+    PatientID int NULL,
+    TaskID int NOT NULL,
+    TaskResultCodeID int NULL,
+    TaskResultDescription nvarchar(200) NULL,
+    CheckState nvarchar(10) NULL,
+    CurrentScore float NULL,
+    NodeScore float NULL,
+    ChecklistDate datetime NULL,
+    ChecklistTime nvarchar(8) NULL,
+    ChecklistComments nvarchar(max) NULL,
+    ChecklistUserID nvarchar(50) NULL,
+    TreeDepth int NOT NULL DEFAULT 0,
+    SortOrder int NOT NULL DEFAULT 0,
+    Checkable bit NOT NULL DEFAULT 1,
+    AllowNA bit NOT NULL DEFAULT 1,
+    HasChildren bit NOT NULL DEFAULT 0,
+    ChildrenRadio bit NOT NULL DEFAULT 0,
+    IsMultiAction bit NOT NULL DEFAULT 0,
+    IsActionNode bit NOT NULL DEFAULT 0,
+    Editable bit NOT NULL DEFAULT 0,
+    CollapseIfNA bit NOT NULL DEFAULT 0,
+    IndOfChildren bit NOT NULL DEFAULT 0,
+    AllowChildrenToMove bit NOT NULL DEFAULT 0,
+    PrintWithParent bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE TaskReminderRules (
+    OrgID nvarchar(20) NOT NULL,
+    TaskReminderRuleID int NOT NULL,
+    RuleDescription nvarchar(200) NULL,
+    DisplayDescription nvarchar(200) NULL,
+    TaskCodeID nvarchar(50) NULL,
+    TaskCodeQualifierID nvarchar(50) NULL,
+    TriggerEventCodeID1 nvarchar(20) NULL,
+    TriggerEventCodeID2 nvarchar(20) NULL,
+    TriggerEventCodeID3 nvarchar(20) NULL,
+    TriggerEventCodeID4 nvarchar(20) NULL,
+    TriggerEventCodeID5 nvarchar(20) NULL,
+    GenOnlyOneReminder bit NOT NULL DEFAULT 0,
+    ReminderTargetQualifier nvarchar(50) NULL,
+    ReminderTargetDays int NULL,
+    RemindStaffTypeID nvarchar(20) NULL,
+    Active bit NOT NULL DEFAULT 1,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    PRIMARY KEY (OrgID, TaskReminderRuleID)
+)
+
+CREATE TABLE TaskReminderRuleParameters (
+    OrgID nvarchar(20) NOT NULL,
+    TaskReminderRuleParameterID int NOT NULL,
+    TaskReminderRuleID int NOT NULL,
+    EventNumber int NOT NULL,
+    SortOrder int NOT NULL DEFAULT 0,
+    MyField nvarchar(100) NULL,
+    MyOperator nvarchar(20) NULL,
+    Value1 nvarchar(200) NULL,
+    Value2 nvarchar(200) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    PRIMARY KEY (OrgID, TaskReminderRuleParameterID)
+)
+
+CREATE TABLE Reminders (
+    OrgID nvarchar(20) NOT NULL,
+    ReminderID int NOT NULL,
+    PatientID int NOT NULL,
+    AdmitID int NULL,
+    TaskCodeID nvarchar(50) NULL,
+    TaskCodeQualifierID nvarchar(50) NULL,
+    ReminderText nvarchar(200) NULL,
+    TargetDate datetime NULL,
+    ReminderTime nvarchar(8) NULL,
+    RemindHoursBefore int NULL,
+    RemindStaffTypeID nvarchar(20) NULL,
+    RemindUserID nvarchar(50) NULL,
+    DischargePlanningTask bit NOT NULL DEFAULT 0,
+    NotNeeded bit NOT NULL DEFAULT 0,
+    TriggerWarning bit NOT NULL DEFAULT 1,
+    GeneratingRule nvarchar(200) NULL,
+    GeneratingRuleID int NULL,
+    CompletedByID nvarchar(50) NULL,
+    CompletionDate datetime NULL,
+    CompletionTime nvarchar(8) NULL,
+    RelTableName nvarchar(100) NULL,
+    Comments nvarchar(max) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    PRIMARY KEY (OrgID, ReminderID)
+)
+
+CREATE TABLE EventFlowsheetCodes (
+    EventType nvarchar(20) NOT NULL PRIMARY KEY,
+    CodeDescription nvarchar(100) NULL,
+    AllowComments bit NOT NULL DEFAULT 0,
+    StoreComments nvarchar(100) NULL,
+    InactiveNotAllowed bit NOT NULL DEFAULT 0,
+    DeleteNotAllowed bit NOT NULL DEFAULT 0,
+    Active bit NOT NULL DEFAULT 1,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE EventFlowsheetCodesDRAFT (
+    EventType nvarchar(20) NOT NULL PRIMARY KEY,
+    CodeDescription nvarchar(100) NULL,
+    AllowComments bit NOT NULL DEFAULT 0,
+    StoreComments nvarchar(100) NULL,
+    InactiveNotAllowed bit NOT NULL DEFAULT 0,
+    DeleteNotAllowed bit NOT NULL DEFAULT 0,
+    Active bit NOT NULL DEFAULT 1,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
+)
+
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('ReminderGenerationEnabled', '1', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowRemiderDateChange', '0', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('RequireMRN', '1', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('requireBandNumber', '0', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('RequireEDC', '0', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('BandNumberLabel', 'Band Number', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('QuickAdmitFields', 'InfantGender;InfantFirstName;InfantLastName;DOB;InfantBirthWeight;GA;InfantMRN;UltimateDeliveryMethod;MotherFirstName;MotherLastName;AmDT;DeptID;AdmitDocID;AdmitWeight;AdmitWorkingWeight;Pedia;InfantReferredByAdmit', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('QuickAdmitFieldsDraft', 'InfantGender;InfantFirstName;InfantLastName;DOB;InfantBirthWeight;GA;InfantMRN;UltimateDeliveryMethod;MotherFirstName;MotherLastName;AmDT;DeptID;AdmitDocID;AdmitWeight;AdmitWorkingWeight;Pedia;InfantReferredByAdmit', 0)
+GO
+
+-- Nursing flowsheet (issue 16): the set-up tables FlowsheetBuilder.PopulateNewSetupTables fills (tabs, grids, splits,
+-- columns, column orders, column descriptions, value ranges, O2 delivery modes and their O2/RT fields, draft and
+-- production) and the Vitals 1 data table, with the columns FlowsheetBuilder gives them.
+ALTER TABLE GridDefinitions ADD IDColumnName nvarchar(50) NULL
+GO
+ALTER TABLE GridDefinitions ADD AllowDefaultColumnValues bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitions ADD AllowPersonalColumnOrder bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitions ADD CopyForwardStrategy int NULL
+GO
+ALTER TABLE GridDefinitions ADD RevisionLimitStrategy int NULL
+GO
+ALTER TABLE GridDefinitions ADD RequireCommentForRevision bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitions ADD LastMovedToProductionBy nvarchar(15) NULL
+GO
+ALTER TABLE GridDefinitions ADD LastMovedToProductionOn datetime NULL
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD IDColumnName nvarchar(50) NULL
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD AllowDefaultColumnValues bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD AllowPersonalColumnOrder bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD CopyForwardStrategy int NULL
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD RevisionLimitStrategy int NULL
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD RequireCommentForRevision bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD LastMovedToProductionBy nvarchar(15) NULL
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD LastMovedToProductionOn datetime NULL
+GO
+ALTER TABLE GridSplitDefinitions ADD Fixed bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridColumnDefinitions ADD DefaultValue nvarchar(20) NULL
+GO
+ALTER TABLE GridColumnDefinitions ADD ActiveDateHistory nvarchar(2000) NULL
+GO
+ALTER TABLE GridColumnDefinitions ADD SampleValue nvarchar(100) NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD NursingFlowsheetCodeType nvarchar(30) NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD UpdatedBy nvarchar(15) NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD UpdatedOn datetime NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD LOINC nvarchar(50) NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD RelatedfrmLabsColumnName nvarchar(50) NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD LabPanelResults nvarchar(1000) NULL
+GO
+ALTER TABLE NNMColumnDescriptions ADD ReferenceRange nvarchar(200) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD NursingFlowsheetCodeType nvarchar(30) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD UpdatedBy nvarchar(15) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD UpdatedOn datetime NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD LOINC nvarchar(50) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD RelatedfrmLabsColumnName nvarchar(50) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD LabPanelResults nvarchar(1000) NULL
+GO
+ALTER TABLE NNMColumnDescriptionsDRAFT ADD ReferenceRange nvarchar(200) NULL
+GO
+
+CREATE TABLE TabDefinitions (
+    TabID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Caption nvarchar(50) NOT NULL,
+    TabTooltipText nvarchar(500) NULL,
+    PrimaryTable nvarchar(50) NULL,
+    SecondaryTable nvarchar(50) NULL,
+    ShowMostRecentTime bit NOT NULL DEFAULT 1,
+    SortOrder int NULL,
+    TabPrintCaption nvarchar(100) NULL,
+    IncludeOnPrint bit NOT NULL DEFAULT 1,
+    UserDefined bit NOT NULL DEFAULT 0,
+    SystemUse bit NOT NULL DEFAULT 0,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    LastMovedToProductionBy nvarchar(15) NULL,
+    LastMovedToProductionOn datetime NULL
+)
+
+CREATE TABLE TabDefinitionsDRAFT (
+    TabID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Caption nvarchar(50) NOT NULL,
+    TabTooltipText nvarchar(500) NULL,
+    PrimaryTable nvarchar(50) NULL,
+    SecondaryTable nvarchar(50) NULL,
+    ShowMostRecentTime bit NOT NULL DEFAULT 1,
+    SortOrder int NULL,
+    TabPrintCaption nvarchar(100) NULL,
+    IncludeOnPrint bit NOT NULL DEFAULT 1,
+    UserDefined bit NOT NULL DEFAULT 0,
+    SystemUse bit NOT NULL DEFAULT 0,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    LastMovedToProductionBy nvarchar(15) NULL,
+    LastMovedToProductionOn datetime NULL
+)
+
+CREATE TABLE GridSplitDefinitionsDRAFT (
+    SplitID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Caption nvarchar(50) NOT NULL,
+    SortOrder int NOT NULL,
+    Fixed bit NOT NULL DEFAULT 0,
+    GridID int NOT NULL,
+    GridTable nvarchar(50) NOT NULL,
+    ActiveDateHistory nvarchar(2000) NULL
+)
+
+CREATE TABLE GridColumnDefinitionsDRAFT (
+    GridColumnID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SplitIndex int NOT NULL,
+    GridID int NOT NULL,
+    SplitID int NOT NULL,
+    GridTable nvarchar(50) NOT NULL,
+    DBTableName nvarchar(50) NULL,
+    DBColumnName nvarchar(50) NOT NULL,
+    Caption nvarchar(50) NOT NULL,
+    SortOrder int NOT NULL,
+    UserConfigurable bit NOT NULL DEFAULT 1,
+    MinWidth int NOT NULL,
+    MaxWidth int NOT NULL,
+    Proportion int NOT NULL,
+    CopyForward bit NOT NULL DEFAULT 0,
+    DefaultValue nvarchar(20) NULL,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    SampleValue nvarchar(100) NULL
+)
+
+CREATE TABLE GridColumnOrders (
+    ColumnOrderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrderType int NULL,
+    ColOrder nvarchar(2000) NULL,
+    Modifier nvarchar(2000) NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    GridTable nvarchar(50) NULL
+)
+
+CREATE TABLE GridColumnOrdersDRAFT (
+    ColumnOrderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrderType int NULL,
+    ColOrder nvarchar(2000) NULL,
+    Modifier nvarchar(2000) NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    GridTable nvarchar(50) NULL
+)
+
+CREATE TABLE ValueRanges (
+    OrgID nvarchar(9) NOT NULL,
+    RangeTableName nvarchar(100) NOT NULL,
+    RangeColumnName nvarchar(100) NOT NULL,
+    WarningLowerLimit float NULL,
+    WarningUpperLimit float NULL,
+    CriticalLowerLimit float NULL,
+    CriticalUpperLimit float NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    AbsoluteLowerLimit float NULL,
+    AbsoluteUpperLimit float NULL,
+    PRIMARY KEY (OrgID, RangeTableName, RangeColumnName)
+)
+
+CREATE TABLE ValueRangesDRAFT (
+    OrgID nvarchar(9) NOT NULL,
+    RangeTableName nvarchar(100) NOT NULL,
+    RangeColumnName nvarchar(100) NOT NULL,
+    WarningLowerLimit float NULL,
+    WarningUpperLimit float NULL,
+    CriticalLowerLimit float NULL,
+    CriticalUpperLimit float NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    AbsoluteLowerLimit float NULL,
+    AbsoluteUpperLimit float NULL,
+    PRIMARY KEY (OrgID, RangeTableName, RangeColumnName)
+)
+
+CREATE TABLE O2DeliveryModes (
+    O2DeliveryModeID nvarchar(20) NOT NULL PRIMARY KEY,
+    Description nvarchar(100) NOT NULL,
+    Active bit NOT NULL DEFAULT 1,
+    SortSequence int NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    IsVent bit NOT NULL DEFAULT 0,
+    IsCPAP bit NOT NULL DEFAULT 0,
+    IsCannula bit NOT NULL DEFAULT 0,
+    IsHood bit NOT NULL DEFAULT 0,
+    ActiveDateHistory nvarchar(2000) NULL
+)
+
+CREATE TABLE O2DeliveryModesDRAFT (
+    O2DeliveryModeID nvarchar(20) NOT NULL PRIMARY KEY,
+    Description nvarchar(100) NOT NULL,
+    Active bit NOT NULL DEFAULT 1,
+    SortSequence int NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    IsVent bit NOT NULL DEFAULT 0,
+    IsCPAP bit NOT NULL DEFAULT 0,
+    IsCannula bit NOT NULL DEFAULT 0,
+    IsHood bit NOT NULL DEFAULT 0,
+    ActiveDateHistory nvarchar(2000) NULL
+)
+
+CREATE TABLE O2Relationships (
+    DeliveryMode nvarchar(20) NOT NULL,
+    ColumnName nvarchar(200) NOT NULL,
+    SortOrder int NOT NULL,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    PRIMARY KEY (DeliveryMode, ColumnName)
+)
+
+CREATE TABLE O2RelationshipsDRAFT (
+    DeliveryMode nvarchar(20) NOT NULL,
+    ColumnName nvarchar(200) NOT NULL,
+    SortOrder int NOT NULL,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    PRIMARY KEY (DeliveryMode, ColumnName)
+)
+
+CREATE TABLE RTRelationships (
+    DeliveryMode nvarchar(20) NOT NULL,
+    ColumnName nvarchar(200) NOT NULL,
+    SortOrder int NOT NULL,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    PRIMARY KEY (DeliveryMode, ColumnName)
+)
+
+CREATE TABLE RTRelationshipsDRAFT (
+    DeliveryMode nvarchar(20) NOT NULL,
+    ColumnName nvarchar(200) NOT NULL,
+    SortOrder int NOT NULL,
+    CurrentlyActive bit NOT NULL DEFAULT 1,
+    ActiveDateHistory nvarchar(2000) NULL,
+    PRIMARY KEY (DeliveryMode, ColumnName)
+)
+
+CREATE TABLE NursingFlowsheetCodeTypes (
+    TypeID nvarchar(30) NOT NULL PRIMARY KEY,
+    Description nvarchar(100) NULL,
+    UserMaintainable bit NOT NULL DEFAULT 1
+)
+
+CREATE TABLE NursingFlowsheetCodes (
+    NursingFlowsheetCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CodeType nvarchar(30) NOT NULL,
+    Code nvarchar(50) NULL,
+    CodeDescription nvarchar(200) NULL,
+    Active bit NOT NULL DEFAULT 1,
+    SortSequence int NULL
+)
+
+CREATE TABLE NrsVitals1 (
+    OrgID nvarchar(9) NOT NULL,
+    NrsVitals1ID float NOT NULL,
+    PatientID bigint NOT NULL,
+    AdmitID float NULL,
+    DataDate datetime NULL,
+    DataTime nvarchar(11) NULL,
+    Revision int NULL,
+    Revised bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    LongComments nvarchar(2000) NULL,
+    EntityID float NULL,
+    EntityDateTime datetime NULL,
+    MonitorAudit nvarchar(max) NULL,
+    EventFlowsheetID float NULL,
+    IDVerified bit NOT NULL DEFAULT 0,
+    TempPTUnspecified float NULL,
+    TempPTAxillary float NULL,
+    TempISC float NULL,
+    SetTempISC float NULL,
+    TempOfEnv float NULL,
+    TempEnvID nvarchar(500) NULL,
+    InternalTempEnvID nvarchar(500) NULL,
+    HeartRate float NULL,
+    Respirations float NULL,
+    BPText nvarchar(500) NULL,
+    PainScore float NULL,
+    SedationScore float NULL,
+    ComfortText nvarchar(500) NULL,
+    InternalComfortText nvarchar(500) NULL,
+    TempCoolingSet float NULL,
+    TempPtEsophagus float NULL,
+    TempPtScalp float NULL,
+    TempPtRectal float NULL,
+    PRIMARY KEY (OrgID, NrsVitals1ID)
+)
+GO
+
 -- ======================================================================================================
 -- Clinical tables (issues 5, 7, 16, 18), derived from the model classes, the code-list definitions
 -- (clsListBase) and the SQL the code sends. Key columns: identity where the code leaves the ID to the
@@ -1018,9 +1347,9 @@ CREATE TABLE AdmitData (
     orgid nvarchar(50) NULL,
     PatientID int NULL,
     AdmitDate datetime NULL,
-    AdmitTime datetime NULL,
+    AdmitTime varchar(11) NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     GeneralComments nvarchar(max) NULL
 )
 
@@ -1071,13 +1400,13 @@ CREATE TABLE DischargePlanMinutes (
     orgid nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL
+    DataTime varchar(11) NULL
 )
 
 CREATE TABLE Fetuses (
     FetusID int NOT NULL PRIMARY KEY,
     MembraneRuptureDate datetime NULL,
-    MembraneRuptureTime datetime NULL
+    MembraneRuptureTime varchar(11) NULL
 )
 
 CREATE TABLE InfantAdmitResuscitations (
@@ -1093,13 +1422,13 @@ CREATE TABLE InfantAdmits (
     PatientID int NULL,
     AccountNumber nvarchar(50) NULL,
     AdmitDate datetime NULL,
-    AdmitTime datetime NULL,
+    AdmitTime varchar(11) NULL,
     AdmitTypeID nvarchar(50) NULL,
     BandNumber nvarchar(255) NULL,
     Comments nvarchar(max) NULL,
     CompletedByID nvarchar(50) NULL,
     CompletionDate datetime NULL,
-    CompletionTime datetime NULL,
+    CompletionTime varchar(11) NULL,
     DoctorIDAdmit nvarchar(50) NULL,
     DoctorIDPediatrician nvarchar(50) NULL,
     DoctorIDPrimary nvarchar(50) NULL,
@@ -1120,8 +1449,8 @@ CREATE TABLE InfantDepartmentStays (
     DateEnded datetime NULL,
     DateStarted datetime NULL,
     DepartmentID nvarchar(50) NULL,
-    TimeEnded datetime NULL,
-    TimeStarted datetime NULL
+    TimeEnded varchar(11) NULL,
+    TimeStarted varchar(11) NULL
 )
 
 CREATE TABLE InfantDischarges (
@@ -1135,7 +1464,7 @@ CREATE TABLE InfantDischarges (
     DischargeDate datetime NULL,
     DischargeDispositionCodeID nvarchar(50) NULL,
     DischargedToDeptID nvarchar(50) NULL,
-    DischargeTime datetime NULL,
+    DischargeTime varchar(11) NULL,
     DoctorIDDischarge nvarchar(50) NULL,
     HospitalIDTransferedTo nvarchar(50) NULL,
     TransLTcareProviderID nvarchar(50) NULL,
@@ -1155,11 +1484,10 @@ CREATE TABLE InfantLiveBirths (
     BasisOfGestationalAge nvarchar(255) NULL,
     Birthdate datetime NULL,
     BirthOrder int NULL,
-    BirthTime datetime NULL,
+    BirthTime varchar(11) NULL,
     BirthWeight float NULL,
     ChestGirth float NULL,
     CordVesselsCount float NULL,
-    d nvarchar(255) NULL,
     GestationalAgeDaysAdd int NULL,
     GestationalAgeWeeks int NULL,
     HeadCirc float NULL,
@@ -1189,12 +1517,13 @@ CREATE TABLE InfantReferrals (
     ApptDate datetime NULL,
     ApptKept nvarchar(255) NULL,
     ApptMade bit NOT NULL DEFAULT 0,
-    ApptTime datetime NULL,
+    ApptTime varchar(11) NULL,
     DoctorID nvarchar(50) NULL,
     LongTermProviderID nvarchar(50) NULL,
     ReferenceID int NULL,
     ReferralOrder nvarchar(255) NULL,
     ReferralType nvarchar(255) NULL,
+    ReminderIDFullfilled int NULL,
     SupportServiceID nvarchar(50) NULL,
     TimeDuration datetime NULL,
     TimeUnits nvarchar(255) NULL,
@@ -1293,7 +1622,7 @@ CREATE TABLE LocationsHistory (
     CurrentLocation1ID nvarchar(50) NULL,
     CurrentLocation2ID nvarchar(50) NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     Location1Label nvarchar(255) NULL,
     Location2Label nvarchar(255) NULL
 )
@@ -1331,11 +1660,11 @@ CREATE TABLE Pregnancies (
     Active bit NOT NULL DEFAULT 1,
     AssignedEDC datetime NULL,
     AssignedEDCBasedOn datetime NULL,
-    AssistedFertilization nvarchar(255) NULL,
-    AutologousDonor nvarchar(255) NULL,
-    CareByCertifiedNurse nvarchar(255) NULL,
-    CareByFamilyPractice nvarchar(255) NULL,
-    CareByLayMidwife nvarchar(255) NULL,
+    AssistedFertilization bit NOT NULL DEFAULT 0,
+    AutologousDonor bit NOT NULL DEFAULT 0,
+    CareByCertifiedNurse bit NOT NULL DEFAULT 0,
+    CareByFamilyPractice bit NOT NULL DEFAULT 0,
+    CareByLayMidwife bit NOT NULL DEFAULT 0,
     DoctorIDPrimaryOB nvarchar(50) NULL,
     fatheralsoknownas nvarchar(255) NULL,
     FatherFirstName nvarchar(255) NULL,
@@ -1343,10 +1672,10 @@ CREATE TABLE Pregnancies (
     fathermiddlename nvarchar(255) NULL,
     FeedingPrefCode nvarchar(255) NULL,
     FirstBreastPumpDate datetime NULL,
-    FirstBreastPumpTime datetime NULL,
+    FirstBreastPumpTime varchar(11) NULL,
     FullTerms int NULL,
-    HistoryOfLostCustody nvarchar(255) NULL,
-    InterestedInVBAC nvarchar(255) NULL,
+    HistoryOfLostCustody bit NOT NULL DEFAULT 0,
+    InterestedInVBAC bit NOT NULL DEFAULT 0,
     InternalFeedingPrefCode nvarchar(255) NULL,
     LastMenstrualPeriodDate datetime NULL,
     LivingChildren int NULL,
@@ -1355,18 +1684,18 @@ CREATE TABLE Pregnancies (
     MotherID int NULL,
     MotherLastName nvarchar(255) NULL,
     MotherMiddleName nvarchar(255) NULL,
-    PlannedPlaceForAdoption nvarchar(255) NULL,
+    PlannedPlaceForAdoption bit NOT NULL DEFAULT 0,
     Pregnancies int NULL,
-    PregnancyNumHere nvarchar(255) NULL,
+    PregnancyNumHere bit NOT NULL DEFAULT 0,
     Prematures int NULL,
     PrenatalCare bit NOT NULL DEFAULT 0,
-    PrevPlacedForAdoption nvarchar(255) NULL,
+    PrevPlacedForAdoption bit NOT NULL DEFAULT 0,
     PriorCsection bit NOT NULL DEFAULT 0,
-    PriorHospitalizations nvarchar(255) NULL,
+    PriorHospitalizations bit NOT NULL DEFAULT 0,
     ReferredToNeonatolgistBy nvarchar(50) NULL,
-    ReleasedForReporting nvarchar(255) NULL,
+    ReleasedForReporting bit NOT NULL DEFAULT 0,
     TubalLigationDate datetime NULL,
-    VBACPriorAttempt nvarchar(255) NULL
+    VBACPriorAttempt bit NOT NULL DEFAULT 0
 )
 
 CREATE TABLE PregnancyComments (
@@ -1384,7 +1713,7 @@ CREATE TABLE PregnancyDeliveryStatistics (
     DoctorIDDelivering nvarchar(50) NULL,
     laborcompletetime datetime NULL,
     LaborOnsetDate datetime NULL,
-    LaborOnsetTime datetime NULL,
+    LaborOnsetTime varchar(11) NULL,
     MotherAge int NULL,
     PregnancyID int NULL,
     TriedVBAC bit NOT NULL DEFAULT 0,
@@ -1438,7 +1767,7 @@ CREATE TABLE ConsultComments (
     Comments nvarchar(max) NULL,
     ConsultType nvarchar(255) NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     Image nvarchar(255) NULL,
     PerformedBy nvarchar(50) NULL,
     UpdatedBy nvarchar(50) NULL,
@@ -1452,7 +1781,7 @@ CREATE TABLE GeneralComments (
     PatientID int NULL,
     CommentsByStaffID nvarchar(50) NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL
+    DataTime varchar(11) NULL
 )
 
 CREATE TABLE NoteCommentGroupDetails (
@@ -1473,9 +1802,10 @@ CREATE TABLE NoteCommentGroups (
 CREATE TABLE NoteLineCodes (
     NoteLineCodeid nvarchar(50) NOT NULL PRIMARY KEY,
     ClinicalDataRetrieved bit NOT NULL DEFAULT 0,
-    GeneralTaskDataRetrieved nvarchar(255) NULL,
+    GeneralTaskDataRetrieved bit NOT NULL DEFAULT 0,
+    HelpDescription nvarchar(max) NULL,
     NoteLineDescription nvarchar(max) NULL,
-    Sortseq float NULL
+    Sortseq int NULL
 )
 
 CREATE TABLE NoteMiscLines (
@@ -1530,7 +1860,7 @@ CREATE TABLE PatientNoteLineComments (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     CommentNumber nvarchar(255) NULL,
-    dischargecomment int NULL,
+    dischargecomment bit NOT NULL DEFAULT 0,
     PatientNoteComment nvarchar(max) NULL,
     PatientNoteID int NULL,
     PatientNoteLineID int NULL,
@@ -1563,7 +1893,7 @@ CREATE TABLE PatientNotes (
     CreatedForUserID nvarchar(50) NULL,
     CreationDate datetime NULL,
     CreationDateTime datetime NULL,
-    CreationTime datetime NULL,
+    CreationTime varchar(11) NULL,
     CurrAttendingFirstName nvarchar(255) NULL,
     CurrAttendingLastName nvarchar(255) NULL,
     DailyID int NULL,
@@ -1582,7 +1912,7 @@ CREATE TABLE PatientNotes (
     NoteDate datetime NULL,
     NoteDateTime datetime NULL,
     NoteStatus int NULL,
-    NoteTime datetime NULL,
+    NoteTime varchar(11) NULL,
     NoteType nvarchar(255) NULL,
     NoteTypeID nvarchar(50) NULL,
     PatientFirstName nvarchar(255) NULL,
@@ -1593,6 +1923,8 @@ CREATE TABLE PatientNotes (
     Revised bit NOT NULL DEFAULT 0,
     Revision int NULL,
     SignedByUserID nvarchar(50) NULL,
+    SignedDate datetime NULL,
+    SignedTime varchar(11) NULL,
     TransmitErrorMessage nvarchar(max) NULL,
     VoidOn datetime NULL,
     VoidReason nvarchar(255) NULL,
@@ -1605,7 +1937,7 @@ CREATE TABLE ProcedureComments (
     Comment nvarchar(max) NULL,
     CommentsByStaffID nvarchar(50) NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     InfantProcedureID int NULL
 )
 
@@ -1645,120 +1977,11 @@ CREATE TABLE PatientResources (
     OrgID nvarchar(50) NULL,
     FilePath nvarchar(255) NULL,
     PatientResourceRuleID int NULL,
-    ResourceDescription nvarchar(max) NULL
-)
-
-CREATE TABLE Reminders (
-    ReminderID int NOT NULL PRIMARY KEY,
-    AdmitID int NULL,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    Comments nvarchar(max) NULL,
-    CompletionDate datetime NULL,
-    CompletionTime datetime NULL,
-    DischargePlanningTask bit NOT NULL DEFAULT 0,
-    GeneratingRule nvarchar(255) NULL,
-    GeneratingRuleID int NULL,
-    NotNeeded bit NOT NULL DEFAULT 0,
-    RelTableName nvarchar(255) NULL,
-    ReminderText nvarchar(max) NULL,
-    ReminderTime datetime NULL,
-    RemindHoursBefore int NULL,
-    RemindStaffTypeID nvarchar(50) NULL,
-    RemindUserID nvarchar(50) NULL,
-    Targetdate datetime NULL,
-    TaskCodeID nvarchar(50) NULL,
-    TaskCodeQualifierID nvarchar(50) NULL,
-    TaskQualDesc nvarchar(max) NULL,
-    TriggerWarning bit NOT NULL DEFAULT 0,
-    UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL,
-    CompletedByID nvarchar(50) NULL
-)
-
-CREATE TABLE TaskReminderRuleParameters (
-    TaskReminderRuleParameterID nvarchar(50) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
-    EventNumber int NULL,
-    Operator nvarchar(255) NULL,
-    SortOrder int NULL,
-    TaskReminderRuleid int NULL,
-    Value1 nvarchar(255) NULL,
-    Value2 float NULL,
-    MyField nvarchar(100) NULL,
-    MyOperator nvarchar(20) NULL,
-    UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
-)
-
-CREATE TABLE TaskReminderRules (
-    TaskReminderRuleID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
-    ReminderTargetDays int NULL,
-    RuleDescription nvarchar(max) NULL,
-    TaskCodeID nvarchar(50) NULL,
-    TaskCodeQualifierID nvarchar(50) NULL,
-    TriggerEventCodeID1 nvarchar(255) NULL,
-    DisplayDescription nvarchar(200) NULL,
-    TriggerEventCodeID2 nvarchar(20) NULL,
-    TriggerEventCodeID3 nvarchar(20) NULL,
-    TriggerEventCodeID4 nvarchar(20) NULL,
-    TriggerEventCodeID5 nvarchar(20) NULL,
-    GenOnlyOneReminder bit NOT NULL DEFAULT 0,
-    ReminderTargetQualifier nvarchar(50) NULL,
-    RemindStaffTypeID nvarchar(20) NULL,
-    Active bit NOT NULL DEFAULT 1,
-    UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
-)
-
--- Checklist tasks
-
-CREATE TABLE TaskResults (
-    TaskResultID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    orgid nvarchar(50) NULL,
-    ChecklistUserID nvarchar(50) NULL,
-    CurrentScore float NULL,
-    TaskID int NULL,
-    TaskResultCodeID int NULL,
-    PatientID int NULL,
-    TaskResultDescription nvarchar(200) NULL,
-    CheckState nvarchar(10) NULL,
-    NodeScore float NULL,
-    ChecklistDate datetime NULL,
-    ChecklistTime nvarchar(8) NULL,
-    ChecklistComments nvarchar(max) NULL,
-    TreeDepth int NOT NULL DEFAULT 0,
-    SortOrder int NOT NULL DEFAULT 0,
-    Checkable bit NOT NULL DEFAULT 1,
-    AllowNA bit NOT NULL DEFAULT 1,
-    HasChildren bit NOT NULL DEFAULT 0,
-    ChildrenRadio bit NOT NULL DEFAULT 0,
-    IsMultiAction bit NOT NULL DEFAULT 0,
-    IsActionNode bit NOT NULL DEFAULT 0,
-    Editable bit NOT NULL DEFAULT 0,
-    CollapseIfNA bit NOT NULL DEFAULT 0,
-    IndOfChildren bit NOT NULL DEFAULT 0,
-    AllowChildrenToMove bit NOT NULL DEFAULT 0,
-    PrintWithParent bit NOT NULL DEFAULT 0,
-    UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
+    ResourceDescription nvarchar(max) NULL,
+    ResourceFilePath nvarchar(255) NULL
 )
 
 -- Event flowsheets
-CREATE TABLE EventFlowsheetCodes (
-    EventFlowsheetCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Active bit NOT NULL DEFAULT 1,
-    CodeDescription nvarchar(max) NULL,
-    EventType nvarchar(255) NULL,
-    AllowComments bit NOT NULL DEFAULT 0,
-    StoreComments nvarchar(100) NULL,
-    InactiveNotAllowed bit NOT NULL DEFAULT 0,
-    DeleteNotAllowed bit NOT NULL DEFAULT 0,
-    UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
-)
-
 CREATE TABLE EventFlowsheetReportRecords (
     EventFlowsheetReportRecordID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     OrgID nvarchar(50) NULL,
@@ -1773,7 +1996,7 @@ CREATE TABLE EventFlowsheets (
     EventType nvarchar(255) NULL,
     LinkedID nvarchar(50) NULL,
     StartDate datetime NULL,
-    StartTime datetime NULL
+    StartTime varchar(11) NULL
 )
 
 -- Nursing flowsheet: flowsheets, grid and tab definitions, vitals, IVs, intakes, outputs, O2 therapy, nursing codes, value ranges
@@ -1789,15 +2012,15 @@ CREATE TABLE CodeClassifiers (
     Active bit NOT NULL DEFAULT 1,
     Description nvarchar(max) NULL,
     ExtractNoForVON nvarchar(255) NULL,
-    Formulas nvarchar(255) NULL,
-    InfantAdmitResuscitations nvarchar(255) NULL,
-    Infants nvarchar(255) NULL,
-    MaternalComplications nvarchar(255) NULL,
-    MaternalMedications nvarchar(255) NULL,
-    MedicationCodes nvarchar(255) NULL,
-    medicationroutes nvarchar(255) NULL,
-    ProblemCodes nvarchar(255) NULL,
-    ProcedureCodes nvarchar(255) NULL,
+    Formulas bit NOT NULL DEFAULT 0,
+    InfantAdmitResuscitations bit NOT NULL DEFAULT 0,
+    Infants bit NOT NULL DEFAULT 0,
+    MaternalComplications bit NOT NULL DEFAULT 0,
+    MaternalMedications bit NOT NULL DEFAULT 0,
+    MedicationCodes bit NOT NULL DEFAULT 0,
+    medicationroutes bit NOT NULL DEFAULT 0,
+    ProblemCodes bit NOT NULL DEFAULT 0,
+    ProcedureCodes bit NOT NULL DEFAULT 0,
     SystemUse bit NOT NULL DEFAULT 0
 )
 
@@ -1962,7 +2185,7 @@ CREATE TABLE FluidNutrition (
     BreastMilkRoute nvarchar(255) NULL,
     BreastMilkStrength nvarchar(255) NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     FormulaDayVolume float NULL,
     FormulaFeedingVolume float NULL,
     FormulaFrequency nvarchar(255) NULL,
@@ -1978,7 +2201,7 @@ CREATE TABLE FluidTargets (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     MlPerHour float NULL,
     MlPerKgPerDay float NULL
 )
@@ -1992,61 +2215,6 @@ CREATE TABLE Formulas (
     SystemUse bit NOT NULL DEFAULT 0
 )
 
-CREATE TABLE GridColumnDefinitionsDRAFT (
-    GridColumnID int IDENTITY(1,1) NOT NULL,
-    SplitIndex int NOT NULL,
-    GridID int NOT NULL,
-    SplitID int NOT NULL,
-    GridTable varchar(50) NOT NULL,
-    DBTableName varchar(50) NULL,
-    DbColumnName varchar(50) NOT NULL,
-    Caption varchar(50) NOT NULL,
-    SortOrder int NOT NULL,
-    UserConfigurable bit DEFAULT 1 NOT NULL,
-    MinWidth int NOT NULL,
-    MaxWidth int NOT NULL,
-    Proportion int NOT NULL,
-    CopyForward bit DEFAULT 0 NOT NULL,
-    DefaultValue varchar(20) NULL,
-    CurrentlyActive bit DEFAULT 1 NOT NULL,
-    ActiveDateHistory varchar(2000) NULL,
-    SampleValue varchar(100) NULL,
-    PRIMARY KEY (GridColumnID)
-)
-
-CREATE TABLE GridColumnOrders (
-    ColumnOrderID int IDENTITY(1,1) NOT NULL,
-    OrderType int NULL,
-    ColOrder varchar(2000) NULL,
-    Modifier varchar(2000) NULL,
-    UpdatedBy varchar(15) NULL,
-    UpdatedOn datetime NULL,
-    GridTable varchar(50) NULL,
-    PRIMARY KEY (ColumnOrderID)
-)
-
-CREATE TABLE GridColumnOrdersDRAFT (
-    ColumnOrderID int IDENTITY(1,1) NOT NULL,
-    OrderType int NULL,
-    ColOrder varchar(2000) NULL,
-    Modifier varchar(2000) NULL,
-    UpdatedBy varchar(15) NULL,
-    UpdatedOn datetime NULL,
-    GridTable varchar(50) NULL,
-    PRIMARY KEY (ColumnOrderID)
-)
-
-CREATE TABLE GridSplitDefinitionsDRAFT (
-    SplitID int IDENTITY(1,1) NOT NULL,
-    Caption varchar(50) NOT NULL,
-    SortOrder int NOT NULL,
-    Fixed bit DEFAULT 0 NOT NULL,
-    GridID int NOT NULL,
-    GridTable varchar(50) NOT NULL,
-    ActiveDateHistory datetime NULL,
-    PRIMARY KEY (SplitID)
-)
-
 CREATE TABLE InfantLines (
     InfantLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     AdmitID int NULL,
@@ -2055,8 +2223,8 @@ CREATE TABLE InfantLines (
     DateStarted datetime NULL,
     DateStopped datetime NULL,
     linetypeid int NULL,
-    TimeStarted datetime NULL,
-    TimeStopped datetime NULL
+    TimeStarted varchar(11) NULL,
+    TimeStopped varchar(11) NULL
 )
 
 CREATE TABLE InfantO2TherapyRunDetails (
@@ -2068,7 +2236,7 @@ CREATE TABLE InfantO2TherapyRunDetails (
     AnteriorApicalRight nvarchar(255) NULL,
     AnteriorBasalLeft nvarchar(255) NULL,
     AnteriorBasalRight nvarchar(255) NULL,
-    ApneaTime datetime NULL,
+    ApneaTime float NULL,
     BagPresent nvarchar(255) NULL,
     ByBagMask nvarchar(255) NULL,
     CircuitChangeDate datetime NULL,
@@ -2077,7 +2245,7 @@ CREATE TABLE InfantO2TherapyRunDetails (
     CPAPNasalProngsLength nvarchar(255) NULL,
     DataDate datetime NULL,
     DataDateTime datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     DeliveryMode nvarchar(255) NULL,
     EDICatheter nvarchar(255) NULL,
     EdiCatheterLocation nvarchar(255) NULL,
@@ -2088,7 +2256,7 @@ CREATE TABLE InfantO2TherapyRunDetails (
     ETtubeRetaped bit NOT NULL DEFAULT 0,
     ETtubeRetapeReasonID nvarchar(50) NULL,
     EventFlowsheetID int NULL,
-    ExpiratoryTime datetime NULL,
+    ExpiratoryTime float NULL,
     FiO2Analyzed nvarchar(255) NULL,
     FiO2Calibration nvarchar(255) NULL,
     FiO2High nvarchar(255) NULL,
@@ -2101,7 +2269,7 @@ CREATE TABLE InfantO2TherapyRunDetails (
     Intubated bit NOT NULL DEFAULT 0,
     IntubatedReason nvarchar(255) NULL,
     IP nvarchar(255) NULL,
-    ITimePercent datetime NULL,
+    ITimePercent float NULL,
     JetBackupIERatio nvarchar(255) NULL,
     JetBackupItime datetime NULL,
     JetBackupPEEP nvarchar(255) NULL,
@@ -2186,12 +2354,20 @@ CREATE TABLE InfantO2TherapyRuns (
     PatientID int NULL,
     DeliveryMode nvarchar(255) NULL,
     EndDate datetime NULL,
-    EndTime datetime NULL,
-    NitricOxide nvarchar(255) NULL,
+    EndTime varchar(11) NULL,
+    InlineSuctionEver bit NOT NULL DEFAULT 0,
+    LongProngsEver bit NOT NULL DEFAULT 0,
+    MaxMAPEver float NULL,
+    MaxPeakPressureEver float NULL,
+    MaxPEEPEver float NULL,
+    MaxPercentEver float NULL,
+    MaxRateEver float NULL,
+    NitricOxide bit NOT NULL DEFAULT 0,
     PATIENTIDS nvarchar(255) NULL,
     RunComplete bit NOT NULL DEFAULT 0,
+    ShortProngsEver bit NOT NULL DEFAULT 0,
     StartDate datetime NULL,
-    StartTime datetime NULL
+    StartTime varchar(11) NULL
 )
 
 CREATE TABLE IVDetailsTemplate (
@@ -2219,26 +2395,26 @@ CREATE TABLE NrsABs (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     Activity nvarchar(255) NULL,
-    Color nvarchar(255) NULL,
+    Color bit NOT NULL DEFAULT 0,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     EntityDateTime datetime NULL,
     EntityID float NULL,
     EntryType nvarchar(255) NULL,
     EventFlowsheetID int NULL,
-    HR nvarchar(255) NULL,
+    HR bit NOT NULL DEFAULT 0,
     InternalActivity nvarchar(255) NULL,
     InternalObservation nvarchar(255) NULL,
     InternalRespPattern nvarchar(255) NULL,
-    LengthOfBrady nvarchar(255) NULL,
+    LengthOfBrady bit NOT NULL DEFAULT 0,
     LongComments nvarchar(max) NULL,
     MonitorAudit nvarchar(255) NULL,
-    Observation nvarchar(255) NULL,
-    RespPattern nvarchar(255) NULL,
+    Observation bit NOT NULL DEFAULT 0,
+    RespPattern bit NOT NULL DEFAULT 0,
     Revised bit NOT NULL DEFAULT 0,
     Revision int NULL,
-    SaO2 nvarchar(255) NULL,
-    Stimulation nvarchar(255) NULL,
+    SaO2 bit NOT NULL DEFAULT 0,
+    Stimulation bit NOT NULL DEFAULT 0,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
 )
@@ -2249,7 +2425,7 @@ CREATE TABLE NrsAssessCVResps (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     EntityDateTime datetime NULL,
     EntityID float NULL,
     EventFlowsheetID int NULL,
@@ -2273,7 +2449,7 @@ CREATE TABLE NrsAssessments (
     CopyForward bit NOT NULL DEFAULT 0,
     DataDate datetime NULL,
     DataDateTime datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     DeliveryMode nvarchar(255) NULL,
     DietID nvarchar(50) NULL,
     EntityDateTime datetime NULL,
@@ -2310,14 +2486,22 @@ CREATE TABLE NrsBloodGases (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
+    Base float NULL,
+    BaseValue float NULL,
     Bedside nvarchar(255) NULL,
+    CO2 float NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
+    HCO3 float NULL,
     O2 float NULL,
     Ph float NULL,
     Revised bit NOT NULL DEFAULT 0,
     Revision int NULL,
-    Type int NULL
+    Type int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    VerifiedBy nvarchar(50) NULL,
+    VerifiedOn datetime NULL
 )
 
 CREATE TABLE NrsEnvironments (
@@ -2326,7 +2510,7 @@ CREATE TABLE NrsEnvironments (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     EntityDateTime datetime NULL,
     EntityID float NULL,
     EventFlowsheetID int NULL,
@@ -2356,7 +2540,7 @@ CREATE TABLE NrsIntakes (
     CalciumMgPerDeciliter nvarchar(255) NULL,
     caloriesperounce float NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     Diet nvarchar(255) NULL,
     DietID nvarchar(50) NULL,
     EntityDateTime datetime NULL,
@@ -2392,7 +2576,7 @@ CREATE TABLE NrsIVEntries (
     ContinuedFromID nvarchar(50) NULL,
     DataDate datetime NULL,
     DataDateTime datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     EntityDateTime datetime NULL,
     EntityID float NULL,
     EventFlowsheetID int NULL,
@@ -2408,9 +2592,9 @@ CREATE TABLE NrsIVEntries (
     Site nvarchar(255) NULL,
     SiteCheck nvarchar(255) NULL,
     StartDate datetime NULL,
-    StartTime datetime NULL,
+    StartTime varchar(11) NULL,
     StopDate datetime NULL,
-    StopTime datetime NULL,
+    StopTime varchar(11) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
 )
@@ -2427,11 +2611,11 @@ CREATE TABLE NrsIVs (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
-    Albumin float NULL,
+    Albumin bit NOT NULL DEFAULT 0,
     BagHungBy nvarchar(50) NULL,
-    BloodProduct nvarchar(255) NULL,
+    BloodProduct bit NOT NULL DEFAULT 0,
     BloodUnitNumber nvarchar(255) NULL,
-    CalciumGluconate float NULL,
+    CalciumGluconate bit NOT NULL DEFAULT 0,
     CalciumGluconateUnit nvarchar(50) NULL,
     ComponentsDescription nvarchar(max) NULL,
     continuedfromid nvarchar(50) NULL,
@@ -2440,37 +2624,37 @@ CREATE TABLE NrsIVs (
     EntityDateTime datetime NULL,
     EntityID float NULL,
     EventFlowsheetID int NULL,
-    Heparin float NULL,
-    HyperalBagVolume float NULL,
-    HyperalDextrosePct float NULL,
-    HyperalHeparin float NULL,
-    HyperalProteinGrams float NULL,
+    Heparin bit NOT NULL DEFAULT 0,
+    HyperalBagVolume bit NOT NULL DEFAULT 0,
+    HyperalDextrosePct bit NOT NULL DEFAULT 0,
+    HyperalHeparin bit NOT NULL DEFAULT 0,
+    HyperalProteinGrams bit NOT NULL DEFAULT 0,
     InternalBloodProduct nvarchar(255) NULL,
     IVIDUserAssigned nvarchar(255) NULL,
-    KAcetate float NULL,
+    KAcetate bit NOT NULL DEFAULT 0,
     KAcetateUnit nvarchar(50) NULL,
-    KCL float NULL,
+    KCL bit NOT NULL DEFAULT 0,
     KCLUnit nvarchar(50) NULL,
-    LipidsID nvarchar(50) NULL,
+    LipidsID bit NOT NULL DEFAULT 0,
     LongComments nvarchar(max) NULL,
-    MedicationConcentration float NULL,
+    MedicationConcentration bit NOT NULL DEFAULT 0,
     MedicationConcentrationUOM nvarchar(50) NULL,
     MedicationGivenID int NULL,
     MedicationGivenIDs nvarchar(255) NULL,
     MonitorAudit nvarchar(255) NULL,
-    NaAcetate float NULL,
+    NaAcetate bit NOT NULL DEFAULT 0,
     NaAcetateUnit nvarchar(50) NULL,
-    NaCL float NULL,
+    NaCL bit NOT NULL DEFAULT 0,
     NaCLUnit nvarchar(50) NULL,
     NormalSaline nvarchar(255) NULL,
     ResetBloodBalance nvarchar(255) NULL,
     Revised bit NOT NULL DEFAULT 0,
     Revision int NULL,
-    SolutionDextrosePct float NULL,
+    SolutionDextrosePct bit NOT NULL DEFAULT 0,
     StartDate datetime NULL,
-    StartTime datetime NULL,
+    StartTime varchar(11) NULL,
     StopDate datetime NULL,
-    StopTime datetime NULL,
+    StopTime varchar(11) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
 )
@@ -2481,7 +2665,7 @@ CREATE TABLE NrsMonitors (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     EntityDateTime datetime NULL,
     EntityID float NULL,
     EventFlowsheetID int NULL,
@@ -2499,7 +2683,7 @@ CREATE TABLE NrsNursingCares (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     EntityDateTime datetime NULL,
     EntityID float NULL,
     EventFlowsheetID int NULL,
@@ -2518,7 +2702,7 @@ CREATE TABLE NrsOutputs (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     EntityDateTime datetime NULL,
     EntityID float NULL,
     EventFlowsheetID int NULL,
@@ -2541,7 +2725,7 @@ CREATE TABLE NrsParentCares (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     EntityDateTime datetime NULL,
     EntityID float NULL,
     EventFlowsheetID int NULL,
@@ -2571,7 +2755,7 @@ CREATE TABLE NrsVitals (
     ConchaTempBed float NULL,
     DataDate datetime NULL,
     DataDateTime datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     EntityDateTime datetime NULL,
     EntityID float NULL,
     EventFlowsheetID int NULL,
@@ -2599,57 +2783,6 @@ CREATE TABLE NrsVitals (
     UpdatedOn datetime NULL
 )
 
-CREATE TABLE NrsVitals1 (
-    NrsVitals1ID int NOT NULL PRIMARY KEY,
-    AdmitID int NULL,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    ArtCalib bit NOT NULL DEFAULT 0,
-    ArtDias int NULL,
-    ArtMean float NULL,
-    ArtSiteID nvarchar(50) NULL,
-    ArtSyst int NULL,
-    BPText nvarchar(max) NULL,
-    CuffDias int NULL,
-    CuffMean float NULL,
-    CuffSiteID nvarchar(50) NULL,
-    CuffSyst int NULL,
-    DataDate datetime NULL,
-    DataTime datetime NULL,
-    EntityDateTime datetime NULL,
-    EntityID float NULL,
-    EventFlowsheetID int NULL,
-    HeartRate float NULL,
-    InternalTempEnvID nvarchar(50) NULL,
-    LongComments nvarchar(max) NULL,
-    MonitorAudit nvarchar(255) NULL,
-    ObsID nvarchar(50) NULL,
-    PainScore float NULL,
-    Respirations float NULL,
-    Revised bit NOT NULL DEFAULT 0,
-    Revision int NULL,
-    SedationScore float NULL,
-    TempEnvID nvarchar(50) NULL,
-    TempISC float NULL,
-    TempOfEnv float NULL,
-    TempPTAxillary float NULL,
-    TempPTUnspecified float NULL,
-    UACCalib bit NOT NULL DEFAULT 0,
-    UACDias int NULL,
-    UACMean float NULL,
-    UACSyst int NULL,
-    UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL,
-    IDVerified bit NOT NULL DEFAULT 0,
-    SetTempISC float NULL,
-    ComfortText nvarchar(500) NULL,
-    InternalComfortText nvarchar(500) NULL,
-    TempCoolingSet float NULL,
-    TempPtEsophagus float NULL,
-    TempPtScalp float NULL,
-    TempPtRectal float NULL
-)
-
 CREATE TABLE NrsWounds (
     NrsWoundsID int NOT NULL PRIMARY KEY,
     AdmitID int NULL,
@@ -2670,137 +2803,12 @@ CREATE TABLE NrsWounds (
     UpdatedOn datetime NULL
 )
 
-CREATE TABLE NursingFlowsheetCodes (
-    NursingFlowsheetCodeID int NOT NULL PRIMARY KEY,
-    Active bit NOT NULL DEFAULT 1,
-    Code nvarchar(255) NULL,
-    CodeDescription nvarchar(max) NULL,
-    CodeType nvarchar(255) NULL,
-    DeleteNotAllowed bit NOT NULL DEFAULT 0,
-    Description nvarchar(max) NULL,
-    InactiveNotAllowed bit NOT NULL DEFAULT 0,
-    SortSequence int NULL,
-    WorkingSelectFlag bit NOT NULL DEFAULT 0
-)
-
-CREATE TABLE NursingFlowsheetCodeTypes (
-    NursingFlowsheetCodeTypeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    CodeType nvarchar(255) NULL,
-    TypeID nvarchar(50) NULL,
-    UserMaintainable nvarchar(255) NULL,
-    Description nvarchar(100) NULL
-)
-
-CREATE TABLE O2DeliveryModes (
-    O2DeliveryModeID varchar(20) NOT NULL,
-    Description varchar(100) NOT NULL,
-    Active bit NOT NULL DEFAULT 1,
-    SortSequence int NULL,
-    UpdatedBy varchar(15) NULL,
-    UpdatedOn datetime NULL,
-    IsVent bit NULL,
-    ActiveDateHistory varchar(2000) NULL,
-    IsCannula bit NOT NULL DEFAULT 0,
-    IsCPAP bit NOT NULL DEFAULT 0,
-    IsHood bit NOT NULL DEFAULT 0,
-    PRIMARY KEY (O2DeliveryModeID)
-)
-
-CREATE TABLE O2DeliveryModesDRAFT (
-    O2DeliveryModeID varchar(20) NOT NULL,
-    Description varchar(100) NOT NULL,
-    Active bit NOT NULL DEFAULT 1,
-    SortSequence int NULL,
-    UpdatedBy varchar(15) NULL,
-    UpdatedOn datetime NULL,
-    IsVent bit NULL,
-    ActiveDateHistory varchar(2000) NULL,
-    IsCannula bit NOT NULL DEFAULT 0,
-    IsCPAP bit NOT NULL DEFAULT 0,
-    IsHood bit NOT NULL DEFAULT 0,
-    PRIMARY KEY (O2DeliveryModeID)
-)
-
-CREATE TABLE O2Relationships (
-    DeliveryMode varchar(20) NOT NULL,
-    ColumnName varchar(200) NOT NULL,
-    SortOrder int NOT NULL,
-    CurrentlyActive bit DEFAULT 1 NOT NULL,
-    ActiveDateHistory varchar(2000) NULL,
-    PRIMARY KEY (DeliveryMode, ColumnName)
-)
-
-CREATE TABLE O2RelationshipsDRAFT (
-    DeliveryMode varchar(20) NOT NULL,
-    ColumnName varchar(200) NOT NULL,
-    SortOrder int NOT NULL,
-    CurrentlyActive bit DEFAULT 1 NOT NULL,
-    ActiveDateHistory varchar(2000) NULL,
-    PRIMARY KEY (DeliveryMode, ColumnName)
-)
-
 CREATE TABLE RTEntries (
     RTEntryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     DataDate datetime NULL,
-    DataTime datetime NULL,
-    Migrated nvarchar(255) NULL,
+    DataTime varchar(11) NULL,
+    Migrated bit NOT NULL DEFAULT 0,
     Revision int NULL
-)
-
-CREATE TABLE RTRelationships (
-    DeliveryMode varchar(20) NOT NULL,
-    ColumnName varchar(200) NOT NULL,
-    SortOrder int NOT NULL,
-    CurrentlyActive bit DEFAULT 1 NOT NULL,
-    ActiveDateHistory varchar(2000) NULL,
-    PRIMARY KEY (DeliveryMode, ColumnName)
-)
-
-CREATE TABLE RTRelationshipsDRAFT (
-    DeliveryMode varchar(20) NOT NULL,
-    ColumnName varchar(200) NOT NULL,
-    SortOrder int NOT NULL,
-    CurrentlyActive bit DEFAULT 1 NOT NULL,
-    ActiveDateHistory varchar(2000) NULL,
-    PRIMARY KEY (DeliveryMode, ColumnName)
-)
-
-CREATE TABLE TabDefinitions (
-    TabID int IDENTITY(1,1) NOT NULL,
-    Caption varchar(50) NOT NULL,
-    TabTooltipText varchar(500) NULL,
-    PrimaryTable varchar(50) NULL,
-    SecondaryTable varchar(50) NULL,
-    ShowMostRecentTime bit DEFAULT 1 NOT NULL,
-    SortOrder int NULL,
-    TabPrintCaption varchar(100) NULL,
-    IncludeOnPrint bit DEFAULT 1 NOT NULL,
-    UserDefined bit DEFAULT 0 NOT NULL,
-    SystemUse bit DEFAULT 0 NOT NULL,
-    CurrentlyActive bit DEFAULT 1 NOT NULL,
-    ActiveDateHistory varchar(2000) NULL,
-    LastMovedToProductionBy varchar(15) NULL,
-    LastMovedToProductionOn datetime NULL,
-    PRIMARY KEY (TabID)
-)
-
-CREATE TABLE TabDefinitionsDRAFT (
-    TabID int IDENTITY(1,1) NOT NULL,
-    Caption varchar(50) NOT NULL,
-    TabTooltipText varchar(500) NULL,
-    PrimaryTable varchar(50) NULL,
-    SecondaryTable varchar(50) NULL,
-    ShowMostRecentTime bit DEFAULT 1 NOT NULL,
-    SortOrder int NULL,
-    TabPrintCaption varchar(100) NULL,
-    IncludeOnPrint bit DEFAULT 1 NOT NULL,
-    UserDefined bit DEFAULT 0 NOT NULL,
-    SystemUse bit DEFAULT 0 NOT NULL,
-    CurrentlyActive bit DEFAULT 1 NOT NULL,
-    ActiveDateHistory varchar(2000) NULL,
-    LastMovedToProductionBy varchar(15) NULL,
-    LastMovedToProductionOn datetime NULL,
-    PRIMARY KEY (TabID)
 )
 
 CREATE TABLE Transfusions (
@@ -2808,39 +2816,9 @@ CREATE TABLE Transfusions (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
-    BloodProduct nvarchar(255) NULL,
+    BloodProduct bit NOT NULL DEFAULT 0,
     DataDate datetime NULL,
-    DataTime datetime NULL
-)
-
-CREATE TABLE ValueRanges (
-    ValueRangeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
-    AbsoluteLowerLimit float NULL,
-    RangeColumnName nvarchar(255) NULL,
-    RangeTableName nvarchar(255) NULL,
-    WarningLowerLimit float NULL,
-    WarningUpperLimit float NULL,
-    CriticalLowerLimit float NULL,
-    CriticalUpperLimit float NULL,
-    UpdatedBy nvarchar(15) NULL,
-    UpdatedOn datetime NULL,
-    AbsoluteUpperLimit float NULL
-)
-
-CREATE TABLE ValueRangesDRAFT (
-    OrgID varchar(9) NOT NULL,
-    RangeTableName varchar(100) NOT NULL,
-    RangeColumnName varchar(100) NOT NULL,
-    WarningLowerLimit float NULL,
-    WarningUpperLimit float NULL,
-    CriticalLowerLimit float NULL,
-    CriticalUpperLimit float NULL,
-    UpdatedBy varchar(15) NULL,
-    UpdatedOn datetime NULL,
-    AbsoluteLowerLimit float NULL,
-    AbsoluteUpperLimit float NULL,
-    PRIMARY KEY (OrgID, RangeTableName, RangeColumnName)
+    DataTime varchar(11) NULL
 )
 
 CREATE TABLE Vitals (
@@ -2851,7 +2829,7 @@ CREATE TABLE Vitals (
     BPdiast float NULL,
     BPsyst float NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     HeadCirc float NULL,
     HeartRate float NULL,
     Length float NULL,
@@ -2877,7 +2855,7 @@ CREATE TABLE DataExtractDataPoints (
     AltAbbreviation nvarchar(255) NULL,
     DataExtractID int NULL,
     DataPointCodeID nvarchar(50) NULL,
-    SortSeq float NULL
+    SortSeq int NULL
 )
 
 CREATE TABLE DataExtractRuleParameters (
@@ -2910,16 +2888,21 @@ CREATE TABLE DataPointCodes (
 
 CREATE TABLE DataPointTranslations (
     DataPointTranslationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
+    Category nvarchar(255) NULL,
     CategoryID nvarchar(50) NULL,
+    Code nvarchar(255) NULL,
     DataPointCodeID nvarchar(50) NULL,
-    NursingFlowsheetCodeID int NULL
+    GridColumn nvarchar(255) NULL,
+    NursingFlowsheetCodeID int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 -- Audit trail and logs
 CREATE TABLE AuditPatientDataEvents (
-    AuditPatientDataEventID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AuditID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     AuditDate datetime NULL,
-    AuditID int NULL,
     AuditNNMUser nvarchar(255) NULL,
     AuditType nvarchar(255) NULL,
     AuditWorkstation nvarchar(50) NULL,
@@ -2929,35 +2912,40 @@ CREATE TABLE AuditPatientDataEvents (
 )
 
 CREATE TABLE AuditPatientDataEvents_Hash (
-    AuditPatientDataEvents_HashID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Hash nvarchar(255) NULL
+    RowID varbinary(20) NOT NULL PRIMARY KEY,
+    Hash varbinary(20) NULL
 )
 
 CREATE TABLE AuditTrail (
     MyKey int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PatientID int NULL,
-    ListChanges nvarchar(255) NULL,
+    ListChanges nvarchar(max) NULL,
     ParentTableKey nvarchar(255) NULL,
     ParentTableName nvarchar(255) NULL,
-    TableKey nvarchar(255) NULL,
-    TableKeyLiterals nvarchar(255) NULL,
+    TableKey varchar(150) NULL,
+    TableKeyLiterals varchar(450) NULL,
     TableName nvarchar(255) NULL,
     UpdateDateTime datetime NULL,
     UpdateType nvarchar(255) NULL,
-    UpdateUser datetime NULL,
+    UpdateUser nvarchar(50) NULL,
     Workstation nvarchar(50) NULL
 )
 
 CREATE TABLE AuditTrail_Hash (
-    AuditTrail_HashID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Hash nvarchar(255) NULL,
-    RowID int NULL
+    RowID varbinary(20) NOT NULL PRIMARY KEY,
+    Hash varbinary(20) NULL
 )
 
 CREATE TABLE AuditTrailReportRecords (
     AuditTrailReportRecordID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     MyKey int NULL,
     ReportUserID nvarchar(50) NULL
+)
+
+CREATE TABLE DistReportingCriticalErrorLog (
+    DistReportingCriticalErrorLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ErrorDateTime datetime NULL,
+    ErrorMsg nvarchar(max) NULL
 )
 
 CREATE TABLE PatientAccessLog (
@@ -2986,16 +2974,47 @@ CREATE TABLE UpgradeFailure (
     err varchar(2000) NULL
 )
 
-CREATE TABLE DistReportingCriticalErrorLog (
-    DistReportingCriticalErrorLogID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    ErrorDateTime datetime NULL,
-    ErrorMsg nvarchar(max) NULL
-)
-
 -- Interfaces: ADT, birth, lab and monitor data, outbound documents and billing
 CREATE TABLE ADTData (
     ADTDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmissionDate datetime NULL,
+    AdmissionTime varchar(11) NULL,
+    AssignedLocation nvarchar(255) NULL,
+    AssignedLocation1 nvarchar(255) NULL,
+    AssignedLocation2 nvarchar(255) NULL,
+    AssignedRoom nvarchar(255) NULL,
+    BandNumber nvarchar(255) NULL,
+    BirthDate datetime NULL,
+    BirthOrder int NULL,
+    BirthTime varchar(11) NULL,
+    FirstName nvarchar(255) NULL,
+    HospitalID nvarchar(50) NULL,
+    LastName nvarchar(255) NULL,
+    MedRecID nvarchar(50) NULL,
+    MessageControlID nvarchar(50) NULL,
+    MiddleName nvarchar(255) NULL,
+    MotherAddress nvarchar(255) NULL,
+    MotherAddress2 nvarchar(255) NULL,
+    MotherBirthDate datetime NULL,
+    MotherCity nvarchar(255) NULL,
+    MotherCountry nvarchar(255) NULL,
+    MotherFirstName nvarchar(255) NULL,
+    MotherHospitalID nvarchar(50) NULL,
+    MotherLastName nvarchar(255) NULL,
+    MotherMiddleName nvarchar(255) NULL,
+    MotherMRN nvarchar(255) NULL,
+    MotherPhone nvarchar(255) NULL,
+    MotherSSN nvarchar(255) NULL,
+    MotherState nvarchar(255) NULL,
+    MotherZip nvarchar(255) NULL,
+    MsgDate datetime NULL,
+    MsgTime varchar(11) NULL,
+    MultipleBirth nvarchar(255) NULL,
+    PriorLocation nvarchar(255) NULL,
+    PriorRoom nvarchar(255) NULL,
     Reviewed nvarchar(255) NULL,
+    SecondaryID nvarchar(50) NULL,
+    Sex nvarchar(255) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
 )
@@ -3019,16 +3038,42 @@ CREATE TABLE AuxInterfaceLog (
 )
 
 CREATE TABLE BirthData (
-    BirthDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+    BirthDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AbnormalFlags nvarchar(255) NULL,
+    Comments nvarchar(max) NULL,
+    DateTimeReceived datetime NULL,
+    HospCode nvarchar(255) NULL,
+    HospitalID nvarchar(50) NULL,
+    MedRecID nvarchar(50) NULL,
+    MessageControlID nvarchar(50) NULL,
+    ReferenceRange nvarchar(255) NULL,
+    ResultStatus nvarchar(255) NULL,
+    Reviewed nvarchar(255) NULL,
+    SentDate datetime NULL,
+    SentTime varchar(11) NULL,
+    Units nvarchar(255) NULL,
+    Value nvarchar(255) NULL
 )
 
 CREATE TABLE BirthDataSupplemental (
-    BirthDataSupplementalID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+    BirthDataSupplementalID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Comments nvarchar(max) NULL,
+    DateTimeReceived datetime NULL,
+    MedRecID nvarchar(50) NULL,
+    MessageControlID nvarchar(50) NULL,
+    PhysicianName nvarchar(255) NULL,
+    ReportReleaseDate datetime NULL
 )
 
 CREATE TABLE DailyInterfaceData (
     DailyInterfaceDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    ObservationDateTime datetime NULL
+    DateTimeReceived datetime NULL,
+    HospitalID nvarchar(50) NULL,
+    MedRecID nvarchar(50) NULL,
+    MessageControlID nvarchar(50) NULL,
+    NDField nvarchar(255) NULL,
+    ObservationDateTime datetime NULL,
+    Result nvarchar(255) NULL
 )
 
 CREATE TABLE DocumentASCII (
@@ -3067,7 +3112,7 @@ CREATE TABLE DocumentsHeader (
     DischargeAttendingUserID nvarchar(50) NULL,
     DocumentDate datetime NULL,
     DocumentID int NULL,
-    DocumentTime datetime NULL,
+    DocumentTime varchar(11) NULL,
     InterfaceDocumentID int NULL,
     InterfaceStatus int NULL,
     PatientAdmissionID int NULL,
@@ -3184,11 +3229,15 @@ CREATE TABLE InterfaceOutboundBillingDiagnosis (
 CREATE TABLE InterfaceOutboundDocumentLines (
     InterfaceOutboundDocumentLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     DocumentID int NULL,
-    OutboundDocumentLineID int NULL
+    LineText nvarchar(max) NULL,
+    OutboundDocumentLineID int NULL,
+    Revision int NULL,
+    SortOrder int NULL
 )
 
 CREATE TABLE InterfaceOutboundDocuments (
     InterfaceOutboundDocumentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    PatientID int NULL,
     DepartmentID nvarchar(50) NULL,
     DictationDateTime datetime NULL,
     DocumentCompletionStatus nvarchar(255) NULL,
@@ -3197,6 +3246,7 @@ CREATE TABLE InterfaceOutboundDocuments (
     DocumentType nvarchar(255) NULL,
     InterfaceStatus int NULL,
     LastTransmittedByUserName nvarchar(50) NULL,
+    LastTransmittedByUserNameDateTime datetime NULL,
     LastTransmittedDateTime datetime NULL,
     MessageControlID nvarchar(50) NULL,
     Recipient nvarchar(255) NULL,
@@ -3223,8 +3273,12 @@ CREATE TABLE InterfaceStandardFields (
 
 CREATE TABLE InterfaceStatus (
     InterfaceStatuID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ActiveConnections int NULL,
     HL7Interface nvarchar(255) NULL,
-    NeedsReset bit NOT NULL DEFAULT 0
+    LastUpdateDateTime datetime NULL,
+    MessagesProcessed int NULL,
+    NeedsReset bit NOT NULL DEFAULT 0,
+    StartTime datetime NULL
 )
 
 CREATE TABLE LabCodePanelDetail (
@@ -3240,11 +3294,13 @@ CREATE TABLE LabData (
     AbnormalFlags nvarchar(255) NULL,
     Comments nvarchar(max) NULL,
     DateTimeReceived datetime NULL,
+    HospitalID nvarchar(50) NULL,
     LabDate datetime NULL,
     LabDescr nvarchar(255) NULL,
     LabTable nvarchar(255) NULL,
-    LabTime datetime NULL,
+    LabTime varchar(11) NULL,
     LabType nvarchar(255) NULL,
+    MedRecID nvarchar(50) NULL,
     MessageControlID nvarchar(50) NULL,
     PerformingLabMnemonic nvarchar(255) NULL,
     ReferenceRange nvarchar(255) NULL,
@@ -3261,7 +3317,7 @@ CREATE TABLE LabDataComplete (
     LabDataCompleteID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PatientID int NULL,
     LabDate datetime NULL,
-    LabTime datetime NULL,
+    LabTime varchar(11) NULL,
     SessionNum nvarchar(255) NULL,
     SpecType nvarchar(255) NULL
 )
@@ -3269,8 +3325,14 @@ CREATE TABLE LabDataComplete (
 CREATE TABLE LabDataSupplemental (
     LabDataSupplementalID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     PatientID int NULL,
+    Comments nvarchar(max) NULL,
+    MessageControlID nvarchar(50) NULL,
+    PhysicianName nvarchar(255) NULL,
+    ReportReleaseDate datetime NULL,
     Reviewed nvarchar(255) NULL,
     SessionNum nvarchar(255) NULL,
+    SpecimenCollectDate datetime NULL,
+    SpecimenSource nvarchar(255) NULL,
     SuppID int NULL,
     TestingLabAddress1 nvarchar(255) NULL,
     TestingLabAddress2 nvarchar(255) NULL,
@@ -3298,7 +3360,15 @@ CREATE TABLE LabPanels (
 
 CREATE TABLE MonitorData (
     MonitorDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    ObservationDateTime datetime NULL
+    DateTimeReceived datetime NULL,
+    HospitalID nvarchar(50) NULL,
+    MedRecID nvarchar(50) NULL,
+    MessageControlID nvarchar(50) NULL,
+    ObservationDateTime datetime NULL,
+    ObservationIdentifier nvarchar(255) NULL,
+    OurFieldName nvarchar(255) NULL,
+    OurTableName nvarchar(255) NULL,
+    Result nvarchar(255) NULL
 )
 
 CREATE TABLE tblEnicqInfant (
@@ -3404,32 +3474,10 @@ CREATE TABLE Patients (
     PregnancyID int NULL
 )
 
--- Lists the code reads as views (List...): kept as plain tables with the columns the code reads
+-- Other lists the code reads (List...): views over the patient tables in the product, kept here as plain tables with the columns the code reads (the views at the end cover the main ones)
 CREATE TABLE ListAllLabs (
     ListAllLabID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     LabName nvarchar(255) NULL
-)
-
-CREATE TABLE ListBloodGasesActive (
-    ListBloodGasesActiveID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    AdmitID int NULL,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    Base float NULL,
-    BaseValue float NULL,
-    CO2 float NULL,
-    DataDate datetime NULL,
-    DataTime datetime NULL,
-    HCO3 float NULL,
-    O2 float NULL,
-    Ph float NULL,
-    Revised bit NOT NULL DEFAULT 0,
-    Revision int NULL,
-    Type int NULL,
-    UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL,
-    VerifiedBy nvarchar(50) NULL,
-    VerifiedOn datetime NULL
 )
 
 CREATE TABLE ListDocuments (
@@ -3451,51 +3499,9 @@ CREATE TABLE ListDocuments (
     SignedByUserID nvarchar(50) NULL
 )
 
-CREATE TABLE ListFirstInfantHospitalStay (
-    ListFirstInfantHospitalStayID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    FirstInfantAdmitDateTime datetime NULL
-)
-
 CREATE TABLE ListInfantDataForADT (
     ListInfantDataForADTID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     InfantMRN nvarchar(255) NULL
-)
-
-CREATE TABLE ListInfantDepartmentStays (
-    ListInfantDepartmentStayID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    AdmitID int NULL,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    AdmitDate datetime NULL,
-    AdmitTime datetime NULL,
-    DateEnded datetime NULL,
-    DateStarted datetime NULL,
-    DepartmentID nvarchar(50) NULL,
-    DeptName nvarchar(255) NULL,
-    FirstName nvarchar(255) NULL,
-    LastName nvarchar(255) NULL,
-    OurService nvarchar(255) NULL,
-    TimeEnded datetime NULL,
-    TimeStarted datetime NULL
-)
-
-CREATE TABLE ListInfantDischargeDetail (
-    ListInfantDischargeDetailID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL
-)
-
-CREATE TABLE ListInfantHospitalStays (
-    ListInfantHospitalStayID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    AdmitID int NULL,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    AdmitDate datetime NULL,
-    AdmitDateTime datetime NULL,
-    AdmitTime datetime NULL,
-    DischargeDate datetime NULL,
-    DischargeTime datetime NULL
 )
 
 CREATE TABLE ListInfantMedicationsOrdered (
@@ -3527,96 +3533,6 @@ CREATE TABLE ListInfantMotherBirth (
     OutOfTotalBirths int NULL
 )
 
-CREATE TABLE ListInfantProblems (
-    ListInfantProblemID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    AdmitID int NULL,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    BillingPriority nvarchar(255) NULL,
-    DateIdentified datetime NULL,
-    DateResolved datetime NULL,
-    Description nvarchar(max) NULL,
-    DiagnosisStatuscodeID nvarchar(50) NULL,
-    ProblemCodeID nvarchar(50) NULL,
-    TimeIdentified datetime NULL,
-    TimeResolved datetime NULL
-)
-
-CREATE TABLE ListInfantProcedures (
-    ListInfantProcedureID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    AdmitID int NULL,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    DateEnded datetime NULL,
-    DateStarted datetime NULL,
-    Description nvarchar(max) NULL,
-    InfantProcedureID int NULL,
-    InternalProcVerifyMethodID int NULL,
-    ProcedureCodeID nvarchar(50) NULL,
-    ProcedureOrder nvarchar(255) NULL,
-    ProcedureType nvarchar(255) NULL,
-    ProcVerifiedByStaffID nvarchar(50) NULL,
-    TimeEnded datetime NULL,
-    TimeStarted datetime NULL
-)
-
-CREATE TABLE ListInfantProceduresWorking (
-    ListInfantProceduresWorkingID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    AdmitID int NULL,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    DateStarted datetime NULL,
-    TimeStarted datetime NULL
-)
-
-CREATE TABLE ListInfantReferrals (
-    ListInfantReferralID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    AdmitID int NULL,
-    orgid nvarchar(50) NULL,
-    PatientID int NULL,
-    ApptDate datetime NULL,
-    ApptTime datetime NULL,
-    DoctorID nvarchar(50) NULL,
-    DoctorName nvarchar(255) NULL,
-    InfantReferralID int NULL,
-    LongTermProviderID nvarchar(50) NULL,
-    LongTermProviderName nvarchar(255) NULL,
-    ReferralOrder nvarchar(255) NULL,
-    ReminderIDFullfilled int NULL
-)
-
-CREATE TABLE ListInfantsIncludingDeleted (
-    ListInfantsIncludingDeletedID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
-    patientid int NULL,
-    FirstName nvarchar(255) NULL,
-    LastName nvarchar(255) NULL,
-    MedicalRecordNumber nvarchar(50) NULL,
-    MiddleName nvarchar(255) NULL
-)
-
-CREATE TABLE ListIntakes (
-    ListIntakeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    Amount float NULL,
-    BreastMinutes float NULL,
-    CaloriesPerOunce float NULL,
-    DataDate datetime NULL,
-    DataTime datetime NULL,
-    Description nvarchar(max) NULL,
-    DietID nvarchar(50) NULL,
-    DonorMilkPercent float NULL,
-    FatGramsPerDeciliter float NULL,
-    FormulaName nvarchar(255) NULL,
-    FormulaPercent float NULL,
-    MethodID nvarchar(50) NULL,
-    MotherMilkPercent int NULL,
-    ProteinGramsPerDeciliter float NULL,
-    Revised bit NOT NULL DEFAULT 0,
-    Type int NULL
-)
-
 CREATE TABLE ListLastHeadCircForDate (
     ListLastHeadCircForDateID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     OrgID nvarchar(50) NULL,
@@ -3633,29 +3549,9 @@ CREATE TABLE ListLastWeightForDate (
     Weight float NULL
 )
 
-CREATE TABLE ListLongTermProviders (
-    ListLongTermProviderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Active bit NOT NULL DEFAULT 1,
-    LongTermProviderID nvarchar(50) NULL,
-    Name nvarchar(255) NULL
-)
-
 CREATE TABLE ListMedicalStaffWithAuthorities (
     ListMedicalStaffWithAuthorityID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     MedicalStaffID nvarchar(50) NULL
-)
-
-CREATE TABLE ListMedicalStaffWithSpecialties (
-    ListMedicalStaffWithSpecialtyID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Active bit NOT NULL DEFAULT 1,
-    FirstName nvarchar(255) NULL,
-    LastName nvarchar(255) NULL,
-    MedicalStaffID nvarchar(50) NULL,
-    MiddleName nvarchar(255) NULL,
-    Name nvarchar(255) NULL,
-    SpecialtyID nvarchar(50) NULL,
-    StaffCategory nvarchar(255) NULL,
-    StaffTypeID nvarchar(50) NULL
 )
 
 CREATE TABLE ListNrsInfantMedications (
@@ -3666,8 +3562,8 @@ CREATE TABLE ListNrsInfantMedications (
     DateStarted datetime NULL,
     MedicationGivenID int NULL,
     OrderedDate datetime NULL,
-    OrderedTime datetime NULL,
-    TimeStarted datetime NULL
+    OrderedTime varchar(11) NULL,
+    TimeStarted varchar(11) NULL
 )
 
 CREATE TABLE ListNrsIVMedications (
@@ -3693,58 +3589,6 @@ CREATE TABLE ListOutboundDocuments (
     Revision int NULL
 )
 
-CREATE TABLE ListPatientNoteLineComments (
-    ListPatientNoteLineCommentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    orgid nvarchar(50) NULL,
-    PatientID int NULL,
-    NoteLineCodeID nvarchar(50) NULL,
-    PatientNoteID int NULL,
-    PlanFlag bit NOT NULL DEFAULT 0,
-    PlanSectionCommentNumber nvarchar(255) NULL
-)
-
-CREATE TABLE ListPatientNoteLines (
-    ListPatientNoteLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    PatientNoteID int NULL,
-    ProblemNumber int NULL
-)
-
-CREATE TABLE ListPatientNotes (
-    ListPatientNoteID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    AdmitID int NULL,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    CreatedFor nvarchar(255) NULL,
-    NoteDate datetime NULL,
-    NoteTime datetime NULL,
-    NoteTypeDescription nvarchar(max) NULL,
-    Revised bit NOT NULL DEFAULT 0,
-    SignedDate datetime NULL,
-    SignedTime datetime NULL
-)
-
-CREATE TABLE ListReminders (
-    ListReminderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    AdmitID int NULL,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    CompletionDate datetime NULL,
-    CompletionDateTime datetime NULL,
-    DischargePlanningTask bit NOT NULL DEFAULT 0,
-    NotNeeded bit NOT NULL DEFAULT 0,
-    ReminderID int NULL,
-    ReminderText nvarchar(max) NULL,
-    ReminderTime datetime NULL,
-    RemindStaffTypeID nvarchar(50) NULL,
-    RemindUserID nvarchar(50) NULL,
-    TargetDate datetime NULL,
-    TargetDateTime datetime NULL,
-    TaskCodeID nvarchar(50) NULL,
-    TaskCodeQualifierID nvarchar(50) NULL
-)
-
 -- Clinical entries: physical exam, consults, blood draws, labs, cultures, procedures, diagnoses, medications, allergies, immunizations, images, exams
 CREATE TABLE ABs (
     ABID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
@@ -3752,7 +3596,7 @@ CREATE TABLE ABs (
     orgid nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    datatime datetime NULL,
+    datatime varchar(11) NULL,
     SignificantEvents float NULL
 )
 
@@ -3762,7 +3606,7 @@ CREATE TABLE Bili (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     Direct float NULL,
     PhotoTherapyAtAllToday nvarchar(255) NULL,
     RiskID nvarchar(50) NULL,
@@ -3777,7 +3621,7 @@ CREATE TABLE BloodCulture (
     PatientID int NULL,
     BloodTaken float NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     LabText nvarchar(max) NULL,
     Result nvarchar(255) NULL,
     ResultSummary nvarchar(max) NULL,
@@ -3798,7 +3642,7 @@ CREATE TABLE BloodDraw (
     BloodTaken float NULL,
     Comments nvarchar(max) NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     DrawReasonID nvarchar(50) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
@@ -3813,7 +3657,7 @@ CREATE TABLE CBC (
     base float NULL,
     Bedside nvarchar(255) NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     eosino float NULL,
     lymphs float NULL,
     meta float NULL,
@@ -3827,7 +3671,7 @@ CREATE TABLE CTScans (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     ExamType nvarchar(255) NULL,
     LeftResult nvarchar(255) NULL,
     NextExamIn int NULL,
@@ -3842,7 +3686,7 @@ CREATE TABLE DrugScreen (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     ResultSummary nvarchar(max) NULL,
     Source nvarchar(255) NULL
 )
@@ -3859,7 +3703,7 @@ CREATE TABLE EyeExam (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     LDetailsAbnormal nvarchar(255) NULL,
     LDetailsNormal nvarchar(255) NULL,
     LeftStage nvarchar(255) NULL,
@@ -3879,7 +3723,7 @@ CREATE TABLE FamilyHealthHistory (
     FHHRelativeListID int NULL,
     FHHStatusListID int NULL,
     ProblemOnset datetime NULL,
-    ProblemResolved datetime NULL
+    ProblemResolved bit NOT NULL DEFAULT 0
 )
 
 CREATE TABLE HeadUltrasound (
@@ -3888,7 +3732,7 @@ CREATE TABLE HeadUltrasound (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     LeftHydrocephalus bit NOT NULL DEFAULT 0,
     LeftResult nvarchar(255) NULL,
     LeftSidePVLCaudothalamic bit NOT NULL DEFAULT 0,
@@ -3913,7 +3757,7 @@ CREATE TABLE HearingTest (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     NextExamIn int NULL,
     NextExamUOM nvarchar(255) NULL
 )
@@ -3923,7 +3767,7 @@ CREATE TABLE Images (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     Description nvarchar(max) NULL,
     FileName nvarchar(255) NULL,
     UpdatedBy nvarchar(50) NULL,
@@ -3937,7 +3781,7 @@ CREATE TABLE Immunizations2 (
     Amount float NULL,
     CVXCode nvarchar(255) NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     ImmunizationCodeID nvarchar(50) NULL,
     LotNumber nvarchar(255) NULL,
     ManufacturerCode nvarchar(255) NULL,
@@ -3966,7 +3810,7 @@ CREATE TABLE InfantBloodScreens (
     ScreenAtOtherHospitalID nvarchar(50) NULL,
     ScreenAtOurHospitalOutsideNICU bit NOT NULL DEFAULT 0,
     SpecimanDate datetime NULL,
-    SpecimanTime datetime NULL
+    SpecimanTime varchar(11) NULL
 )
 
 CREATE TABLE InfantMedications (
@@ -3982,9 +3826,9 @@ CREATE TABLE InfantMedications (
     MedicationFrequencyID nvarchar(50) NULL,
     MedicationRouteID nvarchar(50) NULL,
     OrderedDate datetime NULL,
-    OrderedTime datetime NULL,
+    OrderedTime varchar(11) NULL,
     PlannedDays int NULL,
-    TimeStarted datetime NULL,
+    TimeStarted varchar(11) NULL,
     UnitOfMeasureID nvarchar(50) NULL
 )
 
@@ -4000,8 +3844,8 @@ CREATE TABLE InfantProblems (
     ProblemCodeID nvarchar(50) NULL,
     StageOrGrade int NULL,
     Status nvarchar(255) NULL,
-    TimeIdentified datetime NULL,
-    TimeResolved datetime NULL,
+    TimeIdentified varchar(11) NULL,
+    TimeResolved varchar(11) NULL,
     YesNoField1 nvarchar(255) NULL,
     YesNoField2 nvarchar(255) NULL,
     YesNoField3 nvarchar(255) NULL
@@ -4029,8 +3873,8 @@ CREATE TABLE InfantProcedures (
     ProcVerifyMethodID int NULL,
     ReasonForDiagnosisCodeID int NULL,
     ReminderIDFullfilled int NULL,
-    TimeEnded datetime NULL,
-    TimeStarted datetime NULL,
+    TimeEnded varchar(11) NULL,
+    TimeStarted varchar(11) NULL,
     YesNoField1 nvarchar(255) NULL,
     YesNoField2 nvarchar(255) NULL,
     YesNoField3 nvarchar(255) NULL
@@ -4043,14 +3887,14 @@ CREATE TABLE InformationEvents (
     PatientID int NULL,
     AmendmentText nvarchar(max) NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     EventDetail nvarchar(255) NULL,
     EventID nvarchar(50) NULL,
     RequestedBy nvarchar(50) NULL,
     Status nvarchar(255) NULL,
     StatusDeterminedBy nvarchar(50) NULL,
     StatusDeterminedDate datetime NULL,
-    StatusDeterminedTime datetime NULL,
+    StatusDeterminedTime varchar(11) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
 )
@@ -4061,9 +3905,9 @@ CREATE TABLE LFTs (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     Date datetime NULL,
-    Time datetime NULL
+    Time varchar(11) NULL
 )
 
 CREATE TABLE MedicationAllergies (
@@ -4083,7 +3927,7 @@ CREATE TABLE MedLevel (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     ValueSummary nvarchar(max) NULL
 )
 
@@ -4102,7 +3946,7 @@ CREATE TABLE NasalCulture (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     LabText nvarchar(max) NULL,
     Result nvarchar(255) NULL,
     ResultSummary nvarchar(max) NULL
@@ -4120,7 +3964,7 @@ CREATE TABLE NeoProfile (
     PatientID int NULL,
     Bedside nvarchar(255) NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     Glucose float NULL,
     InternalGlucoseMethodID nvarchar(50) NULL,
     Na float NULL
@@ -4131,7 +3975,7 @@ CREATE TABLE NewBallard (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL
+    DataTime varchar(11) NULL
 )
 
 CREATE TABLE NNMTemplateTest (
@@ -4140,7 +3984,7 @@ CREATE TABLE NNMTemplateTest (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     NextExamIn int NULL,
     NextExamUOM nvarchar(255) NULL
 )
@@ -4156,7 +4000,7 @@ CREATE TABLE PhysicalExam (
     Comments nvarchar(max) NULL,
     Cry nvarchar(255) NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     Ears nvarchar(255) NULL,
     Extremities nvarchar(255) NULL,
     Eyes nvarchar(255) NULL,
@@ -4184,7 +4028,7 @@ CREATE TABLE SpecialExam (
     PatientID int NULL,
     Comments nvarchar(max) NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     LabName nvarchar(255) NULL,
     Normal bit NOT NULL DEFAULT 0,
     Positive bit NOT NULL DEFAULT 0,
@@ -4197,7 +4041,7 @@ CREATE TABLE SpinalFluidCulture (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     LabText nvarchar(max) NULL,
     Result nvarchar(255) NULL
 )
@@ -4214,7 +4058,7 @@ CREATE TABLE TrachealAspirateCulture (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     LabText nvarchar(max) NULL,
     Result nvarchar(255) NULL,
     ResultSummary nvarchar(max) NULL
@@ -4232,7 +4076,7 @@ CREATE TABLE Urinalysis (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL
+    DataTime varchar(11) NULL
 )
 
 CREATE TABLE UrineCulture (
@@ -4241,7 +4085,7 @@ CREATE TABLE UrineCulture (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime datetime NULL,
+    DataTime varchar(11) NULL,
     LabText nvarchar(max) NULL,
     Method nvarchar(255) NULL,
     Result nvarchar(255) NULL,
@@ -4437,7 +4281,14 @@ CREATE TABLE GroupFields (
 )
 
 CREATE TABLE HeadCircChart (
-    HeadCircChartID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+    Gender nvarchar(1) NOT NULL,
+    Week int NOT NULL,
+    Percent10 float NULL,
+    Percent50 float NULL,
+    Percent90 float NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    PRIMARY KEY (Gender, Week)
 )
 
 CREATE TABLE ImmunizationCodes (
@@ -4478,7 +4329,14 @@ CREATE TABLE Languages (
 )
 
 CREATE TABLE LengthChart (
-    LengthChartID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+    Gender nvarchar(1) NOT NULL,
+    Week int NOT NULL,
+    Percent10 float NULL,
+    Percent50 float NULL,
+    Percent90 float NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    PRIMARY KEY (Gender, Week)
 )
 
 CREATE TABLE Lipids (
@@ -4625,16 +4483,12 @@ CREATE TABLE MedicationIntervals (
     MedicationIntervalCode nvarchar(100) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     Description nvarchar(100) NULL,
-    manytime datetime NULL,
-    onetime datetime NULL,
+    manytime bit NOT NULL DEFAULT 0,
+    onetime bit NOT NULL DEFAULT 0,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
 )
 
--- Nursing flowsheet (issue 16): the set-up tables FlowsheetBuilder.PopulateNewSetupTables fills (tabs, grids, splits,
--- columns, column orders, column descriptions, value ranges, O2 delivery modes and their O2/RT fields, draft and
--- production) and the Vitals 1 data table, with the columns FlowsheetBuilder gives them.
-GO
 CREATE TABLE MedicationRoutes (
     MedicationRouteID nvarchar(50) NOT NULL PRIMARY KEY,
     Description nvarchar(max) NULL,
@@ -4714,7 +4568,7 @@ CREATE TABLE ProcedureCodes (
     ProcedureCodeID nvarchar(50) NOT NULL PRIMARY KEY,
     CPTCode nvarchar(255) NULL,
     Description nvarchar(max) NULL,
-    EventFlowsheetPrint nvarchar(255) NULL,
+    EventFlowsheetPrint bit NOT NULL DEFAULT 0,
     GeneralProcedureID nvarchar(50) NULL,
     ICD9Code nvarchar(255) NULL,
     InfantTreatment bit NOT NULL DEFAULT 0,
@@ -4807,17 +4661,6 @@ CREATE TABLE SupportServices (
     UpdatedOn datetime NULL
 )
 
-CREATE TABLE EventFlowsheetCodesDRAFT (
-    EventType nvarchar(20) NOT NULL PRIMARY KEY,
-    CodeDescription nvarchar(100) NULL,
-    AllowComments bit NOT NULL DEFAULT 0,
-    StoreComments nvarchar(100) NULL,
-    InactiveNotAllowed bit NOT NULL DEFAULT 0,
-    DeleteNotAllowed bit NOT NULL DEFAULT 0,
-    Active bit NOT NULL DEFAULT 1,
-    UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
-)
 CREATE TABLE ToxScreenCodes (
     ToxScreenCodeID nvarchar(50) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
@@ -4834,14 +4677,6 @@ CREATE TABLE UserReports (
     UpdatedOn datetime NULL
 )
 
-INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('ReminderGenerationEnabled', '1', 0)
-INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowRemiderDateChange', '0', 0)
-INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('RequireMRN', '1', 0)
-INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('requireBandNumber', '0', 0)
-INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('RequireEDC', '0', 0)
-INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('BandNumberLabel', 'Band Number', 0)
-INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('QuickAdmitFields', 'InfantGender;InfantFirstName;InfantLastName;DOB;InfantBirthWeight;GA;InfantMRN;UltimateDeliveryMethod;MotherFirstName;MotherLastName;AmDT;DeptID;AdmitDocID;AdmitWeight;AdmitWorkingWeight;Pedia;InfantReferredByAdmit', 0)
-INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('QuickAdmitFieldsDraft', 'InfantGender;InfantFirstName;InfantLastName;DOB;InfantBirthWeight;GA;InfantMRN;UltimateDeliveryMethod;MotherFirstName;MotherLastName;AmDT;DeptID;AdmitDocID;AdmitWeight;AdmitWorkingWeight;Pedia;InfantReferredByAdmit', 0)
 CREATE TABLE UserReportsJobCategories (
     UserReportsJobCategoryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     StaffTypeID nvarchar(50) NULL,
@@ -4861,136 +4696,123 @@ CREATE TABLE XMedicalStaffSpecialty (
     SpecialtyID nvarchar(50) NULL
 )
 
+CREATE TABLE WeightChart (
+    Gender nvarchar(1) NOT NULL,
+    Week int NOT NULL,
+    Percent10 float NULL,
+    Percent50 float NULL,
+    Percent90 float NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    PRIMARY KEY (Gender, Week)
+)
+
 GO
 
--- Columns the code reads or writes on tables of the sections above (for the grid, tab and column description tables,
+-- Columns the code reads or writes on tables defined further up (for the grid, tab and column description tables,
 -- the columns of the code's own CREATE TABLE statements in FlowsheetBuilder)
+ALTER TABLE EventLog ADD EventID nvarchar(50) NULL, Workstation nvarchar(50) NULL
 GO
--- The staff's full names the reports and flowsheets read
+ALTER TABLE Hospitals ADD AddressLine1 nvarchar(255) NULL, AddressLine2 nvarchar(255) NULL, City nvarchar(255) NULL, ContactName nvarchar(255) NULL, CountyCode nvarchar(255) NULL, DirectionsTo nvarchar(255) NULL, Fax nvarchar(255) NULL, LDContact nvarchar(255) NULL, LDDeptPhone nvarchar(255) NULL, NeonatologyContact nvarchar(255) NULL, NICUDeptPhone nvarchar(255) NULL, NursuryContact nvarchar(255) NULL, NursuryDeptPhone nvarchar(255) NULL, OurGroup bit NULL, PerinatologyContact nvarchar(255) NULL, PerinatologyDeptPhone nvarchar(255) NULL, Phone nvarchar(255) NULL, PostPartumContact nvarchar(255) NULL, PostPartumDeptPhone nvarchar(255) NULL, RegionServed nvarchar(255) NULL, StateCode nvarchar(255) NULL, StateHospitalCode nvarchar(255) NULL, UpdatedBy nvarchar(50) NULL, UpdatedOn datetime NULL, WebSite nvarchar(255) NULL, Zip4 nvarchar(255) NULL, Zip5 nvarchar(255) NULL
 GO
--- Garvefen database schema, SQL Server dialect (plainest working form), with the seed a first start needs.
--- Create a database from it on the SQL Server stand-in:
---   mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe --data DIR --init Garvefen 002_Garvefen/src/Database/Schema.sql
--- Tables come first for startup and login (NNMInterop, Logins, NNMConfig, LoadCache, FeatureLocks); each later
--- job adds the tables it uses.
-
+ALTER TABLE InterfaceMaps ADD MessageType nvarchar(255) NULL
 GO
-
--- Flowsheet grid definitions and column descriptions that LoadCache reads (empty here; the flowsheet jobs fill them).
-
+ALTER TABLE NoteComments ADD AutoLoadIntoNote bit NULL, CommentTypeDefault bit NULL, DischargeComment bit NULL, Mykey int NULL, SortSeq int NULL, TypicallyPlanComment bit NULL
 GO
-
--- Seed
-
--- Administrator with the Administrator role. Salt and PasswordHash stay empty until NNMEncryption.GeneratePasswordHash
--- (not in the repository yet) can make them: the hash of Salt + password, as Logins.ValidPassword checks it.
+ALTER TABLE NrsVitals1 ADD ArtCalib bit NULL, ArtDias int NULL, ArtMean float NULL, ArtSiteID nvarchar(50) NULL, ArtSyst int NULL, CuffDias int NULL, CuffMean float NULL, CuffSiteID nvarchar(50) NULL, CuffSyst int NULL, ObsID nvarchar(50) NULL, UACCalib bit NULL, UACDias int NULL, UACMean float NULL, UACSyst int NULL
 GO
-
--- Every privilege of NNMPrivilegeCollection at full access for the Administrator role
+ALTER TABLE NursingFlowsheetCodes ADD DeleteNotAllowed bit NULL, InactiveNotAllowed bit NULL, WorkingSelectFlag bit NULL
 GO
-
--- Settings the program reads (NNMConfig.DBValue / NNMConfigItem)
+ALTER TABLE NursingFlowsheetCodeTypes ADD CodeType nvarchar(255) NULL
 GO
-
--- Clinical data menu (as NNMUpdate.PopulateClinicalDataMenuItems writes it)
+ALTER TABLE Reminders ADD TaskQualDesc nvarchar(max) NULL
 GO
-
--- Checklist tool (general tasks), reminders and their rules, event flowsheet types (issue 18).
-
+ALTER TABLE Settings ADD UpdatedBy nvarchar(50) NULL, UpdatedOn datetime NULL
+GO
+ALTER TABLE TaskCodes ADD AssociatedFlowsheetField nvarchar(255) NULL
+GO
+ALTER TABLE TaskCodesForSystem ADD RelatedForm nvarchar(255) NULL, TriggerWarning bit NULL
+GO
+ALTER TABLE TaskReminderRuleParameters ADD Operator nvarchar(255) NULL
+GO
+ALTER TABLE TaskResultCodes ADD IsActionNode bit NULL, UpdatedBy nvarchar(50) NULL, UpdatedOn datetime NULL
+GO
+-- The staff's full names the reports and flowsheets read (as FlowsheetBuilder adds them)
+ALTER TABLE MedicalStaff ADD FullNameLastFirstMiddle AS (((([lastname]+', ')+[firstname])+' ')+isnull([middlename],''))
+GO
+ALTER TABLE MedicalStaff ADD FullNameFirstMiddleLast AS (replace(((([firstname]+' ')+isnull([middlename],''))+' ')+[lastname],'  ',' '))
 GO
 
--- Garvefen database schema, SQL Server dialect (plainest working form), with the seed a first start needs.
--- Create a database from it on the SQL Server stand-in:
---   mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe --data DIR --init Garvefen 002_Garvefen/src/Database/Schema.sql
--- Tables come first for startup and login (NNMInterop, Logins, NNMConfig, LoadCache, FeatureLocks); each later
--- job adds the tables it uses.
-
+-- Lists the code reads as views (List...): the view over the tables they list, with the columns the code reads
+CREATE VIEW ListInfantHospitalStays AS
+SELECT a.OrgID, a.PatientID, a.AdmitID, a.AdmitDate, a.AdmitTime, a.AdmitDate + a.AdmitTime AS AdmitDateTime, d.DischargeDate, d.DischargeTime
+FROM InfantAdmits a LEFT JOIN InfantDischarges d ON d.OrgID = a.OrgID AND d.PatientID = a.PatientID AND d.AdmitID = a.AdmitID
 GO
-
--- Flowsheet grid definitions and column descriptions that LoadCache reads (empty here; the flowsheet jobs fill them).
-
+CREATE VIEW ListFirstInfantHospitalStay AS
+SELECT OrgID, PatientID, MIN(AdmitDate + AdmitTime) AS FirstInfantAdmitDateTime FROM InfantAdmits GROUP BY OrgID, PatientID
 GO
-
--- Seed
-
--- Administrator with the Administrator role. Salt and PasswordHash stay empty until NNMEncryption.GeneratePasswordHash
--- (not in the repository yet) can make them: the hash of Salt + password, as Logins.ValidPassword checks it.
+CREATE VIEW ListInfantDischargeDetail AS
+SELECT d.* FROM InfantDischarges d
 GO
-
--- Every privilege of NNMPrivilegeCollection at full access for the Administrator role
+CREATE VIEW ListInfantsIncludingDeleted AS
+SELECT i.* FROM Infants i
 GO
-
--- Settings the program reads (NNMConfig.DBValue / NNMConfigItem)
+CREATE VIEW ListLongTermProviders AS
+SELECT l.* FROM LongTermProviders l
 GO
-
--- Clinical data menu (as NNMUpdate.PopulateClinicalDataMenuItems writes it)
+CREATE VIEW ListMedicalStaffWithSpecialties AS
+SELECT ms.*, x.SpecialtyID, s.Name, si.StaffTypeID
+FROM MedicalStaff ms LEFT JOIN XMedicalStaffSpecialty x ON x.MedicalStaffID = ms.MedicalStaffID
+     LEFT JOIN Specialties s ON s.SpecialtyID = x.SpecialtyID
+     LEFT JOIN SecurityInfo si ON si.MedStaffID = ms.MedicalStaffID
 GO
-
--- Garvefen database schema, SQL Server dialect (plainest working form), with the seed a first start needs.
--- Create a database from it on the SQL Server stand-in:
---   mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe --data DIR --init Garvefen 002_Garvefen/src/Database/Schema.sql
--- Tables come first for startup and login (NNMInterop, Logins, NNMConfig, LoadCache, FeatureLocks); each later
--- job adds the tables it uses.
-
+CREATE VIEW ListInfantDepartmentStays AS
+SELECT s.*, d.DeptName, d.OurService, a.AdmitDate, a.AdmitTime, i.FirstName, i.LastName, dis.DischargeDate
+FROM InfantDepartmentStays s LEFT JOIN Departments d ON d.OrgID = s.OrgID AND d.DepartmentID = s.DepartmentID
+     LEFT JOIN InfantAdmits a ON a.AdmitID = s.AdmitID
+     LEFT JOIN Infants i ON i.OrgID = s.OrgID AND i.PatientID = s.PatientID
+     LEFT JOIN InfantDischarges dis ON dis.AdmitID = s.AdmitID
 GO
-
--- Flowsheet grid definitions and column descriptions that LoadCache reads (empty here; the flowsheet jobs fill them).
-
+CREATE VIEW ListPatientNotes AS
+SELECT n.*, t.NoteTypeDescription, cf.FullNameLastFirstMiddle AS CreatedFor
+FROM PatientNotes n LEFT JOIN NoteTypes t ON t.NoteTypeID = n.NoteTypeID
+     LEFT JOIN MedicalStaff cf ON cf.MedicalStaffID = n.CreatedForUserID
 GO
-
--- HL7 interface: settings, a hospital's maps and map lines, translate tables (HL7ADO, Hospital, HL7Receiver)
-
--- Seed
-
--- Administrator with the Administrator role. Salt and PasswordHash stay empty until NNMEncryption.GeneratePasswordHash
--- (not in the repository yet) can make them: the hash of Salt + password, as Logins.ValidPassword checks it.
+CREATE VIEW ListPatientNoteLines AS
+SELECT l.*, c.NoteLineDescription
+FROM PatientNoteLines l LEFT JOIN NoteLineCodes c ON c.NoteLineCodeID = l.NoteLineCodeID
 GO
-
--- Every privilege of NNMPrivilegeCollection at full access for the Administrator role
+CREATE VIEW ListPatientNoteLineComments AS
+SELECT c.*, l.NoteLineCodeID, l.PatientID
+FROM PatientNoteLineComments c LEFT JOIN PatientNoteLines l ON l.PatientNoteLineID = c.PatientNoteLineID
 GO
-
--- Settings the program reads (NNMConfig.DBValue / NNMConfigItem)
+CREATE VIEW ListReminders AS
+SELECT r.*, r.TargetDate + r.ReminderTime AS TargetDateTime, r.CompletionDate + r.CompletionTime AS CompletionDateTime
+FROM Reminders r
 GO
-
--- Clinical data menu (as NNMUpdate.PopulateClinicalDataMenuItems writes it)
+CREATE VIEW ListInfantProblems AS
+SELECT p.*, c.Description
+FROM InfantProblems p LEFT JOIN ProblemCodes c ON c.ProblemCodeID = p.ProblemCodeID
 GO
-
--- ======================================================================================================
--- Clinical tables (issues 5, 7, 16, 18), derived from the model classes, the code-list definitions
--- (clsListBase) and the SQL the code sends. Key columns: identity where the code leaves the ID to the
--- database, a plain int key where it sets the ID itself (CommitEntryWithManualID, SetManualIDCol).
--- ======================================================================================================
-
--- Patients and admissions: infants, admissions, discharges, department stays and locations, mothers, pregnancies, births
-
--- Notes: patient notes and lines, note templates, outline topics (NoteLineCodes), comments, comment groups, text comment templates
-
--- Reminders, their generation rules and patient education resources
-
--- Checklist tasks
-
--- Event flowsheets
-
--- Nursing flowsheet: flowsheets, grid and tab definitions, vitals, IVs, intakes, outputs, O2 therapy, nursing codes, value ranges
-
--- Data extracts
-
--- Audit trail and logs
-
--- Interfaces: ADT, birth, lab and monitor data, outbound documents and billing
-
--- NeoData and dashboard
-
--- Lists the code reads as views (List...): kept as plain tables with the columns the code reads
-
--- Clinical entries: physical exam, consults, blood draws, labs, cultures, procedures, diagnoses, medications, allergies, immunizations, images, exams
-
--- Code lists (frmNNMListCfg, the code-list editors and the clinical screens' pick lists)
-
+CREATE VIEW ListInfantProcedures AS
+SELECT p.*, c.Description, c.ProcedureType
+FROM InfantProcedures p LEFT JOIN ProcedureCodes c ON c.ProcedureCodeID = p.ProcedureCodeID
 GO
-
--- Columns the code reads or writes on tables of the sections above (for the grid, tab and column description tables,
--- the columns of the code's own CREATE TABLE statements in FlowsheetBuilder)
+CREATE VIEW ListInfantProceduresWorking AS
+SELECT p.*, c.Description, c.ProcedureType
+FROM InfantProcedures p LEFT JOIN ProcedureCodes c ON c.ProcedureCodeID = p.ProcedureCodeID
 GO
--- The staff's full names the reports and flowsheets read
+CREATE VIEW ListIntakes AS
+SELECT i.*, f.FormulaName, f.MotherMilkPercent, f.DonorMilkPercent, f.FormulaPercent, m.Description, m.Type
+FROM NrsIntakes i LEFT JOIN Formulas f ON f.FormulaID = i.DietID
+     LEFT JOIN FeedingMethods m ON m.FeedingMethodID = i.MethodID
+GO
+CREATE VIEW ListInfantReferrals AS
+SELECT r.*, ms.FullNameLastFirstMiddle AS DoctorName, l.Name AS LongTermProviderName, ss.Name AS SupportServiceName
+FROM InfantReferrals r LEFT JOIN MedicalStaff ms ON ms.MedicalStaffID = r.DoctorID
+     LEFT JOIN LongTermProviders l ON l.LongTermProviderID = r.LongTermProviderID
+     LEFT JOIN SupportServices ss ON ss.SupportServiceID = l.SupportServiceID
+GO
+CREATE VIEW ListBloodGasesActive AS
+SELECT g.* FROM NrsBloodGases g WHERE g.Revised = 0
 GO
