@@ -540,7 +540,7 @@ INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowGlobalTem
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowGlobalTextCommentTemplates', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowInsertAppendForPhysicalExams', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('allownotecopy', '0', 0)
-INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowOneLogin', '', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowOneLogin', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowPersonalNoteLineComments', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowPersonalPhysicalExamComments', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowPersonalProcedureComments', '0', 0)
@@ -1007,6 +1007,8 @@ CREATE TABLE EventFlowsheetCodesDRAFT (
     UpdatedOn datetime NULL
 )
 
+INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('frmEventFlowsheetsSetup', 'Event Flowsheet Setup', 0, 0)
+INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('frmNMMQuickAdmitSetup', 'Quick Admission Setup', 0, 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('ReminderGenerationEnabled', '1', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowRemiderDateChange', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('RequireMRN', '1', 0)
@@ -1563,7 +1565,7 @@ CREATE TABLE Infants (
     MedicalRecordNumber nvarchar(50) NULL,
     MiddleName nvarchar(255) NULL,
     MotherID int NULL,
-    nationalityid int NULL,
+    nationalityid nvarchar(50) NULL,
     NoAllergies bit NOT NULL DEFAULT 0,
     NoMeds bit NOT NULL DEFAULT 0,
     NoProblems bit NOT NULL DEFAULT 0,
@@ -4340,7 +4342,7 @@ CREATE TABLE LengthChart (
 )
 
 CREATE TABLE Lipids (
-    LipidID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    LipidsID nvarchar(20) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     Description nvarchar(max) NULL
 )
@@ -4490,10 +4492,10 @@ CREATE TABLE MedicationIntervals (
 )
 
 CREATE TABLE MedicationRoutes (
-    MedicationRouteID nvarchar(50) NOT NULL PRIMARY KEY,
+    MedicationRouteID nvarchar(50) NULL,
     Description nvarchar(max) NULL,
     MedicationRoute nvarchar(255) NULL,
-    MedicationRouteCode nvarchar(255) NULL
+    MedicationRouteCode nvarchar(255) NOT NULL PRIMARY KEY
 )
 
 CREATE TABLE MedicationUnitofMeasure (
@@ -4815,4 +4817,8 @@ FROM InfantReferrals r LEFT JOIN MedicalStaff ms ON ms.MedicalStaffID = r.Doctor
 GO
 CREATE VIEW ListBloodGasesActive AS
 SELECT g.* FROM NrsBloodGases g WHERE g.Revised = 0
+GO
+
+-- Clinical jobs (issue 7): columns the admission, discharge and note code reads on tables defined further up
+ALTER TABLE DischargeInformation ADD PatientID int NULL
 GO
