@@ -7,6 +7,8 @@ PROJECTS=(
   stubs/SqlServer/SqlServer.vbproj
   002_Garvefen/src/Garvefen.vbproj
   001_InterfaceManager/src/InterfaceManager.vbproj
+  002_Garvefen/NNM/NNM.vbproj
+  002_Garvefen/SQLProcessor/SQLProcessor.vbproj
   tests/Tests.vbproj
 )
 for p in "${PROJECTS[@]}"; do
