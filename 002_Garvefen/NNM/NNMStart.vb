@@ -62,9 +62,12 @@ Module NNMStart
         workstationConfig("DatabaseConfigFilePath") = IO.Path.GetFullPath(databaseConfigFilePath)
     End Sub
 
-    ''' <summary>Patient Central for the infant, opened over the main window as the host opened it.</summary>
+    ''' <summary>
+    ''' Patient Central for the infant, opened over the main window as the host opened it: from its patient entry
+    ''' screen (frmInitialEntry.Load_Patient_Info, one of the routines NNMInfant lets create an infant).
+    ''' </summary>
     Private Sub OpenPatientCentral(ByVal patientID As Integer)
-        Call New clsFormWrapper().SetInfant(patientID, "NNMStart.OpenPatientCentral")
+        Call New clsFormWrapper().SetInfant(patientID, "frmInitialEntry.Load_Patient_Info")
         Call New wrapFrmPatientCentralScreen().ShowFrm(Now)
     End Sub
 End Module

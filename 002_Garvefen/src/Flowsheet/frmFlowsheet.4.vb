@@ -66,7 +66,7 @@ Partial Public Class frmFlowsheet
                     ' A grid whose split count no longer matches what the definition gives for the
                     ' current start time is rebuilt; a grid with exactly one split is never
                     ' rebuilt here. ShowRevisions is carried over to the replacement.
-                    If uiGrid.Splits.Count <> 1 AndAlso uiGrid.Splits.Count <> gridDef(Me.FlowsheetStartDateTime).Count Then
+                    If uiGrid.Splits.Count <> 1 AndAlso uiGrid.Splits.Count <> gridDef.SplitsForGridRendering(Me.FlowsheetStartDateTime).Count Then
 
                         Dim tmp As Boolean = uiGrid.ShowRevisions
                         gridDef.Grid = Nothing
