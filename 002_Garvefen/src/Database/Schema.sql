@@ -316,20 +316,23 @@ INSERT INTO UserRoleDefinitions (RoleID, Name) VALUES (1, 'Administrator')
 INSERT INTO MedicalStaff (MedicalStaffID, StaffCategory, LastName, FirstName, Active) VALUES ('admin', 'D', 'Administrator', 'System', 1)
 INSERT INTO SecurityInfo (MedStaffID, PrimaryOrgID, ActiveFlag, NumberFailedLogins, LockedOut, NormalRoleID, Salt, PasswordHash) VALUES ('admin', 'GARV', 1, 0, 0, 1, 'xI17k5m52/RpDGkd0NUYPA==', 'wQSpP/dUtMsgOyo7xfp7U5OVV1ZsKpohaDMy58zaPYs=')
 
--- The flowsheet grids that LoadCache links as parent and child (FlowsheetGridDefinitions.SetupParentChildGridRelationships),
--- live and draft, so that a first start can load its caches; their splits and columns are set up in the grid designer.
+-- The flowsheet grids that LoadCache links as parent and child (FlowsheetGridDefinitions.SetupParentChildGridRelationships)
+-- and Patient Central's notes grid, live and draft, so that a first start loads its caches and opens Patient Central;
+-- their splits and columns are set up in the grid designer.
 INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 1, 'NrsIntakes', 'NrsIntakes', 'Intakes')
 INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 2, 'IntakeTotals', 'IntakeTotals', 'Intake Totals')
 INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 3, 'NrsIVs', 'NrsIVs', 'IVs')
 INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 4, 'NrsIVEntries', 'NrsIVEntries', 'IV Entries')
 INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 5, 'NrsNursingCares', 'NrsNursingCares', 'Nursing Cares')
 INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 6, 'NrsWounds', 'NrsWounds', 'Wounds')
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (2, 1, 'PatientNotes', 'PatientNotes', 'Notes')
 INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 1, 'NrsIntakes', 'NrsIntakes', 'Intakes')
 INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 2, 'IntakeTotals', 'IntakeTotals', 'Intake Totals')
 INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 3, 'NrsIVs', 'NrsIVs', 'IVs')
 INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 4, 'NrsIVEntries', 'NrsIVEntries', 'IV Entries')
 INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 5, 'NrsNursingCares', 'NrsNursingCares', 'Nursing Cares')
 INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 6, 'NrsWounds', 'NrsWounds', 'Wounds')
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (2, 1, 'PatientNotes', 'PatientNotes', 'Notes')
 GO
 
 -- Every privilege of NNMPrivilegeCollection at full access for the Administrator role
@@ -547,6 +550,7 @@ GO
 
 -- Settings the program reads (NNMConfig.DBValue / NNMConfigItem)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AgeDisplay', '0', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowCorrectionsToSignedNotes', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowCopyToNewOnPhysicalExam', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowGlobalNoteLineComments', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowGlobalPhysicalExamComments', '0', 0)
@@ -2970,7 +2974,8 @@ CREATE TABLE PatientAccessLog (
     orgid nvarchar(50) NULL,
     PatientID int NULL,
     AccessDate datetime NULL,
-    AccessUserID nvarchar(50) NULL
+    AccessUserID nvarchar(50) NULL,
+    LastAccessTimeForDate datetime NULL
 )
 
 CREATE TABLE SecureFileTransferLog (
