@@ -8,6 +8,14 @@ Imports Garvefen.NNM
 ''' </summary>
 Public Class StartTests
 
+    ''' <summary>The administrator's password made Start#1, stored as the program stores a new password.</summary>
+    Private Shared Sub SetAdminPassword()
+        Dim salt As String = NNMEncryption.GenerateSalt()
+        ICLADO.ExecNonQuery("UPDATE SecurityInfo SET Salt = " & GenericADO.SQLStr(salt) & ", PasswordHash = " &
+                            GenericADO.SQLStr(NNMEncryption.GeneratePasswordHash(salt & "Start#1")) &
+                            ", NumberFailedLogins = 0, LockedOut = 0 WHERE MedStaffID = 'admin'", True, "")
+    End Sub
+
     <Fact>
     Public Sub LoginFormStaysOpenOnAWrongPasswordAndClosesOnTheRightOne()
         Dim interop As New NNMInterop()
@@ -15,10 +23,7 @@ Public Class StartTests
         Assert.True(interop.CreateDbConnection("127.0.0.1," & Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"),
                                                Environment.GetEnvironmentVariable("SQLSTANDIN_DATABASE"), "garvefenuser", "x"))
         NNMConfig.ClearCachedConfiguration()
-        Dim salt As String = NNMEncryption.GenerateSalt()
-        Assert.True(ICLADO.ExecNonQuery("UPDATE SecurityInfo SET Salt = " & GenericADO.SQLStr(salt) & ", PasswordHash = " &
-                                        GenericADO.SQLStr(NNMEncryption.GeneratePasswordHash(salt & "Start#1")) &
-                                        ", NumberFailedLogins = 0, LockedOut = 0 WHERE MedStaffID = 'admin'", True, ""))
+        SetAdminPassword()
 
         Using login As New NNMStart.frmNNMLogin(interop), closer As New Timer With {.Interval = 200}
             ' The refusal's message box is closed as it comes up.
@@ -41,5 +46,55 @@ Public Class StartTests
             Assert.Equal(DialogResult.OK, login.DialogResult)
         End Using
         Assert.Equal("admin", NNMGlobals.CurrentUser.MedicalStaffID)
+    End Sub
+
+    ''' <summary>
+    ''' The SQL Processor's Main, as its start runs it, from a folder whose workstation config names the stand-in's
+    ''' database: a timer logs in, runs a SELECT typed into the processor and reads the rows it shows.
+    ''' </summary>
+    <Fact>
+    Public Sub SQLProcessorLogsInAndShowsTheRowsOfASelect()
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+        IO.Directory.CreateDirectory(folder)
+        IO.File.WriteAllLines(IO.Path.Combine(folder, "db.cfg"),
+                              {NNMEncryption.VB6Rijndael.strEncrypt("127.0.0.1," & Environment.GetEnvironmentVariable("SQLSTANDIN_PORT")),
+                               NNMEncryption.VB6Rijndael.strEncrypt(Environment.GetEnvironmentVariable("SQLSTANDIN_DATABASE")),
+                               NNMEncryption.VB6Rijndael.strEncrypt("x")})
+        Dim workstationConfig As New NNMWorkstationConfigFile With {.FilePath = folder}
+        workstationConfig("DatabaseConfigFilePath") = IO.Path.Combine(folder, "db.cfg")
+
+        Dim rows As DataTable = Nothing
+        Dim ticks As Integer = 0
+        Dim oldFolder As String = Environment.CurrentDirectory
+        Using driver As New Timer With {.Interval = 300}
+            AddHandler driver.Tick, Sub()
+                                        ticks += 1
+                                        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                            ' After twelve seconds whatever is open is closed, so that a failure ends the run.
+                                            If ticks > 40 Then f.Close() : Continue For
+                                            Select Case f.GetType().Name
+                                                Case "frmSQLProcessorLogin"
+                                                    SetAdminPassword()
+                                                    Dim fields As TextBox() = f.Controls(0).Controls.OfType(Of TextBox)().ToArray()
+                                                    fields(0).Text = "admin"
+                                                    fields(1).Text = "Start#1"
+                                                    f.AcceptButton.PerformClick()
+                                                Case "frmSQLProcessor"
+                                                    f.Controls.Find("txtSQL", True)(0).Text = "SELECT MedStaffID FROM SecurityInfo WHERE MedStaffID = 'admin'"
+                                                    DirectCast(f.Controls.Find("cmdRun", True)(0), Button).PerformClick()
+                                                    rows = CType(CObj(f.Controls.Find("grdTable", True)(0)), Object).DataSource
+                                                    f.Close()
+                                            End Select
+                                        Next
+                                    End Sub
+            driver.Start()
+            Environment.CurrentDirectory = folder
+            Try
+                modSQLProcessor.Main()
+            Finally
+                Environment.CurrentDirectory = oldFolder
+            End Try
+        End Using
+        Assert.Equal({"admin"}, rows.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
     End Sub
 End Class
