@@ -23,14 +23,21 @@ Public Class FlowsheetTests
                                                         Environment.GetEnvironmentVariable("SQLSTANDIN_DATABASE")), True, err), err)
         NNMConfig.ClearCachedConfiguration()
         NNMGlobals.CurrentUser = New NNMUser(UserID)
-        ' The set-up tables are filled once per run (the builder expects them empty).
-        If Not _setupBuilt Then
-            _setupBuilt = True
-            FlowsheetBuilder.PopulateNewSetupTables()
-        End If
+        BuildSetupTables()
         FlowsheetGridDefinitions.ClearDefinitions()
         Return NNMConfig.NNMConfigItem("SiteOrgID")
     End Function
+
+    Friend Shared Sub BuildSetupTables()
+        ' The set-up tables are filled once per run, as a new install fills them: the builder expects them empty, so the
+        ' first-start grids of the schema's seed make way for the builder's full set.
+        If Not _setupBuilt Then
+            _setupBuilt = True
+            ICLADO.ExecNonQuery("DELETE FROM GridDefinitions", True, "")
+            ICLADO.ExecNonQuery("DELETE FROM GridDefinitionsDRAFT", True, "")
+            FlowsheetBuilder.PopulateNewSetupTables()
+        End If
+    End Sub
 
     ''' <summary>A new infant born three days ago, admitted two days ago at 09:00.</summary>
     Private Shared Function AdmittedInfant(ByVal orgID As String) As NNMInfant
@@ -84,6 +91,7 @@ Public Class FlowsheetTests
         Dim vitals As mstFlowsheetVitals1 = VitalsOfYesterday(infant, start)
         CType(vitals, mstFlowsheet).NewEntry(start.Date, False)
         Dim entry As mdlFlowsheet = CType(vitals.CurrentEntry, mdlFlowsheet)
+        entry("DataDate") = start.Date
         entry("DataTime") = "10:00"
         entry("HeartRate") = 152
         Assert.True(entry.ValidateEntryForCommit() AndAlso entry.Commit(), If(entry.Err Is Nothing, "", entry.Err.Description))

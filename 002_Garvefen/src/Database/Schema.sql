@@ -4887,3 +4887,10 @@ GO
 -- Nursing flowsheet (issue 16): the flowsheet's note type among the interface document types (a saved flowsheet day
 -- asks whether its type may be sent; not sent until an interface enables it)
 INSERT INTO InterfaceDocTypes (DocTypeCode, DocTypeDesc, Enabled, NoteTypeID) VALUES ('FS', 'Flowsheet', '0', 'FS')
+GO
+
+-- The colour a grid column is drawn in (FlowsheetGrid.InitColumn, the grid designer's column properties)
+ALTER TABLE GridColumnDefinitions ADD BackColor int NULL
+GO
+ALTER TABLE GridColumnDefinitionsDRAFT ADD BackColor int NULL
+GO
