@@ -104,6 +104,7 @@ Public Class FlowsheetTests
     <Fact>
     Public Sub HeartRateBeyondItsAbsoluteRangeIsRefusedByTheGrid()
         Dim infant As NNMInfant = AdmittedInfant(Connect())
+        NNMDataRangeChecking.SetupAndLoadDataRanges()
         Dim range As mdlDataRange = NNMDataRangeChecking.GetmdlDataRange("NrsVitals1", "HeartRate")
         range.FieldDouble("AbsoluteLowerLimit") = 40
         range.FieldDouble("AbsoluteUpperLimit") = 300

@@ -1737,7 +1737,7 @@ CREATE TABLE PregnancyDeliveryStatistics (
     DeliveredHere bit NOT NULL DEFAULT 0,
     doctorgroupiddelivering nvarchar(255) NULL,
     DoctorIDDelivering nvarchar(50) NULL,
-    laborcompletetime datetime NULL,
+    laborcompletetime varchar(11) NULL,
     LaborOnsetDate datetime NULL,
     LaborOnsetTime varchar(11) NULL,
     MotherAge int NULL,
