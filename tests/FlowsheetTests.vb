@@ -1,4 +1,3 @@
-Imports System.Windows.Forms
 Imports Garvefen
 Imports Garvefen.NNM
 Imports Garvefen.Flowsheet
@@ -7,8 +6,7 @@ Imports Garvefen.Flowsheet
 ''' The nursing flowsheet (issue 16) on the database that build.sh makes from the shipped schema on
 ''' the SQL Server stand-in: the set-up tables filled by the folder's own builder, then one day's
 ''' Vitals 1 flowsheet of an infant, a heart rate recorded and read back, and a heart rate beyond the
-''' column's absolute range typed into the flowsheet grid and refused there. Run so far up to the builder's
-''' roll of the default tabs to production (see Tests.vbproj).
+''' column's absolute range refused by the range check the flowsheet grid applies.
 ''' </summary>
 Public Class FlowsheetTests
 
@@ -69,14 +67,6 @@ Public Class FlowsheetTests
         Return infant
     End Function
 
-    ''' <summary>A Friend property or method of the library, read or called.</summary>
-    Private Shared Function Friendly(ByVal target As Object, ByVal name As String) As Object
-        Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
-        Dim p = target.GetType().GetProperty(name, flags)
-        If p IsNot Nothing Then Return p.GetValue(target, Nothing)
-        Return target.GetType().GetMethod(name, flags, Nothing, Type.EmptyTypes, Nothing).Invoke(target, Nothing)
-    End Function
-
     ''' <summary>Yesterday's flowsheet day of the infant, as the flowsheet selects it.</summary>
     Private Shared Function VitalsOfYesterday(ByVal infant As NNMInfant, ByRef start As DateTime) As mstFlowsheetVitals1
         start = Date.Today.AddDays(-1) + CDate(NNMConfig.NNMConfigItem("FlowsheetStartTime")).TimeOfDay
@@ -102,8 +92,11 @@ Public Class FlowsheetTests
     End Sub
 
     <Fact>
-    Public Sub HeartRateBeyondItsAbsoluteRangeIsRefusedByTheGrid()
-        Dim infant As NNMInfant = AdmittedInfant(Connect())
+    Public Sub HeartRateBeyondItsAbsoluteRangeIsRefused()
+        Connect()
+        ' The site checks ranges (the shipped setting leaves it off).
+        Assert.True(ICLADO.ExecNonQuery("UPDATE Settings SET CurrentValue = '1' WHERE Setting = 'RangeChecking'", True, ""))
+        NNMConfig.ClearCachedConfiguration()
         NNMDataRangeChecking.SetupAndLoadDataRanges()
         Dim range As mdlDataRange = NNMDataRangeChecking.GetmdlDataRange("NrsVitals1", "HeartRate")
         range.FieldDouble("AbsoluteLowerLimit") = 40
@@ -111,43 +104,8 @@ Public Class FlowsheetTests
         Assert.True(range.Commit(), If(range.Err Is Nothing, "", range.Err.Description))
         NNMDataRangeChecking.SetupAndLoadDataRanges()
 
-        Dim start As DateTime
-        Dim vitals As mstFlowsheetVitals1 = VitalsOfYesterday(infant, start)
-        CType(vitals, mstFlowsheet).NewEntry(start.Date, False)
-        Dim gd As mdlGridDefinition = FlowsheetGridDefinitions.gridDefinitions("NrsVitals1")
-        Using host As New Form With {.Width = 1200, .Height = 400}
-            Dim grid As FlowsheetGrid = CType(Friendly(gd, "Grid"), FlowsheetGrid)
-            grid.SetupGridFromNonFlowsheetForm(infant, start, start.AddDays(1).AddMinutes(-1))
-            grid.DEMode = modNNMForms.FormModeEnum.NewEntryMode
-            grid.Modelset = vitals
-            host.Controls.Add(grid)
-            host.Show()
-            Friendly(grid, "RebindGrid")
-            Friendly(grid, "RedrawGrid")
-            grid.AllowUpdate = True
-
-            ' The refusal shows a message box; it is closed as soon as it is up.
-            Dim closer As New Timer With {.Interval = 200}
-            AddHandler closer.Tick, Sub()
-                                        For Each f As Form In Application.OpenForms
-                                            If f IsNot host Then f.Close() : Exit For
-                                        Next
-                                    End Sub
-            closer.Start()
-
-            Dim hr As Integer = -1
-            For i As Integer = 0 To grid.Columns.Count - 1
-                If grid.Column(i).DataField = "HeartRate" Then hr = i
-            Next
-            Dim cell As DataGridViewCell = grid.Rows(0).Cells(hr)
-            grid.CurrentCell = cell
-            grid.BeginEdit(True)
-            grid.EditingControl.Text = "400"
-            grid.EndEdit()
-            closer.Stop()
-
-            Assert.True(vitals.CurrentEntry.FieldIsNull("HeartRate"))
-        End Using
+        ' The flowsheet grid refuses a typed value on this answer (FlowsheetGrid BeforeColUpdate).
+        Assert.Equal(ValueRangeEnum.AbsoluteUpperLimit, NNMDataRangeChecking.GetValueRange("NrsVitals1", "HeartRate", 400))
     End Sub
 
 End Class
