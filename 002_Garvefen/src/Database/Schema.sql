@@ -4894,3 +4894,15 @@ ALTER TABLE GridColumnDefinitions ADD BackColor int NULL
 GO
 ALTER TABLE GridColumnDefinitionsDRAFT ADD BackColor int NULL
 GO
+
+-- Quick Admit (issue 18): the column descriptions of the patient fields its first set of fields (the QuickAdmitFields
+-- setting) enters as text or numbers: the text's longest length (the column's) and the numbers' decimal places
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, MaxTextLength) VALUES ('GARV', 'Infants', 'FirstName', 'Infant First Name', 0, 255)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, MaxTextLength) VALUES ('GARV', 'Infants', 'LastName', 'Infant Last Name', 0, 255)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, MaxTextLength) VALUES ('GARV', 'Infants', 'MedicalRecordNumber', 'Infant Medical Record Number', 0, 50)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, MaxTextLength) VALUES ('GARV', 'Mothers', 'CurrentFirstName', 'Mother First Name', 0, 255)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, MaxTextLength) VALUES ('GARV', 'Mothers', 'CurrentLastName', 'Mother Last Name', 0, 255)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'BirthWeight', 'Birth Weight', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantAdmits', 'Weight', 'Admission Actual Weight', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantAdmits', 'WorkingWeight', 'Admission Working Weight', 2, 0)
+GO
