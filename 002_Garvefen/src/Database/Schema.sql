@@ -4906,3 +4906,7 @@ INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDesc
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantAdmits', 'Weight', 'Admission Actual Weight', 2, 0)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantAdmits', 'WorkingWeight', 'Admission Working Weight', 2, 0)
 GO
+-- The genders a new infant is entered with (Quick Admit's gender list, the infants' GenderCodeID)
+INSERT INTO GenderCodes (GenderCodeID, Active, GenderName) VALUES ('M', 1, 'Male')
+INSERT INTO GenderCodes (GenderCodeID, Active, GenderName) VALUES ('F', 1, 'Female')
+GO
