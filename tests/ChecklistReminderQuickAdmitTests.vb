@@ -36,7 +36,9 @@ Public Class ChecklistReminderQuickAdmitTests
             AddHandler t.Tick, Sub()
                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                        If f.GetType().Name = "MessageBoxForm" Then
-                                           texts.Add(String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)))
+                                           ' Mono's message box draws its message itself (the field msgbox_text) and has only its buttons as controls.
+                                           Dim message = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                                           texts.Add(String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)) & If(message Is Nothing, "", " " & CStr(message.GetValue(f))))
                                            f.Close()
                                        End If
                                    Next
