@@ -1808,11 +1808,34 @@ CREATE TABLE NoteCommentGroups (
 
 CREATE TABLE NoteLineCodes (
     NoteLineCodeid nvarchar(50) NOT NULL PRIMARY KEY,
+    Cardiovascular bit NOT NULL DEFAULT 0,
     ClinicalDataRetrieved bit NOT NULL DEFAULT 0,
+    Dermatologic bit NOT NULL DEFAULT 0,
+    DischargePlanning bit NOT NULL DEFAULT 0,
+    FluidNutrition bit NOT NULL DEFAULT 0,
+    Gastrointestinal bit NOT NULL DEFAULT 0,
+    GeneralHealth bit NOT NULL DEFAULT 0,
     GeneralTaskDataRetrieved bit NOT NULL DEFAULT 0,
+    Genetics bit NOT NULL DEFAULT 0,
+    GenitoUrinary bit NOT NULL DEFAULT 0,
     HelpDescription nvarchar(max) NULL,
+    Hematologic bit NOT NULL DEFAULT 0,
+    Infection bit NOT NULL DEFAULT 0,
+    MetabolicEndocrine bit NOT NULL DEFAULT 0,
+    MusculoSkeletal bit NOT NULL DEFAULT 0,
+    Neurologic bit NOT NULL DEFAULT 0,
     NoteLineDescription nvarchar(max) NULL,
-    Sortseq int NULL
+    Opthalmology bit NOT NULL DEFAULT 0,
+    PainSedation bit NOT NULL DEFAULT 0,
+    Perinatal bit NOT NULL DEFAULT 0,
+    PrintNumberOnNote bit NOT NULL DEFAULT 0,
+    Respiratory bit NOT NULL DEFAULT 0,
+    Social bit NOT NULL DEFAULT 0,
+    Sortseq int NULL,
+    Studies bit NOT NULL DEFAULT 0,
+    Surgery bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE NoteMiscLines (
@@ -1859,7 +1882,9 @@ CREATE TABLE OutlineTopicJobCategories (
     OrgID nvarchar(50) NULL,
     NoteLineCodeID nvarchar(50) NULL,
     StaffTypeID nvarchar(50) NULL,
-    TopicAuthorized bit NOT NULL DEFAULT 0
+    TopicAuthorized bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE PatientNoteLineComments (
