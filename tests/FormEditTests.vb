@@ -62,4 +62,38 @@ Public Class FormEditTests
         Assert.True(CBool(ICLADO.ExecScalar("SELECT TopicAuthorized FROM OutlineTopicJobCategories WHERE NoteLineCodeID = 'TSTTOPIC' AND StaffTypeID = 'TSTB'")))
     End Sub
 
+    ''' <summary>Issue 13: Apply to Current Note on the template finder, then the template applied to the note as its callers do.</summary>
+    <Fact>
+    Public Sub ChosenTemplateIsAppliedToTheNote()
+        ConnectAndLogIn()
+        Dim org As String = NNMGlobals.CurrentUser.OrgID
+        For Each t As String In {"PatientNoteLineComments WHERE PatientNoteID", "PatientNoteLines WHERE PatientNoteID", "PatientNotes WHERE PatientID", "Infants WHERE PatientID"}
+            Exec("DELETE FROM " & t & " = @p0", 9201)
+        Next
+        For Each t As String In {"NoteTemplateLineComments", "NoteTemplateLines", "NoteTemplateHeaders"}
+            Exec("DELETE FROM " & t & " WHERE TemplateID = @p0", 9201)
+        Next
+        Exec("INSERT INTO NoteTemplateHeaders (AllUsers, TemplateDescription, TemplateID) VALUES (1, @p0, @p1)", "Aaa jaundice", 9201)
+        Exec("INSERT INTO NoteTemplateLines (TemplateID, TemplateLineID, NoteLineCodeID, ProblemNumber, PrintOnNote) VALUES (@p0, 1, @p1, 1, @p2)", 9201, "HEME", "Yes")
+        Exec("INSERT INTO NoteTemplateLineComments (orgid, TemplateID, TemplateLineID, CommentNumber, PatientNoteComment) VALUES (@p0, @p1, 1, @p2, @p3)", org, 9201, "1", "Continue phototherapy")
+        Exec("INSERT INTO Infants (OrgID, PatientID, LastName, FirstName) VALUES (@p0, @p1, @p2, @p3)", org, 9201, "Test", "Baby")
+        Exec("INSERT INTO PatientNotes (PatientNoteID, OrgID, PatientID, NoteTypeID, NoteDate) VALUES (@p0, @p1, @p0, @p2, @p3)", 9201, org, "PROG", Date.Today)
+
+        Dim templateID As Integer
+        Using frm As New frmNoteTemplatesFind(True, True)
+            frm.Show()
+            Dim cmb = CType(frm.Controls.Find("cmbTemplateName", True)(0), ISOComboBox)
+            cmb.SelectedIndex = 0
+            CType(frm.Controls.Find("cmdApply", True)(0), ISOButton).PerformClick()
+            Assert.Equal(DialogResult.OK, frm.DialogResult)
+            templateID = frm.TemplateID
+        End Using
+        Dim infant As New NNMInfant(org, 9201, "frminitialentry.load_patient_info")
+        infant.ActiveAdmission = infant.Admissions.CreateAdmission()
+        Dim helper As New clsCreateNoteHelper(infant, Date.Today)
+        helper.ApplyTemplate(9201, templateID)
+        Assert.Equal("HEME", CStr(ICLADO.ExecScalar("SELECT NoteLineCodeID FROM PatientNoteLines WHERE PatientNoteID = 9201")))
+        Assert.Equal("Continue phototherapy", CStr(ICLADO.ExecScalar("SELECT PatientNoteComment FROM PatientNoteLineComments WHERE PatientNoteID = 9201")))
+    End Sub
+
 End Class

@@ -1876,7 +1876,15 @@ CREATE TABLE NoteTemplateLineComments (
     NoteTemplateLineCommentID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     orgid nvarchar(50) NULL,
     TemplateID int NULL,
-    TemplateLineID int NULL
+    TemplateLineID int NULL,
+    AutoBuiltFromClinicalData bit NOT NULL DEFAULT 0,
+    CommentNumber nvarchar(255) NULL,
+    DischargeComment bit NOT NULL DEFAULT 0,
+    LabPlannedDate datetime NULL,
+    LabTime nvarchar(11) NULL,
+    LabTypePlanned nvarchar(50) NULL,
+    PatientNoteComment nvarchar(max) NULL,
+    PlanFlag bit NOT NULL DEFAULT 0
 )
 
 CREATE TABLE NoteTemplateLines (
@@ -1884,7 +1892,10 @@ CREATE TABLE NoteTemplateLines (
     NoteLineCodeID nvarchar(50) NULL,
     ProblemNumber int NULL,
     TemplateID int NULL,
-    TemplateLineID int NULL
+    TemplateLineID int NULL,
+    PrintDescriptionFrom nvarchar(255) NULL,
+    PrintNumber bit NOT NULL DEFAULT 0,
+    PrintOnNote nvarchar(10) NULL
 )
 
 CREATE TABLE NoteTypes (
@@ -1920,7 +1931,10 @@ CREATE TABLE PatientNoteLineComments (
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL,
     AutoBuiltFromClinicalData bit NOT NULL DEFAULT 0,
-    LineLevel int NULL
+    LineLevel int NULL,
+    LabPlannedDate datetime NULL,
+    LabTime nvarchar(11) NULL,
+    LabTypePlanned nvarchar(50) NULL
 )
 
 CREATE TABLE PatientNoteLines (
