@@ -96,4 +96,27 @@ Public Class FormEditTests
         Assert.Equal("Continue phototherapy", CStr(ICLADO.ExecScalar("SELECT PatientNoteComment FROM PatientNoteLineComments WHERE PatientNoteID = 9201")))
     End Sub
 
+    ''' <summary>Issue 13: menu items of the main window whose handlers were joined open their screens, and Exit closes it.</summary>
+    <Fact>
+    Public Sub MainMenuItemsOpenTheirScreens()
+        ConnectAndLogIn()
+        Dim opened As New List(Of String)
+        Using frm As New frmMain, t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       If f.Modal Then opened.Add(f.GetType().Name & ":" & f.Text) : f.Close()
+                                   Next
+                               End Sub
+            frm.Show()
+            t.Start()
+            For Each item As String In {"mnuProblemCodes", "mnuBloodDrawnReason", "mnuExit"}
+                CType(GetType(frmMain).GetProperty(item, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(frm), ToolStripMenuItem).PerformClick()
+            Next
+            Assert.False(frm.Visible)
+        End Using
+        Assert.Equal(2, opened.Count)
+        Assert.StartsWith("frmNNMDiagnosisEnterID:", opened(0))
+        Assert.StartsWith("frmNNMListCfg:", opened(1))
+    End Sub
+
 End Class
