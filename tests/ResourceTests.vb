@@ -15,7 +15,7 @@ Public Class ResourceTests
     ''' <summary>
     ''' Issue 14: each form with a .resx beside it is made (its designer reads its resources) and disposed.
     ''' Forms that take an infant or a model get Nothing: their designers run before it is used.
-    ''' Left out, needing an infant or data in the constructor, after InitializeComponent: frmBloodDraws,
+    ''' Left out, needing an infant or data in their constructors: frmBloodDraws,
     ''' frmConsultComments, frmInfoControlEvents, frmPhysicalExam, frmDischargeTasksView, frmInfantClassifications,
     ''' frmPatientNoteLineComments, frmFlowsheet (an infant); frmDataExtractTranslateSetup (a translate definition),
     ''' frmEventFlowsheet, frmImmunizations2Entry, frmRemindersEnter, frmNNMProcedureComments, frmGridDesigner (their

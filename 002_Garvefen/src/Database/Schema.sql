@@ -1827,34 +1827,34 @@ CREATE TABLE NoteCommentGroups (
 
 CREATE TABLE NoteLineCodes (
     NoteLineCodeid nvarchar(50) NOT NULL PRIMARY KEY,
-    Cardiovascular bit NOT NULL DEFAULT 0,
     ClinicalDataRetrieved bit NOT NULL DEFAULT 0,
+    GeneralTaskDataRetrieved bit NOT NULL DEFAULT 0,
+    HelpDescription nvarchar(max) NULL,
+    NoteLineDescription nvarchar(max) NULL,
+    Sortseq int NULL,
+    PrintNumberOnNote bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    Cardiovascular bit NOT NULL DEFAULT 0,
     Dermatologic bit NOT NULL DEFAULT 0,
     DischargePlanning bit NOT NULL DEFAULT 0,
     FluidNutrition bit NOT NULL DEFAULT 0,
     Gastrointestinal bit NOT NULL DEFAULT 0,
     GeneralHealth bit NOT NULL DEFAULT 0,
-    GeneralTaskDataRetrieved bit NOT NULL DEFAULT 0,
     Genetics bit NOT NULL DEFAULT 0,
     GenitoUrinary bit NOT NULL DEFAULT 0,
-    HelpDescription nvarchar(max) NULL,
     Hematologic bit NOT NULL DEFAULT 0,
     Infection bit NOT NULL DEFAULT 0,
     MetabolicEndocrine bit NOT NULL DEFAULT 0,
     MusculoSkeletal bit NOT NULL DEFAULT 0,
     Neurologic bit NOT NULL DEFAULT 0,
-    NoteLineDescription nvarchar(max) NULL,
     Opthalmology bit NOT NULL DEFAULT 0,
     PainSedation bit NOT NULL DEFAULT 0,
     Perinatal bit NOT NULL DEFAULT 0,
-    PrintNumberOnNote bit NOT NULL DEFAULT 0,
     Respiratory bit NOT NULL DEFAULT 0,
     Social bit NOT NULL DEFAULT 0,
-    Sortseq int NULL,
     Studies bit NOT NULL DEFAULT 0,
-    Surgery bit NOT NULL DEFAULT 0,
-    UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
+    Surgery bit NOT NULL DEFAULT 0
 )
 
 CREATE TABLE NoteMiscLines (
