@@ -104,7 +104,7 @@ Public Class FormEditTests
         Using frm As New frmMain, t As New Timer With {.Interval = 200}
             AddHandler t.Tick, Sub()
                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If f.Modal Then opened.Add(f.GetType().Name & ":" & f.Text) : f.Close()
+                                       If f.Modal Then opened.Add(f.GetType().Name) : f.Close()
                                    Next
                                End Sub
             frm.Show()
@@ -114,9 +114,7 @@ Public Class FormEditTests
             Next
             Assert.False(frm.Visible)
         End Using
-        Assert.Equal(2, opened.Count)
-        Assert.StartsWith("frmNNMDiagnosisEnterID:", opened(0))
-        Assert.StartsWith("frmNNMListCfg:", opened(1))
+        Assert.Equal({"frmNNMDiagnosisEnterID", "frmNNMListCfg"}, opened.ToArray())
     End Sub
 
 End Class
