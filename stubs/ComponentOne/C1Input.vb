@@ -227,9 +227,21 @@ Namespace C1.Win.C1Input
 
     Public Delegate Sub ValidationErrorEventHandler(sender As Object, e As ValidationErrorEventArgs)
 
-    ''' <summary>Font holder the combo box keeps in step with its Font.</summary>
+    ''' <summary>Font holder the combo box keeps in step with its Font; until one is set it is the control's font.</summary>
     Public Class InputStyle
+        Private ReadOnly _owner As Control
+        Private _font As Font
+        Public Sub New(owner As Control)
+            _owner = owner
+        End Sub
         Public Property Font As Font
+            Get
+                Return If(_font, _owner.Font)
+            End Get
+            Set(value As Font)
+                _font = value
+            End Set
+        End Property
     End Class
 
     ''' <summary>A text box that holds a typed Value, shown with its display format and edited with its edit format.</summary>
@@ -265,7 +277,7 @@ Namespace C1.Win.C1Input
         Public ReadOnly Property MaskInfo As New MaskInfo
         Public ReadOnly Property PostValidation As New PostValidation
         Public ReadOnly Property PreValidation As New PreValidation
-        Public ReadOnly Property Style As New InputStyle
+        Public ReadOnly Property Style As New InputStyle(Me)
 
         Public Sub New()
             ShowValueText()

@@ -264,6 +264,13 @@ CREATE TABLE NNMColumnDescriptionsDRAFT (
 )
 GO
 
+-- Decimal places of the numbers the code-list editors show (frmLipids, frmNNMDiagnosis)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'Lipids', 'CaloriesPerMl', 'CaloriesPerMl', 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'Lipids', 'ConcentrationPercentage', 'ConcentrationPercentage', 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'ProblemCodes', 'StageOrGrade', 'StageOrGrade', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'ProblemCodes', 'AgeAllowedLowLimit', 'AgeAllowedLowLimit', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'ProblemCodes', 'AgeAllowedHighLimit', 'AgeAllowedHighLimit', 0)
+
 -- HL7 interface: settings, a hospital's maps and map lines, translate tables (HL7ADO, Hospital, HL7Receiver)
 CREATE TABLE InterfaceSettings (
     optionField nvarchar(100) NOT NULL PRIMARY KEY,
@@ -2003,10 +2010,12 @@ CREATE TABLE EventFlowsheets (
 
 -- Nursing flowsheet: flowsheets, grid and tab definitions, vitals, IVs, intakes, outputs, O2 therapy, nursing codes, value ranges
 CREATE TABLE CodeClassifications (
-    CodeClassificationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    CodeClassifierID nvarchar(50) NULL,
-    CodeType nvarchar(255) NULL,
-    CodeValue nvarchar(255) NULL
+    CodeClassifierID nvarchar(50) NOT NULL,
+    CodeType nvarchar(255) NOT NULL,
+    CodeValue nvarchar(255) NOT NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    PRIMARY KEY (CodeClassifierID, CodeType, CodeValue)
 )
 
 CREATE TABLE CodeClassifiers (
@@ -2214,7 +2223,18 @@ CREATE TABLE Formulas (
     FormulaName nvarchar(255) NULL,
     FormulaPercent float NULL,
     MotherMilkPercent int NULL,
-    SystemUse bit NOT NULL DEFAULT 0
+    SystemUse bit NOT NULL DEFAULT 0,
+    Active bit NOT NULL DEFAULT 1,
+    CaloriesPerOunce float NULL,
+    ProteinGramsPerDeciliter float NULL,
+    FatGramsPerDeciliter float NULL,
+    CalciumMgPerDeciliter float NULL,
+    PhosphorusMgPerDeciliter float NULL,
+    IronMgPerDeciliter float NULL,
+    ZincMgPerDeciliter float NULL,
+    VitaminDIUsPerDeciliter float NULL,
+    VitaminAIUsPerDeciliter float NULL,
+    MagnesiumMgPerDeciliter float NULL
 )
 
 CREATE TABLE InfantLines (
@@ -3176,6 +3196,9 @@ CREATE TABLE InterfaceDocTypes (
     HeaderTemplate nvarchar(255) NULL,
     NoteTypeID nvarchar(50) NULL
 )
+
+-- The flowsheet's document type (the print screen asks whether it may be sent), not sent.
+INSERT INTO InterfaceDocTypes (DocTypeCode, DocTypeDesc, Enabled, NoteTypeID) VALUES ('FS', 'Flowsheet', '0', 'FS')
 
 CREATE TABLE InterfaceLabNameTrans (
     InterfaceLabNameTranID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
@@ -4344,7 +4367,12 @@ CREATE TABLE LengthChart (
 CREATE TABLE Lipids (
     LipidsID nvarchar(20) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
-    Description nvarchar(max) NULL
+    Description nvarchar(max) NULL,
+    CaloriesPerMl float NULL,
+    ConcentrationPercentage float NULL,
+    QuickEntrySelection bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE Locations1 (
@@ -4563,7 +4591,32 @@ CREATE TABLE ProblemCodes (
     ICD9Code nvarchar(255) NULL,
     SNOMED nvarchar(255) NULL,
     VONBirthDefectCode nvarchar(255) NULL,
-    VONCongenInfCode nvarchar(255) NULL
+    VONCongenInfCode nvarchar(255) NULL,
+    AvailableForNICUBilling bit NOT NULL DEFAULT 0,
+    Active bit NOT NULL DEFAULT 1,
+    StageOrGrade int NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    Cardiovascular bit NOT NULL DEFAULT 0,
+    Dermatologic bit NOT NULL DEFAULT 0,
+    DischargePlanning bit NOT NULL DEFAULT 0,
+    FluidNutrition bit NOT NULL DEFAULT 0,
+    Gastrointestinal bit NOT NULL DEFAULT 0,
+    GeneralHealth bit NOT NULL DEFAULT 0,
+    Genetics bit NOT NULL DEFAULT 0,
+    GenitoUrinary bit NOT NULL DEFAULT 0,
+    Hematologic bit NOT NULL DEFAULT 0,
+    Infection bit NOT NULL DEFAULT 0,
+    MetabolicEndocrine bit NOT NULL DEFAULT 0,
+    MusculoSkeletal bit NOT NULL DEFAULT 0,
+    Neurologic bit NOT NULL DEFAULT 0,
+    Opthalmology bit NOT NULL DEFAULT 0,
+    PainSedation bit NOT NULL DEFAULT 0,
+    Perinatal bit NOT NULL DEFAULT 0,
+    Respiratory bit NOT NULL DEFAULT 0,
+    Social bit NOT NULL DEFAULT 0,
+    Studies bit NOT NULL DEFAULT 0,
+    Surgery bit NOT NULL DEFAULT 0
 )
 
 CREATE TABLE ProcedureCodes (
