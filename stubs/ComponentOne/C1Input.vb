@@ -358,6 +358,8 @@ Namespace C1.Win.C1Input
                 Return If(String.IsNullOrEmpty(fi.NullText), NullText, fi.NullText)
             End If
             Dim fmt As String = Nothing
+            ' A time of day (a SQL time column) is shown with the date-time formats.
+            If TypeOf value Is TimeSpan Then value = Date.MinValue.Add(CType(value, TimeSpan))
             If FormatOf(fi, fmt) AndAlso TypeOf value Is IFormattable Then Return CType(value, IFormattable).ToString(fmt, CultureInfo.CurrentCulture)
             If TypeOf value Is Date Then Return CDate(value).ToString("d", CultureInfo.CurrentCulture)
             Return Convert.ToString(value, CultureInfo.CurrentCulture)
