@@ -1463,7 +1463,17 @@ CREATE TABLE InfantDepartmentStays (
     DateStarted datetime NULL,
     DepartmentID nvarchar(50) NULL,
     TimeEnded varchar(11) NULL,
-    TimeStarted varchar(11) NULL
+    TimeStarted varchar(11) NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE InformationControlEventCodes (
+    InformationEventCode nvarchar(50) NOT NULL PRIMARY KEY,
+    Description nvarchar(255) NULL,
+    Active bit NOT NULL DEFAULT 1,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE InfantDischarges (
@@ -2865,7 +2875,8 @@ CREATE TABLE Vitals (
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL,
     Weight float NULL,
-    WorkingWeight float NULL
+    WorkingWeight float NULL,
+    Comments nvarchar(255) NULL
 )
 
 -- Data extracts
@@ -3506,7 +3517,10 @@ CREATE TABLE Patients (
 -- Other lists the code reads (List...): views over the patient tables in the product, kept here as plain tables with the columns the code reads (the views at the end cover the main ones)
 CREATE TABLE ListAllLabs (
     ListAllLabID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    LabName nvarchar(255) NULL
+    LabName nvarchar(255) NULL,
+    LabCode nvarchar(50) NULL,
+    FormName nvarchar(100) NULL,
+    TableName nvarchar(100) NULL
 )
 
 CREATE TABLE ListDocuments (

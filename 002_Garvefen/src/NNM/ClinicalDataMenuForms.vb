@@ -169,7 +169,7 @@ End Class
 Public Class frmNNMEyeExams
     Inherits frmNNMClinicalEntry
     Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
-        MyBase.New(New mstEyeExams(Infant), "frmNNMEyeExams", WorkingDateTime, "Eye Exam")
+        MyBase.New(New mstEyeExams(Infant), "frmEyeExam", WorkingDateTime, "Eye Exam")
     End Sub
 End Class
 
@@ -190,14 +190,14 @@ End Class
 Public Class frmNNMCTScans
     Inherits frmNNMClinicalEntry
     Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
-        MyBase.New(New mstCTScans(Infant), "frmNNMCTScans", WorkingDateTime, "CT Scan")
+        MyBase.New(New mstCTScans(Infant), "frmCTScan", WorkingDateTime, "CT Scan")
     End Sub
 End Class
 
 Public Class frmNNMFluidTargets
     Inherits frmNNMClinicalEntry
     Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
-        MyBase.New(New mstNNMFluidTargets(Infant), "frmNNMFluidTargets", WorkingDateTime, "Fluid Targets")
+        MyBase.New(New mstNNMFluidTargets(Infant), "frmFluidTargets", WorkingDateTime, "Fluid Targets")
     End Sub
 End Class
 
@@ -205,7 +205,7 @@ Public Class frmNNMInfantMedications
     Inherits frmNNMClinicalEntry
     Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
         MyBase.New(New mstInfantEntries(Infant, "InfantMedications", "OrderedDate + OrderedTime", Function(s) New mdlNNMInfantMedication(s)), _
-                   "frmNNMInfantMedications", WorkingDateTime, "Medications", "OrderedDate", "OrderedTime")
+                   "frmInfantMedications", WorkingDateTime, "Medications", "OrderedDate", "OrderedTime")
     End Sub
 End Class
 
@@ -213,14 +213,14 @@ Public Class frmNNMMedAllergy
     Inherits frmNNMClinicalEntry
     Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
         MyBase.New(New mstInfantEntries(Infant, "MedicationAllergies", "StartDate", Function(s) New mdlNNMMedAllergyEntry(s)), _
-                   "frmNNMMedAllergy", WorkingDateTime, "Medication Allergies", "StartDate", "")
+                   "MedicationAllergies", WorkingDateTime, "Medication Allergies", "StartDate", "")
     End Sub
 End Class
 
 Public Class frmImmunizations2
     Inherits frmNNMClinicalEntry
     Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
-        MyBase.New(New mstImmunizations(Infant), "frmImmunizations2", WorkingDateTime, "Immunizations")
+        MyBase.New(New mstImmunizations(Infant), "frmImmunizations", WorkingDateTime, "Immunizations")
     End Sub
 End Class
 
@@ -234,15 +234,15 @@ End Class
 Public Class frmNNMInfantDiagnoses
     Inherits frmNNMClinicalEntry
     Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
-        MyBase.New(New mstInfantEntries(Infant, "InfantProblems", "OnsetDate", Function(s) New mdlNNMInfantDiagnosis(s, Infant)), _
-                   "frmNNMInfantDiagnoses", WorkingDateTime, "Diagnoses", "OnsetDate", "")
+        MyBase.New(New mstInfantEntries(Infant, "InfantProblems", "DateIdentified", Function(s) New mdlNNMInfantDiagnosis(s, Infant)), _
+                   "frmInfantProblems", WorkingDateTime, "Diagnoses", "DateIdentified", "TimeIdentified")
     End Sub
 End Class
 
 Public Class frmNNMInfantProcedures
     Inherits frmNNMClinicalEntry
     Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
-        MyBase.New(New mstNNMInfantProcedures(Infant), "frmNNMInfantProcedures", WorkingDateTime, "Procedures", "DateStarted", "TimeStarted")
+        MyBase.New(New mstNNMInfantProcedures(Infant), "frmInfantProcedures", WorkingDateTime, "Procedures", "DateStarted", "TimeStarted")
     End Sub
 End Class
 
@@ -250,7 +250,7 @@ Public Class frmAdmitHistoryText
     Inherits frmNNMClinicalEntry
     Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
         MyBase.New(New mstInfantEntries(Infant, "AdmitData", "DataDate", Function(s) New mdlAdmitHistoryText(s)), _
-                   "frmAdmitHistoryText", WorkingDateTime, "Admission History")
+                   "frmAdmitData", WorkingDateTime, "Admission History")
     End Sub
 End Class
 
