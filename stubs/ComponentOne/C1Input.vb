@@ -332,6 +332,8 @@ Namespace C1.Win.C1Input
         Protected Function CoerceValue(value As Object) As Object
             If value Is Nothing OrElse IsDBNull(value) Then Return DBNull.Value
             If DataType Is GetType(Object) OrElse DataType.IsInstanceOfType(value) Then Return value
+            ' A time of day given to a date-time box becomes that time on the box's base date.
+            If TypeOf value Is TimeSpan AndAlso DataType Is GetType(Date) Then Return Date.MinValue.Add(CType(value, TimeSpan))
             If TypeOf value Is String Then
                 Dim parsed As Object = Nothing
                 If ParseText(CStr(value), parsed) Then Return parsed

@@ -812,7 +812,7 @@ Partial Class frmFlowsheet
     Private WithEvents cmdSaveNrsIVEntries As ISOFSButton
     Private WithEvents cmdReviseNrsIVEntries As ISOFSButton
     Private WithEvents cmdNewNrsIVEntries As ISOFSButton
-    Private WithEvents txtCommentsNrsIVEntries As C1.Win.C1Input.C1TextBox
+    Private WithEvents txtCommentsNrsIVEntries As System.Windows.Forms.TextBox
     Private WithEvents grpNrsIVs As System.Windows.Forms.GroupBox
     Private WithEvents cmdViewCommentsNrsIVs As ISOFSButton
     Private WithEvents cmdShowRevisedNrsIVs As ISOFSButton
@@ -821,13 +821,13 @@ Partial Class frmFlowsheet
     Private WithEvents cmdStopIV As ISOFSButton
     Private WithEvents cmdReviseNrsIVs As ISOFSButton
     Private WithEvents cmdNewNrsIVs As ISOFSButton
-    Private WithEvents txtCommentsNrsIVs As C1.Win.C1Input.C1TextBox
+    Private WithEvents txtCommentsNrsIVs As System.Windows.Forms.TextBox
     Private WithEvents lblNrsIVsComments As C1.Win.C1Input.C1Label
     Private WithEvents tabNrsVitals1 As System.Windows.Forms.TabPage
     Private WithEvents grpNrsVitals1 As System.Windows.Forms.GroupBox
     Private WithEvents CmdScorSum As Garvefen.ISOButton
     Private WithEvents lblNrsVitals1Comments As C1.Win.C1Input.C1Label
-    Private WithEvents txtCommentsNrsVitals1 As C1.Win.C1Input.C1TextBox
+    Private WithEvents txtCommentsNrsVitals1 As System.Windows.Forms.TextBox
     Private WithEvents cmdCancelNrsVitals1 As ISOFSButton
     Private WithEvents cmdSaveNrsVitals1 As ISOFSButton
     Private WithEvents cmdReviseNrsVitals1 As ISOFSButton
