@@ -264,12 +264,17 @@ CREATE TABLE NNMColumnDescriptionsDRAFT (
 )
 GO
 
--- Decimal places of the numbers the code-list editors show (frmLipids, frmNNMDiagnosis)
+-- Decimal places of the numbers the screens show: the code-list editors (frmLipids, frmNNMDiagnosis)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'Lipids', 'CaloriesPerMl', 'CaloriesPerMl', 2)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'Lipids', 'ConcentrationPercentage', 'ConcentrationPercentage', 1)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'ProblemCodes', 'StageOrGrade', 'StageOrGrade', 0)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'ProblemCodes', 'AgeAllowedLowLimit', 'AgeAllowedLowLimit', 0)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'ProblemCodes', 'AgeAllowedHighLimit', 'AgeAllowedHighLimit', 0)
+-- and of the admission and discharge screens
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantAdmits', 'Weight', 'Weight', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantAdmits', 'WorkingWeight', 'Working weight', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'BirthWeight', 'Birth weight', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'DischargeInformation', 'FormulaAmount', 'Formula amount', 1)
 
 -- HL7 interface: settings, a hospital's maps and map lines, translate tables (HL7ADO, Hospital, HL7Receiver)
 CREATE TABLE InterfaceSettings (
@@ -1016,6 +1021,10 @@ CREATE TABLE EventFlowsheetCodesDRAFT (
 
 INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('frmEventFlowsheetsSetup', 'Event Flowsheet Setup', 0, 0)
 INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('frmNMMQuickAdmitSetup', 'Quick Admission Setup', 0, 0)
+INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('frmMotherLink', 'Mother/Pregnancy Link', 0, 0)
+INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('frmQuickEntry', 'Demographics/OB History', 0, 0)
+-- The labs view lists only the period's labs, not the last one before it.
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('LabsViewGetPrevOut', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('ReminderGenerationEnabled', '1', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowRemiderDateChange', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('RequireMRN', '1', 0)
@@ -1451,7 +1460,9 @@ CREATE TABLE InfantAdmits (
     ReminderIDFullfilled int NULL,
     ResidentID nvarchar(50) NULL,
     Weight float NULL,
-    WorkingWeight float NULL
+    WorkingWeight float NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE InfantDepartmentStays (
@@ -2683,7 +2694,6 @@ CREATE TABLE NrsIVs (
     NaCL bit NOT NULL DEFAULT 0,
     NaCLUnit nvarchar(50) NULL,
     NormalSaline nvarchar(255) NULL,
-    ResetBloodBalance nvarchar(255) NULL,
     Revised bit NOT NULL DEFAULT 0,
     Revision int NULL,
     SolutionDextrosePct bit NOT NULL DEFAULT 0,
@@ -4441,18 +4451,21 @@ CREATE TABLE MaritalStatuses (
 
 CREATE TABLE MaternalComplications (
     MaternalComplicationsID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
     Description nvarchar(max) NULL,
     MaternalComplication nvarchar(255) NULL
 )
 
 CREATE TABLE MaternalMedications (
     MaternalMedicationsID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
     Description nvarchar(max) NULL,
     MaternalMedication nvarchar(255) NULL
 )
 
 CREATE TABLE MaternalRiskFactors (
     MaternalRiskFactorsID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
     Description nvarchar(max) NULL
 )
 
@@ -4468,6 +4481,7 @@ CREATE TABLE MaternalScreenResults (
 
 CREATE TABLE MaternalScreens (
     MaternalScreensID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
     Description nvarchar(max) NULL,
     MaternalScreen nvarchar(255) NULL
 )
@@ -4676,6 +4690,7 @@ CREATE TABLE Religions (
 
 CREATE TABLE ResuscitationProcedures (
     ResuscitationProcedureID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
     Description nvarchar(max) NULL,
     ResuscitationProcID nvarchar(50) NULL
 )

@@ -162,7 +162,7 @@ Partial Public Class FlowsheetGrid
 
     Private Sub CalculateSplitWidths()
 
-        For Each split As mdlGridSplitDefinition In Me.Definition(Me.flowsheetStartDateTime)
+        For Each split As mdlGridSplitDefinition In Me.Definition.SplitsForGridRendering(Me.flowsheetStartDateTime)
             ' Widths are added with +=, so without this reset a second call would add onto the
             ' previous total.
             split.MyWidthCalculatedAndAssignedByUIGrid = 0  '   Reset for reassignments
@@ -218,7 +218,7 @@ Partial Public Class FlowsheetGrid
     ''' </summary>
     Private Sub CalculateGridWidth()
         Me.Definition.MyWidthCalculatedAndAssignedByUIGrid = 0
-        For Each split As mdlGridSplitDefinition In Me.Definition(Me.flowsheetStartDateTime)
+        For Each split As mdlGridSplitDefinition In Me.Definition.SplitsForGridRendering(Me.flowsheetStartDateTime)
             Me.Definition.MyWidthCalculatedAndAssignedByUIGrid += split.MyWidthCalculatedAndAssignedByUIGrid
         Next
         ' Total grid width is the sum of the split widths plus 2.

@@ -110,7 +110,7 @@ Partial Public Class FlowsheetGrid
         ' Adds splits until there is one per split definition. Each new split is inserted at index
         ' 0. Extra splits already on the grid are never removed.
         Dim splitCount As Integer = Splits.Count
-        For splitNumber As Integer = splitCount To Definition(flowsheetStartDateTime).Count - 1
+        For splitNumber As Integer = splitCount To Definition.SplitsForGridRendering(flowsheetStartDateTime).Count - 1
             InsertHorizontalSplit(0)
         Next
 
@@ -132,7 +132,7 @@ Partial Public Class FlowsheetGrid
         CalculateWidths()
         Width = Definition.MyWidthCalculatedAndAssignedByUIGrid
 
-        For splitIndex As Integer = 0 To Definition(flowsheetStartDateTime).Count - 1
+        For splitIndex As Integer = 0 To Definition.SplitsForGridRendering(flowsheetStartDateTime).Count - 1
             Splits(splitIndex).DisplayColumns.Clear()
             ' Walks the snapshot backwards and inserts each column at index 0, so the original
             ' column order is restored.
@@ -141,7 +141,7 @@ Partial Public Class FlowsheetGrid
                 Splits(splitIndex).DisplayColumns(0).Visible = True
             Next
 
-            Dim splitDef As mdlGridSplitDefinition = Definition(flowsheetStartDateTime)(splitIndex)
+            Dim splitDef As mdlGridSplitDefinition = Definition.SplitsForGridRendering(flowsheetStartDateTime)(splitIndex)
             Dim columnDefs As isoCollection(Of mdlGridColumnDefinition) = Nothing
             Dim uiSplit As C1.Win.C1TrueDBGrid.Split = Splits(splitIndex)
 
