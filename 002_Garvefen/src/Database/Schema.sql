@@ -3948,7 +3948,9 @@ CREATE TABLE InfantProcedures (
     TimeStarted varchar(11) NULL,
     YesNoField1 nvarchar(255) NULL,
     YesNoField2 nvarchar(255) NULL,
-    YesNoField3 nvarchar(255) NULL
+    YesNoField3 nvarchar(255) NULL,
+    ProcedureType nvarchar(10) NULL,
+    PlannedDays int NULL
 )
 
 CREATE TABLE InformationEvents (
@@ -4906,9 +4908,11 @@ CREATE VIEW ListInfantProcedures AS
 SELECT p.*, c.Description, c.ProcedureType
 FROM InfantProcedures p LEFT JOIN ProcedureCodes c ON c.ProcedureCodeID = p.ProcedureCodeID
 GO
+-- The procedures modelset saves through this view, so it reads one table (the entry model looks up
+-- the procedure's description itself).
 CREATE VIEW ListInfantProceduresWorking AS
-SELECT p.*, c.Description, c.ProcedureType
-FROM InfantProcedures p LEFT JOIN ProcedureCodes c ON c.ProcedureCodeID = p.ProcedureCodeID
+SELECT p.*
+FROM InfantProcedures p
 GO
 CREATE VIEW ListIntakes AS
 SELECT i.*, f.FormulaName, f.MotherMilkPercent, f.DonorMilkPercent, f.FormulaPercent, m.Description, m.Type
