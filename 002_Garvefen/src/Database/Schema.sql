@@ -1023,6 +1023,12 @@ INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) 
 INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('frmNMMQuickAdmitSetup', 'Quick Admission Setup', 0, 0)
 INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('frmMotherLink', 'Mother/Pregnancy Link', 0, 0)
 INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('frmQuickEntry', 'Demographics/OB History', 0, 0)
+INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('frmClinicalDataMenuSetup', 'Clinical Data Menu Setup', 0, 0)
+INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('frmEventGridDesigner', 'Event Grid Designer', 0, 0)
+INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('frmFlowsheetTabSetup', 'Flowsheet and QuickView Setup', 0, 0)
+INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('frmO2DeliveryModes', 'O2 Delivery Modes Setup', 0, 0)
+INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('frmO2ViewDesigner', 'O2 View Designer', 0, 0)
+INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('frmQuickViewDesigner', 'Quick View Designer', 0, 0)
 -- The labs view lists only the period's labs, not the last one before it.
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('LabsViewGetPrevOut', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('ReminderGenerationEnabled', '1', 0)
@@ -4681,7 +4687,8 @@ CREATE TABLE ProcedureCodes (
     ICD9Code nvarchar(255) NULL,
     InfantTreatment bit NOT NULL DEFAULT 0,
     ProcedureType nvarchar(255) NULL,
-    VONSurgeryCode nvarchar(255) NULL
+    VONSurgeryCode nvarchar(255) NULL,
+    Active bit NOT NULL DEFAULT 1
 )
 
 CREATE TABLE ProductionCodesGeneral (
