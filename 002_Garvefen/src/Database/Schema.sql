@@ -270,6 +270,7 @@ INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDesc
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'ProblemCodes', 'StageOrGrade', 'StageOrGrade', 0)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'ProblemCodes', 'AgeAllowedLowLimit', 'AgeAllowedLowLimit', 0)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'ProblemCodes', 'AgeAllowedHighLimit', 'AgeAllowedHighLimit', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'NoteLineCodes', 'SortSeq', 'Sort order', 0)
 -- and of the admission and discharge screens
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantAdmits', 'Weight', 'Weight', 0)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantAdmits', 'WorkingWeight', 'Working weight', 0)
@@ -1846,7 +1847,30 @@ CREATE TABLE NoteLineCodes (
     GeneralTaskDataRetrieved bit NOT NULL DEFAULT 0,
     HelpDescription nvarchar(max) NULL,
     NoteLineDescription nvarchar(max) NULL,
-    Sortseq int NULL
+    Sortseq int NULL,
+    PrintNumberOnNote bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    Cardiovascular bit NOT NULL DEFAULT 0,
+    Dermatologic bit NOT NULL DEFAULT 0,
+    DischargePlanning bit NOT NULL DEFAULT 0,
+    FluidNutrition bit NOT NULL DEFAULT 0,
+    Gastrointestinal bit NOT NULL DEFAULT 0,
+    GeneralHealth bit NOT NULL DEFAULT 0,
+    Genetics bit NOT NULL DEFAULT 0,
+    GenitoUrinary bit NOT NULL DEFAULT 0,
+    Hematologic bit NOT NULL DEFAULT 0,
+    Infection bit NOT NULL DEFAULT 0,
+    MetabolicEndocrine bit NOT NULL DEFAULT 0,
+    MusculoSkeletal bit NOT NULL DEFAULT 0,
+    Neurologic bit NOT NULL DEFAULT 0,
+    Opthalmology bit NOT NULL DEFAULT 0,
+    PainSedation bit NOT NULL DEFAULT 0,
+    Perinatal bit NOT NULL DEFAULT 0,
+    Respiratory bit NOT NULL DEFAULT 0,
+    Social bit NOT NULL DEFAULT 0,
+    Studies bit NOT NULL DEFAULT 0,
+    Surgery bit NOT NULL DEFAULT 0
 )
 
 CREATE TABLE NoteMiscLines (
