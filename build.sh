@@ -8,6 +8,8 @@ PROJECTS=(
   002_Garvefen/src/Garvefen.vbproj
   002_Garvefen/InterfaceProcessor/InterfaceProcessor.vbproj
   001_InterfaceManager/src/InterfaceManager.vbproj
+  002_Garvefen/NNM/NNM.vbproj
+  002_Garvefen/SQLProcessor/SQLProcessor.vbproj
   002_Garvefen/DashboardHost/DashboardHost.vbproj
   tests/Tests.vbproj
 )
