@@ -275,6 +275,16 @@ INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDesc
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantAdmits', 'Weight', 'Weight', 0)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantAdmits', 'WorkingWeight', 'Working weight', 0)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'BirthWeight', 'Birth weight', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'BirthOrder', 'Birth order', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'OutOfTotalBirths', 'Of total births', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'Length', 'Length', 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'HeadCirc', 'Head circumference', 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'ApgarScore1Min', 'Apgar 1 minute', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'ApgarScore5Min', 'Apgar 5 minutes', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'ApgarScore10Min', 'Apgar 10 minutes', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'CordVesselsCount', 'Cord vessels', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'AbdominalGirth', 'Abdominal girth', 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'ChestGirth', 'Chest girth', 1)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'DischargeInformation', 'FormulaAmount', 'Formula amount', 1)
 
 -- HL7 interface: settings, a hospital's maps and map lines, translate tables (HL7ADO, Hospital, HL7Receiver)
@@ -1454,8 +1464,12 @@ CREATE TABLE DischargePlanMinutes (
 
 CREATE TABLE Fetuses (
     FetusID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
     MembraneRuptureDate datetime NULL,
-    MembraneRuptureTime varchar(11) NULL
+    MembraneRuptureTime varchar(11) NULL,
+    FluidClear bit NOT NULL DEFAULT 0,
+    FluidBlood bit NOT NULL DEFAULT 0,
+    FluidMeconium bit NOT NULL DEFAULT 0
 )
 
 CREATE TABLE InfantAdmitResuscitations (
@@ -4393,6 +4407,11 @@ CREATE TABLE GenderCodes (
     Active bit NOT NULL DEFAULT 1,
     GenderName nvarchar(255) NULL
 )
+
+-- The genders the code compares against (M, F; growth charts and nutrition), and unknown.
+INSERT INTO GenderCodes (GenderCodeID, GenderName) VALUES ('M', 'Male')
+INSERT INTO GenderCodes (GenderCodeID, GenderName) VALUES ('F', 'Female')
+INSERT INTO GenderCodes (GenderCodeID, GenderName) VALUES ('U', 'Unknown')
 
 CREATE TABLE GroupFields (
     GroupFieldID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
