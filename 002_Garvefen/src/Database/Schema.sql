@@ -264,6 +264,29 @@ CREATE TABLE NNMColumnDescriptionsDRAFT (
 )
 GO
 
+-- Decimal places of the numbers the screens show: the code-list editors (frmLipids, frmNNMDiagnosis)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'Lipids', 'CaloriesPerMl', 'CaloriesPerMl', 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'Lipids', 'ConcentrationPercentage', 'ConcentrationPercentage', 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'ProblemCodes', 'StageOrGrade', 'StageOrGrade', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'ProblemCodes', 'AgeAllowedLowLimit', 'AgeAllowedLowLimit', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'ProblemCodes', 'AgeAllowedHighLimit', 'AgeAllowedHighLimit', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'NoteLineCodes', 'SortSeq', 'Sort order', 0)
+-- and of the admission and discharge screens
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantAdmits', 'Weight', 'Weight', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantAdmits', 'WorkingWeight', 'Working weight', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'BirthWeight', 'Birth weight', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'BirthOrder', 'Birth order', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'OutOfTotalBirths', 'Of total births', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'Length', 'Length', 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'HeadCirc', 'Head circumference', 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'ApgarScore1Min', 'Apgar 1 minute', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'ApgarScore5Min', 'Apgar 5 minutes', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'ApgarScore10Min', 'Apgar 10 minutes', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'CordVesselsCount', 'Cord vessels', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'AbdominalGirth', 'Abdominal girth', 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'ChestGirth', 'Chest girth', 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'DischargeInformation', 'FormulaAmount', 'Formula amount', 1)
+
 -- HL7 interface: settings, a hospital's maps and map lines, translate tables (HL7ADO, Hospital, HL7Receiver)
 CREATE TABLE InterfaceSettings (
     optionField nvarchar(100) NOT NULL PRIMARY KEY,
@@ -1028,6 +1051,16 @@ CREATE TABLE EventFlowsheetCodesDRAFT (
 
 INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('frmEventFlowsheetsSetup', 'Event Flowsheet Setup', 0, 0)
 INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('frmNMMQuickAdmitSetup', 'Quick Admission Setup', 0, 0)
+INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('frmMotherLink', 'Mother/Pregnancy Link', 0, 0)
+INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('frmQuickEntry', 'Demographics/OB History', 0, 0)
+INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('frmClinicalDataMenuSetup', 'Clinical Data Menu Setup', 0, 0)
+INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('frmEventGridDesigner', 'Event Grid Designer', 0, 0)
+INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('frmFlowsheetTabSetup', 'Flowsheet and QuickView Setup', 0, 0)
+INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('frmO2DeliveryModes', 'O2 Delivery Modes Setup', 0, 0)
+INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('frmO2ViewDesigner', 'O2 View Designer', 0, 0)
+INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('frmQuickViewDesigner', 'Quick View Designer', 0, 0)
+-- The labs view lists only the period's labs, not the last one before it.
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('LabsViewGetPrevOut', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('ReminderGenerationEnabled', '1', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowRemiderDateChange', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('RequireMRN', '1', 0)
@@ -1431,8 +1464,12 @@ CREATE TABLE DischargePlanMinutes (
 
 CREATE TABLE Fetuses (
     FetusID int NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
     MembraneRuptureDate datetime NULL,
-    MembraneRuptureTime varchar(11) NULL
+    MembraneRuptureTime varchar(11) NULL,
+    FluidClear bit NOT NULL DEFAULT 0,
+    FluidBlood bit NOT NULL DEFAULT 0,
+    FluidMeconium bit NOT NULL DEFAULT 0
 )
 
 CREATE TABLE InfantAdmitResuscitations (
@@ -1464,7 +1501,9 @@ CREATE TABLE InfantAdmits (
     ReminderIDFullfilled int NULL,
     ResidentID nvarchar(50) NULL,
     Weight float NULL,
-    WorkingWeight float NULL
+    WorkingWeight float NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE InfantDepartmentStays (
@@ -1476,7 +1515,17 @@ CREATE TABLE InfantDepartmentStays (
     DateStarted datetime NULL,
     DepartmentID nvarchar(50) NULL,
     TimeEnded varchar(11) NULL,
-    TimeStarted varchar(11) NULL
+    TimeStarted varchar(11) NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL
+)
+
+CREATE TABLE InformationControlEventCodes (
+    InformationEventCode nvarchar(50) NOT NULL PRIMARY KEY,
+    Description nvarchar(255) NULL,
+    Active bit NOT NULL DEFAULT 1,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE InfantDischarges (
@@ -2081,10 +2130,12 @@ CREATE TABLE EventFlowsheets (
 
 -- Nursing flowsheet: flowsheets, grid and tab definitions, vitals, IVs, intakes, outputs, O2 therapy, nursing codes, value ranges
 CREATE TABLE CodeClassifications (
-    CodeClassificationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    CodeClassifierID nvarchar(50) NULL,
-    CodeType nvarchar(255) NULL,
-    CodeValue nvarchar(255) NULL
+    CodeClassifierID nvarchar(50) NOT NULL,
+    CodeType nvarchar(255) NOT NULL,
+    CodeValue nvarchar(255) NOT NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    PRIMARY KEY (CodeClassifierID, CodeType, CodeValue)
 )
 
 CREATE TABLE CodeClassifiers (
@@ -2292,7 +2343,18 @@ CREATE TABLE Formulas (
     FormulaName nvarchar(255) NULL,
     FormulaPercent float NULL,
     MotherMilkPercent int NULL,
-    SystemUse bit NOT NULL DEFAULT 0
+    SystemUse bit NOT NULL DEFAULT 0,
+    Active bit NOT NULL DEFAULT 1,
+    CaloriesPerOunce float NULL,
+    ProteinGramsPerDeciliter float NULL,
+    FatGramsPerDeciliter float NULL,
+    CalciumMgPerDeciliter float NULL,
+    PhosphorusMgPerDeciliter float NULL,
+    IronMgPerDeciliter float NULL,
+    ZincMgPerDeciliter float NULL,
+    VitaminDIUsPerDeciliter float NULL,
+    VitaminAIUsPerDeciliter float NULL,
+    MagnesiumMgPerDeciliter float NULL
 )
 
 CREATE TABLE InfantLines (
@@ -2727,7 +2789,6 @@ CREATE TABLE NrsIVs (
     NaCL bit NOT NULL DEFAULT 0,
     NaCLUnit nvarchar(50) NULL,
     NormalSaline nvarchar(255) NULL,
-    ResetBloodBalance nvarchar(255) NULL,
     Revised bit NOT NULL DEFAULT 0,
     Revision int NULL,
     SolutionDextrosePct bit NOT NULL DEFAULT 0,
@@ -3257,6 +3318,9 @@ CREATE TABLE InterfaceDocTypes (
     NoteTypeID nvarchar(50) NULL
 )
 
+-- The flowsheet's document type (the print screen asks whether it may be sent), not sent.
+INSERT INTO InterfaceDocTypes (DocTypeCode, DocTypeDesc, Enabled, NoteTypeID) VALUES ('FS', 'Flowsheet', '0', 'FS')
+
 CREATE TABLE InterfaceLabNameTrans (
     InterfaceLabNameTranID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ForeignLabID nvarchar(50) NULL,
@@ -3559,7 +3623,10 @@ CREATE TABLE Patients (
 -- Other lists the code reads (List...): views over the patient tables in the product, kept here as plain tables with the columns the code reads (the views at the end cover the main ones)
 CREATE TABLE ListAllLabs (
     ListAllLabID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    LabName nvarchar(255) NULL
+    LabName nvarchar(255) NULL,
+    LabCode nvarchar(50) NULL,
+    FormName nvarchar(100) NULL,
+    TableName nvarchar(100) NULL
 )
 
 CREATE TABLE ListDocuments (
@@ -3961,7 +4028,9 @@ CREATE TABLE InfantProcedures (
     TimeStarted varchar(11) NULL,
     YesNoField1 nvarchar(255) NULL,
     YesNoField2 nvarchar(255) NULL,
-    YesNoField3 nvarchar(255) NULL
+    YesNoField3 nvarchar(255) NULL,
+    ProcedureType nvarchar(10) NULL,
+    PlannedDays int NULL
 )
 
 CREATE TABLE InformationEvents (
@@ -4355,6 +4424,11 @@ CREATE TABLE GenderCodes (
     GenderName nvarchar(255) NULL
 )
 
+-- The genders the code compares against (M, F; growth charts and nutrition), and unknown.
+INSERT INTO GenderCodes (GenderCodeID, GenderName) VALUES ('M', 'Male')
+INSERT INTO GenderCodes (GenderCodeID, GenderName) VALUES ('F', 'Female')
+INSERT INTO GenderCodes (GenderCodeID, GenderName) VALUES ('U', 'Unknown')
+
 CREATE TABLE GroupFields (
     GroupFieldID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     FieldName nvarchar(255) NULL,
@@ -4427,7 +4501,12 @@ CREATE TABLE LengthChart (
 CREATE TABLE Lipids (
     LipidsID nvarchar(20) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
-    Description nvarchar(max) NULL
+    Description nvarchar(max) NULL,
+    CaloriesPerMl float NULL,
+    ConcentrationPercentage float NULL,
+    QuickEntrySelection bit NOT NULL DEFAULT 0,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE Locations1 (
@@ -4478,18 +4557,21 @@ CREATE TABLE MaritalStatuses (
 
 CREATE TABLE MaternalComplications (
     MaternalComplicationsID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
     Description nvarchar(max) NULL,
     MaternalComplication nvarchar(255) NULL
 )
 
 CREATE TABLE MaternalMedications (
     MaternalMedicationsID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
     Description nvarchar(max) NULL,
     MaternalMedication nvarchar(255) NULL
 )
 
 CREATE TABLE MaternalRiskFactors (
     MaternalRiskFactorsID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
     Description nvarchar(max) NULL
 )
 
@@ -4505,6 +4587,7 @@ CREATE TABLE MaternalScreenResults (
 
 CREATE TABLE MaternalScreens (
     MaternalScreensID nvarchar(50) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
     Description nvarchar(max) NULL,
     MaternalScreen nvarchar(255) NULL
 )
@@ -4646,7 +4729,32 @@ CREATE TABLE ProblemCodes (
     ICD9Code nvarchar(255) NULL,
     SNOMED nvarchar(255) NULL,
     VONBirthDefectCode nvarchar(255) NULL,
-    VONCongenInfCode nvarchar(255) NULL
+    VONCongenInfCode nvarchar(255) NULL,
+    AvailableForNICUBilling bit NOT NULL DEFAULT 0,
+    Active bit NOT NULL DEFAULT 1,
+    StageOrGrade int NULL,
+    UpdatedBy nvarchar(15) NULL,
+    UpdatedOn datetime NULL,
+    Cardiovascular bit NOT NULL DEFAULT 0,
+    Dermatologic bit NOT NULL DEFAULT 0,
+    DischargePlanning bit NOT NULL DEFAULT 0,
+    FluidNutrition bit NOT NULL DEFAULT 0,
+    Gastrointestinal bit NOT NULL DEFAULT 0,
+    GeneralHealth bit NOT NULL DEFAULT 0,
+    Genetics bit NOT NULL DEFAULT 0,
+    GenitoUrinary bit NOT NULL DEFAULT 0,
+    Hematologic bit NOT NULL DEFAULT 0,
+    Infection bit NOT NULL DEFAULT 0,
+    MetabolicEndocrine bit NOT NULL DEFAULT 0,
+    MusculoSkeletal bit NOT NULL DEFAULT 0,
+    Neurologic bit NOT NULL DEFAULT 0,
+    Opthalmology bit NOT NULL DEFAULT 0,
+    PainSedation bit NOT NULL DEFAULT 0,
+    Perinatal bit NOT NULL DEFAULT 0,
+    Respiratory bit NOT NULL DEFAULT 0,
+    Social bit NOT NULL DEFAULT 0,
+    Studies bit NOT NULL DEFAULT 0,
+    Surgery bit NOT NULL DEFAULT 0
 )
 
 CREATE TABLE ProcedureCodes (
@@ -4658,7 +4766,8 @@ CREATE TABLE ProcedureCodes (
     ICD9Code nvarchar(255) NULL,
     InfantTreatment bit NOT NULL DEFAULT 0,
     ProcedureType nvarchar(255) NULL,
-    VONSurgeryCode nvarchar(255) NULL
+    VONSurgeryCode nvarchar(255) NULL,
+    Active bit NOT NULL DEFAULT 1
 )
 
 CREATE TABLE ProductionCodesGeneral (
@@ -4688,6 +4797,7 @@ CREATE TABLE Religions (
 
 CREATE TABLE ResuscitationProcedures (
     ResuscitationProcedureID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Active bit NOT NULL DEFAULT 1,
     Description nvarchar(max) NULL,
     ResuscitationProcID nvarchar(50) NULL
 )
@@ -4884,9 +4994,11 @@ CREATE VIEW ListInfantProcedures AS
 SELECT p.*, c.Description, c.ProcedureType
 FROM InfantProcedures p LEFT JOIN ProcedureCodes c ON c.ProcedureCodeID = p.ProcedureCodeID
 GO
+-- The procedures modelset saves through this view, so it reads one table (the entry model looks up
+-- the procedure's description itself).
 CREATE VIEW ListInfantProceduresWorking AS
-SELECT p.*, c.Description, c.ProcedureType
-FROM InfantProcedures p LEFT JOIN ProcedureCodes c ON c.ProcedureCodeID = p.ProcedureCodeID
+SELECT p.*
+FROM InfantProcedures p
 GO
 CREATE VIEW ListIntakes AS
 SELECT i.*, f.FormulaName, f.MotherMilkPercent, f.DonorMilkPercent, f.FormulaPercent, m.Description, m.Type
