@@ -15,16 +15,14 @@ Public Class ResourceTests
     ''' <summary>
     ''' Issue 14: each form with a .resx beside it is made (its designer reads its resources) and disposed.
     ''' Forms that take an infant or a model get Nothing: their designers run before it is used.
-    ''' Left out, needing an infant or data in their constructors: frmBloodDraws,
-    ''' frmConsultComments, frmInfoControlEvents, frmPhysicalExam, frmDischargeTasksView, frmInfantClassifications,
-    ''' frmPatientNoteLineComments, frmFlowsheet (an infant); frmDataExtractTranslateSetup (a translate definition),
-    ''' frmEventFlowsheet, frmImmunizations2Entry, frmRemindersEnter, frmNNMProcedureComments, frmGridDesigner (their
-    ''' model); frmUserReport (a UserReports row). Left out, failing for reasons outside resources: FrmFlowsheetPrint,
-    ''' FrmNrsIVComponents, FrmTask, frmDischargeInformation, frmInfantAdmitShort, frmInfantDischargeShort,
-    ''' frmInfantReferralDetail, frmMaintainStaffCategory, frmNNMDemographicsOBHistory, frmNewColumnQuickView,
-    ''' frmO2Therapy, rptAuditTrail (ISOComboBox.OnFontChanged finds no style font on the combo stand-in);
-    ''' frmLocationsHistory, frmNNMMedStaffFindID (grid columns their designers name are not made by the grid
-    ''' stand-in). frmCompareTabs opens in BaseFormTests.
+    ''' Left out, needing an infant or data in their constructors: frmBloodDraws, frmConsultComments,
+    ''' frmInfoControlEvents, frmPhysicalExam, frmDischargeTasksView, frmInfantClassifications, frmPatientNoteLineComments,
+    ''' frmFlowsheet, frmDischargeInformation, frmInfantAdmitShort, frmInfantDischargeShort, frmInfantReferralDetail,
+    ''' frmNNMDemographicsOBHistory (an infant); frmO2Therapy (its flowsheet times); frmDataExtractTranslateSetup (a
+    ''' translate definition); frmEventFlowsheet, frmImmunizations2Entry, frmRemindersEnter, frmNNMProcedureComments,
+    ''' frmGridDesigner (their model); frmUserReport (a UserReports row). Left out, failing for a reason outside
+    ''' resources: frmLocationsHistory, frmNNMMedStaffFindID (the grid columns their designers name are not made by the
+    ''' grid stand-in). frmCompareTabs opens in BaseFormTests.
     ''' </summary>
     <Fact>
     Public Sub FormsWithResourcesAreMade()
@@ -46,10 +44,13 @@ Public Class ResourceTests
             {"frmNewNote", {Nothing, d, 0, 0, 0}}, {"frmNoteLineCodes", {""}}, {"frmNoteLineCodesList", {}},
             {"frmNoteLineComments", {False}}, {"frmNoteLineFindID", {}}, {"frmO2DeliveryModeEditFields", {Nothing}},
             {"frmPatientNoteLines", {Nothing, Nothing, d}}, {"frmPtResources", {Nothing}}, {"frmRelinkMother", {Nothing, False}},
-            {"frmReminders", {Nothing, "", d}}, {"frmSQLProcessor", {}}, {"frmUserReportList", {Nothing, False}}}
+            {"frmReminders", {Nothing, "", d}}, {"frmSQLProcessor", {}}, {"frmUserReportList", {Nothing, False}},
+            {"FrmFlowsheetPrint", {}}, {"FrmNrsIVComponents", {Nothing, Nothing}}, {"FrmTask", {}}, {"frmMaintainStaffCategory", {}},
+            {"frmNewColumnQuickView", {Nothing, Nothing, 0}}, {"rptAuditTrail", {Nothing, d}}}
         Dim types = GetType(Crypto).Assembly.GetTypes()
         For Each f In forms
-            Using frm = CType(Activator.CreateInstance(types.Single(Function(t) t.Name = f.Key), BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic, Nothing, f.Value, Nothing), Form)
+            Dim formType = types.Single(Function(t) t.Name = f.Key AndAlso GetType(Form).IsAssignableFrom(t))
+            Using frm = CType(Activator.CreateInstance(formType, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic, Nothing, f.Value, Nothing), Form)
                 Assert.NotNull(frm)
             End Using
         Next
