@@ -5035,11 +5035,6 @@ INSERT INTO DiagnosisStatusCodes (DiagnosisStatusCodeID, DiagnosisStatusDescript
 INSERT INTO DiagnosisStatusCodes (DiagnosisStatusCodeID, DiagnosisStatusDescription, Active) VALUES ('Further', 'Further Specified', 1)
 GO
 
--- Nursing flowsheet (issue 16): the flowsheet's note type among the interface document types (a saved flowsheet day
--- asks whether its type may be sent; not sent until an interface enables it)
-INSERT INTO InterfaceDocTypes (DocTypeCode, DocTypeDesc, Enabled, NoteTypeID) VALUES ('FS', 'Flowsheet', '0', 'FS')
-GO
-
 -- The colour a grid column is drawn in (FlowsheetGrid.InitColumn, the grid designer's column properties)
 ALTER TABLE GridColumnDefinitions ADD BackColor int NULL
 GO
@@ -5047,17 +5042,10 @@ ALTER TABLE GridColumnDefinitionsDRAFT ADD BackColor int NULL
 GO
 
 -- Quick Admit (issue 18): the column descriptions of the patient fields its first set of fields (the QuickAdmitFields
--- setting) enters as text or numbers: the text's longest length (the column's) and the numbers' decimal places
+-- setting) enters as text: the longest length, the column's (the numbers' are with the admission screens' above)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, MaxTextLength) VALUES ('GARV', 'Infants', 'FirstName', 'Infant First Name', 0, 255)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, MaxTextLength) VALUES ('GARV', 'Infants', 'LastName', 'Infant Last Name', 0, 255)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, MaxTextLength) VALUES ('GARV', 'Infants', 'MedicalRecordNumber', 'Infant Medical Record Number', 0, 50)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, MaxTextLength) VALUES ('GARV', 'Mothers', 'CurrentFirstName', 'Mother First Name', 0, 255)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, MaxTextLength) VALUES ('GARV', 'Mothers', 'CurrentLastName', 'Mother Last Name', 0, 255)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'BirthWeight', 'Birth Weight', 2, 0)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantAdmits', 'Weight', 'Admission Actual Weight', 2, 0)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantAdmits', 'WorkingWeight', 'Admission Working Weight', 2, 0)
-GO
--- The genders a new infant is entered with (Quick Admit's gender list, the infants' GenderCodeID)
-INSERT INTO GenderCodes (GenderCodeID, Active, GenderName) VALUES ('M', 1, 'Male')
-INSERT INTO GenderCodes (GenderCodeID, Active, GenderName) VALUES ('F', 1, 'Female')
 GO
