@@ -90,4 +90,92 @@ Public Class HL7InterfaceTests
         Assert.Null(hospital.Receiver)
     End Sub
 
+    ' Issue 11: the configuration's hospital stops at its licence check; behind it, the receiver its own constructor
+    ' makes from the hospital's ReceiverConfig listens on a free local port, acknowledges an ADT^A01 sent over MLLP and
+    ' writes the admitted infant into ADTData. The log is an Access database (Jet), which Mono lacks, and every entry
+    ' written makes an OleDbCommand, whose half-made object kills the process at the next GC: so the hospital's
+    ' LoggingLevel is 0 (no entry passes it), and while the receiver's constructor makes its log, the log's shared
+    ' connection is one that is never opened (taken away afterwards: without one the log purge has nothing to purge).
+    <Fact>
+    Public Sub ReceiverAcknowledgesAdtOverMllpAndWritesTheInfant()
+        Dim cn = DirectCast(FormatterServices.GetUninitializedObject(GetType(OleDb.OleDbConnection)), OleDb.OleDbConnection)
+        GC.SuppressFinalize(cn)
+        Dim logConnection As FieldInfo = GetType(clsLogging).GetField("_connection", BindingFlags.NonPublic Or BindingFlags.Static)
+        Dim listener As New TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        Dim port As Integer = CType(listener.LocalEndpoint, IPEndPoint).Port
+        listener.Stop()
+        HL7ADO.TargetApplication = Garvefen.GarvefenAppsEnum.appNeodata
+        Config.configFile = New Xml.XmlDocument
+        Config.configFile.Load(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "InterfaceManager", "ndinterface.cfg"))
+        Dim node As Xml.XmlNode = Config.configFile.SelectSingleNode("/Config/Hospital")
+        node("ConnectionString").InnerText = ConnectionString()
+        node("ReceiverConfig")("Port").InnerText = port.ToString()
+        node("ReceiverConfig")("LoggingLevel").InnerText = "0"
+        Dim hospital As New Hospital(node)
+        Assert.Equal("Invalid License Key", hospital.IsValidReason)
+        Dim ado As New HL7ADO(hospital.ConnectionString)
+        Assert.True(ado.CreateMap(hospital.GetDefaultMap(HL7Enumerations.TransmissionTypeEnum.Admission, "2.3"), hospital.HospitalID, hospital.GetApplicationFields()), ado.ErrorMessage)
+        Assert.True(hospital.RefreshMaps())
+
+        ' The site's database turns its ADT interface on.
+        Using db As New SqlClient.SqlConnection(ConnectionString()),
+              cmd As New SqlClient.SqlCommand("DELETE FROM InterfaceSettings WHERE optionField = @name; INSERT INTO InterfaceSettings (optionField, optionValue) VALUES (@name, @value)", db)
+            cmd.Parameters.AddWithValue("@name", "GarvefenADT")
+            cmd.Parameters.AddWithValue("@value", "True")
+            db.Open()
+            cmd.ExecuteNonQuery()
+        End Using
+        logConnection.SetValue(Nothing, cn)
+        Dim receiver As New HL7Receiver(node("ReceiverConfig"), hospital)
+        logConnection.SetValue(Nothing, Nothing)
+        Assert.False(receiver.HasError, receiver.ErrorMessage)
+        Dim receiving As New Threading.Thread(Sub() receiver.StartListening()) With {.IsBackground = True}
+        receiving.Start()
+        Try
+            Dim client As TcpClient = Nothing
+            For i = 1 To 100
+                Try
+                    client = New TcpClient("127.0.0.1", port)
+                    Exit For
+                Catch ex As SocketException
+                    Threading.Thread.Sleep(100)
+                End Try
+            Next
+            Assert.True(client IsNot Nothing, receiver.ErrorMessage)
+            Using client
+                Dim stream = client.GetStream()
+                stream.ReadTimeout = 20000
+                Dim bytes = Text.Encoding.ASCII.GetBytes(SB & ADT.Replace("|P|2.3", "|T|2.3").Replace("|M" & vbCr, "|M||||||||||A1001" & vbCr) & New String("|"c, 41) & "202612141015" & vbCr & EB)
+                stream.Write(bytes, 0, bytes.Length)
+                Dim ack As String = ""
+                Dim buffer(4095) As Byte
+                Do Until ack.EndsWith(EB)
+                    Dim n = stream.Read(buffer, 0, buffer.Length)
+                    If n = 0 Then Exit Do
+                    ack &= Text.Encoding.ASCII.GetString(buffer, 0, n)
+                Loop
+                Assert.Contains(vbCr & "MSA|AA|MSG00001", ack)
+            End Using
+            ' The ACK goes back before the message is processed.
+            Dim lastName As Object = Nothing
+            Using db As New SqlClient.SqlConnection(ConnectionString()),
+                  cmd As New SqlClient.SqlCommand("SELECT LastName FROM ADTData WHERE MedRecID = @mrn AND AssignedLocation = @location", db)
+                cmd.Parameters.AddWithValue("@mrn", "123456")
+                cmd.Parameters.AddWithValue("@location", "NICU")
+                db.Open()
+                For i = 1 To 100
+                    lastName = cmd.ExecuteScalar()
+                    If lastName IsNot Nothing Then Exit For
+                    Threading.Thread.Sleep(100)
+                Next
+            End Using
+            Assert.Equal("Baby", lastName)
+        Finally
+            receiver.StopInterface()
+            receiving.Join(10000)
+        End Try
+        Assert.False(receiver.Active)
+    End Sub
+
 End Class

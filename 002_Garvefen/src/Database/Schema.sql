@@ -305,6 +305,8 @@ CREATE TABLE InterfaceCodesTranslateTable (
 INSERT INTO VersionMatrix (AppName, CurrRevision, NeoDataRequired, NNMRequired, HL7InterfaceRequired) VALUES ('NNM', 1626, 0, 0, 0)
 INSERT INTO VersionMatrix (AppName, CurrRevision, NeoDataRequired, NNMRequired, HL7InterfaceRequired) VALUES ('HL7Interface3', 5652, 0, 0, 0)
 INSERT INTO VersionMatrix (AppName, CurrRevision, NeoDataRequired, NNMRequired, HL7InterfaceRequired) VALUES ('Neodata6', 5652, 0, 0, 0)
+-- The HL7 receiver purges its log every NumMinutesToPurge minutes (without the row it would purge without pause).
+INSERT INTO InterfaceSettings (optionField, optionValue) VALUES ('NumMinutesToPurge', '30')
 
 INSERT INTO Hospitals (HospitalID, Name, Active) VALUES ('GARV', 'Garvefen Hospital', 1)
 
@@ -2983,6 +2985,7 @@ CREATE TABLE UpgradeFailure (
 -- Interfaces: ADT, birth, lab and monitor data, outbound documents and billing
 CREATE TABLE ADTData (
     ADTDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    [Trigger] nvarchar(10) NULL,
     AdmissionDate datetime NULL,
     AdmissionTime varchar(11) NULL,
     AssignedLocation nvarchar(255) NULL,
