@@ -1,0 +1,78 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Garvefen.HL7
+
+' The Interface Manager's hospital, receiver and transmitter forms on ndinterface.cfg (the Interface Manager's own copy,
+' put beside the tests where Config looks for it), with the hospital's database on the SQL Server stand-in.
+Public Class InterfaceManagerTests
+
+    Private ReadOnly messages As New List(Of String)
+
+    ' Closes the message boxes the forms show, keeping their text.
+    Private Sub CloseMessageBoxes(sender As Object, e As EventArgs)
+        For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If form.GetType().Name.Contains("MessageBox") Then
+                Dim text As FieldInfo = form.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                messages.Add(If(text Is Nothing, form.Text, CStr(text.GetValue(form))))
+                form.Close()
+            End If
+        Next
+    End Sub
+
+    Private Shared Sub Save(form As Form, controlValues As Dictionary(Of String, String))
+        form.Show()
+        For Each pair In controlValues
+            form.Controls.Find(pair.Key, True)(0).Text = pair.Value
+        Next
+        DirectCast(form.Controls.Find("cmdSave", True)(0), Button).PerformClick()
+    End Sub
+
+    Private Shared Function ReloadHospital(name As String) As Xml.XmlNode
+        Dim err As String = ""
+        Assert.True(Config.LoadConfigFile(err), err)
+        Return Config.configFile.SelectSingleNode("/Config/Hospital[Name='" & name & "']")
+    End Function
+
+    ' Issue 10: the hospital form's Save stops at the licence check, which refuses the key; the saving code behind it
+    ' writes the hospital into ndinterface.cfg; the receiver and transmitter forms open for that hospital of the file
+    ' and save their settings into it.
+    <Fact>
+    Public Sub HospitalReceiverAndTransmitterAreSavedIntoTheConfigFile()
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "InterfaceManager", "ndinterface.cfg"), Config.GetConfigFilePath(), True)
+        Dim closer As New Timer With {.Interval = 200}
+        AddHandler closer.Tick, AddressOf CloseMessageBoxes
+        closer.Start()
+        Try
+            HL7ADO.TargetApplication = Garvefen.GarvefenAppsEnum.appNeodata
+            Assert.NotNull(ReloadHospital("General Hospital"))
+            Using form As New InterfaceManager.frmInterfaceHospital
+                Save(form, New Dictionary(Of String, String) From {{"txtHospitalName", "Memorial"}, {"txtLicenseKey", "MEM-0001-0002"}})
+            End Using
+            Assert.Equal({"Invalid License Key.  Please contact Garvefen Technical Support to obtain a license key."}, messages)
+            Assert.Null(ReloadHospital("Memorial"))
+
+            Dim added As New Hospital With {.Name = "Memorial", .LicenseKey = "MEM-0001-0002",
+                .ConnectionString = String.Format("Server=127.0.0.1,{0};Database={1};User ID=sa;Password=x;", Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"), Environment.GetEnvironmentVariable("SQLSTANDIN_DATABASE"))}
+            Assert.True(added.AddToConfig(), added.ErrorMessage)
+            Dim hospital As New Hospital(ReloadHospital("Memorial"))
+            Assert.Equal("Invalid License Key", hospital.IsValidReason)
+            GetType(InterfaceManager.frmInterfaceHospital).Assembly.GetType("InterfaceManager.modGlobals").GetField("currentHospital").SetValue(Nothing, hospital)
+
+            Using form As New InterfaceManager.frmConfigureReceiver
+                Save(form, New Dictionary(Of String, String) From {{"Port", "2301"}})
+            End Using
+            Using form As New InterfaceManager.frmConfigureTransmitter With {.IsNewTransmitter = True}
+                GetType(InterfaceManager.frmConfigureTransmitter).GetProperty("TransmitterNode", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(form, hospital.AddTransmitterToConfig())
+                Save(form, New Dictionary(Of String, String) From {{"Recipient", "Lab"}})
+            End Using
+            Assert.Single(messages)
+            Dim saved As Xml.XmlNode = ReloadHospital("Memorial")
+            Assert.Equal("2301", saved.SelectSingleNode("ReceiverConfig/Port").InnerText)
+            Assert.Equal("Lab", saved.SelectSingleNode("TransmitterConfig/Recipient").InnerText)
+        Finally
+            closer.Stop()
+            File.Delete(Config.GetConfigFilePath())
+        End Try
+    End Sub
+
+End Class
