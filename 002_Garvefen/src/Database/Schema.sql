@@ -312,11 +312,29 @@ INSERT INTO Hospitals (HospitalID, Name, Active) VALUES ('GARV', 'Garvefen Hospi
 
 INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) VALUES ('DemographicData', 'Demographic data commit', 0, 0)
 
--- Administrator with the Administrator role. Salt and PasswordHash stay empty until NNMEncryption.GeneratePasswordHash
--- (not in the repository yet) can make them: the hash of Salt + password, as Logins.ValidPassword checks it.
+-- Administrator with the Administrator role; password Neonatal1. Salt is NNMEncryption.GenerateSalt() and PasswordHash
+-- NNMEncryption.GeneratePasswordHash(Salt & "Neonatal1"), as Logins.ValidPassword checks it.
 INSERT INTO UserRoleDefinitions (RoleID, Name) VALUES (1, 'Administrator')
 INSERT INTO MedicalStaff (MedicalStaffID, StaffCategory, LastName, FirstName, Active) VALUES ('admin', 'D', 'Administrator', 'System', 1)
-INSERT INTO SecurityInfo (MedStaffID, PrimaryOrgID, ActiveFlag, NumberFailedLogins, LockedOut, NormalRoleID) VALUES ('admin', 'GARV', 1, 0, 0, 1)
+INSERT INTO SecurityInfo (MedStaffID, PrimaryOrgID, ActiveFlag, NumberFailedLogins, LockedOut, NormalRoleID, Salt, PasswordHash) VALUES ('admin', 'GARV', 1, 0, 0, 1, 'xI17k5m52/RpDGkd0NUYPA==', 'wQSpP/dUtMsgOyo7xfp7U5OVV1ZsKpohaDMy58zaPYs=')
+
+-- The flowsheet grids that LoadCache links as parent and child (FlowsheetGridDefinitions.SetupParentChildGridRelationships)
+-- and Patient Central's notes grid, live and draft, so that a first start loads its caches and opens Patient Central;
+-- their splits and columns are set up in the grid designer.
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 1, 'NrsIntakes', 'NrsIntakes', 'Intakes')
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 2, 'IntakeTotals', 'IntakeTotals', 'Intake Totals')
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 3, 'NrsIVs', 'NrsIVs', 'IVs')
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 4, 'NrsIVEntries', 'NrsIVEntries', 'IV Entries')
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 5, 'NrsNursingCares', 'NrsNursingCares', 'Nursing Cares')
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 6, 'NrsWounds', 'NrsWounds', 'Wounds')
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (2, 1, 'PatientNotes', 'PatientNotes', 'Notes')
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 1, 'NrsIntakes', 'NrsIntakes', 'Intakes')
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 2, 'IntakeTotals', 'IntakeTotals', 'Intake Totals')
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 3, 'NrsIVs', 'NrsIVs', 'IVs')
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 4, 'NrsIVEntries', 'NrsIVEntries', 'IV Entries')
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 5, 'NrsNursingCares', 'NrsNursingCares', 'Nursing Cares')
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 6, 'NrsWounds', 'NrsWounds', 'Wounds')
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (2, 1, 'PatientNotes', 'PatientNotes', 'Notes')
 GO
 
 -- Every privilege of NNMPrivilegeCollection at full access for the Administrator role
@@ -534,6 +552,7 @@ GO
 
 -- Settings the program reads (NNMConfig.DBValue / NNMConfigItem)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AgeDisplay', '0', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowCorrectionsToSignedNotes', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowCopyToNewOnPhysicalExam', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowGlobalNoteLineComments', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowGlobalPhysicalExamComments', '0', 0)
@@ -1399,7 +1418,8 @@ CREATE TABLE DischargeInformation (
     TreatmentPlan nvarchar(255) NULL,
     TubeFeed bit NOT NULL DEFAULT 0,
     UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
+    UpdatedOn datetime NULL,
+    PatientID int NULL
 )
 
 CREATE TABLE DischargePlanMinutes (
@@ -1875,7 +1895,9 @@ CREATE TABLE PatientNoteLineComments (
     PlanFlag bit NOT NULL DEFAULT 0,
     PlanSectionCommentNumber nvarchar(255) NULL,
     UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
+    UpdatedOn datetime NULL,
+    AutoBuiltFromClinicalData bit NOT NULL DEFAULT 0,
+    LineLevel int NULL
 )
 
 CREATE TABLE PatientNoteLines (
@@ -1887,7 +1909,11 @@ CREATE TABLE PatientNoteLines (
     PatientNoteID int NULL,
     ProblemNumber int NULL,
     UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
+    UpdatedOn datetime NULL,
+    InfantProblemID int NULL,
+    PrintDescriptionFrom nvarchar(255) NULL,
+    PrintNumber bit NOT NULL DEFAULT 0,
+    PrintOnNote nvarchar(10) NULL
 )
 
 CREATE TABLE PatientNotes (
@@ -1936,7 +1962,16 @@ CREATE TABLE PatientNotes (
     TransmitErrorMessage nvarchar(max) NULL,
     VoidOn datetime NULL,
     VoidReason nvarchar(255) NULL,
-    VoidUserID nvarchar(50) NULL
+    VoidUserID nvarchar(50) NULL,
+    DataRetrieveStartDate datetime NULL,
+    DataRetrieveStartTime varchar(11) NULL,
+    DataRetrievalEndDate datetime NULL,
+    DataRetrievalEndTime varchar(11) NULL,
+    InfantProcedureID int NULL,
+    NoteComplete bit NOT NULL DEFAULT 0,
+    Sex nvarchar(50) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE ProcedureComments (
@@ -2847,7 +2882,8 @@ CREATE TABLE Vitals (
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL,
     Weight float NULL,
-    WorkingWeight float NULL
+    WorkingWeight float NULL,
+    Comments nvarchar(max) NULL
 )
 
 -- Data extracts
@@ -2961,7 +2997,8 @@ CREATE TABLE PatientAccessLog (
     orgid nvarchar(50) NULL,
     PatientID int NULL,
     AccessDate datetime NULL,
-    AccessUserID nvarchar(50) NULL
+    AccessUserID nvarchar(50) NULL,
+    LastAccessTimeForDate datetime NULL
 )
 
 CREATE TABLE SecureFileTransferLog (
@@ -3780,7 +3817,8 @@ CREATE TABLE Images (
     Description nvarchar(max) NULL,
     FileName nvarchar(255) NULL,
     UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
+    UpdatedOn datetime NULL,
+    AdmitID int NULL
 )
 
 CREATE TABLE Immunizations2 (
@@ -3797,7 +3835,8 @@ CREATE TABLE Immunizations2 (
     ManufacturerName nvarchar(255) NULL,
     Units nvarchar(255) NULL,
     UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
+    UpdatedOn datetime NULL,
+    AdmitID int NULL
 )
 
 CREATE TABLE InfantBloodScreenDetails (
@@ -4178,7 +4217,8 @@ CREATE TABLE Departments (
 
 CREATE TABLE DiagnosisStatusCodes (
     DiagnosisStatusCodeID nvarchar(50) NOT NULL PRIMARY KEY,
-    DiagnosisStatusDescription nvarchar(max) NULL
+    DiagnosisStatusDescription nvarchar(max) NULL,
+    Active bit NOT NULL DEFAULT 1
 )
 
 CREATE TABLE DischargeDispositionCodes (
@@ -4788,8 +4828,9 @@ FROM PatientNotes n LEFT JOIN NoteTypes t ON t.NoteTypeID = n.NoteTypeID
      LEFT JOIN MedicalStaff cf ON cf.MedicalStaffID = n.CreatedForUserID
 GO
 CREATE VIEW ListPatientNoteLines AS
-SELECT l.*, c.NoteLineDescription
+SELECT l.*, c.NoteLineDescription, pc.Description
 FROM PatientNoteLines l LEFT JOIN NoteLineCodes c ON c.NoteLineCodeID = l.NoteLineCodeID
+     LEFT JOIN InfantProblems p ON p.InfantProblemID = l.InfantProblemID LEFT JOIN ProblemCodes pc ON pc.ProblemCodeID = p.ProblemCodeID
 GO
 CREATE VIEW ListPatientNoteLineComments AS
 SELECT c.*, l.NoteLineCodeID, l.PatientID
@@ -4826,6 +4867,13 @@ CREATE VIEW ListBloodGasesActive AS
 SELECT g.* FROM NrsBloodGases g WHERE g.Revised = 0
 GO
 
--- Clinical jobs (issue 7): columns the admission, discharge and note code reads on tables defined further up
-ALTER TABLE DischargeInformation ADD PatientID int NULL
+-- Seed the clinical jobs need on a first start (issue 7): the note types and diagnosis statuses the code names
+INSERT INTO NoteTypes (NoteTypeID, Active, NoteTypeDescription, SortOrder) VALUES ('A', 1, 'Admission Note', 1)
+INSERT INTO NoteTypes (NoteTypeID, Active, NoteTypeDescription, SortOrder) VALUES ('D', 1, 'Discharge Summary', 2)
+INSERT INTO NoteTypes (NoteTypeID, Active, NoteTypeDescription, SortOrder) VALUES ('FS', 1, 'Flowsheet', 3)
+INSERT INTO DiagnosisStatusCodes (DiagnosisStatusCodeID, DiagnosisStatusDescription, Active) VALUES ('Active', 'Active', 1)
+INSERT INTO DiagnosisStatusCodes (DiagnosisStatusCodeID, DiagnosisStatusDescription, Active) VALUES ('EntryErr', 'Entry Error', 1)
+INSERT INTO DiagnosisStatusCodes (DiagnosisStatusCodeID, DiagnosisStatusDescription, Active) VALUES ('Incorect', 'Incorrect Diagnosis', 1)
+INSERT INTO DiagnosisStatusCodes (DiagnosisStatusCodeID, DiagnosisStatusDescription, Active) VALUES ('Resolved', 'Resolved', 1)
+INSERT INTO DiagnosisStatusCodes (DiagnosisStatusCodeID, DiagnosisStatusDescription, Active) VALUES ('Further', 'Further Specified', 1)
 GO
