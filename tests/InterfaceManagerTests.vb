@@ -71,6 +71,9 @@ Public Class InterfaceManagerTests
             Assert.Equal("Lab", saved.SelectSingleNode("TransmitterConfig/Recipient").InnerText)
         Finally
             closer.Stop()
+            ' The forms' saves asked RemotingHelper for the service (none runs here); its type cache, filled on that first
+            ' lookup, is emptied again so that a later remoting configuration in this process is seen.
+            GetType(Garvefen.RemotingHelper).GetField("_wellKnownTypes", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, Nothing)
             File.Delete(Config.GetConfigFilePath())
         End Try
     End Sub
