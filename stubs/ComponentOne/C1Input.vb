@@ -227,9 +227,21 @@ Namespace C1.Win.C1Input
 
     Public Delegate Sub ValidationErrorEventHandler(sender As Object, e As ValidationErrorEventArgs)
 
-    ''' <summary>Font holder the combo box keeps in step with its Font.</summary>
+    ''' <summary>Font holder the combo box keeps in step with its Font; until one is set it is the control's font.</summary>
     Public Class InputStyle
+        Private ReadOnly _owner As Control
+        Private _font As Font
+        Public Sub New(owner As Control)
+            _owner = owner
+        End Sub
         Public Property Font As Font
+            Get
+                Return If(_font, _owner.Font)
+            End Get
+            Set(value As Font)
+                _font = value
+            End Set
+        End Property
     End Class
 
     ''' <summary>A text box that holds a typed Value, shown with its display format and edited with its edit format.</summary>
@@ -265,7 +277,7 @@ Namespace C1.Win.C1Input
         Public ReadOnly Property MaskInfo As New MaskInfo
         Public ReadOnly Property PostValidation As New PostValidation
         Public ReadOnly Property PreValidation As New PreValidation
-        Public ReadOnly Property Style As New InputStyle
+        Public ReadOnly Property Style As New InputStyle(Me)
 
         Public Sub New()
             ShowValueText()
@@ -348,6 +360,8 @@ Namespace C1.Win.C1Input
                 Return If(String.IsNullOrEmpty(fi.NullText), NullText, fi.NullText)
             End If
             Dim fmt As String = Nothing
+            ' A time of day (a SQL time column) is shown with the date-time formats.
+            If TypeOf value Is TimeSpan Then value = Date.MinValue.Add(CType(value, TimeSpan))
             If FormatOf(fi, fmt) AndAlso TypeOf value Is IFormattable Then Return CType(value, IFormattable).ToString(fmt, CultureInfo.CurrentCulture)
             If TypeOf value Is Date Then Return CDate(value).ToString("d", CultureInfo.CurrentCulture)
             Return Convert.ToString(value, CultureInfo.CurrentCulture)

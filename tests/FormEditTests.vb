@@ -1,0 +1,117 @@
+Imports System.Windows.Forms
+Imports Garvefen
+Imports Garvefen.NNM
+
+''' <summary>
+''' A set-up form edited as a user does, on the database that build.sh makes from the shipped schema on the
+''' SQL Server stand-in.
+''' </summary>
+Public Class FormEditTests
+
+    Private Shared Sub ConnectAndLogIn()
+        Dim err As String = ""
+        Assert.True(ICLADO.CnCreateAndOpen(String.Format("Data Source=127.0.0.1,{0};Initial Catalog={1};User ID=sa;Password=x",
+                                                        Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"),
+                                                        Environment.GetEnvironmentVariable("SQLSTANDIN_DATABASE")), True, err), err)
+        NNMConfig.ClearCachedConfiguration()
+        Dim host As New NNMInterop
+        host.InitializeICL()
+        host.SetCurrentUser("admin")
+    End Sub
+
+    Private Shared Sub Exec(ByVal sql As String, ParamArray values As Object())
+        Dim cmd = ICLADO.GetConnection().CreateCommand()
+        cmd.CommandText = sql
+        For i As Integer = 0 To values.Length - 1
+            Dim p = cmd.CreateParameter()
+            p.ParameterName = "@p" & i
+            p.Value = values(i)
+            cmd.Parameters.Add(p)
+        Next
+        cmd.ExecuteNonQuery()
+    End Sub
+
+    ''' <summary>Issue 3: the note outline topic form (C1TrueDBGrid of job categories, C1TextBox fields).</summary>
+    <Fact>
+    Public Sub NewOutlineTopicKeepsTheJobCategoryUncheckedInItsGrid()
+        ConnectAndLogIn()
+        Exec("DELETE FROM OutlineTopicJobCategories WHERE NoteLineCodeID = @p0", "TSTTOPIC")
+        Exec("DELETE FROM NoteLineCodes WHERE NoteLineCodeID = @p0", "TSTTOPIC")
+        Exec("DELETE FROM StaffTypes WHERE StaffTypeID IN (@p0, @p1)", "TSTA", "TSTB")
+        Exec("INSERT INTO StaffTypes (StaffTypeID, OrgID, Description, Active) VALUES (@p0, @p1, @p2, 1)", "TSTA", NNMGlobals.CurrentUser.OrgID, "Aaa test nurse")
+        Exec("INSERT INTO StaffTypes (StaffTypeID, OrgID, Description, Active) VALUES (@p0, @p1, @p2, 1)", "TSTB", NNMGlobals.CurrentUser.OrgID, "Aab test doctor")
+        Using frm As New frmNoteLineCodes("")
+            frm.Show()
+            frm.Controls.Find("txtNoteLineCodeID", True)(0).Text = "TSTTOPIC"
+            frm.Controls.Find("txtNoteLineDescription", True)(0).Text = "Test topic"
+            Dim grid = CType(frm.Controls.Find("grdJobCategories", True)(0), ISOGrid)
+            Assert.Equal("Aaa test nurse", grid.Columns("Description").CellText(0))
+            ' A new topic starts with every job category authorised; the user types the first one off and moves down.
+            grid.Row = 0
+            grid.Col = grid.Splits(0).DisplayColumns.IndexOf("TopicAuthorized")
+            Assert.True(grid.BeginEdit(True))
+            grid.EditingControl.Text = "False"
+            grid.Row = 1
+            CType(frm.Controls.Find("cmdApply", True)(0), ISOButton).PerformClick()
+        End Using
+        Assert.Equal("Test topic", CStr(ICLADO.ExecScalar("SELECT NoteLineDescription FROM NoteLineCodes WHERE NoteLineCodeID = 'TSTTOPIC'")))
+        Assert.False(CBool(ICLADO.ExecScalar("SELECT TopicAuthorized FROM OutlineTopicJobCategories WHERE NoteLineCodeID = 'TSTTOPIC' AND StaffTypeID = 'TSTA'")))
+        Assert.True(CBool(ICLADO.ExecScalar("SELECT TopicAuthorized FROM OutlineTopicJobCategories WHERE NoteLineCodeID = 'TSTTOPIC' AND StaffTypeID = 'TSTB'")))
+    End Sub
+
+    ''' <summary>Issue 13: Apply to Current Note on the template finder, then the template applied to the note as its callers do.</summary>
+    <Fact>
+    Public Sub ChosenTemplateIsAppliedToTheNote()
+        ConnectAndLogIn()
+        Dim org As String = NNMGlobals.CurrentUser.OrgID
+        For Each t As String In {"PatientNoteLineComments WHERE PatientNoteID", "PatientNoteLines WHERE PatientNoteID", "PatientNotes WHERE PatientID", "Infants WHERE PatientID"}
+            Exec("DELETE FROM " & t & " = @p0", 9201)
+        Next
+        For Each t As String In {"NoteTemplateLineComments", "NoteTemplateLines", "NoteTemplateHeaders"}
+            Exec("DELETE FROM " & t & " WHERE TemplateID = @p0", 9201)
+        Next
+        Exec("INSERT INTO NoteTemplateHeaders (AllUsers, TemplateDescription, TemplateID) VALUES (1, @p0, @p1)", "Aaa jaundice", 9201)
+        Exec("INSERT INTO NoteTemplateLines (TemplateID, TemplateLineID, NoteLineCodeID, ProblemNumber, PrintOnNote) VALUES (@p0, 1, @p1, 1, @p2)", 9201, "HEME", "Yes")
+        Exec("INSERT INTO NoteTemplateLineComments (orgid, TemplateID, TemplateLineID, CommentNumber, PatientNoteComment) VALUES (@p0, @p1, 1, @p2, @p3)", org, 9201, "1", "Continue phototherapy")
+        Exec("INSERT INTO Infants (OrgID, PatientID, LastName, FirstName) VALUES (@p0, @p1, @p2, @p3)", org, 9201, "Test", "Baby")
+        Exec("INSERT INTO PatientNotes (PatientNoteID, OrgID, PatientID, NoteTypeID, NoteDate) VALUES (@p0, @p1, @p0, @p2, @p3)", 9201, org, "PROG", Date.Today)
+
+        Dim templateID As Integer
+        Using frm As New frmNoteTemplatesFind(True, True)
+            frm.Show()
+            Dim cmb = CType(frm.Controls.Find("cmbTemplateName", True)(0), ISOComboBox)
+            cmb.SelectedIndex = 0
+            CType(frm.Controls.Find("cmdApply", True)(0), ISOButton).PerformClick()
+            Assert.Equal(DialogResult.OK, frm.DialogResult)
+            templateID = frm.TemplateID
+        End Using
+        Dim infant As New NNMInfant(org, 9201, "frminitialentry.load_patient_info")
+        infant.ActiveAdmission = infant.Admissions.CreateAdmission()
+        Dim helper As New clsCreateNoteHelper(infant, Date.Today)
+        helper.ApplyTemplate(9201, templateID)
+        Assert.Equal("HEME", CStr(ICLADO.ExecScalar("SELECT NoteLineCodeID FROM PatientNoteLines WHERE PatientNoteID = 9201")))
+        Assert.Equal("Continue phototherapy", CStr(ICLADO.ExecScalar("SELECT PatientNoteComment FROM PatientNoteLineComments WHERE PatientNoteID = 9201")))
+    End Sub
+
+    ''' <summary>Issue 13: menu items of the main window whose handlers were joined open their screens, and Exit closes it.</summary>
+    <Fact>
+    Public Sub MainMenuItemsOpenTheirScreens()
+        ConnectAndLogIn()
+        Dim opened As New List(Of String)
+        Using frm As New frmMain, t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       If f.Modal Then opened.Add(f.GetType().Name) : f.Close()
+                                   Next
+                               End Sub
+            frm.Show()
+            t.Start()
+            For Each item As String In {"mnuProblemCodes", "mnuBloodDrawnReason", "mnuExit"}
+                CType(GetType(frmMain).GetProperty(item, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(frm), ToolStripMenuItem).PerformClick()
+            Next
+            Assert.False(frm.Visible)
+        End Using
+        Assert.Equal({"frmNNMDiagnosisEnterID", "frmNNMListCfg"}, opened.ToArray())
+    End Sub
+
+End Class
