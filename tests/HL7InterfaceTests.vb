@@ -146,6 +146,7 @@ Public Class HL7InterfaceTests
             Using client
                 Dim stream = client.GetStream()
                 stream.ReadTimeout = 20000
+                ' The configuration's processing ID (T), and the account number (PID-18) and admit date (PV1-44) the load requires.
                 Dim bytes = Text.Encoding.ASCII.GetBytes(SB & ADT.Replace("|P|2.3", "|T|2.3").Replace("|M" & vbCr, "|M||||||||||A1001" & vbCr) & New String("|"c, 41) & "202612141015" & vbCr & EB)
                 stream.Write(bytes, 0, bytes.Length)
                 Dim ack As String = ""
