@@ -1,9 +1,27 @@
 Namespace NNM
 
 ''' <summary>
-''' Statements of the clinical dialogs, with their values as parameters.
+''' Statements of the clinical dialogs, with their values as parameters, and the layout their pick dialogs share.
 ''' </summary>
 Friend Module ClinicalSql
+    ''' <summary>
+    ''' Lays out a pick dialog: a read-only, full-row grid filling the form over a bottom bar with OK and Cancel.
+    ''' </summary>
+    Friend Sub LayOutPickGrid(ByVal frm As Form, ByVal grd As DataGridView, ByVal cmdOK As Button, ByVal cmdCancel As Button)
+        grd.Dock = DockStyle.Fill
+        grd.ReadOnly = True
+        grd.AllowUserToAddRows = False
+        grd.SelectionMode = DataGridViewSelectionMode.FullRowSelect
+        Dim buttons As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .Height = 36, .FlowDirection = FlowDirection.RightToLeft}
+        cmdCancel.Text = "Cancel"
+        cmdCancel.DialogResult = DialogResult.Cancel
+        cmdOK.Text = "OK"
+        frm.CancelButton = cmdCancel
+        buttons.Controls.AddRange(New Control() {cmdCancel, cmdOK})
+        frm.Controls.Add(grd)
+        frm.Controls.Add(buttons)
+    End Sub
+
     Friend Function FillTable(ByVal sql As String, ByVal ParamArray NamesAndValues() As Object) As DataTable
         ICLADO.EnsureCnOpen()
         Return FillTableOn(ICLADO.GetConnection(), ICLADO.CnGetTransaction(), sql, NamesAndValues)
@@ -377,18 +395,7 @@ Public Class frmNNMMotherFind
         Text = "Find Mother"
         ClientSize = New Size(640, 320)
         StartPosition = FormStartPosition.CenterParent
-        grdMothers.Dock = DockStyle.Fill
-        grdMothers.ReadOnly = True
-        grdMothers.AllowUserToAddRows = False
-        grdMothers.SelectionMode = DataGridViewSelectionMode.FullRowSelect
-        Dim buttons As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .Height = 36, .FlowDirection = FlowDirection.RightToLeft}
-        cmdCancel.Text = "Cancel"
-        cmdCancel.DialogResult = DialogResult.Cancel
-        cmdOK.Text = "OK"
-        CancelButton = cmdCancel
-        buttons.Controls.AddRange(New Control() {cmdCancel, cmdOK})
-        Controls.Add(grdMothers)
-        Controls.Add(buttons)
+        LayOutPickGrid(Me, grdMothers, cmdOK, cmdCancel)
         AddHandler cmdOK.Click, AddressOf cmdOK_Click
         _dt = ClinicalSql.FillTable("SELECT MotherID, CurrentFirstName, CurrentLastName, MedicalRecordNumber, DateOfBirth FROM Mothers" & _
                                     " WHERE OrgID = @OrgID AND (CurrentLastName = @LastName OR CurrentFirstName = @FirstName) ORDER BY CurrentLastName, CurrentFirstName", _
@@ -470,18 +477,7 @@ Public Class frmNNMProcedureFindID
         Text = "Find Procedure"
         ClientSize = New Size(560, 380)
         StartPosition = FormStartPosition.CenterParent
-        grdCodes.Dock = DockStyle.Fill
-        grdCodes.ReadOnly = True
-        grdCodes.AllowUserToAddRows = False
-        grdCodes.SelectionMode = DataGridViewSelectionMode.FullRowSelect
-        Dim buttons As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .Height = 36, .FlowDirection = FlowDirection.RightToLeft}
-        cmdCancel.Text = "Cancel"
-        cmdCancel.DialogResult = DialogResult.Cancel
-        cmdOK.Text = "OK"
-        CancelButton = cmdCancel
-        buttons.Controls.AddRange(New Control() {cmdCancel, cmdOK})
-        Controls.Add(grdCodes)
-        Controls.Add(buttons)
+        LayOutPickGrid(Me, grdCodes, cmdOK, cmdCancel)
         AddHandler cmdOK.Click, AddressOf cmdOK_Click
         AddHandler grdCodes.CellDoubleClick, AddressOf cmdOK_Click
         _dt = ClinicalSql.FillTable("SELECT * FROM ProcedureCodes" & IfStr(Not SetupMode, " WHERE Active = 1") & " ORDER BY ProcedureCodeID")
@@ -512,18 +508,7 @@ Public Class frmNoteChooseProcedure
         Text = "Choose Procedure"
         ClientSize = New Size(560, 320)
         StartPosition = FormStartPosition.CenterParent
-        grdProcedures.Dock = DockStyle.Fill
-        grdProcedures.ReadOnly = True
-        grdProcedures.AllowUserToAddRows = False
-        grdProcedures.SelectionMode = DataGridViewSelectionMode.FullRowSelect
-        Dim buttons As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .Height = 36, .FlowDirection = FlowDirection.RightToLeft}
-        cmdCancel.Text = "Cancel"
-        cmdCancel.DialogResult = DialogResult.Cancel
-        cmdOK.Text = "OK"
-        CancelButton = cmdCancel
-        buttons.Controls.AddRange(New Control() {cmdCancel, cmdOK})
-        Controls.Add(grdProcedures)
-        Controls.Add(buttons)
+        LayOutPickGrid(Me, grdProcedures, cmdOK, cmdCancel)
         AddHandler cmdOK.Click, AddressOf cmdOK_Click
         _procedures = New mstNNMInfantProcedures(Infant)
         _procedures.Fill()
@@ -675,18 +660,7 @@ Public Class frmSelectUser
         Text = "Select User"
         ClientSize = New Size(480, 360)
         StartPosition = FormStartPosition.CenterParent
-        grdUsers.Dock = DockStyle.Fill
-        grdUsers.ReadOnly = True
-        grdUsers.AllowUserToAddRows = False
-        grdUsers.SelectionMode = DataGridViewSelectionMode.FullRowSelect
-        Dim buttons As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .Height = 36, .FlowDirection = FlowDirection.RightToLeft}
-        cmdCancel.Text = "Cancel"
-        cmdCancel.DialogResult = DialogResult.Cancel
-        cmdOK.Text = "OK"
-        CancelButton = cmdCancel
-        buttons.Controls.AddRange(New Control() {cmdCancel, cmdOK})
-        Controls.Add(grdUsers)
-        Controls.Add(buttons)
+        LayOutPickGrid(Me, grdUsers, cmdOK, cmdCancel)
         AddHandler cmdOK.Click, AddressOf cmdOK_Click
         grdUsers.DataSource = ClinicalSql.FillTable("SELECT MedicalStaffID, LastName, FirstName FROM MedicalStaff ORDER BY LastName, FirstName")
     End Sub
