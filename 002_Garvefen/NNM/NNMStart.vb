@@ -13,6 +13,9 @@ Module NNMStart
     ''' NNM.exe [PATIENTID] starts NNM in the working folder (the one holding nnmworkstationconfig.txt).
     ''' NNM.exe --make-config FILE SERVER DATABASE PASSWORD writes the database config file and names it in the
     ''' working folder's nnmworkstationconfig.txt.
+    ''' NNM.exe [PATIENTID] --call CLASS.METHOD [ARGS] makes the host's call instead of opening the main window: after
+    ''' the login (and the infant set, given a patient id) CLASS is made as CreateObject makes it (by its ProgId or
+    ''' full name) and METHOD is called late-bound with ARGS.
     ''' </summary>
     <STAThread>
     Public Sub Main(ByVal args As String())
@@ -28,6 +31,15 @@ Module NNMStart
             If login.ShowDialog() <> DialogResult.OK Then Return
         End Using
         _NNMInterop.LoadCache()
+
+        Dim callAt As Integer = Array.IndexOf(args, "--call")
+        If callAt >= 0 Then
+            If callAt > 0 Then Call New clsFormWrapper().SetInfant(CInt(args(0)), "frmInitialEntry.Load_Patient_Info")
+            Dim className As String = args(callAt + 1).Substring(0, args(callAt + 1).LastIndexOf("."c))
+            CallByName(CreateObject(className), args(callAt + 1).Substring(className.Length + 1), CallType.Method, args.Skip(callAt + 2).ToArray())
+            NNMMisc.QuitNNM()
+            Return
+        End If
 
         Dim main As New frmMain()
         If args.Length > 0 Then AddHandler main.Shown, Sub() OpenPatientCentral(CInt(args(0)))
