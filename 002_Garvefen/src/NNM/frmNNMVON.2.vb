@@ -35,10 +35,9 @@ Partial Friend Class frmNNMVON
         Try
 
             ' Define the connection string for the ENICQ SQLServer database.
-            Dim strConnection As String = "Data Source=" & SQLStr(Settings.ServerName) & _
+            ' The tcp: prefix selects the TCP/IP network library (Mono's SqlClient takes no Network Library keyword).
+            Dim strConnection As String = "Data Source=" & SQLStr("tcp:" & Settings.ServerName) & _
                                           ";Initial Catalog=" & SQLStr(Settings.DatabaseName)
-            ' dbmssocn selects the TCP/IP network library.
-            strConnection &= ";Network Library=" & SQLStr("dbmssocn")
             strConnection &= ";Application Name=" & SQLStr(Settings.ApplicationName)
             strConnection &= ";User ID=" & SQLStr(Settings.LoginName)
             strConnection &= ";Password=" & SQLStr(Settings.Password)
