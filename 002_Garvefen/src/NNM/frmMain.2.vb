@@ -38,7 +38,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub MedicationAllergiesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MedicationAllergiesToolStripMenuItem.Click
-
+        Call New frmNNMMedicationCodesGenEnterIDWrap().ShowFrm()
     End Sub
 
 End Class

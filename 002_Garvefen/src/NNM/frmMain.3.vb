@@ -14,7 +14,7 @@ Namespace NNM
 #Region "Menu Items"
 
         Private Sub MedicationsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MedicationsToolStripMenuItem.Click
-
+            Call New frmNNMMedicationFindIDWrap().ShowFrm(True)
         End Sub
 
         Private Sub mnuSpecialExam_Click(sender As Object, e As EventArgs) Handles mnuSpecialExam.Click
@@ -186,19 +186,21 @@ Namespace NNM
         End Sub
 
         Private Sub mnuNoteTemplatesForMe_Click(sender As Object, e As EventArgs) Handles NoteTemplatesForMeToolStripMenuItem.Click
-
+            Dim f As New frmNoteTemplatesFind(False)
+            f.ShowDialog()
         End Sub
 
         Private Sub mnuNoteTemplatesForAll_Click(sender As Object, e As EventArgs) Handles NoteTemplatesForAllToolStripMenuItem.Click
-
+            Dim f As New frmNoteTemplatesFind(True)
+            f.ShowDialog()
         End Sub
 
         Private Sub mnuNoteCommentGroupsForMe_Click(sender As Object, e As EventArgs) Handles NoteCommentGroupsForMeToolStripMenuItem.Click
-
+            Call New wrapGroupNoteComments().ShowFrm(False, "", 0)
         End Sub
 
         Private Sub mnuNoteCommentGroupsForAll_Click(sender As Object, e As EventArgs) Handles NoteCommentGroupsForAllToolStripMenuItem.Click
-
+            Call New wrapGroupNoteComments().ShowFrm(True, "", 0)
         End Sub
 
         Private Sub mnuNoteTypes_Click(sender As Object, e As EventArgs) Handles NoteTypesToolStripMenuItem.Click
@@ -250,6 +252,11 @@ Namespace NNM
 
         Private Sub mnuMaternalScreens_Click(sender As Object, e As EventArgs) Handles MaternalScreensToolStripMenuItem.Click
             Dim f As New frmMaternalScreenEnterID
+            f.ShowDialog()
+        End Sub
+
+        Private Sub mnuMaternalScreenResults_Click(sender As Object, e As EventArgs) Handles MaternalScreenResultsToolStripMenuItem.Click
+            Dim f As New frmNNMListCfg(ICLADO.GetConnection(), GarvefenAppsEnum.appNNM, "MaternalScreenResults")
             f.ShowDialog()
         End Sub
 
