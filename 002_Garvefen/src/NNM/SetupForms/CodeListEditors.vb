@@ -19,6 +19,7 @@ Public Class frmDataExtractEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("DataExtracts", "DataExtractID", "Data Extracts")
+        RecordScreen = Function(id) If(id Is Nothing, New frmDataExtract(), New frmDataExtract(CInt(id)))
     End Sub
 End Class
 
@@ -55,6 +56,7 @@ Public Class frmHospitalEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("Hospitals", "HospitalID", "Hospitals")
+        RecordScreen = Function(id) If(id Is Nothing, New frmHospital(), New frmHospital(CStr(id)))
     End Sub
 End Class
 
@@ -69,6 +71,7 @@ Public Class frmLipidsEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("Lipids", "LipidsID", "IV Lipids")
+        RecordScreen = Function(id) If(id Is Nothing, New frmLipids(), New frmLipids(CStr(id)))
     End Sub
 End Class
 

@@ -16,7 +16,13 @@ Public Class frmCodeListEditor
     Friend ReadOnly cmdNew As New Button
     Friend ReadOnly cmdSave As New Button
     Friend ReadOnly cmdClose As New Button
+    Friend ReadOnly cmdOK As New Button
     Private _dt As DataTable
+    ''' <summary>
+    ''' The record's own screen where the code has one (given the selected row's key, or Nothing for a new record):
+    ''' OK opens it for the selected row and New for a new record, as frmNNMDiagnosisEnterID opens frmNNMDiagnosis.
+    ''' </summary>
+    Protected RecordScreen As Func(Of Object, Form)
 
     Public Sub New(ByVal tableName As String, ByVal keyColumn As String, ByVal caption As String,
                    Optional ByVal filterColumn As String = "", Optional ByVal filterValue As Object = Nothing)
@@ -31,13 +37,15 @@ Public Class frmCodeListEditor
         cmdClose.Text = "Close"
         cmdSave.Text = "Save"
         cmdNew.Text = "New"
-        buttons.Controls.AddRange(New Control() {cmdClose, cmdSave, cmdNew})
+        cmdOK.Text = "OK"
+        buttons.Controls.AddRange(New Control() {cmdClose, cmdSave, cmdNew, cmdOK})
         grdList.Dock = DockStyle.Fill
         grdList.AllowUserToAddRows = False
         grdList.AllowUserToDeleteRows = False
         Controls.Add(grdList)
         Controls.Add(buttons)
-        AddHandler cmdNew.Click, Sub() AddRow()
+        AddHandler cmdNew.Click, Sub() If RecordScreen Is Nothing Then AddRow() Else OpenRecord(Nothing)
+        AddHandler cmdOK.Click, Sub() If grdList.CurrentRow IsNot Nothing Then OpenRecord(_dt.DefaultView(grdList.CurrentRow.Index)(KeyColumn))
         AddHandler cmdSave.Click, Sub()
                                       Try
                                           If SaveList() Then MsgBox("Saved.", MsgBoxStyle.Information, Text)
@@ -46,7 +54,17 @@ Public Class frmCodeListEditor
                                       End Try
                                   End Sub
         AddHandler cmdClose.Click, Sub() Close()
-        AddHandler Load, Sub() LoadList()
+        AddHandler Load, Sub()
+                             cmdOK.Visible = RecordScreen IsNot Nothing
+                             LoadList()
+                         End Sub
+    End Sub
+
+    Private Sub OpenRecord(ByVal key As Object)
+        Using f As Form = RecordScreen(key)
+            f.ShowDialog()
+        End Using
+        LoadList()
     End Sub
 
     ''' <summary>The rows shown, as loaded from the table.</summary>
