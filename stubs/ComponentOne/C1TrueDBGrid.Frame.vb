@@ -615,6 +615,11 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
             End Get
         End Property
 
+        ''' <summary>A cell's editor is part of the grid: focus going into it is not the grid losing focus.</summary>
+        Protected Overrides Sub OnLostFocus(e As EventArgs)
+            If Not IsCurrentCellInEditMode Then MyBase.OnLostFocus(e)
+        End Sub
+
         ''' <summary>Makes a cell current: row, and display column of the current split.</summary>
         Public Sub SetActiveCell(row As Integer, col As Integer)
             Me.Row = row

@@ -179,8 +179,8 @@ Public Class frmSQLProcessor
     End Function
 
     Private Sub cmdCommit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCommit.Click
+        Dim dtUpdates As DataTable
         Try
-            Dim dtUpdates As DataTable
             ' GetChanges returns Nothing when nothing has been added, edited or deleted.
             dtUpdates = _dt.GetChanges()
             If dtUpdates Is Nothing OrElse dtUpdates.Rows.Count = 0 Then
@@ -201,6 +201,25 @@ Public Class frmSQLProcessor
             cmdDelete.Enabled = False
 
             Dim i As Integer = _da.Update(_dt)
+
+            ' Each saved row leaves its audit record, as SQLProcessorAudit says for the table the
+            ' rows were read from (the one the command builder found).
+            Dim tableName As String
+            Using rdr = _da.SelectCommand.ExecuteReader(CommandBehavior.SchemaOnly Or CommandBehavior.KeyInfo)
+                tableName = DbStr(rdr.GetSchemaTable().Rows(0)("BaseTableName"))
+            End Using
+            If Not SQLProcessor.SkipTableAudit(tableName) Then
+                For Each dr As DataRow In dtUpdates.Rows
+                    Select Case dr.RowState
+                        Case DataRowState.Added
+                            clsNNMAudit.AuditNNMCreateInsertRecord(ICLADO.GetConnection, NNMGlobals.CurrentUser.MedicalStaffID, 0, tableName, dr, SQLProcessor.SkippedColumns(dtUpdates, tableName), SQLProcessor.RenamedColumns(dtUpdates, tableName), SQLProcessor.AuditTableKeyOverride(dr, tableName), SQLProcessor.AuditTableKeyLiteralsOverride(dr, tableName))
+                        Case DataRowState.Modified
+                            clsNNMAudit.AuditNNMCreateChangeRecord(ICLADO.GetConnection, NNMGlobals.CurrentUser.MedicalStaffID, 0, tableName, dr, SQLProcessor.SkippedColumns(dtUpdates, tableName), SQLProcessor.RenamedColumns(dtUpdates, tableName), SQLProcessor.AuditTableKeyOverride(dr, tableName), SQLProcessor.AuditTableKeyLiteralsOverride(dr, tableName))
+                        Case DataRowState.Deleted
+                            clsNNMAudit.AuditNNMCreateDeleteRecord(ICLADO.GetConnection, NNMGlobals.CurrentUser.MedicalStaffID, 0, tableName, dr, SQLProcessor.SkippedColumns(dtUpdates, tableName), SQLProcessor.RenamedColumns(dtUpdates, tableName), SQLProcessor.AuditTableKeyOverride(dr, tableName), SQLProcessor.AuditTableKeyLiteralsOverride(dr, tableName))
+                    End Select
+                Next
+            End If
 
             lblDescription.Text = "Update successful! " & i & " rows changed."
         Catch ex As Exception
