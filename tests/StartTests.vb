@@ -50,10 +50,9 @@ Public Class StartTests
 
     ''' <summary>
     ''' The SQL Processor's Main, as its start runs it, from a folder whose workstation config names the stand-in's
-    ''' database: a timer logs in, runs a SELECT typed into the processor and reads the rows it shows.
+    ''' database: a timer logs in and hands the processor's form to work, then closes it.
     ''' </summary>
-    <Fact>
-    Public Sub SQLProcessorLogsInAndShowsTheRowsOfASelect()
+    Private Shared Sub RunSQLProcessor(work As Action(Of Form))
         Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
         IO.Directory.CreateDirectory(folder)
         IO.File.WriteAllLines(IO.Path.Combine(folder, "db.cfg"),
@@ -63,7 +62,6 @@ Public Class StartTests
         Dim workstationConfig As New NNMWorkstationConfigFile With {.FilePath = folder}
         workstationConfig("DatabaseConfigFilePath") = IO.Path.Combine(folder, "db.cfg")
 
-        Dim rows As DataTable = Nothing
         Dim ticks As Integer = 0
         Dim oldFolder As String = Environment.CurrentDirectory
         Using driver As New Timer With {.Interval = 300}
@@ -80,9 +78,7 @@ Public Class StartTests
                                                     fields(1).Text = "Start#1"
                                                     f.AcceptButton.PerformClick()
                                                 Case "frmSQLProcessor"
-                                                    f.Controls.Find("txtSQL", True)(0).Text = "SELECT MedStaffID FROM SecurityInfo WHERE MedStaffID = 'admin'"
-                                                    DirectCast(f.Controls.Find("cmdRun", True)(0), Button).PerformClick()
-                                                    rows = CType(CObj(f.Controls.Find("grdTable", True)(0)), Object).DataSource
+                                                    work(f)
                                                     f.Close()
                                             End Select
                                         Next
@@ -95,6 +91,44 @@ Public Class StartTests
                 Environment.CurrentDirectory = oldFolder
             End Try
         End Using
+    End Sub
+
+    ''' <summary>A SELECT typed into the processor shows its rows.</summary>
+    <Fact>
+    Public Sub SQLProcessorLogsInAndShowsTheRowsOfASelect()
+        Dim rows As DataTable = Nothing
+        RunSQLProcessor(Sub(f)
+                            f.Controls.Find("txtSQL", True)(0).Text = "SELECT MedStaffID FROM SecurityInfo WHERE MedStaffID = 'admin'"
+                            DirectCast(f.Controls.Find("cmdRun", True)(0), Button).PerformClick()
+                            rows = CType(CObj(f.Controls.Find("grdTable", True)(0)), Object).DataSource
+                        End Sub)
         Assert.Equal({"admin"}, rows.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' An edit, an insert and a delete made in the processor's grid and saved leave their AuditTrail records, with
+    ''' SQLProcessorAudit's skipped (Infants.MotherID) and renamed (Infants.NoMeds) columns applied.
+    ''' </summary>
+    <Fact>
+    Public Sub SQLProcessorAuditsTheRowsSavedFromItsGrid()
+        Dim audit As DataTable = Nothing
+        RunSQLProcessor(Sub(f)
+                            ICLADO.ExecNonQuery("INSERT INTO Infants (OrgID, PatientID, LastName) VALUES ('GARV', 9024, 'Garden')", Nothing, True, "")
+                            ICLADO.ExecNonQuery("INSERT INTO Infants (OrgID, PatientID, LastName) VALUES ('GARV', 9026, 'Gone')", Nothing, True, "")
+                            f.Controls.Find("txtSQL", True)(0).Text = "SELECT OrgID, PatientID, LastName, MotherID, NoMeds FROM Infants WHERE PatientID IN (9024, 9026)"
+                            DirectCast(f.Controls.Find("cmdRun", True)(0), Button).PerformClick()
+                            DirectCast(f.Controls.Find("cmdEdit", True)(0), Button).PerformClick()
+                            Dim dt As DataTable = CType(CObj(f.Controls.Find("grdTable", True)(0)), Object).DataSource
+                            Dim edited As DataRow = dt.Select("PatientID = 9024")(0)
+                            edited("LastName") = "Gardner" : edited("MotherID") = 5 : edited("NoMeds") = True
+                            dt.Rows.Add("GARV", 9025, "Nest", 7, False)
+                            dt.Select("PatientID = 9026")(0).Delete()
+                            DirectCast(f.Controls.Find("cmdCommit", True)(0), Button).PerformClick()
+                            ICLADO.CreateAndFillDt("SELECT TableKey, UpdateType, ListChanges FROM AuditTrail WHERE TableName = 'Infants' AND TableKey IN ('9024', '9025', '9026') ORDER BY TableKey", audit)
+                        End Sub)
+        Assert.Equal({"9024 Chg LastNameµGardenµGardnerµNoneKnownMedsµFalseµTrueµ",
+                      "9025 Ins OrgIDµGARVµLastNameµNestµNoneKnownMedsµFalseµ",
+                      "9026 Del OrgIDµGARVµLastNameµGoneµNoneKnownMedsµFalseµ"},
+                     audit.Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & r(1) & " " & r(2)).ToArray())
     End Sub
 End Class
