@@ -41,4 +41,39 @@ Public Class DashboardTests
         Assert.Equal(2, CType(FHIRUtilities.DeserializeFromXML(doc.OuterXml, GetType(Bundle)), Bundle).entry.Length)
     End Sub
 
+    ''' <summary>
+    ''' A patient-specific calculated measure (Gest Age Days) reaches the subscription of that patient's panel: the
+    ''' plug-in's set-up tables, then its publisher polls the stand-in's neodata database for an infant of 30 weeks 3 days.
+    ''' </summary>
+    <Fact>
+    Public Sub PatientsGestationalAgeDaysReachesItsSubscriber()
+        Assert.True(ICLADO.CnCreateAndOpen(GenericADO.BuildConnectionStringSQL("127.0.0.1," & Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"), "neodata", "sa", "x"), True, ""))
+        Dashboard.NDDashboardPlugin.PerformInitialDataLoad()
+        Dim ins As New SqlCommand("INSERT INTO Patients (MedRecNum, LastName, FirstName, Sex, BirthDate, GestAge, GestAgeDays) VALUES ('GA-3003', 'Garden', 'Baby', 'Female', @dob, @weeks, @days)", CType(ICLADO.GetConnection(), SqlConnection))
+        ins.Parameters.AddWithValue("@dob", New Date(2026, 12, 12))
+        ins.Parameters.AddWithValue("@weeks", 30)
+        ins.Parameters.AddWithValue("@days", 3)
+        ins.ExecuteNonQuery()
+        Dim id As Integer = GenericADO.DbInt(ICLADO.ExecScalar("SELECT PatientID FROM Patients WHERE MedRecNum = 'GA-3003'"))
+        Dim current As New SqlCommand("INSERT INTO CurrentPatients (PatientID) VALUES (@id)", CType(ICLADO.GetConnection(), SqlConnection))
+        current.Parameters.AddWithValue("@id", id)
+        current.ExecuteNonQuery()
+
+        Dim pub As New Dashboard.NDDataPublisher
+        Dim panel = pub.PanelClasses.Cast(Of Dashboard.NDPanelClass).First(Function(p) p.Name = "Patient")
+        Dim gestAge = panel.Measurements.Cast(Of Dashboard.NDMeasurementDefinition).First(Function(m) m.Label = "Gest Age Days")
+        pub.SetSubscribedMeasurements(New List(Of Dashboard.Interfaces.IMeasurementDefinition) From {gestAge})
+        pub.Start()
+        Dim subscription = pub.GetSubscription(New Dashboard.NDDataObjectToken(panel, id, gestAge))
+        Dim waited As Integer = 0
+        While subscription.Data Is Nothing AndAlso waited < 10000
+            Threading.Thread.Sleep(200) : waited += 200
+        End While
+        ' The publisher has no stop of its own; its timer is stopped so that it polls no other test's database.
+        Dim timer = CType(GetType(Dashboard.NDDataPublisher).GetField("pollingTimer", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(pub), Timers.Timer)
+        timer.Stop() : Threading.Thread.Sleep(500) : timer.Stop()
+        ICLADO.CnClose()
+        Assert.Equal("213", CStr(CType(subscription.Data, Dashboard.Interfaces.ISingleValue).value))
+    End Sub
+
 End Class

@@ -3,7 +3,8 @@ Imports Garvefen.Dashboard.Interfaces
 
 ' Example host for the NeoData dashboard plug-in. It does the dashboard program's part and no more: gives the
 ' plug-in its settings (the NeoData config folder that holds neodata.cfg), starts it, asks for its panels, subscribes
-' to the measures of the home panels, and prints the data that comes back.
+' to the measures of the home panels, and prints the data that comes back; then it opens the Patient panel of the
+' first patient in the home panel's patient list and prints that patient's measures.
 ' Usage: DashboardHost <NeoData config folder> [seconds to wait for data, default 5] [--setup]
 ' --setup first makes the dashboard's set-up tables in the NeoData database (NDDashboardPlugin.PerformInitialDataLoad,
 ' once per database, as an installer would).
@@ -52,6 +53,24 @@ Module Program
             For Each s In subscriptions
                 Console.WriteLine("Data of " & s.DataObjectToken.MeasurementDefinition.Label & ":")
                 PrintData(s.Data)
+            Next
+
+            ' As a user opening the first patient of the home panel's patient list: that patient's panel
+            ' (its instance key is the PatientID), filled from the plug-in's cache.
+            Dim list = subscriptions.Select(Function(s) s.Data).OfType(Of IObjectTable)().FirstOrDefault(Function(t) t.ListData.Columns.Contains("PatientID") AndAlso t.ListData.Rows.Count > 0)
+            Dim patientPanel = pub.PanelClasses.FirstOrDefault(Function(p) p.Name = "Patient")
+            If list IsNot Nothing AndAlso patientPanel IsNot Nothing Then
+                Dim patientID As Integer = CInt(list.ListData.Rows(0)("PatientID"))
+                Console.WriteLine("Panel " & patientPanel.Name & " of patient " & patientID & ":")
+                Dim instance As New HostPanelInstance(patientPanel.PanelClassGUID, session, patientID)
+                For Each m In patientPanel.Measurements
+                    Dim s = pub.GetSubscription(New HostDataObjectToken(instance, m))
+                    subscriptions.Add(s)
+                    Console.WriteLine("Data of " & m.Label & ":")
+                    PrintData(s.Data)
+                Next
+            End If
+            For Each s In subscriptions
                 s.Dispose()
             Next
             plugin.StopPlugin()

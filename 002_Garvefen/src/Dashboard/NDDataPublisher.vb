@@ -915,9 +915,10 @@ Namespace Dashboard
                 Case MeasureInternalType.CalculatedField, MeasureInternalType.Field
                     Dim def = CType(clientSubscription.DataObjectToken.MeasurementDefinition, NDMeasurementDefinition)
                     Dim patientID = clientSubscription.PatientID
-                    ' Any calculated field is read with patientID -1, that is, from the NICU-wide
-                    ' observation.
-                    If def.CalculatedFieldName <> "" Then patientID = -1
+                    ' A calculated field that is not patient-specific is read with patientID -1,
+                    ' that is, from the NICU-wide observation; a patient-specific one from the
+                    ' patient's bundle, where UpdateCacheCalculatedFieldFromDatabase stores it.
+                    If def.CalculatedFieldName <> "" AndAlso Not def.CalculatedFieldIsPatientSpecific Then patientID = -1
                     Dim nodeData = patientDataFHIRCache.SearchFHIRCacheForObservationNode(def.TableName, def.FieldName, patientID)
                     ' When no observation is found, the subscription keeps its previous data
                     ' object.
