@@ -26,9 +26,9 @@ Public Class frmBuildConnectionString
                 Dim sArray() As String = connectionString.Split(";"c)
                 If sArray.Count > 0 Then
 
-                    ' Any string containing SQLOLEDB is read as SQL Server. Anything else,
+                    ' Any string containing Server= is read as SQL Server. Anything else,
                     ' including an empty string, selects Access.
-                    If connectionString.Contains("SQLOLEDB") Then
+                    If connectionString.Contains("Server=") Then
                         Me.rblSQL.Checked = True
                     Else
                         Me.rblAccess.Checked = True
@@ -36,18 +36,17 @@ Public Class frmBuildConnectionString
 
                     ' Keys match only in this exact case with no space before the equals sign.
                     For Each s As String In sArray
+                        If s.StartsWith("Server=") Then
+                            Me.txtInstanceName.Text = s.Replace("Server=", "")
+                        End If
                         If s.StartsWith("Data Source=") Then
-                            If connectionString.Contains("SQLOLEDB") Then
-                                Me.txtInstanceName.Text = s.Replace("Data Source=", "")
-                            Else
-                                Me.txtAccessFilePath.Text = s.Replace("Data Source=", "")
-                            End If
+                            Me.txtAccessFilePath.Text = s.Replace("Data Source=", "")
                         End If
 
-                        ' When the hospital IsNNM, only Data Source is loaded and the other fields
+                        ' When the hospital IsNNM, only Server or Data Source is loaded and the other fields
                         ' stay blank.
-                        If s.StartsWith("Initial Catalog=") And currentHospital.IsNNM = False Then
-                            Me.txtDatabaseName.Text = s.Replace("Initial Catalog=", "")
+                        If s.StartsWith("Database=") And currentHospital.IsNNM = False Then
+                            Me.txtDatabaseName.Text = s.Replace("Database=", "")
                         End If
 
                         If s.StartsWith("User ID=") And currentHospital.IsNNM = False Then
@@ -146,11 +145,13 @@ Public Class frmBuildConnectionString
             retStr = ""
 
             If Me.rblSQL.Checked Then
-                retStr &= "Server=" & Me.txtInstanceName.Text
+                ' TCP/IP is asked for with the tcp: prefix of the server name, as
+                ' GenericADO.BuildConnectionStringSQL does (Mono's SqlClient rejects Network Library).
+                retStr &= "Server=" & If(Me.txtInstanceName.Text.StartsWith("tcp:"), "", "tcp:") & Me.txtInstanceName.Text
                 retStr &= ";Database=" & Me.txtDatabaseName.Text
                 retStr &= ";User ID=" & Me.txtUserID.Text
                 retStr &= ";Password=" & Me.txtPassword.Text
-                retStr &= ";Network Library=DBMSSOCN;"
+                retStr &= ";"
             Else
                 retStr &= "Provider=Microsoft.Jet.OLEDB.4.0"
                 retStr &= ";Data Source=" & Me.txtAccessFilePath.Text

@@ -13,7 +13,7 @@ Public Class frmServiceStartWait
 
     End Sub
 
-    Private Sub frmServiceStartWait_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub frmServiceStartWait_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated, Me.Shown
         With Me.tmrUpdate
             .Interval = 100
             .Enabled = True

@@ -123,6 +123,10 @@ Public Module TSql
                 r.Add(New Tok(If(c = "@"c, TK.Var, TK.Word), w))
             Else
                 Dim two = If(i + 1 < n, sql.Substring(i, 2), "")
+                ' SQL Server also takes < = and > = with white space between the two.
+                Dim j = i + 1
+                While (c = "<"c OrElse c = ">"c) AndAlso j < n AndAlso Char.IsWhiteSpace(sql(j)) : j += 1 : End While
+                If j > i + 1 AndAlso j < n AndAlso sql(j) = "="c Then two = c & "=" : i = j - 1
                 If two = "<=" OrElse two = ">=" OrElse two = "<>" OrElse two = "!=" OrElse two = "||" OrElse two = "!<" OrElse two = "!>" Then
                     r.Add(New Tok(TK.Op, two)) : i += 2
                 Else

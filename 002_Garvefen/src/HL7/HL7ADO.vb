@@ -382,6 +382,7 @@ Partial Public Class HL7ADO
     ''' 'Public Access - NON-QUERY'.</remarks>
     Public Function ExecNonQuery(ByVal SQL As String, Optional ByVal Trans As IDbTransaction = Nothing, Optional ByVal timeout As Integer = 30) As Boolean
         Try
+            If Not EnsureCnOpen() Then Return False
             Dim rowsAffected As Integer = 0
             ' The affected row count is not passed back; callers only get the success flag.
             Return GenericADO.ExecNonQuery(Connection, Trans, SQL, True, rowsAffected, timeout, "")
@@ -405,8 +406,8 @@ Partial Public Class HL7ADO
     Public Function ExecScalar(ByVal SQL As String, Optional ByVal Trans As IDbTransaction = Nothing, Optional ByVal timeout As Integer = 30) As Object
         Try
             ' Any exception yields Nothing without setting ErrorMessage, so a failed query looks
-            ' the same as one that returned nothing. It runs on _cn as it stands and does not call
-            ' EnsureCnOpen.
+            ' the same as one that returned nothing.
+            If Not EnsureCnOpen() Then Return Nothing
             Return GenericADO.ExecScalar(_cn, SQL, Trans, True, timeout)
         Catch ex As Exception
             Return Nothing
