@@ -78,4 +78,41 @@ Public Class InterfaceManagerTests
         End Try
     End Sub
 
+    ' Issue 25: Build Connection String shows a hospital's Server=/Database= string, and the string it builds (TCP/IP asked
+    ' for with tcp:, not Network Library) connects to the stand-in; a transmitter's edit writes through a new HL7ADO.
+    <Fact>
+    Public Sub BuildConnectionStringReadsTheHospitalsStringAndConnects()
+        Dim globals = GetType(InterfaceManager.frmInterfaceHospital).Assembly.GetType("InterfaceManager.modGlobals")
+        globals.GetField("gTargetApplication").SetValue(Nothing, Garvefen.GarvefenAppsEnum.appNeodata)
+        globals.GetField("currentHospital").SetValue(Nothing, New Hospital With {.Name = "Memorial"})
+        Dim cs = String.Format("Server=127.0.0.1,{0};Database={1};User ID=sa;Password=x;", Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"), Environment.GetEnvironmentVariable("SQLSTANDIN_DATABASE"))
+        Dim closer As New Timer With {.Interval = 200}
+        AddHandler closer.Tick, AddressOf CloseMessageBoxes
+        closer.Start()
+        Using form As New InterfaceManager.frmBuildConnectionString
+            GetType(InterfaceManager.frmBuildConnectionString).GetField("connectionString", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(form, cs)
+            form.Show()
+            Assert.Equal("127.0.0.1," & Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"), form.Controls.Find("txtInstanceName", True)(0).Text)
+            Assert.Equal(Environment.GetEnvironmentVariable("SQLSTANDIN_DATABASE"), form.Controls.Find("txtDatabaseName", True)(0).Text)
+            DirectCast(form.Controls.Find("cmdTestConnection", True)(0), Button).PerformClick()
+        End Using
+        closer.Stop()
+        Assert.Equal({"Connection Successful!"}, messages)
+
+        Assert.True(New HL7ADO(cs).ExecNonQuery("INSERT INTO InterfaceOutboundRecipients (HospitalID) VALUES ('Issue25')", Nothing, 30))
+        Assert.Equal(1, CInt(New HL7ADO(cs).ExecScalar("SELECT COUNT(*) FROM InterfaceOutboundRecipients WHERE HospitalID = 'Issue25'")))
+    End Sub
+
+    ' Issue 25: the service's wait dialog closes by itself (Mono raises no Activated for it).
+    <Fact>
+    Public Sub ServiceWaitDialogClosesByItself()
+        Dim watch = Stopwatch.StartNew()
+        Using form As New InterfaceManager.frmServiceStartWait, guard As New Timer With {.Interval = 15000}
+            AddHandler guard.Tick, Sub() form.Close()
+            guard.Start()
+            form.ShowDialog()
+        End Using
+        Assert.True(watch.ElapsedMilliseconds < 15000)
+    End Sub
+
 End Class

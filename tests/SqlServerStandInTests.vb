@@ -31,6 +31,13 @@ Public Class SqlServerStandInTests
         Assert.True(CBool(result.Rows(0)("IsLocked")))
     End Sub
 
+    ' Issue 25: New Note's weight look-up (frmNewNote, clsCreateNoteHelper) writes < = and > = with a space, which SQL Server takes.
+    <Fact>
+    Public Sub SpacedComparisonOperatorsAreTaken()
+        Dim cn = Open()
+        Assert.Equal(1, CInt(GenericADO.ExecScalar(cn, "SELECT CASE WHEN 2 < = 2 AND 2 > =  2 THEN 1 ELSE 0 END", Nothing, True)))
+    End Sub
+
     <Fact>
     Public Sub MissingTableRaisesInvalidObjectName()
         Dim cn = Open()
