@@ -3,8 +3,11 @@
 set -euo pipefail
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
+# user32's stand-in for Mono, a native library (gcc, libx11-dev, libxss-dev)
+gcc -shared -fPIC -O2 -o stubs/User32/libuser32.so stubs/User32/user32.c -lXss -lX11
 PROJECTS=(
   stubs/SqlServer/SqlServer.vbproj
+  stubs/RasDial/RasDial.vbproj
   002_Garvefen/src/Garvefen.vbproj
   002_Garvefen/InterfaceProcessor/InterfaceProcessor.vbproj
   001_InterfaceManager/src/InterfaceManager.vbproj

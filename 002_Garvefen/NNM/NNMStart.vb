@@ -3,8 +3,8 @@ Imports Garvefen.NNM.FormWrapperOnly
 
 ''' <summary>
 ''' The start of NNM, the Neonatal Notes Manager. It does the part the VB6 host played and no more: NNMInterop's
-''' initialisation, the database connection from the workstation config file, the login, the caches, the main
-''' window and, given a patient id, Patient Central for that infant; NNMMisc.QuitNNM on exit.
+''' initialisation, the database connection from the workstation config file, the login, the caches, the idle
+''' lock's timer, the main window and, given a patient id, Patient Central for that infant; NNMMisc.QuitNNM on exit.
 ''' </summary>
 Module NNMStart
     Private ReadOnly _NNMInterop As New NNMInterop()
@@ -28,6 +28,7 @@ Module NNMStart
             If login.ShowDialog() <> DialogResult.OK Then Return
         End Using
         _NNMInterop.LoadCache()
+        _NNMInterop.StartLockoutScreenTimer()
 
         Dim main As New frmMain()
         If args.Length > 0 Then AddHandler main.Shown, Sub() OpenPatientCentral(CInt(args(0)))

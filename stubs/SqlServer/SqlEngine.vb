@@ -104,6 +104,7 @@ Public Class SqlEngine
         "CREATE TEMP VIEW sys_views AS SELECT name, rowid AS object_id, 1 AS schema_id FROM main.sqlite_master WHERE type = 'view'",
         "CREATE TEMP VIEW sys_columns AS SELECT m.rowid AS object_id, p.name COLLATE NOCASE AS name, p.cid + 1 AS column_id, p.type AS type_name, CASE WHEN p.pk > 0 AND lower(p.type) = 'integer' THEN 1 ELSE 0 END AS is_identity, 1 - p.""notnull"" AS is_nullable FROM main.sqlite_master m JOIN pragma_table_info(m.name) p WHERE m.type IN ('table','view')",
         "CREATE TEMP VIEW sys_indexes AS SELECT m.name AS name, t.rowid AS object_id, m.rowid AS index_id FROM main.sqlite_master m JOIN main.sqlite_master t ON t.name = m.tbl_name AND t.type = 'table' WHERE m.type = 'index'",
+        "CREATE TEMP VIEW sys_triggers AS SELECT name COLLATE NOCASE AS name, rowid AS object_id, (SELECT t.rowid FROM main.sqlite_master t WHERE t.name = m.tbl_name AND t.type = 'table') AS parent_id, 'TR' AS type FROM main.sqlite_master m WHERE type = 'trigger'",
         "CREATE TEMP VIEW information_schema_tables AS SELECT 'db' AS TABLE_CATALOG, 'dbo' AS TABLE_SCHEMA, name COLLATE NOCASE AS TABLE_NAME, CASE type WHEN 'view' THEN 'VIEW' ELSE 'BASE TABLE' END AS TABLE_TYPE FROM main.sqlite_master WHERE type IN ('table','view') AND name NOT LIKE 'sqlite_%'",
         "CREATE TEMP VIEW information_schema_views AS SELECT 'db' AS TABLE_CATALOG, 'dbo' AS TABLE_SCHEMA, name COLLATE NOCASE AS TABLE_NAME, sql AS VIEW_DEFINITION FROM main.sqlite_master WHERE type = 'view'",
         "CREATE TEMP VIEW information_schema_routines AS SELECT 'isogetdate' AS ROUTINE_NAME, 'dbo' AS ROUTINE_SCHEMA, 'FUNCTION' AS ROUTINE_TYPE UNION ALL SELECT 'ISOGetDate', 'dbo', 'FUNCTION'",
@@ -200,6 +201,8 @@ Public Class SqlEngine
             Case "noop"
             Case "block"
                 For Each b In s.Body : Run(b, params, emit) : Next
+            Case "trigger"
+                CreateTrigger(s.Toks, params)
             Case "if"
                 Dim cond = New List(Of Tok)(TSql.Tokenize("SELECT CASE WHEN"))
                 cond.AddRange(s.Cond)
@@ -218,15 +221,15 @@ Public Class SqlEngine
         End Select
     End Sub
 
-    ' The client's workstation name (from its login) and the session's SET CONTEXT_INFO value.
+    ' The client's workstation name (from its login); the session's SET CONTEXT_INFO value, on the session's thread.
     Public HostName As String = ""
-    Private contextInfo As String = "NULL"
+    <ThreadStatic> Public Shared ContextInfo As Byte()
 
     Private Function Rewrite(t As List(Of Tok), params As Dictionary(Of String, Object)) As List(Of Tok)
         t = New List(Of Tok)(t)
         For k = t.Count - 3 To 0 Step -1
             If t(k).IsWord("HOST_NAME", "CONTEXT_INFO") AndAlso t(k + 1).IsOp("(") AndAlso t(k + 2).IsOp(")") Then
-                Dim v = If(t(k).IsWord("HOST_NAME"), New Tok(TK.Str, HostName), New Tok(TK.Num, contextInfo))
+                Dim v = If(t(k).IsWord("HOST_NAME"), New Tok(TK.Str, HostName), New Tok(TK.Word, "tsql_context_info()"))
                 t.RemoveRange(k, 3)
                 t.Insert(k, v)
             End If
@@ -265,7 +268,7 @@ Public Class SqlEngine
                     Case "NOCOUNT" : NoCount = isOn
                     Case "FMTONLY" : fmtOnly = isOn
                     Case "NO_BROWSETABLE" : browse = isOn
-                    Case "CONTEXT_INFO" : If t.Count > 2 AndAlso t(2).Kind = TK.Num Then contextInfo = t(2).Text
+                    Case "CONTEXT_INFO" : If t.Count > 2 AndAlso t(2).Text.StartsWith("X'") Then ContextInfo = Enumerable.Range(0, (t(2).Text.Length - 3) \ 2).Select(Function(j) System.Convert.ToByte(t(2).Text.Substring(2 + 2 * j, 2), 16)).ToArray()
                 End Select
                 emit(New StmtResult())
                 Return
@@ -319,6 +322,39 @@ Public Class SqlEngine
                 Throw Translate(ex)
             End Try
         End Using
+    End Sub
+
+    ' CREATE TRIGGER name ON table AFTER|FOR INSERT|UPDATE|DELETE AS statements -> a SQLite trigger FOR EACH ROW
+    ' whose statements read the row through inserted/deleted, a one-row table of its NEW/OLD columns.
+    Private Sub CreateTrigger(t As List(Of Tok), params As Dictionary(Of String, Object))
+        Dim onAt = t.FindIndex(Function(x) x.IsWord("ON"))
+        Dim asAt = t.FindIndex(Function(x) x.IsWord("AS"))
+        Dim table = t(If(t(onAt + 2).IsOp("."), onAt + 3, onAt + 1)).Text
+        Dim evt = t(asAt - 1).Text.ToUpperInvariant()
+        Dim columns As New List(Of String)
+        Using cmd As New SqliteCommand("SELECT name FROM pragma_table_info(@t)", cn)
+            cmd.Parameters.Add(New SqliteParameter("@t", table))
+            Using r = cmd.ExecuteReader()
+                While r.Read() : columns.Add(r.GetString(0)) : End While
+            End Using
+        End Using
+        Dim body As New List(Of String)
+        Dim stmts = TSql.ParseBatch(t.GetRange(asAt + 1, t.Count - asAt - 1))
+        While stmts.Count = 1 AndAlso stmts(0).Kind = "block" : stmts = stmts(0).Body : End While
+        For Each st In stmts
+            Dim toks = New List(Of Tok)(st.Toks)
+            For j = toks.Count - 1 To 1 Step -1
+                If toks(j).IsName AndAlso (toks(j).Text.ToLowerInvariant() = "inserted" OrElse toks(j).Text.ToLowerInvariant() = "deleted") AndAlso toks(j - 1).IsWord("FROM", "JOIN") Then
+                    Dim row = If(toks(j).Text.ToLowerInvariant() = "inserted", "NEW.", "OLD.")
+                    Dim hasAlias = j + 1 < toks.Count AndAlso (toks(j + 1).IsWord("AS") OrElse (toks(j + 1).IsName AndAlso Not toks(j + 1).IsWord("WHERE", "GROUP", "ORDER", "JOIN", "INNER", "LEFT", "ON")))
+                    Dim sel = "(SELECT " & String.Join(", ", columns.Select(Function(c) row & """" & c & """ AS """ & c & """")) & ")" & If(hasAlias, "", " AS " & toks(j).Text)
+                    toks.RemoveAt(j)
+                    toks.InsertRange(j, TSql.Tokenize(sel))
+                End If
+            Next
+            body.Add(TSql.Join(Rewrite(toks, params)))
+        Next
+        Exec("CREATE TRIGGER """ & t(onAt - 1).Text & """ AFTER " & evt & " ON """ & table & """ FOR EACH ROW BEGIN " & String.Join("; ", body) & "; END")
     End Sub
 
     Private Sub ExecDdl(t As List(Of Tok), params As Dictionary(Of String, Object))

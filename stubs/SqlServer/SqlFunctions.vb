@@ -462,3 +462,36 @@ Public Class FnChangeTrackingCurrentVersion : Inherits SqliteFunction
         Return DBNull.Value
     End Function
 End Class
+
+' HASHBYTES('SHA1', value): the hash of the value's bytes (text as CONVERT(VARBINARY) gives it, UTF-16).
+<SqliteFunction(Name:="tsql_hashbytes", Arguments:=2, FuncType:=FunctionType.Scalar)>
+Public Class FnHashBytes : Inherits SqliteFunction
+    Public Overrides Function Invoke(a As Object()) As Object
+        If IsNull(a(1)) Then Return DBNull.Value
+        Using h = Security.Cryptography.HashAlgorithm.Create(CStr(a(0)).ToUpperInvariant().Replace("SHA2_", "SHA"))
+            Return h.ComputeHash(FnBinConcat.Bytes(a(1)))
+        End Using
+    End Function
+End Class
+
+' binary + binary: the bytes of both, one after the other.
+<SqliteFunction(Name:="tsql_binconcat", Arguments:=2, FuncType:=FunctionType.Scalar)>
+Public Class FnBinConcat : Inherits SqliteFunction
+    Public Overrides Function Invoke(a As Object()) As Object
+        If IsNull(a(0)) OrElse IsNull(a(1)) Then Return DBNull.Value
+        Return Bytes(a(0)).Concat(Bytes(a(1))).ToArray()
+    End Function
+    Public Shared Function Bytes(v As Object) As Byte()
+        If TypeOf v Is Byte() Then Return DirectCast(v, Byte())
+        If TypeOf v Is Long Then Return BitConverter.GetBytes(CInt(v)).Reverse().ToArray()
+        Return Encoding.Unicode.GetBytes(System.Convert.ToString(v, Inv))
+    End Function
+End Class
+
+' CONTEXT_INFO(): the value the session set with SET CONTEXT_INFO (NULL until then).
+<SqliteFunction(Name:="tsql_context_info", Arguments:=0, FuncType:=FunctionType.Scalar)>
+Public Class FnContextInfo : Inherits SqliteFunction
+    Public Overrides Function Invoke(a As Object()) As Object
+        Return If(SqlEngine.ContextInfo, CObj(DBNull.Value))
+    End Function
+End Class

@@ -187,6 +187,12 @@ Public Module TSql
             i += 1
             Return b
         End If
+        If t.IsWord("CREATE") AndAlso i + 1 < toks.Count AndAlso toks(i + 1).IsWord("TRIGGER") Then
+            ' The rest of the batch is the trigger; SqlEngine.CreateTrigger makes it a SQLite trigger.
+            Dim trig = toks.GetRange(i, toks.Count - i)
+            i = toks.Count
+            Return New Stmt With {.Kind = "trigger", .Toks = trig}
+        End If
         If t.IsWord("CREATE", "ALTER") AndAlso i + 1 < toks.Count AndAlso toks(i + 1).IsWord("FUNCTION", "PROCEDURE", "PROC", "TRIGGER") Then
             ' Functions and procedures stay out: dbo.ISOGetDate is answered by a built-in function.
             i = toks.Count
@@ -268,13 +274,15 @@ Public Module TSql
         {"FLOOR", "tsql_floor"}, {"STR", "tsql_str"}, {"ISDATE", "tsql_isdate"}, {"PATINDEX", "tsql_patindex"},
         {"SUBSTRING", "tsql_substring"}, {"ROUND", "tsql_round"}, {"POWER", "tsql_power"}, {"SQUARE", "tsql_square"},
         {"SQRT", "tsql_sqrt"}, {"DATEADD", "tsql_dateadd"}, {"DATEDIFF", "tsql_datediff"},
+        {"HASHBYTES", "tsql_hashbytes"},
         {"DATEPART", "tsql_datepart"}, {"DATENAME", "tsql_datename"}, {"ASCII", "unicode"}, {"NCHAR", "char"}}
 
     Private ReadOnly Catalog As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase) From {
         {"INFORMATION_SCHEMA.TABLES", "information_schema_tables"}, {"INFORMATION_SCHEMA.COLUMNS", "information_schema_columns"},
         {"INFORMATION_SCHEMA.VIEWS", "information_schema_views"}, {"INFORMATION_SCHEMA.ROUTINES", "information_schema_routines"},
         {"sys.tables", "sys_tables"}, {"sys.columns", "sys_columns"}, {"sys.objects", "sys_objects"},
-        {"sys.views", "sys_views"}, {"sys.indexes", "sys_indexes"}, {"sys.types", "sys_types"}}
+        {"sys.views", "sys_views"}, {"sys.indexes", "sys_indexes"}, {"sys.types", "sys_types"},
+        {"sys.triggers", "sys_triggers"}}
 
     Private ReadOnly DateLiteral As New Regex("^(\d{4})-(\d{1,2})-(\d{1,2})(?:[ T](\d{1,2}):(\d{2})(?::(\d{2})(?:\.(\d{1,3}))?)?)?$")
 
@@ -468,6 +476,26 @@ Public Module TSql
             End If
         End If
 
+        ' '+' where one side is binary (HASHBYTES, CONVERT to VARBINARY) -> tsql_binconcat(a, b).
+        k = 1
+        While k < t.Count - 1
+            If t(k).IsOp("+") AndAlso IsOperandEnd(t(k - 1)) Then
+                Dim lStart = OperandStart(t, k - 1), rEnd = OperandEnd(t, k + 1)
+                If IsBinaryOperand(t, lStart) OrElse IsBinaryOperand(t, k + 1) Then
+                    Dim fn As New List(Of Tok) From {New Tok(TK.Word, "tsql_binconcat"), New Tok(TK.Op, "(")}
+                    fn.AddRange(t.GetRange(lStart, k - lStart))
+                    fn.Add(New Tok(TK.Op, ","))
+                    fn.AddRange(t.GetRange(k + 1, rEnd - k))
+                    fn.Add(New Tok(TK.Op, ")"))
+                    t.RemoveRange(lStart, rEnd - lStart + 1)
+                    t.InsertRange(lStart, fn)
+                    k = lStart + 1
+                    Continue While
+                End If
+            End If
+            k += 1
+        End While
+
         ' '+' between strings -> '||'.
         Dim changed = True
         Dim stringy As New HashSet(Of Integer)
@@ -575,6 +603,13 @@ Public Module TSql
         If f.IsOp("(") Then Return IsDateOperand(t, s + 1, OperandEnd(t, s + 1), isDate)
         If t(e).IsName AndAlso Not IsCall(t, e) Then Return isDate(t(e))
         Return False
+    End Function
+
+    Private Function IsBinaryOperand(t As List(Of Tok), s As Integer) As Boolean
+        If s < 0 OrElse s >= t.Count OrElse Not IsCall(t, s) Then Return False
+        If t(s).IsWord("tsql_hashbytes", "tsql_binconcat") Then Return True
+        If t(s).IsWord("tsql_convert") Then Return t(s + 2).Text.ToLowerInvariant().Contains("binary")
+        Return t(s).IsWord("ifnull") AndAlso IsBinaryOperand(t, s + 2)
     End Function
 
     Private Function IsStringOperand(t As List(Of Tok), s As Integer, e As Integer, isString As Func(Of Tok, Boolean)) As Boolean

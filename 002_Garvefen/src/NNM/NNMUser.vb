@@ -570,6 +570,7 @@ Public Class NNMUser
         End Get
         Set(value As Boolean)
             _BreakGlassEnabled = value
+            ReloadUserRoleDetails()
         End Set
     End Property
 
@@ -679,11 +680,8 @@ Public Class NNMUser
         If Not NNMPrivilegeCollection.PermissionExists(permissionID) Then
             Throw New Exception("ERROR: The permission: " & permissionID & " was not found in the permissions dictionary.   This should not have happened.  Please contact Garvefen Technical Support and report this error.")
         End If
-        ' The filter uses the current UserRoleID, but the cached table holds only the rows for the
-        ' role that was active when it was loaded. After BreakGlassEnabled changes, call
-        ' ReloadUserRoleDetails, or every lookup here returns NoAccessLevel. For example, with
-        ' NormalRoleID 2 and BreakGlassRoleID 5, turning break-glass on makes this filter ask for
-        ' RoleID 5 in a table that holds only RoleID 2.
+        ' The filter uses the current UserRoleID; the cached table holds that role's rows, as setting
+        ' BreakGlassEnabled reloads them (ReloadUserRoleDetails).
         Dim url As DataRow() = UserRoleDetails.Select("RoleID=" & UserRoleID & " AND PermissionID = " & GenericADO.SQLStr(permissionID))
         If url.Count = 0 Then
             Return UserRoles.NNMPrivilegeSecuirtyLevel.NoAccessLevel

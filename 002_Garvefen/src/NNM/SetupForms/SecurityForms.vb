@@ -28,15 +28,20 @@ Public Class frmNewPassword
 
     Protected Overrides Function Accept() As Boolean
         Dim pw As String = txtNewPassword.Text
-        Dim minLength As Integer = GenericADO.DbInt(NNMConfig.NNMConfigItem("MinPasswordLength"))
+        ' The rules Logins holds: at most MaxPasswordLength characters (15 when unset), none of the disallowed
+        ' characters, and not the user ID as ForceNewPasswordIfSameAsUsername compares it.
+        Dim maxLength As Integer = GenericADO.DbInt(NNMConfig.NNMConfigItem("MaxPasswordLength"))
+        If maxLength = 0 Then maxLength = 15
         Dim msg As String = ""
         If Not _forceChange AndAlso Not Logins.ValidateLogin(_medStaffID, txtOldPassword.Text, Logins.NNMLoginCallers.LockedScreen) Then
             Return False
-        ElseIf pw = "" OrElse pw.Length < minLength Then
-            msg = "The new password must have at least " & Math.Max(minLength, 1) & " characters."
+        ElseIf pw = "" OrElse pw.Length > maxLength Then
+            msg = "The new password must have 1 to " & maxLength & " characters."
+        ElseIf pw.IndexOfAny(Logins.NNM_PASSWORD_DISALLOWED_CHARS.ToCharArray()) >= 0 Then
+            msg = "The new password cannot contain any of " & Logins.NNM_PASSWORD_DISALLOWED_CHARS
         ElseIf pw <> txtConfirmPassword.Text Then
             msg = "The new password and its confirmation differ."
-        ElseIf LCase(pw) = LCase(_medStaffID) Then
+        ElseIf LCase(pw) = LCase(_medStaffID.Substring(0, Math.Min(_medStaffID.Length, maxLength))) Then
             msg = "The new password cannot be the user ID."
         End If
         If msg <> "" Then

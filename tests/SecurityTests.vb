@@ -1,0 +1,94 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Garvefen
+Imports Garvefen.NNM
+
+''' <summary>
+''' Issue 26 on the database that build.sh makes from the shipped schema: the forced password change, the idle
+''' time the lock screen is timed by, break-glass privileges and the audit-trail integrity check.
+''' </summary>
+Public Class SecurityTests
+
+    Private Shared Sub Connect()
+        Dim err As String = ""
+        Assert.True(ICLADO.CnCreateAndOpen(String.Format("Data Source=127.0.0.1,{0};Initial Catalog={1};User ID=sa;Password=x",
+                                                        Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"),
+                                                        Environment.GetEnvironmentVariable("SQLSTANDIN_DATABASE")), True, err), err)
+        NNMConfig.ClearCachedConfiguration()
+    End Sub
+
+    Private Shared Sub Exec(ByVal sql As String)
+        Assert.True(ICLADO.ExecNonQuery(sql, True, ""))
+    End Sub
+
+    Private Shared Sub LogInAdmin()
+        Dim salt As String = NNMEncryption.GenerateSalt()
+        Exec("UPDATE SecurityInfo SET Salt = " & GenericADO.SQLStr(salt) & ", PasswordHash = " & GenericADO.SQLStr(NNMEncryption.GeneratePasswordHash(salt & "Secure#26")) &
+             ", NumberFailedLogins = 0, LockedOut = 0, LastPasswordSetTime = NULL WHERE MedStaffID = 'admin'")
+        Assert.True(Logins.ValidateLogin("admin", "Secure#26", Logins.NNMLoginCallers.LoginScreen))
+    End Sub
+
+    ''' <summary>The forced change (an expired password or a reset one) stores the new password by the seeded rules.</summary>
+    <Fact>
+    Public Sub ForcedPasswordChangeStoresTheNewPassword()
+        Connect()
+        LogInAdmin()
+        Using frm As New frmNewPassword("admin", True)
+            Dim accept As MethodInfo = GetType(frmNewPassword).GetMethod("Accept", BindingFlags.Instance Or BindingFlags.NonPublic)
+            Dim fields = frm.Controls(0).Controls.OfType(Of TextBox)().ToArray()
+            fields(1).Text = "Changed#26"
+            fields(2).Text = "Changed#26"
+            Assert.True(CBool(accept.Invoke(frm, Nothing)))
+        End Using
+        Assert.True(Logins.ValidateLogin("admin", "Changed#26", Logins.NNMLoginCallers.LockedScreen))
+    End Sub
+
+    ''' <summary>The idle time the lock screen's timer reads through user32's GetLastInputInfo, in TickCount's base.</summary>
+    <Fact>
+    Public Sub IdleTimeIsReadInTheTickCountBase()
+        Dim idle As UInt32 = modLockScreen.GetIdleTime(modLockScreen.GetLastInputTick())
+        Assert.InRange(CLng(idle), 0L, CLng((Now - Process.GetCurrentProcess().StartTime).TotalMilliseconds) + 60000L)
+    End Sub
+
+    ''' <summary>Starting break-glass gives the break-glass role's privileges at once.</summary>
+    <Fact>
+    Public Sub BreakGlassAppliesTheBreakGlassRole()
+        Connect()
+        Exec("INSERT INTO UserRoleDetails (RoleID, PermissionID, SecurityLevel) VALUES (26, 'AuditIntegrity', 4)")
+        Exec("UPDATE SecurityInfo SET NormalRoleID = 25, BreakGlassRoleID = 26 WHERE MedStaffID = 'admin'")
+        Try
+            LogInAdmin()
+            Assert.Equal(UserRoles.NNMPrivilegeSecuirtyLevel.NoAccessLevel, NNMPrivileges.GetNNMPrivilegeLevel("AuditIntegrity"))
+            NNMGlobals.CurrentUser.BreakGlassEnabled = True
+            Assert.Equal(UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel, NNMPrivileges.GetNNMPrivilegeLevel("AuditIntegrity"))
+        Finally
+            Exec("UPDATE SecurityInfo SET NormalRoleID = 1, BreakGlassRoleID = NULL WHERE MedStaffID = 'admin'")
+            Exec("DELETE FROM UserRoleDetails WHERE RoleID = 26")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Audit integrity enabled by the manager's triggers: a trail row the program writes passes the check, the same
+    ''' row changed by SQL afterwards fails it.
+    ''' </summary>
+    <Fact>
+    Public Sub AuditIntegrityPassesTheProgramsRowAndFailsAChangedOne()
+        Connect()
+        Dim manager As New NNMAuditIntegrityManager()
+        Assert.True(manager.EnableAuditIntegrity())
+        Try
+            clsNNMAudit.AuditNNMCreateRecord(ICLADO.GetConnection(), Nothing, "Infants", "PatientID=26", "26", "admin", "C", "LastName: A -> B", 26, "", "")
+            Dim key As Integer = CInt(ICLADO.ExecScalar("SELECT MAX(MyKey) FROM AuditTrail"))
+            Assert.True(NNMAuditIntegrity.Validate_AuditTrailHasSeedRecord())
+            Assert.True(NNMAuditIntegrity.Validate_AuditTrailRecordCount())
+            Assert.Equal(0, NNMAuditIntegrity.GetAuditTrailRecords(key, key, True).Rows.Count)
+
+            Exec("UPDATE AuditTrail SET ListChanges = 'LastName: A -> C' WHERE MyKey = " & key)
+            Dim failed As DataTable = NNMAuditIntegrity.GetAuditTrailRecords(key, key, True)
+            Assert.Equal(key, CInt(failed.Rows.Cast(Of DataRow).Single()("ID")))
+        Finally
+            manager.DisableAuditIntegrity()
+        End Try
+    End Sub
+
+End Class
