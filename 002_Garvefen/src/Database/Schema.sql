@@ -265,27 +265,39 @@ CREATE TABLE NNMColumnDescriptionsDRAFT (
 GO
 
 -- Decimal places of the numbers the screens show: the code-list editors (frmLipids, frmNNMDiagnosis)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'Lipids', 'CaloriesPerMl', 'CaloriesPerMl', 2)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'Lipids', 'ConcentrationPercentage', 'ConcentrationPercentage', 1)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'ProblemCodes', 'StageOrGrade', 'StageOrGrade', 0)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'ProblemCodes', 'AgeAllowedLowLimit', 'AgeAllowedLowLimit', 0)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'ProblemCodes', 'AgeAllowedHighLimit', 'AgeAllowedHighLimit', 0)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'NoteLineCodes', 'SortSeq', 'Sort order', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'Lipids', 'CaloriesPerMl', 'CaloriesPerMl', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'Lipids', 'ConcentrationPercentage', 'ConcentrationPercentage', 2, 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'ProblemCodes', 'StageOrGrade', 'StageOrGrade', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'ProblemCodes', 'AgeAllowedLowLimit', 'AgeAllowedLowLimit', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'ProblemCodes', 'AgeAllowedHighLimit', 'AgeAllowedHighLimit', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'NoteLineCodes', 'SortSeq', 'Sort order', 2, 0)
 -- and of the admission and discharge screens
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantAdmits', 'Weight', 'Weight', 2, 0)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantAdmits', 'WorkingWeight', 'Working weight', 2, 0)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'BirthWeight', 'Birth weight', 2, 0)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'BirthOrder', 'Birth order', 0)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'OutOfTotalBirths', 'Of total births', 0)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'Length', 'Length', 1)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'HeadCirc', 'Head circumference', 1)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'ApgarScore1Min', 'Apgar 1 minute', 0)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'ApgarScore5Min', 'Apgar 5 minutes', 0)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'ApgarScore10Min', 'Apgar 10 minutes', 0)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'CordVesselsCount', 'Cord vessels', 0)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'AbdominalGirth', 'Abdominal girth', 1)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'ChestGirth', 'Chest girth', 1)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'DischargeInformation', 'FormulaAmount', 'Formula amount', 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'BirthOrder', 'Birth order', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'OutOfTotalBirths', 'Of total births', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'Length', 'Length', 2, 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'HeadCirc', 'Head circumference', 2, 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'ApgarScore1Min', 'Apgar 1 minute', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'ApgarScore5Min', 'Apgar 5 minutes', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'ApgarScore10Min', 'Apgar 10 minutes', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'CordVesselsCount', 'Cord vessels', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'AbdominalGirth', 'Abdominal girth', 2, 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'ChestGirth', 'Chest girth', 2, 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'DischargeInformation', 'FormulaAmount', 'Formula amount', 2, 1)
+-- and of the clinical screens (reminders, blood draws, immunizations, referrals, OB history)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'Reminders', 'RemindHoursBefore', 'Remind hours before', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'BloodDraw', 'BloodTaken', 'Blood taken', 2, 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'Immunizations2', 'Amount', 'Amount', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantReferrals', 'TimeDuration', 'Time duration', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'Pregnancies', 'Pregnancies', 'Gravida', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'Pregnancies', 'FullTerms', 'Full terms', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'Pregnancies', 'Prematures', 'Prematures', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'Pregnancies', 'Abortions', 'Abortions', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'Pregnancies', 'LivingChildren', 'Living children', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'PregnancyDeliveryStatistics', 'MotherAge', 'Mother age at delivery', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'PregnancyMotherDemog', 'MotherYearsOfEducation', 'Mother years of education', 2, 0)
 
 -- HL7 interface: settings, a hospital's maps and map lines, translate tables (HL7ADO, Hospital, HL7Receiver)
 CREATE TABLE InterfaceSettings (
@@ -928,7 +940,8 @@ CREATE TABLE Tasks (
     ResultsSummary nvarchar(max) NULL,
     TotalScore float NULL,
     UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
+    UpdatedOn datetime NULL,
+    ReminderIDFullfilled int NULL
 )
 
 CREATE TABLE TaskResults (
@@ -1461,7 +1474,10 @@ CREATE TABLE DischargePlanMinutes (
     orgid nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime varchar(11) NULL
+    DataTime varchar(11) NULL,
+    MinutesText nvarchar(max) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE Fetuses (
@@ -1602,7 +1618,7 @@ CREATE TABLE InfantReferrals (
     ReferralType nvarchar(255) NULL,
     ReminderIDFullfilled int NULL,
     SupportServiceID nvarchar(50) NULL,
-    TimeDuration datetime NULL,
+    TimeDuration int NULL,
     TimeUnits nvarchar(255) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
@@ -1701,7 +1717,9 @@ CREATE TABLE LocationsHistory (
     DataDate datetime NULL,
     DataTime varchar(11) NULL,
     Location1Label nvarchar(255) NULL,
-    Location2Label nvarchar(255) NULL
+    Location2Label nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE Mothers (
@@ -1736,7 +1754,7 @@ CREATE TABLE Pregnancies (
     Abortions int NULL,
     Active bit NOT NULL DEFAULT 1,
     AssignedEDC datetime NULL,
-    AssignedEDCBasedOn datetime NULL,
+    AssignedEDCBasedOn nvarchar(50) NULL,
     AssistedFertilization bit NOT NULL DEFAULT 0,
     AutologousDonor bit NOT NULL DEFAULT 0,
     CareByCertifiedNurse bit NOT NULL DEFAULT 0,
@@ -1780,7 +1798,8 @@ CREATE TABLE PregnancyComments (
     orgID nvarchar(50) NULL,
     comments nvarchar(max) NULL,
     MotherID int NULL,
-    PregnancyID int NULL
+    PregnancyID int NULL,
+    BirthHistoryComments nvarchar(max) NULL
 )
 
 CREATE TABLE PregnancyDeliveryStatistics (
@@ -1794,7 +1813,8 @@ CREATE TABLE PregnancyDeliveryStatistics (
     MotherAge int NULL,
     PregnancyID int NULL,
     TriedVBAC bit NOT NULL DEFAULT 0,
-    UltimateDeliveryMethod nvarchar(255) NULL
+    UltimateDeliveryMethod nvarchar(255) NULL,
+    OrgID nvarchar(50) NULL
 )
 
 CREATE TABLE PregnancyMotherDemog (
@@ -1826,7 +1846,10 @@ CREATE TABLE PregnancyMotherDemog (
     MotherSecondLanguageID nvarchar(50) NULL,
     motherwebsite nvarchar(255) NULL,
     MotherYearsOfEducation int NULL,
-    PregnancyID int NULL
+    PregnancyID int NULL,
+    OrgID nvarchar(50) NULL,
+    MotherInsideCity bit NOT NULL DEFAULT 0,
+    MotherPager nvarchar(255) NULL
 )
 
 CREATE TABLE ReservedIDs (
@@ -2059,7 +2082,8 @@ CREATE TABLE PatientNotes (
     NoteComplete bit NOT NULL DEFAULT 0,
     Sex nvarchar(50) NULL,
     UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
+    UpdatedOn datetime NULL,
+    FullName nvarchar(255) NULL
 )
 
 CREATE TABLE ProcedureComments (
@@ -2082,7 +2106,13 @@ CREATE TABLE ProcedureText (
 
 CREATE TABLE ProgressNoteLines (
     ProgressNoteLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    CreatedByUserID nvarchar(50) NULL
+    CreatedByUserID nvarchar(50) NULL,
+    PatientNoteID int NULL,
+    LineText nvarchar(max) NULL,
+    LineLevel int NULL,
+    UpdatedOn datetime NULL,
+    FontStyle nvarchar(10) NULL,
+    FontSize int NULL
 )
 
 CREATE TABLE TextCommentTemplates (
@@ -2116,7 +2146,14 @@ CREATE TABLE PatientResources (
 CREATE TABLE EventFlowsheetReportRecords (
     EventFlowsheetReportRecordID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     OrgID nvarchar(50) NULL,
-    CreatedByUserID nvarchar(50) NULL
+    CreatedByUserID nvarchar(50) NULL,
+    PatientID int NULL,
+    EventFlowsheetID int NULL,
+    EventDescription nvarchar(255) NULL,
+    EventStartDate datetime NULL,
+    EventStartTime varchar(11) NULL,
+    DataDateTime datetime NULL,
+    LineText nvarchar(max) NULL
 )
 
 CREATE TABLE EventFlowsheets (
@@ -3090,9 +3127,19 @@ CREATE TABLE AuditTrail_Hash (
 )
 
 CREATE TABLE AuditTrailReportRecords (
-    AuditTrailReportRecordID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    MyKey int NULL,
-    ReportUserID nvarchar(50) NULL
+    MyKey int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ReportUserID nvarchar(50) NULL,
+    TableName nvarchar(255) NULL,
+    tableKey varchar(150) NULL,
+    TableKeyLiterals varchar(450) NULL,
+    updateDateTime datetime NULL,
+    UpdateUser nvarchar(50) NULL,
+    Workstation nvarchar(50) NULL,
+    UpdateType nvarchar(255) NULL,
+    PatientName nvarchar(255) NULL,
+    AuditTrailKey int NULL,
+    GrouperID int NULL,
+    ListChanges nvarchar(max) NULL
 )
 
 CREATE TABLE DistReportingCriticalErrorLog (
@@ -3412,12 +3459,39 @@ CREATE TABLE InterfaceOutboundDocuments (
     ServiceDateTime datetime NULL,
     TranscriptionDateTime datetime NULL,
     TranscriptionistID int NULL,
-    TransmitErrorMessage nvarchar(max) NULL
+    TransmitErrorMessage nvarchar(max) NULL,
+    DocumentTypeInternal nvarchar(50) NULL
 )
 
 CREATE TABLE InterfaceOutboundRecipients (
     InterfaceOutboundRecipientID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    HospitalID nvarchar(50) NULL
+    HospitalID nvarchar(50) NULL,
+    TransID nvarchar(50) NULL,
+    Recipient nvarchar(255) NULL,
+    DataType int NULL,
+    Condition nvarchar(max) NULL,
+    Active bit NOT NULL DEFAULT 1,
+    SendItems nvarchar(max) NULL
+)
+
+CREATE TABLE InterfaceOutboundImmunizations (
+    ImmTransID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    TransID nvarchar(50) NULL,
+    Recipient nvarchar(255) NULL,
+    TransStatus int NULL,
+    MessageControlID nvarchar(50) NULL,
+    LastTransmittedDateTime datetime NULL,
+    TransmitErrorMessage nvarchar(max) NULL
+)
+
+CREATE TABLE InterfaceOutboundProblems (
+    ProbTransID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    TransID nvarchar(50) NULL,
+    Recipient nvarchar(255) NULL,
+    TransStatus int NULL,
+    MessageControlID nvarchar(50) NULL,
+    LastTransmittedDateTime datetime NULL,
+    TransmitErrorMessage nvarchar(max) NULL
 )
 
 CREATE TABLE InterfaceOutboundTPNElements (
@@ -3676,7 +3750,13 @@ CREATE TABLE ListInfantMedicationsOrdered (
     GenericName nvarchar(255) NULL,
     MedicationGivenID int NULL,
     MedName nvarchar(255) NULL,
-    OrderDetails nvarchar(max) NULL
+    OrderDetails nvarchar(max) NULL,
+    dosage nvarchar(255) NULL,
+    UnitofMeasure nvarchar(255) NULL,
+    route nvarchar(255) NULL,
+    Interval nvarchar(255) NULL,
+    planneddays int NULL,
+    Comments nvarchar(max) NULL
 )
 
 CREATE TABLE ListInfantMotherBirth (
@@ -3823,7 +3903,13 @@ CREATE TABLE CBC (
     lymphs float NULL,
     meta float NULL,
     monos float NULL,
-    segs float NULL
+    segs float NULL,
+    WBC float NULL,
+    Hgb float NULL,
+    Hct float NULL,
+    Pit float NULL,
+    ReticAbs float NULL,
+    ReticCorrected float NULL
 )
 
 CREATE TABLE CTScans (
@@ -3838,7 +3924,11 @@ CREATE TABLE CTScans (
     NextExamIn int NULL,
     NextExamUOM nvarchar(255) NULL,
     PVL bit NOT NULL DEFAULT 0,
-    RightResult nvarchar(255) NULL
+    RightResult nvarchar(255) NULL,
+    ReminderIDGenerated int NULL,
+    ReminderIDFullfilled int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE DrugScreen (
@@ -3872,7 +3962,13 @@ CREATE TABLE EyeExam (
     NextExamUOM nvarchar(255) NULL,
     RDetailsAbnormal nvarchar(255) NULL,
     RDetailsNormal nvarchar(255) NULL,
-    RightStage nvarchar(255) NULL
+    RightStage nvarchar(255) NULL,
+    ReminderIDGenerated int NULL,
+    ReminderIDFullfilled int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    LeftPlus nvarchar(255) NULL,
+    RightPlus nvarchar(255) NULL
 )
 
 CREATE TABLE FamilyHealthHistory (
@@ -3884,7 +3980,7 @@ CREATE TABLE FamilyHealthHistory (
     FHHRelativeListID int NULL,
     FHHStatusListID int NULL,
     ProblemOnset datetime NULL,
-    ProblemResolved bit NOT NULL DEFAULT 0
+    ProblemResolved datetime NULL
 )
 
 CREATE TABLE HeadUltrasound (
@@ -3909,7 +4005,11 @@ CREATE TABLE HeadUltrasound (
     RightSidePVLFrontal bit NOT NULL DEFAULT 0,
     RightSidePVLOccipital bit NOT NULL DEFAULT 0,
     RightSidePVLParietal bit NOT NULL DEFAULT 0,
-    RightSidePVLResult nvarchar(255) NULL
+    RightSidePVLResult nvarchar(255) NULL,
+    ReminderIDGenerated int NULL,
+    ReminderIDFullfilled int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE HearingTest (
@@ -3920,7 +4020,15 @@ CREATE TABLE HearingTest (
     DataDate datetime NULL,
     DataTime varchar(11) NULL,
     NextExamIn int NULL,
-    NextExamUOM nvarchar(255) NULL
+    NextExamUOM nvarchar(255) NULL,
+    ReminderIDGenerated int NULL,
+    ReminderIDFullfilled int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    LeftEar nvarchar(255) NULL,
+    LeftEarOtherFindings nvarchar(max) NULL,
+    RightEar nvarchar(255) NULL,
+    RightEarOtherFindings nvarchar(max) NULL
 )
 
 CREATE TABLE Images (
@@ -3951,7 +4059,8 @@ CREATE TABLE Immunizations2 (
     Units nvarchar(255) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL,
-    AdmitID int NULL
+    AdmitID int NULL,
+    ReminderIDFullfilled int NULL
 )
 
 CREATE TABLE InfantBloodScreenDetails (
@@ -3973,7 +4082,11 @@ CREATE TABLE InfantBloodScreens (
     ScreenAtOtherHospitalID nvarchar(50) NULL,
     ScreenAtOurHospitalOutsideNICU bit NOT NULL DEFAULT 0,
     SpecimanDate datetime NULL,
-    SpecimanTime varchar(11) NULL
+    SpecimanTime varchar(11) NULL,
+    ReminderIDGenerated int NULL,
+    ReminderIDFullfilled int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE InfantMedications (
@@ -3992,7 +4105,8 @@ CREATE TABLE InfantMedications (
     OrderedTime varchar(11) NULL,
     PlannedDays int NULL,
     TimeStarted varchar(11) NULL,
-    UnitOfMeasureID nvarchar(50) NULL
+    UnitOfMeasureID nvarchar(50) NULL,
+    ReminderIDFullfilled int NULL
 )
 
 CREATE TABLE InfantProblems (
@@ -4072,7 +4186,13 @@ CREATE TABLE LFTs (
     DataDate datetime NULL,
     DataTime varchar(11) NULL,
     Date datetime NULL,
-    Time varchar(11) NULL
+    Time varchar(11) NULL,
+    AST float NULL,
+    Alt float NULL,
+    AlkPhos float NULL,
+    Albumin float NULL,
+    TP float NULL,
+    Phosphorus float NULL
 )
 
 CREATE TABLE MedicationAllergies (
@@ -4132,7 +4252,17 @@ CREATE TABLE NeoProfile (
     DataTime varchar(11) NULL,
     Glucose float NULL,
     InternalGlucoseMethodID nvarchar(50) NULL,
-    Na float NULL
+    Na float NULL,
+    K float NULL,
+    Cl float NULL,
+    HCO3 float NULL,
+    Bun float NULL,
+    Creatinine float NULL,
+    Ca float NULL,
+    IonizedCa float NULL,
+    Mg float NULL,
+    Triglyceride float NULL,
+    CReactiveProtein float NULL
 )
 
 CREATE TABLE NewBallard (
@@ -4140,7 +4270,21 @@ CREATE TABLE NewBallard (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime varchar(11) NULL
+    DataTime varchar(11) NULL,
+    Posture int NULL,
+    SquareWindow int NULL,
+    ArmRecoil int NULL,
+    PoplitealAngle int NULL,
+    ScarfSign int NULL,
+    HeelToEar int NULL,
+    Skin int NULL,
+    Lanugo int NULL,
+    PlantarSurface int NULL,
+    Breast int NULL,
+    EyeEar int NULL,
+    GenitalsMale int NULL,
+    GenitalsFemale int NULL,
+    Score int NULL
 )
 
 CREATE TABLE NNMTemplateTest (
@@ -4178,7 +4322,7 @@ CREATE TABLE PhysicalExam (
     Neck nvarchar(255) NULL,
     Nose nvarchar(255) NULL,
     PerformedByStaffID nvarchar(50) NULL,
-    Skin int NULL,
+    Skin nvarchar(255) NULL,
     Suck nvarchar(255) NULL,
     Throat nvarchar(255) NULL,
     Tone nvarchar(255) NULL,
@@ -4212,7 +4356,7 @@ CREATE TABLE SpinalFluidCulture (
 )
 
 CREATE TABLE SpinalFluidCultureResults (
-    SpinalFluidCultureResultID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SpinalFluidCultureResultsID int NOT NULL PRIMARY KEY,
     PathogenID nvarchar(50) NULL,
     SpinalFluidCultureID int NULL
 )
@@ -4230,7 +4374,7 @@ CREATE TABLE TrachealAspirateCulture (
 )
 
 CREATE TABLE TrachealAspirateCultureResults (
-    TrachealAspirateCultureResultID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    TrachealAspirateCultureResultsID int NOT NULL PRIMARY KEY,
     PathogenID nvarchar(50) NULL,
     TrachealAspirateCultureID int NULL
 )
@@ -4258,7 +4402,7 @@ CREATE TABLE UrineCulture (
 )
 
 CREATE TABLE UrineCultureResults (
-    UrineCultureResultID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    UrineCultureResultsID int NOT NULL PRIMARY KEY,
     PathogenID nvarchar(50) NULL,
     UrineCultureID int NULL
 )
@@ -4835,7 +4979,9 @@ CREATE TABLE Specialties (
     Name nvarchar(255) NULL,
     StaffCategory nvarchar(255) NULL,
     UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
+    UpdatedOn datetime NULL,
+    DeleteNotAllowed bit NOT NULL DEFAULT 0,
+    InactiveNotAllowed bit NOT NULL DEFAULT 0
 )
 
 CREATE TABLE StaffTypeSigningAuthorities (
@@ -4959,7 +5105,11 @@ CREATE VIEW ListFirstInfantHospitalStay AS
 SELECT OrgID, PatientID, MIN(AdmitDate + AdmitTime) AS FirstInfantAdmitDateTime FROM InfantAdmits GROUP BY OrgID, PatientID
 GO
 CREATE VIEW ListInfantDischargeDetail AS
-SELECT d.* FROM InfantDischarges d
+SELECT d.*, oa.Name AS OtherAgencyName, l.Name AS LongTermProviderName, h.Name AS HospitalName, dp.DeptName
+FROM InfantDischarges d LEFT JOIN OtherAgencies oa ON oa.OtherAgencyID = d.TransOtherAgencyID
+     LEFT JOIN LongTermProviders l ON l.LongTermProviderID = d.TransLTcareProviderID
+     LEFT JOIN Hospitals h ON h.HospitalID = d.HospitalIDTransferedTo
+     LEFT JOIN Departments dp ON dp.DepartmentID = d.DischargedToDeptID
 GO
 CREATE VIEW ListInfantsIncludingDeleted AS
 SELECT i.* FROM Infants i
@@ -4968,7 +5118,7 @@ CREATE VIEW ListLongTermProviders AS
 SELECT l.* FROM LongTermProviders l
 GO
 CREATE VIEW ListMedicalStaffWithSpecialties AS
-SELECT ms.*, x.SpecialtyID, s.Name, si.StaffTypeID
+SELECT ms.*, x.SpecialtyID, ms.FullNameLastFirstMiddle AS Name, si.StaffTypeID
 FROM MedicalStaff ms LEFT JOIN XMedicalStaffSpecialty x ON x.MedicalStaffID = ms.MedicalStaffID
      LEFT JOIN Specialties s ON s.SpecialtyID = x.SpecialtyID
      LEFT JOIN SecurityInfo si ON si.MedStaffID = ms.MedicalStaffID
@@ -5018,7 +5168,9 @@ FROM NrsIntakes i LEFT JOIN Formulas f ON f.FormulaID = i.DietID
      LEFT JOIN FeedingMethods m ON m.FeedingMethodID = i.MethodID
 GO
 CREATE VIEW ListInfantReferrals AS
-SELECT r.*, ms.FullNameLastFirstMiddle AS DoctorName, l.Name AS LongTermProviderName, ss.Name AS SupportServiceName
+SELECT r.*, ms.FullNameLastFirstMiddle AS DoctorName, l.Name AS LongTermProviderName, ss.Name AS SupportServiceName,
+       ms.AddressLine1 AS DrAddressLine1, ms.AddressLine2 AS DrAddressLine2, ms.City AS DrCity, ms.StateID AS DrStateID, ms.Zip5 AS DrZip5, ms.WorkPhone AS DrPhone,
+       l.AddressLine1 AS LTAddressLine1, l.AddressLine2 AS LTAddressLine2, l.City AS LTCity, l.StateCode AS LTStateID, l.Zip5 AS LTZip5, l.Phone AS LTPhone, l.DirectionsTo AS LTDirectionsTo
 FROM InfantReferrals r LEFT JOIN MedicalStaff ms ON ms.MedicalStaffID = r.DoctorID
      LEFT JOIN LongTermProviders l ON l.LongTermProviderID = r.LongTermProviderID
      LEFT JOIN SupportServices ss ON ss.SupportServiceID = l.SupportServiceID
