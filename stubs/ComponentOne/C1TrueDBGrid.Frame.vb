@@ -79,7 +79,28 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
         Public Property LinesPerRow As Integer = 1
         Public Property MaintainRowCurrency As Boolean
         Public Shadows Property MultiSelect As MultiSelectEnum = MultiSelectEnum.Simple
+        Private _propBag As String
+        ''' <summary>The designer's layout (ComponentOne's layout XML): the data columns it lists (caption, field) and their width and visibility in the first split; bound with holdFields, the grid keeps them.</summary>
         Public Property PropBag As String
+            Get
+                Return _propBag
+            End Get
+            Set(value As String)
+                _propBag = value
+                If String.IsNullOrEmpty(value) Then Return
+                Dim doc As New Xml.XmlDocument
+                doc.LoadXml(value)
+                Columns.Clear()
+                For Each c As Xml.XmlElement In doc.SelectNodes("/Blob/DataCols/C1DataColumn")
+                    Columns.Add(New C1DataColumn(c.GetAttribute("Caption"), c.GetAttribute("DataField"), GetType(String)))
+                Next
+                For Each d As Xml.XmlElement In doc.SelectNodes("/Blob/Splits/*[1]/internalCols/C1DisplayColumn")
+                    Dim dc = Splits(0).DisplayColumns(CInt(d("DCIdx").InnerText))
+                    If d("Width") IsNot Nothing Then dc.Width = CInt(d("Width").InnerText)
+                    If d("Visible") IsNot Nothing Then dc.Visible = CBool(d("Visible").InnerText)
+                Next
+            End Set
+        End Property
         Public Property RecordSelectorWidth As Integer = 20
         Public Property RowDivider As New GridLines
         Public Property RowSubDividerColor As Color
