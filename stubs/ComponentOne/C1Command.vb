@@ -190,6 +190,15 @@ Namespace C1.Win.C1Command
         Public Property SelectedTabBold As Boolean
         Public Property TabsCanFocus As Boolean = True
         Public Shadows ReadOnly Property TabPages As DockingTabPageCollection
+        ''' <summary>A height of 0 (the designer's "fit the tabs' text") leaves the tabs sized to their text.</summary>
+        Public Shadows Property ItemSize As Size
+            Get
+                Return MyBase.ItemSize
+            End Get
+            Set(value As Size)
+                If value.Height > 0 Then MyBase.ItemSize = value
+            End Set
+        End Property
 
         Public Sub New()
             TabPages = New DockingTabPageCollection(Me)
