@@ -176,8 +176,21 @@ Partial Class frmNNMStandardExam
         '
         'tmStartTime
         '
+        Me.tmStartTime.CustomFormat = "HH:mm"
+        Me.tmStartTime.DateTimeInput = False
+        Me.tmStartTime.DisplayFormat.FormatType = C1.Win.C1Input.FormatTypeEnum.CustomFormat
+        Me.tmStartTime.DisplayFormat.Inherit = CType(196, C1.Win.C1Input.FormatInfoInheritFlags)
+        Me.tmStartTime.DisplayFormat.NullText = "__:__"
+        Me.tmStartTime.EditFormat.FormatType = C1.Win.C1Input.FormatTypeEnum.CustomFormat
+        Me.tmStartTime.EditFormat.Inherit = CType(196, C1.Win.C1Input.FormatInfoInheritFlags)
+        Me.tmStartTime.EditFormat.NullText = "__:__"
+        Me.tmStartTime.EditMask = "Z0:M0"
+        Me.tmStartTime.EmptyAsNull = True
+        Me.tmStartTime.FormatType = C1.Win.C1Input.FormatTypeEnum.CustomFormat
         Me.tmStartTime.Location = New System.Drawing.Point(383, 98)
+        Me.tmStartTime.MaskInfo.CustomPlaceholders.AddRange(New C1.Win.C1Input.CustomPlaceholder() {New C1.Win.C1Input.CustomPlaceholder("Z"c, True, "012", False, False), New C1.Win.C1Input.CustomPlaceholder("M"c, True, "012345", False, False)})
         Me.tmStartTime.Name = "tmStartTime"
+        Me.tmStartTime.NullText = "__:__"
         Me.tmStartTime.Size = New System.Drawing.Size(100, 20)
         '
         'frmNNMStandardExam
