@@ -45,10 +45,24 @@ Public Class frmNNMClinicalEntry
                 Dim txt As New ISOTextBox With {.Name = "txt" & name, .Width = 120}
                 pnlFields.Controls.Add(lbl)
                 pnlFields.Controls.Add(txt)
-                .AddCtlStrategy(New CtlStrategyTextBox(name, txt))
+                .AddCtlStrategy(New CtlStrategyEntryText(name, txt))
             Next
         End With
     End Sub
+
+    ''' <summary>
+    ''' A text box over any column of the entry: the length limit is set for text columns only
+    ''' (a number column's length of -1 would let nothing be typed).
+    ''' </summary>
+    Private Class CtlStrategyEntryText
+        Inherits CtlStrategyTextBox
+        Public Sub New(ByVal FieldName As String, ByVal Ctl As ISOTextBox)
+            MyBase.New(FieldName, Ctl)
+        End Sub
+        Protected Overrides Sub SetMaxLength()
+            If Entity.FieldMaxLen(FieldName) > 0 Then MyBase.SetMaxLength()
+        End Sub
+    End Class
 
 End Class
 
