@@ -108,7 +108,6 @@ Public Class ChecklistReminderQuickAdmitTests
     <Fact>
     Public Sub QuickAdmitRefusesAnInfantWithARequiredFieldLeftEmpty()
         ConnectAndLogIn()
-        FlowsheetTests.BuildSetupTables()
         Flowsheet.FlowsheetGridDefinitions.ClearDefinitions()
         Dim data As New QuickAdmitData()
         data.FieldStr("Infants.GenderCodeID") = "M"

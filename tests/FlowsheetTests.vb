@@ -4,7 +4,7 @@ Imports Garvefen.Flowsheet
 
 ''' <summary>
 ''' The nursing flowsheet (issue 16) on the database that build.sh makes from the shipped schema on
-''' the SQL Server stand-in: the set-up tables filled by the folder's own builder, then one day's
+''' the SQL Server stand-in, whose set-up tables hold what FlowsheetBuilder writes for a new install: one day's
 ''' Vitals 1 flowsheet of an infant, a heart rate recorded and read back, and a heart rate beyond the
 ''' column's absolute range refused by the range check the flowsheet grid applies.
 ''' </summary>
@@ -12,7 +12,6 @@ Public Class FlowsheetTests
 
     Private Const UserID As String = "admin"
     Private Const PatientID As Integer = 9101
-    Private Shared _setupBuilt As Boolean
 
     Private Shared Function Connect() As String
         Dim err As String = ""
@@ -21,21 +20,9 @@ Public Class FlowsheetTests
                                                         Environment.GetEnvironmentVariable("SQLSTANDIN_DATABASE")), True, err), err)
         NNMConfig.ClearCachedConfiguration()
         NNMGlobals.CurrentUser = New NNMUser(UserID)
-        BuildSetupTables()
         FlowsheetGridDefinitions.ClearDefinitions()
         Return NNMConfig.NNMConfigItem("SiteOrgID")
     End Function
-
-    Friend Shared Sub BuildSetupTables()
-        ' The set-up tables are filled once per run, as a new install fills them: the builder expects them empty, so the
-        ' first-start grids of the schema's seed make way for the builder's full set.
-        If Not _setupBuilt Then
-            _setupBuilt = True
-            ICLADO.ExecNonQuery("DELETE FROM GridDefinitions", True, "")
-            ICLADO.ExecNonQuery("DELETE FROM GridDefinitionsDRAFT", True, "")
-            FlowsheetBuilder.PopulateNewSetupTables()
-        End If
-    End Sub
 
     ''' <summary>A new infant born three days ago, admitted two days ago at 09:00.</summary>
     Private Shared Function AdmittedInfant(ByVal orgID As String) As NNMInfant

@@ -1494,12 +1494,15 @@ Public Class FlowsheetDefaults
 
         'Roll our default pseudogrids into production
         RollNewGridIntoProduction(defaultGrids.Entry("QuickView"), 0)
-        ' None of these four tables (QuickView is rolled on the line above) is the primary or
+        ' None of these tables (QuickView is rolled on the line above) is the primary or
         ' secondary table of a default tab. The tab roll above therefore never reaches them, and
         ' each one is rolled on its own.
         RollNewGridIntoProduction(defaultGrids.Entry("RespiratoryTherapy"), 0)
         RollNewGridIntoProduction(defaultGrids.Entry("FlowsheetComments"), 0)
         RollNewGridIntoProduction(defaultGrids.Entry("EventsGrid"), 0)
+        RollNewGridIntoProduction(defaultGrids.Entry("PatientNotes"), 0)
+        RollNewGridIntoProduction(defaultGrids.Entry("BP"), 0)
+        RollNewGridIntoProduction(defaultGrids.Entry("O2ViewNursingOff"), 0)
 
     End Sub
 
