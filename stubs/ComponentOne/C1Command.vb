@@ -191,6 +191,16 @@ Namespace C1.Win.C1Command
         Public Property TabsCanFocus As Boolean = True
         Public Shadows ReadOnly Property TabPages As DockingTabPageCollection
 
+        ''' <summary>A 0 width or height means the tabs' size is worked out, as TabControl does when ItemSize is left alone.</summary>
+        Public Shadows Property ItemSize As Size
+            Get
+                Return MyBase.ItemSize
+            End Get
+            Set(value As Size)
+                If value.Width > 0 AndAlso value.Height > 0 Then MyBase.ItemSize = value
+            End Set
+        End Property
+
         Public Sub New()
             TabPages = New DockingTabPageCollection(Me)
         End Sub

@@ -584,6 +584,7 @@ Public Class SqlEngine
         If m.Success Then Return New SqlError(2714, "There is already an object named '" & m.Groups(1).Value & "' in the database.")
         m = Regex.Match(msg, "no such function: (\w+)")
         If m.Success Then Return New SqlError(195, "'" & m.Groups(1).Value & "' is not a recognized built-in function name.")
+        If msg.Contains("CHECK constraint failed: length") Then Return New SqlError(8152, "String or binary data would be truncated.")
         If msg.Contains("FOREIGN KEY") Then Return New SqlError(547, "The statement conflicted with a FOREIGN KEY constraint.")
         If msg.Contains("database is locked") OrElse msg.Contains("busy") Then Return New SqlError(1205, "Transaction was deadlocked on lock resources with another process and has been chosen as the deadlock victim. Rerun the transaction.")
         m = Regex.Match(msg, "near ""([^""]*)"": syntax error")

@@ -403,6 +403,17 @@ Public Module TSql
                     End While
                     t.Insert(j, New Tok(TK.Word, "LIMIT"))
                     t.InsertRange(j + 1, countToks)
+                    ' A part of a UNION with its own TOP: SQLite takes LIMIT only on the whole compound, so the part
+                    ' becomes SELECT * FROM (part).
+                    Dim sel = k - 1
+                    If t(sel).IsWord("DISTINCT", "ALL") Then sel -= 1
+                    Dim after = j + 1 + countToks.Count
+                    If (after < t.Count AndAlso t(after).IsWord("UNION", "EXCEPT", "INTERSECT")) OrElse
+                       (sel > 0 AndAlso t(sel - 1).IsWord("UNION", "ALL", "EXCEPT", "INTERSECT")) Then
+                        t.Insert(after, New Tok(TK.Op, ")"))
+                        t.InsertRange(sel, Tokenize("SELECT * FROM ("))
+                        k += 4
+                    End If
                 End If
                 Continue While
             End If
@@ -725,14 +736,22 @@ Public Module TSql
             End If
             o.Add(c)
             If Not isConstraint AndAlso k = 1 AndAlso c.IsName AndAlso StringTypes.Contains(c.Text) Then
+                Dim size As Tok = Nothing
                 If k + 1 < p.Count AndAlso p(k + 1).IsOp("(") Then
                     Dim e = MatchParen(p, k + 1)
                     For j = k + 1 To e
                         o.Add(If(p(j).IsWord("MAX"), New Tok(TK.Num, "-1"), p(j)))
                     Next
+                    If p(k + 2).Kind = TK.Num Then size = p(k + 2)
                     k = e
                 End If
                 o.Add(New Tok(TK.Word, "COLLATE NOCASE"))
+                ' A longer value is refused, as SQL Server refuses it (trailing blanks aside).
+                If size IsNot Nothing Then
+                    o.AddRange(Tokenize("CHECK (length(rtrim("))
+                    o.Add(p(0))
+                    o.AddRange(Tokenize(", ' ')) <= " & size.Text & ")"))
+                End If
             ElseIf Not isConstraint AndAlso k = 1 AndAlso k + 2 < p.Count AndAlso p(k + 1).IsOp("(") AndAlso p(k + 2).IsWord("MAX") Then
                 o.Add(p(k + 1)) : o.Add(New Tok(TK.Num, "-1")) : k += 2
             End If

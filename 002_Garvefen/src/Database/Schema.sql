@@ -633,7 +633,7 @@ INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('GrowthChartFil
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('HelpFileLoc', '', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('HighCriticalColor', '255', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('HighWarningColor', '65535', 0)
-INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('IVContinuedTime', '0', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('IVContinuedTime', '00:00', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('LimitAttendingListToNEOSpecialty', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('Location1Label', 'Room', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('Location1Required', '0', 0)
@@ -1075,6 +1075,8 @@ ALTER TABLE GridDefinitions ADD LastMovedToProductionBy nvarchar(15) NULL
 GO
 ALTER TABLE GridDefinitions ADD LastMovedToProductionOn datetime NULL
 GO
+ALTER TABLE GridDefinitions ADD UnDisplayedTable bit NOT NULL DEFAULT 0
+GO
 ALTER TABLE GridDefinitionsDRAFT ADD IDColumnName nvarchar(50) NULL
 GO
 ALTER TABLE GridDefinitionsDRAFT ADD AllowDefaultColumnValues bit NOT NULL DEFAULT 0
@@ -1090,6 +1092,8 @@ GO
 ALTER TABLE GridDefinitionsDRAFT ADD LastMovedToProductionBy nvarchar(15) NULL
 GO
 ALTER TABLE GridDefinitionsDRAFT ADD LastMovedToProductionOn datetime NULL
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD UnDisplayedTable bit NOT NULL DEFAULT 0
 GO
 ALTER TABLE GridSplitDefinitions ADD Fixed bit NOT NULL DEFAULT 0
 GO
@@ -2754,6 +2758,7 @@ CREATE TABLE NrsIVs (
     EarlyHyperal bit NOT NULL DEFAULT 0,
     EntityDateTime datetime NULL,
     EntityID float NULL,
+    EntityIVIDUserAssigned varchar(9) NULL,
     EventFlowsheetID int NULL,
     Heparin bit NOT NULL DEFAULT 0,
     HyperalBagVolume bit NOT NULL DEFAULT 0,
@@ -4964,9 +4969,12 @@ FROM InfantDepartmentStays s LEFT JOIN Departments d ON d.OrgID = s.OrgID AND d.
      LEFT JOIN InfantDischarges dis ON dis.AdmitID = s.AdmitID
 GO
 CREATE VIEW ListPatientNotes AS
-SELECT n.*, t.NoteTypeDescription, cf.FullNameLastFirstMiddle AS CreatedFor
+SELECT n.*, t.NoteTypeDescription, cf.FullNameLastFirstMiddle AS CreatedFor, cb.FullNameLastFirstMiddle AS CreatedBy,
+       sb.FullNameLastFirstMiddle AS SignedBy
 FROM PatientNotes n LEFT JOIN NoteTypes t ON t.NoteTypeID = n.NoteTypeID
      LEFT JOIN MedicalStaff cf ON cf.MedicalStaffID = n.CreatedForUserID
+     LEFT JOIN MedicalStaff cb ON cb.MedicalStaffID = n.CreatedByUserID
+     LEFT JOIN MedicalStaff sb ON sb.MedicalStaffID = n.SignedByUserID
 GO
 CREATE VIEW ListPatientNoteLines AS
 SELECT l.*, c.NoteLineDescription, pc.Description

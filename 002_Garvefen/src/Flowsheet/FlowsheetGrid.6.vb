@@ -437,7 +437,7 @@ Partial Public Class FlowsheetGrid
     End Sub
 
 #Region "Tooltip templates"
-    Dim _updatedByAndOnToolTipTemplate As String
+    Dim _updatedByAndOnToolTipTemplate As String = "<div><b>Updated by:</b> USERNAME (FULLNAME)</div><div><b>Updated on:</b> UPDATEDON</div>"
     ''' <summary>
     ''' Expected to hold the USERNAME, FULLNAME and UPDATEDON tokens.
     ''' </summary>
@@ -450,7 +450,7 @@ Partial Public Class FlowsheetGrid
         End Set
     End Property
 
-    Dim _updatedByOnlyToolTipTemplate As String
+    Dim _updatedByOnlyToolTipTemplate As String = "<div><b>Updated by:</b> USERNAME (FULLNAME)</div>"
     ''' <summary>
     ''' Expected to hold the USERNAME and FULLNAME tokens.
     ''' </summary>
@@ -462,7 +462,7 @@ Partial Public Class FlowsheetGrid
             _updatedByOnlyToolTipTemplate = value
         End Set
     End Property
-    Dim _MonitorTransferDataToolTIpTemplate As String
+    Dim _MonitorTransferDataToolTIpTemplate As String = "<div>DESCRIPTION</div><div>DATETIME</div>"
     Friend Property MonitorTransferDataToolTIpTemplate() As String
         Get
             Return _MonitorTransferDataToolTIpTemplate
@@ -472,7 +472,7 @@ Partial Public Class FlowsheetGrid
         End Set
     End Property
 
-    Dim _columnHeaderToolTipTemplate As String
+    Dim _columnHeaderToolTipTemplate As String = "<div><b>DESCRIPTION</b></div>"
     ''' <summary>
     ''' Expected to hold the DESCRIPTION token.
     ''' </summary>
@@ -485,7 +485,7 @@ Partial Public Class FlowsheetGrid
         End Set
     End Property
 
-    Dim _columnHeaderToolTipTemplateNumeric As String
+    Dim _columnHeaderToolTipTemplateNumeric As String = "<div><b>DESCRIPTION</b></div>"
     ''' <summary>
     ''' Expected to hold the DESCRIPTION token. UOM, reference range and min/max lines are appended
     ''' after it.
@@ -499,7 +499,7 @@ Partial Public Class FlowsheetGrid
         End Set
     End Property
 
-    Dim _multiSelectToolTipTemplateStart As String
+    Dim _multiSelectToolTipTemplateStart As String = "<table><tr><td colspan=""2""><b>COLUMNNAME</b></td></tr>"
     ''' <summary>
     ''' Expected to hold the COLUMNNAME token.
     ''' </summary>
@@ -511,7 +511,7 @@ Partial Public Class FlowsheetGrid
             _multiSelectToolTipTemplateStart = value
         End Set
     End Property
-    Dim _multiSelectToolTipTemplateEntry As String
+    Dim _multiSelectToolTipTemplateEntry As String = "<tr><td>CODE</td><td>DESCRIPTION</td></tr>"
     ''' <summary>
     ''' Repeated once per code. Expected to hold the CODE and DESCRIPTION tokens.
     ''' </summary>
@@ -523,7 +523,7 @@ Partial Public Class FlowsheetGrid
             _multiSelectToolTipTemplateEntry = value
         End Set
     End Property
-    Dim _multiSelectToolTipTemplateEnd As String
+    Dim _multiSelectToolTipTemplateEnd As String = "</table>"
     Friend Property multiSelectToolTipTemplateEnd() As String
         Get
             Return _multiSelectToolTipTemplateEnd
