@@ -235,7 +235,8 @@ Public Class SqlEngine
             End If
         Next
         Return TSql.Rewrite(t, Function(x) If(x.Kind = TK.Var, params.ContainsKey(x.Text) AndAlso TypeOf params(x.Text) Is String, stringColumns.Contains(x.Text)),
-                            Function(x) If(x.Kind = TK.Var, params.ContainsKey(x.Text) AndAlso TypeOf params(x.Text) Is Date, dateColumns.Contains(x.Text)))
+                            Function(x) If(x.Kind = TK.Var, params.ContainsKey(x.Text) AndAlso TypeOf params(x.Text) Is Date,
+                                If(declaredTypes.ContainsKey(x.Text), declaredTypes(x.Text).Contains("date") OrElse declaredTypes(x.Text).StartsWith("time"), dateColumns.Contains(x.Text))))
     End Function
 
     Private Function Command(t As List(Of Tok), params As Dictionary(Of String, Object)) As SqliteCommand

@@ -473,6 +473,8 @@ Public Module TSql
             Dim vals = t.FindIndex(Function(x) x.IsWord("VALUES"))
             If open > 0 AndAlso vals > open AndAlso vals + 1 < t.Count AndAlso t(vals + 1).IsOp("(") Then
                 Dim cols = t.GetRange(open + 1, MatchParen(t, open) - open - 1).Where(Function(x) Not x.IsOp(",")).ToList()
+                ' The column as the target table declares it (a name may be a datetime in one table and text in another).
+                Dim target = t(If(t(1).IsWord("INTO"), 2, 1)).Text.Trim("["c, "]"c, """"c) & "."
                 Dim col = 0, d = 0
                 For j = vals + 2 To t.Count - 1
                     If t(j).IsOp("(") Then d += 1
@@ -481,7 +483,7 @@ Public Module TSql
                         d -= 1
                     End If
                     If d = 0 AndAlso t(j).IsOp(",") Then col += 1
-                    If d = 0 AndAlso t(j).Kind = TK.Str AndAlso col < cols.Count AndAlso isDate(cols(col)) AndAlso Not DateLiteral.IsMatch(t(j).Text) Then
+                    If d = 0 AndAlso t(j).Kind = TK.Str AndAlso col < cols.Count AndAlso isDate(New Tok(TK.Word, target & cols(col).Text.Trim("["c, "]"c, """"c))) AndAlso Not DateLiteral.IsMatch(t(j).Text) Then
                         Try
                             t(j) = New Tok(TK.Str, DateStr(ToDate(t(j).Text)))
                         Catch ex As SqlError
