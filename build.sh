@@ -11,6 +11,7 @@ PROJECTS=(
   002_Garvefen/NNM/NNM.vbproj
   002_Garvefen/SQLProcessor/SQLProcessor.vbproj
   002_Garvefen/DashboardHost/DashboardHost.vbproj
+  002_Garvefen/CdaExample/CdaExample.vbproj
   tests/Tests.vbproj
 )
 for p in "${PROJECTS[@]}"; do
