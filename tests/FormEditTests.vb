@@ -114,4 +114,16 @@ Public Class FormEditTests
         Assert.Equal({"frmNNMDiagnosisEnterID", "frmNNMListCfg"}, opened.ToArray())
     End Sub
 
+    ''' <summary>Issue 22: a code list exported to CSV imports again (the file ends its last row as the reader splits rows).</summary>
+    <Fact>
+    Public Sub ExportedListImportsAgain()
+        ConnectAndLogIn()
+        Exec("DELETE FROM BloodScreenCodes WHERE BloodScreenCodeID = @p0", "TSTCSV")
+        Exec("INSERT INTO BloodScreenCodes (BloodScreenCodeID, Description, Active, UpdatedBy, UpdatedOn) VALUES (@p0, @p1, 1, @p2, @p3)", "TSTCSV", "Csv test screen", "admin", Now)
+        Dim file As String = IO.Path.GetTempFileName()
+        Dim importer As New ListImporter(ICLADO.GetConnection(), GarvefenAppsEnum.appNNM, "admin", "BloodScreenCodes")
+        Assert.True(importer.ExportToFile(file))
+        Assert.True(importer.MergeList(file, New Dictionary(Of DataRow, ErrBase)), If(importer.Err Is Nothing, "", importer.Err.Description))
+    End Sub
+
 End Class

@@ -452,9 +452,9 @@ Namespace NNM
                 Try
                     ' False overwrites any existing file. Encoding.UTF8 writes a BOM.
                     oStreamWriter = New System.IO.StreamWriter(FileName, False, System.Text.Encoding.UTF8)
-                    ' WriteLine ends the file with CRLF. Import stops once the remaining text is
-                    ' empty, so no blank trailing row is read.
-                    oStreamWriter.WriteLine(Output)
+                    ' The file ends with vbNewLine (CRLF), the break the import splits rows on. Import
+                    ' stops once the remaining text is empty, so no blank trailing row is read.
+                    oStreamWriter.Write(Output & vbNewLine)
                     Return True
                 Catch ex As Exception
                     Err = New ErrBase("Error Writing File", "Unable to write to the file '" & FileName & "'.")
