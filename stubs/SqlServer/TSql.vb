@@ -125,6 +125,9 @@ Public Module TSql
                 Dim two = If(i + 1 < n, sql.Substring(i, 2), "")
                 If two = "<=" OrElse two = ">=" OrElse two = "<>" OrElse two = "!=" OrElse two = "||" OrElse two = "!<" OrElse two = "!>" Then
                     r.Add(New Tok(TK.Op, two)) : i += 2
+                ElseIf c = "="c AndAlso r.Count > 0 AndAlso (r(r.Count - 1).IsOp("<") OrElse r(r.Count - 1).IsOp(">") OrElse r(r.Count - 1).IsOp("!")) Then
+                    ' SQL Server takes "< =" (spaced) as "<=".
+                    r(r.Count - 1).Text &= "=" : i += 1
                 Else
                     r.Add(New Tok(TK.Op, c.ToString())) : i += 1
                 End If

@@ -12,6 +12,8 @@ Public Class frmNoteDesigner
     Friend ReadOnly txtNote As New TextBox
     Friend ReadOnly cmdTopics As New Button
     Friend ReadOnly cmdClose As New Button
+    Friend ReadOnly cmdMyTemplates As New Button
+    Friend ReadOnly cmdAllTemplates As New Button
 
     ''' <summary>
     ''' True when the note is only viewed: no topics editing, and the edit lock (never taken) is
@@ -35,10 +37,16 @@ Public Class frmNoteDesigner
         cmdClose.Text = "Close"
         cmdTopics.Text = "Outline Topics..."
         cmdTopics.AutoSize = True
-        buttons.Controls.AddRange(New Control() {cmdClose, cmdTopics})
+        cmdMyTemplates.Text = "My Templates..."
+        cmdMyTemplates.AutoSize = True
+        cmdAllTemplates.Text = "Templates for All..."
+        cmdAllTemplates.AutoSize = True
+        buttons.Controls.AddRange(New Control() {cmdClose, cmdTopics, cmdAllTemplates, cmdMyTemplates})
         Me.Controls.Add(txtNote)
         Me.Controls.Add(buttons)
         AddHandler cmdTopics.Click, AddressOf cmdTopics_Click
+        AddHandler cmdMyTemplates.Click, Sub() ApplyTemplate(False)
+        AddHandler cmdAllTemplates.Click, Sub() ApplyTemplate(True)
         AddHandler cmdClose.Click, Sub() Me.Close()
         AddHandler Me.Load, Sub() ShowNote()
         AddHandler Me.FormClosed, Sub() ReleaseEditLock()
@@ -55,6 +63,8 @@ Public Class frmNoteDesigner
     ''' </summary>
     Friend Sub ShowNote()
         cmdTopics.Enabled = Not NoteViewOnly
+        cmdMyTemplates.Enabled = Not NoteViewOnly
+        cmdAllTemplates.Enabled = Not NoteViewOnly
         Dim fn As New clsFormatNotes(Infant, _patientNoteID)
         fn.Format_Note()
         txtNote.Text = fn.ContentText()
@@ -69,6 +79,18 @@ Public Class frmNoteDesigner
         If note Is Nothing Then Exit Sub
         Using frm As New frmPatientNoteLines(Infant, note, _workingDateTime)
             frm.ShowDialog(Me)
+        End Using
+        ShowNote()
+    End Sub
+
+    ''' <summary>
+    ''' Apply to Current Note: the user picks a template (own or for all users) in frmNoteTemplatesFind made with
+    ''' Apply, and clsCreateNoteHelper applies it to this note.
+    ''' </summary>
+    Private Sub ApplyTemplate(ByVal DoingForAll As Boolean)
+        Using frm As New frmNoteTemplatesFind(DoingForAll, True)
+            If frm.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            Call New clsCreateNoteHelper(Infant, _workingDateTime).ApplyTemplate(_patientNoteID, frm.TemplateID)
         End Using
         ShowNote()
     End Sub
