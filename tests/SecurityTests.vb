@@ -84,7 +84,10 @@ Public Class SecurityTests
             Assert.Equal(0, NNMAuditIntegrity.GetAuditTrailRecords(key, key, True).Rows.Count)
 
             Exec("UPDATE AuditTrail SET ListChanges = 'LastName: A -> C' WHERE MyKey = " & key)
-            Dim failed As DataTable = NNMAuditIntegrity.GetAuditTrailRecords(key, key, True)
+            ' Generate List merges both tables' failures into one table.
+            Dim failed As New DataTable
+            failed.Merge(NNMAuditIntegrity.GetAuditTrailRecords(key, key, True))
+            failed.Merge(NNMAuditIntegrity.GetPatientEventsRecords(0, 0, True))
             Assert.Equal(key, CInt(failed.Rows.Cast(Of DataRow).Single()("ID")))
         Finally
             manager.DisableAuditIntegrity()

@@ -647,6 +647,10 @@ Public Module TSql
         If t.Count = 0 OrElse Not t(0).IsWord("SELECT") Then Return hints
         Dim k = 1
         If k < t.Count AndAlso t(k).IsWord("DISTINCT", "ALL") Then k += 1
+        ' SELECT * FROM (SELECT ...): the inner list's types.
+        If k + 3 < t.Count AndAlso t(k).IsOp("*") AndAlso t(k + 1).IsWord("FROM") AndAlso t(k + 2).IsOp("(") AndAlso t(k + 3).IsWord("SELECT") Then
+            Return SelectTypeHints(t.GetRange(k + 3, MatchParen(t, k + 2) - k - 3))
+        End If
         Dim start = k, d = 0
         While k <= t.Count
             Dim atEnd = k = t.Count OrElse (d = 0 AndAlso (t(k).IsOp(",") OrElse t(k).IsWord("FROM", "LIMIT", "UNION", "WHERE", "ORDER", "INTO")))
