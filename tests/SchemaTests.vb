@@ -33,7 +33,7 @@ Public Class SchemaTests
             {"InterfaceOutboundImmunizations", "ImmTransID,TransID,Recipient,TransStatus,MessageControlID,LastTransmittedDateTime,TransmitErrorMessage"},
             {"InterfaceOutboundProblems", "ProbTransID,TransID,Recipient,TransStatus,MessageControlID,LastTransmittedDateTime,TransmitErrorMessage"},
             {"LocationsHistory", "UpdatedBy,UpdatedOn"},
-            {"PregnancyDeliveryStatistics", "OrgID"},
+            {"PregnancyDeliveryStatistics", "OrgID"}, {"Fetuses", "PregnancyID,GenderCodeID"},
             {"PregnancyMotherDemog", "OrgID,MotherInsideCity,MotherPager"},
             {"PregnancyComments", "BirthHistoryComments"},
             {"Pregnancies", "AssignedEDCBasedOn:String"},

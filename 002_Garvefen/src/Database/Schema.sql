@@ -1487,7 +1487,9 @@ CREATE TABLE Fetuses (
     MembraneRuptureTime varchar(11) NULL,
     FluidClear bit NOT NULL DEFAULT 0,
     FluidBlood bit NOT NULL DEFAULT 0,
-    FluidMeconium bit NOT NULL DEFAULT 0
+    FluidMeconium bit NOT NULL DEFAULT 0,
+    PregnancyID int NULL,
+    GenderCodeID nvarchar(50) NULL
 )
 
 CREATE TABLE InfantAdmitResuscitations (
