@@ -3854,7 +3854,8 @@ CREATE TABLE Bili (
     PhotoTherapyAtAllToday nvarchar(255) NULL,
     RiskID nvarchar(50) NULL,
     TCValue float NULL,
-    Total float NULL
+    Total float NULL,
+    LightLevel float NULL
 )
 
 CREATE TABLE BloodCulture (
