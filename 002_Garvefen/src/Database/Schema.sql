@@ -1478,7 +1478,9 @@ CREATE TABLE Fetuses (
     MembraneRuptureTime varchar(11) NULL,
     FluidClear bit NOT NULL DEFAULT 0,
     FluidBlood bit NOT NULL DEFAULT 0,
-    FluidMeconium bit NOT NULL DEFAULT 0
+    FluidMeconium bit NOT NULL DEFAULT 0,
+    PregnancyID int NULL,
+    GenderCodeID nvarchar(50) NULL
 )
 
 CREATE TABLE InfantAdmitResuscitations (
@@ -3847,7 +3849,8 @@ CREATE TABLE Bili (
     PhotoTherapyAtAllToday nvarchar(255) NULL,
     RiskID nvarchar(50) NULL,
     TCValue float NULL,
-    Total float NULL
+    Total float NULL,
+    LightLevel float NULL
 )
 
 CREATE TABLE BloodCulture (
