@@ -350,10 +350,11 @@ INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) 
 -- Administrator with the Administrator role; password Neonatal1. Salt is NNMEncryption.GenerateSalt() and PasswordHash
 -- NNMEncryption.GeneratePasswordHash(Salt & "Neonatal1"), as Logins.ValidPassword checks it.
 INSERT INTO UserRoleDefinitions (RoleID, Name) VALUES (1, 'Administrator')
--- The administrator is a physician by staff type: New Note takes a written-for staff ID only with one.
-INSERT INTO StaffTypes (StaffTypeID, OrgID, Description, CanSignNote, CanBill, Active) VALUES ('MD', 'GARV', 'Physician', 1, 1, 1)
+-- The administrator is an attending physician (the admit screen lists staff of type Attend as attendings; New Note
+-- takes a written-for staff ID only with a staff type).
+INSERT INTO StaffTypes (StaffTypeID, OrgID, Description, CanSignNote, CanBill, Active) VALUES ('Attend', 'GARV', 'Attending Physician', 1, 1, 1)
 INSERT INTO MedicalStaff (MedicalStaffID, StaffCategory, LastName, FirstName, Active) VALUES ('admin', 'D', 'Administrator', 'System', 1)
-INSERT INTO SecurityInfo (MedStaffID, PrimaryOrgID, StaffTypeID, ActiveFlag, NumberFailedLogins, LockedOut, NormalRoleID, Salt, PasswordHash) VALUES ('admin', 'GARV', 'MD', 1, 0, 0, 1, 'xI17k5m52/RpDGkd0NUYPA==', 'wQSpP/dUtMsgOyo7xfp7U5OVV1ZsKpohaDMy58zaPYs=')
+INSERT INTO SecurityInfo (MedStaffID, PrimaryOrgID, StaffTypeID, ActiveFlag, NumberFailedLogins, LockedOut, NormalRoleID, Salt, PasswordHash) VALUES ('admin', 'GARV', 'Attend', 1, 0, 0, 1, 'xI17k5m52/RpDGkd0NUYPA==', 'wQSpP/dUtMsgOyo7xfp7U5OVV1ZsKpohaDMy58zaPYs=')
 -- The unknown physician (the UnknownPhysicianID setting): the admit screen's default pediatrician.
 INSERT INTO MedicalStaff (MedicalStaffID, StaffCategory, LastName, FirstName, Active) VALUES ('unk', 'D', 'Physician', 'Unknown', 1)
 
