@@ -105,6 +105,18 @@ Public Class ClinicalTests
         Dim fmt As New clsFormatNotes(infant, newID)
         fmt.Format_Note()
         Assert.Contains(fmt.GetContent(), Function(l) l.LineText.Contains("Breathing comfortably in room air"))
+        ' The unsigned note's header is the seeded NoteHeaderTemplateUnsigned filled for this note.
+        Assert.StartsWith("Admission Note - Test, Baby - ", fmt.GetContent()(0).LineText)
+    End Sub
+
+    ''' <summary>New Note's written-for check (the staff type the seed gives the administrator) passes for the seeded admin.</summary>
+    <Fact>
+    Public Sub SeededAdminCanBeTheNotesWrittenForStaff()
+        Dim infant As NNMInfant = NewInfant(Connect())
+        Using frm As New frmNewNote(infant, Date.Now)
+            frm.Controls.Find("txtStaffID", True)(0).Text = UserID
+            Assert.True(frm.UpdateStaffLabel(False))
+        End Using
     End Sub
 
     <Fact>
