@@ -873,6 +873,17 @@ Namespace C1.Win.C1Input
         Public Property VisualStyle As VisualStyle
         Public Property VisualStyleBaseStyle As VisualStyle
 
+        ''' <summary>
+        ''' Mono leaves out a label taller than the face less its 4-pixel margins (the designers' 16 to
+        ''' 20 pixel buttons showed none); it is drawn over the whole face, as Windows shows it.
+        ''' </summary>
+        Protected Overrides Sub OnPaint(e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            If ClientSize.Height - 8 < Font.Height AndAlso Image Is Nothing Then
+                TextRenderer.DrawText(e.Graphics, Text, Font, ClientRectangle, If(Enabled, ForeColor, SystemColors.GrayText), TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter Or TextFormatFlags.SingleLine)
+            End If
+        End Sub
+
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 

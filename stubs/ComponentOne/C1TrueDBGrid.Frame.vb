@@ -80,7 +80,7 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
         Public Property MaintainRowCurrency As Boolean
         Public Shadows Property MultiSelect As MultiSelectEnum = MultiSelectEnum.Simple
         Private _propBag As String
-        ''' <summary>The designer's layout (ComponentOne's layout XML): the data columns it lists (caption, field) and their width and visibility in the first split; bound with holdFields, the grid keeps them.</summary>
+        ''' <summary>The designer's layout (ComponentOne's layout XML): the data columns it lists (caption, field, number format) and their width and visibility in the first split; bound with holdFields, the grid keeps them.</summary>
         Public Property PropBag As String
             Get
                 Return _propBag
@@ -92,7 +92,7 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
                 doc.LoadXml(value)
                 Columns.Clear()
                 For Each c As Xml.XmlElement In doc.SelectNodes("/Blob/DataCols/C1DataColumn")
-                    Columns.Add(New C1DataColumn(c.GetAttribute("Caption"), c.GetAttribute("DataField"), GetType(String)))
+                    Columns.Add(New C1DataColumn(c.GetAttribute("Caption"), c.GetAttribute("DataField"), GetType(String)) With {.NumberFormat = c.GetAttribute("NumberFormat")})
                 Next
                 For Each d As Xml.XmlElement In doc.SelectNodes("/Blob/Splits/*[1]/internalCols/C1DisplayColumn")
                     Dim dc = Splits(0).DisplayColumns(CInt(d("DCIdx").InnerText))
