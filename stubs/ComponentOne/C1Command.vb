@@ -190,16 +190,6 @@ Namespace C1.Win.C1Command
         Public Property SelectedTabBold As Boolean
         Public Property TabsCanFocus As Boolean = True
         Public Shadows ReadOnly Property TabPages As DockingTabPageCollection
-        ''' <summary>A height of 0 (the designer's "fit the tabs' text") leaves the tabs sized to their text.</summary>
-        Public Shadows Property ItemSize As Size
-            Get
-                Return MyBase.ItemSize
-            End Get
-            Set(value As Size)
-                If value.Height > 0 Then MyBase.ItemSize = value
-            End Set
-        End Property
-
         ''' <summary>A 0 width or height means the tabs' size is worked out, as TabControl does when ItemSize is left alone.</summary>
         Public Shadows Property ItemSize As Size
             Get
