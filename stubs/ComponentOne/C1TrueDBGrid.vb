@@ -279,7 +279,7 @@ Namespace C1.Win.C1TrueDBGrid
             If e.RowIndex < 0 OrElse e.Button <> MouseButtons.Left Then Return
             Dim dc = DisplayColumnAt(e.ColumnIndex)
             If e.ColumnIndex < 0 Then
-                RowSelectorClick(e.RowIndex)
+                Return
             ElseIf IsCheckBox(dc) Then
                 ToggleCheck(dc)
             ElseIf HasButton(dc) AndAlso (_buttonWasCurrent OrElse dc.ButtonAlways) AndAlso ButtonRect(e.ColumnIndex, e.RowIndex).Contains(PointToClient(MousePosition)) Then
@@ -287,6 +287,13 @@ Namespace C1.Win.C1TrueDBGrid
             ElseIf dc IsNot Nothing AndAlso dc.AutoDropDown AndAlso dc.DataColumn.DropDown IsNot Nothing AndAlso Not dc.Locked Then
                 OpenDropDown(dc)
             End If
+        End Sub
+
+        ''' <summary>A click on a record selector (Mono raises no cell click for it, so the click is placed here).</summary>
+        Protected Overrides Sub OnMouseClick(e As MouseEventArgs)
+            MyBase.OnMouseClick(e)
+            Dim h = HitTest(e.X, e.Y)
+            If e.Button = MouseButtons.Left AndAlso h.Type = DataGridViewHitTestType.RowHeader AndAlso h.RowIndex >= 0 Then RowSelectorClick(h.RowIndex)
         End Sub
 
         Private Sub RowSelectorClick(row As Integer)
