@@ -746,11 +746,14 @@ Public Module TSql
                     k = e
                 End If
                 o.Add(New Tok(TK.Word, "COLLATE NOCASE"))
-                ' A longer value is refused, as SQL Server refuses it (trailing blanks aside).
+                ' A longer value is refused, as SQL Server refuses it (trailing blanks aside). A datetime (kept here as
+                ' its text) is not: SQL Server converts it to the column's length.
                 If size IsNot Nothing Then
                     o.AddRange(Tokenize("CHECK (length(rtrim("))
                     o.Add(p(0))
-                    o.AddRange(Tokenize(", ' ')) <= " & size.Text & ")"))
+                    o.AddRange(Tokenize(", ' ')) <= " & size.Text & " OR coalesce(julianday("))
+                    o.Add(p(0))
+                    o.AddRange(Tokenize("), 0) > 0)"))
                 End If
             ElseIf Not isConstraint AndAlso k = 1 AndAlso k + 2 < p.Count AndAlso p(k + 1).IsOp("(") AndAlso p(k + 2).IsWord("MAX") Then
                 o.Add(p(k + 1)) : o.Add(New Tok(TK.Num, "-1")) : k += 2

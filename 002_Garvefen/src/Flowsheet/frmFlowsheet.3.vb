@@ -524,7 +524,9 @@ Partial Public Class frmFlowsheet
 
         Dim dt As DataTable
         dt = Nothing
-        ICLADO.CreateAndFillDt(unionSQL, dt, Nothing)
+        ' A new tab's ShowMostRecentTime starts out 0 (mdlTabDefinition.CreateTab leaves it to the model's bit
+        ' default), so there may be no tab to ask for.
+        If unionSQL <> "" Then ICLADO.CreateAndFillDt(unionSQL, dt, Nothing)
 
         For Each tab As C1.Win.C1Command.C1DockingTabPage In tabFSTabs.TabPages
             If DirectCast(tab.Tag, mdlTabDefinition).FieldBool("ShowMostRecentTime") AndAlso DirectCast(tab.Tag, mdlTabDefinition).FieldStr("PrimaryTable") <> "O2View" Then
