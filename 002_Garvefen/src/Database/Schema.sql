@@ -3668,7 +3668,9 @@ CREATE TABLE ListInfantMedicationsOrdered (
     GenericName nvarchar(255) NULL,
     MedicationGivenID int NULL,
     MedName nvarchar(255) NULL,
-    OrderDetails nvarchar(max) NULL
+    OrderDetails nvarchar(max) NULL,
+    OrderedDate datetime NULL,
+    OrderedTime varchar(11) NULL
 )
 
 CREATE TABLE ListInfantMotherBirth (
@@ -3726,7 +3728,8 @@ CREATE TABLE ListNrsIVMedications (
     GenericName nvarchar(255) NULL,
     MedicationGivenID int NULL,
     NrsIVsID int NULL,
-    OrderDetails nvarchar(max) NULL
+    OrderDetails nvarchar(max) NULL,
+    OrderedDate datetime NULL
 )
 
 CREATE TABLE ListOutboundDocuments (
@@ -5047,6 +5050,24 @@ INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDesc
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, MaxTextLength) VALUES ('GARV', 'Infants', 'MedicalRecordNumber', 'Infant Medical Record Number', 0, 50)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, MaxTextLength) VALUES ('GARV', 'Mothers', 'CurrentFirstName', 'Mother First Name', 0, 255)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, MaxTextLength) VALUES ('GARV', 'Mothers', 'CurrentLastName', 'Mother Last Name', 0, 255)
+GO
+
+-- The IV components screen's numbers (their decimal places) and blood product list (its code type), read from the
+-- column descriptions; the builder's set-up gives none for these NrsIVs columns.
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'SolutionDextrosePct', 'Dextrose %', 'Dextrose %', 2, 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'NaCL', 'NaCl', 'NaCl', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'KCL', 'KCl', 'KCl', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'Heparin', 'Heparin', 'Heparin', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'CalciumGluconate', 'Calcium gluconate', 'Calcium gluconate', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'KAcetate', 'K acetate', 'K acetate', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'NaAcetate', 'Na acetate', 'Na acetate', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'MedicationConcentration', 'Medication concentration', 'Medication concentration', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'HyperalBagVolume', 'Hyperal bag volume', 'Hyperal bag volume', 2, 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'HyperalDextrosePct', 'Hyperal dextrose %', 'Hyperal dextrose %', 2, 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'HyperalProteinGrams', 'Protein grams', 'Protein grams', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'HyperalHeparin', 'Hyperal heparin', 'Hyperal heparin', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'Albumin', 'Albumin', 'Albumin', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode) VALUES ('GARV', 'NrsIVs', 'BloodProduct', 'Blood Product', 'Blood Product', 4, 'BloodProduct')
 GO
 
 -- ======================================================================================================
