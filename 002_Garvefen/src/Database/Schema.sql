@@ -1157,7 +1157,7 @@ CREATE TABLE TabDefinitions (
     TabTooltipText nvarchar(500) NULL,
     PrimaryTable nvarchar(50) NULL,
     SecondaryTable nvarchar(50) NULL,
-    ShowMostRecentTime bit NOT NULL DEFAULT 1,
+    ShowMostRecentTime bit NOT NULL DEFAULT 0,
     SortOrder int NULL,
     TabPrintCaption nvarchar(100) NULL,
     IncludeOnPrint bit NOT NULL DEFAULT 1,
@@ -1175,7 +1175,7 @@ CREATE TABLE TabDefinitionsDRAFT (
     TabTooltipText nvarchar(500) NULL,
     PrimaryTable nvarchar(50) NULL,
     SecondaryTable nvarchar(50) NULL,
-    ShowMostRecentTime bit NOT NULL DEFAULT 1,
+    ShowMostRecentTime bit NOT NULL DEFAULT 0,
     SortOrder int NULL,
     TabPrintCaption nvarchar(100) NULL,
     IncludeOnPrint bit NOT NULL DEFAULT 1,
@@ -2791,11 +2791,11 @@ CREATE TABLE NrsIVs (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
-    Albumin bit NOT NULL DEFAULT 0,
+    Albumin float NULL,
     BagHungBy nvarchar(50) NULL,
-    BloodProduct bit NOT NULL DEFAULT 0,
+    BloodProduct nvarchar(255) NULL,
     BloodUnitNumber nvarchar(255) NULL,
-    CalciumGluconate bit NOT NULL DEFAULT 0,
+    CalciumGluconate float NULL,
     CalciumGluconateUnit nvarchar(50) NULL,
     ComponentsDescription nvarchar(max) NULL,
     continuedfromid nvarchar(50) NULL,
@@ -2805,32 +2805,36 @@ CREATE TABLE NrsIVs (
     EntityID float NULL,
     EntityIVIDUserAssigned varchar(9) NULL,
     EventFlowsheetID int NULL,
-    Heparin bit NOT NULL DEFAULT 0,
-    HyperalBagVolume bit NOT NULL DEFAULT 0,
-    HyperalDextrosePct bit NOT NULL DEFAULT 0,
-    HyperalHeparin bit NOT NULL DEFAULT 0,
-    HyperalProteinGrams bit NOT NULL DEFAULT 0,
+    Heparin float NULL,
+    HyperalBagNumber nvarchar(255) NULL,
+    HyperalBagVolume float NULL,
+    HyperalDextrosePct float NULL,
+    HyperalHeparin float NULL,
+    HyperalProteinGrams float NULL,
     InternalBloodProduct nvarchar(255) NULL,
     IVIDUserAssigned nvarchar(255) NULL,
-    KAcetate bit NOT NULL DEFAULT 0,
+    KAcetate float NULL,
     KAcetateUnit nvarchar(50) NULL,
-    KCL bit NOT NULL DEFAULT 0,
+    KCL float NULL,
     KCLUnit nvarchar(50) NULL,
-    LipidsID bit NOT NULL DEFAULT 0,
+    LipidsCaloriesPerMl float NULL,
+    LipidsConcentrationPercentage float NULL,
+    LipidsID nvarchar(20) NULL,
     LongComments nvarchar(max) NULL,
-    MedicationConcentration bit NOT NULL DEFAULT 0,
+    MedicationConcentration float NULL,
     MedicationConcentrationUOM nvarchar(50) NULL,
     MedicationGivenID int NULL,
     MedicationGivenIDs nvarchar(255) NULL,
     MonitorAudit nvarchar(255) NULL,
-    NaAcetate bit NOT NULL DEFAULT 0,
+    NaAcetate float NULL,
     NaAcetateUnit nvarchar(50) NULL,
-    NaCL bit NOT NULL DEFAULT 0,
+    NaCL float NULL,
     NaCLUnit nvarchar(50) NULL,
     NormalSaline nvarchar(255) NULL,
     Revised bit NOT NULL DEFAULT 0,
     Revision int NULL,
-    SolutionDextrosePct bit NOT NULL DEFAULT 0,
+    RingersSolution bit NOT NULL DEFAULT 0,
+    SolutionDextrosePct float NULL,
     StartDate datetime NULL,
     StartTime varchar(11) NULL,
     StopDate datetime NULL,
@@ -3755,7 +3759,9 @@ CREATE TABLE ListInfantMedicationsOrdered (
     route nvarchar(255) NULL,
     Interval nvarchar(255) NULL,
     planneddays int NULL,
-    Comments nvarchar(max) NULL
+    Comments nvarchar(max) NULL,
+    OrderedDate datetime NULL,
+    OrderedTime varchar(11) NULL
 )
 
 CREATE TABLE ListInfantMotherBirth (
@@ -3813,7 +3819,8 @@ CREATE TABLE ListNrsIVMedications (
     GenericName nvarchar(255) NULL,
     MedicationGivenID int NULL,
     NrsIVsID int NULL,
-    OrderDetails nvarchar(max) NULL
+    OrderDetails nvarchar(max) NULL,
+    OrderedDate datetime NULL
 )
 
 CREATE TABLE ListOutboundDocuments (
@@ -5168,7 +5175,8 @@ SELECT p.*
 FROM InfantProcedures p
 GO
 CREATE VIEW ListIntakes AS
-SELECT i.*, f.FormulaName, f.MotherMilkPercent, f.DonorMilkPercent, f.FormulaPercent, m.Description, m.Type
+SELECT i.*, f.FormulaName, f.MotherMilkPercent, f.DonorMilkPercent, f.FormulaPercent, m.Description, m.Type,
+       i.CaloriesPerOunce * i.Amount / 30 AS CaloriesConsumed, f.CaloriesPerOunce AS FormulaCaloriesPerOunce
 FROM NrsIntakes i LEFT JOIN Formulas f ON f.FormulaID = i.DietID
      LEFT JOIN FeedingMethods m ON m.FeedingMethodID = i.MethodID
 GO
@@ -5210,6 +5218,24 @@ INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDesc
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, MaxTextLength) VALUES ('GARV', 'Infants', 'MedicalRecordNumber', 'Infant Medical Record Number', 0, 50)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, MaxTextLength) VALUES ('GARV', 'Mothers', 'CurrentFirstName', 'Mother First Name', 0, 255)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, MaxTextLength) VALUES ('GARV', 'Mothers', 'CurrentLastName', 'Mother Last Name', 0, 255)
+GO
+
+-- The IV components screen's numbers (their decimal places) and blood product list (its code type), read from the
+-- column descriptions; the builder's set-up gives none for these NrsIVs columns.
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'SolutionDextrosePct', 'Dextrose %', 'Dextrose %', 2, 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'NaCL', 'NaCl', 'NaCl', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'KCL', 'KCl', 'KCl', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'Heparin', 'Heparin', 'Heparin', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'CalciumGluconate', 'Calcium gluconate', 'Calcium gluconate', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'KAcetate', 'K acetate', 'K acetate', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'NaAcetate', 'Na acetate', 'Na acetate', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'MedicationConcentration', 'Medication concentration', 'Medication concentration', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'HyperalBagVolume', 'Hyperal bag volume', 'Hyperal bag volume', 2, 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'HyperalDextrosePct', 'Hyperal dextrose %', 'Hyperal dextrose %', 2, 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'HyperalProteinGrams', 'Protein grams', 'Protein grams', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'HyperalHeparin', 'Hyperal heparin', 'Hyperal heparin', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'Albumin', 'Albumin', 'Albumin', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode) VALUES ('GARV', 'NrsIVs', 'BloodProduct', 'Blood Product', 'Blood Product', 4, 'BloodProduct')
 GO
 
 -- ======================================================================================================
