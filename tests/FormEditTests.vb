@@ -59,12 +59,12 @@ Public Class FormEditTests
         Assert.True(CBool(ICLADO.ExecScalar("SELECT TopicAuthorized FROM OutlineTopicJobCategories WHERE NoteLineCodeID = 'TSTTOPIC' AND StaffTypeID = 'TSTB'")))
     End Sub
 
-    ''' <summary>Issue 13: Apply to Current Note on the template finder, then the template applied to the note as its callers do.</summary>
+    ''' <summary>Issues 13, 22: Apply to Current Note, reached from the note editor, applies the chosen template to that note.</summary>
     <Fact>
     Public Sub ChosenTemplateIsAppliedToTheNote()
         ConnectAndLogIn()
         Dim org As String = NNMGlobals.CurrentUser.OrgID
-        For Each t As String In {"PatientNoteLineComments WHERE PatientNoteID", "PatientNoteLines WHERE PatientNoteID", "PatientNotes WHERE PatientID", "Infants WHERE PatientID"}
+        For Each t As String In {"PatientNoteLineComments WHERE PatientNoteID", "PatientNoteLines WHERE PatientNoteID", "PatientNotes WHERE PatientID", "Vitals WHERE PatientID", "Infants WHERE PatientID"}
             Exec("DELETE FROM " & t & " = @p0", 9201)
         Next
         For Each t As String In {"NoteTemplateLineComments", "NoteTemplateLines", "NoteTemplateHeaders"}
@@ -74,21 +74,23 @@ Public Class FormEditTests
         Exec("INSERT INTO NoteTemplateLines (TemplateID, TemplateLineID, NoteLineCodeID, ProblemNumber, PrintOnNote) VALUES (@p0, 1, @p1, 1, @p2)", 9201, "HEME", "Yes")
         Exec("INSERT INTO NoteTemplateLineComments (orgid, TemplateID, TemplateLineID, CommentNumber, PatientNoteComment) VALUES (@p0, @p1, 1, @p2, @p3)", org, 9201, "1", "Continue phototherapy")
         Exec("INSERT INTO Infants (OrgID, PatientID, LastName, FirstName) VALUES (@p0, @p1, @p2, @p3)", org, 9201, "Test", "Baby")
-        Exec("INSERT INTO PatientNotes (PatientNoteID, OrgID, PatientID, NoteTypeID, NoteDate) VALUES (@p0, @p1, @p0, @p2, @p3)", 9201, org, "PROG", Date.Today)
+        Exec("INSERT INTO Vitals (OrgID, PatientID, DataDate, DataTime, Weight, WorkingWeight) VALUES (@p0, @p1, @p2, '07:00:00', 2500, 2500)", org, 9201, Date.Today)
+        Exec("INSERT INTO PatientNotes (PatientNoteID, OrgID, PatientID, NoteTypeID, NoteDate, DataRetrievalEndDate, DataRetrievalEndTime) VALUES (@p0, @p1, @p0, @p2, @p3, @p3, '08:00:00')", 9201, org, "PROG", Date.Today)
 
-        Dim templateID As Integer
-        Using frm As New frmNoteTemplatesFind(True, True)
-            frm.Show()
-            Dim cmb = CType(frm.Controls.Find("cmbTemplateName", True)(0), ISOComboBox)
-            cmb.SelectedIndex = 0
-            CType(frm.Controls.Find("cmdApply", True)(0), ISOButton).PerformClick()
-            Assert.Equal(DialogResult.OK, frm.DialogResult)
-            templateID = frm.TemplateID
-        End Using
         Dim infant As New NNMInfant(org, 9201, "frminitialentry.load_patient_info")
         infant.ActiveAdmission = infant.Admissions.CreateAdmission()
-        Dim helper As New clsCreateNoteHelper(infant, Date.Today)
-        helper.ApplyTemplate(9201, templateID)
+        ' The note editor's "Templates for All..." opens the finder with Apply; the template is picked and applied.
+        Using editor As New frmNoteDesigner(infant, 9201, Date.Today), t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   For Each f As frmNoteTemplatesFind In Application.OpenForms.OfType(Of frmNoteTemplatesFind)().ToList()
+                                       CType(f.Controls.Find("cmbTemplateName", True)(0), ISOComboBox).SelectedIndex = 0
+                                       CType(f.Controls.Find("cmdApply", True)(0), ISOButton).PerformClick()
+                                   Next
+                               End Sub
+            editor.Show()
+            t.Start()
+            editor.Controls.OfType(Of FlowLayoutPanel)().First().Controls.OfType(Of Button)().First(Function(c) c.Text = "Templates for All...").PerformClick()
+        End Using
         Assert.Equal("HEME", CStr(ICLADO.ExecScalar("SELECT NoteLineCodeID FROM PatientNoteLines WHERE PatientNoteID = 9201")))
         Assert.Equal("Continue phototherapy", CStr(ICLADO.ExecScalar("SELECT PatientNoteComment FROM PatientNoteLineComments WHERE PatientNoteID = 9201")))
     End Sub
@@ -106,12 +108,32 @@ Public Class FormEditTests
                                End Sub
             frm.Show()
             t.Start()
-            For Each item As String In {"mnuProblemCodes", "mnuBloodDrawnReason", "mnuExit"}
+            For Each item As String In {"mnuProblemCodes", "mnuBloodDrawnReason", "MedicationsToolStripMenuItem", "MedicationAllergiesToolStripMenuItem",
+                                        "NoteTemplatesForAllToolStripMenuItem", "NoteCommentGroupsForMeToolStripMenuItem", "MaternalScreenResultsToolStripMenuItem", "mnuExit"}
                 CType(GetType(frmMain).GetProperty(item, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(frm), ToolStripMenuItem).PerformClick()
             Next
             Assert.False(frm.Visible)
         End Using
-        Assert.Equal({"frmNNMDiagnosisEnterID", "frmNNMListCfg"}, opened.ToArray())
+        Assert.Equal({"frmNNMDiagnosisEnterID", "frmNNMListCfg", "frmNNMMedicationFindID", "frmNNMMedicationCodesGenEnterID",
+                      "frmNoteTemplatesFind", "frmGroupNoteComments", "frmNNMListCfg"}, opened.ToArray())
+    End Sub
+
+    ''' <summary>Issue 22: a code-list editor whose record has a screen opens it for the chosen row, as frmNNMDiagnosisEnterID does.</summary>
+    <Fact>
+    Public Sub HospitalListOpensTheHospitalScreen()
+        ConnectAndLogIn()
+        Dim opened As New List(Of String)
+        Using frm As New frmHospitalEnterID, t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       If f.Modal Then opened.Add(f.GetType().Name & " " & f.Controls.Find("txtHospitalD", True)(0).Text) : f.Close()
+                                   Next
+                               End Sub
+            frm.Show()
+            t.Start()
+            frm.Controls.OfType(Of FlowLayoutPanel)().First().Controls.OfType(Of Button)().First(Function(c) c.Text = "OK").PerformClick()
+        End Using
+        Assert.Equal({"frmHospital GARV"}, opened.ToArray())
     End Sub
 
     ''' <summary>Issue 22: a code list exported to CSV imports again (the file ends its last row as the reader splits rows).</summary>
