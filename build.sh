@@ -3,14 +3,18 @@
 set -euo pipefail
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
+# user32's stand-in for Mono, a native library (gcc, libx11-dev, libxss-dev)
+gcc -shared -fPIC -O2 -o stubs/User32/libuser32.so stubs/User32/user32.c -lXss -lX11
 PROJECTS=(
   stubs/SqlServer/SqlServer.vbproj
+  stubs/RasDial/RasDial.vbproj
   002_Garvefen/src/Garvefen.vbproj
   002_Garvefen/InterfaceProcessor/InterfaceProcessor.vbproj
   001_InterfaceManager/src/InterfaceManager.vbproj
   002_Garvefen/NNM/NNM.vbproj
   002_Garvefen/SQLProcessor/SQLProcessor.vbproj
   002_Garvefen/DashboardHost/DashboardHost.vbproj
+  002_Garvefen/CdaExample/CdaExample.vbproj
   tests/Tests.vbproj
 )
 for p in "${PROJECTS[@]}"; do

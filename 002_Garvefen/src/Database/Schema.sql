@@ -265,27 +265,40 @@ CREATE TABLE NNMColumnDescriptionsDRAFT (
 GO
 
 -- Decimal places of the numbers the screens show: the code-list editors (frmLipids, frmNNMDiagnosis)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'Lipids', 'CaloriesPerMl', 'CaloriesPerMl', 2)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'Lipids', 'ConcentrationPercentage', 'ConcentrationPercentage', 1)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'ProblemCodes', 'StageOrGrade', 'StageOrGrade', 0)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'ProblemCodes', 'AgeAllowedLowLimit', 'AgeAllowedLowLimit', 0)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'ProblemCodes', 'AgeAllowedHighLimit', 'AgeAllowedHighLimit', 0)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'NoteLineCodes', 'SortSeq', 'Sort order', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'Lipids', 'CaloriesPerMl', 'CaloriesPerMl', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'Lipids', 'ConcentrationPercentage', 'ConcentrationPercentage', 2, 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'ProblemCodes', 'StageOrGrade', 'StageOrGrade', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'ProblemCodes', 'AgeAllowedLowLimit', 'AgeAllowedLowLimit', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'ProblemCodes', 'AgeAllowedHighLimit', 'AgeAllowedHighLimit', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'NoteLineCodes', 'SortSeq', 'Sort order', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, FlowsheetListCode) VALUES ('GARV', 'Pregnancies', 'FeedingPrefCode', 'Feeding preference', 'FeedingPreference')
 -- and of the admission and discharge screens
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantAdmits', 'Weight', 'Weight', 2, 0)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantAdmits', 'WorkingWeight', 'Working weight', 2, 0)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'BirthWeight', 'Birth weight', 2, 0)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'BirthOrder', 'Birth order', 0)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'OutOfTotalBirths', 'Of total births', 0)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'Length', 'Length', 1)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'HeadCirc', 'Head circumference', 1)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'ApgarScore1Min', 'Apgar 1 minute', 0)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'ApgarScore5Min', 'Apgar 5 minutes', 0)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'ApgarScore10Min', 'Apgar 10 minutes', 0)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'CordVesselsCount', 'Cord vessels', 0)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'AbdominalGirth', 'Abdominal girth', 1)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'ChestGirth', 'Chest girth', 1)
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'DischargeInformation', 'FormulaAmount', 'Formula amount', 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'BirthOrder', 'Birth order', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'OutOfTotalBirths', 'Of total births', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'Length', 'Length', 2, 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'HeadCirc', 'Head circumference', 2, 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'ApgarScore1Min', 'Apgar 1 minute', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'ApgarScore5Min', 'Apgar 5 minutes', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'ApgarScore10Min', 'Apgar 10 minutes', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'CordVesselsCount', 'Cord vessels', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'AbdominalGirth', 'Abdominal girth', 2, 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'ChestGirth', 'Chest girth', 2, 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'DischargeInformation', 'FormulaAmount', 'Formula amount', 2, 1)
+-- and of the clinical screens (reminders, blood draws, immunizations, referrals, OB history)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'Reminders', 'RemindHoursBefore', 'Remind hours before', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'BloodDraw', 'BloodTaken', 'Blood taken', 2, 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'Immunizations2', 'Amount', 'Amount', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantReferrals', 'TimeDuration', 'Time duration', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'Pregnancies', 'Pregnancies', 'Gravida', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'Pregnancies', 'FullTerms', 'Full terms', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'Pregnancies', 'Prematures', 'Prematures', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'Pregnancies', 'Abortions', 'Abortions', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'Pregnancies', 'LivingChildren', 'Living children', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'PregnancyDeliveryStatistics', 'MotherAge', 'Mother age at delivery', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'PregnancyMotherDemog', 'MotherYearsOfEducation', 'Mother years of education', 2, 0)
 
 -- HL7 interface: settings, a hospital's maps and map lines, translate tables (HL7ADO, Hospital, HL7Receiver)
 CREATE TABLE InterfaceSettings (
@@ -338,26 +351,14 @@ INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) 
 -- Administrator with the Administrator role; password Neonatal1. Salt is NNMEncryption.GenerateSalt() and PasswordHash
 -- NNMEncryption.GeneratePasswordHash(Salt & "Neonatal1"), as Logins.ValidPassword checks it.
 INSERT INTO UserRoleDefinitions (RoleID, Name) VALUES (1, 'Administrator')
+-- The administrator is an attending physician (the admit screen lists staff of type Attend as attendings; New Note
+-- takes a written-for staff ID only with a staff type).
+INSERT INTO StaffTypes (StaffTypeID, OrgID, Description, CanSignNote, CanBill, Active) VALUES ('Attend', 'GARV', 'Attending Physician', 1, 1, 1)
 INSERT INTO MedicalStaff (MedicalStaffID, StaffCategory, LastName, FirstName, Active) VALUES ('admin', 'D', 'Administrator', 'System', 1)
-INSERT INTO SecurityInfo (MedStaffID, PrimaryOrgID, ActiveFlag, NumberFailedLogins, LockedOut, NormalRoleID, Salt, PasswordHash) VALUES ('admin', 'GARV', 1, 0, 0, 1, 'xI17k5m52/RpDGkd0NUYPA==', 'wQSpP/dUtMsgOyo7xfp7U5OVV1ZsKpohaDMy58zaPYs=')
+INSERT INTO SecurityInfo (MedStaffID, PrimaryOrgID, StaffTypeID, ActiveFlag, NumberFailedLogins, LockedOut, NormalRoleID, Salt, PasswordHash) VALUES ('admin', 'GARV', 'Attend', 1, 0, 0, 1, 'xI17k5m52/RpDGkd0NUYPA==', 'wQSpP/dUtMsgOyo7xfp7U5OVV1ZsKpohaDMy58zaPYs=')
+-- The unknown physician (the UnknownPhysicianID setting): the admit screen's default pediatrician.
+INSERT INTO MedicalStaff (MedicalStaffID, StaffCategory, LastName, FirstName, Active) VALUES ('unk', 'D', 'Physician', 'Unknown', 1)
 
--- The flowsheet grids that LoadCache links as parent and child (FlowsheetGridDefinitions.SetupParentChildGridRelationships)
--- and Patient Central's notes grid, live and draft, so that a first start loads its caches and opens Patient Central;
--- their splits and columns are set up in the grid designer.
-INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 1, 'NrsIntakes', 'NrsIntakes', 'Intakes')
-INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 2, 'IntakeTotals', 'IntakeTotals', 'Intake Totals')
-INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 3, 'NrsIVs', 'NrsIVs', 'IVs')
-INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 4, 'NrsIVEntries', 'NrsIVEntries', 'IV Entries')
-INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 5, 'NrsNursingCares', 'NrsNursingCares', 'Nursing Cares')
-INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 6, 'NrsWounds', 'NrsWounds', 'Wounds')
-INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (2, 1, 'PatientNotes', 'PatientNotes', 'Notes')
-INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 1, 'NrsIntakes', 'NrsIntakes', 'Intakes')
-INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 2, 'IntakeTotals', 'IntakeTotals', 'Intake Totals')
-INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 3, 'NrsIVs', 'NrsIVs', 'IVs')
-INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 4, 'NrsIVEntries', 'NrsIVEntries', 'IV Entries')
-INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 5, 'NrsNursingCares', 'NrsNursingCares', 'Nursing Cares')
-INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (1, 6, 'NrsWounds', 'NrsWounds', 'Wounds')
-INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, GridTable, Caption) VALUES (2, 1, 'PatientNotes', 'PatientNotes', 'Notes')
 GO
 
 -- Every privilege of NNMPrivilegeCollection at full access for the Administrator role
@@ -580,16 +581,16 @@ INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowCopyToNew
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowGlobalNoteLineComments', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowGlobalPhysicalExamComments', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowGlobalProcedureComments', '0', 0)
-INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowGlobalTemplates', '0', 0)
-INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowGlobalTextCommentTemplates', '0', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowGlobalTemplates', '1', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowGlobalTextCommentTemplates', '1', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowInsertAppendForPhysicalExams', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('allownotecopy', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowOneLogin', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowPersonalNoteLineComments', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowPersonalPhysicalExamComments', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowPersonalProcedureComments', '0', 0)
-INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowPersonalTemplates', '0', 0)
-INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowPersonalTextCommentTemplates', '0', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowPersonalTemplates', '1', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowPersonalTextCommentTemplates', '1', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowWoundCaresDefault', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AllowWoundCaresDefaultFromYesterday', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('AlternateIDLabel', 'Alternate ID', 0)
@@ -650,7 +651,7 @@ INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('GrowthChartFil
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('HelpFileLoc', '', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('HighCriticalColor', '255', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('HighWarningColor', '65535', 0)
-INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('IVContinuedTime', '0', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('IVContinuedTime', '00:00', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('LimitAttendingListToNEOSpecialty', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('Location1Label', 'Room', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('Location1Required', '0', 0)
@@ -688,7 +689,7 @@ INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('NeoDataSQLServ
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('NoteDateRangeDays', '30', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('NoteExportEnabled', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('NoteFileName', '', 0)
-INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('NoteHeaderTemplateUnsigned', '0', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('NoteHeaderTemplateUnsigned', '%DocType% - %PTName% - %DocDateTime% (unsigned)', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('NotesExportFileFormat', 'PDF', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('NotesExportFileNameFormat', '', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('NotesExportFolder', '', 0)
@@ -730,7 +731,7 @@ INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('SiteOrgID', 'G
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('SQLServerReportsFolder', '', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('StartFlowsheetMaximized', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('SummaryShowValueRangeWarnings', '0', 0)
-INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('UnknownPhysicianID', '', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('UnknownPhysicianID', 'unk', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('UseGarvefenInterface', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('UserInactiveDays', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('UseTodayAsAdmitOnA02Warning', '0', 0)
@@ -928,7 +929,8 @@ CREATE TABLE Tasks (
     ResultsSummary nvarchar(max) NULL,
     TotalScore float NULL,
     UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
+    UpdatedOn datetime NULL,
+    ReminderIDFullfilled int NULL
 )
 
 CREATE TABLE TaskResults (
@@ -1092,6 +1094,8 @@ ALTER TABLE GridDefinitions ADD LastMovedToProductionBy nvarchar(15) NULL
 GO
 ALTER TABLE GridDefinitions ADD LastMovedToProductionOn datetime NULL
 GO
+ALTER TABLE GridDefinitions ADD UnDisplayedTable bit NOT NULL DEFAULT 0
+GO
 ALTER TABLE GridDefinitionsDRAFT ADD IDColumnName nvarchar(50) NULL
 GO
 ALTER TABLE GridDefinitionsDRAFT ADD AllowDefaultColumnValues bit NOT NULL DEFAULT 0
@@ -1107,6 +1111,8 @@ GO
 ALTER TABLE GridDefinitionsDRAFT ADD LastMovedToProductionBy nvarchar(15) NULL
 GO
 ALTER TABLE GridDefinitionsDRAFT ADD LastMovedToProductionOn datetime NULL
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD UnDisplayedTable bit NOT NULL DEFAULT 0
 GO
 ALTER TABLE GridSplitDefinitions ADD Fixed bit NOT NULL DEFAULT 0
 GO
@@ -1151,7 +1157,7 @@ CREATE TABLE TabDefinitions (
     TabTooltipText nvarchar(500) NULL,
     PrimaryTable nvarchar(50) NULL,
     SecondaryTable nvarchar(50) NULL,
-    ShowMostRecentTime bit NOT NULL DEFAULT 1,
+    ShowMostRecentTime bit NOT NULL DEFAULT 0,
     SortOrder int NULL,
     TabPrintCaption nvarchar(100) NULL,
     IncludeOnPrint bit NOT NULL DEFAULT 1,
@@ -1169,7 +1175,7 @@ CREATE TABLE TabDefinitionsDRAFT (
     TabTooltipText nvarchar(500) NULL,
     PrimaryTable nvarchar(50) NULL,
     SecondaryTable nvarchar(50) NULL,
-    ShowMostRecentTime bit NOT NULL DEFAULT 1,
+    ShowMostRecentTime bit NOT NULL DEFAULT 0,
     SortOrder int NULL,
     TabPrintCaption nvarchar(100) NULL,
     IncludeOnPrint bit NOT NULL DEFAULT 1,
@@ -1461,7 +1467,10 @@ CREATE TABLE DischargePlanMinutes (
     orgid nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime varchar(11) NULL
+    DataTime varchar(11) NULL,
+    MinutesText nvarchar(max) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE Fetuses (
@@ -1471,7 +1480,9 @@ CREATE TABLE Fetuses (
     MembraneRuptureTime varchar(11) NULL,
     FluidClear bit NOT NULL DEFAULT 0,
     FluidBlood bit NOT NULL DEFAULT 0,
-    FluidMeconium bit NOT NULL DEFAULT 0
+    FluidMeconium bit NOT NULL DEFAULT 0,
+    PregnancyID int NULL,
+    GenderCodeID nvarchar(50) NULL
 )
 
 CREATE TABLE InfantAdmitResuscitations (
@@ -1602,7 +1613,7 @@ CREATE TABLE InfantReferrals (
     ReferralType nvarchar(255) NULL,
     ReminderIDFullfilled int NULL,
     SupportServiceID nvarchar(50) NULL,
-    TimeDuration datetime NULL,
+    TimeDuration int NULL,
     TimeUnits nvarchar(255) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
@@ -1701,7 +1712,9 @@ CREATE TABLE LocationsHistory (
     DataDate datetime NULL,
     DataTime varchar(11) NULL,
     Location1Label nvarchar(255) NULL,
-    Location2Label nvarchar(255) NULL
+    Location2Label nvarchar(255) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE Mothers (
@@ -1736,7 +1749,7 @@ CREATE TABLE Pregnancies (
     Abortions int NULL,
     Active bit NOT NULL DEFAULT 1,
     AssignedEDC datetime NULL,
-    AssignedEDCBasedOn datetime NULL,
+    AssignedEDCBasedOn nvarchar(50) NULL,
     AssistedFertilization bit NOT NULL DEFAULT 0,
     AutologousDonor bit NOT NULL DEFAULT 0,
     CareByCertifiedNurse bit NOT NULL DEFAULT 0,
@@ -1780,7 +1793,8 @@ CREATE TABLE PregnancyComments (
     orgID nvarchar(50) NULL,
     comments nvarchar(max) NULL,
     MotherID int NULL,
-    PregnancyID int NULL
+    PregnancyID int NULL,
+    BirthHistoryComments nvarchar(max) NULL
 )
 
 CREATE TABLE PregnancyDeliveryStatistics (
@@ -1794,7 +1808,8 @@ CREATE TABLE PregnancyDeliveryStatistics (
     MotherAge int NULL,
     PregnancyID int NULL,
     TriedVBAC bit NOT NULL DEFAULT 0,
-    UltimateDeliveryMethod nvarchar(255) NULL
+    UltimateDeliveryMethod nvarchar(255) NULL,
+    OrgID nvarchar(50) NULL
 )
 
 CREATE TABLE PregnancyMotherDemog (
@@ -1826,7 +1841,10 @@ CREATE TABLE PregnancyMotherDemog (
     MotherSecondLanguageID nvarchar(50) NULL,
     motherwebsite nvarchar(255) NULL,
     MotherYearsOfEducation int NULL,
-    PregnancyID int NULL
+    PregnancyID int NULL,
+    OrgID nvarchar(50) NULL,
+    MotherInsideCity bit NOT NULL DEFAULT 0,
+    MotherPager nvarchar(255) NULL
 )
 
 CREATE TABLE ReservedIDs (
@@ -2059,7 +2077,8 @@ CREATE TABLE PatientNotes (
     NoteComplete bit NOT NULL DEFAULT 0,
     Sex nvarchar(50) NULL,
     UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
+    UpdatedOn datetime NULL,
+    FullName nvarchar(255) NULL
 )
 
 CREATE TABLE ProcedureComments (
@@ -2082,7 +2101,13 @@ CREATE TABLE ProcedureText (
 
 CREATE TABLE ProgressNoteLines (
     ProgressNoteLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    CreatedByUserID nvarchar(50) NULL
+    CreatedByUserID nvarchar(50) NULL,
+    PatientNoteID int NULL,
+    LineText nvarchar(max) NULL,
+    LineLevel int NULL,
+    UpdatedOn datetime NULL,
+    FontStyle nvarchar(10) NULL,
+    FontSize int NULL
 )
 
 CREATE TABLE TextCommentTemplates (
@@ -2116,7 +2141,14 @@ CREATE TABLE PatientResources (
 CREATE TABLE EventFlowsheetReportRecords (
     EventFlowsheetReportRecordID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     OrgID nvarchar(50) NULL,
-    CreatedByUserID nvarchar(50) NULL
+    CreatedByUserID nvarchar(50) NULL,
+    PatientID int NULL,
+    EventFlowsheetID int NULL,
+    EventDescription nvarchar(255) NULL,
+    EventStartDate datetime NULL,
+    EventStartTime varchar(11) NULL,
+    DataDateTime datetime NULL,
+    LineText nvarchar(max) NULL
 )
 
 CREATE TABLE EventFlowsheets (
@@ -2759,11 +2791,11 @@ CREATE TABLE NrsIVs (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
-    Albumin bit NOT NULL DEFAULT 0,
+    Albumin float NULL,
     BagHungBy nvarchar(50) NULL,
-    BloodProduct bit NOT NULL DEFAULT 0,
+    BloodProduct nvarchar(255) NULL,
     BloodUnitNumber nvarchar(255) NULL,
-    CalciumGluconate bit NOT NULL DEFAULT 0,
+    CalciumGluconate float NULL,
     CalciumGluconateUnit nvarchar(50) NULL,
     ComponentsDescription nvarchar(max) NULL,
     continuedfromid nvarchar(50) NULL,
@@ -2771,33 +2803,38 @@ CREATE TABLE NrsIVs (
     EarlyHyperal bit NOT NULL DEFAULT 0,
     EntityDateTime datetime NULL,
     EntityID float NULL,
+    EntityIVIDUserAssigned varchar(9) NULL,
     EventFlowsheetID int NULL,
-    Heparin bit NOT NULL DEFAULT 0,
-    HyperalBagVolume bit NOT NULL DEFAULT 0,
-    HyperalDextrosePct bit NOT NULL DEFAULT 0,
-    HyperalHeparin bit NOT NULL DEFAULT 0,
-    HyperalProteinGrams bit NOT NULL DEFAULT 0,
+    Heparin float NULL,
+    HyperalBagNumber nvarchar(255) NULL,
+    HyperalBagVolume float NULL,
+    HyperalDextrosePct float NULL,
+    HyperalHeparin float NULL,
+    HyperalProteinGrams float NULL,
     InternalBloodProduct nvarchar(255) NULL,
     IVIDUserAssigned nvarchar(255) NULL,
-    KAcetate bit NOT NULL DEFAULT 0,
+    KAcetate float NULL,
     KAcetateUnit nvarchar(50) NULL,
-    KCL bit NOT NULL DEFAULT 0,
+    KCL float NULL,
     KCLUnit nvarchar(50) NULL,
-    LipidsID bit NOT NULL DEFAULT 0,
+    LipidsCaloriesPerMl float NULL,
+    LipidsConcentrationPercentage float NULL,
+    LipidsID nvarchar(20) NULL,
     LongComments nvarchar(max) NULL,
-    MedicationConcentration bit NOT NULL DEFAULT 0,
+    MedicationConcentration float NULL,
     MedicationConcentrationUOM nvarchar(50) NULL,
     MedicationGivenID int NULL,
     MedicationGivenIDs nvarchar(255) NULL,
     MonitorAudit nvarchar(255) NULL,
-    NaAcetate bit NOT NULL DEFAULT 0,
+    NaAcetate float NULL,
     NaAcetateUnit nvarchar(50) NULL,
-    NaCL bit NOT NULL DEFAULT 0,
+    NaCL float NULL,
     NaCLUnit nvarchar(50) NULL,
     NormalSaline nvarchar(255) NULL,
     Revised bit NOT NULL DEFAULT 0,
     Revision int NULL,
-    SolutionDextrosePct bit NOT NULL DEFAULT 0,
+    RingersSolution bit NOT NULL DEFAULT 0,
+    SolutionDextrosePct float NULL,
     StartDate datetime NULL,
     StartTime varchar(11) NULL,
     StopDate datetime NULL,
@@ -3090,9 +3127,19 @@ CREATE TABLE AuditTrail_Hash (
 )
 
 CREATE TABLE AuditTrailReportRecords (
-    AuditTrailReportRecordID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    MyKey int NULL,
-    ReportUserID nvarchar(50) NULL
+    MyKey int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ReportUserID nvarchar(50) NULL,
+    TableName nvarchar(255) NULL,
+    tableKey varchar(150) NULL,
+    TableKeyLiterals varchar(450) NULL,
+    updateDateTime datetime NULL,
+    UpdateUser nvarchar(50) NULL,
+    Workstation nvarchar(50) NULL,
+    UpdateType nvarchar(255) NULL,
+    PatientName nvarchar(255) NULL,
+    AuditTrailKey int NULL,
+    GrouperID int NULL,
+    ListChanges nvarchar(max) NULL
 )
 
 CREATE TABLE DistReportingCriticalErrorLog (
@@ -3133,7 +3180,7 @@ CREATE TABLE ADTData (
     ADTDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     [Trigger] nvarchar(10) NULL,
     AdmissionDate datetime NULL,
-    AdmissionTime varchar(11) NULL,
+    AdmissionTime datetime NULL,
     AssignedLocation nvarchar(255) NULL,
     AssignedLocation1 nvarchar(255) NULL,
     AssignedLocation2 nvarchar(255) NULL,
@@ -3141,7 +3188,7 @@ CREATE TABLE ADTData (
     BandNumber nvarchar(255) NULL,
     BirthDate datetime NULL,
     BirthOrder int NULL,
-    BirthTime varchar(11) NULL,
+    BirthTime datetime NULL,
     FirstName nvarchar(255) NULL,
     HospitalID nvarchar(50) NULL,
     LastName nvarchar(255) NULL,
@@ -3163,7 +3210,7 @@ CREATE TABLE ADTData (
     MotherState nvarchar(255) NULL,
     MotherZip nvarchar(255) NULL,
     MsgDate datetime NULL,
-    MsgTime varchar(11) NULL,
+    MsgTime datetime NULL,
     MultipleBirth nvarchar(255) NULL,
     PriorLocation nvarchar(255) NULL,
     PriorRoom nvarchar(255) NULL,
@@ -3332,6 +3379,9 @@ CREATE TABLE InterfaceDocTypes (
 
 -- The flowsheet's document type (the print screen asks whether it may be sent), not sent.
 INSERT INTO InterfaceDocTypes (DocTypeCode, DocTypeDesc, Enabled, NoteTypeID) VALUES ('FS', 'Flowsheet', '0', 'FS')
+-- The notes' document types (batch note printing takes a note's type description from here), not sent.
+INSERT INTO InterfaceDocTypes (DocTypeCode, DocTypeDesc, Enabled, NoteTypeID) VALUES ('A', 'Admission Note', '0', 'A')
+INSERT INTO InterfaceDocTypes (DocTypeCode, DocTypeDesc, Enabled, NoteTypeID) VALUES ('D', 'Discharge Summary', '0', 'D')
 
 CREATE TABLE InterfaceLabNameTrans (
     InterfaceLabNameTranID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
@@ -3412,12 +3462,39 @@ CREATE TABLE InterfaceOutboundDocuments (
     ServiceDateTime datetime NULL,
     TranscriptionDateTime datetime NULL,
     TranscriptionistID int NULL,
-    TransmitErrorMessage nvarchar(max) NULL
+    TransmitErrorMessage nvarchar(max) NULL,
+    DocumentTypeInternal nvarchar(50) NULL
 )
 
 CREATE TABLE InterfaceOutboundRecipients (
     InterfaceOutboundRecipientID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    HospitalID nvarchar(50) NULL
+    HospitalID nvarchar(50) NULL,
+    TransID nvarchar(50) NULL,
+    Recipient nvarchar(255) NULL,
+    DataType int NULL,
+    Condition nvarchar(max) NULL,
+    Active bit NOT NULL DEFAULT 1,
+    SendItems nvarchar(max) NULL
+)
+
+CREATE TABLE InterfaceOutboundImmunizations (
+    ImmTransID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    TransID nvarchar(50) NULL,
+    Recipient nvarchar(255) NULL,
+    TransStatus int NULL,
+    MessageControlID nvarchar(50) NULL,
+    LastTransmittedDateTime datetime NULL,
+    TransmitErrorMessage nvarchar(max) NULL
+)
+
+CREATE TABLE InterfaceOutboundProblems (
+    ProbTransID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    TransID nvarchar(50) NULL,
+    Recipient nvarchar(255) NULL,
+    TransStatus int NULL,
+    MessageControlID nvarchar(50) NULL,
+    LastTransmittedDateTime datetime NULL,
+    TransmitErrorMessage nvarchar(max) NULL
 )
 
 CREATE TABLE InterfaceOutboundTPNElements (
@@ -3676,7 +3753,15 @@ CREATE TABLE ListInfantMedicationsOrdered (
     GenericName nvarchar(255) NULL,
     MedicationGivenID int NULL,
     MedName nvarchar(255) NULL,
-    OrderDetails nvarchar(max) NULL
+    OrderDetails nvarchar(max) NULL,
+    dosage nvarchar(255) NULL,
+    UnitofMeasure nvarchar(255) NULL,
+    route nvarchar(255) NULL,
+    Interval nvarchar(255) NULL,
+    planneddays int NULL,
+    Comments nvarchar(max) NULL,
+    OrderedDate datetime NULL,
+    OrderedTime varchar(11) NULL
 )
 
 CREATE TABLE ListInfantMotherBirth (
@@ -3734,7 +3819,8 @@ CREATE TABLE ListNrsIVMedications (
     GenericName nvarchar(255) NULL,
     MedicationGivenID int NULL,
     NrsIVsID int NULL,
-    OrderDetails nvarchar(max) NULL
+    OrderDetails nvarchar(max) NULL,
+    OrderedDate datetime NULL
 )
 
 CREATE TABLE ListOutboundDocuments (
@@ -3772,7 +3858,8 @@ CREATE TABLE Bili (
     PhotoTherapyAtAllToday nvarchar(255) NULL,
     RiskID nvarchar(50) NULL,
     TCValue float NULL,
-    Total float NULL
+    Total float NULL,
+    LightLevel float NULL
 )
 
 CREATE TABLE BloodCulture (
@@ -3823,7 +3910,13 @@ CREATE TABLE CBC (
     lymphs float NULL,
     meta float NULL,
     monos float NULL,
-    segs float NULL
+    segs float NULL,
+    WBC float NULL,
+    Hgb float NULL,
+    Hct float NULL,
+    Pit float NULL,
+    ReticAbs float NULL,
+    ReticCorrected float NULL
 )
 
 CREATE TABLE CTScans (
@@ -3838,7 +3931,11 @@ CREATE TABLE CTScans (
     NextExamIn int NULL,
     NextExamUOM nvarchar(255) NULL,
     PVL bit NOT NULL DEFAULT 0,
-    RightResult nvarchar(255) NULL
+    RightResult nvarchar(255) NULL,
+    ReminderIDGenerated int NULL,
+    ReminderIDFullfilled int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE DrugScreen (
@@ -3872,7 +3969,13 @@ CREATE TABLE EyeExam (
     NextExamUOM nvarchar(255) NULL,
     RDetailsAbnormal nvarchar(255) NULL,
     RDetailsNormal nvarchar(255) NULL,
-    RightStage nvarchar(255) NULL
+    RightStage nvarchar(255) NULL,
+    ReminderIDGenerated int NULL,
+    ReminderIDFullfilled int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    LeftPlus nvarchar(255) NULL,
+    RightPlus nvarchar(255) NULL
 )
 
 CREATE TABLE FamilyHealthHistory (
@@ -3884,7 +3987,7 @@ CREATE TABLE FamilyHealthHistory (
     FHHRelativeListID int NULL,
     FHHStatusListID int NULL,
     ProblemOnset datetime NULL,
-    ProblemResolved bit NOT NULL DEFAULT 0
+    ProblemResolved datetime NULL
 )
 
 CREATE TABLE HeadUltrasound (
@@ -3909,7 +4012,11 @@ CREATE TABLE HeadUltrasound (
     RightSidePVLFrontal bit NOT NULL DEFAULT 0,
     RightSidePVLOccipital bit NOT NULL DEFAULT 0,
     RightSidePVLParietal bit NOT NULL DEFAULT 0,
-    RightSidePVLResult nvarchar(255) NULL
+    RightSidePVLResult nvarchar(255) NULL,
+    ReminderIDGenerated int NULL,
+    ReminderIDFullfilled int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE HearingTest (
@@ -3920,7 +4027,15 @@ CREATE TABLE HearingTest (
     DataDate datetime NULL,
     DataTime varchar(11) NULL,
     NextExamIn int NULL,
-    NextExamUOM nvarchar(255) NULL
+    NextExamUOM nvarchar(255) NULL,
+    ReminderIDGenerated int NULL,
+    ReminderIDFullfilled int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL,
+    LeftEar nvarchar(255) NULL,
+    LeftEarOtherFindings nvarchar(max) NULL,
+    RightEar nvarchar(255) NULL,
+    RightEarOtherFindings nvarchar(max) NULL
 )
 
 CREATE TABLE Images (
@@ -3951,7 +4066,8 @@ CREATE TABLE Immunizations2 (
     Units nvarchar(255) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL,
-    AdmitID int NULL
+    AdmitID int NULL,
+    ReminderIDFullfilled int NULL
 )
 
 CREATE TABLE InfantBloodScreenDetails (
@@ -3973,7 +4089,11 @@ CREATE TABLE InfantBloodScreens (
     ScreenAtOtherHospitalID nvarchar(50) NULL,
     ScreenAtOurHospitalOutsideNICU bit NOT NULL DEFAULT 0,
     SpecimanDate datetime NULL,
-    SpecimanTime varchar(11) NULL
+    SpecimanTime varchar(11) NULL,
+    ReminderIDGenerated int NULL,
+    ReminderIDFullfilled int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE InfantMedications (
@@ -3992,7 +4112,8 @@ CREATE TABLE InfantMedications (
     OrderedTime varchar(11) NULL,
     PlannedDays int NULL,
     TimeStarted varchar(11) NULL,
-    UnitOfMeasureID nvarchar(50) NULL
+    UnitOfMeasureID nvarchar(50) NULL,
+    ReminderIDFullfilled int NULL
 )
 
 CREATE TABLE InfantProblems (
@@ -4072,7 +4193,13 @@ CREATE TABLE LFTs (
     DataDate datetime NULL,
     DataTime varchar(11) NULL,
     Date datetime NULL,
-    Time varchar(11) NULL
+    Time varchar(11) NULL,
+    AST float NULL,
+    Alt float NULL,
+    AlkPhos float NULL,
+    Albumin float NULL,
+    TP float NULL,
+    Phosphorus float NULL
 )
 
 CREATE TABLE MedicationAllergies (
@@ -4132,7 +4259,17 @@ CREATE TABLE NeoProfile (
     DataTime varchar(11) NULL,
     Glucose float NULL,
     InternalGlucoseMethodID nvarchar(50) NULL,
-    Na float NULL
+    Na float NULL,
+    K float NULL,
+    Cl float NULL,
+    HCO3 float NULL,
+    Bun float NULL,
+    Creatinine float NULL,
+    Ca float NULL,
+    IonizedCa float NULL,
+    Mg float NULL,
+    Triglyceride float NULL,
+    CReactiveProtein float NULL
 )
 
 CREATE TABLE NewBallard (
@@ -4140,7 +4277,23 @@ CREATE TABLE NewBallard (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime varchar(11) NULL
+    DataTime varchar(11) NULL,
+    Posture int NULL,
+    SquareWindow int NULL,
+    ArmRecoil int NULL,
+    PoplitealAngle int NULL,
+    ScarfSign int NULL,
+    HeelToEar int NULL,
+    Skin int NULL,
+    Lanugo int NULL,
+    PlantarSurface int NULL,
+    Breast int NULL,
+    EyeEar int NULL,
+    GenitalsMale int NULL,
+    GenitalsFemale int NULL,
+    Score int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE NNMTemplateTest (
@@ -4178,7 +4331,7 @@ CREATE TABLE PhysicalExam (
     Neck nvarchar(255) NULL,
     Nose nvarchar(255) NULL,
     PerformedByStaffID nvarchar(50) NULL,
-    Skin int NULL,
+    Skin nvarchar(255) NULL,
     Suck nvarchar(255) NULL,
     Throat nvarchar(255) NULL,
     Tone nvarchar(255) NULL,
@@ -4212,7 +4365,7 @@ CREATE TABLE SpinalFluidCulture (
 )
 
 CREATE TABLE SpinalFluidCultureResults (
-    SpinalFluidCultureResultID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    SpinalFluidCultureResultsID int NOT NULL PRIMARY KEY,
     PathogenID nvarchar(50) NULL,
     SpinalFluidCultureID int NULL
 )
@@ -4230,7 +4383,7 @@ CREATE TABLE TrachealAspirateCulture (
 )
 
 CREATE TABLE TrachealAspirateCultureResults (
-    TrachealAspirateCultureResultID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    TrachealAspirateCultureResultsID int NOT NULL PRIMARY KEY,
     PathogenID nvarchar(50) NULL,
     TrachealAspirateCultureID int NULL
 )
@@ -4258,7 +4411,7 @@ CREATE TABLE UrineCulture (
 )
 
 CREATE TABLE UrineCultureResults (
-    UrineCultureResultID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    UrineCultureResultsID int NOT NULL PRIMARY KEY,
     PathogenID nvarchar(50) NULL,
     UrineCultureID int NULL
 )
@@ -4835,7 +4988,9 @@ CREATE TABLE Specialties (
     Name nvarchar(255) NULL,
     StaffCategory nvarchar(255) NULL,
     UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
+    UpdatedOn datetime NULL,
+    DeleteNotAllowed bit NOT NULL DEFAULT 0,
+    InactiveNotAllowed bit NOT NULL DEFAULT 0
 )
 
 CREATE TABLE StaffTypeSigningAuthorities (
@@ -4959,7 +5114,11 @@ CREATE VIEW ListFirstInfantHospitalStay AS
 SELECT OrgID, PatientID, MIN(AdmitDate + AdmitTime) AS FirstInfantAdmitDateTime FROM InfantAdmits GROUP BY OrgID, PatientID
 GO
 CREATE VIEW ListInfantDischargeDetail AS
-SELECT d.* FROM InfantDischarges d
+SELECT d.*, oa.Name AS OtherAgencyName, l.Name AS LongTermProviderName, h.Name AS HospitalName, dp.DeptName
+FROM InfantDischarges d LEFT JOIN OtherAgencies oa ON oa.OtherAgencyID = d.TransOtherAgencyID
+     LEFT JOIN LongTermProviders l ON l.LongTermProviderID = d.TransLTcareProviderID
+     LEFT JOIN Hospitals h ON h.HospitalID = d.HospitalIDTransferedTo
+     LEFT JOIN Departments dp ON dp.DepartmentID = d.DischargedToDeptID
 GO
 CREATE VIEW ListInfantsIncludingDeleted AS
 SELECT i.* FROM Infants i
@@ -4968,7 +5127,7 @@ CREATE VIEW ListLongTermProviders AS
 SELECT l.* FROM LongTermProviders l
 GO
 CREATE VIEW ListMedicalStaffWithSpecialties AS
-SELECT ms.*, x.SpecialtyID, s.Name, si.StaffTypeID
+SELECT ms.*, x.SpecialtyID, ms.FullNameLastFirstMiddle AS Name, si.StaffTypeID
 FROM MedicalStaff ms LEFT JOIN XMedicalStaffSpecialty x ON x.MedicalStaffID = ms.MedicalStaffID
      LEFT JOIN Specialties s ON s.SpecialtyID = x.SpecialtyID
      LEFT JOIN SecurityInfo si ON si.MedStaffID = ms.MedicalStaffID
@@ -4981,9 +5140,12 @@ FROM InfantDepartmentStays s LEFT JOIN Departments d ON d.OrgID = s.OrgID AND d.
      LEFT JOIN InfantDischarges dis ON dis.AdmitID = s.AdmitID
 GO
 CREATE VIEW ListPatientNotes AS
-SELECT n.*, t.NoteTypeDescription, cf.FullNameLastFirstMiddle AS CreatedFor
+SELECT n.*, t.NoteTypeDescription, cf.FullNameLastFirstMiddle AS CreatedFor, cb.FullNameLastFirstMiddle AS CreatedBy,
+       sb.FullNameLastFirstMiddle AS SignedBy
 FROM PatientNotes n LEFT JOIN NoteTypes t ON t.NoteTypeID = n.NoteTypeID
      LEFT JOIN MedicalStaff cf ON cf.MedicalStaffID = n.CreatedForUserID
+     LEFT JOIN MedicalStaff cb ON cb.MedicalStaffID = n.CreatedByUserID
+     LEFT JOIN MedicalStaff sb ON sb.MedicalStaffID = n.SignedByUserID
 GO
 CREATE VIEW ListPatientNoteLines AS
 SELECT l.*, c.NoteLineDescription, pc.Description
@@ -5013,12 +5175,15 @@ SELECT p.*
 FROM InfantProcedures p
 GO
 CREATE VIEW ListIntakes AS
-SELECT i.*, f.FormulaName, f.MotherMilkPercent, f.DonorMilkPercent, f.FormulaPercent, m.Description, m.Type
+SELECT i.*, f.FormulaName, f.MotherMilkPercent, f.DonorMilkPercent, f.FormulaPercent, m.Description, m.Type,
+       i.CaloriesPerOunce * i.Amount / 30 AS CaloriesConsumed, f.CaloriesPerOunce AS FormulaCaloriesPerOunce
 FROM NrsIntakes i LEFT JOIN Formulas f ON f.FormulaID = i.DietID
      LEFT JOIN FeedingMethods m ON m.FeedingMethodID = i.MethodID
 GO
 CREATE VIEW ListInfantReferrals AS
-SELECT r.*, ms.FullNameLastFirstMiddle AS DoctorName, l.Name AS LongTermProviderName, ss.Name AS SupportServiceName
+SELECT r.*, ms.FullNameLastFirstMiddle AS DoctorName, l.Name AS LongTermProviderName, ss.Name AS SupportServiceName,
+       ms.AddressLine1 AS DrAddressLine1, ms.AddressLine2 AS DrAddressLine2, ms.City AS DrCity, ms.StateID AS DrStateID, ms.Zip5 AS DrZip5, ms.WorkPhone AS DrPhone,
+       l.AddressLine1 AS LTAddressLine1, l.AddressLine2 AS LTAddressLine2, l.City AS LTCity, l.StateCode AS LTStateID, l.Zip5 AS LTZip5, l.Phone AS LTPhone, l.DirectionsTo AS LTDirectionsTo
 FROM InfantReferrals r LEFT JOIN MedicalStaff ms ON ms.MedicalStaffID = r.DoctorID
      LEFT JOIN LongTermProviders l ON l.LongTermProviderID = r.LongTermProviderID
      LEFT JOIN SupportServices ss ON ss.SupportServiceID = l.SupportServiceID
@@ -5036,6 +5201,8 @@ INSERT INTO DiagnosisStatusCodes (DiagnosisStatusCodeID, DiagnosisStatusDescript
 INSERT INTO DiagnosisStatusCodes (DiagnosisStatusCodeID, DiagnosisStatusDescription, Active) VALUES ('Incorect', 'Incorrect Diagnosis', 1)
 INSERT INTO DiagnosisStatusCodes (DiagnosisStatusCodeID, DiagnosisStatusDescription, Active) VALUES ('Resolved', 'Resolved', 1)
 INSERT INTO DiagnosisStatusCodes (DiagnosisStatusCodeID, DiagnosisStatusDescription, Active) VALUES ('Further', 'Further Specified', 1)
+-- One department of this site's service to admit into (more are made in Setup > Departments/Locations)
+INSERT INTO Departments (DepartmentID, OrgID, Active, DeptName, OurService, sortorder) VALUES ('NICU', 'GARV', 1, 'Neonatal Intensive Care Unit', 1, 1)
 GO
 
 -- The colour a grid column is drawn in (FlowsheetGrid.InitColumn, the grid designer's column properties)
@@ -5051,4 +5218,3211 @@ INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDesc
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, MaxTextLength) VALUES ('GARV', 'Infants', 'MedicalRecordNumber', 'Infant Medical Record Number', 0, 50)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, MaxTextLength) VALUES ('GARV', 'Mothers', 'CurrentFirstName', 'Mother First Name', 0, 255)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, MaxTextLength) VALUES ('GARV', 'Mothers', 'CurrentLastName', 'Mother Last Name', 0, 255)
+GO
+
+-- The IV components screen's numbers (their decimal places) and blood product list (its code type), read from the
+-- column descriptions; the builder's set-up gives none for these NrsIVs columns.
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'SolutionDextrosePct', 'Dextrose %', 'Dextrose %', 2, 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'NaCL', 'NaCl', 'NaCl', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'KCL', 'KCl', 'KCl', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'Heparin', 'Heparin', 'Heparin', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'CalciumGluconate', 'Calcium gluconate', 'Calcium gluconate', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'KAcetate', 'K acetate', 'K acetate', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'NaAcetate', 'Na acetate', 'Na acetate', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'MedicationConcentration', 'Medication concentration', 'Medication concentration', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'HyperalBagVolume', 'Hyperal bag volume', 'Hyperal bag volume', 2, 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'HyperalDextrosePct', 'Hyperal dextrose %', 'Hyperal dextrose %', 2, 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'HyperalProteinGrams', 'Protein grams', 'Protein grams', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'HyperalHeparin', 'Hyperal heparin', 'Hyperal heparin', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'Albumin', 'Albumin', 'Albumin', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode) VALUES ('GARV', 'NrsIVs', 'BloodProduct', 'Blood Product', 'Blood Product', 4, 'BloodProduct')
+GO
+
+-- ======================================================================================================
+-- Flowsheet set-up of a new install, as FlowsheetBuilder.PopulateNewSetupTables writes it (NNMInterop.FlowsheetUpdate
+-- runs it where GridDefinitions is absent): the columns and multi-select child views it adds to the flowsheet tables,
+-- then its tabs, grids, splits, columns, column orders, column descriptions, value ranges and O2 relationships, live
+-- and draft. Generated: the builder run on a database made from the script above, its DDL as sent and its rows dumped.
+-- Identity keys are left out: the rows go in key order into empty tables, so they get the keys the builder gave.
+-- ======================================================================================================
+ALTER TABLE NrsAssessCVResps ADD RespColor varchar(200)
+GO
+ALTER TABLE NrsAssessCVResps ADD InternalRespColor varchar(500)
+GO
+CREATE VIEW [dbo].[NrsAssessCVRespsRespColor] AS SELECT NrsAssessCVResps.OrgID, NrsAssessCVResps.NrsAssessCVRespsID, ChildTable.FSCodeID AS CodeID, NrsAssessCVResps.UpdatedBy, NrsAssessCVResps.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsAssessCVResps CROSS APPLY BuildNrsChildTable('Color', InternalRespColor) AS ChildTable
+GO
+ALTER TABLE NrsAssessCVResps ADD RespEffort varchar(200)
+GO
+ALTER TABLE NrsAssessCVResps ADD InternalRespEffort varchar(500)
+GO
+CREATE VIEW [dbo].[NrsAssessCVRespsRespEffort] AS SELECT NrsAssessCVResps.OrgID, NrsAssessCVResps.NrsAssessCVRespsID, ChildTable.FSCodeID AS CodeID, NrsAssessCVResps.UpdatedBy, NrsAssessCVResps.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsAssessCVResps CROSS APPLY BuildNrsChildTable('Effort', InternalRespEffort) AS ChildTable
+GO
+ALTER TABLE NrsAssessCVResps ADD RespRetractions varchar(200)
+GO
+ALTER TABLE NrsAssessCVResps ADD InternalRespRetractions varchar(500)
+GO
+CREATE VIEW [dbo].[NrsAssessCVRespsRespRetractions] AS SELECT NrsAssessCVResps.OrgID, NrsAssessCVResps.NrsAssessCVRespsID, ChildTable.FSCodeID AS CodeID, NrsAssessCVResps.UpdatedBy, NrsAssessCVResps.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsAssessCVResps CROSS APPLY BuildNrsChildTable('Retraction', InternalRespRetractions) AS ChildTable
+GO
+ALTER TABLE NrsAssessCVResps ADD RespBreathSounds varchar(200)
+GO
+ALTER TABLE NrsAssessCVResps ADD InternalRespBreathSounds varchar(500)
+GO
+CREATE VIEW [dbo].[NrsAssessCVRespsRespBreathSounds] AS SELECT NrsAssessCVResps.OrgID, NrsAssessCVResps.NrsAssessCVRespsID, ChildTable.FSCodeID AS CodeID, NrsAssessCVResps.UpdatedBy, NrsAssessCVResps.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsAssessCVResps CROSS APPLY BuildNrsChildTable('BreathSound', InternalRespBreathSounds) AS ChildTable
+GO
+ALTER TABLE NrsAssessCVResps ADD RespAirEntry varchar(200)
+GO
+ALTER TABLE NrsAssessCVResps ADD InternalRespAirEntry varchar(500)
+GO
+CREATE VIEW [dbo].[NrsAssessCVRespsRespAirEntry] AS SELECT NrsAssessCVResps.OrgID, NrsAssessCVResps.NrsAssessCVRespsID, ChildTable.FSCodeID AS CodeID, NrsAssessCVResps.UpdatedBy, NrsAssessCVResps.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsAssessCVResps CROSS APPLY BuildNrsChildTable('AirEntry', InternalRespAirEntry) AS ChildTable
+GO
+ALTER TABLE NrsAssessCVResps ADD CVHeartSounds varchar(200)
+GO
+ALTER TABLE NrsAssessCVResps ADD InternalCVHeartSounds varchar(500)
+GO
+CREATE VIEW [dbo].[NrsAssessCVRespsCVHeartSounds] AS SELECT NrsAssessCVResps.OrgID, NrsAssessCVResps.NrsAssessCVRespsID, ChildTable.FSCodeID AS CodeID, NrsAssessCVResps.UpdatedBy, NrsAssessCVResps.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsAssessCVResps CROSS APPLY BuildNrsChildTable('HeartSounds', InternalCVHeartSounds) AS ChildTable
+GO
+ALTER TABLE NrsAssessCVResps ADD CVMurmur bit default(0) not null
+GO
+ALTER TABLE NrsAssessCVResps ADD CVRadialPulse varchar(200)
+GO
+ALTER TABLE NrsAssessCVResps ADD InternalCVRadialPulse varchar(500)
+GO
+CREATE VIEW [dbo].[NrsAssessCVRespsCVRadialPulse] AS SELECT NrsAssessCVResps.OrgID, NrsAssessCVResps.NrsAssessCVRespsID, ChildTable.FSCodeID AS CodeID, NrsAssessCVResps.UpdatedBy, NrsAssessCVResps.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsAssessCVResps CROSS APPLY BuildNrsChildTable('Pulse', InternalCVRadialPulse) AS ChildTable
+GO
+ALTER TABLE NrsAssessCVResps ADD CVBrachialPulse varchar(200)
+GO
+ALTER TABLE NrsAssessCVResps ADD InternalCVBrachialPulse varchar(500)
+GO
+CREATE VIEW [dbo].[NrsAssessCVRespsCVBrachialPulse] AS SELECT NrsAssessCVResps.OrgID, NrsAssessCVResps.NrsAssessCVRespsID, ChildTable.FSCodeID AS CodeID, NrsAssessCVResps.UpdatedBy, NrsAssessCVResps.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsAssessCVResps CROSS APPLY BuildNrsChildTable('Pulse', InternalCVBrachialPulse) AS ChildTable
+GO
+ALTER TABLE NrsAssessCVResps ADD CVFemoralPulse varchar(200)
+GO
+ALTER TABLE NrsAssessCVResps ADD InternalCVFemoralPulse varchar(500)
+GO
+CREATE VIEW [dbo].[NrsAssessCVRespsCVFemoralPulse] AS SELECT NrsAssessCVResps.OrgID, NrsAssessCVResps.NrsAssessCVRespsID, ChildTable.FSCodeID AS CodeID, NrsAssessCVResps.UpdatedBy, NrsAssessCVResps.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsAssessCVResps CROSS APPLY BuildNrsChildTable('Pulse', InternalCVFemoralPulse) AS ChildTable
+GO
+ALTER TABLE NrsAssessCVResps ADD CVPedalPulse varchar(200)
+GO
+ALTER TABLE NrsAssessCVResps ADD InternalCVPedalPulse varchar(500)
+GO
+CREATE VIEW [dbo].[NrsAssessCVRespsCVPedalPulse] AS SELECT NrsAssessCVResps.OrgID, NrsAssessCVResps.NrsAssessCVRespsID, ChildTable.FSCodeID AS CodeID, NrsAssessCVResps.UpdatedBy, NrsAssessCVResps.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsAssessCVResps CROSS APPLY BuildNrsChildTable('Pulse', InternalCVPedalPulse) AS ChildTable
+GO
+ALTER TABLE NrsAssessCVResps ADD CVCapillaryRefill varchar(200)
+GO
+ALTER TABLE NrsAssessCVResps ADD InternalCVCapillaryRefill varchar(500)
+GO
+CREATE VIEW [dbo].[NrsAssessCVRespsCVCapillaryRefill] AS SELECT NrsAssessCVResps.OrgID, NrsAssessCVResps.NrsAssessCVRespsID, ChildTable.FSCodeID AS CodeID, NrsAssessCVResps.UpdatedBy, NrsAssessCVResps.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsAssessCVResps CROSS APPLY BuildNrsChildTable('CapillaryRefill', InternalCVCapillaryRefill) AS ChildTable
+GO
+ALTER TABLE NrsAssessments ADD IntEdema varchar(200)
+GO
+ALTER TABLE NrsAssessments ADD InternalIntEdema varchar(500)
+GO
+CREATE VIEW [dbo].[NrsAssessmentsIntEdema] AS SELECT NrsAssessments.OrgID, NrsAssessments.NrsAssessmentsID, ChildTable.FSCodeID AS CodeID, NrsAssessments.UpdatedBy, NrsAssessments.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsAssessments CROSS APPLY BuildNrsChildTable('Edema', InternalIntEdema) AS ChildTable
+GO
+ALTER TABLE NrsAssessments ADD IntBPD decimal (19,5)
+GO
+ALTER TABLE NrsAssessments ADD IntAbdominalGirth decimal (19,5)
+GO
+ALTER TABLE NrsAssessments ADD GIBowelSounds varchar(200)
+GO
+ALTER TABLE NrsAssessments ADD InternalGIBowelSounds varchar(500)
+GO
+CREATE VIEW [dbo].[NrsAssessmentsGIBowelSounds] AS SELECT NrsAssessments.OrgID, NrsAssessments.NrsAssessmentsID, ChildTable.FSCodeID AS CodeID, NrsAssessments.UpdatedBy, NrsAssessments.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsAssessments CROSS APPLY BuildNrsChildTable('Bowelsounds', InternalGIBowelSounds) AS ChildTable
+GO
+ALTER TABLE NrsAssessments ADD NeuroActivity varchar(200)
+GO
+ALTER TABLE NrsAssessments ADD InternalNeuroActivity varchar(500)
+GO
+CREATE VIEW [dbo].[NrsAssessmentsNeuroActivity] AS SELECT NrsAssessments.OrgID, NrsAssessments.NrsAssessmentsID, ChildTable.FSCodeID AS CodeID, NrsAssessments.UpdatedBy, NrsAssessments.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsAssessments CROSS APPLY BuildNrsChildTable('Activity', InternalNeuroActivity) AS ChildTable
+GO
+ALTER TABLE NrsAssessments ADD NeuroTone varchar(200)
+GO
+ALTER TABLE NrsAssessments ADD InternalNeuroTone varchar(500)
+GO
+CREATE VIEW [dbo].[NrsAssessmentsNeuroTone] AS SELECT NrsAssessments.OrgID, NrsAssessments.NrsAssessmentsID, ChildTable.FSCodeID AS CodeID, NrsAssessments.UpdatedBy, NrsAssessments.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsAssessments CROSS APPLY BuildNrsChildTable('Tone', InternalNeuroTone) AS ChildTable
+GO
+ALTER TABLE NrsAssessments ADD NeuroMovements varchar(200)
+GO
+ALTER TABLE NrsAssessments ADD InternalNeuroMovements varchar(500)
+GO
+CREATE VIEW [dbo].[NrsAssessmentsNeuroMovements] AS SELECT NrsAssessments.OrgID, NrsAssessments.NrsAssessmentsID, ChildTable.FSCodeID AS CodeID, NrsAssessments.UpdatedBy, NrsAssessments.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsAssessments CROSS APPLY BuildNrsChildTable('NeuroMovements', InternalNeuroMovements) AS ChildTable
+GO
+ALTER TABLE NrsAssessments ADD NeuroReflexes varchar(200)
+GO
+ALTER TABLE NrsAssessments ADD InternalNeuroReflexes varchar(500)
+GO
+CREATE VIEW [dbo].[NrsAssessmentsNeuroReflexes] AS SELECT NrsAssessments.OrgID, NrsAssessments.NrsAssessmentsID, ChildTable.FSCodeID AS CodeID, NrsAssessments.UpdatedBy, NrsAssessments.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsAssessments CROSS APPLY BuildNrsChildTable('NeuroReflexes', InternalNeuroReflexes) AS ChildTable
+GO
+ALTER TABLE NrsAssessments ADD NeuroSutures varchar(200)
+GO
+ALTER TABLE NrsAssessments ADD InternalNeuroSutures varchar(500)
+GO
+CREATE VIEW [dbo].[NrsAssessmentsNeuroSutures] AS SELECT NrsAssessments.OrgID, NrsAssessments.NrsAssessmentsID, ChildTable.FSCodeID AS CodeID, NrsAssessments.UpdatedBy, NrsAssessments.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsAssessments CROSS APPLY BuildNrsChildTable('NeuroSutures', InternalNeuroSutures) AS ChildTable
+GO
+ALTER TABLE NrsAssessments ADD NeuroFontanel varchar(200)
+GO
+ALTER TABLE NrsAssessments ADD InternalNeuroFontanel varchar(500)
+GO
+CREATE VIEW [dbo].[NrsAssessmentsNeuroFontanel] AS SELECT NrsAssessments.OrgID, NrsAssessments.NrsAssessmentsID, ChildTable.FSCodeID AS CodeID, NrsAssessments.UpdatedBy, NrsAssessments.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsAssessments CROSS APPLY BuildNrsChildTable('Fontanel', InternalNeuroFontanel) AS ChildTable
+GO
+ALTER TABLE NrsAssessments ADD NeuroCry varchar(200)
+GO
+ALTER TABLE NrsAssessments ADD InternalNeuroCry varchar(500)
+GO
+CREATE VIEW [dbo].[NrsAssessmentsNeuroCry] AS SELECT NrsAssessments.OrgID, NrsAssessments.NrsAssessmentsID, ChildTable.FSCodeID AS CodeID, NrsAssessments.UpdatedBy, NrsAssessments.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsAssessments CROSS APPLY BuildNrsChildTable('Cry', InternalNeuroCry) AS ChildTable
+GO
+ALTER TABLE NrsEnvironments ADD DevEnvText varchar(200)
+GO
+ALTER TABLE NrsEnvironments ADD InternalDevEnvText varchar(500)
+GO
+CREATE VIEW [dbo].[NrsEnvironmentsDevEnvText] AS SELECT NrsEnvironments.OrgID, NrsEnvironments.NrsEnvironmentsID, ChildTable.FSCodeID AS CodeID, NrsEnvironments.UpdatedBy, NrsEnvironments.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsEnvironments CROSS APPLY BuildNrsChildTable('DevEnvIntervention', InternalDevEnvText) AS ChildTable
+GO
+ALTER TABLE NrsEnvironments ADD HumidityBed decimal (19,5)
+GO
+ALTER TABLE NrsEnvironments ADD ConchaTempBed decimal (19,5)
+GO
+ALTER TABLE NrsIntakes ADD FeedingCues varchar(200)
+GO
+ALTER TABLE NrsIntakes ADD InternalFeedingCues varchar(500)
+GO
+CREATE VIEW [dbo].[NrsIntakesFeedingCues] AS SELECT NrsIntakes.OrgID, NrsIntakes.NrsIntakesID, ChildTable.FSCodeID AS CodeID, NrsIntakes.UpdatedBy, NrsIntakes.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsIntakes CROSS APPLY BuildNrsChildTable('FeedingCues', InternalFeedingCues) AS ChildTable
+GO
+ALTER TABLE NrsIntakes ADD FeedingQualities varchar(200)
+GO
+ALTER TABLE NrsIntakes ADD InternalFeedingQualities varchar(500)
+GO
+CREATE VIEW [dbo].[NrsIntakesFeedingQualities] AS SELECT NrsIntakes.OrgID, NrsIntakes.NrsIntakesID, ChildTable.FSCodeID AS CodeID, NrsIntakes.UpdatedBy, NrsIntakes.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsIntakes CROSS APPLY BuildNrsChildTable('FeedingQualities', InternalFeedingQualities) AS ChildTable
+GO
+ALTER TABLE NrsIntakes ADD FeedingInterventions varchar(200)
+GO
+ALTER TABLE NrsIntakes ADD InternalFeedingInterventions varchar(500)
+GO
+CREATE VIEW [dbo].[NrsIntakesFeedingInterventions] AS SELECT NrsIntakes.OrgID, NrsIntakes.NrsIntakesID, ChildTable.FSCodeID AS CodeID, NrsIntakes.UpdatedBy, NrsIntakes.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsIntakes CROSS APPLY BuildNrsChildTable('FeedingInterventions', InternalFeedingInterventions) AS ChildTable
+GO
+ALTER TABLE NrsIntakes ADD FedBy varchar(200)
+GO
+ALTER TABLE NrsIntakes ADD InternalFedBy varchar(500)
+GO
+CREATE VIEW [dbo].[NrsIntakesFedBy] AS SELECT NrsIntakes.OrgID, NrsIntakes.NrsIntakesID, ChildTable.FSCodeID AS CodeID, NrsIntakes.UpdatedBy, NrsIntakes.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsIntakes CROSS APPLY BuildNrsChildTable('FedBy', InternalFedBy) AS ChildTable
+GO
+ALTER TABLE NrsIntakes ADD ResidAmount decimal (19,5)
+GO
+ALTER TABLE NrsMonitors ADD CRMonitorOn bit default(0) not null
+GO
+ALTER TABLE NrsMonitors ADD CardLL decimal (19,5)
+GO
+ALTER TABLE NrsMonitors ADD CardHL decimal (19,5)
+GO
+ALTER TABLE NrsMonitors ADD RespLL decimal (19,5)
+GO
+ALTER TABLE NrsMonitors ADD RespHL decimal (19,5)
+GO
+ALTER TABLE NrsMonitors ADD ApneaDelay decimal (19,5)
+GO
+ALTER TABLE NrsMonitors ADD O2SatMonitorOn bit default(0) not null
+GO
+ALTER TABLE NrsMonitors ADD O2LL decimal (19,5)
+GO
+ALTER TABLE NrsMonitors ADD O2HL decimal (19,5)
+GO
+ALTER TABLE NrsMonitors ADD UACMonitorOn bit default(0) not null
+GO
+ALTER TABLE NrsMonitors ADD SystLL decimal (19,5)
+GO
+ALTER TABLE NrsMonitors ADD SysHL decimal (19,5)
+GO
+ALTER TABLE NrsMonitors ADD DiasLL decimal (19,5)
+GO
+ALTER TABLE NrsMonitors ADD DiasHL decimal (19,5)
+GO
+ALTER TABLE NrsMonitors ADD MeanLL decimal (19,5)
+GO
+ALTER TABLE NrsMonitors ADD MeanHL decimal (19,5)
+GO
+ALTER TABLE NrsNursingCares ADD Bath bit default(0) not null
+GO
+ALTER TABLE NrsNursingCares ADD OralCaresID varchar(200)
+GO
+ALTER TABLE NrsNursingCares ADD InternalOralCaresID varchar(500)
+GO
+CREATE VIEW [dbo].[NrsNursingCaresOralCaresID] AS SELECT NrsNursingCares.OrgID, NrsNursingCares.NrsNursingCaresID, ChildTable.FSCodeID AS CodeID, NrsNursingCares.UpdatedBy, NrsNursingCares.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsNursingCares CROSS APPLY BuildNrsChildTable('OralCares', InternalOralCaresID) AS ChildTable
+GO
+ALTER TABLE NrsNursingCares ADD Cord bit default(0) not null
+GO
+ALTER TABLE NrsNursingCares ADD Position varchar(200)
+GO
+ALTER TABLE NrsNursingCares ADD InternalPosition varchar(500)
+GO
+CREATE VIEW [dbo].[NrsNursingCaresPosition] AS SELECT NrsNursingCares.OrgID, NrsNursingCares.NrsNursingCaresID, ChildTable.FSCodeID AS CodeID, NrsNursingCares.UpdatedBy, NrsNursingCares.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsNursingCares CROSS APPLY BuildNrsChildTable('Position', InternalPosition) AS ChildTable
+GO
+ALTER TABLE NrsNursingCares ADD Eye bit default(0) not null
+GO
+ALTER TABLE NrsNursingCares ADD ROM bit default(0) not null
+GO
+ALTER TABLE NrsNursingCares ADD PT bit default(0) not null
+GO
+ALTER TABLE NrsWounds ADD Type varchar(200)
+GO
+ALTER TABLE NrsWounds ADD InternalType varchar(500)
+GO
+CREATE VIEW [dbo].[NrsWoundsType] AS SELECT NrsWounds.OrgID, NrsWounds.NrsWoundsID, ChildTable.FSCodeID AS CodeID, NrsWounds.UpdatedBy, NrsWounds.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsWounds CROSS APPLY BuildNrsChildTable('Wound', InternalType) AS ChildTable
+GO
+ALTER TABLE NrsWounds ADD TubeDepth decimal (19,5)
+GO
+ALTER TABLE NrsWounds ADD Dressing varchar(200)
+GO
+ALTER TABLE NrsWounds ADD InternalDressing varchar(500)
+GO
+CREATE VIEW [dbo].[NrsWoundsDressing] AS SELECT NrsWounds.OrgID, NrsWounds.NrsWoundsID, ChildTable.FSCodeID AS CodeID, NrsWounds.UpdatedBy, NrsWounds.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsWounds CROSS APPLY BuildNrsChildTable('Dressing', InternalDressing) AS ChildTable
+GO
+ALTER TABLE NrsWounds ADD Appearance varchar(200)
+GO
+ALTER TABLE NrsWounds ADD InternalAppearance varchar(500)
+GO
+CREATE VIEW [dbo].[NrsWoundsAppearance] AS SELECT NrsWounds.OrgID, NrsWounds.NrsWoundsID, ChildTable.FSCodeID AS CodeID, NrsWounds.UpdatedBy, NrsWounds.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsWounds CROSS APPLY BuildNrsChildTable('WoundAppearance', InternalAppearance) AS ChildTable
+GO
+ALTER TABLE NrsWounds ADD Drainage varchar(200)
+GO
+ALTER TABLE NrsWounds ADD InternalDrainage varchar(500)
+GO
+CREATE VIEW [dbo].[NrsWoundsDrainage] AS SELECT NrsWounds.OrgID, NrsWounds.NrsWoundsID, ChildTable.FSCodeID AS CodeID, NrsWounds.UpdatedBy, NrsWounds.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsWounds CROSS APPLY BuildNrsChildTable('Drainage', InternalDrainage) AS ChildTable
+GO
+ALTER TABLE NrsOutputs ADD UrineSource varchar(200)
+GO
+ALTER TABLE NrsOutputs ADD InternalUrineSource varchar(500)
+GO
+CREATE VIEW [dbo].[NrsOutputsUrineSource] AS SELECT NrsOutputs.OrgID, NrsOutputs.NrsOutputsID, ChildTable.FSCodeID AS CodeID, NrsOutputs.UpdatedBy, NrsOutputs.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsOutputs CROSS APPLY BuildNrsChildTable('UrineCollected', InternalUrineSource) AS ChildTable
+GO
+ALTER TABLE NrsOutputs ADD StoolSource varchar(200)
+GO
+ALTER TABLE NrsOutputs ADD InternalStoolSource varchar(500)
+GO
+CREATE VIEW [dbo].[NrsOutputsStoolSource] AS SELECT NrsOutputs.OrgID, NrsOutputs.NrsOutputsID, ChildTable.FSCodeID AS CodeID, NrsOutputs.UpdatedBy, NrsOutputs.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsOutputs CROSS APPLY BuildNrsChildTable('StoolCollected', InternalStoolSource) AS ChildTable
+GO
+ALTER TABLE NrsOutputs ADD StoolCC decimal (19,5)
+GO
+ALTER TABLE NrsOutputs ADD PeriCare varchar(200)
+GO
+ALTER TABLE NrsOutputs ADD InternalPeriCare varchar(500)
+GO
+CREATE VIEW [dbo].[NrsOutputsPeriCare] AS SELECT NrsOutputs.OrgID, NrsOutputs.NrsOutputsID, ChildTable.FSCodeID AS CodeID, NrsOutputs.UpdatedBy, NrsOutputs.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsOutputs CROSS APPLY BuildNrsChildTable('PeriCares', InternalPeriCare) AS ChildTable
+GO
+ALTER TABLE NrsOutputs ADD EmesisCC decimal (19,5)
+GO
+ALTER TABLE NrsOutputs ADD NGTubeType varchar(200)
+GO
+ALTER TABLE NrsOutputs ADD InternalNGTubeType varchar(500)
+GO
+CREATE VIEW [dbo].[NrsOutputsNGTubeType] AS SELECT NrsOutputs.OrgID, NrsOutputs.NrsOutputsID, ChildTable.FSCodeID AS CodeID, NrsOutputs.UpdatedBy, NrsOutputs.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsOutputs CROSS APPLY BuildNrsChildTable('NGTubeType', InternalNGTubeType) AS ChildTable
+GO
+ALTER TABLE NrsOutputs ADD NGDrngMeth varchar(200)
+GO
+ALTER TABLE NrsOutputs ADD InternalNGDrngMeth varchar(500)
+GO
+CREATE VIEW [dbo].[NrsOutputsNGDrngMeth] AS SELECT NrsOutputs.OrgID, NrsOutputs.NrsOutputsID, ChildTable.FSCodeID AS CodeID, NrsOutputs.UpdatedBy, NrsOutputs.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsOutputs CROSS APPLY BuildNrsChildTable('NGDrainage', InternalNGDrngMeth) AS ChildTable
+GO
+ALTER TABLE NrsOutputs ADD NGOutputType varchar(200)
+GO
+ALTER TABLE NrsOutputs ADD InternalNGOutputType varchar(500)
+GO
+CREATE VIEW [dbo].[NrsOutputsNGOutputType] AS SELECT NrsOutputs.OrgID, NrsOutputs.NrsOutputsID, ChildTable.FSCodeID AS CodeID, NrsOutputs.UpdatedBy, NrsOutputs.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsOutputs CROSS APPLY BuildNrsChildTable('NGOutputType', InternalNGOutputType) AS ChildTable
+GO
+ALTER TABLE NrsOutputs ADD NGCC decimal (19,5)
+GO
+ALTER TABLE NrsOutputs ADD Hemofiltrate decimal (19,5)
+GO
+ALTER TABLE NrsOutputs ADD CTCollector1Location varchar(200)
+GO
+ALTER TABLE NrsOutputs ADD InternalCTCollector1Location varchar(500)
+GO
+CREATE VIEW [dbo].[NrsOutputsCTCollector1Location] AS SELECT NrsOutputs.OrgID, NrsOutputs.NrsOutputsID, ChildTable.FSCodeID AS CodeID, NrsOutputs.UpdatedBy, NrsOutputs.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsOutputs CROSS APPLY BuildNrsChildTable('ChestTubeLocation', InternalCTCollector1Location) AS ChildTable
+GO
+ALTER TABLE NrsOutputs ADD CTCollector1H2OPressure decimal (19,5)
+GO
+ALTER TABLE NrsOutputs ADD CTCollector1DrngCharsText varchar(200)
+GO
+ALTER TABLE NrsOutputs ADD InternalCTCollector1DrngCharsText varchar(500)
+GO
+CREATE VIEW [dbo].[NrsOutputsCTCollector1DrngCharsText] AS SELECT NrsOutputs.OrgID, NrsOutputs.NrsOutputsID, ChildTable.FSCodeID AS CodeID, NrsOutputs.UpdatedBy, NrsOutputs.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsOutputs CROSS APPLY BuildNrsChildTable('ChestTubeDrainage', InternalCTCollector1DrngCharsText) AS ChildTable
+GO
+ALTER TABLE NrsOutputs ADD CTCollector1Function varchar(200)
+GO
+ALTER TABLE NrsOutputs ADD InternalCTCollector1Function varchar(500)
+GO
+CREATE VIEW [dbo].[NrsOutputsCTCollector1Function] AS SELECT NrsOutputs.OrgID, NrsOutputs.NrsOutputsID, ChildTable.FSCodeID AS CodeID, NrsOutputs.UpdatedBy, NrsOutputs.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsOutputs CROSS APPLY BuildNrsChildTable('ChestTubeFunction', InternalCTCollector1Function) AS ChildTable
+GO
+ALTER TABLE NrsOutputs ADD CTCollector1CC decimal (19,5)
+GO
+ALTER TABLE NrsOutputs ADD CTCollector2Location varchar(200)
+GO
+ALTER TABLE NrsOutputs ADD InternalCTCollector2Location varchar(500)
+GO
+CREATE VIEW [dbo].[NrsOutputsCTCollector2Location] AS SELECT NrsOutputs.OrgID, NrsOutputs.NrsOutputsID, ChildTable.FSCodeID AS CodeID, NrsOutputs.UpdatedBy, NrsOutputs.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsOutputs CROSS APPLY BuildNrsChildTable('ChestTubeLocation', InternalCTCollector2Location) AS ChildTable
+GO
+ALTER TABLE NrsOutputs ADD CTCollector2H2OPressure decimal (19,5)
+GO
+ALTER TABLE NrsOutputs ADD CTCollector2DrngCharsText varchar(200)
+GO
+ALTER TABLE NrsOutputs ADD InternalCTCollector2DrngCharsText varchar(500)
+GO
+CREATE VIEW [dbo].[NrsOutputsCTCollector2DrngCharsText] AS SELECT NrsOutputs.OrgID, NrsOutputs.NrsOutputsID, ChildTable.FSCodeID AS CodeID, NrsOutputs.UpdatedBy, NrsOutputs.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsOutputs CROSS APPLY BuildNrsChildTable('ChestTubeDrainage', InternalCTCollector2DrngCharsText) AS ChildTable
+GO
+ALTER TABLE NrsOutputs ADD CTCollector2Function varchar(200)
+GO
+ALTER TABLE NrsOutputs ADD InternalCTCollector2Function varchar(500)
+GO
+CREATE VIEW [dbo].[NrsOutputsCTCollector2Function] AS SELECT NrsOutputs.OrgID, NrsOutputs.NrsOutputsID, ChildTable.FSCodeID AS CodeID, NrsOutputs.UpdatedBy, NrsOutputs.UpdatedOn, ChildTable.FSCode, ChildTable.FSDescription FROM NrsOutputs CROSS APPLY BuildNrsChildTable('ChestTubeFunction', InternalCTCollector2Function) AS ChildTable
+GO
+ALTER TABLE NrsOutputs ADD CTCollector2CC decimal (19,5)
+GO
+ALTER TABLE NrsVitals ADD NIRSHead decimal (19,5)
+GO
+ALTER TABLE NrsVitals ADD NIRSKidney decimal (19,5)
+GO
+ALTER TABLE InfantO2TherapyRunDetails ADD MDI bit default(0) not null
+GO
+ALTER TABLE InfantO2TherapyRunDetails ADD MedNeb bit default(0) not null
+GO
+INSERT INTO TabDefinitions (Caption, PrimaryTable, ShowMostRecentTime, SortOrder, TabPrintCaption, IncludeOnPrint, UserDefined, SystemUse, CurrentlyActive, LastMovedToProductionBy, LastMovedToProductionOn) VALUES ('A&Bs', 'NrsABs', 0, 13, 'A&Bs', 1, 0, 0, 1, 'garvefen', '2026-12-14 18:42:46.687')
+INSERT INTO TabDefinitions (Caption, PrimaryTable, ShowMostRecentTime, SortOrder, TabPrintCaption, IncludeOnPrint, UserDefined, SystemUse, CurrentlyActive, LastMovedToProductionBy, LastMovedToProductionOn) VALUES ('Assess 1', 'NrsAssessCVResps', 0, 8, 'Assess 1', 1, 0, 0, 1, 'garvefen', '2026-12-14 18:42:46.687')
+INSERT INTO TabDefinitions (Caption, PrimaryTable, ShowMostRecentTime, SortOrder, TabPrintCaption, IncludeOnPrint, UserDefined, SystemUse, CurrentlyActive, LastMovedToProductionBy, LastMovedToProductionOn) VALUES ('Assess 2', 'NrsAssessments', 0, 9, 'Assess 2', 1, 0, 0, 1, 'garvefen', '2026-12-14 18:42:46.687')
+INSERT INTO TabDefinitions (Caption, PrimaryTable, ShowMostRecentTime, SortOrder, TabPrintCaption, IncludeOnPrint, UserDefined, SystemUse, CurrentlyActive, LastMovedToProductionBy, LastMovedToProductionOn) VALUES ('Environment', 'NrsEnvironments', 0, 11, 'Environment', 1, 0, 0, 1, 'garvefen', '2026-12-14 18:42:46.687')
+INSERT INTO TabDefinitions (Caption, PrimaryTable, SecondaryTable, ShowMostRecentTime, SortOrder, TabPrintCaption, IncludeOnPrint, UserDefined, SystemUse, CurrentlyActive, LastMovedToProductionBy, LastMovedToProductionOn) VALUES ('Intake', 'NrsIntakes', 'IntakeTotals', 0, 6, 'Intake', 1, 0, 0, 1, 'garvefen', '2026-12-14 18:42:46.687')
+INSERT INTO TabDefinitions (Caption, PrimaryTable, SecondaryTable, ShowMostRecentTime, SortOrder, TabPrintCaption, IncludeOnPrint, UserDefined, SystemUse, CurrentlyActive, LastMovedToProductionBy, LastMovedToProductionOn) VALUES ('IVs', 'NrsIVEntries', 'NrsIVs', 0, 1, 'IVs', 1, 0, 0, 1, 'garvefen', '2026-12-14 18:42:46.687')
+INSERT INTO TabDefinitions (Caption, PrimaryTable, ShowMostRecentTime, SortOrder, TabPrintCaption, IncludeOnPrint, UserDefined, SystemUse, CurrentlyActive, LastMovedToProductionBy, LastMovedToProductionOn) VALUES ('Monitors', 'NrsMonitors', 0, 4, 'Monitors', 1, 0, 0, 1, 'garvefen', '2026-12-14 18:42:46.687')
+INSERT INTO TabDefinitions (Caption, PrimaryTable, SecondaryTable, ShowMostRecentTime, SortOrder, TabPrintCaption, IncludeOnPrint, UserDefined, SystemUse, CurrentlyActive, LastMovedToProductionBy, LastMovedToProductionOn) VALUES ('Nursing Care', 'NrsNursingCares', 'NrsWounds', 0, 10, 'Nursing Care', 1, 0, 0, 1, 'garvefen', '2026-12-14 18:42:46.687')
+INSERT INTO TabDefinitions (Caption, PrimaryTable, ShowMostRecentTime, SortOrder, TabPrintCaption, IncludeOnPrint, UserDefined, SystemUse, CurrentlyActive, LastMovedToProductionBy, LastMovedToProductionOn) VALUES ('O2 View', 'O2View', 0, 5, 'O2 View', 0, 0, 0, 1, 'garvefen', '2026-12-14 18:42:46.687')
+INSERT INTO TabDefinitions (Caption, PrimaryTable, ShowMostRecentTime, SortOrder, TabPrintCaption, IncludeOnPrint, UserDefined, SystemUse, CurrentlyActive, LastMovedToProductionBy, LastMovedToProductionOn) VALUES ('Output', 'NrsOutputs', 0, 7, 'Output', 1, 0, 0, 1, 'garvefen', '2026-12-14 18:42:46.687')
+INSERT INTO TabDefinitions (Caption, PrimaryTable, ShowMostRecentTime, SortOrder, TabPrintCaption, IncludeOnPrint, UserDefined, SystemUse, CurrentlyActive, LastMovedToProductionBy, LastMovedToProductionOn) VALUES ('Parent Interact', 'NrsParentCares', 0, 12, 'Parent Interact', 1, 0, 0, 1, 'garvefen', '2026-12-14 18:42:46.687')
+INSERT INTO TabDefinitions (Caption, PrimaryTable, ShowMostRecentTime, SortOrder, TabPrintCaption, IncludeOnPrint, UserDefined, SystemUse, CurrentlyActive, LastMovedToProductionBy, LastMovedToProductionOn) VALUES ('Vitals 1', 'NrsVitals1', 0, 2, 'Vitals 1', 1, 0, 0, 1, 'garvefen', '2026-12-14 18:42:46.687')
+INSERT INTO TabDefinitions (Caption, PrimaryTable, ShowMostRecentTime, SortOrder, TabPrintCaption, IncludeOnPrint, UserDefined, SystemUse, CurrentlyActive, LastMovedToProductionBy, LastMovedToProductionOn) VALUES ('Vitals 2', 'NrsVitals', 0, 3, 'Vitals 2', 1, 0, 0, 1, 'garvefen', '2026-12-14 18:42:46.687')
+INSERT INTO TabDefinitions (Caption, PrimaryTable, ShowMostRecentTime, SortOrder, TabPrintCaption, IncludeOnPrint, UserDefined, SystemUse, CurrentlyActive, LastMovedToProductionBy, LastMovedToProductionOn) VALUES ('O2 Therapy', 'InfantO2TherapyRunDetails', 0, -1, 'O2 Therapy', 1, 0, 1, 1, 'garvefen', '2026-12-14 18:42:46.687')
+GO
+INSERT INTO TabDefinitionsDRAFT (Caption, PrimaryTable, ShowMostRecentTime, SortOrder, TabPrintCaption, IncludeOnPrint, UserDefined, SystemUse, CurrentlyActive, LastMovedToProductionBy, LastMovedToProductionOn) VALUES ('A&Bs', 'NrsABs', 0, 13, 'A&Bs', 1, 0, 0, 1, 'garvefen', '2026-12-14 18:42:46.693')
+INSERT INTO TabDefinitionsDRAFT (Caption, PrimaryTable, ShowMostRecentTime, SortOrder, TabPrintCaption, IncludeOnPrint, UserDefined, SystemUse, CurrentlyActive, LastMovedToProductionBy, LastMovedToProductionOn) VALUES ('Assess 1', 'NrsAssessCVResps', 0, 8, 'Assess 1', 1, 0, 0, 1, 'garvefen', '2026-12-14 18:42:46.693')
+INSERT INTO TabDefinitionsDRAFT (Caption, PrimaryTable, ShowMostRecentTime, SortOrder, TabPrintCaption, IncludeOnPrint, UserDefined, SystemUse, CurrentlyActive, LastMovedToProductionBy, LastMovedToProductionOn) VALUES ('Assess 2', 'NrsAssessments', 0, 9, 'Assess 2', 1, 0, 0, 1, 'garvefen', '2026-12-14 18:42:46.693')
+INSERT INTO TabDefinitionsDRAFT (Caption, PrimaryTable, ShowMostRecentTime, SortOrder, TabPrintCaption, IncludeOnPrint, UserDefined, SystemUse, CurrentlyActive, LastMovedToProductionBy, LastMovedToProductionOn) VALUES ('Environment', 'NrsEnvironments', 0, 11, 'Environment', 1, 0, 0, 1, 'garvefen', '2026-12-14 18:42:46.693')
+INSERT INTO TabDefinitionsDRAFT (Caption, PrimaryTable, SecondaryTable, ShowMostRecentTime, SortOrder, TabPrintCaption, IncludeOnPrint, UserDefined, SystemUse, CurrentlyActive, LastMovedToProductionBy, LastMovedToProductionOn) VALUES ('Intake', 'NrsIntakes', 'IntakeTotals', 0, 6, 'Intake', 1, 0, 0, 1, 'garvefen', '2026-12-14 18:42:46.693')
+INSERT INTO TabDefinitionsDRAFT (Caption, PrimaryTable, SecondaryTable, ShowMostRecentTime, SortOrder, TabPrintCaption, IncludeOnPrint, UserDefined, SystemUse, CurrentlyActive, LastMovedToProductionBy, LastMovedToProductionOn) VALUES ('IVs', 'NrsIVEntries', 'NrsIVs', 0, 1, 'IVs', 1, 0, 0, 1, 'garvefen', '2026-12-14 18:42:46.693')
+INSERT INTO TabDefinitionsDRAFT (Caption, PrimaryTable, ShowMostRecentTime, SortOrder, TabPrintCaption, IncludeOnPrint, UserDefined, SystemUse, CurrentlyActive, LastMovedToProductionBy, LastMovedToProductionOn) VALUES ('Monitors', 'NrsMonitors', 0, 4, 'Monitors', 1, 0, 0, 1, 'garvefen', '2026-12-14 18:42:46.693')
+INSERT INTO TabDefinitionsDRAFT (Caption, PrimaryTable, SecondaryTable, ShowMostRecentTime, SortOrder, TabPrintCaption, IncludeOnPrint, UserDefined, SystemUse, CurrentlyActive, LastMovedToProductionBy, LastMovedToProductionOn) VALUES ('Nursing Care', 'NrsNursingCares', 'NrsWounds', 0, 10, 'Nursing Care', 1, 0, 0, 1, 'garvefen', '2026-12-14 18:42:46.693')
+INSERT INTO TabDefinitionsDRAFT (Caption, PrimaryTable, ShowMostRecentTime, SortOrder, TabPrintCaption, IncludeOnPrint, UserDefined, SystemUse, CurrentlyActive, LastMovedToProductionBy, LastMovedToProductionOn) VALUES ('O2 View', 'O2View', 0, 5, 'O2 View', 0, 0, 0, 1, 'garvefen', '2026-12-14 18:42:46.693')
+INSERT INTO TabDefinitionsDRAFT (Caption, PrimaryTable, ShowMostRecentTime, SortOrder, TabPrintCaption, IncludeOnPrint, UserDefined, SystemUse, CurrentlyActive, LastMovedToProductionBy, LastMovedToProductionOn) VALUES ('Output', 'NrsOutputs', 0, 7, 'Output', 1, 0, 0, 1, 'garvefen', '2026-12-14 18:42:46.693')
+INSERT INTO TabDefinitionsDRAFT (Caption, PrimaryTable, ShowMostRecentTime, SortOrder, TabPrintCaption, IncludeOnPrint, UserDefined, SystemUse, CurrentlyActive, LastMovedToProductionBy, LastMovedToProductionOn) VALUES ('Parent Interact', 'NrsParentCares', 0, 12, 'Parent Interact', 1, 0, 0, 1, 'garvefen', '2026-12-14 18:42:46.693')
+INSERT INTO TabDefinitionsDRAFT (Caption, PrimaryTable, ShowMostRecentTime, SortOrder, TabPrintCaption, IncludeOnPrint, UserDefined, SystemUse, CurrentlyActive, LastMovedToProductionBy, LastMovedToProductionOn) VALUES ('Vitals 1', 'NrsVitals1', 0, 2, 'Vitals 1', 1, 0, 0, 1, 'garvefen', '2026-12-14 18:42:46.693')
+INSERT INTO TabDefinitionsDRAFT (Caption, PrimaryTable, ShowMostRecentTime, SortOrder, TabPrintCaption, IncludeOnPrint, UserDefined, SystemUse, CurrentlyActive, LastMovedToProductionBy, LastMovedToProductionOn) VALUES ('Vitals 2', 'NrsVitals', 0, 3, 'Vitals 2', 1, 0, 0, 1, 'garvefen', '2026-12-14 18:42:46.693')
+INSERT INTO TabDefinitionsDRAFT (Caption, PrimaryTable, ShowMostRecentTime, SortOrder, TabPrintCaption, IncludeOnPrint, UserDefined, SystemUse, CurrentlyActive, LastMovedToProductionBy, LastMovedToProductionOn) VALUES ('O2 Therapy', 'InfantO2TherapyRunDetails', 0, -1, 'O2 Therapy', 1, 0, 1, 1, 'garvefen', '2026-12-14 18:42:46.693')
+GO
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (1, 1, 'NrsABs', 'A & Bs', 'NrsABSID', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.693')
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (2, 1, 'NrsAssessCVResps', 'Assess 1', 'NrsAssessCVRespsID', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.697')
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (3, 1, 'NrsAssessments', 'Assess 2', 'NrsAssessmentsID', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.697')
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (4, 1, 'NrsEnvironments', 'Environment', 'NrsEnvironmentsID', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.697')
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (5, 1, 'NrsIntakes', 'Intake', 'NrsIntakesID', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.697')
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (5, 2, 'IntakeTotals', 'Intake Timeframe Totals', '', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.697')
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (6, 1, 'NrsIVs', 'IVs', 'NrsIVsID', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.697')
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (6, 2, 'NrsIVEntries', 'IV Flow Detail', 'NrsIVEntriesID', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.697')
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (7, 1, 'NrsMonitors', 'Monitors', 'NrsMonitorsID', 1, 0, 0, 'garvefen', '2026-12-14 18:42:46.697')
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (8, 1, 'NrsNursingCares', 'Nursing Care', 'NrsNursingCaresID', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.697')
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (8, 2, 'NrsWounds', 'Wound/Line Care', 'NrsWoundsID', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.697')
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (9, 1, 'O2View', 'O2 View', '', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.697')
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (10, 1, 'NrsOutputs', 'Output', 'NrsOutputsID', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.697')
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (11, 1, 'NrsParentCares', 'Parent Interactions', 'NrsParentCaresID', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.697')
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (12, 1, 'NrsVitals1', 'Vitals 1', 'NrsVitals1ID', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.697')
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (13, 1, 'NrsVitals', 'Vitals 2', 'NrsVitalsID', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.697')
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (14, 1, 'InfantO2TherapyRunDetails', 'O2 Details', 'InfantO2TherapyRunDetailsID', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.697')
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (0, 1, 'QuickView', 'Quick View', '', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.697')
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (0, 1, 'RespiratoryTherapy', 'Respiratory Therapy', 'NrsVitalsID', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.697')
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (0, 1, 'FlowsheetComments', 'Flowsheet Comments', '', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.697')
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (0, 1, 'EventsGrid', 'Event Tracking', '', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.697')
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (0, 1, 'PatientNotes', 'Patient Notes', '', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.697')
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (0, 2, 'BP', 'Blood Pressure Details', '', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.697')
+INSERT INTO GridDefinitions (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (0, 1, 'O2ViewNursingOff', 'O2 View', '', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.697')
+GO
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (6, 1, 'NrsIVs', 'IVs', 'NrsIVsID', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.700')
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (6, 2, 'NrsIVEntries', 'IV Flow Detail', 'NrsIVEntriesID', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.700')
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (12, 1, 'NrsVitals1', 'Vitals 1', 'NrsVitals1ID', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.700')
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (13, 1, 'NrsVitals', 'Vitals 2', 'NrsVitalsID', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.700')
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (7, 1, 'NrsMonitors', 'Monitors', 'NrsMonitorsID', 1, 0, 0, 'garvefen', '2026-12-14 18:42:46.700')
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (9, 1, 'O2View', 'O2 View', '', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.700')
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (0, 1, 'O2ViewNursingOff', 'O2 View', '', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.700')
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (5, 1, 'NrsIntakes', 'Intake', 'NrsIntakesID', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.700')
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (5, 2, 'IntakeTotals', 'Intake Timeframe Totals', '', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.700')
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (10, 1, 'NrsOutputs', 'Output', 'NrsOutputsID', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.700')
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (0, 1, 'RespiratoryTherapy', 'Respiratory Therapy', 'NrsVitalsID', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.700')
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (2, 1, 'NrsAssessCVResps', 'Assess 1', 'NrsAssessCVRespsID', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.700')
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (3, 1, 'NrsAssessments', 'Assess 2', 'NrsAssessmentsID', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.700')
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (8, 1, 'NrsNursingCares', 'Nursing Care', 'NrsNursingCaresID', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.700')
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (8, 2, 'NrsWounds', 'Wound/Line Care', 'NrsWoundsID', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.700')
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (4, 1, 'NrsEnvironments', 'Environment', 'NrsEnvironmentsID', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.700')
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (11, 1, 'NrsParentCares', 'Parent Interactions', 'NrsParentCaresID', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.700')
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (1, 1, 'NrsABs', 'A & Bs', 'NrsABSID', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.700')
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (14, 1, 'InfantO2TherapyRunDetails', 'O2 Details', 'InfantO2TherapyRunDetailsID', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.700')
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (0, 1, 'QuickView', 'Quick View', '', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.700')
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (0, 1, 'FlowsheetComments', 'Flowsheet Comments', '', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.700')
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (0, 2, 'BP', 'Blood Pressure Details', '', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.700')
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (0, 1, 'EventsGrid', 'Event Tracking', '', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.700')
+INSERT INTO GridDefinitionsDRAFT (TabID, OrderWithinTab, TableName, Caption, IDColumnName, AllowDefaultColumnValues, AllowPersonalColumnOrder, RequireCommentForRevision, LastMovedToProductionBy, LastMovedToProductionOn) VALUES (0, 1, 'PatientNotes', 'Patient Notes', '', 0, 0, 0, 'garvefen', '2026-12-14 18:42:46.700')
+GO
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (1, 1, '', 'NrsABs', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (1, 2, 'Desaturation / Apnea Bradycardia', 'NrsABs', 0)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (1, 3, '   ', 'NrsABs', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (2, 1, '', 'NrsAssessCVResps', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (2, 2, 'Respiratory', 'NrsAssessCVResps', 0)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (2, 3, 'Cardiovascular', 'NrsAssessCVResps', 0)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (2, 4, '   ', 'NrsAssessCVResps', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (3, 1, '', 'NrsAssessments', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (3, 2, 'Integument', 'NrsAssessments', 0)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (3, 3, 'Gastrointestinal', 'NrsAssessments', 0)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (3, 4, 'Neuro', 'NrsAssessments', 0)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (3, 5, '', 'NrsAssessments', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (4, 1, '', 'NrsEnvironments', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (4, 2, 'Environment', 'NrsEnvironments', 0)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (4, 3, '   ', 'NrsEnvironments', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (5, 1, '', 'NrsIntakes', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (5, 2, 'Intake Time/Type', 'NrsIntakes', 0)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (5, 3, 'Intake Amounts', 'NrsIntakes', 0)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (5, 4, '  ', 'NrsIntakes', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (6, 1, 'Intake Timeframe Totals', 'IntakeTotals', 0)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (7, 1, '', 'NrsIVs', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (7, 2, 'IVs', 'NrsIVs', 0)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (7, 3, '   ', 'NrsIVs', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (8, 1, '', 'NrsIVEntries', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (8, 2, 'No IV Selected', 'NrsIVEntries', 0)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (8, 3, '   ', 'NrsIVEntries', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (9, 1, '', 'NrsMonitors', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (9, 2, 'Cardio-Respiratory Monitor', 'NrsMonitors', 0)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (9, 3, 'Oxygen Saturation', 'NrsMonitors', 0)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (9, 4, 'UAC Monitor', 'NrsMonitors', 0)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (9, 5, '   ', 'NrsMonitors', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (10, 1, '', 'NrsNursingCares', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (10, 2, 'Nursing Care', 'NrsNursingCares', 0)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (10, 3, '   ', 'NrsNursingCares', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (11, 1, '', 'NrsWounds', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (11, 2, 'Wound/Line Care', 'NrsWounds', 0)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (11, 3, '   ', 'NrsWounds', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (12, 1, 'O2 View', 'O2View', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (12, 2, 'O2 Detail', 'O2View', 0)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (12, 3, 'Blood Gases', 'O2View', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (13, 1, '', 'NrsOutputs', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (13, 2, 'Urine/Stool/Emesis/NG/Abdomen', 'NrsOutputs', 0)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (13, 3, 'Chest Tube Collect - L', 'NrsOutputs', 0)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (13, 4, 'Chest Tube Collect - R', 'NrsOutputs', 0)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (13, 5, '   ', 'NrsOutputs', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (14, 1, '', 'NrsParentCares', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (14, 2, 'Parent Interactions', 'NrsParentCares', 0)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (14, 3, '   ', 'NrsParentCares', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (15, 1, '', 'NrsVitals1', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (15, 2, 'Vital Signs', 'NrsVitals1', 0)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (15, 3, '   ', 'NrsVitals1', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (16, 1, '', 'NrsVitals', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (16, 2, 'Vital Signs and O2 Therapy', 'NrsVitals', 0)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (16, 3, '   ', 'NrsVitals', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (17, 1, 'All O2 Columns', 'InfantO2TherapyRunDetails', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (18, 1, '', 'QuickView', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (18, 2, '', 'QuickView', 0)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (19, 1, '', 'RespiratoryTherapy', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (19, 2, 'Respiratory Therapy', 'RespiratoryTherapy', 0)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (19, 3, '   ', 'RespiratoryTherapy', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (20, 1, 'Flowsheet Comments', 'FlowsheetComments', 0)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (21, 1, '', 'EventsGrid', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (21, 2, '', 'EventsGrid', 0)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (22, 1, '', 'PatientNotes', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (23, 1, 'Blood Pressure Details', 'BP', 0)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (24, 1, 'O2 View', 'O2ViewNursingOff', 1)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (24, 2, 'O2 Detail', 'O2ViewNursingOff', 0)
+INSERT INTO GridSplitDefinitions (GridID, SortOrder, Caption, GridTable, Fixed) VALUES (24, 3, 'Blood Gases', 'O2ViewNursingOff', 1)
+GO
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('', 1, 1, 1, 'NrsIVs')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('IVs', 2, 0, 1, 'NrsIVs')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('   ', 3, 1, 1, 'NrsIVs')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('', 1, 1, 2, 'NrsIVEntries')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('No IV Selected', 2, 0, 2, 'NrsIVEntries')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('   ', 3, 1, 2, 'NrsIVEntries')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('', 1, 1, 3, 'NrsVitals1')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('Vital Signs', 2, 0, 3, 'NrsVitals1')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('   ', 3, 1, 3, 'NrsVitals1')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('', 1, 1, 4, 'NrsVitals')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('Vital Signs and O2 Therapy', 2, 0, 4, 'NrsVitals')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('   ', 3, 1, 4, 'NrsVitals')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('', 1, 1, 5, 'NrsMonitors')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('Cardio-Respiratory Monitor', 2, 0, 5, 'NrsMonitors')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('Oxygen Saturation', 3, 0, 5, 'NrsMonitors')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('UAC Monitor', 4, 0, 5, 'NrsMonitors')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('   ', 5, 1, 5, 'NrsMonitors')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('O2 View', 1, 1, 6, 'O2View')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('O2 Detail', 2, 0, 6, 'O2View')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('Blood Gases', 3, 1, 6, 'O2View')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('O2 View', 1, 1, 7, 'O2ViewNursingOff')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('O2 Detail', 2, 0, 7, 'O2ViewNursingOff')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('Blood Gases', 3, 1, 7, 'O2ViewNursingOff')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('', 1, 1, 8, 'NrsIntakes')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('Intake Time/Type', 2, 0, 8, 'NrsIntakes')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('Intake Amounts', 3, 0, 8, 'NrsIntakes')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('  ', 4, 1, 8, 'NrsIntakes')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('Intake Timeframe Totals', 1, 0, 9, 'IntakeTotals')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('', 1, 1, 10, 'NrsOutputs')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('Urine/Stool/Emesis/NG/Abdomen', 2, 0, 10, 'NrsOutputs')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('Chest Tube Collect - L', 3, 0, 10, 'NrsOutputs')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('Chest Tube Collect - R', 4, 0, 10, 'NrsOutputs')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('   ', 5, 1, 10, 'NrsOutputs')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('', 1, 1, 11, 'RespiratoryTherapy')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('Respiratory Therapy', 2, 0, 11, 'RespiratoryTherapy')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('   ', 3, 1, 11, 'RespiratoryTherapy')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('', 1, 1, 12, 'NrsAssessCVResps')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('Respiratory', 2, 0, 12, 'NrsAssessCVResps')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('Cardiovascular', 3, 0, 12, 'NrsAssessCVResps')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('   ', 4, 1, 12, 'NrsAssessCVResps')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('', 1, 1, 13, 'NrsAssessments')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('Integument', 2, 0, 13, 'NrsAssessments')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('Gastrointestinal', 3, 0, 13, 'NrsAssessments')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('Neuro', 4, 0, 13, 'NrsAssessments')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('', 5, 1, 13, 'NrsAssessments')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('', 1, 1, 14, 'NrsNursingCares')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('Nursing Care', 2, 0, 14, 'NrsNursingCares')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('   ', 3, 1, 14, 'NrsNursingCares')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('', 1, 1, 15, 'NrsWounds')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('Wound/Line Care', 2, 0, 15, 'NrsWounds')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('   ', 3, 1, 15, 'NrsWounds')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('', 1, 1, 16, 'NrsEnvironments')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('Environment', 2, 0, 16, 'NrsEnvironments')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('   ', 3, 1, 16, 'NrsEnvironments')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('', 1, 1, 17, 'NrsParentCares')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('Parent Interactions', 2, 0, 17, 'NrsParentCares')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('   ', 3, 1, 17, 'NrsParentCares')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('', 1, 1, 18, 'NrsABs')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('Desaturation / Apnea Bradycardia', 2, 0, 18, 'NrsABs')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('   ', 3, 1, 18, 'NrsABs')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('All O2 Columns', 1, 1, 19, 'InfantO2TherapyRunDetails')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('', 1, 1, 20, 'QuickView')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('', 2, 0, 20, 'QuickView')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('Flowsheet Comments', 1, 0, 21, 'FlowsheetComments')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('Blood Pressure Details', 1, 0, 22, 'BP')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('', 1, 1, 23, 'EventsGrid')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('', 2, 0, 23, 'EventsGrid')
+INSERT INTO GridSplitDefinitionsDRAFT (Caption, SortOrder, Fixed, GridID, GridTable) VALUES ('', 1, 1, 24, 'PatientNotes')
+GO
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (1, 1, 1, 1, 'NrsABs', 'NrsABs', 'DataTime', 'Time', 40, 40, 40.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (1, 1, 1, 2, 'NrsABs', 'NrsABs', 'Revision', 'Rev #', 25, 25, 25.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (1, 2, 2, 1, 'NrsABs', 'NrsABs', 'EntryType', 'Entry Type', 70, 70, 70.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (1, 2, 2, 2, 'NrsABs', 'NrsABs', 'Observation', 'Summary Observations', 131, 131, 131.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (1, 2, 2, 3, 'NrsABs', 'NrsABs', 'HR', 'HR', 39, 39, 39.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (1, 2, 2, 4, 'NrsABs', 'NrsABs', 'Color', 'Color', 41, 41, 41.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (1, 2, 2, 5, 'NrsABs', 'NrsABs', 'LengthOfBrady', 'Length of bradycardia (seconds)', 64, 64, 64.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (1, 2, 2, 6, 'NrsABs', 'NrsABs', 'RespPattern', 'Resp. Pattern', 49, 49, 49.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (1, 2, 2, 7, 'NrsABs', 'NrsABs', 'Activity', 'Activity', 88, 88, 88.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (1, 2, 2, 8, 'NrsABs', 'NrsABs', 'Stimulation', 'Stimulat', 50, 50, 50.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (1, 2, 2, 9, 'NrsABs', 'NrsABs', 'SaO2', 'SaO2', 38, 38, 38.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (1, 3, 3, 1, 'NrsABs', 'NrsABs', 'UpdatedBy', 'User ID', 60, 60, 60.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (2, 4, 1, 1, 'NrsAssessCVResps', 'NrsAssessCVResps', 'DataTime', 'Time', 40, 40, 40.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (2, 4, 1, 2, 'NrsAssessCVResps', 'NrsAssessCVResps', 'Revision', 'Rev #', 25, 25, 25.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (2, 5, 2, 1, 'NrsAssessCVResps', 'NrsAssessCVResps', 'RespColor', 'Color', 53, 53, 53.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (2, 5, 2, 2, 'NrsAssessCVResps', 'NrsAssessCVResps', 'RespEffort', 'Effort', 47, 47, 47.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (2, 5, 2, 3, 'NrsAssessCVResps', 'NrsAssessCVResps', 'RespRetractions', 'Retractions', 67, 67, 67.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (2, 5, 2, 4, 'NrsAssessCVResps', 'NrsAssessCVResps', 'RespBreathSounds', 'Breath Sounds', 67, 67, 67.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (2, 5, 2, 5, 'NrsAssessCVResps', 'NrsAssessCVResps', 'RespAirEntry', 'Air Entry', 30, 30, 30.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (2, 6, 3, 1, 'NrsAssessCVResps', 'NrsAssessCVResps', 'CVHeartSounds', 'Heart Sounds', 43, 43, 43.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (2, 6, 3, 2, 'NrsAssessCVResps', 'NrsAssessCVResps', 'CVMurmur', 'Murmur', 46, 46, 46.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (2, 6, 3, 3, 'NrsAssessCVResps', 'NrsAssessCVResps', 'CVRadialPulse', 'Radial Pulse', 38, 38, 38.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (2, 6, 3, 4, 'NrsAssessCVResps', 'NrsAssessCVResps', 'CVBrachialPulse', 'Brachial Pulse', 48, 48, 48.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (2, 6, 3, 5, 'NrsAssessCVResps', 'NrsAssessCVResps', 'CVFemoralPulse', 'Femoral Pulse', 48, 48, 48.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (2, 6, 3, 6, 'NrsAssessCVResps', 'NrsAssessCVResps', 'CVPedalPulse', 'Pedal Pulse', 44, 44, 44.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (2, 6, 3, 7, 'NrsAssessCVResps', 'NrsAssessCVResps', 'CVCapillaryRefill', 'Capillary Refill', 46, 46, 46.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (2, 7, 4, 1, 'NrsAssessCVResps', 'NrsAssessCVResps', 'UpdatedBy', 'User ID', 60, 60, 60.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (3, 8, 1, 1, 'NrsAssessments', 'NrsAssessments', 'DataTime', 'Time', 40, 40, 40.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (3, 8, 1, 2, 'NrsAssessments', 'NrsAssessments', 'Revision', 'Rev #', 25, 25, 25.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (3, 9, 2, 1, 'NrsAssessments', 'NrsAssessments', 'IntEdema', 'Edema', 40, 40, 40.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (3, 9, 2, 2, 'NrsAssessments', 'NrsAssessments', 'IntBreakdownText', 'Breakdown', 77, 77, 77.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (3, 9, 2, 3, 'NrsAssessments', 'NrsAssessments', 'IntRashText', 'Rash', 77, 77, 77.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (3, 9, 2, 4, 'NrsAssessments', 'NrsAssessments', 'IntHeadCirc', 'Head Circ', 32, 32, 32.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (3, 9, 2, 5, 'NrsAssessments', 'NrsAssessments', 'IntLength', 'Lgth', 29, 29, 29.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (3, 9, 2, 6, 'NrsAssessments', 'NrsAssessments', 'IntBPD', 'Biparietal', 52, 52, 52.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (3, 9, 2, 7, 'NrsAssessments', 'NrsAssessments', 'IntAbdominalGirth', 'Abd Girth', 29, 29, 29.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (3, 10, 3, 1, 'NrsAssessments', 'NrsAssessments', 'GIAbdomen', 'Abdomen', 53, 53, 53.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (3, 10, 3, 2, 'NrsAssessments', 'NrsAssessments', 'GIBowelSounds', 'Bowel Sounds', 20, 59, 59.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (3, 11, 4, 1, 'NrsAssessments', 'NrsAssessments', 'NeuroActivity', 'Activity', 40, 40, 40.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (3, 11, 4, 2, 'NrsAssessments', 'NrsAssessments', 'NeuroTone', 'Tone', 30, 30, 30.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (3, 11, 4, 3, 'NrsAssessments', 'NrsAssessments', 'NeuroMovements', 'Movement', 60, 60, 60.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (3, 11, 4, 4, 'NrsAssessments', 'NrsAssessments', 'NeuroReflexes', 'Reflexes', 48, 48, 48.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (3, 11, 4, 5, 'NrsAssessments', 'NrsAssessments', 'NeuroSutures', 'Sutures', 43, 43, 43.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (3, 11, 4, 6, 'NrsAssessments', 'NrsAssessments', 'NeuroFontanel', 'Fontanel', 48, 48, 48.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (3, 11, 4, 7, 'NrsAssessments', 'NrsAssessments', 'NeuroCry', 'Cry', 23, 23, 23.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (3, 12, 5, 1, 'NrsAssessments', 'NrsAssessments', 'UpdatedBy', 'User ID', 60, 60, 60.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (4, 13, 1, 1, 'NrsEnvironments', 'NrsEnvironments', 'DataTime', 'Time', 40, 40, 40.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (4, 13, 1, 2, 'NrsEnvironments', 'NrsEnvironments', 'Revision', 'Rev #', 25, 25, 25.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (4, 14, 2, 1, 'NrsEnvironments', 'NrsEnvironments', 'DevEnvText', 'Dev/Env interventions', 115, 115, 115.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (4, 14, 2, 2, 'NrsEnvironments', 'NrsEnvironments', 'HumidityBed', 'Humidity % Env', 50, 50, 50.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (4, 14, 2, 3, 'NrsEnvironments', 'NrsEnvironments', 'ConchaTempBed', 'Humidifier temp to bed', 56, 56, 56.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (4, 14, 2, 4, 'NrsEnvironments', 'NrsEnvironments', 'PhototherapyText', 'Phototherapy', 81, 81, 81.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (4, 14, 2, 5, 'NrsEnvironments', 'NrsEnvironments', 'Lights', 'Lights', 57, 57, 57.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (4, 14, 2, 6, 'NrsEnvironments', 'NrsEnvironments', 'Lumens', 'Lumens', 54, 54, 54.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (4, 14, 2, 7, 'NrsEnvironments', 'NrsEnvironments', 'EyesCovered', 'Eyes covered', 53, 53, 53.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (4, 15, 3, 1, 'NrsEnvironments', 'NrsEnvironments', 'UpdatedBy', 'User ID', 60, 60, 60.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (5, 16, 1, 1, 'NrsIntakes', 'NrsIntakes', 'DataTime', 'Time', 35, 35, 35.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (5, 16, 1, 2, 'NrsIntakes', 'NrsIntakes', 'Revision', 'Rev #', 23, 23, 23.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (5, 17, 2, 1, 'NrsIntakes', 'NrsIntakes', 'DietID', 'Diet', 88, 88, 88.0, 1, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (5, 17, 2, 2, 'NrsIntakes', 'NrsIntakes', 'CaloriesPerOunce', 'Cals per oz', 27, 27, 27.0, 1, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (5, 17, 2, 3, 'NrsIntakes', 'NrsIntakes', 'MethodID', 'Method', 60, 60, 60.0, 1, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (5, 17, 2, 4, 'NrsIntakes', 'NrsIntakes', 'FeedingCues', 'Feeding Cues', 45, 45, 45.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (5, 17, 2, 5, 'NrsIntakes', 'NrsIntakes', 'FeedingQualities', 'Feeding Quality', 51, 51, 51.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (5, 17, 2, 6, 'NrsIntakes', 'NrsIntakes', 'FeedingInterventions', 'Feeding Interventions', 69, 69, 69.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (5, 17, 2, 7, 'NrsIntakes', 'NrsIntakes', 'FedBy', 'Fed By', 31, 31, 31.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (5, 18, 3, 1, 'NrsIntakes', 'NrsIntakes', 'Amount', 'Amount ml', 43, 43, 43.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (5, 18, 3, 2, 'NrsIntakes', 'NrsIntakes', 'BreastMinutes', 'Breast Minutes', 45, 45, 45.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (5, 18, 3, 3, 'NrsIntakes', 'NrsIntakes', 'ResidualsText', 'Resid type', 39, 39, 39.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (5, 18, 3, 4, 'NrsIntakes', 'NrsIntakes', 'ResidAmount', 'Resid ml', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (5, 19, 4, 1, 'NrsIntakes', 'NrsIntakes', 'UpdatedBy', 'User ID', 46, 46, 46.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (6, 20, 1, 1, 'IntakeTotals', 'IntakeTotals', 'IntakeDateTime', 'Time', 35, 35, 35.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (6, 20, 1, 2, 'IntakeTotals', 'IntakeTotals', 'POml', 'PO ml', 30, 30, 30.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (6, 20, 1, 3, 'IntakeTotals', 'IntakeTotals', 'NgGtml', 'NG/GT ml', 40, 40, 40.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (6, 20, 1, 4, 'IntakeTotals', 'IntakeTotals', 'TotalForTimeml', 'Total ml', 40, 40, 40.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (6, 20, 1, 5, 'IntakeTotals', 'IntakeTotals', 'RunningTotalml', '24 hour ml', 40, 40, 40.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (7, 21, 1, 1, 'NrsIVs', 'NrsIVs', 'IVIDUserAssigned', 'IV ID', 20, 20, 20.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (7, 21, 1, 2, 'NrsIVs', 'NrsIVs', 'Revision', 'Rev #', 25, 25, 25.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (7, 21, 1, 3, 'NrsIVs', 'NrsIVs', 'StartTime', 'Start Time', 36, 36, 36.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (7, 21, 1, 4, 'NrsIVs', 'NrsIVs', 'StopTime', 'Stop Time', 36, 36, 34.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (7, 22, 2, 1, 'NrsIVs', 'NrsIVs', 'ComponentsDescription', 'Fluids', 278, 350, 278.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (7, 22, 2, 2, 'NrsIVs', 'NrsIVs', 'BagHungBy', 'Bag Hung By', 74, 74, 74.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (7, 22, 2, 3, 'NrsIVs', 'NrsIVs', 'ContinuedFromID', 'Yesterday IV ID', 57, 57, 57.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (7, 23, 3, 1, 'NrsIVs', 'NrsIVs', 'UpdatedBy', 'User ID', 60, 60, 60.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (8, 24, 1, 1, 'NrsIVEntries', 'NrsIVEntries', 'DataTime', 'Time', 40, 40, 40.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (8, 24, 1, 2, 'NrsIVEntries', 'NrsIVEntries', 'Revision', 'Rev #', 25, 25, 25.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (8, 25, 2, 1, 'NrsIVEntries', 'NrsIVEntries', 'SiteCheck', 'Site Chk', 29, 29, 29.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (8, 25, 2, 2, 'NrsIVEntries', 'NrsIVEntries', 'Site', 'Site', 47, 47, 47.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (8, 25, 2, 3, 'NrsIVEntries', 'NrsIVEntries', 'Rate', 'Rate', 33, 33, 33.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (8, 25, 2, 4, 'NrsIVEntries', 'NrsIVEntries', 'AmtOnPump', 'Amt On Pump', 43, 43, 43.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (8, 25, 2, 5, 'NrsIVEntries', 'NrsIVEntries', 'PumpZeroed', 'Pump Zeroed', 43, 43, 43.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (8, 25, 2, 6, 'NrsIVEntries', 'NrsIVEntries', 'AmtInfusedLastHr', 'Amt Infused', 43, 43, 43.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (8, 25, 2, 7, 'NrsIVEntries', 'NrsIVEntries', 'IVEntryTotal', 'Total', 43, 43, 43.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (8, 26, 3, 1, 'NrsIVEntries', 'NrsIVEntries', 'UpdatedBy', 'User ID', 45, 45, 45.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (9, 27, 1, 1, 'NrsMonitors', 'NrsMonitors', 'DataTime', 'Time', 40, 40, 40.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (9, 27, 1, 2, 'NrsMonitors', 'NrsMonitors', 'Revision', 'Rev #', 25, 25, 25.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (9, 28, 2, 1, 'NrsMonitors', 'NrsMonitors', 'CRMonitorOn', 'CR Monitor On', 42, 42, 42.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (9, 28, 2, 2, 'NrsMonitors', 'NrsMonitors', 'CardLL', 'HR LL', 35, 35, 35.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (9, 28, 2, 3, 'NrsMonitors', 'NrsMonitors', 'CardHL', 'HR HL', 34, 34, 34.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (9, 28, 2, 4, 'NrsMonitors', 'NrsMonitors', 'RespLL', 'Resp LL', 31, 31, 31.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (9, 28, 2, 5, 'NrsMonitors', 'NrsMonitors', 'RespHL', 'Resp HL', 39, 39, 39.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (9, 28, 2, 6, 'NrsMonitors', 'NrsMonitors', 'ApneaDelay', 'Apnea Delay', 44, 44, 44.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (9, 29, 3, 1, 'NrsMonitors', 'NrsMonitors', 'O2SatMonitorOn', 'O2 Monitor On', 47, 47, 47.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (9, 29, 3, 2, 'NrsMonitors', 'NrsMonitors', 'O2LL', 'O2 LL', 42, 42, 42.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (9, 29, 3, 3, 'NrsMonitors', 'NrsMonitors', 'O2HL', 'O2 HL', 45, 45, 45.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (9, 30, 4, 1, 'NrsMonitors', 'NrsMonitors', 'UACMonitorOn', 'UAC Monitor On', 42, 42, 42.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (9, 30, 4, 2, 'NrsMonitors', 'NrsMonitors', 'SystLL', 'Syst LL', 37, 37, 37.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (9, 30, 4, 3, 'NrsMonitors', 'NrsMonitors', 'SysHL', 'Syst HL', 37, 37, 37.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (9, 30, 4, 4, 'NrsMonitors', 'NrsMonitors', 'DiasLL', 'Dias LL', 36, 36, 36.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (9, 30, 4, 5, 'NrsMonitors', 'NrsMonitors', 'DiasHL', 'Dias HL', 36, 36, 36.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (9, 30, 4, 6, 'NrsMonitors', 'NrsMonitors', 'MeanLL', 'Mean LL', 35, 35, 35.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (9, 30, 4, 7, 'NrsMonitors', 'NrsMonitors', 'MeanHL', 'Mean HL', 36, 36, 36.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (9, 31, 5, 1, 'NrsMonitors', 'NrsMonitors', 'UpdatedBy', 'User ID', 60, 60, 60.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (10, 32, 1, 1, 'NrsNursingCares', 'NrsNursingCares', 'DataTime', 'Time', 40, 40, 40.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (10, 32, 1, 2, 'NrsNursingCares', 'NrsNursingCares', 'Revision', 'Rev #', 25, 25, 25.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (10, 33, 2, 1, 'NrsNursingCares', 'NrsNursingCares', 'Bath', 'Bath', 38, 38, 38.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (10, 33, 2, 2, 'NrsNursingCares', 'NrsNursingCares', 'OralCaresID', 'Oral', 96, 96, 96.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (10, 33, 2, 3, 'NrsNursingCares', 'NrsNursingCares', 'Cord', 'Cord', 38, 38, 38.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (10, 33, 2, 4, 'NrsNursingCares', 'NrsNursingCares', 'Position', 'Position', 72, 72, 72.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (10, 33, 2, 5, 'NrsNursingCares', 'NrsNursingCares', 'Eye', 'Eye', 36, 36, 36.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (10, 33, 2, 6, 'NrsNursingCares', 'NrsNursingCares', 'ROM', 'ROM', 37, 37, 37.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (10, 33, 2, 7, 'NrsNursingCares', 'NrsNursingCares', 'PT', 'PT', 42, 42, 42.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (10, 34, 3, 1, 'NrsNursingCares', 'NrsNursingCares', 'UpdatedBy', 'User ID', 60, 60, 60.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (11, 35, 1, 1, 'NrsWounds', 'NrsWounds', 'Revision', 'Rev #', 23, 23, 23.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (11, 36, 2, 1, 'NrsWounds', 'NrsWounds', 'Type', 'Type', 35, 35, 35.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (11, 36, 2, 2, 'NrsWounds', 'NrsWounds', 'Location', 'Loc', 36, 36, 36.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (11, 36, 2, 3, 'NrsWounds', 'NrsWounds', 'TubeDepth', 'Tube Depth cm', 36, 36, 36.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (11, 36, 2, 4, 'NrsWounds', 'NrsWounds', 'Dressing', 'Dressing', 49, 49, 49.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (11, 36, 2, 5, 'NrsWounds', 'NrsWounds', 'Appearance', 'Apprnce', 52, 52, 52.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (11, 36, 2, 6, 'NrsWounds', 'NrsWounds', 'Drainage', 'Drainage', 52, 52, 52.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (11, 37, 3, 1, 'NrsWounds', 'NrsWounds', 'UpdatedBy', 'User ID', 47, 47, 47.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 38, 1, 1, 'O2View', 'O2View', 'DataDate', 'Date', 60, 60, 60.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 38, 1, 2, 'O2View', 'O2View', 'DataTime', 'Time', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 38, 1, 3, 'O2View', 'NrsVitals', 'O2Percent', 'O2 %', 33, 33, 33.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 38, 1, 4, 'O2View', 'NrsVitals', 'O2Mode', 'Delivery Mode', 83, 83, 83.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 38, 1, 5, 'O2View', 'NrsVitals', 'O2SatPre', 'O2 Sat Pre', 33, 33, 33.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 38, 1, 6, 'O2View', 'NrsVitals', 'O2SatPost', 'O2 Sat Post', 33, 33, 33.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 38, 1, 7, 'O2View', 'NrsVitals', 'TransCO2', 'TcCO2', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 1, 'O2View', 'InfantO2TherapyRunDetails', 'VentType', 'Vent Brand', 58, 58, 58.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 2, 'O2View', 'InfantO2TherapyRunDetails', 'VentSN', 'Vent Barcode', 103, 103, 103.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 3, 'O2View', 'InfantO2TherapyRunDetails', 'FlowRate', 'Flow Rate', 42, 42, 42.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 4, 'O2View', 'InfantO2TherapyRunDetails', 'CPAPBackgroundRate', 'CPAP Background Rate', 68, 68, 68.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 5, 'O2View', 'InfantO2TherapyRunDetails', 'O2CPAPValue', 'CPAP Value', 41, 41, 41.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 6, 'O2View', 'InfantO2TherapyRunDetails', 'CPAPNasalProngsLength', 'Nasal Prongs Length', 45, 45, 45.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 7, 'O2View', 'InfantO2TherapyRunDetails', 'NasalProngsSize', 'Nasal Prongs Size', 55, 55, 55.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 8, 'O2View', 'InfantO2TherapyRunDetails', 'Intubated', 'Intubated', 51, 51, 51.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 9, 'O2View', 'InfantO2TherapyRunDetails', 'IntubatedReason', 'Intubated Reason', 61, 61, 61.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 10, 'O2View', 'InfantO2TherapyRunDetails', 'VentTidalVolume', 'Vent Tidal Volume', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 11, 'O2View', 'InfantO2TherapyRunDetails', 'VentMinVolume', 'Vent Min Volume', 41, 41, 41.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 12, 'O2View', 'InfantO2TherapyRunDetails', 'VentRate', 'Vent Rate', 32, 32, 32.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 13, 'O2View', 'InfantO2TherapyRunDetails', 'VentPEEP', 'Vent PEEP', 34, 34, 34.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 14, 'O2View', 'InfantO2TherapyRunDetails', 'PeepLow', 'Peep Low', 42, 42, 42.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 15, 'O2View', 'InfantO2TherapyRunDetails', 'PeepHigh', 'Peep High', 38, 38, 38.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 16, 'O2View', 'InfantO2TherapyRunDetails', 'PressureSupport', 'Pressure Support (including PEEP)', 91, 91, 91.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 17, 'O2View', 'InfantO2TherapyRunDetails', 'VentItime', 'Vent I.Time', 37, 37, 37.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 18, 'O2View', 'InfantO2TherapyRunDetails', 'ITimePercent', 'i Time%', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 19, 'O2View', 'InfantO2TherapyRunDetails', 'VentPIP', 'PIP', 74, 74, 74.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 20, 'O2View', 'InfantO2TherapyRunDetails', 'MAP', 'MAP', 34, 34, 34.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 21, 'O2View', 'InfantO2TherapyRunDetails', 'VentDeltaP', 'HFOV Delta P', 48, 48, 48.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 22, 'O2View', 'InfantO2TherapyRunDetails', 'VentHertz', 'HFOV Hertz', 39, 39, 39.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 23, 'O2View', 'InfantO2TherapyRunDetails', 'VentWiggle', 'HFOV Wiggle', 43, 43, 43.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 24, 'O2View', 'NrsVitals', 'SuctionLocation', 'Suction Loc', 42, 42, 42.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 25, 'O2View', 'NrsVitals', 'SuctionMethod', 'Suction Meth', 42, 42, 42.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 26, 'O2View', 'InfantO2TherapyRunDetails', 'NOOrdered', 'NO Ordered', 48, 48, 48.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 27, 'O2View', 'InfantO2TherapyRunDetails', 'NOAnalyzed', 'NO Analyzed', 51, 51, 51.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 28, 'O2View', 'InfantO2TherapyRunDetails', 'NO2Analyzed', 'NO2 Analyzed', 51, 51, 51.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 29, 'O2View', 'InfantO2TherapyRunDetails', 'MethHGBLevel', 'Meth HGB Level', 42, 42, 42.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 30, 'O2View', 'InfantO2TherapyRunDetails', 'VentTemp', 'Temperature', 69, 69, 69.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 31, 'O2View', 'InfantO2TherapyRunDetails', 'TotalRate', 'Total Rate', 43, 43, 43.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 32, 'O2View', 'InfantO2TherapyRunDetails', 'VTSpontaneous', 'VT Spontaneous', 72, 72, 72.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 33, 'O2View', 'InfantO2TherapyRunDetails', 'VTExhaled', 'VT Exhaled', 57, 57, 57.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 34, 'O2View', 'InfantO2TherapyRunDetails', 'ExpiratoryTime', 'Expiratory Time', 57, 57, 57.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 35, 'O2View', 'InfantO2TherapyRunDetails', 'VTExpCalc', 'VT Exp Calc', 51, 51, 51.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 36, 'O2View', 'InfantO2TherapyRunDetails', 'IP', 'IP', 31, 31, 31.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 37, 'O2View', 'InfantO2TherapyRunDetails', 'FiO2Calibration', 'FiO2 Calibration', 60, 60, 60.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 38, 'O2View', 'InfantO2TherapyRunDetails', 'OperationalVerification', 'Operational Verification', 64, 64, 64.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 39, 'O2View', 'InfantO2TherapyRunDetails', 'BagPresent', 'Bag Present', 55, 55, 55.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 40, 'O2View', 'InfantO2TherapyRunDetails', 'VentTubeTapedAt', 'Tube Taped At', 52, 52, 52.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 41, 'O2View', 'InfantO2TherapyRunDetails', 'ETtubeRetaped', 'ET Tube Retaped', 59, 59, 59.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 42, 'O2View', 'InfantO2TherapyRunDetails', 'ETtubeRetapeReasonID', 'ET Tube Retape Reason ID', 103, 103, 103.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 43, 'O2View', 'InfantO2TherapyRunDetails', 'JetBackupPIP', 'Backup PIP', 47, 47, 47.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 44, 'O2View', 'InfantO2TherapyRunDetails', 'JetBackupRate', 'Backup Rate', 47, 47, 47.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 45, 'O2View', 'NrsVitals', 'NasalAssessmentsID', 'Nasal Assessment', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 46, 'O2View', 'NrsVitals', 'SuctionResultsID', 'Suction Results', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 47, 'O2View', 'InfantO2TherapyRunDetails', 'MaskSizeID', 'CPAP Mask Size', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 48, 'O2View', 'InfantO2TherapyRunDetails', 'VentMinVolumeLowAlarm', 'Minute Volume Low Alarm', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 49, 'O2View', 'InfantO2TherapyRunDetails', 'VentMinVolumeHighAlarm', 'Minute Volume High Alarm', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 50, 'O2View', 'InfantO2TherapyRunDetails', 'FlowRateID', 'Flow Rate Setting', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 51, 'O2View', 'InfantO2TherapyRunDetails', 'VerifyNoLeak', 'Verified No Leak', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 52, 'O2View', 'InfantO2TherapyRunDetails', 'FiO2Analyzed', 'FiO2 Analyzed', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 53, 'O2View', 'InfantO2TherapyRunDetails', 'EDICatheter', 'EDI Catheter', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 54, 'O2View', 'InfantO2TherapyRunDetails', 'ByBagMask', 'By Bag/Mask', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 55, 'O2View', 'InfantO2TherapyRunDetails', 'VentServo', 'Servo', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 56, 'O2View', 'InfantO2TherapyRunDetails', 'VentIERatio', 'I/E Ratio', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 57, 'O2View', 'InfantO2TherapyRunDetails', 'JetBackupITime', 'Backup I Time', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 58, 'O2View', 'InfantO2TherapyRunDetails', 'JetBackupTemperature', 'Backup Temperature', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 59, 'O2View', 'InfantO2TherapyRunDetails', 'JetBackupIERatio', 'Backup I/E Ratio', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 60, 'O2View', 'InfantO2TherapyRunDetails', 'MapLow', 'Map Low', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 61, 'O2View', 'InfantO2TherapyRunDetails', 'MapHigh', 'Map High', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 62, 'O2View', 'InfantO2TherapyRunDetails', 'ServoLow', 'Servo Low', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 63, 'O2View', 'InfantO2TherapyRunDetails', 'ServoHigh', 'Servo High', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 64, 'O2View', 'InfantO2TherapyRunDetails', 'NasalCannulaType', 'Nasal Cannula Type', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 65, 'O2View', 'InfantO2TherapyRunDetails', 'NasalProngColor', 'Nasal Prong Color', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 66, 'O2View', 'InfantO2TherapyRunDetails', 'NAVALevel', 'NAVA Level', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 67, 'O2View', 'InfantO2TherapyRunDetails', 'EdiPeak', 'Edi Peak', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 68, 'O2View', 'InfantO2TherapyRunDetails', 'EdiMin', 'Edi Min', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 69, 'O2View', 'InfantO2TherapyRunDetails', 'EdiCatheterLocation', 'Edi Catheter Location', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 70, 'O2View', 'InfantO2TherapyRunDetails', 'ApneaTime', 'Apnea Time', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 39, 2, 71, 'O2View', 'InfantO2TherapyRunDetails', 'LeakPercent', 'Leak Percent', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 40, 3, 1, 'O2View', 'NrsBloodGases', 'Type', 'Gas Type', 35, 35, 35.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 40, 3, 2, 'O2View', 'NrsBloodGases', 'Ph', 'Ph', 26, 26, 26.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 40, 3, 3, 'O2View', 'NrsBloodGases', 'O2', 'O2', 26, 26, 26.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 40, 3, 4, 'O2View', 'NrsBloodGases', 'CO2', 'CO2', 27, 27, 27.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 40, 3, 5, 'O2View', 'NrsBloodGases', 'HCO3', 'HCO3', 37, 37, 37.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 40, 3, 6, 'O2View', 'NrsBloodGases', 'Base', 'E/D', 16, 16, 16.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (12, 40, 3, 7, 'O2View', 'NrsBloodGases', 'BaseValue', 'Base Val', 29, 29, 29.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (13, 41, 1, 1, 'NrsOutputs', 'NrsOutputs', 'DataTime', 'Time', 37, 37, 37.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (13, 41, 1, 2, 'NrsOutputs', 'NrsOutputs', 'Revision', 'Rev #', 23, 23, 23.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (13, 42, 2, 1, 'NrsOutputs', 'NrsOutputs', 'UrineSource', 'Urine collect', 37, 37, 37.0, 1, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (13, 42, 2, 2, 'NrsOutputs', 'NrsOutputs', 'UrineCC', 'Urine ml', 33, 33, 33.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (13, 42, 2, 3, 'NrsOutputs', 'NrsOutputs', 'StoolSource', 'Stool collect', 36, 36, 36.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (13, 42, 2, 4, 'NrsOutputs', 'NrsOutputs', 'StoolType', 'Stool type', 35, 35, 35.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (13, 42, 2, 5, 'NrsOutputs', 'NrsOutputs', 'StoolCC', 'Stool ml', 33, 33, 33.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (13, 42, 2, 6, 'NrsOutputs', 'NrsOutputs', 'PeriCare', 'Peri Care', 41, 41, 41.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (13, 42, 2, 7, 'NrsOutputs', 'NrsOutputs', 'EmesisType', 'Emesis type', 41, 41, 41.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (13, 42, 2, 8, 'NrsOutputs', 'NrsOutputs', 'EmesisCC', 'Emesis ml', 41, 41, 41.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (13, 42, 2, 9, 'NrsOutputs', 'NrsOutputs', 'NGTubeType', 'Tube type', 31, 31, 31.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (13, 42, 2, 10, 'NrsOutputs', 'NrsOutputs', 'NGDrngMeth', 'Drain meth', 31, 31, 31.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (13, 42, 2, 11, 'NrsOutputs', 'NrsOutputs', 'NGOutputType', 'Output type', 38, 38, 38.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (13, 42, 2, 12, 'NrsOutputs', 'NrsOutputs', 'NGCC', 'Output ml', 38, 38, 38.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (13, 42, 2, 13, 'NrsOutputs', 'NrsOutputs', 'Hemofiltrate', 'Hemfl ml', 34, 34, 34.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (13, 43, 3, 1, 'NrsOutputs', 'NrsOutputs', 'CTCollector1Location', 'Loc', 34, 34, 34.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (13, 43, 3, 2, 'NrsOutputs', 'NrsOutputs', 'CTCollector1H2OPressure', 'H2O Press', 33, 33, 33.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (13, 43, 3, 3, 'NrsOutputs', 'NrsOutputs', 'CTCollector1DrngCharsText', 'Drng Type', 31, 31, 31.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (13, 43, 3, 4, 'NrsOutputs', 'NrsOutputs', 'CTCollector1Function', 'Func', 30, 30, 30.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (13, 43, 3, 5, 'NrsOutputs', 'NrsOutputs', 'CTCollector1CC', 'ml', 31, 31, 31.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (13, 44, 4, 1, 'NrsOutputs', 'NrsOutputs', 'CTCollector2Location', 'Loc', 34, 34, 34.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (13, 44, 4, 2, 'NrsOutputs', 'NrsOutputs', 'CTCollector2H2OPressure', 'H2O Press', 33, 33, 33.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (13, 44, 4, 3, 'NrsOutputs', 'NrsOutputs', 'CTCollector2DrngCharsText', 'Drng Type', 31, 31, 31.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (13, 44, 4, 4, 'NrsOutputs', 'NrsOutputs', 'CTCollector2Function', 'Func', 30, 30, 30.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (13, 44, 4, 5, 'NrsOutputs', 'NrsOutputs', 'CTCollector2CC', 'ml', 31, 31, 31.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (13, 45, 5, 1, 'NrsOutputs', 'NrsOutputs', 'UpdatedBy', 'User ID', 49, 49, 49.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (14, 46, 1, 1, 'NrsParentCares', 'NrsParentCares', 'DataTime', 'Time', 40, 40, 40.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (14, 46, 1, 2, 'NrsParentCares', 'NrsParentCares', 'Revision', 'Rev #', 25, 25, 25.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (14, 47, 2, 1, 'NrsParentCares', 'NrsParentCares', 'Person', 'Person Interacting', 79, 79, 79.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (14, 47, 2, 2, 'NrsParentCares', 'NrsParentCares', 'InteventionLength', 'Intervention Length of Time (minutes)', 92, 92, 92.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (14, 47, 2, 3, 'NrsParentCares', 'NrsParentCares', 'ParentProvidedsText', 'Care Provided', 274, 274, 274.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (14, 48, 3, 1, 'NrsParentCares', 'NrsParentCares', 'UpdatedBy', 'User ID', 60, 60, 60.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (15, 49, 1, 1, 'NrsVitals1', 'NrsVitals1', 'DataTime', 'Time', 40, 40, 40.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (15, 49, 1, 2, 'NrsVitals1', 'NrsVitals1', 'Revision', 'Rev #', 25, 25, 25.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (15, 50, 2, 1, 'NrsVitals1', 'NrsVitals1', 'IDVerified', 'Two ID Bands', 37, 37, 37.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (15, 50, 2, 2, 'NrsVitals1', 'NrsVitals1', 'TempPTAxillary', 'Temp PT Axlry', 38, 38, 38.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (15, 50, 2, 3, 'NrsVitals1', 'NrsVitals1', 'TempISC', 'Temp ISC', 33, 33, 33.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (15, 50, 2, 4, 'NrsVitals1', 'NrsVitals1', 'SetTempISC', 'Set Temp ISC', 33, 33, 33.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (15, 50, 2, 5, 'NrsVitals1', 'NrsVitals1', 'TempOfEnv', 'Temp ENV', 33, 33, 33.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (15, 50, 2, 6, 'NrsVitals1', 'NrsVitals1', 'TempEnvID', 'ENV', 76, 76, 76.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (15, 50, 2, 7, 'NrsVitals1', 'NrsVitals1', 'HeartRate', 'HR', 28, 28, 28.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (15, 50, 2, 8, 'NrsVitals1', 'NrsVitals1', 'Respirations', 'RR', 28, 28, 28.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (15, 50, 2, 9, 'NrsVitals1', 'NrsVitals1', 'BPText', 'BP readings', 113, 113, 113.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (15, 50, 2, 10, 'NrsVitals1', 'NrsVitals1', 'PainScore', 'Pain Score', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (15, 50, 2, 11, 'NrsVitals1', 'NrsVitals1', 'SedationScore', 'Sed Score', 34, 34, 34.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (15, 50, 2, 12, 'NrsVitals1', 'NrsVitals1', 'ComfortText', 'Comfort', 52, 52, 52.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (15, 50, 2, 13, 'NrsVitals1', 'NrsVitals1', 'TempCoolingSet', 'Cooling Set Temp', 43, 43, 43.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (15, 50, 2, 14, 'NrsVitals1', 'NrsVitals1', 'TempPtEsophagus', 'Temp PT Esph', 34, 34, 34.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (15, 50, 2, 15, 'NrsVitals1', 'NrsVitals1', 'TempPtScalp', 'Temp PT Sclp', 34, 34, 34.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (15, 50, 2, 16, 'NrsVitals1', 'NrsVitals1', 'TempPtRectal', 'Temp PT Rectl', 35, 35, 35.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (15, 50, 2, 17, 'NrsVitals1', 'NrsVitals1', 'TempPTUnspecified', 'Temp PT', 33, 33, 33.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (15, 51, 3, 1, 'NrsVitals1', 'NrsVitals1', 'UpdatedBy', 'User ID', 60, 60, 60.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (16, 52, 1, 1, 'NrsVitals', 'NrsVitals', 'DataTime', 'Time', 40, 40, 40.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (16, 52, 1, 2, 'NrsVitals', 'NrsVitals', 'Revision', 'Rev #', 25, 25, 25.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (16, 53, 2, 1, 'NrsVitals', 'NrsVitals', 'O2SatPre', 'SaO2 (pre)', 34, 34, 34.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (16, 53, 2, 2, 'NrsVitals', 'NrsVitals', 'O2SatPost', 'SaO2 (post)', 34, 34, 34.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (16, 53, 2, 3, 'NrsVitals', 'NrsVitals', 'O2Percent', 'O2%', 33, 33, 33.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (16, 53, 2, 4, 'NrsVitals', 'NrsVitals', 'O2Mode', 'O2 Mode', 83, 83, 83.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (16, 53, 2, 5, 'NrsVitals', 'NrsVitals', 'TransCO2', 'TcCO2', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (16, 53, 2, 6, 'NrsVitals', 'NrsVitals', 'SuctionLocation', 'Suction Loc', 55, 55, 55.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (16, 53, 2, 7, 'NrsVitals', 'NrsVitals', 'SuctionMethod', 'Suction Method', 58, 58, 58.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (16, 53, 2, 8, 'NrsVitals', 'NrsVitals', 'SuctionResultsID', 'Suction Results', 60, 60, 60.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (16, 53, 2, 9, 'NrsVitals', 'NrsVitals', 'NasalAssessmentsID', 'Nasal Assessment', 90, 90, 90.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (16, 53, 2, 10, 'NrsVitals', 'NrsVitals', 'NIRSHead', 'NIRS Head', 37, 37, 37.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (16, 53, 2, 11, 'NrsVitals', 'NrsVitals', 'NIRSKidney', 'NIRS Kidney', 39, 39, 39.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (16, 54, 3, 1, 'NrsVitals', 'NrsVitals', 'UpdatedBy', 'User ID', 60, 60, 60.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 1, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'DataTime', 'Time', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 2, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'Revision', 'Rev #', 25, 25, 25.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 3, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'DeliveryMode', 'Delivery Mode', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 4, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'O2Percent', 'O2 Percent', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 5, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentType', 'Vent Type', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 6, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'Intubated', 'Intubated', 105, 105, 105.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 7, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'IntubatedReason', 'Intubated Reason', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 8, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'NOOrdered', 'NO Ordered', 78, 78, 78.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 9, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'NOAnalyzed', 'NO Analyzed', 78, 78, 78.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 10, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'NO2Analyzed', 'NO2 Analyzed', 78, 78, 78.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 11, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'FlowRate', 'Flow Rate', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 12, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'FlowRateID', 'Flow Rate Setting', 105, 105, 105.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 13, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'O2CPAPValue', 'O2 CPAP Value', 69, 69, 69.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 14, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'CPAPNasalProngsLength', 'CPAP Nasal Prongs Length', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 15, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'NasalProngsSize', 'Nasal Prongs Size', 105, 105, 105.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 16, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'NasalProngColor', 'Nasal Prong Color', 69, 69, 69.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 17, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'NasalCannulaType', 'Nasal Cannula Type', 105, 105, 105.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 18, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'MaskSizeID', 'CPAP Mask Size', 69, 69, 69.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 19, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VerifyNoLeak', 'Verified No Leak', 105, 105, 105.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 20, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentTemp', 'Vent Temp', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 21, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'ByBagMask', 'By Bag/Mask', 105, 105, 105.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 22, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'ApneaTime', 'Apnea Time', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 23, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'CPAPBackgroundRate', 'CPAP Background Rate', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 24, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'EdiCatheter', 'EDI Catheter', 81, 81, 81.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 25, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'EdiCatheterLocation', 'Edi Catheter Location', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 26, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'EdiMin', 'Edi Min', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 27, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'EdiPeak', 'Edi Peak', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 28, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'ETtubeRetaped', 'ET Tube Retaped', 110, 110, 110.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 29, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'ETtubeRetapeReasonID', 'ET Tube Retaped Reason', 193, 193, 193.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 30, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'IP', 'IP', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 31, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'ITimePercent', 'I Time Percent', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 32, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'JetBackupIERatio', 'Backup I/E Ratio', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 33, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'JetBackupItime', 'Backup I Time', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 34, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'JetBackupPIP', 'Backup PIP', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 35, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'JetBackupPEEP', 'Backup PEEP', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 36, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'JetBackupRate', 'Backup Rate', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 37, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'JetBackupTemperature', 'Backup Temperature', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 38, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'MAP', 'MAP', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 39, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'LeakPercent', 'Leak %', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 40, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'MethHGBLevel', 'Meth HGB Level', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 41, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'NAVALevel', 'NAVA Level', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 42, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'PeepHigh', 'Peep High', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 43, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'PeepLow', 'Peep Low', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 44, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'PressureSupport', 'Pressure Support (including PEEP)', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 45, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'TotalRate', 'Total Rate', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 46, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentDeltaP', 'Vent Delta P', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 47, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentHertz', 'Vent Hertz', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 48, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentIERatio', 'I/E Ratio', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 49, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentItime', 'Vent I Time', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 50, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentMinVolume', 'Vent Minute Volume', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 51, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentMinVolumeHighAlarm', 'Minute Volume High Alarm', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 52, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentMinVolumeLowAlarm', 'Minute Volume Low Alarm', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 53, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentPEEP', 'Vent PEEP', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 54, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentPIP', 'Vent PIP', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 55, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentRate', 'Vent Rate', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 56, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentServo', 'Vent Servo', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 57, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentTidalVolume', 'Vent Tidal Volume', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 58, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentTubeSize', 'Vent Tube Size', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 59, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentTubeTapedAt', 'Vent Tube Taped At', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 60, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VTExhaled', 'VT Exhaled', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VTExpCalc', 'VT Exp Calc', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 62, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'ExpiratoryTime', 'Expiratory Time', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 63, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VTSpontaneous', 'VT Spontaneous', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 64, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentWiggle', 'Wiggle', 49, 49, 49.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 65, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'MeanPressure', 'Mean Pressure', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 66, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'Sensitivity', 'Sensitivity', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 67, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'MinuteVolume', 'Minute Volume', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 68, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'PeakPressure', 'Peak Pressure', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 69, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'GasTemp', 'Gas Temp', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 70, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'Flow', 'Flow', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 71, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'PlateauPressure', 'Plateau Pressure', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 72, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'FiO2Low', 'FiO2 Low', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 73, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'FiO2High', 'FiO2 High', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 74, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'PressureLimitLow', 'Pressure Limit Low', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 75, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'PressureLimitHigh', 'Pressure Limit High', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 76, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'MapLow', 'Vent MAP Low Alarm', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 77, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'MapHigh', 'Vent MAP High Alarm', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 78, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'ServoLow', 'Vent Servo Low Alarm', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 79, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'ServoHigh', 'Vent Servo High Alarm', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 80, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentSN', 'Vent SN', 100, 100, 100.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 81, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'AnteriorApicalLeft', ' Anterior Apical Left', 97, 97, 97.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 82, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'AnteriorApicalRight', 'Anterior Apical Right', 97, 97, 97.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 83, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'AnteriorBasalLeft', 'Anterior Basal Left', 97, 97, 97.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 84, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'AnteriorBasalRight', 'Anterior Basal Right', 97, 97, 97.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 85, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'PosteriorApicalLeft', 'Posterior Apical Left', 97, 97, 97.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 86, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'PosteriorApicalRight', 'Posterior Apical Right', 97, 97, 97.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 87, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'PosteriorBasalLeft', 'Posterior Basal Left', 97, 97, 97.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 88, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'PosteriorBasalRight', 'Posterior Basal Right', 97, 97, 97.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 89, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'Respirations', 'Respirations', 177, 177, 177.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 90, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'MDI', 'MDI', 105, 105, 105.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 91, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'MedNeb', 'MedNeb', 105, 105, 105.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 92, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'NextRTCheckIn', 'Next RT Check In', 65, 65, 65.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 93, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'CircuitChangeDate', 'Circuit Change Date', 105, 105, 105.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 94, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'FiO2Calibration', 'FiO2 Calibration', 105, 105, 105.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 95, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'FiO2Analyzed', 'FiO2 Analyzed', 105, 105, 105.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 96, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'BagPresent', 'Bag/Mask Present', 105, 105, 105.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 97, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'OperationalVerification', 'Operational Verification', 105, 105, 105.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 98, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'Comments', 'Comments', 250, 250, 250.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (17, 55, 1, 99, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'UpdatedBy', 'User ID', 60, 60, 60.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (18, 56, 1, 1, 'QuickView', 'QuickView', 'DataTime', 'Time', 33, 33, 33.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (18, 57, 2, 1, 'QuickView', 'QuickView', 'SumOfIVml', 'IVs', 37, 37, 37.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (18, 57, 2, 2, 'QuickView', 'QuickView', 'SumOfEnteralml', 'Enteral', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (18, 57, 2, 3, 'QuickView', 'QuickView', 'SumOfBreastMinutes', 'Breast Mins', 37, 37, 37.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (18, 57, 2, 4, 'QuickView', 'QuickView', 'SumOfResiduals', 'Resid', 35, 35, 35.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (18, 57, 2, 5, 'QuickView', 'QuickView', 'UrineYesNoOrAmount', 'Urine', 35, 35, 35.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (18, 57, 2, 6, 'QuickView', 'QuickView', 'BMYesNo', 'BM', 21, 21, 21.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (18, 57, 2, 7, 'QuickView', 'Neoprofile', 'Glucose', 'Gluc', 28, 28, 28.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (18, 57, 2, 8, 'QuickView', 'NrsVitals1', 'TempPTAxillary', 'Temp PT Axlry', 33, 33, 33.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (18, 57, 2, 9, 'QuickView', 'NrsVitals1', 'HeartRate', 'HR', 24, 24, 24.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (18, 57, 2, 10, 'QuickView', 'NrsVitals1', 'Respirations', 'RR', 24, 24, 24.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (18, 57, 2, 11, 'QuickView', 'QuickView', 'BPSummary', 'BP      S/D M', 52, 52, 52.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (18, 57, 2, 12, 'QuickView', 'QuickView', 'O2SatsPrePost', 'O2 Sats Pre/Post', 50, 50, 50.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (18, 57, 2, 13, 'QuickView', 'InfantO2TherapyRunDetails', 'DeliveryMode', 'O2 Delivery', 45, 45, 45.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (18, 57, 2, 14, 'QuickView', 'InfantO2TherapyRunDetails', 'O2Percent', 'O2 %', 24, 24, 24.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (18, 57, 2, 15, 'QuickView', 'InfantO2TherapyRunDetails', 'VentPIP', 'PIP', 38, 38, 38.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (18, 57, 2, 16, 'QuickView', 'InfantO2TherapyRunDetails', 'VentPEEP', 'PEEP', 34, 34, 34.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (18, 57, 2, 17, 'QuickView', 'InfantO2TherapyRunDetails', 'VentRate', 'Vent Rate', 37, 37, 37.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (18, 57, 2, 18, 'QuickView', 'InfantO2TherapyRunDetails', 'PressureSupport', 'PS incl PEEP', 34, 34, 34.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (18, 57, 2, 19, 'QuickView', 'InfantO2TherapyRunDetails', 'MAP', 'MAP', 29, 29, 29.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (18, 57, 2, 20, 'QuickView', 'InfantO2TherapyRunDetails', 'FlowRate', 'Flow Rate', 32, 32, 32.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (18, 57, 2, 21, 'QuickView', 'NrsBloodGases', 'Type', 'Blood Gas Type', 36, 36, 36.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (18, 57, 2, 22, 'QuickView', 'NrsBloodGases', 'Ph', 'PH', 28, 28, 28.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (18, 57, 2, 23, 'QuickView', 'NrsBloodGases', 'CO2', 'PCO2', 35, 35, 35.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (18, 57, 2, 24, 'QuickView', 'NrsBloodGases', 'O2', 'O2', 26, 26, 26.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (18, 57, 2, 25, 'QuickView', 'QuickView', 'BaseExcess', 'Base Value', 33, 33, 33.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (18, 57, 2, 26, 'QuickView', 'NrsABs', 'EntryType', 'A&B', 29, 29, 29.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (18, 57, 2, 27, 'QuickView', 'NrsABs', 'HR', 'A&B HR', 29, 29, 29.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (18, 57, 2, 28, 'QuickView', 'NrsABs', 'Stimulation', 'A&B Stims', 33, 33, 33.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (19, 58, 1, 1, 'RespiratoryTherapy', 'NrsVitals', 'DataTime', 'Time', 47, 47, 47.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (19, 58, 1, 2, 'RespiratoryTherapy', 'NrsVitals', 'Revision', 'Rev #', 26, 26, 26.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (19, 59, 2, 1, 'RespiratoryTherapy', 'NrsVitals', 'O2SatPre', 'SaO2 (pre)', 34, 34, 34.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (19, 59, 2, 2, 'RespiratoryTherapy', 'NrsVitals', 'O2SatPost', 'SaO2 (post)', 33, 33, 33.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (19, 59, 2, 3, 'RespiratoryTherapy', 'NrsVitals', 'O2Percent', 'O2%', 27, 27, 27.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (19, 59, 2, 4, 'RespiratoryTherapy', 'NrsVitals', 'O2Mode', 'O2 Mode', 93, 93, 93.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (19, 60, 3, 1, 'RespiratoryTherapy', 'NrsVitals', 'UpdatedBy', 'User ID', 79, 79, 79.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (20, 61, 1, 1, 'FlowsheetComments', 'FlowsheetComments', 'DataTime', 'Time', 35, 35, 35.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (20, 61, 1, 2, 'FlowsheetComments', 'FlowsheetComments', 'Revision', 'Rev #', 30, 30, 30.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (20, 61, 1, 3, 'FlowsheetComments', 'FlowsheetComments', 'UpdatedBy', 'User ID', 45, 45, 45.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (20, 61, 1, 4, 'FlowsheetComments', 'FlowsheetComments', 'SectionName', 'Section', 140, 140, 140.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (20, 61, 1, 5, 'FlowsheetComments', 'FlowsheetComments', 'Comments', 'Comments', 140, 1000, 450.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (21, 62, 1, 1, 'EventsGrid', 'EventsGrid', 'DataTime', 'Time', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (21, 63, 2, 1, 'EventsGrid', 'NrsVitals1', 'TempPTAxillary', 'Temp PT Axlry', 33, 33, 33.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (21, 63, 2, 2, 'EventsGrid', 'NrsVitals1', 'HeartRate', 'HR', 24, 24, 24.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (21, 63, 2, 3, 'EventsGrid', 'NrsVitals1', 'Respirations', 'RR', 24, 24, 24.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (21, 63, 2, 4, 'EventsGrid', 'NrsVitals1', 'BPText', 'BP readings', 113, 113, 113.0, 0, 1, 0)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (21, 63, 2, 5, 'EventsGrid', 'NrsAssessCVResps', 'RespColor', 'Color', 53, 53, 53.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (21, 63, 2, 6, 'EventsGrid', 'NrsVitals', 'O2SatPre', 'SaO2 (pre)', 34, 34, 34.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (21, 63, 2, 7, 'EventsGrid', 'NrsVitals', 'O2SatPost', 'SaO2 (post)', 34, 34, 34.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (22, 64, 1, 1, 'PatientNotes', 'PatientNotes', 'DailyID', 'Daily ID', 32, 34, 32.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (22, 64, 1, 2, 'PatientNotes', 'PatientNotes', 'NoteTime', 'Note Time', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (22, 64, 1, 3, 'PatientNotes', 'PatientNotes', 'Revision', 'Rev #', 25, 25, 25.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (22, 64, 1, 4, 'PatientNotes', 'PatientNotes', 'NoteTypeDescription', 'Note Type', 100, 175, 124.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (22, 64, 1, 5, 'PatientNotes', 'PatientNotes', 'CreatedBy', 'Written By', 100, 180, 135.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (22, 64, 1, 6, 'PatientNotes', 'PatientNotes', 'CreatedFor', 'Written For', 100, 180, 135.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (22, 64, 1, 7, 'PatientNotes', 'PatientNotes', 'NoteComplete', 'Cmpl', 32, 35, 32.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (22, 64, 1, 8, 'PatientNotes', 'PatientNotes', 'SignedBy', 'Signed By', 100, 180, 120.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (22, 64, 1, 9, 'PatientNotes', 'PatientNotes', 'SignedDateTime', 'Signed At', 85, 85, 85.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (23, 65, 1, 1, 'BP', 'BP', 'CuffSyst', 'Cuff Syst', 52, 52, 52.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (23, 65, 1, 2, 'BP', 'BP', 'CuffDias', 'Cuff Dias', 52, 52, 52.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (23, 65, 1, 3, 'BP', 'BP', 'CuffMean', 'Cuff Mean', 52, 52, 52.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (23, 65, 1, 4, 'BP', 'BP', 'ArtSyst', 'Art Syst', 52, 52, 52.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (23, 65, 1, 5, 'BP', 'BP', 'ArtDias', 'Art Dias', 52, 52, 52.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (23, 65, 1, 6, 'BP', 'BP', 'ArtMean', 'Art Mean', 52, 52, 52.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (23, 65, 1, 7, 'BP', 'BP', 'UACSyst', 'UAC Syst', 52, 52, 52.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (23, 65, 1, 8, 'BP', 'BP', 'UACDias', 'UAC Dias', 52, 52, 52.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (23, 65, 1, 9, 'BP', 'BP', 'UACMean', 'UAC Mean', 52, 52, 52.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 66, 1, 1, 'O2ViewNursingOff', 'O2View', 'DataDate', 'Date', 60, 60, 60.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 66, 1, 2, 'O2ViewNursingOff', 'O2View', 'DataTime', 'Time', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 66, 1, 3, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'O2Percent', 'O2 %', 33, 33, 33.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 66, 1, 4, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'O2Mode', 'Delivery Mode', 83, 83, 83.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 1, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentType', 'Vent Brand', 58, 58, 58.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 2, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentSN', 'Vent Barcode', 103, 103, 103.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 3, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'FlowRate', 'Flow Rate', 42, 42, 42.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 4, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'CPAPBackgroundRate', 'CPAP Background Rate', 68, 68, 68.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 5, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'O2CPAPValue', 'CPAP Value', 41, 41, 41.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 6, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'CPAPNasalProngsLength', 'Nasal Prongs Length', 45, 45, 45.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 7, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'NasalProngsSize', 'Nasal Prongs Size', 55, 55, 55.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 8, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'Intubated', 'Intubated', 51, 51, 51.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 9, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'IntubatedReason', 'Intubated Reason', 61, 61, 61.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 10, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentTidalVolume', 'Vent Tidal Volume', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 11, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentMinVolume', 'Vent Min Volume', 41, 41, 41.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 12, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentRate', 'Vent Rate', 32, 32, 32.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 13, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentPEEP', 'Vent PEEP', 34, 34, 34.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 14, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'PeepLow', 'Peep Low', 42, 42, 42.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 15, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'PeepHigh', 'Peep High', 38, 38, 38.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 16, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'PressureSupport', 'Pressure Support (including PEEP)', 91, 91, 91.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 17, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentItime', 'Vent I.Time', 37, 37, 37.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 18, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'ITimePercent', 'i Time%', 40, 40, 40.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 19, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentPIP', 'PIP', 74, 74, 74.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 20, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'MAP', 'MAP', 34, 34, 34.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 21, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentDeltaP', 'HFOV Delta P', 48, 48, 48.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentHertz', 'HFOV Hertz', 39, 39, 39.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 23, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentWiggle', 'HFOV Wiggle', 43, 43, 43.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 24, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'NOOrdered', 'NO Ordered', 48, 48, 48.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 25, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'NOAnalyzed', 'NO Analyzed', 51, 51, 51.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 26, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'NO2Analyzed', 'NO2 Analyzed', 51, 51, 51.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 27, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'MethHGBLevel', 'Meth HGB Level', 42, 42, 42.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 28, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentTemp', 'Temperature', 69, 69, 69.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 29, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'TotalRate', 'Total Rate', 43, 43, 43.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 30, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VTSpontaneous', 'VT Spontaneous', 72, 72, 72.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 31, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VTExhaled', 'VT Exhaled', 57, 57, 57.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 32, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'ExpiratoryTime', 'Expiratory Time', 57, 57, 57.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 33, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VTExpCalc', 'VT Exp Calc', 51, 51, 51.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 34, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'IP', 'IP', 31, 31, 31.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 35, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'FiO2Calibration', 'FiO2 Calibration', 60, 60, 60.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 36, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'OperationalVerification', 'Operational Verification', 64, 64, 64.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 37, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'BagPresent', 'Bag Present', 55, 55, 55.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 38, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentTubeTapedAt', 'Tube Taped At', 52, 52, 52.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 39, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'ETtubeRetaped', 'ET Tube Retaped', 59, 59, 59.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 40, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'ETtubeRetapeReasonID', 'ET Tube Retape Reason ID', 103, 103, 103.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 41, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'JetBackupPIP', 'Backup PIP', 47, 47, 47.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 42, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'JetBackupRate', 'Backup Rate', 47, 47, 47.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 43, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'MaskSizeID', 'CPAP Mask Size', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 44, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentMinVolumeLowAlarm', 'Minute Volume Low Alarm', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 45, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentMinVolumeHighAlarm', 'Minute Volume High Alarm', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 46, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'FlowRateID', 'Flow Rate Setting', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 47, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VerifyNoLeak', 'Verified No Leak', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 48, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'FiO2Analyzed', 'FiO2 Analyzed', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 49, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'EDICatheter', 'EDI Catheter', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 50, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'ByBagMask', 'By Bag/Mask', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 51, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentServo', 'Servo', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 52, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentIERatio', 'I/E Ratio', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 53, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'JetBackupITime', 'Backup I Time', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 54, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'JetBackupTemperature', 'Backup Temperature', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 55, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'JetBackupIERatio', 'Backup I/E Ratio', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 56, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'MapLow', 'Map Low', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 57, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'MapHigh', 'Map High', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 58, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'ServoLow', 'Servo Low', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 59, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'ServoHigh', 'Servo High', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 60, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'NasalCannulaType', 'Nasal Cannula Type', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 61, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'NasalProngColor', 'Nasal Prong Color', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 62, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'NAVALevel', 'NAVA Level', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 63, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'EdiPeak', 'Edi Peak', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 64, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'EdiMin', 'Edi Min', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 65, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'EdiCatheterLocation', 'Edi Catheter Location', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 66, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'ApneaTime', 'Apnea Time', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 67, 2, 67, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'LeakPercent', 'Leak Percent', 75, 75, 75.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 68, 3, 1, 'O2ViewNursingOff', 'NrsBloodGases', 'Type', 'Gas Type', 35, 35, 35.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 68, 3, 2, 'O2ViewNursingOff', 'NrsBloodGases', 'Ph', 'Ph', 26, 26, 26.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 68, 3, 3, 'O2ViewNursingOff', 'NrsBloodGases', 'O2', 'O2', 26, 26, 26.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 68, 3, 4, 'O2ViewNursingOff', 'NrsBloodGases', 'CO2', 'CO2', 27, 27, 27.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 68, 3, 5, 'O2ViewNursingOff', 'NrsBloodGases', 'HCO3', 'HCO3', 37, 37, 37.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 68, 3, 6, 'O2ViewNursingOff', 'NrsBloodGases', 'Base', 'E/D', 16, 16, 16.0, 0, 1, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable) VALUES (24, 68, 3, 7, 'O2ViewNursingOff', 'NrsBloodGases', 'BaseValue', 'Base Val', 29, 29, 29.0, 0, 1, 1)
+GO
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 1, 1, 'NrsIVs', 'NrsIVs', 'IVIDUserAssigned', 'IV ID', 1, 0, 20, 20, 20, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 1, 1, 'NrsIVs', 'NrsIVs', 'Revision', 'Rev #', 2, 0, 25, 25, 25, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 1, 1, 'NrsIVs', 'NrsIVs', 'StartTime', 'Start Time', 3, 0, 36, 36, 36, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 1, 1, 'NrsIVs', 'NrsIVs', 'StopTime', 'Stop Time', 4, 0, 36, 36, 34, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 1, 2, 'NrsIVs', 'NrsIVs', 'ComponentsDescription', 'Fluids', 1, 0, 278, 350, 278, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 1, 2, 'NrsIVs', 'NrsIVs', 'BagHungBy', 'Bag Hung By', 2, 1, 74, 74, 74, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 1, 2, 'NrsIVs', 'NrsIVs', 'ContinuedFromID', 'Yesterday IV ID', 3, 1, 57, 57, 57, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 1, 3, 'NrsIVs', 'NrsIVs', 'UpdatedBy', 'User ID', 1, 0, 60, 60, 60, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 2, 4, 'NrsIVEntries', 'NrsIVEntries', 'DataTime', 'Time', 1, 0, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 2, 4, 'NrsIVEntries', 'NrsIVEntries', 'Revision', 'Rev #', 2, 0, 25, 25, 25, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 2, 5, 'NrsIVEntries', 'NrsIVEntries', 'SiteCheck', 'Site Chk', 1, 1, 29, 29, 29, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 2, 5, 'NrsIVEntries', 'NrsIVEntries', 'Site', 'Site', 2, 1, 47, 47, 47, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 2, 5, 'NrsIVEntries', 'NrsIVEntries', 'Rate', 'Rate', 3, 1, 33, 33, 33, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 2, 5, 'NrsIVEntries', 'NrsIVEntries', 'AmtOnPump', 'Amt On Pump', 4, 1, 43, 43, 43, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 2, 5, 'NrsIVEntries', 'NrsIVEntries', 'PumpZeroed', 'Pump Zeroed', 5, 0, 43, 43, 43, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 2, 5, 'NrsIVEntries', 'NrsIVEntries', 'AmtInfusedLastHr', 'Amt Infused', 6, 0, 43, 43, 43, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 2, 5, 'NrsIVEntries', 'NrsIVEntries', 'IVEntryTotal', 'Total', 7, 0, 43, 43, 43, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 2, 6, 'NrsIVEntries', 'NrsIVEntries', 'UpdatedBy', 'User ID', 1, 0, 45, 45, 45, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 3, 7, 'NrsVitals1', 'NrsVitals1', 'DataTime', 'Time', 1, 0, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 3, 7, 'NrsVitals1', 'NrsVitals1', 'Revision', 'Rev #', 2, 0, 25, 25, 25, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 3, 8, 'NrsVitals1', 'NrsVitals1', 'IDVerified', 'Two ID Bands', 1, 1, 37, 37, 37, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 3, 8, 'NrsVitals1', 'NrsVitals1', 'TempPTAxillary', 'Temp PT Axlry', 2, 1, 38, 38, 38, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 3, 8, 'NrsVitals1', 'NrsVitals1', 'TempISC', 'Temp ISC', 3, 1, 33, 33, 33, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 3, 8, 'NrsVitals1', 'NrsVitals1', 'SetTempISC', 'Set Temp ISC', 4, 1, 33, 33, 33, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 3, 8, 'NrsVitals1', 'NrsVitals1', 'TempOfEnv', 'Temp ENV', 5, 1, 33, 33, 33, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 3, 8, 'NrsVitals1', 'NrsVitals1', 'TempEnvID', 'ENV', 6, 1, 76, 76, 76, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 3, 8, 'NrsVitals1', 'NrsVitals1', 'HeartRate', 'HR', 7, 1, 28, 28, 28, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 3, 8, 'NrsVitals1', 'NrsVitals1', 'Respirations', 'RR', 8, 1, 28, 28, 28, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 3, 8, 'NrsVitals1', 'NrsVitals1', 'BPText', 'BP readings', 9, 0, 113, 113, 113, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 3, 8, 'NrsVitals1', 'NrsVitals1', 'PainScore', 'Pain Score', 10, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 3, 8, 'NrsVitals1', 'NrsVitals1', 'SedationScore', 'Sed Score', 11, 1, 34, 34, 34, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 3, 8, 'NrsVitals1', 'NrsVitals1', 'ComfortText', 'Comfort', 12, 1, 52, 52, 52, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 3, 8, 'NrsVitals1', 'NrsVitals1', 'TempCoolingSet', 'Cooling Set Temp', 13, 1, 43, 43, 43, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 3, 8, 'NrsVitals1', 'NrsVitals1', 'TempPtEsophagus', 'Temp PT Esph', 14, 1, 34, 34, 34, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 3, 8, 'NrsVitals1', 'NrsVitals1', 'TempPtScalp', 'Temp PT Sclp', 15, 1, 34, 34, 34, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 3, 8, 'NrsVitals1', 'NrsVitals1', 'TempPtRectal', 'Temp PT Rectl', 16, 1, 35, 35, 35, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 3, 8, 'NrsVitals1', 'NrsVitals1', 'TempPTUnspecified', 'Temp PT', 17, 1, 33, 33, 33, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 3, 9, 'NrsVitals1', 'NrsVitals1', 'UpdatedBy', 'User ID', 1, 0, 60, 60, 60, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 4, 10, 'NrsVitals', 'NrsVitals', 'DataTime', 'Time', 1, 0, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 4, 10, 'NrsVitals', 'NrsVitals', 'Revision', 'Rev #', 2, 0, 25, 25, 25, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 4, 11, 'NrsVitals', 'NrsVitals', 'O2SatPre', 'SaO2 (pre)', 1, 1, 34, 34, 34, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 4, 11, 'NrsVitals', 'NrsVitals', 'O2SatPost', 'SaO2 (post)', 2, 1, 34, 34, 34, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 4, 11, 'NrsVitals', 'NrsVitals', 'O2Percent', 'O2%', 3, 0, 33, 33, 33, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 4, 11, 'NrsVitals', 'NrsVitals', 'O2Mode', 'O2 Mode', 4, 0, 83, 83, 83, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 4, 11, 'NrsVitals', 'NrsVitals', 'TransCO2', 'TcCO2', 5, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 4, 11, 'NrsVitals', 'NrsVitals', 'SuctionLocation', 'Suction Loc', 6, 1, 55, 55, 55, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 4, 11, 'NrsVitals', 'NrsVitals', 'SuctionMethod', 'Suction Method', 7, 1, 58, 58, 58, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 4, 11, 'NrsVitals', 'NrsVitals', 'SuctionResultsID', 'Suction Results', 8, 1, 60, 60, 60, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 4, 11, 'NrsVitals', 'NrsVitals', 'NasalAssessmentsID', 'Nasal Assessment', 9, 1, 90, 90, 90, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 4, 11, 'NrsVitals', 'NrsVitals', 'NIRSHead', 'NIRS Head', 10, 1, 37, 37, 37, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 4, 11, 'NrsVitals', 'NrsVitals', 'NIRSKidney', 'NIRS Kidney', 11, 1, 39, 39, 39, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 4, 12, 'NrsVitals', 'NrsVitals', 'UpdatedBy', 'User ID', 1, 0, 60, 60, 60, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 5, 13, 'NrsMonitors', 'NrsMonitors', 'DataTime', 'Time', 1, 0, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 5, 13, 'NrsMonitors', 'NrsMonitors', 'Revision', 'Rev #', 2, 0, 25, 25, 25, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 5, 14, 'NrsMonitors', 'NrsMonitors', 'CRMonitorOn', 'CR Monitor On', 1, 1, 42, 42, 42, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 5, 14, 'NrsMonitors', 'NrsMonitors', 'CardLL', 'HR LL', 2, 1, 35, 35, 35, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 5, 14, 'NrsMonitors', 'NrsMonitors', 'CardHL', 'HR HL', 3, 1, 34, 34, 34, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 5, 14, 'NrsMonitors', 'NrsMonitors', 'RespLL', 'Resp LL', 4, 1, 31, 31, 31, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 5, 14, 'NrsMonitors', 'NrsMonitors', 'RespHL', 'Resp HL', 5, 1, 39, 39, 39, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 5, 14, 'NrsMonitors', 'NrsMonitors', 'ApneaDelay', 'Apnea Delay', 6, 1, 44, 44, 44, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 5, 15, 'NrsMonitors', 'NrsMonitors', 'O2SatMonitorOn', 'O2 Monitor On', 1, 1, 47, 47, 47, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 5, 15, 'NrsMonitors', 'NrsMonitors', 'O2LL', 'O2 LL', 2, 1, 42, 42, 42, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 5, 15, 'NrsMonitors', 'NrsMonitors', 'O2HL', 'O2 HL', 3, 1, 45, 45, 45, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (4, 5, 16, 'NrsMonitors', 'NrsMonitors', 'UACMonitorOn', 'UAC Monitor On', 1, 1, 42, 42, 42, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (4, 5, 16, 'NrsMonitors', 'NrsMonitors', 'SystLL', 'Syst LL', 2, 1, 37, 37, 37, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (4, 5, 16, 'NrsMonitors', 'NrsMonitors', 'SysHL', 'Syst HL', 3, 1, 37, 37, 37, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (4, 5, 16, 'NrsMonitors', 'NrsMonitors', 'DiasLL', 'Dias LL', 4, 1, 36, 36, 36, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (4, 5, 16, 'NrsMonitors', 'NrsMonitors', 'DiasHL', 'Dias HL', 5, 1, 36, 36, 36, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (4, 5, 16, 'NrsMonitors', 'NrsMonitors', 'MeanLL', 'Mean LL', 6, 1, 35, 35, 35, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (4, 5, 16, 'NrsMonitors', 'NrsMonitors', 'MeanHL', 'Mean HL', 7, 1, 36, 36, 36, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (5, 5, 17, 'NrsMonitors', 'NrsMonitors', 'UpdatedBy', 'User ID', 1, 0, 60, 60, 60, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 6, 18, 'O2View', 'O2View', 'DataDate', 'Date', 1, 1, 60, 60, 60, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 6, 18, 'O2View', 'O2View', 'DataTime', 'Time', 2, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 6, 18, 'O2View', 'NrsVitals', 'O2Percent', 'O2 %', 3, 1, 33, 33, 33, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 6, 18, 'O2View', 'NrsVitals', 'O2Mode', 'Delivery Mode', 4, 1, 83, 83, 83, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 6, 18, 'O2View', 'NrsVitals', 'O2SatPre', 'O2 Sat Pre', 5, 1, 33, 33, 33, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 6, 18, 'O2View', 'NrsVitals', 'O2SatPost', 'O2 Sat Post', 6, 1, 33, 33, 33, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 6, 18, 'O2View', 'NrsVitals', 'TransCO2', 'TcCO2', 7, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'VentType', 'Vent Brand', 1, 1, 58, 58, 58, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'VentSN', 'Vent Barcode', 2, 1, 103, 103, 103, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'FlowRate', 'Flow Rate', 3, 1, 42, 42, 42, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'CPAPBackgroundRate', 'CPAP Background Rate', 4, 1, 68, 68, 68, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'O2CPAPValue', 'CPAP Value', 5, 1, 41, 41, 41, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'CPAPNasalProngsLength', 'Nasal Prongs Length', 6, 1, 45, 45, 45, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'NasalProngsSize', 'Nasal Prongs Size', 7, 1, 55, 55, 55, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'Intubated', 'Intubated', 8, 1, 51, 51, 51, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'IntubatedReason', 'Intubated Reason', 9, 1, 61, 61, 61, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'VentTidalVolume', 'Vent Tidal Volume', 10, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'VentMinVolume', 'Vent Min Volume', 11, 1, 41, 41, 41, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'VentRate', 'Vent Rate', 12, 1, 32, 32, 32, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'VentPEEP', 'Vent PEEP', 13, 1, 34, 34, 34, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'PeepLow', 'Peep Low', 14, 1, 42, 42, 42, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'PeepHigh', 'Peep High', 15, 1, 38, 38, 38, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'PressureSupport', 'Pressure Support (including PEEP)', 16, 1, 91, 91, 91, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'VentItime', 'Vent I.Time', 17, 1, 37, 37, 37, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'ITimePercent', 'i Time%', 18, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'VentPIP', 'PIP', 19, 1, 74, 74, 74, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'MAP', 'MAP', 20, 1, 34, 34, 34, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'VentDeltaP', 'HFOV Delta P', 21, 1, 48, 48, 48, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'VentHertz', 'HFOV Hertz', 22, 1, 39, 39, 39, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'VentWiggle', 'HFOV Wiggle', 23, 1, 43, 43, 43, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'NrsVitals', 'SuctionLocation', 'Suction Loc', 24, 1, 42, 42, 42, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'NrsVitals', 'SuctionMethod', 'Suction Meth', 25, 1, 42, 42, 42, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'NOOrdered', 'NO Ordered', 26, 1, 48, 48, 48, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'NOAnalyzed', 'NO Analyzed', 27, 1, 51, 51, 51, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'NO2Analyzed', 'NO2 Analyzed', 28, 1, 51, 51, 51, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'MethHGBLevel', 'Meth HGB Level', 29, 1, 42, 42, 42, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'VentTemp', 'Temperature', 30, 1, 69, 69, 69, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'TotalRate', 'Total Rate', 31, 1, 43, 43, 43, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'VTSpontaneous', 'VT Spontaneous', 32, 1, 72, 72, 72, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'VTExhaled', 'VT Exhaled', 33, 1, 57, 57, 57, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'ExpiratoryTime', 'Expiratory Time', 34, 1, 57, 57, 57, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'VTExpCalc', 'VT Exp Calc', 35, 1, 51, 51, 51, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'IP', 'IP', 36, 1, 31, 31, 31, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'FiO2Calibration', 'FiO2 Calibration', 37, 1, 60, 60, 60, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'OperationalVerification', 'Operational Verification', 38, 1, 64, 64, 64, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'BagPresent', 'Bag Present', 39, 1, 55, 55, 55, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'VentTubeTapedAt', 'Tube Taped At', 40, 1, 52, 52, 52, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'ETtubeRetaped', 'ET Tube Retaped', 41, 1, 59, 59, 59, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'ETtubeRetapeReasonID', 'ET Tube Retape Reason ID', 42, 1, 103, 103, 103, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'JetBackupPIP', 'Backup PIP', 43, 1, 47, 47, 47, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'JetBackupRate', 'Backup Rate', 44, 1, 47, 47, 47, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'NrsVitals', 'NasalAssessmentsID', 'Nasal Assessment', 45, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'NrsVitals', 'SuctionResultsID', 'Suction Results', 46, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'MaskSizeID', 'CPAP Mask Size', 47, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'VentMinVolumeLowAlarm', 'Minute Volume Low Alarm', 48, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'VentMinVolumeHighAlarm', 'Minute Volume High Alarm', 49, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'FlowRateID', 'Flow Rate Setting', 50, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'VerifyNoLeak', 'Verified No Leak', 51, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'FiO2Analyzed', 'FiO2 Analyzed', 52, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'EDICatheter', 'EDI Catheter', 53, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'ByBagMask', 'By Bag/Mask', 54, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'VentServo', 'Servo', 55, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'VentIERatio', 'I/E Ratio', 56, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'JetBackupITime', 'Backup I Time', 57, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'JetBackupTemperature', 'Backup Temperature', 58, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'JetBackupIERatio', 'Backup I/E Ratio', 59, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'MapLow', 'Map Low', 60, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'MapHigh', 'Map High', 61, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'ServoLow', 'Servo Low', 62, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'ServoHigh', 'Servo High', 63, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'NasalCannulaType', 'Nasal Cannula Type', 64, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'NasalProngColor', 'Nasal Prong Color', 65, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'NAVALevel', 'NAVA Level', 66, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'EdiPeak', 'Edi Peak', 67, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'EdiMin', 'Edi Min', 68, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'EdiCatheterLocation', 'Edi Catheter Location', 69, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'ApneaTime', 'Apnea Time', 70, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 6, 19, 'O2View', 'InfantO2TherapyRunDetails', 'LeakPercent', 'Leak Percent', 71, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 6, 20, 'O2View', 'NrsBloodGases', 'Type', 'Gas Type', 1, 1, 35, 35, 35, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 6, 20, 'O2View', 'NrsBloodGases', 'Ph', 'Ph', 2, 1, 26, 26, 26, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 6, 20, 'O2View', 'NrsBloodGases', 'O2', 'O2', 3, 1, 26, 26, 26, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 6, 20, 'O2View', 'NrsBloodGases', 'CO2', 'CO2', 4, 1, 27, 27, 27, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 6, 20, 'O2View', 'NrsBloodGases', 'HCO3', 'HCO3', 5, 1, 37, 37, 37, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 6, 20, 'O2View', 'NrsBloodGases', 'Base', 'E/D', 6, 1, 16, 16, 16, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 6, 20, 'O2View', 'NrsBloodGases', 'BaseValue', 'Base Val', 7, 1, 29, 29, 29, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 7, 21, 'O2ViewNursingOff', 'O2View', 'DataDate', 'Date', 1, 1, 60, 60, 60, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 7, 21, 'O2ViewNursingOff', 'O2View', 'DataTime', 'Time', 2, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 7, 21, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'O2Percent', 'O2 %', 3, 1, 33, 33, 33, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 7, 21, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'O2Mode', 'Delivery Mode', 4, 1, 83, 83, 83, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentType', 'Vent Brand', 1, 1, 58, 58, 58, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentSN', 'Vent Barcode', 2, 1, 103, 103, 103, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'FlowRate', 'Flow Rate', 3, 1, 42, 42, 42, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'CPAPBackgroundRate', 'CPAP Background Rate', 4, 1, 68, 68, 68, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'O2CPAPValue', 'CPAP Value', 5, 1, 41, 41, 41, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'CPAPNasalProngsLength', 'Nasal Prongs Length', 6, 1, 45, 45, 45, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'NasalProngsSize', 'Nasal Prongs Size', 7, 1, 55, 55, 55, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'Intubated', 'Intubated', 8, 1, 51, 51, 51, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'IntubatedReason', 'Intubated Reason', 9, 1, 61, 61, 61, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentTidalVolume', 'Vent Tidal Volume', 10, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentMinVolume', 'Vent Min Volume', 11, 1, 41, 41, 41, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentRate', 'Vent Rate', 12, 1, 32, 32, 32, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentPEEP', 'Vent PEEP', 13, 1, 34, 34, 34, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'PeepLow', 'Peep Low', 14, 1, 42, 42, 42, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'PeepHigh', 'Peep High', 15, 1, 38, 38, 38, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'PressureSupport', 'Pressure Support (including PEEP)', 16, 1, 91, 91, 91, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentItime', 'Vent I.Time', 17, 1, 37, 37, 37, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'ITimePercent', 'i Time%', 18, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentPIP', 'PIP', 19, 1, 74, 74, 74, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'MAP', 'MAP', 20, 1, 34, 34, 34, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentDeltaP', 'HFOV Delta P', 21, 1, 48, 48, 48, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentHertz', 'HFOV Hertz', 22, 1, 39, 39, 39, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentWiggle', 'HFOV Wiggle', 23, 1, 43, 43, 43, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'NOOrdered', 'NO Ordered', 24, 1, 48, 48, 48, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'NOAnalyzed', 'NO Analyzed', 25, 1, 51, 51, 51, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'NO2Analyzed', 'NO2 Analyzed', 26, 1, 51, 51, 51, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'MethHGBLevel', 'Meth HGB Level', 27, 1, 42, 42, 42, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentTemp', 'Temperature', 28, 1, 69, 69, 69, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'TotalRate', 'Total Rate', 29, 1, 43, 43, 43, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VTSpontaneous', 'VT Spontaneous', 30, 1, 72, 72, 72, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VTExhaled', 'VT Exhaled', 31, 1, 57, 57, 57, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'ExpiratoryTime', 'Expiratory Time', 32, 1, 57, 57, 57, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VTExpCalc', 'VT Exp Calc', 33, 1, 51, 51, 51, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'IP', 'IP', 34, 1, 31, 31, 31, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'FiO2Calibration', 'FiO2 Calibration', 35, 1, 60, 60, 60, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'OperationalVerification', 'Operational Verification', 36, 1, 64, 64, 64, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'BagPresent', 'Bag Present', 37, 1, 55, 55, 55, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentTubeTapedAt', 'Tube Taped At', 38, 1, 52, 52, 52, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'ETtubeRetaped', 'ET Tube Retaped', 39, 1, 59, 59, 59, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'ETtubeRetapeReasonID', 'ET Tube Retape Reason ID', 40, 1, 103, 103, 103, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'JetBackupPIP', 'Backup PIP', 41, 1, 47, 47, 47, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'JetBackupRate', 'Backup Rate', 42, 1, 47, 47, 47, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'MaskSizeID', 'CPAP Mask Size', 43, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentMinVolumeLowAlarm', 'Minute Volume Low Alarm', 44, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentMinVolumeHighAlarm', 'Minute Volume High Alarm', 45, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'FlowRateID', 'Flow Rate Setting', 46, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VerifyNoLeak', 'Verified No Leak', 47, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'FiO2Analyzed', 'FiO2 Analyzed', 48, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'EDICatheter', 'EDI Catheter', 49, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'ByBagMask', 'By Bag/Mask', 50, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentServo', 'Servo', 51, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'VentIERatio', 'I/E Ratio', 52, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'JetBackupITime', 'Backup I Time', 53, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'JetBackupTemperature', 'Backup Temperature', 54, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'JetBackupIERatio', 'Backup I/E Ratio', 55, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'MapLow', 'Map Low', 56, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'MapHigh', 'Map High', 57, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'ServoLow', 'Servo Low', 58, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'ServoHigh', 'Servo High', 59, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'NasalCannulaType', 'Nasal Cannula Type', 60, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'NasalProngColor', 'Nasal Prong Color', 61, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'NAVALevel', 'NAVA Level', 62, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'EdiPeak', 'Edi Peak', 63, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'EdiMin', 'Edi Min', 64, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'EdiCatheterLocation', 'Edi Catheter Location', 65, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'ApneaTime', 'Apnea Time', 66, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 7, 22, 'O2ViewNursingOff', 'InfantO2TherapyRunDetails', 'LeakPercent', 'Leak Percent', 67, 1, 75, 75, 75, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 7, 23, 'O2ViewNursingOff', 'NrsBloodGases', 'Type', 'Gas Type', 1, 1, 35, 35, 35, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 7, 23, 'O2ViewNursingOff', 'NrsBloodGases', 'Ph', 'Ph', 2, 1, 26, 26, 26, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 7, 23, 'O2ViewNursingOff', 'NrsBloodGases', 'O2', 'O2', 3, 1, 26, 26, 26, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 7, 23, 'O2ViewNursingOff', 'NrsBloodGases', 'CO2', 'CO2', 4, 1, 27, 27, 27, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 7, 23, 'O2ViewNursingOff', 'NrsBloodGases', 'HCO3', 'HCO3', 5, 1, 37, 37, 37, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 7, 23, 'O2ViewNursingOff', 'NrsBloodGases', 'Base', 'E/D', 6, 1, 16, 16, 16, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 7, 23, 'O2ViewNursingOff', 'NrsBloodGases', 'BaseValue', 'Base Val', 7, 1, 29, 29, 29, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 8, 24, 'NrsIntakes', 'NrsIntakes', 'DataTime', 'Time', 1, 0, 35, 35, 35, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 8, 24, 'NrsIntakes', 'NrsIntakes', 'Revision', 'Rev #', 2, 0, 23, 23, 23, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 8, 25, 'NrsIntakes', 'NrsIntakes', 'DietID', 'Diet', 1, 0, 88, 88, 88, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 8, 25, 'NrsIntakes', 'NrsIntakes', 'CaloriesPerOunce', 'Cals per oz', 2, 0, 27, 27, 27, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 8, 25, 'NrsIntakes', 'NrsIntakes', 'MethodID', 'Method', 3, 0, 60, 60, 60, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 8, 25, 'NrsIntakes', 'NrsIntakes', 'FeedingCues', 'Feeding Cues', 4, 1, 45, 45, 45, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 8, 25, 'NrsIntakes', 'NrsIntakes', 'FeedingQualities', 'Feeding Quality', 5, 1, 51, 51, 51, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 8, 25, 'NrsIntakes', 'NrsIntakes', 'FeedingInterventions', 'Feeding Interventions', 6, 1, 69, 69, 69, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 8, 25, 'NrsIntakes', 'NrsIntakes', 'FedBy', 'Fed By', 7, 1, 31, 31, 31, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 8, 26, 'NrsIntakes', 'NrsIntakes', 'Amount', 'Amount ml', 1, 1, 43, 43, 43, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 8, 26, 'NrsIntakes', 'NrsIntakes', 'BreastMinutes', 'Breast Minutes', 2, 0, 45, 45, 45, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 8, 26, 'NrsIntakes', 'NrsIntakes', 'ResidualsText', 'Resid type', 3, 1, 39, 39, 39, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 8, 26, 'NrsIntakes', 'NrsIntakes', 'ResidAmount', 'Resid ml', 4, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (4, 8, 27, 'NrsIntakes', 'NrsIntakes', 'UpdatedBy', 'User ID', 1, 0, 46, 46, 46, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 9, 28, 'IntakeTotals', 'IntakeTotals', 'IntakeDateTime', 'Time', 1, 0, 35, 35, 35, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 9, 28, 'IntakeTotals', 'IntakeTotals', 'POml', 'PO ml', 2, 0, 30, 30, 30, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 9, 28, 'IntakeTotals', 'IntakeTotals', 'NgGtml', 'NG/GT ml', 3, 0, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 9, 28, 'IntakeTotals', 'IntakeTotals', 'TotalForTimeml', 'Total ml', 4, 0, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 9, 28, 'IntakeTotals', 'IntakeTotals', 'RunningTotalml', '24 hour ml', 5, 0, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 10, 29, 'NrsOutputs', 'NrsOutputs', 'DataTime', 'Time', 1, 0, 37, 37, 37, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 10, 29, 'NrsOutputs', 'NrsOutputs', 'Revision', 'Rev #', 2, 0, 23, 23, 23, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 10, 30, 'NrsOutputs', 'NrsOutputs', 'UrineSource', 'Urine collect', 1, 1, 37, 37, 37, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 10, 30, 'NrsOutputs', 'NrsOutputs', 'UrineCC', 'Urine ml', 2, 1, 33, 33, 33, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 10, 30, 'NrsOutputs', 'NrsOutputs', 'StoolSource', 'Stool collect', 3, 1, 36, 36, 36, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 10, 30, 'NrsOutputs', 'NrsOutputs', 'StoolType', 'Stool type', 4, 1, 35, 35, 35, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 10, 30, 'NrsOutputs', 'NrsOutputs', 'StoolCC', 'Stool ml', 5, 1, 33, 33, 33, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 10, 30, 'NrsOutputs', 'NrsOutputs', 'PeriCare', 'Peri Care', 6, 1, 41, 41, 41, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 10, 30, 'NrsOutputs', 'NrsOutputs', 'EmesisType', 'Emesis type', 7, 1, 41, 41, 41, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 10, 30, 'NrsOutputs', 'NrsOutputs', 'EmesisCC', 'Emesis ml', 8, 1, 41, 41, 41, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 10, 30, 'NrsOutputs', 'NrsOutputs', 'NGTubeType', 'Tube type', 9, 1, 31, 31, 31, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 10, 30, 'NrsOutputs', 'NrsOutputs', 'NGDrngMeth', 'Drain meth', 10, 1, 31, 31, 31, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 10, 30, 'NrsOutputs', 'NrsOutputs', 'NGOutputType', 'Output type', 11, 1, 38, 38, 38, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 10, 30, 'NrsOutputs', 'NrsOutputs', 'NGCC', 'Output ml', 12, 1, 38, 38, 38, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 10, 30, 'NrsOutputs', 'NrsOutputs', 'Hemofiltrate', 'Hemfl ml', 13, 1, 34, 34, 34, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 10, 31, 'NrsOutputs', 'NrsOutputs', 'CTCollector1Location', 'Loc', 1, 1, 34, 34, 34, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 10, 31, 'NrsOutputs', 'NrsOutputs', 'CTCollector1H2OPressure', 'H2O Press', 2, 1, 33, 33, 33, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 10, 31, 'NrsOutputs', 'NrsOutputs', 'CTCollector1DrngCharsText', 'Drng Type', 3, 1, 31, 31, 31, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 10, 31, 'NrsOutputs', 'NrsOutputs', 'CTCollector1Function', 'Func', 4, 1, 30, 30, 30, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 10, 31, 'NrsOutputs', 'NrsOutputs', 'CTCollector1CC', 'ml', 5, 1, 31, 31, 31, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (4, 10, 32, 'NrsOutputs', 'NrsOutputs', 'CTCollector2Location', 'Loc', 1, 1, 34, 34, 34, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (4, 10, 32, 'NrsOutputs', 'NrsOutputs', 'CTCollector2H2OPressure', 'H2O Press', 2, 1, 33, 33, 33, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (4, 10, 32, 'NrsOutputs', 'NrsOutputs', 'CTCollector2DrngCharsText', 'Drng Type', 3, 1, 31, 31, 31, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (4, 10, 32, 'NrsOutputs', 'NrsOutputs', 'CTCollector2Function', 'Func', 4, 1, 30, 30, 30, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (4, 10, 32, 'NrsOutputs', 'NrsOutputs', 'CTCollector2CC', 'ml', 5, 1, 31, 31, 31, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (5, 10, 33, 'NrsOutputs', 'NrsOutputs', 'UpdatedBy', 'User ID', 1, 0, 49, 49, 49, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 11, 34, 'RespiratoryTherapy', 'NrsVitals', 'DataTime', 'Time', 1, 0, 47, 47, 47, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 11, 34, 'RespiratoryTherapy', 'NrsVitals', 'Revision', 'Rev #', 2, 0, 26, 26, 26, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 11, 35, 'RespiratoryTherapy', 'NrsVitals', 'O2SatPre', 'SaO2 (pre)', 1, 1, 34, 34, 34, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 11, 35, 'RespiratoryTherapy', 'NrsVitals', 'O2SatPost', 'SaO2 (post)', 2, 1, 33, 33, 33, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 11, 35, 'RespiratoryTherapy', 'NrsVitals', 'O2Percent', 'O2%', 3, 0, 27, 27, 27, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 11, 35, 'RespiratoryTherapy', 'NrsVitals', 'O2Mode', 'O2 Mode', 4, 0, 93, 93, 93, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 11, 36, 'RespiratoryTherapy', 'NrsVitals', 'UpdatedBy', 'User ID', 1, 0, 79, 79, 79, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 12, 37, 'NrsAssessCVResps', 'NrsAssessCVResps', 'DataTime', 'Time', 1, 0, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 12, 37, 'NrsAssessCVResps', 'NrsAssessCVResps', 'Revision', 'Rev #', 2, 0, 25, 25, 25, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 12, 38, 'NrsAssessCVResps', 'NrsAssessCVResps', 'RespColor', 'Color', 1, 1, 53, 53, 53, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 12, 38, 'NrsAssessCVResps', 'NrsAssessCVResps', 'RespEffort', 'Effort', 2, 1, 47, 47, 47, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 12, 38, 'NrsAssessCVResps', 'NrsAssessCVResps', 'RespRetractions', 'Retractions', 3, 1, 67, 67, 67, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 12, 38, 'NrsAssessCVResps', 'NrsAssessCVResps', 'RespBreathSounds', 'Breath Sounds', 4, 1, 67, 67, 67, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 12, 38, 'NrsAssessCVResps', 'NrsAssessCVResps', 'RespAirEntry', 'Air Entry', 5, 1, 30, 30, 30, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 12, 39, 'NrsAssessCVResps', 'NrsAssessCVResps', 'CVHeartSounds', 'Heart Sounds', 1, 1, 43, 43, 43, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 12, 39, 'NrsAssessCVResps', 'NrsAssessCVResps', 'CVMurmur', 'Murmur', 2, 1, 46, 46, 46, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 12, 39, 'NrsAssessCVResps', 'NrsAssessCVResps', 'CVRadialPulse', 'Radial Pulse', 3, 1, 38, 38, 38, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 12, 39, 'NrsAssessCVResps', 'NrsAssessCVResps', 'CVBrachialPulse', 'Brachial Pulse', 4, 1, 48, 48, 48, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 12, 39, 'NrsAssessCVResps', 'NrsAssessCVResps', 'CVFemoralPulse', 'Femoral Pulse', 5, 1, 48, 48, 48, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 12, 39, 'NrsAssessCVResps', 'NrsAssessCVResps', 'CVPedalPulse', 'Pedal Pulse', 6, 1, 44, 44, 44, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 12, 39, 'NrsAssessCVResps', 'NrsAssessCVResps', 'CVCapillaryRefill', 'Capillary Refill', 7, 1, 46, 46, 46, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (4, 12, 40, 'NrsAssessCVResps', 'NrsAssessCVResps', 'UpdatedBy', 'User ID', 1, 0, 60, 60, 60, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 13, 41, 'NrsAssessments', 'NrsAssessments', 'DataTime', 'Time', 1, 0, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 13, 41, 'NrsAssessments', 'NrsAssessments', 'Revision', 'Rev #', 2, 0, 25, 25, 25, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 13, 42, 'NrsAssessments', 'NrsAssessments', 'IntEdema', 'Edema', 1, 1, 40, 40, 40, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 13, 42, 'NrsAssessments', 'NrsAssessments', 'IntBreakdownText', 'Breakdown', 2, 1, 77, 77, 77, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 13, 42, 'NrsAssessments', 'NrsAssessments', 'IntRashText', 'Rash', 3, 1, 77, 77, 77, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 13, 42, 'NrsAssessments', 'NrsAssessments', 'IntHeadCirc', 'Head Circ', 4, 1, 32, 32, 32, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 13, 42, 'NrsAssessments', 'NrsAssessments', 'IntLength', 'Lgth', 5, 1, 29, 29, 29, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 13, 42, 'NrsAssessments', 'NrsAssessments', 'IntBPD', 'Biparietal', 6, 1, 52, 52, 52, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 13, 42, 'NrsAssessments', 'NrsAssessments', 'IntAbdominalGirth', 'Abd Girth', 7, 1, 29, 29, 29, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 13, 43, 'NrsAssessments', 'NrsAssessments', 'GIAbdomen', 'Abdomen', 1, 1, 53, 53, 53, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 13, 43, 'NrsAssessments', 'NrsAssessments', 'GIBowelSounds', 'Bowel Sounds', 2, 1, 20, 59, 59, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (4, 13, 44, 'NrsAssessments', 'NrsAssessments', 'NeuroActivity', 'Activity', 1, 1, 40, 40, 40, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (4, 13, 44, 'NrsAssessments', 'NrsAssessments', 'NeuroTone', 'Tone', 2, 1, 30, 30, 30, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (4, 13, 44, 'NrsAssessments', 'NrsAssessments', 'NeuroMovements', 'Movement', 3, 1, 60, 60, 60, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (4, 13, 44, 'NrsAssessments', 'NrsAssessments', 'NeuroReflexes', 'Reflexes', 4, 1, 48, 48, 48, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (4, 13, 44, 'NrsAssessments', 'NrsAssessments', 'NeuroSutures', 'Sutures', 5, 1, 43, 43, 43, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (4, 13, 44, 'NrsAssessments', 'NrsAssessments', 'NeuroFontanel', 'Fontanel', 6, 1, 48, 48, 48, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (4, 13, 44, 'NrsAssessments', 'NrsAssessments', 'NeuroCry', 'Cry', 7, 1, 23, 23, 23, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (5, 13, 45, 'NrsAssessments', 'NrsAssessments', 'UpdatedBy', 'User ID', 1, 0, 60, 60, 60, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 14, 46, 'NrsNursingCares', 'NrsNursingCares', 'DataTime', 'Time', 1, 0, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 14, 46, 'NrsNursingCares', 'NrsNursingCares', 'Revision', 'Rev #', 2, 0, 25, 25, 25, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 14, 47, 'NrsNursingCares', 'NrsNursingCares', 'Bath', 'Bath', 1, 1, 38, 38, 38, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 14, 47, 'NrsNursingCares', 'NrsNursingCares', 'OralCaresID', 'Oral', 2, 1, 96, 96, 96, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 14, 47, 'NrsNursingCares', 'NrsNursingCares', 'Cord', 'Cord', 3, 1, 38, 38, 38, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 14, 47, 'NrsNursingCares', 'NrsNursingCares', 'Position', 'Position', 4, 1, 72, 72, 72, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 14, 47, 'NrsNursingCares', 'NrsNursingCares', 'Eye', 'Eye', 5, 1, 36, 36, 36, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 14, 47, 'NrsNursingCares', 'NrsNursingCares', 'ROM', 'ROM', 6, 1, 37, 37, 37, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 14, 47, 'NrsNursingCares', 'NrsNursingCares', 'PT', 'PT', 7, 1, 42, 42, 42, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 14, 48, 'NrsNursingCares', 'NrsNursingCares', 'UpdatedBy', 'User ID', 1, 0, 60, 60, 60, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 15, 49, 'NrsWounds', 'NrsWounds', 'Revision', 'Rev #', 1, 0, 23, 23, 23, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 15, 50, 'NrsWounds', 'NrsWounds', 'Type', 'Type', 1, 1, 35, 35, 35, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 15, 50, 'NrsWounds', 'NrsWounds', 'Location', 'Loc', 2, 1, 36, 36, 36, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 15, 50, 'NrsWounds', 'NrsWounds', 'TubeDepth', 'Tube Depth cm', 3, 1, 36, 36, 36, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 15, 50, 'NrsWounds', 'NrsWounds', 'Dressing', 'Dressing', 4, 1, 49, 49, 49, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 15, 50, 'NrsWounds', 'NrsWounds', 'Appearance', 'Apprnce', 5, 1, 52, 52, 52, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 15, 50, 'NrsWounds', 'NrsWounds', 'Drainage', 'Drainage', 6, 1, 52, 52, 52, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 15, 51, 'NrsWounds', 'NrsWounds', 'UpdatedBy', 'User ID', 1, 0, 47, 47, 47, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 16, 52, 'NrsEnvironments', 'NrsEnvironments', 'DataTime', 'Time', 1, 0, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 16, 52, 'NrsEnvironments', 'NrsEnvironments', 'Revision', 'Rev #', 2, 0, 25, 25, 25, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 16, 53, 'NrsEnvironments', 'NrsEnvironments', 'DevEnvText', 'Dev/Env interventions', 1, 1, 115, 115, 115, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 16, 53, 'NrsEnvironments', 'NrsEnvironments', 'HumidityBed', 'Humidity % Env', 2, 1, 50, 50, 50, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 16, 53, 'NrsEnvironments', 'NrsEnvironments', 'ConchaTempBed', 'Humidifier temp to bed', 3, 1, 56, 56, 56, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 16, 53, 'NrsEnvironments', 'NrsEnvironments', 'PhototherapyText', 'Phototherapy', 4, 1, 81, 81, 81, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 16, 53, 'NrsEnvironments', 'NrsEnvironments', 'Lights', 'Lights', 5, 1, 57, 57, 57, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 16, 53, 'NrsEnvironments', 'NrsEnvironments', 'Lumens', 'Lumens', 6, 1, 54, 54, 54, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 16, 53, 'NrsEnvironments', 'NrsEnvironments', 'EyesCovered', 'Eyes covered', 7, 1, 53, 53, 53, 1, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 16, 54, 'NrsEnvironments', 'NrsEnvironments', 'UpdatedBy', 'User ID', 1, 0, 60, 60, 60, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 17, 55, 'NrsParentCares', 'NrsParentCares', 'DataTime', 'Time', 1, 0, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 17, 55, 'NrsParentCares', 'NrsParentCares', 'Revision', 'Rev #', 2, 0, 25, 25, 25, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 17, 56, 'NrsParentCares', 'NrsParentCares', 'Person', 'Person Interacting', 1, 1, 79, 79, 79, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 17, 56, 'NrsParentCares', 'NrsParentCares', 'InteventionLength', 'Intervention Length of Time (minutes)', 2, 1, 92, 92, 92, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 17, 56, 'NrsParentCares', 'NrsParentCares', 'ParentProvidedsText', 'Care Provided', 3, 1, 274, 274, 274, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 17, 57, 'NrsParentCares', 'NrsParentCares', 'UpdatedBy', 'User ID', 1, 0, 60, 60, 60, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 18, 58, 'NrsABs', 'NrsABs', 'DataTime', 'Time', 1, 0, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 18, 58, 'NrsABs', 'NrsABs', 'Revision', 'Rev #', 2, 0, 25, 25, 25, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 18, 59, 'NrsABs', 'NrsABs', 'EntryType', 'Entry Type', 1, 0, 70, 70, 70, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 18, 59, 'NrsABs', 'NrsABs', 'Observation', 'Summary Observations', 2, 1, 131, 131, 131, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 18, 59, 'NrsABs', 'NrsABs', 'HR', 'HR', 3, 1, 39, 39, 39, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 18, 59, 'NrsABs', 'NrsABs', 'Color', 'Color', 4, 1, 41, 41, 41, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 18, 59, 'NrsABs', 'NrsABs', 'LengthOfBrady', 'Length of bradycardia (seconds)', 5, 1, 64, 64, 64, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 18, 59, 'NrsABs', 'NrsABs', 'RespPattern', 'Resp. Pattern', 6, 1, 49, 49, 49, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 18, 59, 'NrsABs', 'NrsABs', 'Activity', 'Activity', 7, 1, 88, 88, 88, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 18, 59, 'NrsABs', 'NrsABs', 'Stimulation', 'Stimulat', 8, 1, 50, 50, 50, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 18, 59, 'NrsABs', 'NrsABs', 'SaO2', 'SaO2', 9, 1, 38, 38, 38, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (3, 18, 60, 'NrsABs', 'NrsABs', 'UpdatedBy', 'User ID', 1, 0, 60, 60, 60, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'DataTime', 'Time', 1, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'Revision', 'Rev #', 2, 1, 25, 25, 25, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'DeliveryMode', 'Delivery Mode', 3, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'O2Percent', 'O2 Percent', 4, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentType', 'Vent Type', 5, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'Intubated', 'Intubated', 6, 1, 105, 105, 105, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'IntubatedReason', 'Intubated Reason', 7, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'NOOrdered', 'NO Ordered', 8, 1, 78, 78, 78, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'NOAnalyzed', 'NO Analyzed', 9, 1, 78, 78, 78, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'NO2Analyzed', 'NO2 Analyzed', 10, 1, 78, 78, 78, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'FlowRate', 'Flow Rate', 11, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'FlowRateID', 'Flow Rate Setting', 12, 1, 105, 105, 105, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'O2CPAPValue', 'O2 CPAP Value', 13, 1, 69, 69, 69, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'CPAPNasalProngsLength', 'CPAP Nasal Prongs Length', 14, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'NasalProngsSize', 'Nasal Prongs Size', 15, 1, 105, 105, 105, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'NasalProngColor', 'Nasal Prong Color', 16, 1, 69, 69, 69, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'NasalCannulaType', 'Nasal Cannula Type', 17, 1, 105, 105, 105, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'MaskSizeID', 'CPAP Mask Size', 18, 1, 69, 69, 69, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VerifyNoLeak', 'Verified No Leak', 19, 1, 105, 105, 105, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentTemp', 'Vent Temp', 20, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'ByBagMask', 'By Bag/Mask', 21, 1, 105, 105, 105, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'ApneaTime', 'Apnea Time', 22, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'CPAPBackgroundRate', 'CPAP Background Rate', 23, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'EdiCatheter', 'EDI Catheter', 24, 1, 81, 81, 81, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'EdiCatheterLocation', 'Edi Catheter Location', 25, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'EdiMin', 'Edi Min', 26, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'EdiPeak', 'Edi Peak', 27, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'ETtubeRetaped', 'ET Tube Retaped', 28, 1, 110, 110, 110, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'ETtubeRetapeReasonID', 'ET Tube Retaped Reason', 29, 1, 193, 193, 193, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'IP', 'IP', 30, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'ITimePercent', 'I Time Percent', 31, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'JetBackupIERatio', 'Backup I/E Ratio', 32, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'JetBackupItime', 'Backup I Time', 33, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'JetBackupPIP', 'Backup PIP', 34, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'JetBackupPEEP', 'Backup PEEP', 35, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'JetBackupRate', 'Backup Rate', 36, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'JetBackupTemperature', 'Backup Temperature', 37, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'MAP', 'MAP', 38, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'LeakPercent', 'Leak %', 39, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'MethHGBLevel', 'Meth HGB Level', 40, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'NAVALevel', 'NAVA Level', 41, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'PeepHigh', 'Peep High', 42, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'PeepLow', 'Peep Low', 43, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'PressureSupport', 'Pressure Support (including PEEP)', 44, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'TotalRate', 'Total Rate', 45, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentDeltaP', 'Vent Delta P', 46, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentHertz', 'Vent Hertz', 47, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentIERatio', 'I/E Ratio', 48, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentItime', 'Vent I Time', 49, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentMinVolume', 'Vent Minute Volume', 50, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentMinVolumeHighAlarm', 'Minute Volume High Alarm', 51, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentMinVolumeLowAlarm', 'Minute Volume Low Alarm', 52, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentPEEP', 'Vent PEEP', 53, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentPIP', 'Vent PIP', 54, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentRate', 'Vent Rate', 55, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentServo', 'Vent Servo', 56, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentTidalVolume', 'Vent Tidal Volume', 57, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentTubeSize', 'Vent Tube Size', 58, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentTubeTapedAt', 'Vent Tube Taped At', 59, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VTExhaled', 'VT Exhaled', 60, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VTExpCalc', 'VT Exp Calc', 61, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'ExpiratoryTime', 'Expiratory Time', 62, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VTSpontaneous', 'VT Spontaneous', 63, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentWiggle', 'Wiggle', 64, 1, 49, 49, 49, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'MeanPressure', 'Mean Pressure', 65, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'Sensitivity', 'Sensitivity', 66, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'MinuteVolume', 'Minute Volume', 67, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'PeakPressure', 'Peak Pressure', 68, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'GasTemp', 'Gas Temp', 69, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'Flow', 'Flow', 70, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'PlateauPressure', 'Plateau Pressure', 71, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'FiO2Low', 'FiO2 Low', 72, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'FiO2High', 'FiO2 High', 73, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'PressureLimitLow', 'Pressure Limit Low', 74, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'PressureLimitHigh', 'Pressure Limit High', 75, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'MapLow', 'Vent MAP Low Alarm', 76, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'MapHigh', 'Vent MAP High Alarm', 77, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'ServoLow', 'Vent Servo Low Alarm', 78, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'ServoHigh', 'Vent Servo High Alarm', 79, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'VentSN', 'Vent SN', 80, 1, 100, 100, 100, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'AnteriorApicalLeft', ' Anterior Apical Left', 81, 1, 97, 97, 97, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'AnteriorApicalRight', 'Anterior Apical Right', 82, 1, 97, 97, 97, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'AnteriorBasalLeft', 'Anterior Basal Left', 83, 1, 97, 97, 97, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'AnteriorBasalRight', 'Anterior Basal Right', 84, 1, 97, 97, 97, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'PosteriorApicalLeft', 'Posterior Apical Left', 85, 1, 97, 97, 97, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'PosteriorApicalRight', 'Posterior Apical Right', 86, 1, 97, 97, 97, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'PosteriorBasalLeft', 'Posterior Basal Left', 87, 1, 97, 97, 97, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'PosteriorBasalRight', 'Posterior Basal Right', 88, 1, 97, 97, 97, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'Respirations', 'Respirations', 89, 1, 177, 177, 177, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'MDI', 'MDI', 90, 1, 105, 105, 105, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'MedNeb', 'MedNeb', 91, 1, 105, 105, 105, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'NextRTCheckIn', 'Next RT Check In', 92, 1, 65, 65, 65, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'CircuitChangeDate', 'Circuit Change Date', 93, 1, 105, 105, 105, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'FiO2Calibration', 'FiO2 Calibration', 94, 1, 105, 105, 105, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'FiO2Analyzed', 'FiO2 Analyzed', 95, 1, 105, 105, 105, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'BagPresent', 'Bag/Mask Present', 96, 1, 105, 105, 105, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'OperationalVerification', 'Operational Verification', 97, 1, 105, 105, 105, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'Comments', 'Comments', 98, 1, 250, 250, 250, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 19, 61, 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetails', 'UpdatedBy', 'User ID', 99, 0, 60, 60, 60, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 20, 62, 'QuickView', 'QuickView', 'DataTime', 'Time', 1, 1, 33, 33, 33, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 20, 63, 'QuickView', 'QuickView', 'SumOfIVml', 'IVs', 1, 1, 37, 37, 37, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 20, 63, 'QuickView', 'QuickView', 'SumOfEnteralml', 'Enteral', 2, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 20, 63, 'QuickView', 'QuickView', 'SumOfBreastMinutes', 'Breast Mins', 3, 1, 37, 37, 37, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 20, 63, 'QuickView', 'QuickView', 'SumOfResiduals', 'Resid', 4, 1, 35, 35, 35, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 20, 63, 'QuickView', 'QuickView', 'UrineYesNoOrAmount', 'Urine', 5, 1, 35, 35, 35, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 20, 63, 'QuickView', 'QuickView', 'BMYesNo', 'BM', 6, 1, 21, 21, 21, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 20, 63, 'QuickView', 'Neoprofile', 'Glucose', 'Gluc', 7, 1, 28, 28, 28, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 20, 63, 'QuickView', 'NrsVitals1', 'TempPTAxillary', 'Temp PT Axlry', 8, 1, 33, 33, 33, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 20, 63, 'QuickView', 'NrsVitals1', 'HeartRate', 'HR', 9, 1, 24, 24, 24, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 20, 63, 'QuickView', 'NrsVitals1', 'Respirations', 'RR', 10, 1, 24, 24, 24, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 20, 63, 'QuickView', 'QuickView', 'BPSummary', 'BP      S/D M', 11, 1, 52, 52, 52, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 20, 63, 'QuickView', 'QuickView', 'O2SatsPrePost', 'O2 Sats Pre/Post', 12, 1, 50, 50, 50, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 20, 63, 'QuickView', 'InfantO2TherapyRunDetails', 'DeliveryMode', 'O2 Delivery', 13, 1, 45, 45, 45, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 20, 63, 'QuickView', 'InfantO2TherapyRunDetails', 'O2Percent', 'O2 %', 14, 1, 24, 24, 24, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 20, 63, 'QuickView', 'InfantO2TherapyRunDetails', 'VentPIP', 'PIP', 15, 1, 38, 38, 38, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 20, 63, 'QuickView', 'InfantO2TherapyRunDetails', 'VentPEEP', 'PEEP', 16, 1, 34, 34, 34, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 20, 63, 'QuickView', 'InfantO2TherapyRunDetails', 'VentRate', 'Vent Rate', 17, 1, 37, 37, 37, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 20, 63, 'QuickView', 'InfantO2TherapyRunDetails', 'PressureSupport', 'PS incl PEEP', 18, 1, 34, 34, 34, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 20, 63, 'QuickView', 'InfantO2TherapyRunDetails', 'MAP', 'MAP', 19, 1, 29, 29, 29, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 20, 63, 'QuickView', 'InfantO2TherapyRunDetails', 'FlowRate', 'Flow Rate', 20, 1, 32, 32, 32, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 20, 63, 'QuickView', 'NrsBloodGases', 'Type', 'Blood Gas Type', 21, 1, 36, 36, 36, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 20, 63, 'QuickView', 'NrsBloodGases', 'Ph', 'PH', 22, 1, 28, 28, 28, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 20, 63, 'QuickView', 'NrsBloodGases', 'CO2', 'PCO2', 23, 1, 35, 35, 35, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 20, 63, 'QuickView', 'NrsBloodGases', 'O2', 'O2', 24, 1, 26, 26, 26, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 20, 63, 'QuickView', 'QuickView', 'BaseExcess', 'Base Value', 25, 1, 33, 33, 33, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 20, 63, 'QuickView', 'NrsABs', 'EntryType', 'A&B', 26, 1, 29, 29, 29, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 20, 63, 'QuickView', 'NrsABs', 'HR', 'A&B HR', 27, 1, 29, 29, 29, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 20, 63, 'QuickView', 'NrsABs', 'Stimulation', 'A&B Stims', 28, 1, 33, 33, 33, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 21, 64, 'FlowsheetComments', 'FlowsheetComments', 'DataTime', 'Time', 1, 0, 35, 35, 35, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 21, 64, 'FlowsheetComments', 'FlowsheetComments', 'Revision', 'Rev #', 2, 0, 30, 30, 30, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 21, 64, 'FlowsheetComments', 'FlowsheetComments', 'UpdatedBy', 'User ID', 3, 0, 45, 45, 45, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 21, 64, 'FlowsheetComments', 'FlowsheetComments', 'SectionName', 'Section', 4, 0, 140, 140, 140, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 21, 64, 'FlowsheetComments', 'FlowsheetComments', 'Comments', 'Comments', 5, 0, 140, 1000, 450, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 22, 65, 'BP', 'BP', 'CuffSyst', 'Cuff Syst', 1, 1, 52, 52, 52, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 22, 65, 'BP', 'BP', 'CuffDias', 'Cuff Dias', 2, 1, 52, 52, 52, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 22, 65, 'BP', 'BP', 'CuffMean', 'Cuff Mean', 3, 1, 52, 52, 52, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 22, 65, 'BP', 'BP', 'ArtSyst', 'Art Syst', 4, 1, 52, 52, 52, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 22, 65, 'BP', 'BP', 'ArtDias', 'Art Dias', 5, 1, 52, 52, 52, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 22, 65, 'BP', 'BP', 'ArtMean', 'Art Mean', 6, 1, 52, 52, 52, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 22, 65, 'BP', 'BP', 'UACSyst', 'UAC Syst', 7, 1, 52, 52, 52, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 22, 65, 'BP', 'BP', 'UACDias', 'UAC Dias', 8, 1, 52, 52, 52, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 22, 65, 'BP', 'BP', 'UACMean', 'UAC Mean', 9, 1, 52, 52, 52, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 23, 66, 'EventsGrid', 'EventsGrid', 'DataTime', 'Time', 1, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 23, 67, 'EventsGrid', 'NrsVitals1', 'TempPTAxillary', 'Temp PT Axlry', 1, 1, 33, 33, 33, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 23, 67, 'EventsGrid', 'NrsVitals1', 'HeartRate', 'HR', 2, 1, 24, 24, 24, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 23, 67, 'EventsGrid', 'NrsVitals1', 'Respirations', 'RR', 3, 1, 24, 24, 24, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 23, 67, 'EventsGrid', 'NrsVitals1', 'BPText', 'BP readings', 4, 0, 113, 113, 113, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 23, 67, 'EventsGrid', 'NrsAssessCVResps', 'RespColor', 'Color', 5, 1, 53, 53, 53, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 23, 67, 'EventsGrid', 'NrsVitals', 'O2SatPre', 'SaO2 (pre)', 6, 1, 34, 34, 34, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (2, 23, 67, 'EventsGrid', 'NrsVitals', 'O2SatPost', 'SaO2 (post)', 7, 1, 34, 34, 34, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 24, 68, 'PatientNotes', 'PatientNotes', 'DailyID', 'Daily ID', 1, 1, 32, 34, 32, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 24, 68, 'PatientNotes', 'PatientNotes', 'NoteTime', 'Note Time', 2, 1, 40, 40, 40, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 24, 68, 'PatientNotes', 'PatientNotes', 'Revision', 'Rev #', 3, 1, 25, 25, 25, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 24, 68, 'PatientNotes', 'PatientNotes', 'NoteTypeDescription', 'Note Type', 4, 1, 100, 175, 124, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 24, 68, 'PatientNotes', 'PatientNotes', 'CreatedBy', 'Written By', 5, 1, 100, 180, 135, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 24, 68, 'PatientNotes', 'PatientNotes', 'CreatedFor', 'Written For', 6, 1, 100, 180, 135, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 24, 68, 'PatientNotes', 'PatientNotes', 'NoteComplete', 'Cmpl', 7, 1, 32, 35, 32, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 24, 68, 'PatientNotes', 'PatientNotes', 'SignedBy', 'Signed By', 8, 1, 100, 180, 120, 0, 1)
+INSERT INTO GridColumnDefinitionsDRAFT (SplitIndex, GridID, SplitID, GridTable, DBTableName, DBColumnName, Caption, SortOrder, UserConfigurable, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive) VALUES (1, 24, 68, 'PatientNotes', 'PatientNotes', 'SignedDateTime', 'Signed At', 9, 1, 85, 85, 85, 0, 1)
+GO
+INSERT INTO GridColumnOrders (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,Revision,EntryType,Observation,HR,Color,LengthOfBrady,RespPattern,Activity,Stimulation,SaO2,UpdatedBy', 'Garvefen', '2026-12-14 18:42:24.463', 'NrsABs')
+INSERT INTO GridColumnOrders (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,Revision,RespColor,RespEffort,RespRetractions,RespBreathSounds,RespAirEntry,CVHeartSounds,CVMurmur,CVRadialPulse,CVBrachialPulse,CVFemoralPulse,CVPedalPulse,CVCapillaryRefill,UpdatedBy', 'Garvefen', '2026-12-14 18:42:26.923', 'NrsAssessCVResps')
+INSERT INTO GridColumnOrders (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,Revision,IntEdema,IntBreakdownText,IntRashText,IntHeadCirc,IntLength,IntBPD,IntAbdominalGirth,GIAbdomen,GIBowelSounds,NeuroActivity,NeuroTone,NeuroMovements,NeuroReflexes,NeuroSutures,NeuroFontanel,NeuroCry,UpdatedBy', 'Garvefen', '2026-12-14 18:42:29.473', 'NrsAssessments')
+INSERT INTO GridColumnOrders (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,Revision,DevEnvText,HumidityBed,ConchaTempBed,PhototherapyText,Lights,Lumens,EyesCovered,UpdatedBy', 'Garvefen', '2026-12-14 18:42:30.333', 'NrsEnvironments')
+INSERT INTO GridColumnOrders (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,Revision,DietID,CaloriesPerOunce,MethodID,FeedingCues,FeedingQualities,FeedingInterventions,FedBy,Amount,BreastMinutes,ResidualsText,ResidAmount,UpdatedBy', 'Garvefen', '2026-12-14 18:42:31.703', 'NrsIntakes')
+INSERT INTO GridColumnOrders (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'IntakeDateTime,POml,NgGtml,TotalForTimeml,RunningTotalml', 'Garvefen', '2026-12-14 18:42:31.830', 'IntakeTotals')
+INSERT INTO GridColumnOrders (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'IVIDUserAssigned,Revision,StartTime,StopTime,ComponentsDescription,BagHungBy,ContinuedFromID,UpdatedBy', 'Garvefen', '2026-12-14 18:42:32.220', 'NrsIVs')
+INSERT INTO GridColumnOrders (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,Revision,SiteCheck,Site,Rate,AmtOnPump,PumpZeroed,AmtInfusedLastHr,IVEntryTotal,UpdatedBy', 'Garvefen', '2026-12-14 18:42:32.400', 'NrsIVEntries')
+INSERT INTO GridColumnOrders (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,Revision,CRMonitorOn,CardLL,CardHL,RespLL,RespHL,ApneaDelay,O2SatMonitorOn,O2LL,O2HL,UACMonitorOn,SystLL,SysHL,DiasLL,DiasHL,MeanLL,MeanHL,UpdatedBy', 'Garvefen', '2026-12-14 18:42:34.237', 'NrsMonitors')
+INSERT INTO GridColumnOrders (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,Revision,Bath,OralCaresID,Cord,Position,Eye,ROM,PT,UpdatedBy', 'Garvefen', '2026-12-14 18:42:35.413', 'NrsNursingCares')
+INSERT INTO GridColumnOrders (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'Revision,Type,Location,TubeDepth,Dressing,Appearance,Drainage,UpdatedBy', 'Garvefen', '2026-12-14 18:42:36.390', 'NrsWounds')
+INSERT INTO GridColumnOrders (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataDate,DataTime,O2Percent,O2Mode,O2SatPre,O2SatPost,TransCO2,VentType,VentSN,FlowRate,CPAPBackgroundRate,O2CPAPValue,CPAPNasalProngsLength,NasalProngsSize,Intubated,IntubatedReason,VentTidalVolume,VentMinVolume,VentRate,VentPEEP,PeepLow,PeepHigh,PressureSupport,VentItime,ITimePercent,VentPIP,MAP,VentDeltaP,VentHertz,VentWiggle,SuctionLocation,SuctionMethod,NOOrdered,NOAnalyzed,NO2Analyzed,MethHGBLevel,VentTemp,TotalRate,VTSpontaneous,VTExhaled,ExpiratoryTime,VTExpCalc,IP,FiO2Calibration,OperationalVerification,BagPresent,VentTubeTapedAt,ETtubeRetaped,ETtubeRetapeReasonID,JetBackupPIP,JetBackupRate,NasalAssessmentsID,SuctionResultsID,MaskSizeID,VentMinVolumeLowAlarm,VentMinVolumeHighAlarm,FlowRateID,VerifyNoLeak,FiO2Analyzed,EDICatheter,ByBagMask,VentServo,VentIERatio,JetBackupITime,JetBackupTemperature,JetBackupIERatio,MapLow,MapHigh,ServoLow,ServoHigh,NasalCannulaType,NasalProngColor,NAVALevel,EdiPeak,EdiMin,EdiCatheterLocation,ApneaTime,LeakPercent,Type,Ph,O2,CO2,HCO3,Base,BaseValue', 'Garvefen', '2026-12-14 18:42:37.023', 'O2View')
+INSERT INTO GridColumnOrders (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,Revision,UrineSource,UrineCC,StoolSource,StoolType,StoolCC,PeriCare,EmesisType,EmesisCC,NGTubeType,NGDrngMeth,NGOutputType,NGCC,Hemofiltrate,CTCollector1Location,CTCollector1H2OPressure,CTCollector1DrngCharsText,CTCollector1Function,CTCollector1CC,CTCollector2Location,CTCollector2H2OPressure,CTCollector2DrngCharsText,CTCollector2Function,CTCollector2CC,UpdatedBy', 'Garvefen', '2026-12-14 18:42:41.143', 'NrsOutputs')
+INSERT INTO GridColumnOrders (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,Revision,Person,InteventionLength,ParentProvidedsText,UpdatedBy', 'Garvefen', '2026-12-14 18:42:41.620', 'NrsParentCares')
+INSERT INTO GridColumnOrders (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,Revision,IDVerified,TempPTAxillary,TempISC,SetTempISC,TempOfEnv,TempEnvID,HeartRate,Respirations,BPText,PainScore,SedationScore,ComfortText,TempCoolingSet,TempPtEsophagus,TempPtScalp,TempPtRectal,TempPTUnspecified,UpdatedBy', 'Garvefen', '2026-12-14 18:42:42.083', 'NrsVitals1')
+INSERT INTO GridColumnOrders (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,Revision,O2SatPre,O2SatPost,O2Percent,O2Mode,TransCO2,SuctionLocation,SuctionMethod,SuctionResultsID,NasalAssessmentsID,NIRSHead,NIRSKidney,UpdatedBy', 'Garvefen', '2026-12-14 18:42:42.733', 'NrsVitals')
+INSERT INTO GridColumnOrders (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,Revision,DeliveryMode,O2Percent,VentType,Intubated,IntubatedReason,NOOrdered,NOAnalyzed,NO2Analyzed,FlowRate,FlowRateID,O2CPAPValue,CPAPNasalProngsLength,NasalProngsSize,NasalProngColor,NasalCannulaType,MaskSizeID,VerifyNoLeak,VentTemp,ByBagMask,ApneaTime,CPAPBackgroundRate,EdiCatheter,EdiCatheterLocation,EdiMin,EdiPeak,ETtubeRetaped,ETtubeRetapeReasonID,IP,ITimePercent,JetBackupIERatio,JetBackupItime,JetBackupPIP,JetBackupPEEP,JetBackupRate,JetBackupTemperature,MAP,LeakPercent,MethHGBLevel,NAVALevel,PeepHigh,PeepLow,PressureSupport,TotalRate,VentDeltaP,VentHertz,VentIERatio,VentItime,VentMinVolume,VentMinVolumeHighAlarm,VentMinVolumeLowAlarm,VentPEEP,VentPIP,VentRate,VentServo,VentTidalVolume,VentTubeSize,VentTubeTapedAt,VTExhaled,VTExpCalc,ExpiratoryTime,VTSpontaneous,VentWiggle,MeanPressure,Sensitivity,MinuteVolume,PeakPressure,GasTemp,Flow,PlateauPressure,FiO2Low,FiO2High,PressureLimitLow,PressureLimitHigh,MapLow,MapHigh,ServoLow,ServoHigh,VentSN,AnteriorApicalLeft,AnteriorApicalRight,AnteriorBasalLeft,AnteriorBasalRight,PosteriorApicalLeft,PosteriorApicalRight,PosteriorBasalLeft,PosteriorBasalRight,Respirations,MDI,MedNeb,NextRTCheckIn,CircuitChangeDate,FiO2Calibration,FiO2Analyzed,BagPresent,OperationalVerification,Comments,UpdatedBy', 'Garvefen', '2026-12-14 18:42:43.750', 'InfantO2TherapyRunDetails')
+INSERT INTO GridColumnOrders (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,SumOfIVml,SumOfEnteralml,SumOfBreastMinutes,SumOfResiduals,UrineYesNoOrAmount,BMYesNo,Glucose,TempPTAxillary,HeartRate,Respirations,BPSummary,O2SatsPrePost,DeliveryMode,O2Percent,VentPIP,VentPEEP,VentRate,PressureSupport,MAP,FlowRate,Type,Ph,CO2,O2,BaseExcess,EntryType,HR,Stimulation', 'Garvefen', '2026-12-14 18:42:44.163', 'QuickView')
+INSERT INTO GridColumnOrders (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,Revision,O2SatPre,O2SatPost,O2Percent,O2Mode,UpdatedBy', 'Garvefen', '2026-12-14 18:42:44.470', 'RespiratoryTherapy')
+INSERT INTO GridColumnOrders (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,Revision,UpdatedBy,SectionName,Comments', 'Garvefen', '2026-12-14 18:42:44.763', 'FlowsheetComments')
+INSERT INTO GridColumnOrders (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,TempPTAxillary,HeartRate,Respirations,BPText,RespColor,O2SatPre,O2SatPost', 'Garvefen', '2026-12-14 18:42:45.167', 'EventsGrid')
+INSERT INTO GridColumnOrders (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DailyID,NoteTime,Revision,NoteTypeDescription,CreatedBy,CreatedFor,NoteComplete,SignedBy,SignedDateTime', 'Garvefen', '2026-12-14 18:42:45.453', 'PatientNotes')
+INSERT INTO GridColumnOrders (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'CuffSyst,CuffDias,CuffMean,ArtSyst,ArtDias,ArtMean,UACSyst,UACDias,UACMean', 'Garvefen', '2026-12-14 18:42:45.813', 'BP')
+INSERT INTO GridColumnOrders (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataDate,DataTime,O2Percent,O2Mode,VentType,VentSN,FlowRate,CPAPBackgroundRate,O2CPAPValue,CPAPNasalProngsLength,NasalProngsSize,Intubated,IntubatedReason,VentTidalVolume,VentMinVolume,VentRate,VentPEEP,PeepLow,PeepHigh,PressureSupport,VentItime,ITimePercent,VentPIP,MAP,VentDeltaP,VentHertz,VentWiggle,NOOrdered,NOAnalyzed,NO2Analyzed,MethHGBLevel,VentTemp,TotalRate,VTSpontaneous,VTExhaled,ExpiratoryTime,VTExpCalc,IP,FiO2Calibration,OperationalVerification,BagPresent,VentTubeTapedAt,ETtubeRetaped,ETtubeRetapeReasonID,JetBackupPIP,JetBackupRate,MaskSizeID,VentMinVolumeLowAlarm,VentMinVolumeHighAlarm,FlowRateID,VerifyNoLeak,FiO2Analyzed,EDICatheter,ByBagMask,VentServo,VentIERatio,JetBackupITime,JetBackupTemperature,JetBackupIERatio,MapLow,MapHigh,ServoLow,ServoHigh,NasalCannulaType,NasalProngColor,NAVALevel,EdiPeak,EdiMin,EdiCatheterLocation,ApneaTime,LeakPercent,Type,Ph,O2,CO2,HCO3,Base,BaseValue', 'Garvefen', '2026-12-14 18:42:46.550', 'O2ViewNursingOff')
+GO
+INSERT INTO GridColumnOrdersDRAFT (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'IVIDUserAssigned,Revision,StartTime,StopTime,ComponentsDescription,BagHungBy,ContinuedFromID,UpdatedBy', 'Garvefen', '2026-12-14 18:42:22.177', 'NrsIVs')
+INSERT INTO GridColumnOrdersDRAFT (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,Revision,SiteCheck,Site,Rate,AmtOnPump,PumpZeroed,AmtInfusedLastHr,IVEntryTotal,UpdatedBy', 'Garvefen', '2026-12-14 18:42:22.230', 'NrsIVEntries')
+INSERT INTO GridColumnOrdersDRAFT (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,Revision,IDVerified,TempPTAxillary,TempISC,SetTempISC,TempOfEnv,TempEnvID,HeartRate,Respirations,BPText,PainScore,SedationScore,ComfortText,TempCoolingSet,TempPtEsophagus,TempPtScalp,TempPtRectal,TempPTUnspecified,UpdatedBy', 'Garvefen', '2026-12-14 18:42:22.317', 'NrsVitals1')
+INSERT INTO GridColumnOrdersDRAFT (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,Revision,O2SatPre,O2SatPost,O2Percent,O2Mode,TransCO2,SuctionLocation,SuctionMethod,SuctionResultsID,NasalAssessmentsID,NIRSHead,NIRSKidney,UpdatedBy', 'Garvefen', '2026-12-14 18:42:22.400', 'NrsVitals')
+INSERT INTO GridColumnOrdersDRAFT (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,Revision,CRMonitorOn,CardLL,CardHL,RespLL,RespHL,ApneaDelay,O2SatMonitorOn,O2LL,O2HL,UACMonitorOn,SystLL,SysHL,DiasLL,DiasHL,MeanLL,MeanHL,UpdatedBy', 'Garvefen', '2026-12-14 18:42:22.487', 'NrsMonitors')
+INSERT INTO GridColumnOrdersDRAFT (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataDate,DataTime,O2Percent,O2Mode,O2SatPre,O2SatPost,TransCO2,VentType,VentSN,FlowRate,CPAPBackgroundRate,O2CPAPValue,CPAPNasalProngsLength,NasalProngsSize,Intubated,IntubatedReason,VentTidalVolume,VentMinVolume,VentRate,VentPEEP,PeepLow,PeepHigh,PressureSupport,VentItime,ITimePercent,VentPIP,MAP,VentDeltaP,VentHertz,VentWiggle,SuctionLocation,SuctionMethod,NOOrdered,NOAnalyzed,NO2Analyzed,MethHGBLevel,VentTemp,TotalRate,VTSpontaneous,VTExhaled,ExpiratoryTime,VTExpCalc,IP,FiO2Calibration,OperationalVerification,BagPresent,VentTubeTapedAt,ETtubeRetaped,ETtubeRetapeReasonID,JetBackupPIP,JetBackupRate,NasalAssessmentsID,SuctionResultsID,MaskSizeID,VentMinVolumeLowAlarm,VentMinVolumeHighAlarm,FlowRateID,VerifyNoLeak,FiO2Analyzed,EDICatheter,ByBagMask,VentServo,VentIERatio,JetBackupITime,JetBackupTemperature,JetBackupIERatio,MapLow,MapHigh,ServoLow,ServoHigh,NasalCannulaType,NasalProngColor,NAVALevel,EdiPeak,EdiMin,EdiCatheterLocation,ApneaTime,LeakPercent,Type,Ph,O2,CO2,HCO3,Base,BaseValue', 'Garvefen', '2026-12-14 18:42:22.737', 'O2View')
+INSERT INTO GridColumnOrdersDRAFT (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataDate,DataTime,O2Percent,O2Mode,VentType,VentSN,FlowRate,CPAPBackgroundRate,O2CPAPValue,CPAPNasalProngsLength,NasalProngsSize,Intubated,IntubatedReason,VentTidalVolume,VentMinVolume,VentRate,VentPEEP,PeepLow,PeepHigh,PressureSupport,VentItime,ITimePercent,VentPIP,MAP,VentDeltaP,VentHertz,VentWiggle,NOOrdered,NOAnalyzed,NO2Analyzed,MethHGBLevel,VentTemp,TotalRate,VTSpontaneous,VTExhaled,ExpiratoryTime,VTExpCalc,IP,FiO2Calibration,OperationalVerification,BagPresent,VentTubeTapedAt,ETtubeRetaped,ETtubeRetapeReasonID,JetBackupPIP,JetBackupRate,MaskSizeID,VentMinVolumeLowAlarm,VentMinVolumeHighAlarm,FlowRateID,VerifyNoLeak,FiO2Analyzed,EDICatheter,ByBagMask,VentServo,VentIERatio,JetBackupITime,JetBackupTemperature,JetBackupIERatio,MapLow,MapHigh,ServoLow,ServoHigh,NasalCannulaType,NasalProngColor,NAVALevel,EdiPeak,EdiMin,EdiCatheterLocation,ApneaTime,LeakPercent,Type,Ph,O2,CO2,HCO3,Base,BaseValue', 'Garvefen', '2026-12-14 18:42:22.993', 'O2ViewNursingOff')
+INSERT INTO GridColumnOrdersDRAFT (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,Revision,DietID,CaloriesPerOunce,MethodID,FeedingCues,FeedingQualities,FeedingInterventions,FedBy,Amount,BreastMinutes,ResidualsText,ResidAmount,UpdatedBy', 'Garvefen', '2026-12-14 18:42:23.070', 'NrsIntakes')
+INSERT INTO GridColumnOrdersDRAFT (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'IntakeDateTime,POml,NgGtml,TotalForTimeml,RunningTotalml', 'Garvefen', '2026-12-14 18:42:23.110', 'IntakeTotals')
+INSERT INTO GridColumnOrdersDRAFT (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,Revision,UrineSource,UrineCC,StoolSource,StoolType,StoolCC,PeriCare,EmesisType,EmesisCC,NGTubeType,NGDrngMeth,NGOutputType,NGCC,Hemofiltrate,CTCollector1Location,CTCollector1H2OPressure,CTCollector1DrngCharsText,CTCollector1Function,CTCollector1CC,CTCollector2Location,CTCollector2H2OPressure,CTCollector2DrngCharsText,CTCollector2Function,CTCollector2CC,UpdatedBy', 'Garvefen', '2026-12-14 18:42:23.213', 'NrsOutputs')
+INSERT INTO GridColumnOrdersDRAFT (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,Revision,O2SatPre,O2SatPost,O2Percent,O2Mode,UpdatedBy', 'Garvefen', '2026-12-14 18:42:23.257', 'RespiratoryTherapy')
+INSERT INTO GridColumnOrdersDRAFT (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,Revision,RespColor,RespEffort,RespRetractions,RespBreathSounds,RespAirEntry,CVHeartSounds,CVMurmur,CVRadialPulse,CVBrachialPulse,CVFemoralPulse,CVPedalPulse,CVCapillaryRefill,UpdatedBy', 'Garvefen', '2026-12-14 18:42:23.330', 'NrsAssessCVResps')
+INSERT INTO GridColumnOrdersDRAFT (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,Revision,IntEdema,IntBreakdownText,IntRashText,IntHeadCirc,IntLength,IntBPD,IntAbdominalGirth,GIAbdomen,GIBowelSounds,NeuroActivity,NeuroTone,NeuroMovements,NeuroReflexes,NeuroSutures,NeuroFontanel,NeuroCry,UpdatedBy', 'Garvefen', '2026-12-14 18:42:23.407', 'NrsAssessments')
+INSERT INTO GridColumnOrdersDRAFT (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,Revision,Bath,OralCaresID,Cord,Position,Eye,ROM,PT,UpdatedBy', 'Garvefen', '2026-12-14 18:42:23.450', 'NrsNursingCares')
+INSERT INTO GridColumnOrdersDRAFT (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'Revision,Type,Location,TubeDepth,Dressing,Appearance,Drainage,UpdatedBy', 'Garvefen', '2026-12-14 18:42:23.483', 'NrsWounds')
+INSERT INTO GridColumnOrdersDRAFT (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,Revision,DevEnvText,HumidityBed,ConchaTempBed,PhototherapyText,Lights,Lumens,EyesCovered,UpdatedBy', 'Garvefen', '2026-12-14 18:42:23.523', 'NrsEnvironments')
+INSERT INTO GridColumnOrdersDRAFT (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,Revision,Person,InteventionLength,ParentProvidedsText,UpdatedBy', 'Garvefen', '2026-12-14 18:42:23.567', 'NrsParentCares')
+INSERT INTO GridColumnOrdersDRAFT (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,Revision,EntryType,Observation,HR,Color,LengthOfBrady,RespPattern,Activity,Stimulation,SaO2,UpdatedBy', 'Garvefen', '2026-12-14 18:42:23.617', 'NrsABs')
+INSERT INTO GridColumnOrdersDRAFT (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,Revision,DeliveryMode,O2Percent,VentType,Intubated,IntubatedReason,NOOrdered,NOAnalyzed,NO2Analyzed,FlowRate,FlowRateID,O2CPAPValue,CPAPNasalProngsLength,NasalProngsSize,NasalProngColor,NasalCannulaType,MaskSizeID,VerifyNoLeak,VentTemp,ByBagMask,ApneaTime,CPAPBackgroundRate,EdiCatheter,EdiCatheterLocation,EdiMin,EdiPeak,ETtubeRetaped,ETtubeRetapeReasonID,IP,ITimePercent,JetBackupIERatio,JetBackupItime,JetBackupPIP,JetBackupPEEP,JetBackupRate,JetBackupTemperature,MAP,LeakPercent,MethHGBLevel,NAVALevel,PeepHigh,PeepLow,PressureSupport,TotalRate,VentDeltaP,VentHertz,VentIERatio,VentItime,VentMinVolume,VentMinVolumeHighAlarm,VentMinVolumeLowAlarm,VentPEEP,VentPIP,VentRate,VentServo,VentTidalVolume,VentTubeSize,VentTubeTapedAt,VTExhaled,VTExpCalc,ExpiratoryTime,VTSpontaneous,VentWiggle,MeanPressure,Sensitivity,MinuteVolume,PeakPressure,GasTemp,Flow,PlateauPressure,FiO2Low,FiO2High,PressureLimitLow,PressureLimitHigh,MapLow,MapHigh,ServoLow,ServoHigh,VentSN,AnteriorApicalLeft,AnteriorApicalRight,AnteriorBasalLeft,AnteriorBasalRight,PosteriorApicalLeft,PosteriorApicalRight,PosteriorBasalLeft,PosteriorBasalRight,Respirations,MDI,MedNeb,NextRTCheckIn,CircuitChangeDate,FiO2Calibration,FiO2Analyzed,BagPresent,OperationalVerification,Comments,UpdatedBy', 'Garvefen', '2026-12-14 18:42:23.883', 'InfantO2TherapyRunDetails')
+INSERT INTO GridColumnOrdersDRAFT (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,SumOfIVml,SumOfEnteralml,SumOfBreastMinutes,SumOfResiduals,UrineYesNoOrAmount,BMYesNo,Glucose,TempPTAxillary,HeartRate,Respirations,BPSummary,O2SatsPrePost,DeliveryMode,O2Percent,VentPIP,VentPEEP,VentRate,PressureSupport,MAP,FlowRate,Type,Ph,CO2,O2,BaseExcess,EntryType,HR,Stimulation', 'Garvefen', '2026-12-14 18:42:23.967', 'QuickView')
+INSERT INTO GridColumnOrdersDRAFT (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,Revision,UpdatedBy,SectionName,Comments', 'Garvefen', '2026-12-14 18:42:24.000', 'FlowsheetComments')
+INSERT INTO GridColumnOrdersDRAFT (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'CuffSyst,CuffDias,CuffMean,ArtSyst,ArtDias,ArtMean,UACSyst,UACDias,UACMean', 'Garvefen', '2026-12-14 18:42:24.047', 'BP')
+INSERT INTO GridColumnOrdersDRAFT (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DataTime,TempPTAxillary,HeartRate,Respirations,BPText,RespColor,O2SatPre,O2SatPost', 'Garvefen', '2026-12-14 18:42:24.087', 'EventsGrid')
+INSERT INTO GridColumnOrdersDRAFT (OrderType, ColOrder, UpdatedBy, UpdatedOn, GridTable) VALUES (0, 'DailyID,NoteTime,Revision,NoteTypeDescription,CreatedBy,CreatedFor,NoteComplete,SignedBy,SignedDateTime', 'Garvefen', '2026-12-14 18:42:24.133', 'PatientNotes')
+GO
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'Patients', 'DailyID', '', '', 8, 'Garvefen', '2026-12-14 18:42:18.337')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'Patients', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:18.407')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'Patients', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:18.413')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, MaxTextLength, UpdatedBy, UpdatedOn) VALUES ('GARV', 'Patients', 'NoteType', '', '', 0, 2000, 'Garvefen', '2026-12-14 18:42:18.430')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, MaxTextLength, UpdatedBy, UpdatedOn) VALUES ('GARV', 'Patients', 'WrittenBy', '', '', 0, 2000, 'Garvefen', '2026-12-14 18:42:18.437')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, MaxTextLength, UpdatedBy, UpdatedOn) VALUES ('GARV', 'Patients', 'WrittenFor', '', '', 0, 2000, 'Garvefen', '2026-12-14 18:42:18.443')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'Patients', 'Complete', '', '', 10, 'Garvefen', '2026-12-14 18:42:18.450')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, MaxTextLength, UpdatedBy, UpdatedOn) VALUES ('GARV', 'Patients', 'SignedBy', '', '', 0, 2000, 'Garvefen', '2026-12-14 18:42:18.457')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'Patients', 'SignedAt', '', '', 8, 'Garvefen', '2026-12-14 18:42:18.463')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, MaxTextLength, UpdatedBy, UpdatedOn) VALUES ('GARV', 'Patients', 'SectionName', '', 'Section', 0, 2000, 'Garvefen', '2026-12-14 18:42:18.470')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, MaxTextLength, UpdatedBy, UpdatedOn) VALUES ('GARV', 'Patients', 'Comments', '', 'Comments', 0, 2000, 'Garvefen', '2026-12-14 18:42:18.477')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'FlowsheetComments', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:18.483')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'FlowsheetComments', 'Revision', '', 'Revision', 8, 'Garvefen', '2026-12-14 18:42:18.490')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'FlowsheetComments', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:18.493')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, MaxTextLength, UpdatedBy, UpdatedOn) VALUES ('GARV', 'FlowsheetComments', 'SectionName', '', 'Section', 0, 2000, 'Garvefen', '2026-12-14 18:42:18.500')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, MaxTextLength, UpdatedBy, UpdatedOn) VALUES ('GARV', 'FlowsheetComments', 'Comments', '', 'Comments', 0, 2000, 'Garvefen', '2026-12-14 18:42:18.507')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsBloodGases', 'Ph', '', 'Ph', 2, 2, 'Garvefen', '2026-12-14 18:42:18.513')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsBloodGases', 'CO2', '', 'CO2', 2, 1, 'mmhg', 'Garvefen', '2026-12-14 18:42:18.520')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsBloodGases', 'O2', '', 'O2', 2, 1, 'mmhg', 'Garvefen', '2026-12-14 18:42:18.523')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsBloodGases', 'HCO3', '', 'HCO3', 2, 1, 'mmol/L', 'Garvefen', '2026-12-14 18:42:18.530')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsBloodGases', 'Base', '', 'Base', 0, 'Garvefen', '2026-12-14 18:42:18.537')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsBloodGases', 'BaseValue', '', 'Base Value', 2, 1, 'mmol/L', 'Garvefen', '2026-12-14 18:42:18.547')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsBloodGases', 'Type', '', 'Type', 3, 'BloodGasType', 'Garvefen', '2026-12-14 18:42:18.553')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'QuickView', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:18.560')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'QuickView', 'SumOfIVml', '', '', 2, 3, '', 'Garvefen', '2026-12-14 18:42:18.567')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'QuickView', 'SumOfEnteralml', '', '', 2, 3, '', 'Garvefen', '2026-12-14 18:42:18.573')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'QuickView', 'SumOfBreastMinutes', '', '', 2, 1, '', 'Garvefen', '2026-12-14 18:42:18.580')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'QuickView', 'SumOfResiduals', '', '', 2, 3, '', 'Garvefen', '2026-12-14 18:42:18.587')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'QuickView', 'UrineYesNoOrAmount', '', '', 0, 'Garvefen', '2026-12-14 18:42:18.593')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'QuickView', 'BMYesNo', '', '', 10, 'Garvefen', '2026-12-14 18:42:18.600')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, SpecialType, UpdatedBy, UpdatedOn) VALUES ('GARV', 'QuickView', 'BPSummary', '', '', 5, 0, 'Garvefen', '2026-12-14 18:42:18.607')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, SpecialType, UpdatedBy, UpdatedOn) VALUES ('GARV', 'QuickView', 'O2SatsPrePost', '', '', 5, 0, 'Garvefen', '2026-12-14 18:42:18.613')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, SpecialType, UpdatedBy, UpdatedOn) VALUES ('GARV', 'QuickView', 'DeliveryMode', '', '', 5, 0, 'Garvefen', '2026-12-14 18:42:18.620')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, SpecialType, UpdatedBy, UpdatedOn) VALUES ('GARV', 'QuickView', 'BaseExcess', '', '', 5, 0, 'Garvefen', '2026-12-14 18:42:18.627')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVs', 'NrsIVsID', '', '', 7, 'Garvefen', '2026-12-14 18:42:18.633')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, MaxTextLength, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVs', 'IVIDUserAssigned', 'IV ID', 'IV ID', 0, 4, 'Garvefen', '2026-12-14 18:42:18.640')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVs', 'Revision', '', 'Revision', 8, 'Garvefen', '2026-12-14 18:42:18.647')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVs', 'StartTime', 'Start Time', 'Start Time', 6, 'Garvefen', '2026-12-14 18:42:18.650')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVs', 'StopTime', 'Stop Time', 'Stop Time', 6, 'Garvefen', '2026-12-14 18:42:18.660')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, SpecialType, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVs', 'ComponentsDescription', 'Fluids', 'Fluids', 5, 2, 'Garvefen', '2026-12-14 18:42:18.667')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, SpecialType, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVs', 'BagHungBy', 'Bag Hung By', 'Bag Hung By', 5, 4, 'Garvefen', '2026-12-14 18:42:18.673')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVs', 'ContinuedFromID', 'Yesterday IV ID', 'Yesterday IV ID', 8, 'Garvefen', '2026-12-14 18:42:18.680')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVs', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:18.687')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVEntries', 'NrsIVEntriesID', '', '', 7, 'Garvefen', '2026-12-14 18:42:18.693')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVEntries', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:18.700')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVEntries', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:18.707')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVEntries', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:18.713')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVEntries', 'SiteCheck', 'Site Check', 'Site Check', 10, 'Garvefen', '2026-12-14 18:42:18.720')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVEntries', 'Site', '', 'Site', 4, 'IVSite', 'Garvefen', '2026-12-14 18:42:18.727')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVEntries', 'Rate', '', 'Rate', 2, 3, 'Garvefen', '2026-12-14 18:42:18.733')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVEntries', 'PumpZeroed', 'Pump Zeroed', 'Pump Zeroed', 10, 'Garvefen', '2026-12-14 18:42:18.740')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVEntries', 'AmtOnPump', 'Amount on Pump', 'Amount on Pump', 2, 3, 'Garvefen', '2026-12-14 18:42:18.747')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVEntries', 'AmtInfusedLastHr', 'Amount Infused', 'Amount Infused', 8, 'Garvefen', '2026-12-14 18:42:18.757')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVEntries', 'IVEntryTotal', '', 'Total', 8, 'Garvefen', '2026-12-14 18:42:18.763')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVEntries', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:18.770')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'NrsVital1sID', '', '', 7, 'Garvefen', '2026-12-14 18:42:18.777')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:18.783')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:18.790')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:18.797')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'IDVerified', 'Two ID Bands Present', 'Two ID Bands', 10, 'Garvefen', '2026-12-14 18:42:18.803')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempPTUnspecified', 'Patient Temperature Location Unspecified', 'Temp PT', 2, 1, 'Garvefen', '2026-12-14 18:42:18.810')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempPTAxillary', 'Patient Axillary Temperature', 'Temp PT Axlry', 2, 1, 'Garvefen', '2026-12-14 18:42:18.820')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempISC', 'Infant Servo Control Temperature Probe Reading', 'Temp ISC', 2, 1, 'Garvefen', '2026-12-14 18:42:18.827')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'SetTempISC', 'Infant Servo Control Set Temperature', 'Set Temp ISC', 2, 1, 'Garvefen', '2026-12-14 18:42:18.833')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempOfEnv', 'Environment Temperature Reading', 'Temp ENV', 2, 1, 'Garvefen', '2026-12-14 18:42:18.840')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempEnvID', 'Environment', 'ENV', 4, 'TempEnv', 'Garvefen', '2026-12-14 18:42:18.850')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'HeartRate', 'Heart Rate', 'HR', 2, 1, 'Garvefen', '2026-12-14 18:42:18.857')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'Respirations', 'Respiratory Rate', 'RR', 2, 2, 'Garvefen', '2026-12-14 18:42:18.863')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, SpecialType, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'BPText', 'Blood Pressure Readings', 'BP Readings', 5, 0, 'Garvefen', '2026-12-14 18:42:18.873')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, SpecialType, SpecialTypeModifier, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'PainScore', 'Pain Score', 'Pain Score', 5, 3, '', 'Garvefen', '2026-12-14 18:42:18.880')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, SpecialType, SpecialTypeModifier, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'SedationScore', 'Sedation Score', 'Sed Score', 5, 3, '', 'Garvefen', '2026-12-14 18:42:18.887')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'ComfortText', 'Comfort', 'Comfort', 4, 'Comfort', 'Garvefen', '2026-12-14 18:42:18.893')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempCoolingSet', 'Cooling Temperature Setting', 'Cooling Set Temp', 2, 1, 'Garvefen', '2026-12-14 18:42:18.903')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempPtEsophagus', 'Patient Esophageal Temperature', 'Temp PT Esph', 2, 1, 'Garvefen', '2026-12-14 18:42:18.910')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempPtScalp', 'Patient Scalp Temperature', 'Temp PT Sclp', 2, 1, 'Garvefen', '2026-12-14 18:42:18.920')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempPtRectal', 'Patient Rectal Temperature', 'Temp PT Rectl', 2, 1, 'Garvefen', '2026-12-14 18:42:18.930')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:18.943')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'NrsVitalsID', '', '', 7, 'Garvefen', '2026-12-14 18:42:18.957')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:18.973')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:18.983')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:18.993')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'O2SatPre', 'Pre-ductal Oxygen Saturation', 'SaO2(pre)', 2, 2, 'Garvefen', '2026-12-14 18:42:19.003')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'O2SatPost', 'Post-ductal Oxygen Saturation', 'SaO2(Post)', 2, 2, 'Garvefen', '2026-12-14 18:42:19.013')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'O2Percent', 'O2%', 'O2%', 2, 2, 'Garvefen', '2026-12-14 18:42:19.023')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, SpecialType, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'O2Mode', 'O2 Mode', 'O2 Mode', 5, 1, 'Garvefen', '2026-12-14 18:42:19.033')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'SuctionLocation', 'Suction Location', 'Suction Location', 4, 'O2SuctionLoc', 'Garvefen', '2026-12-14 18:42:19.040')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'SuctionMethod', 'Suction Method', 'Suction Method', 4, 'O2SuctionMeth', 'Garvefen', '2026-12-14 18:42:19.053')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'TransCO2', 'Transcutaneous CO2', 'TcCO2', 2, 1, 'Garvefen', '2026-12-14 18:42:19.060')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'NasalAssessmentsID', 'Nasal Assessments', 'Nasal Assessment', 4, 'NasalAssessments', 'Garvefen', '2026-12-14 18:42:19.073')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'SuctionResultsID', 'Suction Results', 'Suction Results', 4, 'SuctionResults', 'Garvefen', '2026-12-14 18:42:19.083')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'NIRSHead', 'Near Infrared Spectroscopy Brain Oxygenation', 'NIRS Head', 2, 2, 'Garvefen', '2026-12-14 18:42:19.097')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'NIRSKidney', 'Near Infrared Spectroscopy Kidney Oxygenation', 'NIRS Kidney', 2, 2, 'Garvefen', '2026-12-14 18:42:19.107')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:19.117')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'NrsMonitorsID', '', '', 7, 'Garvefen', '2026-12-14 18:42:19.127')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:19.140')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:19.157')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:19.167')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'CRMonitorOn', 'Cardio Respiratory Monitor On', 'CR Monitor On', 10, 'Garvefen', '2026-12-14 18:42:19.177')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'CardLL', 'Heart Rate Low Alarm Limit', 'HR LL', 2, 1, 'Garvefen', '2026-12-14 18:42:19.187')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'CardHL', 'Heart Rate High Alarm Limit', 'HR HL', 2, 1, 'Garvefen', '2026-12-14 18:42:19.200')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'RespLL', 'Respiratory Rate Low Alarm Limit', 'Resp LL', 2, 1, 'Garvefen', '2026-12-14 18:42:19.213')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'RespHL', 'Respiratory Rate High Alarm Limit', 'Resp HL', 2, 1, 'Garvefen', '2026-12-14 18:42:19.233')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'ApneaDelay', 'Apnea Delay', 'Apnea Delay', 2, 1, 'Garvefen', '2026-12-14 18:42:19.243')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'O2SatMonitorOn', 'O2 Monitor On', 'O2 Monitor On', 10, 'Garvefen', '2026-12-14 18:42:19.253')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'O2LL', 'Oxygen Saturation Low Alarm Limit ', 'O2 LL', 2, 1, 'Garvefen', '2026-12-14 18:42:19.263')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'O2HL', 'Oxygen Saturation High Alarm Limit', 'O2 HL', 2, 1, 'Garvefen', '2026-12-14 18:42:19.273')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'UACMonitorOn', 'Umbilical Arterial Catheter Monitor On', 'UAC Monitor On', 10, 'Garvefen', '2026-12-14 18:42:19.283')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'SystLL', 'Systolic Pressure Low Alarm Limit', 'Syst LL', 2, 1, 'Garvefen', '2026-12-14 18:42:19.293')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'SysHL', 'Systolic Pressure High Alarm Limit', 'Syst HL', 2, 1, 'Garvefen', '2026-12-14 18:42:19.303')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'DiasLL', 'Diastolic Pressure Low Alarm Limit', 'Dias LL', 2, 1, 'Garvefen', '2026-12-14 18:42:19.313')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'DiasHL', 'Diastolic Pressure High Alarm Limit', 'Dias HL', 2, 1, 'Garvefen', '2026-12-14 18:42:19.323')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'MeanLL', 'Mean Pressure Low Alarm Limit', 'Mean LL', 2, 1, 'Garvefen', '2026-12-14 18:42:19.333')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'MeanHL', 'Mean Pressure High Alarm Limit', 'Mean HL', 2, 1, 'Garvefen', '2026-12-14 18:42:19.347')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:19.357')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetailsID', '', '', 7, 'Garvefen', '2026-12-14 18:42:19.367')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:19.373')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:19.383')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:19.393')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'DeliveryMode', 'Delivery Mode', 'Delivery Mode', 3, 'O2DeliveryModes', 'Garvefen', '2026-12-14 18:42:19.400')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'O2Percent', 'O2 %', 'O2 Percent', 2, 0, 'Garvefen', '2026-12-14 18:42:19.407')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentType', 'Ventilator Brand', 'Vent Type', 3, 'VentType', 'Garvefen', '2026-12-14 18:42:19.417')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'Intubated', '', 'Intubated', 10, 'Garvefen', '2026-12-14 18:42:19.423')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'IntubatedReason', 'Intubated Reason', 'Intubated Reason', 3, 'intubatedreason', 'Garvefen', '2026-12-14 18:42:19.433')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'FlowRate', 'Flow Rate', 'Flow Rate', 2, 2, 'Garvefen', '2026-12-14 18:42:19.443')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'FlowRateID', '', 'Flow Rate Setting', 3, 'FlowRateSetting', 'Garvefen', '2026-12-14 18:42:19.453')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'O2CPAPValue', 'CPAP Value', 'O2 CPAP Value', 2, 2, 'Garvefen', '2026-12-14 18:42:19.467')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'CPAPNasalProngsLength', 'Nasal Prongs Length', 'CPAP Nasal Prongs Length', 2, 2, 'Garvefen', '2026-12-14 18:42:19.473')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'NasalProngsSize', 'Nasal Prongs Size', 'Nasal Prongs Size', 3, 'CPAPNasalProngSize', 'Garvefen', '2026-12-14 18:42:19.483')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'NasalProngColor', 'Nasal Prong Color', 'Nasal Prong Color', 3, 'NasalProngColor', 'Garvefen', '2026-12-14 18:42:19.490')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'NasalCannulaType', 'Nasal Cannula Type', 'Nasal Cannula Type', 3, 'NasalCannulaType', 'Garvefen', '2026-12-14 18:42:19.497')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'MaskSizeID', '', 'CPAP Mask Size', 3, 'CPAPMaskSize', 'Garvefen', '2026-12-14 18:42:19.507')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VerifyNoLeak', '', 'Verified No Leak', 10, 'Garvefen', '2026-12-14 18:42:19.513')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentTemp', 'Temperature', 'Vent Temp', 2, 2, 'Garvefen', '2026-12-14 18:42:19.520')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'ByBagMask', '', 'By Bag/Mask', 10, 'Garvefen', '2026-12-14 18:42:19.530')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'ApneaTime', '', 'Apnea Time', 2, 2, 'Garvefen', '2026-12-14 18:42:19.537')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'CPAPBackgroundRate', 'CPAP Background Rate', 'CPAP Background Rate', 2, 2, 'Garvefen', '2026-12-14 18:42:19.547')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'EdiCatheter', '', 'EDI Catheter', 10, 'Garvefen', '2026-12-14 18:42:19.553')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'EdiCatheterLocation', '', 'Edi Catheter Location', 2, 2, 'Garvefen', '2026-12-14 18:42:19.560')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'EdiMin', '', 'Edi Min', 2, 1, 'Garvefen', '2026-12-14 18:42:19.570')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'EdiPeak', '', 'Edi Peak', 2, 1, 'Garvefen', '2026-12-14 18:42:19.577')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'ETtubeRetaped', 'Endotracheal Tube Retaped', 'ET Tube Retaped', 10, 'Garvefen', '2026-12-14 18:42:19.587')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'ETtubeRetapeReasonID', 'Reason for Endotracheal Tube Retaping', 'ET Tube Retaped Reason', 3, 'ETTubeRetapeReasons', 'Garvefen', '2026-12-14 18:42:19.593')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'IP', 'Inspiratory Pressure', 'IP', 2, 2, 'Garvefen', '2026-12-14 18:42:19.603')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'ITimePercent', 'Inspiratory Time %', 'I Time Percent', 2, 2, 'Garvefen', '2026-12-14 18:42:19.610')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, MaxTextLength, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'JetBackupIERatio', '', 'Jet Backup I/E Ratio', 0, 15, 'Garvefen', '2026-12-14 18:42:19.617')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'JetBackupItime', '', 'Jet Backup I Time', 2, 2, 'Garvefen', '2026-12-14 18:42:19.627')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'JetBackupPIP', '', 'Jet Backup PIP', 2, 2, 'Garvefen', '2026-12-14 18:42:19.633')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'JetBackupPEEP', '', 'Jet Backup PEEP', 2, 2, 'Garvefen', '2026-12-14 18:42:19.643')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'JetBackupRate', '', 'Jet Backup Rate', 2, 2, 'Garvefen', '2026-12-14 18:42:19.650')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'JetBackupTemperature', '', 'Jet Backup Temperature', 2, 2, 'Garvefen', '2026-12-14 18:42:19.657')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'MAP', 'Mean Airway Pressure', 'MAP', 2, 2, 'Garvefen', '2026-12-14 18:42:19.663')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'LeakPercent', '', 'Leak %', 2, 1, 'Garvefen', '2026-12-14 18:42:19.670')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'MethHGBLevel', 'Methemoglobinemia Level', 'Meth HGB Level', 2, 2, 'Garvefen', '2026-12-14 18:42:19.680')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'NAVALevel', '', 'NAVA Level', 2, 1, 'Garvefen', '2026-12-14 18:42:19.687')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PeepHigh', 'Peep High', 'Peep High', 2, 2, 'Garvefen', '2026-12-14 18:42:19.697')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PeepLow', 'Peep Low', 'Peep Low', 2, 2, 'Garvefen', '2026-12-14 18:42:19.707')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PressureSupport', 'Pressure Support (including PEEP)', 'Pressure Support (including PEEP)', 2, 2, 'Garvefen', '2026-12-14 18:42:19.717')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'TotalRate', 'Total Rate', 'Total Rate', 2, 2, 'Garvefen', '2026-12-14 18:42:19.727')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentDeltaP', 'High Frequency Oscillator Ventilation Delta Pressure', 'Vent Delta P', 2, 2, 'Garvefen', '2026-12-14 18:42:19.733')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentHertz', 'High Frequency Oscillator Ventilation Hertz', 'Vent Hertz', 2, 2, 'Garvefen', '2026-12-14 18:42:19.743')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, MaxTextLength, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentIERatio', '', 'I/E Ratio', 0, 15, 'Garvefen', '2026-12-14 18:42:19.753')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentItime', 'Ventilator Inspiratory Time', 'Vent I Time', 2, 2, 'Garvefen', '2026-12-14 18:42:19.760')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentMinVolume', 'Ventilator Minute Volume', 'Vent Minute Volume', 2, 2, 'Garvefen', '2026-12-14 18:42:19.773')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentMinVolumeHighAlarm', '', 'Vent Minute Volume High Alarm', 2, 2, 'Garvefen', '2026-12-14 18:42:19.780')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentMinVolumeLowAlarm', '', 'Vent Minute Volume Low Alarm', 2, 2, 'Garvefen', '2026-12-14 18:42:19.790')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentPEEP', 'Ventilator Positive End Expiratory Pressure', 'Vent PEEP', 2, 2, 'Garvefen', '2026-12-14 18:42:19.800')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentPIP', 'Total Pressure Including PEEP', 'Vent PIP', 2, 2, 'Garvefen', '2026-12-14 18:42:19.807')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentRate', 'Ventilator Rate', 'Vent Rate', 2, 2, 'Garvefen', '2026-12-14 18:42:19.817')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentServo', '', 'Vent Servo', 2, 2, 'Garvefen', '2026-12-14 18:42:19.823')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentTidalVolume', 'Ventilator Tidal Volume', 'Vent Tidal Volume', 2, 2, 'Garvefen', '2026-12-14 18:42:19.833')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentTubeSize', '', 'Vent Tube Size', 2, 2, 'Garvefen', '2026-12-14 18:42:19.843')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentTubeTapedAt', 'Endotracheal Tube Taped at', 'ET Tube Taped At', 2, 2, 'Garvefen', '2026-12-14 18:42:19.853')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VTExhaled', 'Tidal Volume Exhaled', 'VT Exhaled', 2, 2, 'Garvefen', '2026-12-14 18:42:19.863')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VTExpCalc', 'Tidal Volume Expiratory Calculation', 'VT Exp Calc', 2, 2, 'Garvefen', '2026-12-14 18:42:19.870')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'ExpiratoryTime', 'Expiratory Time', 'Expiratory Time', 2, 2, 'Garvefen', '2026-12-14 18:42:19.880')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VTSpontaneous', 'Tidal Volume Spontaneous', 'VT Spontaneous', 2, 2, 'Garvefen', '2026-12-14 18:42:19.890')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentWiggle', 'High Frequency Oscillator Ventilation Wiggle', 'Vent Wiggle', 3, 'Wiggle', 'Garvefen', '2026-12-14 18:42:19.900')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'NOOrdered', 'NO Ordered', 'NO Ordered', 2, 0, 'Garvefen', '2026-12-14 18:42:19.913')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'NOAnalyzed', 'NO Analyzed', 'NO Analyzed', 2, 0, 'Garvefen', '2026-12-14 18:42:19.920')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'NO2Analyzed', 'NO2 Analyzed', 'NO2 Analyzed', 2, 0, 'Garvefen', '2026-12-14 18:42:19.927')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'MeanPressure', '', 'Mean Pressure', 2, 0, 'Garvefen', '2026-12-14 18:42:19.933')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'Sensitivity', '', 'Sensitivity', 2, 0, 'Garvefen', '2026-12-14 18:42:19.943')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'MinuteVolume', '', 'Minute Volume', 2, 0, 'Garvefen', '2026-12-14 18:42:19.950')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PeakPressure', '', 'Peak Pressure', 2, 0, 'Garvefen', '2026-12-14 18:42:19.957')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'GasTemp', '', 'Gas Temp', 2, 0, 'Garvefen', '2026-12-14 18:42:19.967')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'Flow', '', 'Flow', 2, 0, 'Garvefen', '2026-12-14 18:42:19.973')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PlateauPressure', '', 'Plateau Pressure', 2, 0, 'Garvefen', '2026-12-14 18:42:19.983')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'FiO2Low', '', 'FiO2 Low', 2, 0, 'Garvefen', '2026-12-14 18:42:19.993')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'FiO2High', '', 'FiO2 High', 2, 0, 'Garvefen', '2026-12-14 18:42:20.003')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PressureLimitLow', '', 'Pressure Limit Low', 2, 0, 'Garvefen', '2026-12-14 18:42:20.013')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PressureLimitHigh', '', 'Pressure Limit High', 2, 0, 'Garvefen', '2026-12-14 18:42:20.027')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'MapLow', '', 'Vent MAP Low Alarm', 2, 0, 'Garvefen', '2026-12-14 18:42:20.040')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'MapHigh', '', 'Vent MAP High Alarm', 2, 0, 'Garvefen', '2026-12-14 18:42:20.053')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'ServoLow', '', 'Vent Servo Low Alarm', 2, 0, 'Garvefen', '2026-12-14 18:42:20.063')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'ServoHigh', '', 'Vent Servo High Alarm', 2, 0, 'Garvefen', '2026-12-14 18:42:20.073')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, MaxTextLength, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentSN', 'Ventilator Barcode', 'Vent Barcode', 0, 15, 'Garvefen', '2026-12-14 18:42:20.087')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'AnteriorApicalLeft', '', 'Anterior Apical Left', 3, 'BreathSound', 'Garvefen', '2026-12-14 18:42:20.097')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'AnteriorApicalRight', '', 'Anterior Apical Right', 3, 'BreathSound', 'Garvefen', '2026-12-14 18:42:20.107')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'AnteriorBasalLeft', '', 'Anterior Basal Left', 3, 'BreathSound', 'Garvefen', '2026-12-14 18:42:20.117')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'AnteriorBasalRight', '', 'Anterior Basal Right', 3, 'BreathSound', 'Garvefen', '2026-12-14 18:42:20.127')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PosteriorApicalLeft', '', 'Posterior Apical Left', 3, 'BreathSound', 'Garvefen', '2026-12-14 18:42:20.137')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PosteriorApicalRight', '', 'Posterior Apical Right', 3, 'BreathSound', 'Garvefen', '2026-12-14 18:42:20.147')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PosteriorBasalLeft', '', 'Posterior Basal Left', 3, 'BreathSound', 'Garvefen', '2026-12-14 18:42:20.157')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PosteriorBasalRight', '', 'Posterior Basal Right', 3, 'BreathSound', 'Garvefen', '2026-12-14 18:42:20.167')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'Respirations', '', 'Respirations', 3, 'RespiratoryPattern', 'Garvefen', '2026-12-14 18:42:20.173')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'MedNeb', '', 'MedNeb', 10, 'Garvefen', '2026-12-14 18:42:20.183')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'MDI', '', 'MDI', 10, 'Garvefen', '2026-12-14 18:42:20.197')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'NextRTCheckIn', '', 'Next RT Check In (Hours)', 2, 0, 'Garvefen', '2026-12-14 18:42:20.210')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'CircuitChangeDate', '', 'Circuit Change Date', 9, 'Garvefen', '2026-12-14 18:42:20.220')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'FiO2Calibration', '', 'FiO2 Calibration', 10, 'Garvefen', '2026-12-14 18:42:20.227')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'FiO2Analyzed', '', 'FiO2 Analyzed', 10, 'Garvefen', '2026-12-14 18:42:20.237')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'BagPresent', 'Resuscitation Bag Present', 'Bag/Mask Present', 10, 'Garvefen', '2026-12-14 18:42:20.247')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'OperationalVerification', 'Operational Verification', 'Operational Verification', 10, 'Garvefen', '2026-12-14 18:42:20.257')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, MaxTextLength, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'Comments', '', 'Comments', 0, 2000, 'Garvefen', '2026-12-14 18:42:20.267')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:20.277')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'O2View', 'DataDate', '', 'Date', 6, 'Garvefen', '2026-12-14 18:42:20.287')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'O2View', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:20.297')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'NrsIntakesID', '', '', 7, 'Garvefen', '2026-12-14 18:42:20.303')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:20.313')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:20.320')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:20.337')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'DietID', 'Diet', 'Diet', 3, 'Formulas', 'Garvefen', '2026-12-14 18:42:20.347')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'CaloriesPerOunce', 'Calories Per Ounce', 'Calories Per Ounce', 2, 3, 'Garvefen', '2026-12-14 18:42:20.357')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'MethodID', 'Method', 'Method', 3, 'FeedingMethods', 'Garvefen', '2026-12-14 18:42:20.373')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'FeedingCues', 'Feeding Cues', 'Feeding Cues', 4, 'FeedingCues', 'Garvefen', '2026-12-14 18:42:20.390')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'FeedingQualities', 'Feeding Qualities', 'Feeding Quality', 4, 'FeedingQualities', 'Garvefen', '2026-12-14 18:42:20.403')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'FeedingInterventions', 'Feeding Interventions', 'Feeding Interventions', 4, 'FeedingInterventions', 'Garvefen', '2026-12-14 18:42:20.413')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'FedBy', 'Fed By', 'Fed By', 4, 'FedBy', 'Garvefen', '2026-12-14 18:42:20.423')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'Amount', 'Amount ml', 'Amount ml', 2, 3, 'Garvefen', '2026-12-14 18:42:20.433')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'ResidualsText', 'Type of Residual', 'Resid Type', 4, 'Residual', 'Garvefen', '2026-12-14 18:42:20.440')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'BreastMinutes', 'Breast Minutes', 'Breast Minutes', 2, 1, 'Garvefen', '2026-12-14 18:42:20.447')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'ResidAmount', 'Amount of Residual', 'Resid ml', 2, 3, 'Garvefen', '2026-12-14 18:42:20.457')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:20.467')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'IntakeTotals', 'IntakeDateTime', '', 'Date/Time', 6, 'Garvefen', '2026-12-14 18:42:20.473')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'IntakeTotals', 'POml', 'Amount of Intake by Mouth', 'PO ml', 2, 4, 'Garvefen', '2026-12-14 18:42:20.483')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'IntakeTotals', 'NgGtml', 'Amount of Intake via Nasogastric Tube or Gastrostomy Tube', 'NG/GT ml', 2, 4, 'Garvefen', '2026-12-14 18:42:20.493')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'IntakeTotals', 'TotalForTimeCalories', 'Total Feed Intake', 'Total ml', 2, 4, 'Garvefen', '2026-12-14 18:42:20.503')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'IntakeTotals', 'RunningTotalml', 'Total Intake since start of flowsheet day', '24 hour ml', 2, 4, 'Garvefen', '2026-12-14 18:42:20.510')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'IntakeTotals', 'TotalForTimeml', 'Total Feed Intake', 'Total ml', 2, 4, 'Garvefen', '2026-12-14 18:42:20.520')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'NrsOutputsID', '', '', 7, 'Garvefen', '2026-12-14 18:42:20.530')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:20.540')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:20.547')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:20.557')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'UrineSource', 'Urine Collection Method', 'Urine Collect', 3, 'UrineCollected', 'Garvefen', '2026-12-14 18:42:20.567')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'UrineCC', 'Amount of Urine', 'Urine ml', 2, 3, 'ml', 'Garvefen', '2026-12-14 18:42:20.580')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'StoolSource', 'Stool Collection Method', 'Stool Collect', 3, 'StoolCollected', 'Garvefen', '2026-12-14 18:42:20.600')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'StoolType', 'Stool type', 'Stool Type', 4, 'StoolType', 'Garvefen', '2026-12-14 18:42:20.617')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'StoolCC', 'Amount of Stool', 'Stool ml', 2, 3, 'ml', 'Garvefen', '2026-12-14 18:42:20.637')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'PeriCare', 'Perineal Care', 'Peri Care', 4, 'PeriCares', 'Garvefen', '2026-12-14 18:42:20.660')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'EmesisType', 'Emesis type', 'Emesis Type', 3, 'Emesis', 'Garvefen', '2026-12-14 18:42:20.673')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'EmesisCC', 'Amount of Emesis', 'Emesis ml', 2, 3, 'ml', 'Garvefen', '2026-12-14 18:42:20.693')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'NGTubeType', 'Tube type', 'NG Tube Type', 3, 'NGTubeType', 'Garvefen', '2026-12-14 18:42:20.703')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'NGDrngMeth', 'Drainage Method', 'NG Drng Meth', 3, 'NGDrainage', 'Garvefen', '2026-12-14 18:42:20.713')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'NGOutputType', 'Output type', 'NG Output Type', 3, 'NGOutputType', 'Garvefen', '2026-12-14 18:42:20.727')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'NGCC', 'Amount of Output from Nasogastric Tube', 'NG ml', 2, 3, 'ml', 'Garvefen', '2026-12-14 18:42:20.737')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'Hemofiltrate', '', 'Hemofiltrate ml', 2, 3, 'ml', 'Garvefen', '2026-12-14 18:42:20.753')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'CTCollector1Location', 'Chest Tube Location', 'Chest Tube Left Location', 4, 'ChestTubeLocation', 'Garvefen', '2026-12-14 18:42:20.763')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'CTCollector1H2OPressure', 'Chest Tube Water Pressure Level', 'Chest Tube Left H2O Pressure', 2, 3, 'ml', 'Garvefen', '2026-12-14 18:42:20.773')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'CTCollector1DrngCharsText', 'Drainage Type', 'Chest Tube Left Drng Type', 3, 'ChestTubeDrainage', 'Garvefen', '2026-12-14 18:42:20.783')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'CTCollector1Function', 'Chest Tube Function', 'Chest Tube Left Function', 4, 'ChestTubeFunction', 'Garvefen', '2026-12-14 18:42:20.790')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'CTCollector1CC', 'Amount of Chest Tube Output', 'Chest Tube Left ml', 2, 3, 'ml', 'Garvefen', '2026-12-14 18:42:20.803')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'CTCollector2Location', 'Chest Tube Location', 'Chest Tube Right Location', 4, 'ChestTubeLocation', 'Garvefen', '2026-12-14 18:42:20.817')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'CTCollector2H2OPressure', 'Chest Tube Water Pressure Level', 'Chest Tube Right H2O Pressure', 2, 3, 'ml', 'Garvefen', '2026-12-14 18:42:20.833')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'CTCollector2DrngCharsText', 'Drainage Type', 'Chest Tube Right Drng Type', 3, 'ChestTubeDrainage', 'Garvefen', '2026-12-14 18:42:20.847')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'CTCollector2Function', 'Chest Tube Function', 'Chest Tube Right Function', 4, 'ChestTubeFunction', 'Garvefen', '2026-12-14 18:42:20.860')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'CTCollector2CC', 'Amount of Chest Tube Output', 'Chest Tube Right ml', 2, 3, 'ml', 'Garvefen', '2026-12-14 18:42:20.877')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:20.887')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'NrsAssessCVRespsID', '', '', 7, 'Garvefen', '2026-12-14 18:42:20.900')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:20.910')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:20.923')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:20.937')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'RespColor', 'Color', 'Color', 4, 'Color', 'Garvefen', '2026-12-14 18:42:20.953')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'RespEffort', 'Effort', 'Effort', 4, 'Effort', 'Garvefen', '2026-12-14 18:42:20.963')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'RespRetractions', 'Retractions', 'Retractions', 4, 'Retraction', 'Garvefen', '2026-12-14 18:42:20.980')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'RespBreathSounds', 'Breath Sounds', 'Breath Sounds', 4, 'BreathSound', 'Garvefen', '2026-12-14 18:42:20.993')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'RespAirEntry', 'Air Entry', 'Air Entry', 3, 'AirEntry', 'Garvefen', '2026-12-14 18:42:21.010')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'CVHeartSounds', 'Heart Sounds', 'Heart Sounds', 4, 'HeartSounds', 'Garvefen', '2026-12-14 18:42:21.023')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'CVMurmur', 'Murmur', 'Murmur', 10, 'Garvefen', '2026-12-14 18:42:21.037')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'CVRadialPulse', 'Radial Pulse', 'Radial Pulse', 3, 'Pulse', 'Garvefen', '2026-12-14 18:42:21.050')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'CVBrachialPulse', 'Brachial Pulse', 'Brachial Pulse', 3, 'Pulse', 'Garvefen', '2026-12-14 18:42:21.070')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'CVFemoralPulse', 'Femoral Pulse', 'Femoral Pulse', 3, 'Pulse', 'Garvefen', '2026-12-14 18:42:21.083')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'CVPedalPulse', 'Pedal Pulse', 'Pedal Pulse', 3, 'Pulse', 'Garvefen', '2026-12-14 18:42:21.097')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'CVCapillaryRefill', 'Capillary Refill', 'Capillary Refill', 4, 'CapillaryRefill', 'Garvefen', '2026-12-14 18:42:21.110')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:21.120')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'NrsAssessmentsID', '', '', 7, 'Garvefen', '2026-12-14 18:42:21.133')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:21.147')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:21.157')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:21.173')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'IntTurgor', 'Turgor', 'Turgor', 3, 'Turgor', 'Garvefen', '2026-12-14 18:42:21.183')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'IntEdema', 'Edema', 'Edema', 4, 'Edema', 'Garvefen', '2026-12-14 18:42:21.193')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'IntBreakdownText', 'Breakdown', 'Breakdown', 4, 'Breakdown', 'Garvefen', '2026-12-14 18:42:21.200')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'IntRashText', 'Rash', 'Rash', 4, 'Rash', 'Garvefen', '2026-12-14 18:42:21.213')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'IntHeadCirc', 'Head Circumference', 'Head Circ', 2, 2, 'Garvefen', '2026-12-14 18:42:21.227')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'IntLength', 'Length (cm)', 'Length', 2, 2, 'Garvefen', '2026-12-14 18:42:21.240')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'IntAbdominalGirth', 'Abdominal Girth', 'Abd Girth', 2, 2, 'Garvefen', '2026-12-14 18:42:21.253')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'IntBPD', 'Biparietal Diameter', 'BPD', 2, 2, 'Garvefen', '2026-12-14 18:42:21.263')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'GiAbdomen', 'Abdomen', 'Abdomen', 4, 'Abdomen', 'Garvefen', '2026-12-14 18:42:21.270')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'GiBowelSounds', 'Bowel Sounds', 'Bowel Sounds', 3, 'Bowelsounds', 'Garvefen', '2026-12-14 18:42:21.280')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'GIOstomyAppl', 'Ostomy Appliance', 'Ostomy Appl', 3, 'OstomyAppl', 'Garvefen', '2026-12-14 18:42:21.287')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'NeuroActivity', 'Activity', 'Activity', 4, 'Activity', 'Garvefen', '2026-12-14 18:42:21.297')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'NeuroTone', 'Tone', 'Tone', 3, 'Tone', 'Garvefen', '2026-12-14 18:42:21.310')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'NeuroFontanel', 'Fontanel', 'Fontanel', 4, 'Fontanel', 'Garvefen', '2026-12-14 18:42:21.320')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'NeuroPupils', 'Pupils', 'Pupils', 2, 2, 'Garvefen', '2026-12-14 18:42:21.330')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'NeuroHandGrasp', 'Hand Grasp', 'Hand Grasp', 3, 'HandGrasp', 'Garvefen', '2026-12-14 18:42:21.337')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'NeuroMotorResp', 'Motor Response', 'Motor Response', 10, 'Garvefen', '2026-12-14 18:42:21.350')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'NeuroCry', 'Cry', 'Cry', 3, 'Cry', 'Garvefen', '2026-12-14 18:42:21.360')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'NeuroMovements', 'Movements', 'Movement', 4, 'NeuroMovements', 'Garvefen', '2026-12-14 18:42:21.370')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'NeuroReflexes', 'Reflexes', 'Reflex', 4, 'NeuroReflexes', 'Garvefen', '2026-12-14 18:42:21.377')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'NeuroSutures', 'Sutures', 'Sutures', 4, 'NeuroSutures', 'Garvefen', '2026-12-14 18:42:21.387')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:21.393')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsNursingCares', 'NrsNursingCaresID', '', '', 7, 'Garvefen', '2026-12-14 18:42:21.403')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsNursingCares', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:21.410')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsNursingCares', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:21.417')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsNursingCares', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:21.427')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsNursingCares', 'Bath', '', 'Bath', 10, 'Garvefen', '2026-12-14 18:42:21.433')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsNursingCares', 'OralCaresID', 'Oral Care Provided', 'Oral', 4, 'OralCares', 'Garvefen', '2026-12-14 18:42:21.443')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsNursingCares', 'Cord', '', 'Cord', 10, 'Garvefen', '2026-12-14 18:42:21.450')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsNursingCares', 'Position', '', 'Position', 4, 'Position', 'Garvefen', '2026-12-14 18:42:21.457')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsNursingCares', 'Eye', '', 'Eye', 10, 'Garvefen', '2026-12-14 18:42:21.467')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsNursingCares', 'ROM', 'Range of Motion', 'ROM', 10, 'Garvefen', '2026-12-14 18:42:21.473')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsNursingCares', 'PT', 'Physical Therapy', 'PT', 10, 'Garvefen', '2026-12-14 18:42:21.480')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsNursingCares', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:21.487')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsWounds', 'NrsWoundsID', '', '', 7, 'Garvefen', '2026-12-14 18:42:21.493')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsWounds', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:21.503')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsWounds', 'Type', '', 'Type', 3, 'Wound', 'Garvefen', '2026-12-14 18:42:21.510')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsWounds', 'Location', '', 'Location', 3, 'WoundSite', 'Garvefen', '2026-12-14 18:42:21.517')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsWounds', 'TubeDepth', 'Tube depth in cm', 'Tube Depth cm', 2, 1, 'Garvefen', '2026-12-14 18:42:21.523')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsWounds', 'Dressing', '', 'Dressing', 4, 'Dressing', 'Garvefen', '2026-12-14 18:42:21.530')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsWounds', 'Appearance', '', 'Appearance', 4, 'WoundAppearance', 'Garvefen', '2026-12-14 18:42:21.540')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsWounds', 'Drainage', '', 'Drainage', 3, 'Drainage', 'Garvefen', '2026-12-14 18:42:21.547')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsWounds', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:21.550')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsEnvironments', 'NrsEnvironmentsID', '', '', 7, 'Garvefen', '2026-12-14 18:42:21.560')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsEnvironments', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:21.567')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsEnvironments', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:21.573')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsEnvironments', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:21.583')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsEnvironments', 'DevEnvText', 'Developmental / Environmental Interventions', 'Dev/Env Interventions', 4, 'DevEnvIntervention', 'Garvefen', '2026-12-14 18:42:21.593')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsEnvironments', 'HumidityBed', 'Humidity % of Environment', 'Humidity % Env', 2, 2, 'Garvefen', '2026-12-14 18:42:21.603')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsEnvironments', 'ConchaTempBed', 'Humidifier temp to bed', 'Humidifier Temp To Bed', 2, 2, 'Garvefen', '2026-12-14 18:42:21.610')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsEnvironments', 'PhototherapyText', 'Phototherapy', 'Phototherapy', 4, 'PhotoTherapy', 'Garvefen', '2026-12-14 18:42:21.620')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsEnvironments', 'Lights', '', 'Lights', 3, 'Lights', 'Garvefen', '2026-12-14 18:42:21.627')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsEnvironments', 'Lumens', '', 'Lumens', 2, 2, 'Garvefen', '2026-12-14 18:42:21.637')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsEnvironments', 'EyesCovered', 'Eyes covered', 'Eyes Covered', 10, 'Garvefen', '2026-12-14 18:42:21.647')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsEnvironments', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:21.657')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsParentCares', 'NrsParentCaresID', '', '', 7, 'Garvefen', '2026-12-14 18:42:21.667')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsParentCares', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:21.673')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsParentCares', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:21.683')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsParentCares', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:21.693')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsParentCares', 'Person', 'Person Interacting', 'Person Interacting', 4, 'People', 'Garvefen', '2026-12-14 18:42:21.700')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsParentCares', 'InteventionLength', 'Intervention Length of Time (minutes)', 'Intervention Length of Time (Minutes)', 2, 1, 'min', 'Garvefen', '2026-12-14 18:42:21.710')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsParentCares', 'ParentProvidedsText', 'Care Provided', 'Care Provided', 4, 'ParentCare', 'Garvefen', '2026-12-14 18:42:21.717')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsParentCares', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:21.727')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'NrsABSID', '', '', 7, 'Garvefen', '2026-12-14 18:42:21.737')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:21.750')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:21.760')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:21.773')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'EntryType', 'Entry Type', 'Entry Type', 3, 'ABsEntryType', 'Garvefen', '2026-12-14 18:42:21.783')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'Observation', 'Summary Observations', 'Summary Observations', 4, 'ABsObservation', 'Garvefen', '2026-12-14 18:42:21.797')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'HR', 'Heart Rate', 'HR', 2, 1, 'Garvefen', '2026-12-14 18:42:21.807')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'Color', '', 'Color', 3, 'Color', 'Garvefen', '2026-12-14 18:42:21.820')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'LengthOfBrady', 'Length of bradycardia (seconds)', 'Length of Bradycardia', 2, 1, 'Garvefen', '2026-12-14 18:42:21.830')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'RespPattern', 'Respiratory Pattern', 'Respiratory Pattern', 3, 'RespiratoryPattern', 'Garvefen', '2026-12-14 18:42:21.843')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'Activity', '', 'Activity', 4, 'ABsActivity', 'Garvefen', '2026-12-14 18:42:21.857')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'Stimulation', 'Type of Stimulation', 'Stimulation', 4, 'Stimulation', 'Garvefen', '2026-12-14 18:42:21.870')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'SaO2', '', 'SaO2', 2, 1, 'Garvefen', '2026-12-14 18:42:21.880')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:21.890')
+GO
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'Lipids', 'CaloriesPerMl', 'CaloriesPerMl', 2)
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'Lipids', 'ConcentrationPercentage', 'ConcentrationPercentage', 1)
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'ProblemCodes', 'StageOrGrade', 'StageOrGrade', 0)
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'ProblemCodes', 'AgeAllowedLowLimit', 'AgeAllowedLowLimit', 0)
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'ProblemCodes', 'AgeAllowedHighLimit', 'AgeAllowedHighLimit', 0)
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'NoteLineCodes', 'SortSeq', 'Sort order', 0)
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantAdmits', 'Weight', 'Weight', 2, 0)
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantAdmits', 'WorkingWeight', 'Working weight', 2, 0)
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'BirthWeight', 'Birth weight', 2, 0)
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'BirthOrder', 'Birth order', 0)
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'OutOfTotalBirths', 'Of total births', 0)
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'Length', 'Length', 1)
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'HeadCirc', 'Head circumference', 1)
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'ApgarScore1Min', 'Apgar 1 minute', 0)
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'ApgarScore5Min', 'Apgar 5 minutes', 0)
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'ApgarScore10Min', 'Apgar 10 minutes', 0)
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'CordVesselsCount', 'Cord vessels', 0)
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'AbdominalGirth', 'Abdominal girth', 1)
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'InfantLiveBirths', 'ChestGirth', 'Chest girth', 1)
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, NumDecimalPlaces) VALUES ('GARV', 'DischargeInformation', 'FormulaAmount', 'Formula amount', 1)
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, MaxTextLength) VALUES ('GARV', 'Infants', 'FirstName', 'Infant First Name', 0, 255)
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, MaxTextLength) VALUES ('GARV', 'Infants', 'LastName', 'Infant Last Name', 0, 255)
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, MaxTextLength) VALUES ('GARV', 'Infants', 'MedicalRecordNumber', 'Infant Medical Record Number', 0, 50)
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, MaxTextLength) VALUES ('GARV', 'Mothers', 'CurrentFirstName', 'Mother First Name', 0, 255)
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, MaxTextLength) VALUES ('GARV', 'Mothers', 'CurrentLastName', 'Mother Last Name', 0, 255)
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'Patients', 'DailyID', '', '', 8, 'Garvefen', '2026-12-14 18:42:18.337')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'Patients', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:18.407')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'Patients', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:18.413')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, MaxTextLength, UpdatedBy, UpdatedOn) VALUES ('GARV', 'Patients', 'NoteType', '', '', 0, 2000, 'Garvefen', '2026-12-14 18:42:18.430')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, MaxTextLength, UpdatedBy, UpdatedOn) VALUES ('GARV', 'Patients', 'WrittenBy', '', '', 0, 2000, 'Garvefen', '2026-12-14 18:42:18.437')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, MaxTextLength, UpdatedBy, UpdatedOn) VALUES ('GARV', 'Patients', 'WrittenFor', '', '', 0, 2000, 'Garvefen', '2026-12-14 18:42:18.443')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'Patients', 'Complete', '', '', 10, 'Garvefen', '2026-12-14 18:42:18.450')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, MaxTextLength, UpdatedBy, UpdatedOn) VALUES ('GARV', 'Patients', 'SignedBy', '', '', 0, 2000, 'Garvefen', '2026-12-14 18:42:18.457')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'Patients', 'SignedAt', '', '', 8, 'Garvefen', '2026-12-14 18:42:18.463')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, MaxTextLength, UpdatedBy, UpdatedOn) VALUES ('GARV', 'Patients', 'SectionName', '', 'Section', 0, 2000, 'Garvefen', '2026-12-14 18:42:18.470')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, MaxTextLength, UpdatedBy, UpdatedOn) VALUES ('GARV', 'Patients', 'Comments', '', 'Comments', 0, 2000, 'Garvefen', '2026-12-14 18:42:18.477')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'FlowsheetComments', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:18.483')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'FlowsheetComments', 'Revision', '', 'Revision', 8, 'Garvefen', '2026-12-14 18:42:18.490')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'FlowsheetComments', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:18.493')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, MaxTextLength, UpdatedBy, UpdatedOn) VALUES ('GARV', 'FlowsheetComments', 'SectionName', '', 'Section', 0, 2000, 'Garvefen', '2026-12-14 18:42:18.500')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, MaxTextLength, UpdatedBy, UpdatedOn) VALUES ('GARV', 'FlowsheetComments', 'Comments', '', 'Comments', 0, 2000, 'Garvefen', '2026-12-14 18:42:18.507')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsBloodGases', 'Ph', '', 'Ph', 2, 2, 'Garvefen', '2026-12-14 18:42:18.513')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsBloodGases', 'CO2', '', 'CO2', 2, 1, 'mmhg', 'Garvefen', '2026-12-14 18:42:18.520')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsBloodGases', 'O2', '', 'O2', 2, 1, 'mmhg', 'Garvefen', '2026-12-14 18:42:18.523')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsBloodGases', 'HCO3', '', 'HCO3', 2, 1, 'mmol/L', 'Garvefen', '2026-12-14 18:42:18.530')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsBloodGases', 'Base', '', 'Base', 0, 'Garvefen', '2026-12-14 18:42:18.537')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsBloodGases', 'BaseValue', '', 'Base Value', 2, 1, 'mmol/L', 'Garvefen', '2026-12-14 18:42:18.547')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsBloodGases', 'Type', '', 'Type', 3, 'BloodGasType', 'Garvefen', '2026-12-14 18:42:18.553')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'QuickView', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:18.560')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'QuickView', 'SumOfIVml', '', '', 2, 3, '', 'Garvefen', '2026-12-14 18:42:18.567')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'QuickView', 'SumOfEnteralml', '', '', 2, 3, '', 'Garvefen', '2026-12-14 18:42:18.573')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'QuickView', 'SumOfBreastMinutes', '', '', 2, 1, '', 'Garvefen', '2026-12-14 18:42:18.580')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'QuickView', 'SumOfResiduals', '', '', 2, 3, '', 'Garvefen', '2026-12-14 18:42:18.587')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'QuickView', 'UrineYesNoOrAmount', '', '', 0, 'Garvefen', '2026-12-14 18:42:18.593')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'QuickView', 'BMYesNo', '', '', 10, 'Garvefen', '2026-12-14 18:42:18.600')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, SpecialType, UpdatedBy, UpdatedOn) VALUES ('GARV', 'QuickView', 'BPSummary', '', '', 5, 0, 'Garvefen', '2026-12-14 18:42:18.607')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, SpecialType, UpdatedBy, UpdatedOn) VALUES ('GARV', 'QuickView', 'O2SatsPrePost', '', '', 5, 0, 'Garvefen', '2026-12-14 18:42:18.613')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, SpecialType, UpdatedBy, UpdatedOn) VALUES ('GARV', 'QuickView', 'DeliveryMode', '', '', 5, 0, 'Garvefen', '2026-12-14 18:42:18.620')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, SpecialType, UpdatedBy, UpdatedOn) VALUES ('GARV', 'QuickView', 'BaseExcess', '', '', 5, 0, 'Garvefen', '2026-12-14 18:42:18.627')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVs', 'NrsIVsID', '', '', 7, 'Garvefen', '2026-12-14 18:42:18.633')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, MaxTextLength, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVs', 'IVIDUserAssigned', 'IV ID', 'IV ID', 0, 4, 'Garvefen', '2026-12-14 18:42:18.640')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVs', 'Revision', '', 'Revision', 8, 'Garvefen', '2026-12-14 18:42:18.647')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVs', 'StartTime', 'Start Time', 'Start Time', 6, 'Garvefen', '2026-12-14 18:42:18.650')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVs', 'StopTime', 'Stop Time', 'Stop Time', 6, 'Garvefen', '2026-12-14 18:42:18.660')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, SpecialType, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVs', 'ComponentsDescription', 'Fluids', 'Fluids', 5, 2, 'Garvefen', '2026-12-14 18:42:18.667')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, SpecialType, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVs', 'BagHungBy', 'Bag Hung By', 'Bag Hung By', 5, 4, 'Garvefen', '2026-12-14 18:42:18.673')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVs', 'ContinuedFromID', 'Yesterday IV ID', 'Yesterday IV ID', 8, 'Garvefen', '2026-12-14 18:42:18.680')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVs', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:18.687')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVEntries', 'NrsIVEntriesID', '', '', 7, 'Garvefen', '2026-12-14 18:42:18.693')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVEntries', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:18.700')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVEntries', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:18.707')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVEntries', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:18.713')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVEntries', 'SiteCheck', 'Site Check', 'Site Check', 10, 'Garvefen', '2026-12-14 18:42:18.720')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVEntries', 'Site', '', 'Site', 4, 'IVSite', 'Garvefen', '2026-12-14 18:42:18.727')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVEntries', 'Rate', '', 'Rate', 2, 3, 'Garvefen', '2026-12-14 18:42:18.733')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVEntries', 'PumpZeroed', 'Pump Zeroed', 'Pump Zeroed', 10, 'Garvefen', '2026-12-14 18:42:18.740')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVEntries', 'AmtOnPump', 'Amount on Pump', 'Amount on Pump', 2, 3, 'Garvefen', '2026-12-14 18:42:18.747')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVEntries', 'AmtInfusedLastHr', 'Amount Infused', 'Amount Infused', 8, 'Garvefen', '2026-12-14 18:42:18.757')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVEntries', 'IVEntryTotal', '', 'Total', 8, 'Garvefen', '2026-12-14 18:42:18.763')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVEntries', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:18.770')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'NrsVital1sID', '', '', 7, 'Garvefen', '2026-12-14 18:42:18.777')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:18.783')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:18.790')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:18.797')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'IDVerified', 'Two ID Bands Present', 'Two ID Bands', 10, 'Garvefen', '2026-12-14 18:42:18.803')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempPTUnspecified', 'Patient Temperature Location Unspecified', 'Temp PT', 2, 1, 'Garvefen', '2026-12-14 18:42:18.810')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempPTAxillary', 'Patient Axillary Temperature', 'Temp PT Axlry', 2, 1, 'Garvefen', '2026-12-14 18:42:18.820')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempISC', 'Infant Servo Control Temperature Probe Reading', 'Temp ISC', 2, 1, 'Garvefen', '2026-12-14 18:42:18.827')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'SetTempISC', 'Infant Servo Control Set Temperature', 'Set Temp ISC', 2, 1, 'Garvefen', '2026-12-14 18:42:18.833')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempOfEnv', 'Environment Temperature Reading', 'Temp ENV', 2, 1, 'Garvefen', '2026-12-14 18:42:18.840')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempEnvID', 'Environment', 'ENV', 4, 'TempEnv', 'Garvefen', '2026-12-14 18:42:18.850')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'HeartRate', 'Heart Rate', 'HR', 2, 1, 'Garvefen', '2026-12-14 18:42:18.857')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'Respirations', 'Respiratory Rate', 'RR', 2, 2, 'Garvefen', '2026-12-14 18:42:18.863')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, SpecialType, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'BPText', 'Blood Pressure Readings', 'BP Readings', 5, 0, 'Garvefen', '2026-12-14 18:42:18.873')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, SpecialType, SpecialTypeModifier, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'PainScore', 'Pain Score', 'Pain Score', 5, 3, '', 'Garvefen', '2026-12-14 18:42:18.880')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, SpecialType, SpecialTypeModifier, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'SedationScore', 'Sedation Score', 'Sed Score', 5, 3, '', 'Garvefen', '2026-12-14 18:42:18.887')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'ComfortText', 'Comfort', 'Comfort', 4, 'Comfort', 'Garvefen', '2026-12-14 18:42:18.893')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempCoolingSet', 'Cooling Temperature Setting', 'Cooling Set Temp', 2, 1, 'Garvefen', '2026-12-14 18:42:18.903')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempPtEsophagus', 'Patient Esophageal Temperature', 'Temp PT Esph', 2, 1, 'Garvefen', '2026-12-14 18:42:18.910')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempPtScalp', 'Patient Scalp Temperature', 'Temp PT Sclp', 2, 1, 'Garvefen', '2026-12-14 18:42:18.920')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempPtRectal', 'Patient Rectal Temperature', 'Temp PT Rectl', 2, 1, 'Garvefen', '2026-12-14 18:42:18.930')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:18.943')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'NrsVitalsID', '', '', 7, 'Garvefen', '2026-12-14 18:42:18.957')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:18.973')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:18.983')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:18.993')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'O2SatPre', 'Pre-ductal Oxygen Saturation', 'SaO2(pre)', 2, 2, 'Garvefen', '2026-12-14 18:42:19.003')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'O2SatPost', 'Post-ductal Oxygen Saturation', 'SaO2(Post)', 2, 2, 'Garvefen', '2026-12-14 18:42:19.013')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'O2Percent', 'O2%', 'O2%', 2, 2, 'Garvefen', '2026-12-14 18:42:19.023')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, SpecialType, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'O2Mode', 'O2 Mode', 'O2 Mode', 5, 1, 'Garvefen', '2026-12-14 18:42:19.033')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'SuctionLocation', 'Suction Location', 'Suction Location', 4, 'O2SuctionLoc', 'Garvefen', '2026-12-14 18:42:19.040')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'SuctionMethod', 'Suction Method', 'Suction Method', 4, 'O2SuctionMeth', 'Garvefen', '2026-12-14 18:42:19.053')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'TransCO2', 'Transcutaneous CO2', 'TcCO2', 2, 1, 'Garvefen', '2026-12-14 18:42:19.060')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'NasalAssessmentsID', 'Nasal Assessments', 'Nasal Assessment', 4, 'NasalAssessments', 'Garvefen', '2026-12-14 18:42:19.073')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'SuctionResultsID', 'Suction Results', 'Suction Results', 4, 'SuctionResults', 'Garvefen', '2026-12-14 18:42:19.083')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'NIRSHead', 'Near Infrared Spectroscopy Brain Oxygenation', 'NIRS Head', 2, 2, 'Garvefen', '2026-12-14 18:42:19.097')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'NIRSKidney', 'Near Infrared Spectroscopy Kidney Oxygenation', 'NIRS Kidney', 2, 2, 'Garvefen', '2026-12-14 18:42:19.107')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:19.117')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'NrsMonitorsID', '', '', 7, 'Garvefen', '2026-12-14 18:42:19.127')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:19.140')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:19.157')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:19.167')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'CRMonitorOn', 'Cardio Respiratory Monitor On', 'CR Monitor On', 10, 'Garvefen', '2026-12-14 18:42:19.177')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'CardLL', 'Heart Rate Low Alarm Limit', 'HR LL', 2, 1, 'Garvefen', '2026-12-14 18:42:19.187')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'CardHL', 'Heart Rate High Alarm Limit', 'HR HL', 2, 1, 'Garvefen', '2026-12-14 18:42:19.200')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'RespLL', 'Respiratory Rate Low Alarm Limit', 'Resp LL', 2, 1, 'Garvefen', '2026-12-14 18:42:19.213')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'RespHL', 'Respiratory Rate High Alarm Limit', 'Resp HL', 2, 1, 'Garvefen', '2026-12-14 18:42:19.233')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'ApneaDelay', 'Apnea Delay', 'Apnea Delay', 2, 1, 'Garvefen', '2026-12-14 18:42:19.243')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'O2SatMonitorOn', 'O2 Monitor On', 'O2 Monitor On', 10, 'Garvefen', '2026-12-14 18:42:19.253')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'O2LL', 'Oxygen Saturation Low Alarm Limit ', 'O2 LL', 2, 1, 'Garvefen', '2026-12-14 18:42:19.263')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'O2HL', 'Oxygen Saturation High Alarm Limit', 'O2 HL', 2, 1, 'Garvefen', '2026-12-14 18:42:19.273')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'UACMonitorOn', 'Umbilical Arterial Catheter Monitor On', 'UAC Monitor On', 10, 'Garvefen', '2026-12-14 18:42:19.283')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'SystLL', 'Systolic Pressure Low Alarm Limit', 'Syst LL', 2, 1, 'Garvefen', '2026-12-14 18:42:19.293')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'SysHL', 'Systolic Pressure High Alarm Limit', 'Syst HL', 2, 1, 'Garvefen', '2026-12-14 18:42:19.303')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'DiasLL', 'Diastolic Pressure Low Alarm Limit', 'Dias LL', 2, 1, 'Garvefen', '2026-12-14 18:42:19.313')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'DiasHL', 'Diastolic Pressure High Alarm Limit', 'Dias HL', 2, 1, 'Garvefen', '2026-12-14 18:42:19.323')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'MeanLL', 'Mean Pressure Low Alarm Limit', 'Mean LL', 2, 1, 'Garvefen', '2026-12-14 18:42:19.333')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'MeanHL', 'Mean Pressure High Alarm Limit', 'Mean HL', 2, 1, 'Garvefen', '2026-12-14 18:42:19.347')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:19.357')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'InfantO2TherapyRunDetailsID', '', '', 7, 'Garvefen', '2026-12-14 18:42:19.367')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:19.373')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:19.383')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:19.393')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'DeliveryMode', 'Delivery Mode', 'Delivery Mode', 3, 'O2DeliveryModes', 'Garvefen', '2026-12-14 18:42:19.400')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'O2Percent', 'O2 %', 'O2 Percent', 2, 0, 'Garvefen', '2026-12-14 18:42:19.407')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentType', 'Ventilator Brand', 'Vent Type', 3, 'VentType', 'Garvefen', '2026-12-14 18:42:19.417')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'Intubated', '', 'Intubated', 10, 'Garvefen', '2026-12-14 18:42:19.423')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'IntubatedReason', 'Intubated Reason', 'Intubated Reason', 3, 'intubatedreason', 'Garvefen', '2026-12-14 18:42:19.433')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'FlowRate', 'Flow Rate', 'Flow Rate', 2, 2, 'Garvefen', '2026-12-14 18:42:19.443')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'FlowRateID', '', 'Flow Rate Setting', 3, 'FlowRateSetting', 'Garvefen', '2026-12-14 18:42:19.453')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'O2CPAPValue', 'CPAP Value', 'O2 CPAP Value', 2, 2, 'Garvefen', '2026-12-14 18:42:19.467')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'CPAPNasalProngsLength', 'Nasal Prongs Length', 'CPAP Nasal Prongs Length', 2, 2, 'Garvefen', '2026-12-14 18:42:19.473')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'NasalProngsSize', 'Nasal Prongs Size', 'Nasal Prongs Size', 3, 'CPAPNasalProngSize', 'Garvefen', '2026-12-14 18:42:19.483')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'NasalProngColor', 'Nasal Prong Color', 'Nasal Prong Color', 3, 'NasalProngColor', 'Garvefen', '2026-12-14 18:42:19.490')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'NasalCannulaType', 'Nasal Cannula Type', 'Nasal Cannula Type', 3, 'NasalCannulaType', 'Garvefen', '2026-12-14 18:42:19.497')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'MaskSizeID', '', 'CPAP Mask Size', 3, 'CPAPMaskSize', 'Garvefen', '2026-12-14 18:42:19.507')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VerifyNoLeak', '', 'Verified No Leak', 10, 'Garvefen', '2026-12-14 18:42:19.513')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentTemp', 'Temperature', 'Vent Temp', 2, 2, 'Garvefen', '2026-12-14 18:42:19.520')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'ByBagMask', '', 'By Bag/Mask', 10, 'Garvefen', '2026-12-14 18:42:19.530')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'ApneaTime', '', 'Apnea Time', 2, 2, 'Garvefen', '2026-12-14 18:42:19.537')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'CPAPBackgroundRate', 'CPAP Background Rate', 'CPAP Background Rate', 2, 2, 'Garvefen', '2026-12-14 18:42:19.547')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'EdiCatheter', '', 'EDI Catheter', 10, 'Garvefen', '2026-12-14 18:42:19.553')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'EdiCatheterLocation', '', 'Edi Catheter Location', 2, 2, 'Garvefen', '2026-12-14 18:42:19.560')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'EdiMin', '', 'Edi Min', 2, 1, 'Garvefen', '2026-12-14 18:42:19.570')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'EdiPeak', '', 'Edi Peak', 2, 1, 'Garvefen', '2026-12-14 18:42:19.577')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'ETtubeRetaped', 'Endotracheal Tube Retaped', 'ET Tube Retaped', 10, 'Garvefen', '2026-12-14 18:42:19.587')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'ETtubeRetapeReasonID', 'Reason for Endotracheal Tube Retaping', 'ET Tube Retaped Reason', 3, 'ETTubeRetapeReasons', 'Garvefen', '2026-12-14 18:42:19.593')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'IP', 'Inspiratory Pressure', 'IP', 2, 2, 'Garvefen', '2026-12-14 18:42:19.603')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'ITimePercent', 'Inspiratory Time %', 'I Time Percent', 2, 2, 'Garvefen', '2026-12-14 18:42:19.610')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, MaxTextLength, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'JetBackupIERatio', '', 'Jet Backup I/E Ratio', 0, 15, 'Garvefen', '2026-12-14 18:42:19.617')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'JetBackupItime', '', 'Jet Backup I Time', 2, 2, 'Garvefen', '2026-12-14 18:42:19.627')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'JetBackupPIP', '', 'Jet Backup PIP', 2, 2, 'Garvefen', '2026-12-14 18:42:19.633')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'JetBackupPEEP', '', 'Jet Backup PEEP', 2, 2, 'Garvefen', '2026-12-14 18:42:19.643')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'JetBackupRate', '', 'Jet Backup Rate', 2, 2, 'Garvefen', '2026-12-14 18:42:19.650')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'JetBackupTemperature', '', 'Jet Backup Temperature', 2, 2, 'Garvefen', '2026-12-14 18:42:19.657')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'MAP', 'Mean Airway Pressure', 'MAP', 2, 2, 'Garvefen', '2026-12-14 18:42:19.663')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'LeakPercent', '', 'Leak %', 2, 1, 'Garvefen', '2026-12-14 18:42:19.670')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'MethHGBLevel', 'Methemoglobinemia Level', 'Meth HGB Level', 2, 2, 'Garvefen', '2026-12-14 18:42:19.680')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'NAVALevel', '', 'NAVA Level', 2, 1, 'Garvefen', '2026-12-14 18:42:19.687')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PeepHigh', 'Peep High', 'Peep High', 2, 2, 'Garvefen', '2026-12-14 18:42:19.697')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PeepLow', 'Peep Low', 'Peep Low', 2, 2, 'Garvefen', '2026-12-14 18:42:19.707')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PressureSupport', 'Pressure Support (including PEEP)', 'Pressure Support (including PEEP)', 2, 2, 'Garvefen', '2026-12-14 18:42:19.717')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'TotalRate', 'Total Rate', 'Total Rate', 2, 2, 'Garvefen', '2026-12-14 18:42:19.727')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentDeltaP', 'High Frequency Oscillator Ventilation Delta Pressure', 'Vent Delta P', 2, 2, 'Garvefen', '2026-12-14 18:42:19.733')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentHertz', 'High Frequency Oscillator Ventilation Hertz', 'Vent Hertz', 2, 2, 'Garvefen', '2026-12-14 18:42:19.743')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, MaxTextLength, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentIERatio', '', 'I/E Ratio', 0, 15, 'Garvefen', '2026-12-14 18:42:19.753')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentItime', 'Ventilator Inspiratory Time', 'Vent I Time', 2, 2, 'Garvefen', '2026-12-14 18:42:19.760')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentMinVolume', 'Ventilator Minute Volume', 'Vent Minute Volume', 2, 2, 'Garvefen', '2026-12-14 18:42:19.773')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentMinVolumeHighAlarm', '', 'Vent Minute Volume High Alarm', 2, 2, 'Garvefen', '2026-12-14 18:42:19.780')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentMinVolumeLowAlarm', '', 'Vent Minute Volume Low Alarm', 2, 2, 'Garvefen', '2026-12-14 18:42:19.790')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentPEEP', 'Ventilator Positive End Expiratory Pressure', 'Vent PEEP', 2, 2, 'Garvefen', '2026-12-14 18:42:19.800')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentPIP', 'Total Pressure Including PEEP', 'Vent PIP', 2, 2, 'Garvefen', '2026-12-14 18:42:19.807')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentRate', 'Ventilator Rate', 'Vent Rate', 2, 2, 'Garvefen', '2026-12-14 18:42:19.817')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentServo', '', 'Vent Servo', 2, 2, 'Garvefen', '2026-12-14 18:42:19.823')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentTidalVolume', 'Ventilator Tidal Volume', 'Vent Tidal Volume', 2, 2, 'Garvefen', '2026-12-14 18:42:19.833')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentTubeSize', '', 'Vent Tube Size', 2, 2, 'Garvefen', '2026-12-14 18:42:19.843')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentTubeTapedAt', 'Endotracheal Tube Taped at', 'ET Tube Taped At', 2, 2, 'Garvefen', '2026-12-14 18:42:19.853')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VTExhaled', 'Tidal Volume Exhaled', 'VT Exhaled', 2, 2, 'Garvefen', '2026-12-14 18:42:19.863')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VTExpCalc', 'Tidal Volume Expiratory Calculation', 'VT Exp Calc', 2, 2, 'Garvefen', '2026-12-14 18:42:19.870')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'ExpiratoryTime', 'Expiratory Time', 'Expiratory Time', 2, 2, 'Garvefen', '2026-12-14 18:42:19.880')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VTSpontaneous', 'Tidal Volume Spontaneous', 'VT Spontaneous', 2, 2, 'Garvefen', '2026-12-14 18:42:19.890')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentWiggle', 'High Frequency Oscillator Ventilation Wiggle', 'Vent Wiggle', 3, 'Wiggle', 'Garvefen', '2026-12-14 18:42:19.900')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'NOOrdered', 'NO Ordered', 'NO Ordered', 2, 0, 'Garvefen', '2026-12-14 18:42:19.913')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'NOAnalyzed', 'NO Analyzed', 'NO Analyzed', 2, 0, 'Garvefen', '2026-12-14 18:42:19.920')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'NO2Analyzed', 'NO2 Analyzed', 'NO2 Analyzed', 2, 0, 'Garvefen', '2026-12-14 18:42:19.927')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'MeanPressure', '', 'Mean Pressure', 2, 0, 'Garvefen', '2026-12-14 18:42:19.933')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'Sensitivity', '', 'Sensitivity', 2, 0, 'Garvefen', '2026-12-14 18:42:19.943')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'MinuteVolume', '', 'Minute Volume', 2, 0, 'Garvefen', '2026-12-14 18:42:19.950')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PeakPressure', '', 'Peak Pressure', 2, 0, 'Garvefen', '2026-12-14 18:42:19.957')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'GasTemp', '', 'Gas Temp', 2, 0, 'Garvefen', '2026-12-14 18:42:19.967')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'Flow', '', 'Flow', 2, 0, 'Garvefen', '2026-12-14 18:42:19.973')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PlateauPressure', '', 'Plateau Pressure', 2, 0, 'Garvefen', '2026-12-14 18:42:19.983')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'FiO2Low', '', 'FiO2 Low', 2, 0, 'Garvefen', '2026-12-14 18:42:19.993')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'FiO2High', '', 'FiO2 High', 2, 0, 'Garvefen', '2026-12-14 18:42:20.003')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PressureLimitLow', '', 'Pressure Limit Low', 2, 0, 'Garvefen', '2026-12-14 18:42:20.013')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PressureLimitHigh', '', 'Pressure Limit High', 2, 0, 'Garvefen', '2026-12-14 18:42:20.027')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'MapLow', '', 'Vent MAP Low Alarm', 2, 0, 'Garvefen', '2026-12-14 18:42:20.040')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'MapHigh', '', 'Vent MAP High Alarm', 2, 0, 'Garvefen', '2026-12-14 18:42:20.053')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'ServoLow', '', 'Vent Servo Low Alarm', 2, 0, 'Garvefen', '2026-12-14 18:42:20.063')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'ServoHigh', '', 'Vent Servo High Alarm', 2, 0, 'Garvefen', '2026-12-14 18:42:20.073')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, MaxTextLength, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentSN', 'Ventilator Barcode', 'Vent Barcode', 0, 15, 'Garvefen', '2026-12-14 18:42:20.087')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'AnteriorApicalLeft', '', 'Anterior Apical Left', 3, 'BreathSound', 'Garvefen', '2026-12-14 18:42:20.097')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'AnteriorApicalRight', '', 'Anterior Apical Right', 3, 'BreathSound', 'Garvefen', '2026-12-14 18:42:20.107')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'AnteriorBasalLeft', '', 'Anterior Basal Left', 3, 'BreathSound', 'Garvefen', '2026-12-14 18:42:20.117')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'AnteriorBasalRight', '', 'Anterior Basal Right', 3, 'BreathSound', 'Garvefen', '2026-12-14 18:42:20.127')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PosteriorApicalLeft', '', 'Posterior Apical Left', 3, 'BreathSound', 'Garvefen', '2026-12-14 18:42:20.137')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PosteriorApicalRight', '', 'Posterior Apical Right', 3, 'BreathSound', 'Garvefen', '2026-12-14 18:42:20.147')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PosteriorBasalLeft', '', 'Posterior Basal Left', 3, 'BreathSound', 'Garvefen', '2026-12-14 18:42:20.157')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PosteriorBasalRight', '', 'Posterior Basal Right', 3, 'BreathSound', 'Garvefen', '2026-12-14 18:42:20.167')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'Respirations', '', 'Respirations', 3, 'RespiratoryPattern', 'Garvefen', '2026-12-14 18:42:20.173')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'MedNeb', '', 'MedNeb', 10, 'Garvefen', '2026-12-14 18:42:20.183')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'MDI', '', 'MDI', 10, 'Garvefen', '2026-12-14 18:42:20.197')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'NextRTCheckIn', '', 'Next RT Check In (Hours)', 2, 0, 'Garvefen', '2026-12-14 18:42:20.210')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'CircuitChangeDate', '', 'Circuit Change Date', 9, 'Garvefen', '2026-12-14 18:42:20.220')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'FiO2Calibration', '', 'FiO2 Calibration', 10, 'Garvefen', '2026-12-14 18:42:20.227')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'FiO2Analyzed', '', 'FiO2 Analyzed', 10, 'Garvefen', '2026-12-14 18:42:20.237')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'BagPresent', 'Resuscitation Bag Present', 'Bag/Mask Present', 10, 'Garvefen', '2026-12-14 18:42:20.247')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'OperationalVerification', 'Operational Verification', 'Operational Verification', 10, 'Garvefen', '2026-12-14 18:42:20.257')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, MaxTextLength, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'Comments', '', 'Comments', 0, 2000, 'Garvefen', '2026-12-14 18:42:20.267')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:20.277')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'O2View', 'DataDate', '', 'Date', 6, 'Garvefen', '2026-12-14 18:42:20.287')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'O2View', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:20.297')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'NrsIntakesID', '', '', 7, 'Garvefen', '2026-12-14 18:42:20.303')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:20.313')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:20.320')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:20.337')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'DietID', 'Diet', 'Diet', 3, 'Formulas', 'Garvefen', '2026-12-14 18:42:20.347')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'CaloriesPerOunce', 'Calories Per Ounce', 'Calories Per Ounce', 2, 3, 'Garvefen', '2026-12-14 18:42:20.357')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'MethodID', 'Method', 'Method', 3, 'FeedingMethods', 'Garvefen', '2026-12-14 18:42:20.373')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'FeedingCues', 'Feeding Cues', 'Feeding Cues', 4, 'FeedingCues', 'Garvefen', '2026-12-14 18:42:20.390')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'FeedingQualities', 'Feeding Qualities', 'Feeding Quality', 4, 'FeedingQualities', 'Garvefen', '2026-12-14 18:42:20.403')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'FeedingInterventions', 'Feeding Interventions', 'Feeding Interventions', 4, 'FeedingInterventions', 'Garvefen', '2026-12-14 18:42:20.413')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'FedBy', 'Fed By', 'Fed By', 4, 'FedBy', 'Garvefen', '2026-12-14 18:42:20.423')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'Amount', 'Amount ml', 'Amount ml', 2, 3, 'Garvefen', '2026-12-14 18:42:20.433')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'ResidualsText', 'Type of Residual', 'Resid Type', 4, 'Residual', 'Garvefen', '2026-12-14 18:42:20.440')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'BreastMinutes', 'Breast Minutes', 'Breast Minutes', 2, 1, 'Garvefen', '2026-12-14 18:42:20.447')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'ResidAmount', 'Amount of Residual', 'Resid ml', 2, 3, 'Garvefen', '2026-12-14 18:42:20.457')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:20.467')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'IntakeTotals', 'IntakeDateTime', '', 'Date/Time', 6, 'Garvefen', '2026-12-14 18:42:20.473')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'IntakeTotals', 'POml', 'Amount of Intake by Mouth', 'PO ml', 2, 4, 'Garvefen', '2026-12-14 18:42:20.483')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'IntakeTotals', 'NgGtml', 'Amount of Intake via Nasogastric Tube or Gastrostomy Tube', 'NG/GT ml', 2, 4, 'Garvefen', '2026-12-14 18:42:20.493')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'IntakeTotals', 'TotalForTimeCalories', 'Total Feed Intake', 'Total ml', 2, 4, 'Garvefen', '2026-12-14 18:42:20.503')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'IntakeTotals', 'RunningTotalml', 'Total Intake since start of flowsheet day', '24 hour ml', 2, 4, 'Garvefen', '2026-12-14 18:42:20.510')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'IntakeTotals', 'TotalForTimeml', 'Total Feed Intake', 'Total ml', 2, 4, 'Garvefen', '2026-12-14 18:42:20.520')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'NrsOutputsID', '', '', 7, 'Garvefen', '2026-12-14 18:42:20.530')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:20.540')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:20.547')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:20.557')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'UrineSource', 'Urine Collection Method', 'Urine Collect', 3, 'UrineCollected', 'Garvefen', '2026-12-14 18:42:20.567')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'UrineCC', 'Amount of Urine', 'Urine ml', 2, 3, 'ml', 'Garvefen', '2026-12-14 18:42:20.580')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'StoolSource', 'Stool Collection Method', 'Stool Collect', 3, 'StoolCollected', 'Garvefen', '2026-12-14 18:42:20.600')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'StoolType', 'Stool type', 'Stool Type', 4, 'StoolType', 'Garvefen', '2026-12-14 18:42:20.617')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'StoolCC', 'Amount of Stool', 'Stool ml', 2, 3, 'ml', 'Garvefen', '2026-12-14 18:42:20.637')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'PeriCare', 'Perineal Care', 'Peri Care', 4, 'PeriCares', 'Garvefen', '2026-12-14 18:42:20.660')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'EmesisType', 'Emesis type', 'Emesis Type', 3, 'Emesis', 'Garvefen', '2026-12-14 18:42:20.673')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'EmesisCC', 'Amount of Emesis', 'Emesis ml', 2, 3, 'ml', 'Garvefen', '2026-12-14 18:42:20.693')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'NGTubeType', 'Tube type', 'NG Tube Type', 3, 'NGTubeType', 'Garvefen', '2026-12-14 18:42:20.703')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'NGDrngMeth', 'Drainage Method', 'NG Drng Meth', 3, 'NGDrainage', 'Garvefen', '2026-12-14 18:42:20.713')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'NGOutputType', 'Output type', 'NG Output Type', 3, 'NGOutputType', 'Garvefen', '2026-12-14 18:42:20.727')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'NGCC', 'Amount of Output from Nasogastric Tube', 'NG ml', 2, 3, 'ml', 'Garvefen', '2026-12-14 18:42:20.737')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'Hemofiltrate', '', 'Hemofiltrate ml', 2, 3, 'ml', 'Garvefen', '2026-12-14 18:42:20.753')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'CTCollector1Location', 'Chest Tube Location', 'Chest Tube Left Location', 4, 'ChestTubeLocation', 'Garvefen', '2026-12-14 18:42:20.763')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'CTCollector1H2OPressure', 'Chest Tube Water Pressure Level', 'Chest Tube Left H2O Pressure', 2, 3, 'ml', 'Garvefen', '2026-12-14 18:42:20.773')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'CTCollector1DrngCharsText', 'Drainage Type', 'Chest Tube Left Drng Type', 3, 'ChestTubeDrainage', 'Garvefen', '2026-12-14 18:42:20.783')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'CTCollector1Function', 'Chest Tube Function', 'Chest Tube Left Function', 4, 'ChestTubeFunction', 'Garvefen', '2026-12-14 18:42:20.790')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'CTCollector1CC', 'Amount of Chest Tube Output', 'Chest Tube Left ml', 2, 3, 'ml', 'Garvefen', '2026-12-14 18:42:20.803')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'CTCollector2Location', 'Chest Tube Location', 'Chest Tube Right Location', 4, 'ChestTubeLocation', 'Garvefen', '2026-12-14 18:42:20.817')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'CTCollector2H2OPressure', 'Chest Tube Water Pressure Level', 'Chest Tube Right H2O Pressure', 2, 3, 'ml', 'Garvefen', '2026-12-14 18:42:20.833')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'CTCollector2DrngCharsText', 'Drainage Type', 'Chest Tube Right Drng Type', 3, 'ChestTubeDrainage', 'Garvefen', '2026-12-14 18:42:20.847')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'CTCollector2Function', 'Chest Tube Function', 'Chest Tube Right Function', 4, 'ChestTubeFunction', 'Garvefen', '2026-12-14 18:42:20.860')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'CTCollector2CC', 'Amount of Chest Tube Output', 'Chest Tube Right ml', 2, 3, 'ml', 'Garvefen', '2026-12-14 18:42:20.877')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:20.887')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'NrsAssessCVRespsID', '', '', 7, 'Garvefen', '2026-12-14 18:42:20.900')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:20.910')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:20.923')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:20.937')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'RespColor', 'Color', 'Color', 4, 'Color', 'Garvefen', '2026-12-14 18:42:20.953')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'RespEffort', 'Effort', 'Effort', 4, 'Effort', 'Garvefen', '2026-12-14 18:42:20.963')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'RespRetractions', 'Retractions', 'Retractions', 4, 'Retraction', 'Garvefen', '2026-12-14 18:42:20.980')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'RespBreathSounds', 'Breath Sounds', 'Breath Sounds', 4, 'BreathSound', 'Garvefen', '2026-12-14 18:42:20.993')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'RespAirEntry', 'Air Entry', 'Air Entry', 3, 'AirEntry', 'Garvefen', '2026-12-14 18:42:21.010')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'CVHeartSounds', 'Heart Sounds', 'Heart Sounds', 4, 'HeartSounds', 'Garvefen', '2026-12-14 18:42:21.023')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'CVMurmur', 'Murmur', 'Murmur', 10, 'Garvefen', '2026-12-14 18:42:21.037')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'CVRadialPulse', 'Radial Pulse', 'Radial Pulse', 3, 'Pulse', 'Garvefen', '2026-12-14 18:42:21.050')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'CVBrachialPulse', 'Brachial Pulse', 'Brachial Pulse', 3, 'Pulse', 'Garvefen', '2026-12-14 18:42:21.070')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'CVFemoralPulse', 'Femoral Pulse', 'Femoral Pulse', 3, 'Pulse', 'Garvefen', '2026-12-14 18:42:21.083')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'CVPedalPulse', 'Pedal Pulse', 'Pedal Pulse', 3, 'Pulse', 'Garvefen', '2026-12-14 18:42:21.097')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'CVCapillaryRefill', 'Capillary Refill', 'Capillary Refill', 4, 'CapillaryRefill', 'Garvefen', '2026-12-14 18:42:21.110')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessCVResps', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:21.120')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'NrsAssessmentsID', '', '', 7, 'Garvefen', '2026-12-14 18:42:21.133')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:21.147')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:21.157')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:21.173')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'IntTurgor', 'Turgor', 'Turgor', 3, 'Turgor', 'Garvefen', '2026-12-14 18:42:21.183')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'IntEdema', 'Edema', 'Edema', 4, 'Edema', 'Garvefen', '2026-12-14 18:42:21.193')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'IntBreakdownText', 'Breakdown', 'Breakdown', 4, 'Breakdown', 'Garvefen', '2026-12-14 18:42:21.200')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'IntRashText', 'Rash', 'Rash', 4, 'Rash', 'Garvefen', '2026-12-14 18:42:21.213')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'IntHeadCirc', 'Head Circumference', 'Head Circ', 2, 2, 'Garvefen', '2026-12-14 18:42:21.227')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'IntLength', 'Length (cm)', 'Length', 2, 2, 'Garvefen', '2026-12-14 18:42:21.240')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'IntAbdominalGirth', 'Abdominal Girth', 'Abd Girth', 2, 2, 'Garvefen', '2026-12-14 18:42:21.253')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'IntBPD', 'Biparietal Diameter', 'BPD', 2, 2, 'Garvefen', '2026-12-14 18:42:21.263')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'GiAbdomen', 'Abdomen', 'Abdomen', 4, 'Abdomen', 'Garvefen', '2026-12-14 18:42:21.270')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'GiBowelSounds', 'Bowel Sounds', 'Bowel Sounds', 3, 'Bowelsounds', 'Garvefen', '2026-12-14 18:42:21.280')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'GIOstomyAppl', 'Ostomy Appliance', 'Ostomy Appl', 3, 'OstomyAppl', 'Garvefen', '2026-12-14 18:42:21.287')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'NeuroActivity', 'Activity', 'Activity', 4, 'Activity', 'Garvefen', '2026-12-14 18:42:21.297')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'NeuroTone', 'Tone', 'Tone', 3, 'Tone', 'Garvefen', '2026-12-14 18:42:21.310')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'NeuroFontanel', 'Fontanel', 'Fontanel', 4, 'Fontanel', 'Garvefen', '2026-12-14 18:42:21.320')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'NeuroPupils', 'Pupils', 'Pupils', 2, 2, 'Garvefen', '2026-12-14 18:42:21.330')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'NeuroHandGrasp', 'Hand Grasp', 'Hand Grasp', 3, 'HandGrasp', 'Garvefen', '2026-12-14 18:42:21.337')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'NeuroMotorResp', 'Motor Response', 'Motor Response', 10, 'Garvefen', '2026-12-14 18:42:21.350')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'NeuroCry', 'Cry', 'Cry', 3, 'Cry', 'Garvefen', '2026-12-14 18:42:21.360')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'NeuroMovements', 'Movements', 'Movement', 4, 'NeuroMovements', 'Garvefen', '2026-12-14 18:42:21.370')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'NeuroReflexes', 'Reflexes', 'Reflex', 4, 'NeuroReflexes', 'Garvefen', '2026-12-14 18:42:21.377')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'NeuroSutures', 'Sutures', 'Sutures', 4, 'NeuroSutures', 'Garvefen', '2026-12-14 18:42:21.387')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:21.393')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsNursingCares', 'NrsNursingCaresID', '', '', 7, 'Garvefen', '2026-12-14 18:42:21.403')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsNursingCares', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:21.410')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsNursingCares', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:21.417')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsNursingCares', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:21.427')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsNursingCares', 'Bath', '', 'Bath', 10, 'Garvefen', '2026-12-14 18:42:21.433')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsNursingCares', 'OralCaresID', 'Oral Care Provided', 'Oral', 4, 'OralCares', 'Garvefen', '2026-12-14 18:42:21.443')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsNursingCares', 'Cord', '', 'Cord', 10, 'Garvefen', '2026-12-14 18:42:21.450')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsNursingCares', 'Position', '', 'Position', 4, 'Position', 'Garvefen', '2026-12-14 18:42:21.457')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsNursingCares', 'Eye', '', 'Eye', 10, 'Garvefen', '2026-12-14 18:42:21.467')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsNursingCares', 'ROM', 'Range of Motion', 'ROM', 10, 'Garvefen', '2026-12-14 18:42:21.473')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsNursingCares', 'PT', 'Physical Therapy', 'PT', 10, 'Garvefen', '2026-12-14 18:42:21.480')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsNursingCares', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:21.487')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsWounds', 'NrsWoundsID', '', '', 7, 'Garvefen', '2026-12-14 18:42:21.493')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsWounds', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:21.503')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsWounds', 'Type', '', 'Type', 3, 'Wound', 'Garvefen', '2026-12-14 18:42:21.510')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsWounds', 'Location', '', 'Location', 3, 'WoundSite', 'Garvefen', '2026-12-14 18:42:21.517')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsWounds', 'TubeDepth', 'Tube depth in cm', 'Tube Depth cm', 2, 1, 'Garvefen', '2026-12-14 18:42:21.523')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsWounds', 'Dressing', '', 'Dressing', 4, 'Dressing', 'Garvefen', '2026-12-14 18:42:21.530')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsWounds', 'Appearance', '', 'Appearance', 4, 'WoundAppearance', 'Garvefen', '2026-12-14 18:42:21.540')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsWounds', 'Drainage', '', 'Drainage', 3, 'Drainage', 'Garvefen', '2026-12-14 18:42:21.547')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsWounds', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:21.550')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsEnvironments', 'NrsEnvironmentsID', '', '', 7, 'Garvefen', '2026-12-14 18:42:21.560')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsEnvironments', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:21.567')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsEnvironments', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:21.573')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsEnvironments', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:21.583')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsEnvironments', 'DevEnvText', 'Developmental / Environmental Interventions', 'Dev/Env Interventions', 4, 'DevEnvIntervention', 'Garvefen', '2026-12-14 18:42:21.593')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsEnvironments', 'HumidityBed', 'Humidity % of Environment', 'Humidity % Env', 2, 2, 'Garvefen', '2026-12-14 18:42:21.603')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsEnvironments', 'ConchaTempBed', 'Humidifier temp to bed', 'Humidifier Temp To Bed', 2, 2, 'Garvefen', '2026-12-14 18:42:21.610')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsEnvironments', 'PhototherapyText', 'Phototherapy', 'Phototherapy', 4, 'PhotoTherapy', 'Garvefen', '2026-12-14 18:42:21.620')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsEnvironments', 'Lights', '', 'Lights', 3, 'Lights', 'Garvefen', '2026-12-14 18:42:21.627')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsEnvironments', 'Lumens', '', 'Lumens', 2, 2, 'Garvefen', '2026-12-14 18:42:21.637')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsEnvironments', 'EyesCovered', 'Eyes covered', 'Eyes Covered', 10, 'Garvefen', '2026-12-14 18:42:21.647')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsEnvironments', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:21.657')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsParentCares', 'NrsParentCaresID', '', '', 7, 'Garvefen', '2026-12-14 18:42:21.667')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsParentCares', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:21.673')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsParentCares', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:21.683')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsParentCares', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:21.693')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsParentCares', 'Person', 'Person Interacting', 'Person Interacting', 4, 'People', 'Garvefen', '2026-12-14 18:42:21.700')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UOM, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsParentCares', 'InteventionLength', 'Intervention Length of Time (minutes)', 'Intervention Length of Time (Minutes)', 2, 1, 'min', 'Garvefen', '2026-12-14 18:42:21.710')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsParentCares', 'ParentProvidedsText', 'Care Provided', 'Care Provided', 4, 'ParentCare', 'Garvefen', '2026-12-14 18:42:21.717')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsParentCares', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:21.727')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'NrsABSID', '', '', 7, 'Garvefen', '2026-12-14 18:42:21.737')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:21.750')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:21.760')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:21.773')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'EntryType', 'Entry Type', 'Entry Type', 3, 'ABsEntryType', 'Garvefen', '2026-12-14 18:42:21.783')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'Observation', 'Summary Observations', 'Summary Observations', 4, 'ABsObservation', 'Garvefen', '2026-12-14 18:42:21.797')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'HR', 'Heart Rate', 'HR', 2, 1, 'Garvefen', '2026-12-14 18:42:21.807')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'Color', '', 'Color', 3, 'Color', 'Garvefen', '2026-12-14 18:42:21.820')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'LengthOfBrady', 'Length of bradycardia (seconds)', 'Length of Bradycardia', 2, 1, 'Garvefen', '2026-12-14 18:42:21.830')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'RespPattern', 'Respiratory Pattern', 'Respiratory Pattern', 3, 'RespiratoryPattern', 'Garvefen', '2026-12-14 18:42:21.843')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'Activity', '', 'Activity', 4, 'ABsActivity', 'Garvefen', '2026-12-14 18:42:21.857')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'Stimulation', 'Type of Stimulation', 'Stimulation', 4, 'Stimulation', 'Garvefen', '2026-12-14 18:42:21.870')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'SaO2', '', 'SaO2', 2, 1, 'Garvefen', '2026-12-14 18:42:21.880')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:21.890')
+GO
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVEntries', 'Rate', 'Garvefen', '2026-12-14 18:42:46.720')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVEntries', 'AmtOnPump', 'Garvefen', '2026-12-14 18:42:46.737')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempPTAxillary', 'Garvefen', '2026-12-14 18:42:46.747')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempISC', 'Garvefen', '2026-12-14 18:42:46.763')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'SetTempISC', 'Garvefen', '2026-12-14 18:42:46.777')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempOfEnv', 'Garvefen', '2026-12-14 18:42:46.793')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'HeartRate', 'Garvefen', '2026-12-14 18:42:46.810')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'Respirations', 'Garvefen', '2026-12-14 18:42:46.823')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempCoolingSet', 'Garvefen', '2026-12-14 18:42:46.840')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempPtEsophagus', 'Garvefen', '2026-12-14 18:42:46.857')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempPtScalp', 'Garvefen', '2026-12-14 18:42:46.873')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempPtRectal', 'Garvefen', '2026-12-14 18:42:46.887')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempPTUnspecified', 'Garvefen', '2026-12-14 18:42:46.897')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'O2SatPre', 'Garvefen', '2026-12-14 18:42:46.917')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'O2SatPost', 'Garvefen', '2026-12-14 18:42:46.930')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'O2Percent', 'Garvefen', '2026-12-14 18:42:46.940')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'TransCO2', 'Garvefen', '2026-12-14 18:42:46.957')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'NIRSHead', 'Garvefen', '2026-12-14 18:42:46.970')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'NIRSKidney', 'Garvefen', '2026-12-14 18:42:46.980')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'CardLL', 'Garvefen', '2026-12-14 18:42:46.990')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'CardHL', 'Garvefen', '2026-12-14 18:42:47.000')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'RespLL', 'Garvefen', '2026-12-14 18:42:47.013')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'RespHL', 'Garvefen', '2026-12-14 18:42:47.023')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'ApneaDelay', 'Garvefen', '2026-12-14 18:42:47.037')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'O2LL', 'Garvefen', '2026-12-14 18:42:47.047')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'O2HL', 'Garvefen', '2026-12-14 18:42:47.060')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'SystLL', 'Garvefen', '2026-12-14 18:42:47.070')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'SysHL', 'Garvefen', '2026-12-14 18:42:47.083')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'DiasLL', 'Garvefen', '2026-12-14 18:42:47.093')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'DiasHL', 'Garvefen', '2026-12-14 18:42:47.107')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'MeanLL', 'Garvefen', '2026-12-14 18:42:47.117')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'MeanHL', 'Garvefen', '2026-12-14 18:42:47.130')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'FlowRate', 'Garvefen', '2026-12-14 18:42:47.143')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'CPAPBackgroundRate', 'Garvefen', '2026-12-14 18:42:47.157')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'O2CPAPValue', 'Garvefen', '2026-12-14 18:42:47.170')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'CPAPNasalProngsLength', 'Garvefen', '2026-12-14 18:42:47.187')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentTidalVolume', 'Garvefen', '2026-12-14 18:42:47.200')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentMinVolume', 'Garvefen', '2026-12-14 18:42:47.217')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentRate', 'Garvefen', '2026-12-14 18:42:47.230')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentPEEP', 'Garvefen', '2026-12-14 18:42:47.240')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PeepLow', 'Garvefen', '2026-12-14 18:42:47.253')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PeepHigh', 'Garvefen', '2026-12-14 18:42:47.270')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PressureSupport', 'Garvefen', '2026-12-14 18:42:47.283')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentItime', 'Garvefen', '2026-12-14 18:42:47.297')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'ITimePercent', 'Garvefen', '2026-12-14 18:42:47.307')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentPIP', 'Garvefen', '2026-12-14 18:42:47.320')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'MAP', 'Garvefen', '2026-12-14 18:42:47.337')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentDeltaP', 'Garvefen', '2026-12-14 18:42:47.350')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentHertz', 'Garvefen', '2026-12-14 18:42:47.367')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'NOOrdered', 'Garvefen', '2026-12-14 18:42:47.380')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'NOAnalyzed', 'Garvefen', '2026-12-14 18:42:47.393')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'NO2Analyzed', 'Garvefen', '2026-12-14 18:42:47.407')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'MethHGBLevel', 'Garvefen', '2026-12-14 18:42:47.420')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentTemp', 'Garvefen', '2026-12-14 18:42:47.433')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'TotalRate', 'Garvefen', '2026-12-14 18:42:47.450')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VTSpontaneous', 'Garvefen', '2026-12-14 18:42:47.463')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VTExhaled', 'Garvefen', '2026-12-14 18:42:47.477')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'ExpiratoryTime', 'Garvefen', '2026-12-14 18:42:47.487')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VTExpCalc', 'Garvefen', '2026-12-14 18:42:47.500')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'IP', 'Garvefen', '2026-12-14 18:42:47.513')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentTubeTapedAt', 'Garvefen', '2026-12-14 18:42:47.527')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'JetBackupPIP', 'Garvefen', '2026-12-14 18:42:47.537')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'JetBackupRate', 'Garvefen', '2026-12-14 18:42:47.550')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentMinVolumeLowAlarm', 'Garvefen', '2026-12-14 18:42:47.563')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentMinVolumeHighAlarm', 'Garvefen', '2026-12-14 18:42:47.577')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentServo', 'Garvefen', '2026-12-14 18:42:47.590')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'JetBackupITime', 'Garvefen', '2026-12-14 18:42:47.603')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'JetBackupTemperature', 'Garvefen', '2026-12-14 18:42:47.610')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'MapLow', 'Garvefen', '2026-12-14 18:42:47.623')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'MapHigh', 'Garvefen', '2026-12-14 18:42:47.633')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'ServoLow', 'Garvefen', '2026-12-14 18:42:47.647')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'ServoHigh', 'Garvefen', '2026-12-14 18:42:47.657')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'NAVALevel', 'Garvefen', '2026-12-14 18:42:47.673')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'EdiPeak', 'Garvefen', '2026-12-14 18:42:47.683')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'EdiMin', 'Garvefen', '2026-12-14 18:42:47.693')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'EdiCatheterLocation', 'Garvefen', '2026-12-14 18:42:47.700')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'ApneaTime', 'Garvefen', '2026-12-14 18:42:47.710')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'LeakPercent', 'Garvefen', '2026-12-14 18:42:47.717')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsBloodGases', 'Ph', 'Garvefen', '2026-12-14 18:42:47.727')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsBloodGases', 'O2', 'Garvefen', '2026-12-14 18:42:47.733')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsBloodGases', 'CO2', 'Garvefen', '2026-12-14 18:42:47.740')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsBloodGases', 'HCO3', 'Garvefen', '2026-12-14 18:42:47.750')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsBloodGases', 'BaseValue', 'Garvefen', '2026-12-14 18:42:47.757')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'O2Percent', 'Garvefen', '2026-12-14 18:42:47.767')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'CaloriesPerOunce', 'Garvefen', '2026-12-14 18:42:47.787')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'Amount', 'Garvefen', '2026-12-14 18:42:47.797')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'BreastMinutes', 'Garvefen', '2026-12-14 18:42:47.803')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'ResidAmount', 'Garvefen', '2026-12-14 18:42:47.817')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'IntakeTotals', 'POml', 'Garvefen', '2026-12-14 18:42:47.827')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'IntakeTotals', 'NgGtml', 'Garvefen', '2026-12-14 18:42:47.837')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'IntakeTotals', 'TotalForTimeml', 'Garvefen', '2026-12-14 18:42:47.850')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'IntakeTotals', 'RunningTotalml', 'Garvefen', '2026-12-14 18:42:47.860')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'UrineCC', 'Garvefen', '2026-12-14 18:42:47.873')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'StoolCC', 'Garvefen', '2026-12-14 18:42:47.880')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'EmesisCC', 'Garvefen', '2026-12-14 18:42:47.893')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'NGCC', 'Garvefen', '2026-12-14 18:42:47.903')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'Hemofiltrate', 'Garvefen', '2026-12-14 18:42:47.917')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'CTCollector1H2OPressure', 'Garvefen', '2026-12-14 18:42:47.927')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'CTCollector1CC', 'Garvefen', '2026-12-14 18:42:47.943')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'CTCollector2H2OPressure', 'Garvefen', '2026-12-14 18:42:47.953')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'CTCollector2CC', 'Garvefen', '2026-12-14 18:42:47.963')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'IntHeadCirc', 'Garvefen', '2026-12-14 18:42:47.983')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'IntLength', 'Garvefen', '2026-12-14 18:42:47.993')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'IntBPD', 'Garvefen', '2026-12-14 18:42:48.010')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'IntAbdominalGirth', 'Garvefen', '2026-12-14 18:42:48.023')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsWounds', 'TubeDepth', 'Garvefen', '2026-12-14 18:42:48.040')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsEnvironments', 'HumidityBed', 'Garvefen', '2026-12-14 18:42:48.053')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsEnvironments', 'ConchaTempBed', 'Garvefen', '2026-12-14 18:42:48.067')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsEnvironments', 'Lumens', 'Garvefen', '2026-12-14 18:42:48.080')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsParentCares', 'InteventionLength', 'Garvefen', '2026-12-14 18:42:48.090')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'HR', 'Garvefen', '2026-12-14 18:42:48.107')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'LengthOfBrady', 'Garvefen', '2026-12-14 18:42:48.117')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'SaO2', 'Garvefen', '2026-12-14 18:42:48.133')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'JetBackupPEEP', 'Garvefen', '2026-12-14 18:42:48.147')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentTubeSize', 'Garvefen', '2026-12-14 18:42:48.160')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'MeanPressure', 'Garvefen', '2026-12-14 18:42:48.170')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'Sensitivity', 'Garvefen', '2026-12-14 18:42:48.180')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'MinuteVolume', 'Garvefen', '2026-12-14 18:42:48.190')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PeakPressure', 'Garvefen', '2026-12-14 18:42:48.207')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'GasTemp', 'Garvefen', '2026-12-14 18:42:48.227')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'Flow', 'Garvefen', '2026-12-14 18:42:48.233')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PlateauPressure', 'Garvefen', '2026-12-14 18:42:48.247')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'FiO2Low', 'Garvefen', '2026-12-14 18:42:48.260')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'FiO2High', 'Garvefen', '2026-12-14 18:42:48.270')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PressureLimitLow', 'Garvefen', '2026-12-14 18:42:48.280')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PressureLimitHigh', 'Garvefen', '2026-12-14 18:42:48.293')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'NextRTCheckIn', 'Garvefen', '2026-12-14 18:42:48.310')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'QuickView', 'SumOfIVml', 'Garvefen', '2026-12-14 18:42:48.323')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'QuickView', 'SumOfEnteralml', 'Garvefen', '2026-12-14 18:42:48.337')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'QuickView', 'SumOfBreastMinutes', 'Garvefen', '2026-12-14 18:42:48.350')
+INSERT INTO ValueRanges (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'QuickView', 'SumOfResiduals', 'Garvefen', '2026-12-14 18:42:48.363')
+GO
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVEntries', 'Rate', 'Garvefen', '2026-12-14 18:42:48.377')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIVEntries', 'AmtOnPump', 'Garvefen', '2026-12-14 18:42:48.393')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempPTAxillary', 'Garvefen', '2026-12-14 18:42:48.403')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempISC', 'Garvefen', '2026-12-14 18:42:48.417')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'SetTempISC', 'Garvefen', '2026-12-14 18:42:48.430')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempOfEnv', 'Garvefen', '2026-12-14 18:42:48.440')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'HeartRate', 'Garvefen', '2026-12-14 18:42:48.453')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'Respirations', 'Garvefen', '2026-12-14 18:42:48.467')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempCoolingSet', 'Garvefen', '2026-12-14 18:42:48.480')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempPtEsophagus', 'Garvefen', '2026-12-14 18:42:48.490')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempPtScalp', 'Garvefen', '2026-12-14 18:42:48.503')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempPtRectal', 'Garvefen', '2026-12-14 18:42:48.513')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals1', 'TempPTUnspecified', 'Garvefen', '2026-12-14 18:42:48.523')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'O2SatPre', 'Garvefen', '2026-12-14 18:42:48.547')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'O2SatPost', 'Garvefen', '2026-12-14 18:42:48.557')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'O2Percent', 'Garvefen', '2026-12-14 18:42:48.567')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'TransCO2', 'Garvefen', '2026-12-14 18:42:48.577')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'NIRSHead', 'Garvefen', '2026-12-14 18:42:48.590')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsVitals', 'NIRSKidney', 'Garvefen', '2026-12-14 18:42:48.603')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'CardLL', 'Garvefen', '2026-12-14 18:42:48.617')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'CardHL', 'Garvefen', '2026-12-14 18:42:48.627')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'RespLL', 'Garvefen', '2026-12-14 18:42:48.637')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'RespHL', 'Garvefen', '2026-12-14 18:42:48.643')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'ApneaDelay', 'Garvefen', '2026-12-14 18:42:48.653')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'O2LL', 'Garvefen', '2026-12-14 18:42:48.667')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'O2HL', 'Garvefen', '2026-12-14 18:42:48.680')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'SystLL', 'Garvefen', '2026-12-14 18:42:48.690')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'SysHL', 'Garvefen', '2026-12-14 18:42:48.700')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'DiasLL', 'Garvefen', '2026-12-14 18:42:48.710')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'DiasHL', 'Garvefen', '2026-12-14 18:42:48.723')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'MeanLL', 'Garvefen', '2026-12-14 18:42:48.733')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsMonitors', 'MeanHL', 'Garvefen', '2026-12-14 18:42:48.743')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'FlowRate', 'Garvefen', '2026-12-14 18:42:48.757')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'CPAPBackgroundRate', 'Garvefen', '2026-12-14 18:42:48.770')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'O2CPAPValue', 'Garvefen', '2026-12-14 18:42:48.773')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'CPAPNasalProngsLength', 'Garvefen', '2026-12-14 18:42:48.783')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentTidalVolume', 'Garvefen', '2026-12-14 18:42:48.790')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentMinVolume', 'Garvefen', '2026-12-14 18:42:48.800')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentRate', 'Garvefen', '2026-12-14 18:42:48.810')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentPEEP', 'Garvefen', '2026-12-14 18:42:48.820')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PeepLow', 'Garvefen', '2026-12-14 18:42:48.833')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PeepHigh', 'Garvefen', '2026-12-14 18:42:48.843')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PressureSupport', 'Garvefen', '2026-12-14 18:42:48.857')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentItime', 'Garvefen', '2026-12-14 18:42:48.863')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'ITimePercent', 'Garvefen', '2026-12-14 18:42:48.870')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentPIP', 'Garvefen', '2026-12-14 18:42:48.877')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'MAP', 'Garvefen', '2026-12-14 18:42:48.887')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentDeltaP', 'Garvefen', '2026-12-14 18:42:48.893')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentHertz', 'Garvefen', '2026-12-14 18:42:48.900')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'NOOrdered', 'Garvefen', '2026-12-14 18:42:48.910')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'NOAnalyzed', 'Garvefen', '2026-12-14 18:42:48.917')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'NO2Analyzed', 'Garvefen', '2026-12-14 18:42:48.927')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'MethHGBLevel', 'Garvefen', '2026-12-14 18:42:48.940')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentTemp', 'Garvefen', '2026-12-14 18:42:48.950')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'TotalRate', 'Garvefen', '2026-12-14 18:42:48.967')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VTSpontaneous', 'Garvefen', '2026-12-14 18:42:48.980')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VTExhaled', 'Garvefen', '2026-12-14 18:42:48.990')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'ExpiratoryTime', 'Garvefen', '2026-12-14 18:42:49.000')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VTExpCalc', 'Garvefen', '2026-12-14 18:42:49.010')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'IP', 'Garvefen', '2026-12-14 18:42:49.020')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentTubeTapedAt', 'Garvefen', '2026-12-14 18:42:49.033')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'JetBackupPIP', 'Garvefen', '2026-12-14 18:42:49.043')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'JetBackupRate', 'Garvefen', '2026-12-14 18:42:49.050')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentMinVolumeLowAlarm', 'Garvefen', '2026-12-14 18:42:49.063')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentMinVolumeHighAlarm', 'Garvefen', '2026-12-14 18:42:49.073')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentServo', 'Garvefen', '2026-12-14 18:42:49.087')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'JetBackupITime', 'Garvefen', '2026-12-14 18:42:49.097')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'JetBackupTemperature', 'Garvefen', '2026-12-14 18:42:49.113')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'MapLow', 'Garvefen', '2026-12-14 18:42:49.123')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'MapHigh', 'Garvefen', '2026-12-14 18:42:49.133')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'ServoLow', 'Garvefen', '2026-12-14 18:42:49.143')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'ServoHigh', 'Garvefen', '2026-12-14 18:42:49.153')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'NAVALevel', 'Garvefen', '2026-12-14 18:42:49.163')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'EdiPeak', 'Garvefen', '2026-12-14 18:42:49.177')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'EdiMin', 'Garvefen', '2026-12-14 18:42:49.187')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'EdiCatheterLocation', 'Garvefen', '2026-12-14 18:42:49.197')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'ApneaTime', 'Garvefen', '2026-12-14 18:42:49.203')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'LeakPercent', 'Garvefen', '2026-12-14 18:42:49.213')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsBloodGases', 'Ph', 'Garvefen', '2026-12-14 18:42:49.223')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsBloodGases', 'O2', 'Garvefen', '2026-12-14 18:42:49.233')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsBloodGases', 'CO2', 'Garvefen', '2026-12-14 18:42:49.243')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsBloodGases', 'HCO3', 'Garvefen', '2026-12-14 18:42:49.250')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsBloodGases', 'BaseValue', 'Garvefen', '2026-12-14 18:42:49.263')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'O2Percent', 'Garvefen', '2026-12-14 18:42:49.273')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'CaloriesPerOunce', 'Garvefen', '2026-12-14 18:42:49.283')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'Amount', 'Garvefen', '2026-12-14 18:42:49.297')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'BreastMinutes', 'Garvefen', '2026-12-14 18:42:49.307')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'ResidAmount', 'Garvefen', '2026-12-14 18:42:49.320')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'IntakeTotals', 'POml', 'Garvefen', '2026-12-14 18:42:49.327')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'IntakeTotals', 'NgGtml', 'Garvefen', '2026-12-14 18:42:49.337')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'IntakeTotals', 'TotalForTimeml', 'Garvefen', '2026-12-14 18:42:49.347')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'IntakeTotals', 'RunningTotalml', 'Garvefen', '2026-12-14 18:42:49.357')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'UrineCC', 'Garvefen', '2026-12-14 18:42:49.367')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'StoolCC', 'Garvefen', '2026-12-14 18:42:49.380')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'EmesisCC', 'Garvefen', '2026-12-14 18:42:49.390')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'NGCC', 'Garvefen', '2026-12-14 18:42:49.400')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'Hemofiltrate', 'Garvefen', '2026-12-14 18:42:49.410')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'CTCollector1H2OPressure', 'Garvefen', '2026-12-14 18:42:49.420')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'CTCollector1CC', 'Garvefen', '2026-12-14 18:42:49.433')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'CTCollector2H2OPressure', 'Garvefen', '2026-12-14 18:42:49.447')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsOutputs', 'CTCollector2CC', 'Garvefen', '2026-12-14 18:42:49.460')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'IntHeadCirc', 'Garvefen', '2026-12-14 18:42:49.470')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'IntLength', 'Garvefen', '2026-12-14 18:42:49.480')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'IntBPD', 'Garvefen', '2026-12-14 18:42:49.490')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsAssessments', 'IntAbdominalGirth', 'Garvefen', '2026-12-14 18:42:49.503')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsWounds', 'TubeDepth', 'Garvefen', '2026-12-14 18:42:49.517')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsEnvironments', 'HumidityBed', 'Garvefen', '2026-12-14 18:42:49.527')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsEnvironments', 'ConchaTempBed', 'Garvefen', '2026-12-14 18:42:49.537')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsEnvironments', 'Lumens', 'Garvefen', '2026-12-14 18:42:49.550')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsParentCares', 'InteventionLength', 'Garvefen', '2026-12-14 18:42:49.563')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'HR', 'Garvefen', '2026-12-14 18:42:49.570')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'LengthOfBrady', 'Garvefen', '2026-12-14 18:42:49.583')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsABs', 'SaO2', 'Garvefen', '2026-12-14 18:42:49.597')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'JetBackupPEEP', 'Garvefen', '2026-12-14 18:42:49.610')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'VentTubeSize', 'Garvefen', '2026-12-14 18:42:49.620')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'MeanPressure', 'Garvefen', '2026-12-14 18:42:49.633')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'Sensitivity', 'Garvefen', '2026-12-14 18:42:49.643')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'MinuteVolume', 'Garvefen', '2026-12-14 18:42:49.657')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PeakPressure', 'Garvefen', '2026-12-14 18:42:49.667')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'GasTemp', 'Garvefen', '2026-12-14 18:42:49.680')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'Flow', 'Garvefen', '2026-12-14 18:42:49.693')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PlateauPressure', 'Garvefen', '2026-12-14 18:42:49.707')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'FiO2Low', 'Garvefen', '2026-12-14 18:42:49.717')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'FiO2High', 'Garvefen', '2026-12-14 18:42:49.730')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PressureLimitLow', 'Garvefen', '2026-12-14 18:42:49.743')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'PressureLimitHigh', 'Garvefen', '2026-12-14 18:42:49.757')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'NextRTCheckIn', 'Garvefen', '2026-12-14 18:42:49.767')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'QuickView', 'SumOfIVml', 'Garvefen', '2026-12-14 18:42:49.777')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'QuickView', 'SumOfEnteralml', 'Garvefen', '2026-12-14 18:42:49.783')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'QuickView', 'SumOfBreastMinutes', 'Garvefen', '2026-12-14 18:42:49.793')
+INSERT INTO ValueRangesDRAFT (OrgID, RangeTableName, RangeColumnName, UpdatedBy, UpdatedOn) VALUES ('GARV', 'QuickView', 'SumOfResiduals', 'Garvefen', '2026-12-14 18:42:49.807')
+GO
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Oral Airway', 'NOOrdered', 1, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Oral Airway', 'NOAnalyzed', 2, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Oral Airway', 'NO2Analyzed', 3, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Mask (bagging)', 'NOOrdered', 1, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Mask (bagging)', 'NOAnalyzed', 2, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Mask (bagging)', 'NO2Analyzed', 3, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Aerosol', 'NOOrdered', 1, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Aerosol', 'NOAnalyzed', 2, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Aerosol', 'NO2Analyzed', 3, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Hood', 'NOOrdered', 1, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Hood', 'NOAnalyzed', 2, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Hood', 'NO2Analyzed', 3, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('LFNC', 'FlowRate', 1, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('LFNC', 'FlowRateID', 2, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('LFNC', 'NOOrdered', 3, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('LFNC', 'NOAnalyzed', 4, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('LFNC', 'NO2Analyzed', 5, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFNC', 'FlowRate', 1, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFNC', 'FlowRateID', 2, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFNC', 'NOOrdered', 3, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFNC', 'NOAnalyzed', 4, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFNC', 'NO2Analyzed', 5, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal cannula', 'FlowRate', 1, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal cannula', 'FlowRateID', 2, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal cannula', 'NOOrdered', 3, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal cannula', 'NOAnalyzed', 4, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal cannula', 'NO2Analyzed', 5, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Vapotherm', 'FlowRate', 1, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Vapotherm', 'FlowRateID', 2, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Vapotherm', 'VentTemp', 3, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Vapotherm', 'NOOrdered', 4, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Vapotherm', 'NOAnalyzed', 5, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Vapotherm', 'NO2Analyzed', 6, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HHNC', 'FlowRate', 1, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HHNC', 'FlowRateID', 2, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HHNC', 'VentTemp', 3, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HHNC', 'NOOrdered', 4, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HHNC', 'NOAnalyzed', 5, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HHNC', 'NO2Analyzed', 6, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('CPAP', 'FlowRate', 1, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('CPAP', 'FlowRateID', 2, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('CPAP', 'O2CPAPValue', 3, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('CPAP', 'CPAPNasalProngsLength', 4, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('CPAP', 'NasalProngsSize', 5, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('CPAP', 'NasalProngColor', 6, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('CPAP', 'NasalCannulaType', 7, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('CPAP', 'MaskSizeID', 8, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('CPAP', 'VerifyNoLeak', 9, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('CPAP', 'VentTemp', 10, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('CPAP', 'ByBagMask', 11, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('CPAP', 'NOOrdered', 12, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('CPAP', 'NOAnalyzed', 13, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('CPAP', 'NO2Analyzed', 14, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('BCPAP', 'FlowRate', 1, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('BCPAP', 'FlowRateID', 2, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('BCPAP', 'O2CPAPValue', 3, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('BCPAP', 'CPAPNasalProngsLength', 4, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('BCPAP', 'NasalProngsSize', 5, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('BCPAP', 'NasalProngColor', 6, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('BCPAP', 'NasalCannulaType', 7, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('BCPAP', 'MaskSizeID', 8, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('BCPAP', 'VerifyNoLeak', 9, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('BCPAP', 'VentTemp', 10, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('BCPAP', 'ByBagMask', 11, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('BCPAP', 'NOOrdered', 12, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('BCPAP', 'NOAnalyzed', 13, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('BCPAP', 'NO2Analyzed', 14, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'VentPIP', 1, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'VentPEEP', 2, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'CPAPBackgroundRate', 3, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'FlowRate', 4, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'FlowRateID', 5, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'TotalRate', 6, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'IP', 7, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'VentItime', 8, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'PeepLow', 9, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'PeepHigh', 10, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'CPAPNasalProngsLength', 11, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'ExpiratoryTime', 12, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'VTExpCalc', 13, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'VTSpontaneous', 14, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'VTExhaled', 15, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'NasalProngColor', 16, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'NasalCannulaType', 17, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'EDICatheter', 18, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'EdiCatheterLocation', 19, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'NAVALevel', 20, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'EdiPeak', 21, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'EdiMin', 22, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'ApneaTime', 23, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'VentMinVolume', 24, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'LeakPercent', 25, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'NOOrdered', 26, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'NOAnalyzed', 27, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'NO2Analyzed', 28, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'VentPIP', 1, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'VentPEEP', 2, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'VentRate', 3, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'PressureSupport', 4, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'VentTemp', 5, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'CPAPBackgroundRate', 6, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'FlowRate', 7, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'FlowRateID', 8, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'MAP', 9, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'VentTidalVolume', 10, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'VentMinVolume', 11, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'VentMinVolumeLowAlarm', 12, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'VentMinVolumeHighAlarm', 13, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'VentItime', 14, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'PeepLow', 15, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'PeepHigh', 16, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'MethHGBLevel', 17, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'TotalRate', 18, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'IP', 19, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'ExpiratoryTime', 20, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'VTExpCalc', 21, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'ITimePercent', 22, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'VTSpontaneous', 23, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'VTExhaled', 24, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'VentTubeSize', 25, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'VentTubeTapedAt', 26, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'ETtubeRetaped', 27, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'ETtubeRetapeReasonID', 28, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'EDICatheter', 29, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'EdiCatheterLocation', 30, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'NAVALevel', 31, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'EdiPeak', 32, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'EdiMin', 33, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'ApneaTime', 34, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'NOOrdered', 35, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'NOAnalyzed', 36, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'NO2Analyzed', 37, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'VentPIP', 1, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'VentRate', 2, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'VentDeltaP', 3, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'VentServo', 4, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'VentTemp', 5, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'VentItime', 6, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'MAP', 7, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'FlowRate', 8, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'VentIERatio', 9, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'PressureSupport', 10, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'MethHGBLevel', 11, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'JetBackupPIP', 12, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'JetBackupPEEP', 13, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'JetBackupRate', 14, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'JetBackupItime', 15, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'JetBackupTemperature', 16, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'JetBackupIERatio', 17, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'VentTubeSize', 18, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'VentTubeTapedAt', 19, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'ETtubeRetaped', 20, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'ETtubeRetapeReasonID', 21, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet vent', 'NOOrdered', 22, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet vent', 'NOAnalyzed', 23, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet vent', 'NO2Analyzed', 24, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'VentPIP', 1, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'VentPEEP', 2, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'VentRate', 3, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'PressureSupport', 4, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'VentTemp', 5, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'CPAPBackgroundRate', 6, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'FlowRate', 7, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'FlowRateID', 8, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'MAP', 9, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'VentTidalVolume', 10, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'VentMinVolume', 11, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'VentMinVolumeLowAlarm', 12, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'VentMinVolumeHighAlarm', 13, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'VentItime', 14, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'PeepLow', 15, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'PeepHigh', 16, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'MethHGBLevel', 17, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'TotalRate', 18, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'IP', 19, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'ExpiratoryTime', 20, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'VTExpCalc', 21, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'ITimePercent', 22, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'VTSpontaneous', 23, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'VTExhaled', 24, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'VentTubeSize', 25, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'VentTubeTapedAt', 26, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'ETtubeRetaped', 27, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'ETtubeRetapeReasonID', 28, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'EDICatheter', 29, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'EdiCatheterLocation', 30, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'NAVALevel', 31, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'EdiPeak', 32, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'EdiMin', 33, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'ApneaTime', 34, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'NOOrdered', 35, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'NOAnalyzed', 36, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'NO2Analyzed', 37, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'VentPIP', 1, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'VentPEEP', 2, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'VentRate', 3, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'PressureSupport', 4, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'VentTemp', 5, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'CPAPBackgroundRate', 6, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'FlowRate', 7, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'FlowRateID', 8, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'MAP', 9, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'VentTidalVolume', 10, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'VentMinVolume', 11, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'VentMinVolumeLowAlarm', 12, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'VentMinVolumeHighAlarm', 13, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'VentItime', 14, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'PeepLow', 15, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'PeepHigh', 16, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'MethHGBLevel', 17, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'TotalRate', 18, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'IP', 19, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'ExpiratoryTime', 20, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'VTExpCalc', 21, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'ITimePercent', 22, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'VTSpontaneous', 23, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'VTExhaled', 24, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'VentTubeSize', 25, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'VentTubeTapedAt', 26, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'ETtubeRetaped', 27, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'ETtubeRetapeReasonID', 28, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'EDICatheter', 29, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'EdiCatheterLocation', 30, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'NAVALevel', 31, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'EdiPeak', 32, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'EdiMin', 33, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'ApneaTime', 34, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'NOOrdered', 35, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'NOAnalyzed', 36, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'NO2Analyzed', 37, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'MAP', 1, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'VentHertz', 2, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'VentDeltaP', 3, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'VentWiggle', 4, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'ITimePercent', 5, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'FlowRate', 6, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'FlowRateID', 7, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'VentPIP', 8, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'VentPEEP', 9, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'VentRate', 10, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'VentTemp', 11, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'TotalRate', 12, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'MethHGBLevel', 13, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'VentTubeSize', 14, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'VentTubeTapedAt', 15, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'ETtubeRetaped', 16, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'ETtubeRetapeReasonID', 16, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'NOOrdered', 17, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'NOAnalyzed', 18, 1)
+INSERT INTO O2Relationships (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'NO2Analyzed', 19, 1)
+GO
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Oral Airway', 'NOOrdered', 1, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Oral Airway', 'NOAnalyzed', 2, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Oral Airway', 'NO2Analyzed', 3, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Mask (bagging)', 'NOOrdered', 1, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Mask (bagging)', 'NOAnalyzed', 2, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Mask (bagging)', 'NO2Analyzed', 3, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Aerosol', 'NOOrdered', 1, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Aerosol', 'NOAnalyzed', 2, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Aerosol', 'NO2Analyzed', 3, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Hood', 'NOOrdered', 1, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Hood', 'NOAnalyzed', 2, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Hood', 'NO2Analyzed', 3, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('LFNC', 'FlowRate', 1, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('LFNC', 'FlowRateID', 2, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('LFNC', 'NOOrdered', 3, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('LFNC', 'NOAnalyzed', 4, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('LFNC', 'NO2Analyzed', 5, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFNC', 'FlowRate', 1, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFNC', 'FlowRateID', 2, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFNC', 'NOOrdered', 3, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFNC', 'NOAnalyzed', 4, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFNC', 'NO2Analyzed', 5, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal cannula', 'FlowRate', 1, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal cannula', 'FlowRateID', 2, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal cannula', 'NOOrdered', 3, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal cannula', 'NOAnalyzed', 4, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal cannula', 'NO2Analyzed', 5, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Vapotherm', 'FlowRate', 1, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Vapotherm', 'FlowRateID', 2, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Vapotherm', 'VentTemp', 3, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Vapotherm', 'NOOrdered', 4, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Vapotherm', 'NOAnalyzed', 5, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Vapotherm', 'NO2Analyzed', 6, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HHNC', 'FlowRate', 1, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HHNC', 'FlowRateID', 2, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HHNC', 'VentTemp', 3, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HHNC', 'NOOrdered', 4, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HHNC', 'NOAnalyzed', 5, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HHNC', 'NO2Analyzed', 6, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('CPAP', 'FlowRate', 1, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('CPAP', 'FlowRateID', 2, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('CPAP', 'O2CPAPValue', 3, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('CPAP', 'CPAPNasalProngsLength', 4, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('CPAP', 'NasalProngsSize', 5, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('CPAP', 'NasalProngColor', 6, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('CPAP', 'NasalCannulaType', 7, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('CPAP', 'MaskSizeID', 8, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('CPAP', 'VerifyNoLeak', 9, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('CPAP', 'VentTemp', 10, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('CPAP', 'ByBagMask', 11, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('CPAP', 'NOOrdered', 12, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('CPAP', 'NOAnalyzed', 13, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('CPAP', 'NO2Analyzed', 14, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('BCPAP', 'FlowRate', 1, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('BCPAP', 'FlowRateID', 2, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('BCPAP', 'O2CPAPValue', 3, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('BCPAP', 'CPAPNasalProngsLength', 4, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('BCPAP', 'NasalProngsSize', 5, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('BCPAP', 'NasalProngColor', 6, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('BCPAP', 'NasalCannulaType', 7, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('BCPAP', 'MaskSizeID', 8, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('BCPAP', 'VerifyNoLeak', 9, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('BCPAP', 'VentTemp', 10, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('BCPAP', 'ByBagMask', 11, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('BCPAP', 'NOOrdered', 12, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('BCPAP', 'NOAnalyzed', 13, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('BCPAP', 'NO2Analyzed', 14, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'VentPIP', 1, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'VentPEEP', 2, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'CPAPBackgroundRate', 3, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'FlowRate', 4, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'FlowRateID', 5, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'TotalRate', 6, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'IP', 7, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'VentItime', 8, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'PeepLow', 9, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'PeepHigh', 10, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'CPAPNasalProngsLength', 11, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'ExpiratoryTime', 12, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'VTExpCalc', 13, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'VTSpontaneous', 14, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'VTExhaled', 15, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'NasalProngColor', 16, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'NasalCannulaType', 17, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'EDICatheter', 18, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'EdiCatheterLocation', 19, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'NAVALevel', 20, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'EdiPeak', 21, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'EdiMin', 22, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'ApneaTime', 23, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'VentMinVolume', 24, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'LeakPercent', 25, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'NOOrdered', 26, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'NOAnalyzed', 27, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Nasal vent', 'NO2Analyzed', 28, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'VentPIP', 1, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'VentPEEP', 2, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'VentRate', 3, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'PressureSupport', 4, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'VentTemp', 5, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'CPAPBackgroundRate', 6, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'FlowRate', 7, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'FlowRateID', 8, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'MAP', 9, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'VentTidalVolume', 10, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'VentMinVolume', 11, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'VentMinVolumeLowAlarm', 12, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'VentMinVolumeHighAlarm', 13, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'VentItime', 14, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'PeepLow', 15, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'PeepHigh', 16, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'MethHGBLevel', 17, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'TotalRate', 18, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'IP', 19, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'ExpiratoryTime', 20, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'VTExpCalc', 21, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'ITimePercent', 22, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'VTSpontaneous', 23, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'VTExhaled', 24, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'VentTubeSize', 25, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'VentTubeTapedAt', 26, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'ETtubeRetaped', 27, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'ETtubeRetapeReasonID', 28, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'EDICatheter', 29, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'EdiCatheterLocation', 30, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'NAVALevel', 31, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'EdiPeak', 32, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'EdiMin', 33, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'ApneaTime', 34, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'NOOrdered', 35, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'NOAnalyzed', 36, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure vent', 'NO2Analyzed', 37, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'VentPIP', 1, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'VentRate', 2, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'VentDeltaP', 3, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'VentServo', 4, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'VentTemp', 5, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'VentItime', 6, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'MAP', 7, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'FlowRate', 8, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'VentIERatio', 9, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'PressureSupport', 10, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'MethHGBLevel', 11, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'JetBackupPIP', 12, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'JetBackupPEEP', 13, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'JetBackupRate', 14, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'JetBackupItime', 15, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'JetBackupTemperature', 16, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'JetBackupIERatio', 17, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'VentTubeSize', 18, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'VentTubeTapedAt', 19, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'ETtubeRetaped', 20, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet Vent', 'ETtubeRetapeReasonID', 21, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet vent', 'NOOrdered', 22, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet vent', 'NOAnalyzed', 23, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Jet vent', 'NO2Analyzed', 24, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'VentPIP', 1, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'VentPEEP', 2, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'VentRate', 3, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'PressureSupport', 4, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'VentTemp', 5, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'CPAPBackgroundRate', 6, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'FlowRate', 7, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'FlowRateID', 8, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'MAP', 9, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'VentTidalVolume', 10, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'VentMinVolume', 11, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'VentMinVolumeLowAlarm', 12, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'VentMinVolumeHighAlarm', 13, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'VentItime', 14, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'PeepLow', 15, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'PeepHigh', 16, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'MethHGBLevel', 17, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'TotalRate', 18, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'IP', 19, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'ExpiratoryTime', 20, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'VTExpCalc', 21, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'ITimePercent', 22, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'VTSpontaneous', 23, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'VTExhaled', 24, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'VentTubeSize', 25, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'VentTubeTapedAt', 26, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'ETtubeRetaped', 27, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'ETtubeRetapeReasonID', 28, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'EDICatheter', 29, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'EdiCatheterLocation', 30, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'NAVALevel', 31, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'EdiPeak', 32, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'EdiMin', 33, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'ApneaTime', 34, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'NOOrdered', 35, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'NOAnalyzed', 36, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Pressure support', 'NO2Analyzed', 37, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'VentPIP', 1, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'VentPEEP', 2, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'VentRate', 3, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'PressureSupport', 4, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'VentTemp', 5, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'CPAPBackgroundRate', 6, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'FlowRate', 7, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'FlowRateID', 8, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'MAP', 9, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'VentTidalVolume', 10, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'VentMinVolume', 11, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'VentMinVolumeLowAlarm', 12, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'VentMinVolumeHighAlarm', 13, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'VentItime', 14, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'PeepLow', 15, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'PeepHigh', 16, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'MethHGBLevel', 17, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'TotalRate', 18, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'IP', 19, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'ExpiratoryTime', 20, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'VTExpCalc', 21, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'ITimePercent', 22, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'VTSpontaneous', 23, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'VTExhaled', 24, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'VentTubeSize', 25, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'VentTubeTapedAt', 26, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'ETtubeRetaped', 27, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'ETtubeRetapeReasonID', 28, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'EDICatheter', 29, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'EdiCatheterLocation', 30, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'NAVALevel', 31, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'EdiPeak', 32, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'EdiMin', 33, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'ApneaTime', 34, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'NOOrdered', 35, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'NOAnalyzed', 36, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('Volume vent', 'NO2Analyzed', 37, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'MAP', 1, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'VentHertz', 2, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'VentDeltaP', 3, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'VentWiggle', 4, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'ITimePercent', 5, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'FlowRate', 6, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'FlowRateID', 7, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'VentPIP', 8, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'VentPEEP', 9, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'VentRate', 10, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'VentTemp', 11, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'TotalRate', 12, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'MethHGBLevel', 13, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'VentTubeSize', 14, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'VentTubeTapedAt', 15, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'ETtubeRetaped', 16, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'ETtubeRetapeReasonID', 16, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'NOOrdered', 17, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'NOAnalyzed', 18, 1)
+INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'NO2Analyzed', 19, 1)
 GO
