@@ -95,6 +95,7 @@ Public Class frmNNMQuickAdmit
             _ctlManager.AddCtlStrategy(New CtlStrategyDate_QuickAdmit(fd, dt))
         ElseIf type = modFlowsheetEnums.GridColumnType.Time Then
             Dim tm As New ISOTimeEdit
+            ISODateTimeEdit.SetTimeFormat(tm)
             target.Controls.Add(tm)
             _ctlManager.AddCtlStrategy(New CtlStrategyTime_QuickAdmit(fd, tm))
         ElseIf type = modFlowsheetEnums.GridColumnType.Boolean Then
