@@ -49,6 +49,8 @@ Public Class frmNNMQuickAdmit
         For Each fieldName As String In QuickAdmitConfig.SelectedFieldsAsArray
             Dim fd As FieldDef = Nothing
             If fieldName.Trim = "" OrElse Not FieldDefinitionsHas(fieldName.Trim, fd) OrElse fd.IsDisallowed Then Continue For
+            ' A new infant's fields start at their defaults, as the ADT path sets them for the form.
+            If data Is Nothing AndAlso fd.DefaultValueForCtl IsNot Nothing Then _entity.Field(fd.TableColumnName) = fd.DefaultValueForCtl
             Dim target As New FlowLayoutPanel With {.Width = 400, .Height = 28, .AutoSize = True, .Margin = New Padding(0)}
             pnlFields.Controls.Add(New Label With {.Text = fd.Description, .AutoSize = True, .Anchor = AnchorStyles.Left})
             pnlFields.Controls.Add(target)
