@@ -100,16 +100,24 @@ Public Class frmEditO2Field
             _col.FieldBool("UserConfigurable") = True
             _col.FieldBool("CurrentlyActive") = True
             _col.FieldBool("CopyForward") = False
-            Dim colDesc As mdlColumnDescriptions = ColumnDescriptions.CreateNewDRAFTColDesc()
-            colDesc.SetValues(NNMGlobals.CurrentUser.OrgID, O2Table, colName, FieldTypes(cmbType.SelectedIndex), modFlowsheetEnums.GridSpecialColumnType.BPText,
-                              Nothing, Nothing, 0, Nothing, txtCaption.Text.Trim, "")
-            If Not colDesc.Commit() Then Exit Sub
+            ' The new field goes at the end of the grid's first split (SplitIndex is the split's SortOrder).
+            Dim split As DataRow = FlowsheetSQL.FillDt("SELECT SplitID, SortOrder FROM GridSplitDefinitionsDRAFT WHERE GridID = @p0 ORDER BY SortOrder", gridID).Rows(0)
+            _col.FieldInt("SplitID") = GenericADO.DbInt(split("SplitID"))
+            _col.FieldInt("SplitIndex") = GenericADO.DbInt(split("SortOrder"))
+            _col.FieldInt("SortOrder") = GenericADO.DbInt(FlowsheetSQL.FillDt("SELECT MAX(SortOrder) FROM GridColumnDefinitionsDRAFT WHERE SplitID = @p0", _col.FieldInt("SplitID")).Rows(0)(0)) + 1
         End If
         _col.FieldStr("Caption") = txtCaption.Text.Trim
         _col.FieldInt("MinWidth") = CInt(numMinWidth.Value)
         _col.FieldInt("MaxWidth") = CInt(numMaxWidth.Value)
         _col.FieldInt("Proportion") = CInt(numDefaultWidth.Value)
         If Not _col.Commit() Then Exit Sub
+        If _isNew Then
+            ' The column's description is written once the column itself is, so a refused column leaves none behind.
+            Dim colDesc As mdlColumnDescriptions = ColumnDescriptions.CreateNewDRAFTColDesc()
+            colDesc.SetValues(NNMGlobals.CurrentUser.OrgID, O2Table, colName, FieldTypes(cmbType.SelectedIndex), modFlowsheetEnums.GridSpecialColumnType.BPText,
+                              Nothing, Nothing, 0, Nothing, txtCaption.Text.Trim, "")
+            If Not colDesc.Commit() Then Exit Sub
+        End If
         Me.DialogResult = DialogResult.OK
         Me.Close()
     End Sub

@@ -1219,7 +1219,7 @@ Friend Module FlowsheetFunctions
                     Dim draftColDesc As mdlColumnDescriptions = draftColumn.DBColDef
                     Dim prodColDesc As mdlColumnDescriptions = ColumnDescriptions.GetColumnDescription(draftColumn.FieldStr("DBTableName"), draftColumn.FieldStr("DBColumnName"))
                     ' Unless it is a new GRID, an EVENTSGRID, or one of the summary tabs, compare column definitions
-                    If prodGrid.DBTableName <> "QuickView" AndAlso prodGrid.DBTableName <> "O2View" AndAlso prodGrid.DBTableName.StartsWith("EventsGrid") = False Then
+                    If prodGrid.DBTableName <> "QuickView" AndAlso prodGrid.DBTableName <> "O2View" AndAlso prodGrid.DBTableName <> "O2ViewNursingOff" AndAlso prodGrid.DBTableName.StartsWith("EventsGrid") = False Then
                         ' prodColDesc is passed ByRef, so a missing production description is
                         ' created from the draft inside the helper. That new entry is what
                         ' GetDataTypeString reads a few lines below. QuickView, O2View and
@@ -1281,7 +1281,7 @@ Friend Module FlowsheetFunctions
 
                     ' Unlike the new-column branch, EventsGrid tables are not excluded here, so
                     ' their existing columns do get description and range comparisons.
-                    If prodGrid.DBTableName <> "QuickView" AndAlso prodGrid.DBTableName <> "O2View" Then 'O2View is weird and doesn't contain most columns in a gridDef
+                    If prodGrid.DBTableName <> "QuickView" AndAlso prodGrid.DBTableName <> "O2View" AndAlso prodGrid.DBTableName <> "O2ViewNursingOff" Then 'O2View is weird and doesn't contain most columns in a gridDef
                         ' compare the column description in Draft and Production to make sure they are the same
                         Dim draftColDesc As mdlColumnDescriptions = ColumnDescriptions.GetDRAFTColumnDescription(draftColumn.FieldStr("DBTableName"), draftColumn.FieldStr("DBColumnName"))
                         Dim prodColDesc As mdlColumnDescriptions = ColumnDescriptions.GetColumnDescription(draftColumn.FieldStr("DBTableName"), draftColumn.FieldStr("DBColumnName"))
