@@ -626,10 +626,11 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
                 Return IsCurrentCellInEditMode
             End Get
             Set(value As Boolean)
+                ' Ending the edit writes the value to the data source, whose row the callers then save.
                 If value Then
                     BeginEdit(True)
-                ElseIf IsCurrentCellInEditMode Then
-                    EndEdit()
+                Else
+                    Update()
                 End If
             End Set
         End Property

@@ -104,7 +104,7 @@ Partial Public Class FlowsheetGrid
         End Set
     End Property
 
-    ''' <summary>Display, new entry or edit; on a flowsheet, the flowsheet's mode.</summary>
+    ''' <summary>Display, new entry or edit; on a flowsheet, the flowsheet's mode. Cells take typing outside display mode.</summary>
     Public Property DEMode As modNNMForms.FormModeEnum
         Get
             If ParentFlowsheetForm IsNot Nothing Then Return ParentFlowsheetForm.DEMode
@@ -112,6 +112,7 @@ Partial Public Class FlowsheetGrid
         End Get
         Set(value As modNNMForms.FormModeEnum)
             _deMode = value
+            AllowUpdate = value <> modNNMForms.FormModeEnum.DisplayMode
         End Set
     End Property
 
