@@ -580,11 +580,17 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
 #Region "Editing"
         ''' <summary>Commits the cell being edited and the current row to the bound list.</summary>
         Public Shadows Sub Update()
+            If IsCurrentCellInEditMode Then CommitEditedCell()
             If IsCurrentCellInEditMode Then EndEdit()
             Dim item = TryCast(RowItem(Row), IEditableObject)
             If item IsNot Nothing Then item.EndEdit()
             Dim cm = If(BindingContext Is Nothing OrElse _list Is Nothing, Nothing, TryCast(BindingContext(_list), CurrencyManager))
             If cm IsNot Nothing Then cm.EndCurrentEdit()
+        End Sub
+
+        ''' <summary>Writes the value being typed into the cell to the data source (EndEdit alone leaves it unwritten here).</summary>
+        Protected Overridable Sub CommitEditedCell()
+            CommitEdit(DataGridViewDataErrorContexts.Commit)
         End Sub
 
         Public Sub UpdateData()

@@ -140,6 +140,23 @@ Namespace C1.Win.C1TrueDBGrid
             End Try
         End Function
 
+        ''' <summary>The typed value, committed as on leaving the cell: BeforeColUpdate, then the value and AfterColUpdate.</summary>
+        Protected Overrides Sub CommitEditedCell()
+            Dim dc = CurrentDisplayColumn()
+            If dc Is Nothing OrElse EditingControl Is Nothing Then MyBase.CommitEditedCell() : Return
+            Dim col = dc.DataColumn
+            Dim text = EditingControl.Text
+            If text = col.FormatValue(col.CellValue(Row), Row) Then Return
+            Dim replaced As Boolean
+            Dim v = EditedValue(dc, text)
+            If BeforeUpdate(dc, Row, v, replaced) Then
+                SetCellValue(Row, col, If(replaced, PendingValue, v))
+                RaiseEvent AfterColUpdate(Me, New ColEventArgs(DisplayIndex(dc), dc))
+            Else
+                CancelEdit()
+            End If
+        End Sub
+
         ''' <summary>Leaving an edited cell: BeforeColUpdate (cancel puts the old value back and keeps the cell).</summary>
         Protected Overrides Sub OnCellValidating(e As DataGridViewCellValidatingEventArgs)
             MyBase.OnCellValidating(e)
