@@ -2726,10 +2726,6 @@ CREATE TABLE NrsIVEntries (
     Revision int NULL,
     Site nvarchar(255) NULL,
     SiteCheck nvarchar(255) NULL,
-    StartDate datetime NULL,
-    StartTime varchar(11) NULL,
-    StopDate datetime NULL,
-    StopTime varchar(11) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
 )
@@ -2840,6 +2836,7 @@ CREATE TABLE NrsOutputs (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
+    AbdomenCC float NULL,
     DataDate datetime NULL,
     DataTime varchar(11) NULL,
     EntityDateTime datetime NULL,
