@@ -2771,10 +2771,6 @@ CREATE TABLE NrsIVEntries (
     Revision int NULL,
     Site nvarchar(255) NULL,
     SiteCheck nvarchar(255) NULL,
-    StartDate datetime NULL,
-    StartTime varchar(11) NULL,
-    StopDate datetime NULL,
-    StopTime varchar(11) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
 )
@@ -2885,6 +2881,7 @@ CREATE TABLE NrsOutputs (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
+    AbdomenCC float NULL,
     DataDate datetime NULL,
     DataTime varchar(11) NULL,
     EntityDateTime datetime NULL,
