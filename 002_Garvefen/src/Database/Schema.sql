@@ -737,6 +737,55 @@ INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('UserInactiveDa
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('UseTodayAsAdmitOnA02Warning', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('UseVONModule', '0', 0)
 GO
+-- The code classifiers the Vermont Oxford extract looks up (frmNNMVON)
+INSERT INTO CodeClassifiers (CodeClassifierID, Description) VALUES
+    ('VonAmagsulf', 'Vermont Oxford Amagsulf'),
+    ('VonAster', 'Vermont Oxford Aster'),
+    ('VONCaffeine', 'Vermont Oxford Caffeine'),
+    ('VONCHORIO', 'Vermont Oxford CHORIO'),
+    ('VonCMAL', 'Vermont Oxford CMAL'),
+    ('VonCongenInf', 'Vermont Oxford CongenInf'),
+    ('VONCPAP', 'Vermont Oxford CPAP'),
+    ('VonDRBM', 'Vermont Oxford DRBM'),
+    ('VonDRCC', 'Vermont Oxford DRCC'),
+    ('VonDRCPAP', 'Vermont Oxford DRCPAP'),
+    ('VonDREP', 'Vermont Oxford DREP'),
+    ('VonDRET', 'Vermont Oxford DRET'),
+    ('VonDRLMA', 'Vermont Oxford DRLMA'),
+    ('VonDRNIMV', 'Vermont Oxford DRNIMV'),
+    ('VonDROX', 'Vermont Oxford DROX'),
+    ('VonDRSURF', 'Vermont Oxford DRSURF'),
+    ('VonEBSEPS', 'Vermont Oxford EBSEPS'),
+    ('VonECMOP', 'Vermont Oxford ECMOP'),
+    ('VONETTVENT', 'Vermont Oxford ETTVENT'),
+    ('voneyex', 'Vermont Oxford eyex'),
+    ('VonGIPERF', 'Vermont Oxford GIPERF'),
+    ('VONHFNC', 'Vermont Oxford HFNC'),
+    ('VONHFV', 'Vermont Oxford HFV'),
+    ('VONHISPANIC', 'Vermont Oxford HISPANIC'),
+    ('VONIndometh', 'Vermont Oxford Indometh'),
+    ('VONMDIABETES', 'Vermont Oxford MDIABETES'),
+    ('VonMecasp', 'Vermont Oxford Mecasp'),
+    ('VonMeningitis', 'Vermont Oxford Meningitis'),
+    ('VONMHYPERTENS', 'Vermont Oxford MHYPERTENS'),
+    ('VonNAS', 'Vermont Oxford NAS'),
+    ('VonNEC', 'Vermont Oxford NEC'),
+    ('vonnecsurg', 'Vermont Oxford necsurg'),
+    ('VONNIMV', 'Vermont Oxford NIMV'),
+    ('vonosurg', 'Vermont Oxford osurg'),
+    ('VonPDA', 'Vermont Oxford PDA'),
+    ('VonPNTX', 'Vermont Oxford PNTX'),
+    ('VONProbiotics', 'Vermont Oxford Probiotics'),
+    ('VonPVL', 'Vermont Oxford PVL'),
+    ('VonRDS', 'Vermont Oxford RDS'),
+    ('vonropsurg', 'Vermont Oxford ropsurg'),
+    ('VonSeizure', 'Vermont Oxford Seizure'),
+    ('VONSurfx', 'Vermont Oxford Surfx'),
+    ('VonTRCSUCMA', 'Vermont Oxford TRCSUCMA'),
+    ('vonusound1', 'Vermont Oxford usound1'),
+    ('VONVENT', 'Vermont Oxford VENT'),
+    ('VONVitaminA', 'Vermont Oxford VitaminA')
+GO
 
 -- Clinical data menu (as NNMUpdate.PopulateClinicalDataMenuItems writes it)
 INSERT INTO ClinicalDataMenu (FormName, DisplayName, IsSpecial, AffectsReminders, AllClinicalDataSortOrder, LabsSortOrder, ExamsSortOrder, FlowsheetQuickLinksSortOrder, PatientCentralScreenButtonsSortOrder, AllowedOnAllClinicalData, AllowedOnLabs, AllowedOnExams, AllowedOnPatientCentralButtons, AllowedOnFlowsheetQuicklinks, RefreshPatientInfo) VALUES ('frmBili', 'Bili', 0, 0, NULL, 1, NULL, NULL, NULL, 1, 1, 0, 1, 1, 0)
@@ -3054,10 +3103,11 @@ CREATE TABLE DataExtractRuleParameters (
     DataExtractDataPointID int NULL,
     DataExtractID int NULL,
     ExtractRuleType nvarchar(255) NULL,
-    Operator nvarchar(255) NULL,
+    MyField nvarchar(100) NULL,
+    MyOperator nvarchar(20) NULL,
     SortOrder int NULL,
     Value1 nvarchar(255) NULL,
-    Value2 float NULL
+    Value2 nvarchar(255) NULL
 )
 
 CREATE TABLE DataExtracts (
@@ -3616,7 +3666,8 @@ CREATE TABLE tblEnicqInfant (
     DOB datetime NULL,
     BWgt float NULL,
     DelDie int NULL,
-    FDISP int NULL
+    FDISP int NULL,
+    Deleted bit NOT NULL DEFAULT 0
 )
 
 CREATE TABLE tblExternalData (
@@ -3762,21 +3813,6 @@ CREATE TABLE ListInfantMedicationsOrdered (
     Comments nvarchar(max) NULL,
     OrderedDate datetime NULL,
     OrderedTime varchar(11) NULL
-)
-
-CREATE TABLE ListInfantMotherBirth (
-    ListInfantMotherBirthID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    OrgID nvarchar(50) NULL,
-    PatientID int NULL,
-    BirthDate datetime NULL,
-    BirthHospitalID nvarchar(50) NULL,
-    BirthOrder int NULL,
-    BirthWeight float NULL,
-    FirstName nvarchar(255) NULL,
-    InfantMedRecordNum nvarchar(255) NULL,
-    LastName nvarchar(255) NULL,
-    MotherID int NULL,
-    OutOfTotalBirths int NULL
 )
 
 CREATE TABLE ListLastHeadCircForDate (
@@ -5112,6 +5148,11 @@ FROM InfantAdmits a LEFT JOIN InfantDischarges d ON d.OrgID = a.OrgID AND d.Pati
 GO
 CREATE VIEW ListFirstInfantHospitalStay AS
 SELECT OrgID, PatientID, MIN(AdmitDate + AdmitTime) AS FirstInfantAdmitDateTime FROM InfantAdmits GROUP BY OrgID, PatientID
+GO
+CREATE VIEW ListInfantMotherBirth AS
+SELECT i.OrgID, i.PatientID, b.Birthdate AS BirthDate, b.HospitalID AS BirthHospitalID, b.BirthOrder, b.BirthWeight, i.FirstName,
+       i.MedicalRecordNumber AS InfantMedRecordNum, i.LastName, i.MotherID, b.OutOfTotalBirths, i.GenderCodeID, b.GestationalAgeWeeks
+FROM Infants i LEFT JOIN InfantLiveBirths b ON b.OrgID = i.OrgID AND b.PatientID = i.PatientID
 GO
 CREATE VIEW ListInfantDischargeDetail AS
 SELECT d.*, oa.Name AS OtherAgencyName, l.Name AS LongTermProviderName, h.Name AS HospitalName, dp.DeptName
