@@ -3128,7 +3128,7 @@ CREATE TABLE DataPointCodes (
 
 CREATE TABLE DataPointTranslations (
     DataPointTranslationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Active bit NOT NULL DEFAULT 1,
+    Active bit NULL DEFAULT 1,
     Category nvarchar(255) NULL,
     CategoryID nvarchar(50) NULL,
     Code nvarchar(255) NULL,
