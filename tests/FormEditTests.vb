@@ -64,7 +64,7 @@ Public Class FormEditTests
     Public Sub ChosenTemplateIsAppliedToTheNote()
         ConnectAndLogIn()
         Dim org As String = NNMGlobals.CurrentUser.OrgID
-        For Each t As String In {"PatientNoteLineComments WHERE PatientNoteID", "PatientNoteLines WHERE PatientNoteID", "PatientNotes WHERE PatientID", "Vitals WHERE PatientID", "Infants WHERE PatientID"}
+        For Each t As String In {"PatientNoteLineComments WHERE PatientNoteID", "PatientNoteLines WHERE PatientNoteID", "PatientNotes WHERE PatientID", "Vitals WHERE PatientID", "InfantLiveBirths WHERE PatientID", "Infants WHERE PatientID"}
             Exec("DELETE FROM " & t & " = @p0", 9201)
         Next
         For Each t As String In {"NoteTemplateLineComments", "NoteTemplateLines", "NoteTemplateHeaders"}
@@ -74,6 +74,7 @@ Public Class FormEditTests
         Exec("INSERT INTO NoteTemplateLines (TemplateID, TemplateLineID, NoteLineCodeID, ProblemNumber, PrintOnNote) VALUES (@p0, 1, @p1, 1, @p2)", 9201, "HEME", "Yes")
         Exec("INSERT INTO NoteTemplateLineComments (orgid, TemplateID, TemplateLineID, CommentNumber, PatientNoteComment) VALUES (@p0, @p1, 1, @p2, @p3)", org, 9201, "1", "Continue phototherapy")
         Exec("INSERT INTO Infants (OrgID, PatientID, LastName, FirstName) VALUES (@p0, @p1, @p2, @p3)", org, 9201, "Test", "Baby")
+        Exec("INSERT INTO InfantLiveBirths (OrgID, PatientID, BirthDate, BirthTime, BirthWeight) VALUES (@p0, @p1, @p2, '06:00:00', 2500)", org, 9201, Date.Today.AddDays(-1))
         Exec("INSERT INTO Vitals (OrgID, PatientID, DataDate, DataTime, Weight, WorkingWeight) VALUES (@p0, @p1, @p2, '07:00:00', 2500, 2500)", org, 9201, Date.Today)
         Exec("INSERT INTO PatientNotes (PatientNoteID, OrgID, PatientID, NoteTypeID, NoteDate, DataRetrievalEndDate, DataRetrievalEndTime) VALUES (@p0, @p1, @p0, @p2, @p3, @p3, '08:00:00')", 9201, org, "PROG", Date.Today)
 
