@@ -129,9 +129,6 @@ Public Module TSql
                 If j > i + 1 AndAlso j < n AndAlso sql(j) = "="c Then two = c & "=" : i = j - 1
                 If two = "<=" OrElse two = ">=" OrElse two = "<>" OrElse two = "!=" OrElse two = "||" OrElse two = "!<" OrElse two = "!>" Then
                     r.Add(New Tok(TK.Op, two)) : i += 2
-                ElseIf c = "="c AndAlso r.Count > 0 AndAlso (r(r.Count - 1).IsOp("<") OrElse r(r.Count - 1).IsOp(">") OrElse r(r.Count - 1).IsOp("!")) Then
-                    ' SQL Server takes "< =" (spaced) as "<=".
-                    r(r.Count - 1).Text &= "=" : i += 1
                 Else
                     r.Add(New Tok(TK.Op, c.ToString())) : i += 1
                 End If
