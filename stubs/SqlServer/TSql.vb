@@ -129,6 +129,9 @@ Public Module TSql
                 If j > i + 1 AndAlso j < n AndAlso sql(j) = "="c Then two = c & "=" : i = j - 1
                 If two = "<=" OrElse two = ">=" OrElse two = "<>" OrElse two = "!=" OrElse two = "||" OrElse two = "!<" OrElse two = "!>" Then
                     r.Add(New Tok(TK.Op, two)) : i += 2
+                ElseIf c = "="c AndAlso r.Count > 0 AndAlso (r(r.Count - 1).IsOp("<") OrElse r(r.Count - 1).IsOp(">") OrElse r(r.Count - 1).IsOp("!")) Then
+                    ' SQL Server takes "< =" (spaced) as "<=".
+                    r(r.Count - 1).Text &= "=" : i += 1
                 Else
                     r.Add(New Tok(TK.Op, c.ToString())) : i += 1
                 End If
@@ -473,6 +476,8 @@ Public Module TSql
             Dim vals = t.FindIndex(Function(x) x.IsWord("VALUES"))
             If open > 0 AndAlso vals > open AndAlso vals + 1 < t.Count AndAlso t(vals + 1).IsOp("(") Then
                 Dim cols = t.GetRange(open + 1, MatchParen(t, open) - open - 1).Where(Function(x) Not x.IsOp(",")).ToList()
+                ' The column as the target table declares it (a name may be a datetime in one table and text in another).
+                Dim target = t(If(t(1).IsWord("INTO"), 2, 1)).Text.Trim("["c, "]"c, """"c) & "."
                 Dim col = 0, d = 0
                 For j = vals + 2 To t.Count - 1
                     If t(j).IsOp("(") Then d += 1
@@ -481,7 +486,7 @@ Public Module TSql
                         d -= 1
                     End If
                     If d = 0 AndAlso t(j).IsOp(",") Then col += 1
-                    If d = 0 AndAlso t(j).Kind = TK.Str AndAlso col < cols.Count AndAlso isDate(cols(col)) AndAlso Not DateLiteral.IsMatch(t(j).Text) Then
+                    If d = 0 AndAlso t(j).Kind = TK.Str AndAlso col < cols.Count AndAlso isDate(New Tok(TK.Word, target & cols(col).Text.Trim("["c, "]"c, """"c))) AndAlso Not DateLiteral.IsMatch(t(j).Text) Then
                         Try
                             t(j) = New Tok(TK.Str, DateStr(ToDate(t(j).Text)))
                         Catch ex As SqlError
@@ -662,6 +667,10 @@ Public Module TSql
         If t.Count = 0 OrElse Not t(0).IsWord("SELECT") Then Return hints
         Dim k = 1
         If k < t.Count AndAlso t(k).IsWord("DISTINCT", "ALL") Then k += 1
+        ' SELECT * FROM (SELECT ...): the inner list's types.
+        If k + 3 < t.Count AndAlso t(k).IsOp("*") AndAlso t(k + 1).IsWord("FROM") AndAlso t(k + 2).IsOp("(") AndAlso t(k + 3).IsWord("SELECT") Then
+            Return SelectTypeHints(t.GetRange(k + 3, MatchParen(t, k + 2) - k - 3))
+        End If
         Dim start = k, d = 0
         While k <= t.Count
             Dim atEnd = k = t.Count OrElse (d = 0 AndAlso (t(k).IsOp(",") OrElse t(k).IsWord("FROM", "LIMIT", "UNION", "WHERE", "ORDER", "INTO")))
@@ -785,11 +794,14 @@ Public Module TSql
                     k = e
                 End If
                 o.Add(New Tok(TK.Word, "COLLATE NOCASE"))
-                ' A longer value is refused, as SQL Server refuses it (trailing blanks aside).
+                ' A longer value is refused, as SQL Server refuses it (trailing blanks aside). A datetime (kept here as
+                ' its text) is not: SQL Server converts it to the column's length.
                 If size IsNot Nothing Then
                     o.AddRange(Tokenize("CHECK (length(rtrim("))
                     o.Add(p(0))
-                    o.AddRange(Tokenize(", ' ')) <= " & size.Text & ")"))
+                    o.AddRange(Tokenize(", ' ')) <= " & size.Text & " OR coalesce(julianday("))
+                    o.Add(p(0))
+                    o.AddRange(Tokenize("), 0) > 0)"))
                 End If
             ElseIf Not isConstraint AndAlso k = 1 AndAlso k + 2 < p.Count AndAlso p(k + 1).IsOp("(") AndAlso p(k + 2).IsWord("MAX") Then
                 o.Add(p(k + 1)) : o.Add(New Tok(TK.Num, "-1")) : k += 2

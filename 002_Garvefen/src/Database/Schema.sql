@@ -351,10 +351,11 @@ INSERT INTO FeatureLocks (FeatureName, FeatureDescription, IsLocked, PatientID) 
 -- Administrator with the Administrator role; password Neonatal1. Salt is NNMEncryption.GenerateSalt() and PasswordHash
 -- NNMEncryption.GeneratePasswordHash(Salt & "Neonatal1"), as Logins.ValidPassword checks it.
 INSERT INTO UserRoleDefinitions (RoleID, Name) VALUES (1, 'Administrator')
--- The administrator is a physician by staff type: New Note takes a written-for staff ID only with one.
-INSERT INTO StaffTypes (StaffTypeID, OrgID, Description, CanSignNote, CanBill, Active) VALUES ('MD', 'GARV', 'Physician', 1, 1, 1)
+-- The administrator is an attending physician (the admit screen lists staff of type Attend as attendings; New Note
+-- takes a written-for staff ID only with a staff type).
+INSERT INTO StaffTypes (StaffTypeID, OrgID, Description, CanSignNote, CanBill, Active) VALUES ('Attend', 'GARV', 'Attending Physician', 1, 1, 1)
 INSERT INTO MedicalStaff (MedicalStaffID, StaffCategory, LastName, FirstName, Active) VALUES ('admin', 'D', 'Administrator', 'System', 1)
-INSERT INTO SecurityInfo (MedStaffID, PrimaryOrgID, StaffTypeID, ActiveFlag, NumberFailedLogins, LockedOut, NormalRoleID, Salt, PasswordHash) VALUES ('admin', 'GARV', 'MD', 1, 0, 0, 1, 'xI17k5m52/RpDGkd0NUYPA==', 'wQSpP/dUtMsgOyo7xfp7U5OVV1ZsKpohaDMy58zaPYs=')
+INSERT INTO SecurityInfo (MedStaffID, PrimaryOrgID, StaffTypeID, ActiveFlag, NumberFailedLogins, LockedOut, NormalRoleID, Salt, PasswordHash) VALUES ('admin', 'GARV', 'Attend', 1, 0, 0, 1, 'xI17k5m52/RpDGkd0NUYPA==', 'wQSpP/dUtMsgOyo7xfp7U5OVV1ZsKpohaDMy58zaPYs=')
 -- The unknown physician (the UnknownPhysicianID setting): the admit screen's default pediatrician.
 INSERT INTO MedicalStaff (MedicalStaffID, StaffCategory, LastName, FirstName, Active) VALUES ('unk', 'D', 'Physician', 'Unknown', 1)
 
@@ -1162,7 +1163,7 @@ CREATE TABLE TabDefinitions (
     TabTooltipText nvarchar(500) NULL,
     PrimaryTable nvarchar(50) NULL,
     SecondaryTable nvarchar(50) NULL,
-    ShowMostRecentTime bit NOT NULL DEFAULT 1,
+    ShowMostRecentTime bit NOT NULL DEFAULT 0,
     SortOrder int NULL,
     TabPrintCaption nvarchar(100) NULL,
     IncludeOnPrint bit NOT NULL DEFAULT 1,
@@ -1180,7 +1181,7 @@ CREATE TABLE TabDefinitionsDRAFT (
     TabTooltipText nvarchar(500) NULL,
     PrimaryTable nvarchar(50) NULL,
     SecondaryTable nvarchar(50) NULL,
-    ShowMostRecentTime bit NOT NULL DEFAULT 1,
+    ShowMostRecentTime bit NOT NULL DEFAULT 0,
     SortOrder int NULL,
     TabPrintCaption nvarchar(100) NULL,
     IncludeOnPrint bit NOT NULL DEFAULT 1,
@@ -1485,7 +1486,9 @@ CREATE TABLE Fetuses (
     MembraneRuptureTime varchar(11) NULL,
     FluidClear bit NOT NULL DEFAULT 0,
     FluidBlood bit NOT NULL DEFAULT 0,
-    FluidMeconium bit NOT NULL DEFAULT 0
+    FluidMeconium bit NOT NULL DEFAULT 0,
+    PregnancyID int NULL,
+    GenderCodeID nvarchar(50) NULL
 )
 
 CREATE TABLE InfantAdmitResuscitations (
@@ -2794,11 +2797,11 @@ CREATE TABLE NrsIVs (
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
-    Albumin bit NOT NULL DEFAULT 0,
+    Albumin float NULL,
     BagHungBy nvarchar(50) NULL,
-    BloodProduct bit NOT NULL DEFAULT 0,
+    BloodProduct nvarchar(255) NULL,
     BloodUnitNumber nvarchar(255) NULL,
-    CalciumGluconate bit NOT NULL DEFAULT 0,
+    CalciumGluconate float NULL,
     CalciumGluconateUnit nvarchar(50) NULL,
     ComponentsDescription nvarchar(max) NULL,
     continuedfromid nvarchar(50) NULL,
@@ -2808,32 +2811,36 @@ CREATE TABLE NrsIVs (
     EntityID float NULL,
     EntityIVIDUserAssigned varchar(9) NULL,
     EventFlowsheetID int NULL,
-    Heparin bit NOT NULL DEFAULT 0,
-    HyperalBagVolume bit NOT NULL DEFAULT 0,
-    HyperalDextrosePct bit NOT NULL DEFAULT 0,
-    HyperalHeparin bit NOT NULL DEFAULT 0,
-    HyperalProteinGrams bit NOT NULL DEFAULT 0,
+    Heparin float NULL,
+    HyperalBagNumber nvarchar(255) NULL,
+    HyperalBagVolume float NULL,
+    HyperalDextrosePct float NULL,
+    HyperalHeparin float NULL,
+    HyperalProteinGrams float NULL,
     InternalBloodProduct nvarchar(255) NULL,
     IVIDUserAssigned nvarchar(255) NULL,
-    KAcetate bit NOT NULL DEFAULT 0,
+    KAcetate float NULL,
     KAcetateUnit nvarchar(50) NULL,
-    KCL bit NOT NULL DEFAULT 0,
+    KCL float NULL,
     KCLUnit nvarchar(50) NULL,
-    LipidsID bit NOT NULL DEFAULT 0,
+    LipidsCaloriesPerMl float NULL,
+    LipidsConcentrationPercentage float NULL,
+    LipidsID nvarchar(20) NULL,
     LongComments nvarchar(max) NULL,
-    MedicationConcentration bit NOT NULL DEFAULT 0,
+    MedicationConcentration float NULL,
     MedicationConcentrationUOM nvarchar(50) NULL,
     MedicationGivenID int NULL,
     MedicationGivenIDs nvarchar(255) NULL,
     MonitorAudit nvarchar(255) NULL,
-    NaAcetate bit NOT NULL DEFAULT 0,
+    NaAcetate float NULL,
     NaAcetateUnit nvarchar(50) NULL,
-    NaCL bit NOT NULL DEFAULT 0,
+    NaCL float NULL,
     NaCLUnit nvarchar(50) NULL,
     NormalSaline nvarchar(255) NULL,
     Revised bit NOT NULL DEFAULT 0,
     Revision int NULL,
-    SolutionDextrosePct bit NOT NULL DEFAULT 0,
+    RingersSolution bit NOT NULL DEFAULT 0,
+    SolutionDextrosePct float NULL,
     StartDate datetime NULL,
     StartTime varchar(11) NULL,
     StopDate datetime NULL,
@@ -3179,7 +3186,7 @@ CREATE TABLE ADTData (
     ADTDataID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     [Trigger] nvarchar(10) NULL,
     AdmissionDate datetime NULL,
-    AdmissionTime varchar(11) NULL,
+    AdmissionTime datetime NULL,
     AssignedLocation nvarchar(255) NULL,
     AssignedLocation1 nvarchar(255) NULL,
     AssignedLocation2 nvarchar(255) NULL,
@@ -3187,7 +3194,7 @@ CREATE TABLE ADTData (
     BandNumber nvarchar(255) NULL,
     BirthDate datetime NULL,
     BirthOrder int NULL,
-    BirthTime varchar(11) NULL,
+    BirthTime datetime NULL,
     FirstName nvarchar(255) NULL,
     HospitalID nvarchar(50) NULL,
     LastName nvarchar(255) NULL,
@@ -3209,7 +3216,7 @@ CREATE TABLE ADTData (
     MotherState nvarchar(255) NULL,
     MotherZip nvarchar(255) NULL,
     MsgDate datetime NULL,
-    MsgTime varchar(11) NULL,
+    MsgTime datetime NULL,
     MultipleBirth nvarchar(255) NULL,
     PriorLocation nvarchar(255) NULL,
     PriorRoom nvarchar(255) NULL,
@@ -3758,7 +3765,9 @@ CREATE TABLE ListInfantMedicationsOrdered (
     route nvarchar(255) NULL,
     Interval nvarchar(255) NULL,
     planneddays int NULL,
-    Comments nvarchar(max) NULL
+    Comments nvarchar(max) NULL,
+    OrderedDate datetime NULL,
+    OrderedTime varchar(11) NULL
 )
 
 CREATE TABLE ListInfantMotherBirth (
@@ -3816,7 +3825,8 @@ CREATE TABLE ListNrsIVMedications (
     GenericName nvarchar(255) NULL,
     MedicationGivenID int NULL,
     NrsIVsID int NULL,
-    OrderDetails nvarchar(max) NULL
+    OrderDetails nvarchar(max) NULL,
+    OrderedDate datetime NULL
 )
 
 CREATE TABLE ListOutboundDocuments (
@@ -3854,7 +3864,8 @@ CREATE TABLE Bili (
     PhotoTherapyAtAllToday nvarchar(255) NULL,
     RiskID nvarchar(50) NULL,
     TCValue float NULL,
-    Total float NULL
+    Total float NULL,
+    LightLevel float NULL
 )
 
 CREATE TABLE BloodCulture (
@@ -5170,7 +5181,8 @@ SELECT p.*
 FROM InfantProcedures p
 GO
 CREATE VIEW ListIntakes AS
-SELECT i.*, f.FormulaName, f.MotherMilkPercent, f.DonorMilkPercent, f.FormulaPercent, m.Description, m.Type
+SELECT i.*, f.FormulaName, f.MotherMilkPercent, f.DonorMilkPercent, f.FormulaPercent, m.Description, m.Type,
+       i.CaloriesPerOunce * i.Amount / 30 AS CaloriesConsumed, f.CaloriesPerOunce AS FormulaCaloriesPerOunce
 FROM NrsIntakes i LEFT JOIN Formulas f ON f.FormulaID = i.DietID
      LEFT JOIN FeedingMethods m ON m.FeedingMethodID = i.MethodID
 GO
@@ -5212,6 +5224,24 @@ INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDesc
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, MaxTextLength) VALUES ('GARV', 'Infants', 'MedicalRecordNumber', 'Infant Medical Record Number', 0, 50)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, MaxTextLength) VALUES ('GARV', 'Mothers', 'CurrentFirstName', 'Mother First Name', 0, 255)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, MaxTextLength) VALUES ('GARV', 'Mothers', 'CurrentLastName', 'Mother Last Name', 0, 255)
+GO
+
+-- The IV components screen's numbers (their decimal places) and blood product list (its code type), read from the
+-- column descriptions; the builder's set-up gives none for these NrsIVs columns.
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'SolutionDextrosePct', 'Dextrose %', 'Dextrose %', 2, 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'NaCL', 'NaCl', 'NaCl', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'KCL', 'KCl', 'KCl', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'Heparin', 'Heparin', 'Heparin', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'CalciumGluconate', 'Calcium gluconate', 'Calcium gluconate', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'KAcetate', 'K acetate', 'K acetate', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'NaAcetate', 'Na acetate', 'Na acetate', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'MedicationConcentration', 'Medication concentration', 'Medication concentration', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'HyperalBagVolume', 'Hyperal bag volume', 'Hyperal bag volume', 2, 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'HyperalDextrosePct', 'Hyperal dextrose %', 'Hyperal dextrose %', 2, 1)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'HyperalProteinGrams', 'Protein grams', 'Protein grams', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'HyperalHeparin', 'Hyperal heparin', 'Hyperal heparin', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'Albumin', 'Albumin', 'Albumin', 2, 2)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode) VALUES ('GARV', 'NrsIVs', 'BloodProduct', 'Blood Product', 'Blood Product', 4, 'BloodProduct')
 GO
 
 -- ======================================================================================================
