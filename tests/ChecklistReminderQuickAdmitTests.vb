@@ -133,4 +133,36 @@ Public Class ChecklistReminderQuickAdmitTests
         Assert.Equal(0, CInt(ICLADO.ExecScalar("SELECT COUNT(*) FROM Infants WHERE MedicalRecordNumber = 'QA9101'")))
     End Sub
 
+    <Fact>
+    Public Sub QuickAdmitShowsItsTimesAsTimesAndStartsANewInfantAtItsDefaults()
+        ConnectAndLogIn()
+        Flowsheet.FlowsheetGridDefinitions.ClearDefinitions()
+        Using frm As New frmNNMQuickAdmit(Nothing)
+            frm.Show()
+            Dim all As Func(Of Control, IEnumerable(Of Control)) = Nothing
+            all = Function(c) c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(all(x)))
+            Dim times = all(frm).OfType(Of ISOTimeEdit).ToList()
+            Assert.NotEmpty(times)
+            times(0).Value = New Date(2026, 3, 1, 9, 5, 0)
+            Assert.Equal("09:05", times(0).Text)
+            ' The birth hospital the infant's checks require starts at its default, our own hospital.
+            Assert.Contains(all(frm), Function(c) c.Text = "Garvefen Hospital")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnADTRowIsAdmittedThroughTheHostsEntryClass()
+        ConnectAndLogIn()
+        Flowsheet.FlowsheetGridDefinitions.ClearDefinitions()
+        Exec("INSERT INTO ADTData ([Trigger], AdmissionDate, AdmissionTime, AssignedLocation, BirthDate, BirthTime, FirstName, LastName, MedRecID, MotherFirstName, MotherLastName, Sex) " &
+             "VALUES ('A01', '2026-03-02', '10:30', 'NICU', '2026-03-02', '07:15', 'Adt', 'Baby', 'ADT9102', 'Ann', 'Adtmom', 'M')")
+        Dim adtID As Integer = CInt(ICLADO.ExecScalar("SELECT MAX(ADTDataID) FROM ADTData"))
+        Dim wrap As New InterfaceFunctionsWrap
+        Dim done As Boolean = False
+        Dim shown = ClosingMessageBoxes(Sub() done = wrap.TransferADT(adtID))
+        Assert.True(done, String.Join(" | ", shown))
+        Assert.Equal(wrap.InfantID, CInt(ICLADO.ExecScalar("SELECT PatientID FROM Infants WHERE MedicalRecordNumber = 'ADT9102'")))
+        Assert.Equal("10:30", CStr(ICLADO.ExecScalar("SELECT AdmitTime FROM InfantAdmits WHERE AdmitID = " & wrap.AdmitID)).Substring(0, 5))
+    End Sub
+
 End Class

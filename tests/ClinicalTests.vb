@@ -140,4 +140,17 @@ Public Class ClinicalTests
         Assert.Equal("frmBili", opened)
     End Sub
 
+    <Fact>
+    Public Sub TheMaternalScreensGridTakesItsResultListFromTheFormsLayout()
+        Connect()
+        ' The Demographics/OB History grid as its designer sets it up: its layout from the form's resources.
+        Dim grid As New ISOGrid
+        grid.PropBag = New System.ComponentModel.ComponentResourceManager(GetType(frmNNMDemographicsOBHistory)).GetString("grdMaternalScreens.PropBag")
+        Dim strategy As New CtlStrategyGridViewMultiSelectList("dtInfMaternalScreens", grid, "MaternalScreensID", "ResultID",
+                                                               New GridViewDataSrcDB("MaternalScreens", "MaternalScreensID", "Description", "Description"),
+                                                               New GridViewDataSrcDB("MaternalScreenResults", "MatScreenResultsID", "Description", "SortOrder, Description"), "UKN", True, False)
+        Assert.NotNull(grid.Columns("Result").DropDown)
+        Assert.True(grid.Splits(0).DisplayColumns("Result").AutoDropDown)
+    End Sub
+
 End Class
