@@ -150,4 +150,19 @@ Public Class ChecklistReminderQuickAdmitTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AnADTRowIsAdmittedThroughTheHostsEntryClass()
+        ConnectAndLogIn()
+        Flowsheet.FlowsheetGridDefinitions.ClearDefinitions()
+        Exec("INSERT INTO ADTData ([Trigger], AdmissionDate, AdmissionTime, AssignedLocation, BirthDate, BirthTime, FirstName, LastName, MedRecID, MotherFirstName, MotherLastName, Sex) " &
+             "VALUES ('A01', '2026-03-02', '10:30', 'NICU', '2026-03-02', '07:15', 'Adt', 'Baby', 'ADT9102', 'Ann', 'Adtmom', 'M')")
+        Dim adtID As Integer = CInt(ICLADO.ExecScalar("SELECT MAX(ADTDataID) FROM ADTData"))
+        Dim wrap As New InterfaceFunctionsWrap
+        Dim done As Boolean = False
+        Dim shown = ClosingMessageBoxes(Sub() done = wrap.TransferADT(adtID))
+        Assert.True(done, String.Join(" | ", shown))
+        Assert.Equal(wrap.InfantID, CInt(ICLADO.ExecScalar("SELECT PatientID FROM Infants WHERE MedicalRecordNumber = 'ADT9102'")))
+        Assert.Equal("10:30", CStr(ICLADO.ExecScalar("SELECT AdmitTime FROM InfantAdmits WHERE AdmitID = " & wrap.AdmitID)).Substring(0, 5))
+    End Sub
+
 End Class
