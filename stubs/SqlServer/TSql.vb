@@ -442,14 +442,7 @@ Public Module TSql
             If (t(k).IsOp("+") OrElse t(k).IsOp("-")) AndAlso IsOperandEnd(t(k - 1)) Then
                 Dim lStart = OperandStart(t, k - 1), rEnd = OperandEnd(t, k + 1)
                 If IsDateOperand(t, lStart, k - 1, isDate) OrElse (t(k).IsOp("+") AndAlso IsDateOperand(t, k + 1, rEnd, isDate)) Then
-                    Dim fn As New List(Of Tok) From {New Tok(TK.Word, If(t(k).IsOp("+"), "tsql_dtadd", "tsql_dtsub")), New Tok(TK.Op, "(")}
-                    fn.AddRange(t.GetRange(lStart, k - lStart))
-                    fn.Add(New Tok(TK.Op, ","))
-                    fn.AddRange(t.GetRange(k + 1, rEnd - k))
-                    fn.Add(New Tok(TK.Op, ")"))
-                    t.RemoveRange(lStart, rEnd - lStart + 1)
-                    t.InsertRange(lStart, fn)
-                    k = lStart + 1
+                    k = OperatorToCall(t, lStart, k, rEnd, If(t(k).IsOp("+"), "tsql_dtadd", "tsql_dtsub"))
                     Continue While
                 End If
             End If
@@ -499,14 +492,7 @@ Public Module TSql
             If t(k).IsOp("+") AndAlso IsOperandEnd(t(k - 1)) Then
                 Dim lStart = OperandStart(t, k - 1), rEnd = OperandEnd(t, k + 1)
                 If IsBinaryOperand(t, lStart) OrElse IsBinaryOperand(t, k + 1) Then
-                    Dim fn As New List(Of Tok) From {New Tok(TK.Word, "tsql_binconcat"), New Tok(TK.Op, "(")}
-                    fn.AddRange(t.GetRange(lStart, k - lStart))
-                    fn.Add(New Tok(TK.Op, ","))
-                    fn.AddRange(t.GetRange(k + 1, rEnd - k))
-                    fn.Add(New Tok(TK.Op, ")"))
-                    t.RemoveRange(lStart, rEnd - lStart + 1)
-                    t.InsertRange(lStart, fn)
-                    k = lStart + 1
+                    k = OperatorToCall(t, lStart, k, rEnd, "tsql_binconcat")
                     Continue While
                 End If
             End If
@@ -607,6 +593,18 @@ Public Module TSql
 
     Private ReadOnly DateFunctions As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {
         "isogetdate", "tsql_getutcdate", "tsql_dateadd", "tsql_dtadd", "tsql_dtsub"}
+
+    ''' <summary>Replaces the operands lStart..rEnd around the operator at k by fn(left, right); returns the index after fn's name.</summary>
+    Private Function OperatorToCall(t As List(Of Tok), lStart As Integer, k As Integer, rEnd As Integer, fn As String) As Integer
+        Dim callToks As New List(Of Tok) From {New Tok(TK.Word, fn), New Tok(TK.Op, "(")}
+        callToks.AddRange(t.GetRange(lStart, k - lStart))
+        callToks.Add(New Tok(TK.Op, ","))
+        callToks.AddRange(t.GetRange(k + 1, rEnd - k))
+        callToks.Add(New Tok(TK.Op, ")"))
+        t.RemoveRange(lStart, rEnd - lStart + 1)
+        t.InsertRange(lStart, callToks)
+        Return lStart + 1
+    End Function
 
     Private Function IsDateOperand(t As List(Of Tok), s As Integer, e As Integer, isDate As Func(Of Tok, Boolean)) As Boolean
         If s < 0 OrElse e >= t.Count OrElse s > e Then Return False
