@@ -12,7 +12,7 @@ Public Class LoginTests
     Private Const UserID As String = "admin"
     Private Const Password As String = "neonate#7"
 
-    Private Shared Sub Connect()
+    Friend Shared Sub Connect()
         Dim err As String = ""
         Assert.True(ICLADO.CnCreateAndOpen(String.Format("Data Source=127.0.0.1,{0};Initial Catalog={1};User ID=sa;Password=x",
                                                         Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"),
@@ -20,7 +20,7 @@ Public Class LoginTests
         NNMConfig.ClearCachedConfiguration()
     End Sub
 
-    Private Shared Sub Exec(ByVal sql As String)
+    Friend Shared Sub Exec(ByVal sql As String)
         Assert.True(ICLADO.ExecNonQuery(sql, True, ""))
     End Sub
 

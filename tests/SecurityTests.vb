@@ -9,21 +9,9 @@ Imports Garvefen.NNM
 ''' </summary>
 Public Class SecurityTests
 
-    Private Shared Sub Connect()
-        Dim err As String = ""
-        Assert.True(ICLADO.CnCreateAndOpen(String.Format("Data Source=127.0.0.1,{0};Initial Catalog={1};User ID=sa;Password=x",
-                                                        Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"),
-                                                        Environment.GetEnvironmentVariable("SQLSTANDIN_DATABASE")), True, err), err)
-        NNMConfig.ClearCachedConfiguration()
-    End Sub
-
-    Private Shared Sub Exec(ByVal sql As String)
-        Assert.True(ICLADO.ExecNonQuery(sql, True, ""))
-    End Sub
-
     Private Shared Sub LogInAdmin()
         Dim salt As String = NNMEncryption.GenerateSalt()
-        Exec("UPDATE SecurityInfo SET Salt = " & GenericADO.SQLStr(salt) & ", PasswordHash = " & GenericADO.SQLStr(NNMEncryption.GeneratePasswordHash(salt & "Secure#26")) &
+        LoginTests.Exec("UPDATE SecurityInfo SET Salt = " & GenericADO.SQLStr(salt) & ", PasswordHash = " & GenericADO.SQLStr(NNMEncryption.GeneratePasswordHash(salt & "Secure#26")) &
              ", NumberFailedLogins = 0, LockedOut = 0, LastPasswordSetTime = NULL WHERE MedStaffID = 'admin'")
         Assert.True(Logins.ValidateLogin("admin", "Secure#26", Logins.NNMLoginCallers.LoginScreen))
     End Sub
@@ -31,7 +19,7 @@ Public Class SecurityTests
     ''' <summary>The forced change (an expired password or a reset one) stores the new password by the seeded rules.</summary>
     <Fact>
     Public Sub ForcedPasswordChangeStoresTheNewPassword()
-        Connect()
+        LoginTests.Connect()
         LogInAdmin()
         Using frm As New frmNewPassword("admin", True)
             Dim accept As MethodInfo = GetType(frmNewPassword).GetMethod("Accept", BindingFlags.Instance Or BindingFlags.NonPublic)
@@ -53,17 +41,17 @@ Public Class SecurityTests
     ''' <summary>Starting break-glass gives the break-glass role's privileges at once.</summary>
     <Fact>
     Public Sub BreakGlassAppliesTheBreakGlassRole()
-        Connect()
-        Exec("INSERT INTO UserRoleDetails (RoleID, PermissionID, SecurityLevel) VALUES (26, 'AuditIntegrity', 4)")
-        Exec("UPDATE SecurityInfo SET NormalRoleID = 25, BreakGlassRoleID = 26 WHERE MedStaffID = 'admin'")
+        LoginTests.Connect()
+        LoginTests.Exec("INSERT INTO UserRoleDetails (RoleID, PermissionID, SecurityLevel) VALUES (26, 'AuditIntegrity', 4)")
+        LoginTests.Exec("UPDATE SecurityInfo SET NormalRoleID = 25, BreakGlassRoleID = 26 WHERE MedStaffID = 'admin'")
         Try
             LogInAdmin()
             Assert.Equal(UserRoles.NNMPrivilegeSecuirtyLevel.NoAccessLevel, NNMPrivileges.GetNNMPrivilegeLevel("AuditIntegrity"))
             NNMGlobals.CurrentUser.BreakGlassEnabled = True
             Assert.Equal(UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel, NNMPrivileges.GetNNMPrivilegeLevel("AuditIntegrity"))
         Finally
-            Exec("UPDATE SecurityInfo SET NormalRoleID = 1, BreakGlassRoleID = NULL WHERE MedStaffID = 'admin'")
-            Exec("DELETE FROM UserRoleDetails WHERE RoleID = 26")
+            LoginTests.Exec("UPDATE SecurityInfo SET NormalRoleID = 1, BreakGlassRoleID = NULL WHERE MedStaffID = 'admin'")
+            LoginTests.Exec("DELETE FROM UserRoleDetails WHERE RoleID = 26")
         End Try
     End Sub
 
@@ -73,7 +61,7 @@ Public Class SecurityTests
     ''' </summary>
     <Fact>
     Public Sub AuditIntegrityPassesTheProgramsRowAndFailsAChangedOne()
-        Connect()
+        LoginTests.Connect()
         Dim manager As New NNMAuditIntegrityManager()
         Assert.True(manager.EnableAuditIntegrity())
         Try
@@ -83,7 +71,7 @@ Public Class SecurityTests
             Assert.True(NNMAuditIntegrity.Validate_AuditTrailRecordCount())
             Assert.Equal(0, NNMAuditIntegrity.GetAuditTrailRecords(key, key, True).Rows.Count)
 
-            Exec("UPDATE AuditTrail SET ListChanges = 'LastName: A -> C' WHERE MyKey = " & key)
+            LoginTests.Exec("UPDATE AuditTrail SET ListChanges = 'LastName: A -> C' WHERE MyKey = " & key)
             ' Generate List merges both tables' failures into one table.
             Dim failed As New DataTable
             failed.Merge(NNMAuditIntegrity.GetAuditTrailRecords(key, key, True))
