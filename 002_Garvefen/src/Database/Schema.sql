@@ -299,6 +299,16 @@ INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDesc
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'Pregnancies', 'LivingChildren', 'Living children', 2, 0)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'PregnancyDeliveryStatistics', 'MotherAge', 'Mother age at delivery', 2, 0)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'PregnancyMotherDemog', 'MotherYearsOfEducation', 'Mother years of education', 2, 0)
+-- and of Patient Central's notes grid (the flowsheet grid reads every column's description)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type) VALUES ('GARV', 'PatientNotes', 'DailyID', 'Daily ID', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type) VALUES ('GARV', 'PatientNotes', 'NoteTime', 'Note Time', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type) VALUES ('GARV', 'PatientNotes', 'Revision', 'Rev #', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type) VALUES ('GARV', 'PatientNotes', 'NoteTypeDescription', 'Note Type', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type) VALUES ('GARV', 'PatientNotes', 'CreatedBy', 'Written By', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type) VALUES ('GARV', 'PatientNotes', 'CreatedFor', 'Written For', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type) VALUES ('GARV', 'PatientNotes', 'NoteComplete', 'Cmpl', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type) VALUES ('GARV', 'PatientNotes', 'SignedBy', 'Signed By', 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, SpecialType) VALUES ('GARV', 'PatientNotes', 'SignedDateTime', 'Signed At', 5, 12)
 
 -- HL7 interface: settings, a hospital's maps and map lines, translate tables (HL7ADO, Hospital, HL7Receiver)
 CREATE TABLE InterfaceSettings (
