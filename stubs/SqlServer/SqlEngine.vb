@@ -194,6 +194,22 @@ Public Class SqlEngine
                 End While
             End Using
         End Using
+        ' A view's date expression columns (e.g. MIN(AdmitDate + AdmitTime) AS FirstInfantAdmitDateTime) are date columns too.
+        Dim views As New List(Of String())
+        Using cmd As New SqliteCommand("SELECT m.sql, (SELECT group_concat(p.name, ',') FROM pragma_table_info(m.name) p) FROM main.sqlite_master m WHERE m.type = 'view' ORDER BY m.rowid", cn)
+            Using r = cmd.ExecuteReader()
+                While r.Read() : views.Add({r.GetString(0), If(r.IsDBNull(1), "", r.GetString(1))}) : End While
+            End Using
+        End Using
+        For Each vw In views
+            Dim toks = TSql.Tokenize(vw(0))
+            Dim names = vw(1).Split(","c)
+            Dim hints = TSql.SelectTypeHints(toks.Skip(toks.FindIndex(Function(x) x.IsWord("SELECT"))).ToList(), Function(x) dateColumns.Contains(x.Text))
+            If hints.Count <> names.Length Then Continue For
+            For i = 0 To names.Length - 1
+                If hints(i) IsNot Nothing AndAlso (hints(i).ToLowerInvariant().Contains("date") OrElse hints(i).ToLowerInvariant().StartsWith("time")) Then dateColumns.Add(names(i))
+            Next
+        Next
     End Sub
 
     Private Sub Run(s As Stmt, params As Dictionary(Of String, Object), emit As Action(Of StmtResult))
@@ -311,7 +327,7 @@ Public Class SqlEngine
         Using cmd = Command(sqlToks, params)
             Try
                 If first = "SELECT" OrElse first = "WITH" OrElse first = "(" Then
-                    emit(Query(cmd, TSql.SelectTypeHints(sqlToks)))
+                    emit(Query(cmd, TSql.SelectTypeHints(sqlToks), TSql.SelectTypeHints(sqlToks, Function(x) dateColumns.Contains(x.Text))))
                 ElseIf fmtOnly Then
                     emit(New StmtResult())
                 Else
@@ -424,7 +440,8 @@ Public Class SqlEngine
         End Select
     End Sub
 
-    Private Function Query(cmd As SqliteCommand, Optional hints As List(Of String) = Nothing) As StmtResult
+    ' emptyHints: the item types a column without a value is described by, with its date expressions (SQL Server types them; no value shows it here).
+    Private Function Query(cmd As SqliteCommand, Optional hints As List(Of String) = Nothing, Optional emptyHints As List(Of String) = Nothing) As StmtResult
         Dim res As New StmtResult With {.CurCmd = &HC1, .Counted = True, .Browse = browse}
         Using r = cmd.ExecuteReader()
             Dim cols As New List(Of ColInfo)
@@ -464,7 +481,8 @@ Public Class SqlEngine
                 End While
             End If
             For i = 0 To cols.Count - 1
-                If declared(i) = "" AndAlso hints IsNot Nothing AndAlso i < hints.Count AndAlso hints(i) IsNot Nothing Then declared(i) = hints(i)
+                Dim h = If(emptyHints IsNot Nothing AndAlso res.Rows.All(Function(x) IsNull(x(i))), emptyHints, hints)
+                If declared(i) = "" AndAlso h IsNot Nothing AndAlso i < h.Count AndAlso h(i) IsNot Nothing Then declared(i) = h(i)
                 If declared(i) <> "" Then
                     SetKind(cols(i), declared(i))
                 Else

@@ -656,15 +656,16 @@ Public Module TSql
         Return False
     End Function
 
-    ' The types of the SELECT list items that are a CONVERT/CAST, by position (Nothing where unknown).
-    Public Function SelectTypeHints(t As List(Of Tok)) As List(Of String)
+    ' The types of the SELECT list items that are a CONVERT/CAST, by position (Nothing where unknown); given isDate,
+    ' also "datetime" for an item that is a date expression (a date column, date function, or MIN/MAX of one).
+    Public Function SelectTypeHints(t As List(Of Tok), Optional isDate As Func(Of Tok, Boolean) = Nothing) As List(Of String)
         Dim hints As New List(Of String)
         If t.Count = 0 OrElse Not t(0).IsWord("SELECT") Then Return hints
         Dim k = 1
         If k < t.Count AndAlso t(k).IsWord("DISTINCT", "ALL") Then k += 1
         ' SELECT * FROM (SELECT ...): the inner list's types.
         If k + 3 < t.Count AndAlso t(k).IsOp("*") AndAlso t(k + 1).IsWord("FROM") AndAlso t(k + 2).IsOp("(") AndAlso t(k + 3).IsWord("SELECT") Then
-            Return SelectTypeHints(t.GetRange(k + 3, MatchParen(t, k + 2) - k - 3))
+            Return SelectTypeHints(t.GetRange(k + 3, MatchParen(t, k + 2) - k - 3), isDate)
         End If
         Dim start = k, d = 0
         While k <= t.Count
@@ -674,6 +675,14 @@ Public Module TSql
                 If k - start >= 4 AndAlso t(start).IsWord("tsql_convert") AndAlso t(start + 2).Kind = TK.Str Then
                     Dim close = MatchParen(t, start + 1)
                     If close = k - 1 OrElse (close < k - 1 AndAlso (t(close + 1).IsWord("AS") OrElse close + 2 = k)) Then hint = t(start + 2).Text
+                End If
+                Dim e = If(k - start >= 3 AndAlso t(k - 2).IsWord("AS"), k - 3, k - 1)
+                If hint Is Nothing AndAlso isDate IsNot Nothing AndAlso e >= start Then
+                    If t(start).IsWord("MIN", "MAX") AndAlso IsCall(t, start) AndAlso MatchParen(t, start + 1) = e Then
+                        If IsDateOperand(t, start + 2, e - 1, isDate) Then hint = "datetime"
+                    ElseIf IsDateOperand(t, start, e, isDate) Then
+                        hint = "datetime"
+                    End If
                 End If
                 hints.Add(hint)
                 If k = t.Count OrElse Not t(k).IsOp(",") Then Exit While
