@@ -38,6 +38,14 @@ Public Class SqlServerStandInTests
         Assert.Equal(1, CInt(GenericADO.ExecScalar(cn, "SELECT CASE WHEN 2 < = 2 AND 2 > =  2 THEN 1 ELSE 0 END", Nothing, True)))
     End Sub
 
+    ' Issue 22: VON's eligible list, emptied by the last extraction, is filled again into its table whose first-admission column is a DateTime.
+    <Fact>
+    Public Sub EmptyResultTypesADateExpressionAsDateTime()
+        Dim result As DataTable = Nothing
+        Assert.True(GenericADO.CreateAndFillDt(Open(), "SELECT FirstInfantAdmitDateTime FROM ListFirstInfantHospitalStay WHERE 1 = 0", result))
+        Assert.Equal(GetType(Date), result.Columns(0).DataType)
+    End Sub
+
     <Fact>
     Public Sub MissingTableRaisesInvalidObjectName()
         Dim cn = Open()
