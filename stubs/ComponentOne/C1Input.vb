@@ -679,6 +679,12 @@ Namespace C1.Win.C1Input
             Dim stepped = current + e.Delta
             If PostValidation.ValidateValuesAndIntervals(CoerceValue(stepped), ErrorInfo) Then Value = stepped
         End Sub
+
+        ' A number box takes digits, a sign and separators only; other keystrokes are refused.
+        Protected Overrides Sub ProcessKeyPress(e As KeyPressEventArgs)
+            If Not Char.IsControl(e.KeyChar) AndAlso Not Char.IsDigit(e.KeyChar) AndAlso "+-.,".IndexOf(e.KeyChar) < 0 Then e.Handled = True : Return
+            MyBase.ProcessKeyPress(e)
+        End Sub
     End Class
 
     ''' <summary>A C1TextBox with a drop-down list of Items or of the rows of ItemsDataSource.</summary>
