@@ -150,7 +150,12 @@ Namespace C1.Win.C1TrueDBGrid
             Dim replaced As Boolean
             Dim v = EditedValue(dc, text)
             If BeforeUpdate(dc, Row, v, replaced) Then
-                SetCellValue(Row, col, If(replaced, PendingValue, v))
+                ' Text that is no value of the field's type (a letter in a number column) is refused: the edit is cancelled.
+                Try
+                    SetCellValue(Row, col, If(replaced, PendingValue, v))
+                Catch ex As FormatException
+                    CancelEdit() : Return
+                End Try
                 RaiseEvent AfterColUpdate(Me, New ColEventArgs(DisplayIndex(dc), dc))
             Else
                 CancelEdit()
