@@ -4588,27 +4588,24 @@ CREATE TABLE Ethnics (
 )
 
 CREATE TABLE FHHProblemList (
-    FHHProblemListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
-    FHHProblem nvarchar(255) NULL,
-    ListID int NULL
+    FHHProblem nvarchar(255) NULL
 )
 
 CREATE TABLE FHHProblemStatusList (
-    FHHProblemStatusListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     FHHProblemStatus nvarchar(55) NULL,
-    ListID int NULL,
     SNOMED nvarchar(20) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
 )
 
 CREATE TABLE FHHRelativeList (
-    FHHRelativeListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     FHHRelative nvarchar(55) NULL,
-    ListID int NULL,
     RelationDegree float NULL,
     SNOMED nvarchar(20) NULL,
     UpdatedBy nvarchar(50) NULL,
@@ -4616,10 +4613,9 @@ CREATE TABLE FHHRelativeList (
 )
 
 CREATE TABLE FHHStatusList (
-    FHHStatusListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     FHHStatus nvarchar(55) NULL,
-    ListID int NULL,
     SNOMED nvarchar(20) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
@@ -4816,18 +4812,16 @@ CREATE TABLE MedicalGroups (
 )
 
 CREATE TABLE MedicationAllergyReactionList (
-    MedicationAllergyReactionListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
-    ListID int NULL,
     Reaction nvarchar(100) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
 )
 
 CREATE TABLE MedicationAllergySeverityList (
-    MedicationAllergySeverityListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
-    ListID int NULL,
     Severity nvarchar(100) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
