@@ -2193,6 +2193,7 @@ CREATE TABLE CodeClassifiers (
     Active bit NOT NULL DEFAULT 1,
     Description nvarchar(max) NULL,
     ExtractNoForVON nvarchar(255) NULL,
+    FHHProblemCodes bit NOT NULL DEFAULT 0,
     Formulas bit NOT NULL DEFAULT 0,
     InfantAdmitResuscitations bit NOT NULL DEFAULT 0,
     Infants bit NOT NULL DEFAULT 0,
