@@ -2193,6 +2193,7 @@ CREATE TABLE CodeClassifiers (
     Active bit NOT NULL DEFAULT 1,
     Description nvarchar(max) NULL,
     ExtractNoForVON nvarchar(255) NULL,
+    FHHProblemCodes bit NOT NULL DEFAULT 0,
     Formulas bit NOT NULL DEFAULT 0,
     InfantAdmitResuscitations bit NOT NULL DEFAULT 0,
     Infants bit NOT NULL DEFAULT 0,
@@ -4594,27 +4595,24 @@ CREATE TABLE Ethnics (
 )
 
 CREATE TABLE FHHProblemList (
-    FHHProblemListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
-    FHHProblem nvarchar(255) NULL,
-    ListID int NULL
+    FHHProblem nvarchar(255) NULL
 )
 
 CREATE TABLE FHHProblemStatusList (
-    FHHProblemStatusListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     FHHProblemStatus nvarchar(55) NULL,
-    ListID int NULL,
     SNOMED nvarchar(20) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
 )
 
 CREATE TABLE FHHRelativeList (
-    FHHRelativeListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     FHHRelative nvarchar(55) NULL,
-    ListID int NULL,
     RelationDegree float NULL,
     SNOMED nvarchar(20) NULL,
     UpdatedBy nvarchar(50) NULL,
@@ -4622,10 +4620,9 @@ CREATE TABLE FHHRelativeList (
 )
 
 CREATE TABLE FHHStatusList (
-    FHHStatusListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
     FHHStatus nvarchar(55) NULL,
-    ListID int NULL,
     SNOMED nvarchar(20) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
@@ -4822,18 +4819,16 @@ CREATE TABLE MedicalGroups (
 )
 
 CREATE TABLE MedicationAllergyReactionList (
-    MedicationAllergyReactionListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
-    ListID int NULL,
     Reaction nvarchar(100) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
 )
 
 CREATE TABLE MedicationAllergySeverityList (
-    MedicationAllergySeverityListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ListID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Active bit NOT NULL DEFAULT 1,
-    ListID int NULL,
     Severity nvarchar(100) NULL,
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
