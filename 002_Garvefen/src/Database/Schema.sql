@@ -2587,7 +2587,25 @@ CREATE TABLE InfantO2TherapyRunDetails (
     VerifyNoLeak nvarchar(255) NULL,
     VTExhaled nvarchar(255) NULL,
     VTExpCalc nvarchar(255) NULL,
-    VTSpontaneous nvarchar(255) NULL
+    VTSpontaneous nvarchar(255) NULL,
+    InternalAnteriorApicalLeft varchar(500) NULL,
+    InternalAnteriorApicalRight varchar(500) NULL,
+    InternalAnteriorBasalLeft varchar(500) NULL,
+    InternalAnteriorBasalRight varchar(500) NULL,
+    InternalPosteriorApicalLeft varchar(500) NULL,
+    InternalPosteriorApicalRight varchar(500) NULL,
+    InternalPosteriorBasalLeft varchar(500) NULL,
+    InternalPosteriorBasalRight varchar(500) NULL,
+    InternalVentType varchar(500) NULL,
+    InternalIntubatedReason varchar(500) NULL,
+    InternalFlowRateID varchar(500) NULL,
+    InternalNasalProngsSize varchar(500) NULL,
+    InternalNasalProngColor varchar(500) NULL,
+    InternalNasalCannulaType varchar(500) NULL,
+    InternalMaskSizeID varchar(500) NULL,
+    InternalETtubeRetapeReasonID varchar(500) NULL,
+    InternalVentWiggle varchar(500) NULL,
+    InternalRespirations varchar(500) NULL
 )
 
 CREATE TABLE InfantO2TherapyRuns (
@@ -2750,7 +2768,8 @@ CREATE TABLE NrsBloodGases (
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL,
     VerifiedBy nvarchar(50) NULL,
-    VerifiedOn datetime NULL
+    VerifiedOn datetime NULL,
+    InternalType varchar(500) NULL
 )
 
 CREATE TABLE NrsEnvironments (
@@ -2813,7 +2832,8 @@ CREATE TABLE NrsIntakes (
     UpdatedOn datetime NULL,
     VitaminAIUsPerDeciliter nvarchar(255) NULL,
     VitaminDIUsPerDeciliter nvarchar(255) NULL,
-    ZincMgPerDeciliter nvarchar(255) NULL
+    ZincMgPerDeciliter nvarchar(255) NULL,
+    InternalDietID varchar(500) NULL
 )
 
 CREATE TABLE NrsIVEntries (
