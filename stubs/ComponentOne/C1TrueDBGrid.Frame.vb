@@ -488,6 +488,11 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
             End Get
             Set(value As Integer)
                 _splitIndex = value
+                ' As in C1, the split set becomes the current one: the current cell moves into it.
+                If value >= 0 AndAlso value < Splits.Count AndAlso SplitIndex <> value AndAlso Splits(value).DisplayColumns.Count > 0 Then
+                    Dim gc = Splits(value).DisplayColumns(0).GridColumn()
+                    If gc IsNot Nothing Then MoveTo(Row, gc.Index)
+                End If
             End Set
         End Property
 
