@@ -92,12 +92,25 @@ Public Class frmEventFlowsheetsSetup
 
     Private Sub cmdSave_Click(sender As Object, e As EventArgs) Handles cmdSave.Click
         If _current Is Nothing Then Exit Sub
-        If _current.IsNewAndUncommited Then _current.FieldStr("EventType") = txtEventType.Text.Trim
+        Dim isNew As Boolean = _current.IsNewAndUncommited
+        If isNew Then _current.FieldStr("EventType") = txtEventType.Text.Trim
         _current.FieldStr("CodeDescription") = txtDescription.Text.Trim
         _current.FieldStr("StoreComments") = txtStoreComments.Text.Trim
         _current.FieldBool("Active") = chkActive.Checked
         _current.FieldBool("AllowComments") = chkAllowComments.Checked
         If _current.ValidateEntryForCommit() AndAlso _current.Commit() Then
+            ' A new type gets its draft grid EventsGrid.<type>, a fixed split with the time column as BuildEventsGrid's first split.
+            If isNew Then
+                With New mstGridDefinition(True).CreateGrid(_current.FieldStr("CodeDescription"), "EventsGrid." & _current.FieldStr("EventType"), "")
+                    .Splits = New mstGridSplitDefinition("SELECT * FROM GridSplitDefinitionsDRAFT WHERE GridID = -999", True)
+                    With .CreateSplit("", True)
+                        .Columns = New mstGridColumnDefinition("SELECT * FROM GridColumnDefinitionsDRAFT WHERE GridID = -999", True)
+                        .CreateColumn("EventsGrid", "DataTime", "Time", True, 40, 40, 40, False)
+                    End With
+                    .Commit()
+                End With
+                FlowsheetGridDefinitions.ClearDefinitions()
+            End If
             LoadTypes()
         ElseIf _current.Err IsNot Nothing Then
             MsgBox(_current.Err.Description, MsgBoxStyle.Exclamation, _current.Err.Title)
@@ -130,7 +143,17 @@ Public Class frmEventFlowsheetsSetup
             MsgBox("You have lost your lock on the Event Flowsheet Setup feature (most likely because a system administrator overrode your lock)." & vbCrLf & vbCrLf & "Your changes cannot be saved.  In order to save please log out and try again.", MsgBoxStyle.OkOnly, "Error")
             Exit Sub
         End If
-        Dim prodTypes As New mstEventFlowsheetTypes("SELECT * FROM EventFlowsheetCodes WHERE EventType = " & GenericADO.SQLStr(_current.FieldStr("EventType")), False)
+        Dim prodSql As String = "SELECT * FROM EventFlowsheetCodes WHERE EventType = " & GenericADO.SQLStr(_current.FieldStr("EventType"))
+        Dim prodTypes As New mstEventFlowsheetTypes(prodSql, False)
+        If prodTypes.Count = 0 AndAlso commit AndAlso _current.AssociatedGridDef IsNot Nothing Then
+            ' A type not yet in production gets its production row and its grid rolled into production.
+            Dim newProd As mdlEventFlowsheetType = CType(prodTypes.NewEntry(), mdlEventFlowsheetType)
+            _current.CopyTo(newProd)
+            newProd.Commit()
+            FlowsheetFunctions.FlowsheetFunctions.RollNewGridIntoProduction(_current.AssociatedGridDef, 0)
+            FlowsheetGridDefinitions.ClearDefinitions()
+            prodTypes = New mstEventFlowsheetTypes(prodSql, False)
+        End If
         If prodTypes.Count = 0 Then
             MsgBox("This event type is not in production.", MsgBoxStyle.OkOnly, "Comparison")
             Exit Sub
