@@ -189,7 +189,7 @@ Public Class SqlEngine
                     If r.GetInt64(4) > 0 Then keyColumns.Add(r.GetString(2) & "." & r.GetString(0))
                     If r.GetInt64(4) > 0 AndAlso r.GetInt64(6) = 1 AndAlso ty = "integer" Then identityColumns.Add(r.GetString(2) & "." & r.GetString(0))
                     If r.GetInt64(4) > 0 OrElse r.GetInt64(5) > 0 Then notNullColumns.Add(r.GetString(2) & "." & r.GetString(0))
-                    If ty.Contains("date") OrElse ty.StartsWith("time") Then dateColumns.Add(r.GetString(0))
+                    If IsDateType(ty) Then dateColumns.Add(r.GetString(0))
                     If ty.Contains("char") OrElse ty.Contains("text") OrElse ty.Contains("uniqueidentifier") OrElse ty.Contains("xml") OrElse ty.Contains("sysname") Then stringColumns.Add(r.GetString(0))
                 End While
             End Using
@@ -207,7 +207,7 @@ Public Class SqlEngine
             Dim hints = TSql.SelectTypeHints(toks.Skip(toks.FindIndex(Function(x) x.IsWord("SELECT"))).ToList(), Function(x) dateColumns.Contains(x.Text))
             If hints.Count <> names.Length Then Continue For
             For i = 0 To names.Length - 1
-                If hints(i) IsNot Nothing AndAlso (hints(i).ToLowerInvariant().Contains("date") OrElse hints(i).ToLowerInvariant().StartsWith("time")) Then dateColumns.Add(names(i))
+                If hints(i) IsNot Nothing AndAlso IsDateType(hints(i).ToLowerInvariant()) Then dateColumns.Add(names(i))
             Next
         Next
     End Sub
@@ -241,6 +241,11 @@ Public Class SqlEngine
     Public HostName As String = ""
     <ThreadStatic> Public Shared ContextInfo As Byte()
 
+    ' A declared type (lower case) that holds a date or time.
+    Private Shared Function IsDateType(ty As String) As Boolean
+        Return ty.Contains("date") OrElse ty.StartsWith("time")
+    End Function
+
     Private Function Rewrite(t As List(Of Tok), params As Dictionary(Of String, Object)) As List(Of Tok)
         t = New List(Of Tok)(t)
         For k = t.Count - 3 To 0 Step -1
@@ -252,7 +257,7 @@ Public Class SqlEngine
         Next
         Return TSql.Rewrite(t, Function(x) If(x.Kind = TK.Var, params.ContainsKey(x.Text) AndAlso TypeOf params(x.Text) Is String, stringColumns.Contains(x.Text)),
                             Function(x) If(x.Kind = TK.Var, params.ContainsKey(x.Text) AndAlso TypeOf params(x.Text) Is Date,
-                                If(declaredTypes.ContainsKey(x.Text), declaredTypes(x.Text).Contains("date") OrElse declaredTypes(x.Text).StartsWith("time"), dateColumns.Contains(x.Text))))
+                                If(declaredTypes.ContainsKey(x.Text), IsDateType(declaredTypes(x.Text)), dateColumns.Contains(x.Text))))
     End Function
 
     Private Function Command(t As List(Of Tok), params As Dictionary(Of String, Object)) As SqliteCommand
