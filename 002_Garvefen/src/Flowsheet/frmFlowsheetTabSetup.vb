@@ -62,7 +62,8 @@ Public Class frmFlowsheetTabSetup
     Private ReadOnly Property SelectedTab As mdlTabDefinition
         Get
             If lstTabs.SelectedIndex < 0 Then Return Nothing
-            Return CType(_tabs(lstTabs.SelectedIndex), mdlTabDefinition)
+            ' By name: the set's default property is EntryForTable (a primary table name).
+            Return CType(_tabs.Entry(lstTabs.SelectedIndex), mdlTabDefinition)
         End Get
     End Property
 
