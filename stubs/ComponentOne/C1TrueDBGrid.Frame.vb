@@ -8,7 +8,7 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
     Public Class Frame
         Inherits DataGridView
 
-        Private _ds As Object, _dm As String = "", _list As IList
+        Private _ds As Object, _dm As String = "", _list As IList, _boundList As IBindingList
         Private _layoutDirty As Boolean, _layoutPosted As Boolean
         Private _allowUpdate As Boolean = True, _allowAddNew As Boolean, _allowDelete As Boolean
         Private _rowHeight As Integer
@@ -251,6 +251,7 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
                 End If
             End If
             If TypeOf Me Is C1TrueDBGrid Then DirectCast(Me, C1TrueDBGrid).SelectedRows.Clear()
+            If _boundList IsNot Nothing Then RemoveHandler _boundList.ListChanged, AddressOf BoundListChanged
             Layouting = True
             Try
                 MyBase.DataSource = Nothing
@@ -258,8 +259,16 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
             Finally
                 Layouting = False
             End Try
+            ' Added after the binding's own handler, so the grid already shows the added row.
+            _boundList = TryCast(_list, IBindingList)
+            If _boundList IsNot Nothing Then AddHandler _boundList.ListChanged, AddressOf BoundListChanged
             LayoutNow()
             _lastRow = CurrentCellAddress.Y : _lastCol = CurrentColIndex()
+        End Sub
+
+        ''' <summary>As in C1, a row added to the bound list becomes the current row (RowColChange, no BeforeRowColChange).</summary>
+        Private Sub BoundListChanged(sender As Object, e As ListChangedEventArgs)
+            If e.ListChangedType = ListChangedType.ItemAdded AndAlso Not Layouting Then MoveTo(e.NewIndex, -1)
         End Sub
 
         ''' <summary>Binds again to the same list.</summary>
