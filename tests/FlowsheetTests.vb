@@ -95,4 +95,48 @@ Public Class FlowsheetTests
         Assert.Equal(ValueRangeEnum.AbsoluteUpperLimit, NNMDataRangeChecking.GetValueRange("NrsVitals1", "HeartRate", 400))
     End Sub
 
+    ''' <summary>
+    ''' Copy Forward as a user turns it on: set in the draft grid (as the grid designer saves it), moved to production
+    ''' from Flowsheet Tab Setup (Vitals 1, Move to Production, Proceed, Yes); a new Vitals 1 entry then copies the
+    ''' marked heart rate from the last one, not the temperature.
+    ''' </summary>
+    <Fact>
+    Public Sub CopyForwardMovedToProductionCopiesTheMarkedColumnsIntoANewEntry()
+        Dim infant As NNMInfant = AdmittedInfant(Connect())
+        Assert.True(ICLADO.ExecNonQuery("UPDATE GridDefinitionsDRAFT SET CopyForwardStrategy = 3 WHERE TableName = 'NrsVitals1'", True, ""))
+        Assert.True(ICLADO.ExecNonQuery("UPDATE GridColumnDefinitionsDRAFT SET CopyForward = 1 WHERE DBTableName = 'NrsVitals1' AND DBColumnName = 'HeartRate'", True, ""))
+        Using setup As New frmFlowsheetTabSetup(True), answer As New System.Windows.Forms.Timer With {.Interval = 200}
+            AddHandler answer.Tick, Sub()
+                                        For Each f As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form).ToList()
+                                            For Each b In f.Controls.Find("cmdProceed", True).OfType(Of System.Windows.Forms.Button).Concat(f.Controls.OfType(Of System.Windows.Forms.Button).Where(Function(c) c.Text.Replace("&", "") = "Yes"))
+                                                b.PerformClick()
+                                            Next
+                                        Next
+                                    End Sub
+            answer.Start()
+            setup.Show()
+            Dim lists = setup.Controls.OfType(Of System.Windows.Forms.ListBox).ToList()
+            lists(0).SelectedIndex = lists(0).Items.IndexOf("Vitals 1")
+            Assert.Equal(New Object() {"Vitals 1"}, lists(1).Items.Cast(Of Object).ToArray())
+            setup.Controls.OfType(Of System.Windows.Forms.Button).First(Function(b) b.Text = "Move to Production").PerformClick()
+        End Using
+        FlowsheetGridDefinitions.ClearDefinitions()
+
+        Dim start As DateTime
+        Dim vitals As mstFlowsheetVitals1 = VitalsOfYesterday(infant, start)
+        CType(vitals, mstFlowsheet).NewEntry(start.Date, False)
+        Dim first As mdlFlowsheet = CType(vitals.CurrentEntry, mdlFlowsheet)
+        first("DataDate") = start.Date
+        first("DataTime") = "10:00"
+        first("HeartRate") = 150
+        first("TempPTAxillary") = 36.8
+        Assert.True(first.ValidateEntryForCommit() AndAlso first.Commit(), If(first.Err Is Nothing, "", first.Err.Description))
+
+        CType(vitals, mstFlowsheet).NewEntry(start.Date, False)
+        Dim copied As mdlFlowsheet = CType(vitals.CurrentEntry, mdlFlowsheet)
+        Assert.NotSame(first, copied)
+        Assert.Equal(150.0, GenericADO.DbDbl(copied("HeartRate")))
+        Assert.True(IsDBNull(copied("TempPTAxillary")))
+    End Sub
+
 End Class
