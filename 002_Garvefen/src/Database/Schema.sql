@@ -1102,6 +1102,8 @@ ALTER TABLE GridDefinitions ADD AllowPersonalColumnOrder bit NOT NULL DEFAULT 0
 GO
 ALTER TABLE GridDefinitions ADD CopyForwardStrategy int NULL
 GO
+ALTER TABLE GridDefinitions ADD O2CopyForwardStrategy int NULL
+GO
 ALTER TABLE GridDefinitions ADD RevisionLimitStrategy int NULL
 GO
 ALTER TABLE GridDefinitions ADD RequireCommentForRevision bit NOT NULL DEFAULT 0
@@ -1119,6 +1121,8 @@ GO
 ALTER TABLE GridDefinitionsDRAFT ADD AllowPersonalColumnOrder bit NOT NULL DEFAULT 0
 GO
 ALTER TABLE GridDefinitionsDRAFT ADD CopyForwardStrategy int NULL
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD O2CopyForwardStrategy int NULL
 GO
 ALTER TABLE GridDefinitionsDRAFT ADD RevisionLimitStrategy int NULL
 GO
