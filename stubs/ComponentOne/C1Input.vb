@@ -853,7 +853,8 @@ Namespace C1.Win.C1Input
         End Function
 
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
-            Dim flags = TextFormatFlags.WordBreak Or TextFormatFlags.NoPrefix
+            ' An AutoSize label keeps its text on one line, as Windows draws it (Mono sizes it by another measure).
+            Dim flags = If(AutoSize, TextFormatFlags.SingleLine, TextFormatFlags.WordBreak) Or TextFormatFlags.NoPrefix
             Select Case TextAlign
                 Case ContentAlignment.TopCenter, ContentAlignment.MiddleCenter, ContentAlignment.BottomCenter : flags = flags Or TextFormatFlags.HorizontalCenter
                 Case ContentAlignment.TopRight, ContentAlignment.MiddleRight, ContentAlignment.BottomRight : flags = flags Or TextFormatFlags.Right
