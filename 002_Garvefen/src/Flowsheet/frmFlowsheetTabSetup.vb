@@ -39,7 +39,7 @@ Public Class frmFlowsheetTabSetup
         For Each b As Button In New Button() {cmdEditGrid, cmdPreview, cmdCompare, cmdMoveToProduction, cmdClose}
             b.AutoSize = True
             b.Location = New Point(x, 340)
-            x += 108
+            x += Math.Max(b.PreferredSize.Width, 96) + 12
         Next
         cmdCompare.Visible = isDraft
         cmdMoveToProduction.Visible = isDraft
