@@ -433,9 +433,32 @@ Namespace C1.Win.C1TrueDBGrid
         End Sub
 
         Public ReadOnly Property DisplayColumns As C1DisplayColumnCollection
-        Public Property Caption As String = ""
-        Public Property CaptionHeight As Integer = 17
-        Public Property ColumnCaptionHeight As Integer = 17
+        Private _caption As String = "", _captionHeight As Integer = 17, _columnCaptionHeight As Integer = 17
+        ''' <summary>The split's caption; a split with one shows a caption bar of CaptionHeight above its column captions.</summary>
+        Public Property Caption As String
+            Get
+                Return _caption
+            End Get
+            Set(value As String)
+                _caption = If(value, "") : Grid.SizeHeader()
+            End Set
+        End Property
+        Public Property CaptionHeight As Integer
+            Get
+                Return _captionHeight
+            End Get
+            Set(value As Integer)
+                _captionHeight = value : Grid.SizeHeader()
+            End Set
+        End Property
+        Public Property ColumnCaptionHeight As Integer
+            Get
+                Return _columnCaptionHeight
+            End Get
+            Set(value As Integer)
+                _columnCaptionHeight = value : Grid.SizeHeader()
+            End Set
+        End Property
         Public Property ColumnFooterHeight As Integer = 17
         Public Property AllowColMove As Boolean = True
         Public Property AllowColSelect As Boolean = True

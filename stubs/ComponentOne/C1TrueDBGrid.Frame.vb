@@ -39,6 +39,8 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
             For Each s In {Style, HeadingStyle, CaptionStyle, FooterStyle, EvenRowStyle, OddRowStyle, HighLightRowStyle, RecordSelectorStyle, SelectedStyle, InactiveStyle, EditorStyle, FilterBarStyle}
                 s.Owner = Me
             Next
+            ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.DisableResizing
+            SizeHeader()
         End Sub
 
         Public Shadows ReadOnly Property Columns As C1DataColumnCollection
@@ -62,9 +64,35 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
         Public Property AllowVerticalSplit As Boolean
         Public Property AllowHorizontalSplit As Boolean
         Public Property AlternatingRows As Boolean
-        Public Property Caption As String = ""
-        Public Property CaptionHeight As Integer = 17
-        Public Property ColumnCaptionHeight As Integer = 17
+        Private _caption As String = "", _captionHeight As Integer = 17, _columnHeaders As Boolean = True
+        ''' <summary>The grid's caption; when set, a caption bar of CaptionHeight tops the grid.</summary>
+        Public Property Caption As String
+            Get
+                Return _caption
+            End Get
+            Set(value As String)
+                _caption = If(value, "") : SizeHeader()
+            End Set
+        End Property
+        Public Property CaptionHeight As Integer
+            Get
+                Return _captionHeight
+            End Get
+            Set(value As Integer)
+                _captionHeight = value : SizeHeader()
+            End Set
+        End Property
+        ''' <summary>Height of the column captions, set for every split.</summary>
+        Public Property ColumnCaptionHeight As Integer
+            Get
+                Return Splits(0).ColumnCaptionHeight
+            End Get
+            Set(value As Integer)
+                For Each sp As Split In Splits
+                    sp.ColumnCaptionHeight = value
+                Next
+            End Set
+        End Property
         Public Property ColumnFooterHeight As Integer = 17
         Public Property ColumnFooters As Boolean
         Public Property DeadAreaBackColor As Color
@@ -148,10 +176,10 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
         End Property
         Public Property ColumnHeaders As Boolean
             Get
-                Return ColumnHeadersVisible
+                Return _columnHeaders
             End Get
             Set(value As Boolean)
-                ColumnHeadersVisible = value
+                _columnHeaders = value : SizeHeader()
             End Set
         End Property
         Public Property RecordSelectors As Boolean
@@ -198,6 +226,101 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
                 Next
             End Set
         End Property
+#End Region
+
+#Region "Header: caption bars above the column captions"
+        ''' <summary>Height of the grid's caption bar (0 without a caption).</summary>
+        Friend ReadOnly Property GridCaptionBand As Integer
+            Get
+                Return If(_caption <> "", _captionHeight, 0)
+            End Get
+        End Property
+
+        ''' <summary>Height of the splits' caption bars: a split with a caption has one; rows stay level across splits, so the tallest counts.</summary>
+        Friend ReadOnly Property SplitCaptionBand As Integer
+            Get
+                Dim h = 0
+                For Each sp As Split In Splits
+                    If sp.Caption <> "" Then h = Math.Max(h, sp.CaptionHeight)
+                Next
+                Return h
+            End Get
+        End Property
+
+        ''' <summary>The header band holds, top to bottom, the grid caption, the split captions and the column captions; rows start below it.</summary>
+        Friend Sub SizeHeader()
+            If Splits Is Nothing OrElse Splits.Count = 0 Then Return
+            Dim band = GridCaptionBand + SplitCaptionBand
+            Dim h = band + If(_columnHeaders, Splits(0).ColumnCaptionHeight, 0)
+            ColumnHeadersVisible = h > 0
+            If h > 0 AndAlso ColumnHeadersHeight <> h Then ColumnHeadersHeight = h
+            Invalidate()
+        End Sub
+
+        ''' <summary>A header cell shows its column caption in the part below the caption bars.</summary>
+        Protected Overrides Sub OnCellPainting(e As DataGridViewCellPaintingEventArgs)
+            MyBase.OnCellPainting(e)
+            Dim band = GridCaptionBand + SplitCaptionBand
+            If e.Handled OrElse e.RowIndex <> -1 OrElse band = 0 Then Return
+            Dim b = e.CellBounds
+            Dim r As New Rectangle(b.X, b.Y + band, b.Width, b.Height - band)
+            If r.Height > 0 Then
+                Using br As New SolidBrush(If(e.CellStyle.BackColor.IsEmpty, SystemColors.Control, e.CellStyle.BackColor))
+                    e.Graphics.FillRectangle(br, r)
+                End Using
+                e.Graphics.DrawRectangle(SystemPens.ControlDark, r.X, r.Y, r.Width - 1, r.Height - 1)
+                DrawText(e.Graphics, Convert.ToString(e.FormattedValue), e.CellStyle, r)
+            End If
+            e.Handled = True
+        End Sub
+
+        ''' <summary>Draws the grid's caption bar across the grid and each split's caption bar across its columns.</summary>
+        Protected Overrides Sub OnPaint(e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            Dim gh = GridCaptionBand, sh = SplitCaptionBand
+            If gh + sh = 0 OrElse Not ColumnHeadersVisible Then Return
+            Dim cs As New DataGridViewCellStyle With {.BackColor = SystemColors.Control, .ForeColor = SystemColors.ControlText, .Font = Font, .Alignment = DataGridViewContentAlignment.MiddleCenter}
+            CaptionStyle.ApplyTo(cs)
+            If gh > 0 Then DrawCaptionBar(e.Graphics, New Rectangle(0, 0, ClientSize.Width, gh), _caption, cs)
+            If sh = 0 Then Return
+            For Each sp As Split In Splits
+                Dim l = Integer.MaxValue, rt = -1
+                For Each gc As DataGridViewColumn In MyBase.Columns
+                    Dim dc = TryCast(gc.Tag, C1DisplayColumn)
+                    If dc Is Nothing OrElse dc.Split IsNot sp Then Continue For
+                    Dim r = GetColumnDisplayRectangle(gc.Index, False)
+                    If r.Width > 0 Then l = Math.Min(l, r.Left) : rt = Math.Max(rt, r.Right)
+                Next
+                If rt < 0 Then Continue For
+                ' The first split's bar also covers the record selectors.
+                If RowHeadersVisible AndAlso l <= RowHeadersWidth + 1 Then l = 0
+                Dim scs = cs.Clone()
+                sp.CaptionStyle.ApplyTo(scs)
+                DrawCaptionBar(e.Graphics, New Rectangle(l, gh, rt - l, sh), sp.Caption, scs)
+            Next
+        End Sub
+
+        Private Shared Sub DrawCaptionBar(g As Graphics, r As Rectangle, text As String, cs As DataGridViewCellStyle)
+            Using br As New SolidBrush(cs.BackColor)
+                g.FillRectangle(br, r)
+            End Using
+            g.DrawRectangle(SystemPens.ControlDark, r.X, r.Y, r.Width - 1, r.Height - 1)
+            DrawText(g, text, cs, r)
+        End Sub
+
+        Private Shared Sub DrawText(g As Graphics, text As String, cs As DataGridViewCellStyle, r As Rectangle)
+            Dim a = cs.Alignment, f = TextFormatFlags.WordBreak Or TextFormatFlags.NoPrefix
+            Select Case a
+                Case DataGridViewContentAlignment.TopCenter, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.BottomCenter : f = f Or TextFormatFlags.HorizontalCenter
+                Case DataGridViewContentAlignment.TopRight, DataGridViewContentAlignment.MiddleRight, DataGridViewContentAlignment.BottomRight : f = f Or TextFormatFlags.Right
+            End Select
+            Select Case a
+                Case DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.TopCenter, DataGridViewContentAlignment.TopRight
+                Case DataGridViewContentAlignment.BottomLeft, DataGridViewContentAlignment.BottomCenter, DataGridViewContentAlignment.BottomRight : f = f Or TextFormatFlags.Bottom
+                Case Else : f = f Or TextFormatFlags.VerticalCenter
+            End Select
+            TextRenderer.DrawText(g, text, If(cs.Font, Control.DefaultFont), Rectangle.Inflate(r, -2, -1), If(cs.ForeColor.IsEmpty, SystemColors.ControlText, cs.ForeColor), f)
+        End Sub
 #End Region
 
 #Region "Binding"
@@ -381,6 +504,7 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
                         If dc.Visible AndAlso shown.Add(dc.DataColumn) Then MyBase.Columns.Add(MakeColumn(sp, dc))
                     Next
                 Next
+                SizeHeader()
                 If curRow >= 0 AndAlso curRow < MyBase.Rows.Count AndAlso MyBase.Columns.Count > 0 Then
                     Dim gc = If(curDc Is Nothing, Nothing, curDc.GridColumn())
                     If gc Is Nothing Then gc = MyBase.Columns(0)
@@ -580,6 +704,10 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
 
         Public Function PointAt(x As Integer, y As Integer) As PointAtEnum
             Dim h = HitTest(x, y)
+            If h.Type = DataGridViewHitTestType.ColumnHeader OrElse h.Type = DataGridViewHitTestType.TopLeftHeader Then
+                If y < GridCaptionBand Then Return PointAtEnum.AtCaption
+                If y < GridCaptionBand + SplitCaptionBand Then Return PointAtEnum.AtSplitHeader
+            End If
             Select Case h.Type
                 Case DataGridViewHitTestType.Cell : Return PointAtEnum.AtDataArea
                 Case DataGridViewHitTestType.ColumnHeader : Return PointAtEnum.AtColumnHeader

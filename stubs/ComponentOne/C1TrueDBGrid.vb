@@ -329,6 +329,8 @@ Namespace C1.Win.C1TrueDBGrid
         End Sub
 
         Protected Overrides Sub OnColumnHeaderMouseClick(e As DataGridViewCellMouseEventArgs)
+            ' A click on a caption bar is no click on the column's header.
+            If PointToClient(MousePosition).Y < GridCaptionBand + SplitCaptionBand Then Return
             MyBase.OnColumnHeaderMouseClick(e)
             Dim dc = DisplayColumnAt(e.ColumnIndex)
             If dc Is Nothing Then Return
