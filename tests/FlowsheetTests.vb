@@ -1,3 +1,4 @@
+Imports System.Windows.Forms
 Imports Garvefen
 Imports Garvefen.NNM
 Imports Garvefen.Flowsheet
@@ -31,8 +32,8 @@ Public Class FlowsheetTests
         Next
         Assert.True(ICLADO.ExecNonQuery("INSERT INTO Infants (OrgID, PatientID, MedicalRecordNumber, LastName, FirstName, GenderCodeID) VALUES (" &
              GenericADO.SQLStr(orgID) & ", " & PatientID & ", 'MR9101', 'Flow', 'Baby', 'M')", True, ""))
-        Assert.True(ICLADO.ExecNonQuery("INSERT INTO InfantLiveBirths (OrgID, PatientID, BirthDate, BirthTime, BirthWeight) VALUES (" &
-             GenericADO.SQLStr(orgID) & ", " & PatientID & ", " & GenericADO.SQLDate(Date.Today.AddDays(-3), True) & ", '08:00:00', 2500)", True, ""))
+        Assert.True(ICLADO.ExecNonQuery("INSERT INTO InfantLiveBirths (OrgID, PatientID, BirthDate, BirthTime, BirthWeight, GestationalAgeWeeks, GestationalAgeDaysAdd) VALUES (" &
+             GenericADO.SQLStr(orgID) & ", " & PatientID & ", " & GenericADO.SQLDate(Date.Today.AddDays(-3), True) & ", '08:00:00', 2500, 36, 2)", True, ""))
         ICLADO.ExecNonQuery("DELETE FROM Departments WHERE DepartmentID = 'T9101'", True, "")
         ICLADO.ExecNonQuery("INSERT INTO Departments (DepartmentID, OrgID, Active, DeptName, OurService) VALUES ('T9101', " & GenericADO.SQLStr(orgID) & ", 1, 'Flowsheet NICU', 'Y')", True, "")
         Dim infant As New NNMInfant(orgID, PatientID, "frminitialentry.load_patient_info")
@@ -61,10 +62,8 @@ Public Class FlowsheetTests
                                        NDDateTime.SQLTimeframe("DataDate", "DataTime", start, start.AddDays(1).AddMinutes(-1)))
     End Function
 
-    <Fact>
-    Public Sub FlowsheetOfADayReadsBackTheHeartRateRecorded()
-        Dim infant As NNMInfant = AdmittedInfant(Connect())
-        Dim start As DateTime
+    ''' <summary>A heart rate of 152 recorded at 10:00 of yesterday's flowsheet day.</summary>
+    Private Shared Sub RecordHeartRate(ByVal infant As NNMInfant, ByRef start As DateTime)
         Dim vitals As mstFlowsheetVitals1 = VitalsOfYesterday(infant, start)
         CType(vitals, mstFlowsheet).NewEntry(start.Date, False)
         Dim entry As mdlFlowsheet = CType(vitals.CurrentEntry, mdlFlowsheet)
@@ -72,10 +71,51 @@ Public Class FlowsheetTests
         entry("DataTime") = "10:00"
         entry("HeartRate") = 152
         Assert.True(entry.ValidateEntryForCommit() AndAlso entry.Commit(), If(entry.Err Is Nothing, "", entry.Err.Description))
+    End Sub
+
+    <Fact>
+    Public Sub FlowsheetOfADayReadsBackTheHeartRateRecorded()
+        Dim infant As NNMInfant = AdmittedInfant(Connect())
+        Dim start As DateTime
+        RecordHeartRate(infant, start)
 
         Dim reread As mstFlowsheetVitals1 = VitalsOfYesterday(infant, start)
         Assert.Equal(1, reread.Count)
         Assert.Equal(152.0, GenericADO.DbDbl(reread(0)("HeartRate")))
+    End Sub
+
+    ''' <summary>
+    ''' The nursing flowsheet's Vitals 1 tab: a click, then a double-click on the recorded row open the summary view of
+    ''' that entry and nothing else (the flowsheet grid tells a row from its header by the caption heights).
+    ''' </summary>
+    <Fact>
+    Public Sub DoubleClickOnARowShowsTheSummaryOfItsEntry()
+        Dim infant As NNMInfant = AdmittedInfant(Connect())
+        Dim start As DateTime
+        RecordHeartRate(infant, start)
+        Dim shown As New List(Of String)
+        Using frm As New frmFlowsheet(infant, start.AddHours(5)), t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                       shown.Add(If(TypeOf f Is frmFlowsheetSummaryView, f.Controls.Find("rtbDisplay", True)(0).Text, f.GetType().Name))
+                                       f.Close()
+                                   Next
+                               End Sub
+            t.Start()
+            frm.Show()
+            Application.DoEvents()
+            CType(frm.Controls.Find("tabFSTabs", True)(0), TabControl).SelectedTab = CType(frm.Controls.Find("tabNrsVitals1", True)(0), TabPage)
+            Application.DoEvents()
+            Dim grid As FlowsheetGrid = CType(frm.Controls.Find("grdNrsVitals1", True)(0), FlowsheetGrid)
+            Dim cell As Drawing.Rectangle = grid.Splits(0).GetCellBounds(0, 0)
+            Dim p As New Drawing.Point(cell.Left + cell.Width \ 2, cell.Top + cell.Height \ 2)
+            Cursor.Position = grid.PointToScreen(p)
+            Dim raise = Sub(name As String, e As EventArgs) GetType(Control).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {e})
+            raise("OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0))
+            raise("OnDoubleClick", EventArgs.Empty)
+        End Using
+        Assert.Equal(1, shown.Count)
+        Assert.Contains("HR: 152", shown(0))
     End Sub
 
     <Fact>
