@@ -361,6 +361,9 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
             If IsCurrentCellInEditMode Then CancelEdit()
             _ds = dataSource : _dm = newDisplayMember.BindingMember
             _list = If(_ds Is Nothing, Nothing, TryCast(ListBindingHelper.GetList(_ds, _dm), IList))
+            If _watched IsNot Nothing Then RemoveHandler _watched.ListChanged, AddressOf BoundListChanged
+            _watched = TryCast(_list, IBindingList) : _addedRow = -1 : _listBurst = False
+            If _watched IsNot Nothing Then AddHandler _watched.ListChanged, AddressOf BoundListChanged
             If _list IsNot Nothing Then
                 Dim props = ListProperties()
                 Dim names = props.Cast(Of PropertyDescriptor)().Select(Function(p) p.Name).ToList()
@@ -383,6 +386,34 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
             End Try
             LayoutNow()
             _lastRow = CurrentCellAddress.Y : _lastCol = CurrentColIndex()
+        End Sub
+
+        Private _watched As IBindingList, _addedRow As Integer = -1, _listBurst As Boolean
+
+        ''' <summary>A row added on its own to the bound list (a new entry) becomes the current row, as in C1; rows loaded in bulk (several, or after a reset) leave it alone.</summary>
+        Private Sub BoundListChanged(sender As Object, e As ListChangedEventArgs)
+            Select Case e.ListChangedType
+                Case ListChangedType.ItemAdded
+                    If _listBurst OrElse _addedRow >= 0 Then _addedRow = -1 : _listBurst = True Else _addedRow = e.NewIndex
+                Case ListChangedType.Reset
+                    _addedRow = -1 : _listBurst = True
+                Case Else
+                    Return
+            End Select
+            If IsHandleCreated Then BeginInvoke(New MethodInvoker(AddressOf EndListChange))
+        End Sub
+
+        Private Sub EndListChange()
+            MoveToAddedRow()
+            _listBurst = False
+        End Sub
+
+        ''' <summary>Moves to the added row once the rows on screen include it.</summary>
+        Private Sub MoveToAddedRow()
+            If _addedRow < 0 OrElse _list Is Nothing OrElse DataRowCount <> _list.Count Then Return
+            Dim r = _addedRow
+            _addedRow = -1
+            If r <> CurrentCellAddress.Y Then MoveTo(r, -1)
         End Sub
 
         ''' <summary>Binds again to the same list.</summary>
@@ -571,6 +602,7 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
         ''' <summary>The current row (0 when there is none).</summary>
         Public Property Row As Integer
             Get
+                MoveToAddedRow()
                 Return Math.Max(CurrentCellAddress.Y, 0)
             End Get
             Set(value As Integer)
