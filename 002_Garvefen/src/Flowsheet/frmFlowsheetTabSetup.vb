@@ -62,7 +62,7 @@ Public Class frmFlowsheetTabSetup
     Private ReadOnly Property SelectedTab As mdlTabDefinition
         Get
             If lstTabs.SelectedIndex < 0 Then Return Nothing
-            Return CType(_tabs(lstTabs.SelectedIndex), mdlTabDefinition)
+            Return CType(_tabs.Entry(lstTabs.SelectedIndex), mdlTabDefinition)
         End Get
     End Property
 
