@@ -39,7 +39,7 @@ Public Class frmFlowsheetTabSetup
         For Each b As Button In New Button() {cmdEditGrid, cmdPreview, cmdCompare, cmdMoveToProduction, cmdClose}
             b.AutoSize = True
             b.Location = New Point(x, 340)
-            x += Math.Max(b.PreferredSize.Width, 96) + 12
+            x += 108
         Next
         cmdCompare.Visible = isDraft
         cmdMoveToProduction.Visible = isDraft
@@ -62,7 +62,6 @@ Public Class frmFlowsheetTabSetup
     Private ReadOnly Property SelectedTab As mdlTabDefinition
         Get
             If lstTabs.SelectedIndex < 0 Then Return Nothing
-            ' By name: the set's default property is EntryForTable (a primary table name).
             Return CType(_tabs.Entry(lstTabs.SelectedIndex), mdlTabDefinition)
         End Get
     End Property
