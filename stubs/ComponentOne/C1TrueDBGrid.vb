@@ -305,7 +305,8 @@ Namespace C1.Win.C1TrueDBGrid
             ElseIf IsCheckBox(dc) Then
                 ToggleCheck(dc)
             ElseIf HasButton(dc) AndAlso (_buttonWasCurrent OrElse dc.ButtonAlways) AndAlso ButtonRect(e.ColumnIndex, e.RowIndex).Contains(PointToClient(MousePosition)) Then
-                If dc.DataColumn.DropDown IsNot Nothing Then OpenDropDown(dc) Else RaiseEvent ButtonClick(Me, New ColEventArgs(DisplayIndex(dc), dc))
+                ' ButtonClick's ColIndex is the column's index in Columns, as the flowsheet's buttons read it (Column(e.ColIndex)).
+                If dc.DataColumn.DropDown IsNot Nothing Then OpenDropDown(dc) Else RaiseEvent ButtonClick(Me, New ColEventArgs(Columns.IndexOf(dc.DataColumn), dc))
             ElseIf dc IsNot Nothing AndAlso dc.AutoDropDown AndAlso dc.DataColumn.DropDown IsNot Nothing AndAlso Not dc.Locked Then
                 OpenDropDown(dc)
             End If
