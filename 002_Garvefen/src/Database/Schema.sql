@@ -5154,6 +5154,8 @@ ALTER TABLE NoteComments ADD AutoLoadIntoNote bit NULL, CommentTypeDefault bit N
 GO
 ALTER TABLE NrsVitals1 ADD ArtCalib bit NULL, ArtDias int NULL, ArtMean float NULL, ArtSiteID nvarchar(50) NULL, ArtSyst int NULL, CuffDias int NULL, CuffMean float NULL, CuffSiteID nvarchar(50) NULL, CuffSyst int NULL, ObsID nvarchar(50) NULL, UACCalib bit NULL, UACDias int NULL, UACMean float NULL, UACSyst int NULL
 GO
+ALTER TABLE NrsVitals1 ADD InternalCuffSiteID varchar(500) NULL, InternalArtSiteID varchar(500) NULL, InternalObsID varchar(500) NULL
+GO
 ALTER TABLE NursingFlowsheetCodes ADD DeleteNotAllowed bit NULL, InactiveNotAllowed bit NULL, WorkingSelectFlag bit NULL
 GO
 ALTER TABLE NursingFlowsheetCodeTypes ADD CodeType nvarchar(255) NULL
@@ -5312,6 +5314,22 @@ INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDesc
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'HyperalHeparin', 'Hyperal heparin', 'Hyperal heparin', 2, 2)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'Albumin', 'Albumin', 'Albumin', 2, 2)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode) VALUES ('GARV', 'NrsIVs', 'BloodProduct', 'Blood Product', 'Blood Product', 4, 'BloodProduct')
+GO
+
+-- The BP Readings screen (frmnrsBP, the Vitals 1 BP button): its site and observation lists (their code types) and
+-- its numbers (their decimal places), read from the column descriptions; the builder's set-up gives none for these.
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode) VALUES ('GARV', 'NrsVitals1', 'CuffSiteID', 'Cuff Site', 'Cuff Site', 3, 'BPCuffSite')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode) VALUES ('GARV', 'NrsVitals1', 'ArtSiteID', 'Arterial Line Site', 'Arterial Line Site', 3, 'BPArtSite')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode) VALUES ('GARV', 'NrsVitals1', 'ObsID', 'BP Observation', 'BP Observation', 3, 'BPObservation')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsVitals1', 'CuffSyst', 'Cuff Syst', 'Cuff Syst', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsVitals1', 'CuffDias', 'Cuff Dias', 'Cuff Dias', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsVitals1', 'CuffMean', 'Cuff Mean', 'Cuff Mean', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsVitals1', 'ArtSyst', 'Art Syst', 'Art Syst', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsVitals1', 'ArtDias', 'Art Dias', 'Art Dias', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsVitals1', 'ArtMean', 'Art Mean', 'Art Mean', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsVitals1', 'UACSyst', 'UAC Syst', 'UAC Syst', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsVitals1', 'UACDias', 'UAC Dias', 'UAC Dias', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsVitals1', 'UACMean', 'UAC Mean', 'UAC Mean', 2, 0)
 GO
 
 -- ======================================================================================================
