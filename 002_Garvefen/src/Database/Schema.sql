@@ -1112,6 +1112,8 @@ ALTER TABLE GridDefinitions ADD LastMovedToProductionOn datetime NULL
 GO
 ALTER TABLE GridDefinitions ADD UnDisplayedTable bit NOT NULL DEFAULT 0
 GO
+ALTER TABLE GridDefinitions ADD O2CopyForwardStrategy int NULL
+GO
 ALTER TABLE GridDefinitionsDRAFT ADD IDColumnName nvarchar(50) NULL
 GO
 ALTER TABLE GridDefinitionsDRAFT ADD AllowDefaultColumnValues bit NOT NULL DEFAULT 0
@@ -1129,6 +1131,8 @@ GO
 ALTER TABLE GridDefinitionsDRAFT ADD LastMovedToProductionOn datetime NULL
 GO
 ALTER TABLE GridDefinitionsDRAFT ADD UnDisplayedTable bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD O2CopyForwardStrategy int NULL
 GO
 ALTER TABLE GridSplitDefinitions ADD Fixed bit NOT NULL DEFAULT 0
 GO
@@ -8521,4 +8525,19 @@ INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, Currently
 INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'NOOrdered', 17, 1)
 INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'NOAnalyzed', 18, 1)
 INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'NO2Analyzed', 19, 1)
+GO
+
+-- The O2 details screen (frmO2Therapy, Vitals 2's O2 Mode button) also takes Vitals 2's respiratory treatment and TcPO2,
+-- which the builder's set-up lacks: their columns, column descriptions and column definitions on the NrsVitals grid,
+-- inactive (out of any split, as MakeColumnInactive leaves a column), so the screen finds them and hides them.
+ALTER TABLE NrsVitals ADD RespiratoryTreatment nvarchar(500) NULL, InternalRespiratoryTreatment varchar(500) NULL, TcPO2 float NULL
+GO
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode) VALUES ('GARV', 'NrsVitals', 'RespiratoryTreatment', 'Respiratory Treatment', 'Resp Treatment', 4, 'RespiratoryTreatment')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsVitals', 'TcPO2', 'Transcutaneous PO2', 'TcPO2', 2, 1)
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode) VALUES ('GARV', 'NrsVitals', 'RespiratoryTreatment', 'Respiratory Treatment', 'Resp Treatment', 4, 'RespiratoryTreatment')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsVitals', 'TcPO2', 'Transcutaneous PO2', 'TcPO2', 2, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable, ActiveDateHistory) VALUES (16, -1, -1, 999, 'NrsVitals', 'NrsVitals', 'RespiratoryTreatment', 'Resp Treatment', 52, 52, 52.0, 0, 0, 1, '<DocumentElement><History><StartDateTime>0001-01-01T00:00:00</StartDateTime><endDateTime>2000-01-01T07:00:00</endDateTime></History></DocumentElement>')
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable, ActiveDateHistory) VALUES (16, -1, -1, 999, 'NrsVitals', 'NrsVitals', 'TcPO2', 'TcPO2', 34, 34, 34.0, 0, 0, 1, '<DocumentElement><History><StartDateTime>0001-01-01T00:00:00</StartDateTime><endDateTime>2000-01-01T07:00:00</endDateTime></History></DocumentElement>')
+INSERT INTO GridColumnDefinitionsDRAFT (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable, ActiveDateHistory) VALUES (4, -1, -1, 999, 'NrsVitals', 'NrsVitals', 'RespiratoryTreatment', 'Resp Treatment', 52, 52, 52.0, 0, 0, 1, '<DocumentElement><History><StartDateTime>0001-01-01T00:00:00</StartDateTime><endDateTime>2000-01-01T07:00:00</endDateTime></History></DocumentElement>')
+INSERT INTO GridColumnDefinitionsDRAFT (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable, ActiveDateHistory) VALUES (4, -1, -1, 999, 'NrsVitals', 'NrsVitals', 'TcPO2', 'TcPO2', 34, 34, 34.0, 0, 0, 1, '<DocumentElement><History><StartDateTime>0001-01-01T00:00:00</StartDateTime><endDateTime>2000-01-01T07:00:00</endDateTime></History></DocumentElement>')
 GO

@@ -193,7 +193,7 @@ Public Class frmO2Therapy
 
         ' NULL in the IN list and the IS NULL test both keep the blank row, whose O2DeliverymodeID
         ' is DBNull.
-        filter &= ",NULL"
+        filter = CCM(filter, "NULL", ",")
 
 
         dv.RowFilter = "(O2DeliveryModeID IN (" & filter & ") OR O2DeliveryModeID IS NULL)"
