@@ -197,6 +197,9 @@ Namespace C1.Win.C1TrueDBGrid
         ''' </summary>
         Private Function AllowMove(destRow As Integer, destGridCol As Integer) As Boolean
             If CurrentCell Is Nothing OrElse (destRow = CurrentCellAddress.Y AndAlso destGridCol = CurrentCellAddress.X) Then Return True
+            ' A cell left as it was has nothing to write (Mono's EndEdit can't parse an empty number cell's text).
+            Dim dc = CurrentDisplayColumn()
+            If IsCurrentCellInEditMode AndAlso dc IsNot Nothing AndAlso EditingControl IsNot Nothing AndAlso EditingControl.Text = dc.DataColumn.FormatValue(dc.DataColumn.CellValue(Row), Row) Then CancelEdit()
             If IsCurrentCellInEditMode AndAlso Not EndEdit() Then Return False
             DestinationRow = destRow : DestinationCol = DisplayIndex(DisplayColumnAt(destGridCol))
             Dim ce As New CancelEventArgs
@@ -299,6 +302,8 @@ Namespace C1.Win.C1TrueDBGrid
         Protected Overrides Sub OnCellMouseClick(e As DataGridViewCellMouseEventArgs)
             MyBase.OnCellMouseClick(e)
             If e.RowIndex < 0 OrElse e.Button <> MouseButtons.Left Then Return
+            ' A cell the grid refused to move to (AllowMove) is not acted on.
+            If CurrentCellAddress <> New Point(e.ColumnIndex, e.RowIndex) Then Return
             Dim dc = DisplayColumnAt(e.ColumnIndex)
             If e.ColumnIndex < 0 Then
                 Return
