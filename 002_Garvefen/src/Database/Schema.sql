@@ -1116,6 +1116,8 @@ ALTER TABLE GridDefinitions ADD LastMovedToProductionOn datetime NULL
 GO
 ALTER TABLE GridDefinitions ADD UnDisplayedTable bit NOT NULL DEFAULT 0
 GO
+ALTER TABLE GridDefinitions ADD O2CopyForwardStrategy int NULL
+GO
 ALTER TABLE GridDefinitionsDRAFT ADD IDColumnName nvarchar(50) NULL
 GO
 ALTER TABLE GridDefinitionsDRAFT ADD AllowDefaultColumnValues bit NOT NULL DEFAULT 0
@@ -1135,6 +1137,8 @@ GO
 ALTER TABLE GridDefinitionsDRAFT ADD LastMovedToProductionOn datetime NULL
 GO
 ALTER TABLE GridDefinitionsDRAFT ADD UnDisplayedTable bit NOT NULL DEFAULT 0
+GO
+ALTER TABLE GridDefinitionsDRAFT ADD O2CopyForwardStrategy int NULL
 GO
 ALTER TABLE GridSplitDefinitions ADD Fixed bit NOT NULL DEFAULT 0
 GO
@@ -5160,6 +5164,8 @@ ALTER TABLE NoteComments ADD AutoLoadIntoNote bit NULL, CommentTypeDefault bit N
 GO
 ALTER TABLE NrsVitals1 ADD ArtCalib bit NULL, ArtDias int NULL, ArtMean float NULL, ArtSiteID nvarchar(50) NULL, ArtSyst int NULL, CuffDias int NULL, CuffMean float NULL, CuffSiteID nvarchar(50) NULL, CuffSyst int NULL, ObsID nvarchar(50) NULL, UACCalib bit NULL, UACDias int NULL, UACMean float NULL, UACSyst int NULL
 GO
+ALTER TABLE NrsVitals1 ADD InternalCuffSiteID varchar(500) NULL, InternalArtSiteID varchar(500) NULL, InternalObsID varchar(500) NULL
+GO
 ALTER TABLE NursingFlowsheetCodes ADD DeleteNotAllowed bit NULL, InactiveNotAllowed bit NULL, WorkingSelectFlag bit NULL
 GO
 ALTER TABLE NursingFlowsheetCodeTypes ADD CodeType nvarchar(255) NULL
@@ -5318,6 +5324,22 @@ INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDesc
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'HyperalHeparin', 'Hyperal heparin', 'Hyperal heparin', 2, 2)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsIVs', 'Albumin', 'Albumin', 'Albumin', 2, 2)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode) VALUES ('GARV', 'NrsIVs', 'BloodProduct', 'Blood Product', 'Blood Product', 4, 'BloodProduct')
+GO
+
+-- The BP Readings screen (frmnrsBP, the Vitals 1 BP button): its site and observation lists (their code types) and
+-- its numbers (their decimal places), read from the column descriptions; the builder's set-up gives none for these.
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode) VALUES ('GARV', 'NrsVitals1', 'CuffSiteID', 'Cuff Site', 'Cuff Site', 3, 'BPCuffSite')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode) VALUES ('GARV', 'NrsVitals1', 'ArtSiteID', 'Arterial Line Site', 'Arterial Line Site', 3, 'BPArtSite')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode) VALUES ('GARV', 'NrsVitals1', 'ObsID', 'BP Observation', 'BP Observation', 3, 'BPObservation')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsVitals1', 'CuffSyst', 'Cuff Syst', 'Cuff Syst', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsVitals1', 'CuffDias', 'Cuff Dias', 'Cuff Dias', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsVitals1', 'CuffMean', 'Cuff Mean', 'Cuff Mean', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsVitals1', 'ArtSyst', 'Art Syst', 'Art Syst', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsVitals1', 'ArtDias', 'Art Dias', 'Art Dias', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsVitals1', 'ArtMean', 'Art Mean', 'Art Mean', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsVitals1', 'UACSyst', 'UAC Syst', 'UAC Syst', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsVitals1', 'UACDias', 'UAC Dias', 'UAC Dias', 2, 0)
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsVitals1', 'UACMean', 'UAC Mean', 'UAC Mean', 2, 0)
 GO
 
 -- ======================================================================================================
@@ -8509,4 +8531,19 @@ INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, Currently
 INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'NOOrdered', 17, 1)
 INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'NOAnalyzed', 18, 1)
 INSERT INTO O2RelationshipsDRAFT (DeliveryMode, ColumnName, SortOrder, CurrentlyActive) VALUES ('HFO', 'NO2Analyzed', 19, 1)
+GO
+
+-- The O2 details screen (frmO2Therapy, Vitals 2's O2 Mode button) also takes Vitals 2's respiratory treatment and TcPO2,
+-- which the builder's set-up lacks: their columns, column descriptions and column definitions on the NrsVitals grid,
+-- inactive (out of any split, as MakeColumnInactive leaves a column), so the screen finds them and hides them.
+ALTER TABLE NrsVitals ADD RespiratoryTreatment nvarchar(500) NULL, InternalRespiratoryTreatment varchar(500) NULL, TcPO2 float NULL
+GO
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode) VALUES ('GARV', 'NrsVitals', 'RespiratoryTreatment', 'Respiratory Treatment', 'Resp Treatment', 4, 'RespiratoryTreatment')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsVitals', 'TcPO2', 'Transcutaneous PO2', 'TcPO2', 2, 1)
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode) VALUES ('GARV', 'NrsVitals', 'RespiratoryTreatment', 'Respiratory Treatment', 'Resp Treatment', 4, 'RespiratoryTreatment')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces) VALUES ('GARV', 'NrsVitals', 'TcPO2', 'Transcutaneous PO2', 'TcPO2', 2, 1)
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable, ActiveDateHistory) VALUES (16, -1, -1, 999, 'NrsVitals', 'NrsVitals', 'RespiratoryTreatment', 'Resp Treatment', 52, 52, 52.0, 0, 0, 1, '<DocumentElement><History><StartDateTime>0001-01-01T00:00:00</StartDateTime><endDateTime>2000-01-01T07:00:00</endDateTime></History></DocumentElement>')
+INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable, ActiveDateHistory) VALUES (16, -1, -1, 999, 'NrsVitals', 'NrsVitals', 'TcPO2', 'TcPO2', 34, 34, 34.0, 0, 0, 1, '<DocumentElement><History><StartDateTime>0001-01-01T00:00:00</StartDateTime><endDateTime>2000-01-01T07:00:00</endDateTime></History></DocumentElement>')
+INSERT INTO GridColumnDefinitionsDRAFT (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable, ActiveDateHistory) VALUES (4, -1, -1, 999, 'NrsVitals', 'NrsVitals', 'RespiratoryTreatment', 'Resp Treatment', 52, 52, 52.0, 0, 0, 1, '<DocumentElement><History><StartDateTime>0001-01-01T00:00:00</StartDateTime><endDateTime>2000-01-01T07:00:00</endDateTime></History></DocumentElement>')
+INSERT INTO GridColumnDefinitionsDRAFT (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable, ActiveDateHistory) VALUES (4, -1, -1, 999, 'NrsVitals', 'NrsVitals', 'TcPO2', 'TcPO2', 34, 34, 34.0, 0, 0, 1, '<DocumentElement><History><StartDateTime>0001-01-01T00:00:00</StartDateTime><endDateTime>2000-01-01T07:00:00</endDateTime></History></DocumentElement>')
 GO
