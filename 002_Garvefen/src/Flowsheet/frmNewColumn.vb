@@ -183,13 +183,64 @@ Public Class frmNewColumn
 End Class
 
 ''' <summary>
-''' The new-column dialog of the event grid designer: the same dialog over the event grid.
+''' The new-column dialog of the event grid designer. An event grid keeps no data of its own: each of its columns is read
+''' and written in its flowsheet table (FlowsheetEventModelManager), so the new column is picked from the flowsheet tabs'
+''' production grids and placed in the split at the sort order, for the designer to commit.
 ''' </summary>
 Public Class frmNewColumnEventGrid
-    Inherits frmNewColumn
+    Inherits System.Windows.Forms.Form
+
+    Private ReadOnly _gridDef As mdlGridDefinition
+    Private ReadOnly _split As mdlGridSplitDefinition
+    Private ReadOnly _sortOrder As Integer
+    Private lstColumns As New ListBox
+    Private _columns As New List(Of mdlGridColumnDefinition)
+    Private WithEvents cmdOK As New Button With {.Text = "OK"}
+    Private WithEvents cmdCancel As New Button With {.Text = "Cancel"}
 
     Public Sub New(ByVal gd As mdlGridDefinition, ByVal selectedSplit As mdlGridSplitDefinition, ByVal sortOrder As Integer)
-        MyBase.New(gd, selectedSplit, sortOrder)
+        _gridDef = gd
+        _split = selectedSplit
+        _sortOrder = sortOrder
+        Me.Text = "New Column"
+        Me.FormBorderStyle = FormBorderStyle.FixedDialog
+        Me.StartPosition = FormStartPosition.CenterParent
+        Me.ClientSize = New Size(380, 250)
+        lstColumns.SetBounds(12, 12, 356, 190)
+        cmdOK.Location = New Point(210, 214)
+        cmdCancel.Location = New Point(292, 214)
+        cmdCancel.DialogResult = DialogResult.Cancel
+        Me.AcceptButton = cmdOK
+        Me.CancelButton = cmdCancel
+        Me.Controls.AddRange(New Control() {lstColumns, cmdOK, cmdCancel})
+        For Each fg As mdlGridDefinition In FlowsheetGridDefinitions.gridDefinitions.Values
+            If fg.FieldInt("TabID") = 0 Then Continue For
+            For Each c As mdlGridColumnDefinition In fg.ColumnDefinitionsCurrentlyActive
+                If c.FieldBool("UserConfigurable") AndAlso gd.FindColumn(c.DBTableName, c.DBColumnname) Is Nothing Then
+                    _columns.Add(c)
+                    lstColumns.Items.Add(c.DBTableName & ": " & c.FieldStr("Caption"))
+                End If
+            Next
+        Next
+    End Sub
+
+    Private Sub cmdOK_Click(sender As Object, e As EventArgs) Handles cmdOK.Click
+        If lstColumns.SelectedIndex < 0 Then
+            MsgBox("Select the column to add.", MsgBoxStyle.OkOnly, "Error")
+            Exit Sub
+        End If
+        Dim src As mdlGridColumnDefinition = _columns(lstColumns.SelectedIndex)
+        Dim col As mdlGridColumnDefinition = _split.CreateColumn(src.DBTableName, src.DBColumnname, src.FieldStr("Caption"), True, src.FieldInt("MinWidth"), src.FieldInt("MaxWidth"), src.FieldInt("Proportion"), False)
+        col.FieldInt("GridID") = _split.FieldInt("GridID")
+        col.FieldInt("SplitID") = _split.FieldInt("SplitID")
+        col.FieldStr("GridTable") = _gridDef.FieldStr("TableName")
+        For Each gc As mdlGridColumnDefinition In _split.Columns
+            ' Columns at or after the new position move one place right.
+            If gc IsNot col AndAlso gc.FieldInt("SortOrder") >= _sortOrder Then gc.FieldInt("SortOrder") += 1
+        Next
+        col.FieldInt("SortOrder") = _sortOrder
+        Me.DialogResult = DialogResult.OK
+        Me.Close()
     End Sub
 End Class
 End Namespace

@@ -5,7 +5,7 @@ Namespace NNM
 ''' Event flowsheet set-up (Settings menu): lists the draft event flowsheet types (EventFlowsheetCodesDRAFT); the
 ''' selected type's description, active flag and comment settings are edited and saved, its grid opens in
 ''' frmEventGridDesigner, and the draft can be compared with production and moved to production
-''' (FlowsheetFunctions.CompareOrMergeEventFlowsheet). Opened under the "frmEventGridDesigner" (Event Flowsheet Setup) privilege; holds the "frmEventFlowsheetsSetup" feature lock.
+''' (FlowsheetFunctions.CompareOrMergeEventFlowsheet). Opened under the "frmEventGridDesigner" (Event Flowsheet Setup) privilege; holds the "frmEventGridDesigner" feature lock (the one the grid designer checks).
 ''' </summary>
 Public Class frmEventFlowsheetsSetup
     Inherits NNM.frmNNMCfgBase
@@ -59,6 +59,7 @@ Public Class frmEventFlowsheetsSetup
         Me.Controls.AddRange(New Control() {lstTypes, txtEventType, txtDescription, txtStoreComments, chkActive, chkAllowComments,
                                             cmdNew, cmdSave, cmdEditGrid, cmdCompare, cmdMoveToProduction, cmdClose})
         SupportsFeatureLock = True
+        FeatureLockName = "frmEventGridDesigner"
         LoadTypes()
     End Sub
 
@@ -99,18 +100,8 @@ Public Class frmEventFlowsheetsSetup
         _current.FieldBool("Active") = chkActive.Checked
         _current.FieldBool("AllowComments") = chkAllowComments.Checked
         If _current.ValidateEntryForCommit() AndAlso _current.Commit() Then
-            ' A new type gets its draft grid EventsGrid.<type>, a fixed split with the time column as BuildEventsGrid's first split.
-            If isNew Then
-                With New mstGridDefinition(True).CreateGrid(_current.FieldStr("CodeDescription"), "EventsGrid." & _current.FieldStr("EventType"), "")
-                    .Splits = New mstGridSplitDefinition("SELECT * FROM GridSplitDefinitionsDRAFT WHERE GridID = -999", True)
-                    With .CreateSplit("", True)
-                        .Columns = New mstGridColumnDefinition("SELECT * FROM GridColumnDefinitionsDRAFT WHERE GridID = -999", True)
-                        .CreateColumn("EventsGrid", "DataTime", "Time", True, 40, 40, 40, False)
-                    End With
-                    .Commit()
-                End With
-                FlowsheetGridDefinitions.ClearDefinitions()
-            End If
+            ' A new type gets its draft grid EventsGrid.<type>, a copy of the EventsGrid pseudogrid (its time split and data split).
+            If isNew Then EventFlowsheet.EventFlowsheetFunctions.CreateNewEventFlowsheetGrid(FlowsheetGridDefinitions.gridDRAFTDefinitions("EventsGrid"), "EventsGrid." & _current.FieldStr("EventType"), True)
             LoadTypes()
         ElseIf _current.Err IsNot Nothing Then
             MsgBox(_current.Err.Description, MsgBoxStyle.Exclamation, _current.Err.Title)
@@ -139,7 +130,7 @@ Public Class frmEventFlowsheetsSetup
             MsgBox("Select a saved event type.", MsgBoxStyle.OkOnly, "Select an Event Type")
             Exit Sub
         End If
-        If commit AndAlso Not FeatureLocks.EnsureIStillHaveLock(Me.Name) Then
+        If commit AndAlso Not FeatureLocks.EnsureIStillHaveLock(FeatureLockName) Then
             MsgBox("You have lost your lock on the Event Flowsheet Setup feature (most likely because a system administrator overrode your lock)." & vbCrLf & vbCrLf & "Your changes cannot be saved.  In order to save please log out and try again.", MsgBoxStyle.OkOnly, "Error")
             Exit Sub
         End If
@@ -166,6 +157,8 @@ Public Class frmEventFlowsheetsSetup
             Using compareTab As New frmCompareTabs("", dtDifference, If(commit, frmCompareTabs.CompareOrPromote.Promote, frmCompareTabs.CompareOrPromote.Compare))
                 If compareTab.ShowDialog() = DialogResult.OK AndAlso commit AndAlso
                    MsgBox("Moving to Production cannot be undone.  Are you sure you wish to continue?", MsgBoxStyle.YesNo, "Confirm") = MsgBoxResult.Yes Then
+                    ' The compare above changed the production models in memory (new splits, old ones flagged), so the merge reads production afresh.
+                    prodType = CType((New mstEventFlowsheetTypes(prodSql, False))(0), mdlEventFlowsheetType)
                     FlowsheetFunctions.FlowsheetFunctions.CompareOrMergeEventFlowsheet(_current, prodType, FlowsheetFunctions.FlowsheetFunctions.CreateDifferencesTable(), True)
                 End If
             End Using
