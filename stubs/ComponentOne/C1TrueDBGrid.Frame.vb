@@ -724,6 +724,11 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
             CellLook(dc, e.RowIndex, e.CellStyle)
         End Sub
 
+        ''' <summary>Mono's rebind leaves the current cell of a row the cleared list no longer has; that cell is not left again.</summary>
+        Protected Overrides Sub OnCellLeave(e As DataGridViewCellEventArgs)
+            If e.RowIndex < Rows.Count Then MyBase.OnCellLeave(e)
+        End Sub
+
         Protected Overridable Sub CellLook(dc As C1DisplayColumn, row As Integer, cs As DataGridViewCellStyle)
             Dim st = If(row Mod 2 = 0, EvenRowStyle, OddRowStyle)
             If AlternatingRows Then st.ApplyTo(cs)

@@ -2178,7 +2178,9 @@ CREATE TABLE EventFlowsheets (
     EventType nvarchar(255) NULL,
     LinkedID nvarchar(50) NULL,
     StartDate datetime NULL,
-    StartTime varchar(11) NULL
+    StartTime varchar(11) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 -- Nursing flowsheet: flowsheets, grid and tab definitions, vitals, IVs, intakes, outputs, O2 therapy, nursing codes, value ranges
