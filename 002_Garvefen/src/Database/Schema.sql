@@ -1119,8 +1119,6 @@ ALTER TABLE GridDefinitions ADD LastMovedToProductionOn datetime NULL
 GO
 ALTER TABLE GridDefinitions ADD UnDisplayedTable bit NOT NULL DEFAULT 0
 GO
-ALTER TABLE GridDefinitions ADD O2CopyForwardStrategy int NULL
-GO
 ALTER TABLE GridDefinitionsDRAFT ADD IDColumnName nvarchar(50) NULL
 GO
 ALTER TABLE GridDefinitionsDRAFT ADD AllowDefaultColumnValues bit NOT NULL DEFAULT 0
@@ -1140,8 +1138,6 @@ GO
 ALTER TABLE GridDefinitionsDRAFT ADD LastMovedToProductionOn datetime NULL
 GO
 ALTER TABLE GridDefinitionsDRAFT ADD UnDisplayedTable bit NOT NULL DEFAULT 0
-GO
-ALTER TABLE GridDefinitionsDRAFT ADD O2CopyForwardStrategy int NULL
 GO
 ALTER TABLE GridSplitDefinitions ADD Fixed bit NOT NULL DEFAULT 0
 GO
