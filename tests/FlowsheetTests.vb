@@ -95,4 +95,52 @@ Public Class FlowsheetTests
         Assert.Equal(ValueRangeEnum.AbsoluteUpperLimit, NNMDataRangeChecking.GetValueRange("NrsVitals1", "HeartRate", 400))
     End Sub
 
+    ''' <summary>
+    ''' Issue 27, the event flowsheet: a type made in Event Flowsheet Setup (New, Save, Move to Production) records an event
+    ''' whose heart rate, kept in the Vitals 1 flowsheet, is the line the event log's entry prints in the events report.
+    ''' </summary>
+    <Fact>
+    Public Sub EventTypeMadeInSetupRecordsAnEventThatPrints()
+        Dim infant As NNMInfant = AdmittedInfant(Connect())
+        Dim eventType As String = "T" & Date.Now.ToString("HHmmssfff")
+        Using setup As New frmEventFlowsheetsSetup()
+            setup.Show()
+            Dim click = Sub(text As String) setup.Controls.OfType(Of System.Windows.Forms.Button)().First(Function(b) b.Text = text).PerformClick()
+            click("New")
+            setup.Controls.OfType(Of System.Windows.Forms.TextBox)()(0).Text = eventType
+            setup.Controls.OfType(Of System.Windows.Forms.TextBox)()(1).Text = "Test event " & eventType
+            setup.Controls.OfType(Of System.Windows.Forms.CheckBox)()(0).Checked = True
+            click("Save")
+            Dim types As System.Windows.Forms.ListBox = setup.Controls.OfType(Of System.Windows.Forms.ListBox)().First()
+            types.SelectedIndex = types.Items.IndexOf("Test event " & eventType)
+            ' The move answers with a message box ("Draft and Production are identical") or, where an earlier test changed a
+            ' production value range, the compare form; both are closed here.
+            Using t As New System.Windows.Forms.Timer With {.Interval = 200}
+                AddHandler t.Tick, Sub()
+                                       For Each f In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().Where(Function(x) x IsNot setup).ToList()
+                                           f.Close()
+                                       Next
+                                   End Sub
+                t.Start()
+                click("Move to Production")
+            End Using
+            setup.Close()
+        End Using
+
+        Dim ev As EventFlowsheet.mdlEventFlowsheet = EventFlowsheet.mdlEventFlowsheet.CreateEventFlowsheet(infant)
+        Dim start As DateTime = ICLADO.SQLServerDateTime.AddMinutes(-5)
+        ev.FieldStr("EventType") = eventType
+        ev.FieldDate("StartDate") = start.Date
+        ev.FieldStr("StartTime") = start.ToStrISOTimeFmt
+        Assert.True(ev.ValidateEntryForCommit() AndAlso ev.Commit(), If(ev.Err Is Nothing, "", ev.Err.Description))
+        Dim events As New EventFlowsheet.FlowsheetEventModelManager(ev)
+        events.CreateEntry()
+        events.currentRow("HeartRate") = 90
+        events.UpdateModelsFromRow()
+        Assert.True(events.Commit(), If(events.Err Is Nothing, "", events.Err.Description))
+
+        Dim lines As DataTable = New EventFlowsheet.FlowsheetEventModelManager(EventFlowsheet.mdlEventFlowsheet.GetEventFlowsheet(ev.FieldInt("EventFlowsheetID"), infant)).GeneratePrintLines()
+        Assert.Equal({"HR: 90"}, lines.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("LineText"))).ToArray())
+    End Sub
+
 End Class
