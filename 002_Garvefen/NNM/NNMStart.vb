@@ -64,6 +64,9 @@ Module NNMStart
             Return False
         End If
         Dim lines As String() = IO.File.ReadAllLines(databaseConfigFilePath)
+        ' The reports reach the same database, as the host set them up.
+        _NNMInterop.SetCrystalReportsDbCn(NNMEncryption.VB6Rijndael.strDecrypt(lines(0)), NNMEncryption.VB6Rijndael.strDecrypt(lines(1)),
+                                          "garvefenuser", NNMEncryption.VB6Rijndael.strDecrypt(lines(2)))
         Return _NNMInterop.CreateDbConnection(NNMEncryption.VB6Rijndael.strDecrypt(lines(0)), NNMEncryption.VB6Rijndael.strDecrypt(lines(1)),
                                               "garvefenuser", NNMEncryption.VB6Rijndael.strDecrypt(lines(2)))
     End Function

@@ -1,8 +1,9 @@
 ' Stand-in for CrystalDecisions.CrystalReports.Engine (the Crystal Reports document and its parts), which no
 ' registry serves: only the types and members the project calls. The report is not rendered: a ReportDocument keeps
 ' what the code gives it (selection formula, title, comments, formula field values, table logon, subreports) and
-' export, preview and print write that out as text lines. Load takes the report file name without reading the
-' file; a formula field the code names is created on first use.
+' export, preview and print write that out as text lines, with the rows of the report's tables. A report file here is
+' text whose "Table <name>" lines name the tables the report reads (Load reads them when the file exists); the code's
+' table logon then reaches them as Crystal does. A formula field the code names is created on first use.
 Imports System.IO
 Imports System.Text
 Imports CrystalDecisions.Shared
@@ -28,6 +29,11 @@ Namespace CrystalDecisions.CrystalReports.Engine
         Public Sub Load(ByVal filename As String)
             m_FileName = filename
             m_Name = Path.GetFileNameWithoutExtension(filename)
+            If File.Exists(filename) Then
+                For Each line As String In File.ReadAllLines(filename).Where(Function(l) l.StartsWith("Table "))
+                    m_Database.Tables.Add(New Table(line.Substring(6).Trim()))
+                Next
+            End If
             m_IsLoaded = True
         End Sub
 
@@ -129,11 +135,30 @@ Namespace CrystalDecisions.CrystalReports.Engine
             For Each t As Table In m_Database.Tables
                 Dim c As ConnectionInfo = t.LogOnInfo.ConnectionInfo
                 sb.AppendLine(indent & "Table " & t.Name & ": server " & c.ServerName & ", database " & c.DatabaseName & ", user " & c.UserID)
+                For Each row As String In TableRows(t)
+                    sb.AppendLine(indent & "    " & row)
+                Next
             Next
             For Each s As ReportDocument In m_Subreports
                 s.AppendText(sb, indent & "    ")
             Next
         End Sub
+
+        ''' <summary>The rows of the table, read through its logon; none before the code has given one.</summary>
+        Private Shared Function TableRows(ByVal t As Table) As List(Of String)
+            Dim rows As New List(Of String)
+            Dim c As ConnectionInfo = t.LogOnInfo.ConnectionInfo
+            If String.IsNullOrEmpty(c.ServerName) Then Return rows
+            Using cn As New SqlClient.SqlConnection(String.Format("Data Source={0};Initial Catalog={1};User ID={2};Password={3}", c.ServerName, c.DatabaseName, c.UserID, c.Password))
+                cn.Open()
+                Using cmd As New SqlClient.SqlCommand("SELECT * FROM [" & t.Name & "]", cn), r As SqlClient.SqlDataReader = cmd.ExecuteReader()
+                    While r.Read()
+                        rows.Add(String.Join("; ", Enumerable.Range(0, r.FieldCount).Select(Function(i) r.GetName(i) & ": " & Convert.ToString(r.GetValue(i)))))
+                    End While
+                End Using
+            End Using
+            Return rows
+        End Function
     End Class
 
     Public Class Subreports
