@@ -1299,7 +1299,9 @@ CREATE TABLE O2DeliveryModes (
     IsCPAP bit NOT NULL DEFAULT 0,
     IsCannula bit NOT NULL DEFAULT 0,
     IsHood bit NOT NULL DEFAULT 0,
-    ActiveDateHistory nvarchar(2000) NULL
+    ActiveDateHistory nvarchar(2000) NULL,
+    LastMovedToProductionBy nvarchar(15) NULL,
+    LastMovedToProductionOn datetime NULL
 )
 
 CREATE TABLE O2DeliveryModesDRAFT (
@@ -1313,7 +1315,9 @@ CREATE TABLE O2DeliveryModesDRAFT (
     IsCPAP bit NOT NULL DEFAULT 0,
     IsCannula bit NOT NULL DEFAULT 0,
     IsHood bit NOT NULL DEFAULT 0,
-    ActiveDateHistory nvarchar(2000) NULL
+    ActiveDateHistory nvarchar(2000) NULL,
+    LastMovedToProductionBy nvarchar(15) NULL,
+    LastMovedToProductionOn datetime NULL
 )
 
 CREATE TABLE O2Relationships (
@@ -2205,6 +2209,7 @@ CREATE TABLE CodeClassifiers (
     MaternalMedications bit NOT NULL DEFAULT 0,
     MedicationCodes bit NOT NULL DEFAULT 0,
     medicationroutes bit NOT NULL DEFAULT 0,
+    O2DeliveryModes bit NOT NULL DEFAULT 0,
     ProblemCodes bit NOT NULL DEFAULT 0,
     ProcedureCodes bit NOT NULL DEFAULT 0,
     SystemUse bit NOT NULL DEFAULT 0
@@ -7217,7 +7222,7 @@ INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDesc
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'OperationalVerification', 'Operational Verification', 'Operational Verification', 10, 'Garvefen', '2026-12-14 18:42:20.257')
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, MaxTextLength, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'Comments', '', 'Comments', 0, 2000, 'Garvefen', '2026-12-14 18:42:20.267')
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:20.277')
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'O2View', 'DataDate', '', 'Date', 6, 'Garvefen', '2026-12-14 18:42:20.287')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'O2View', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:20.287')
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'O2View', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:20.297')
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'NrsIntakesID', '', '', 7, 'Garvefen', '2026-12-14 18:42:20.303')
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:20.313')
@@ -7609,7 +7614,7 @@ INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, Shor
 INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'OperationalVerification', 'Operational Verification', 'Operational Verification', 10, 'Garvefen', '2026-12-14 18:42:20.257')
 INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, MaxTextLength, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'Comments', '', 'Comments', 0, 2000, 'Garvefen', '2026-12-14 18:42:20.267')
 INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'InfantO2TherapyRunDetails', 'UpdatedBy', '', '', 8, 'Garvefen', '2026-12-14 18:42:20.277')
-INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'O2View', 'DataDate', '', 'Date', 6, 'Garvefen', '2026-12-14 18:42:20.287')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'O2View', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:20.287')
 INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'O2View', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:20.297')
 INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'NrsIntakesID', '', '', 7, 'Garvefen', '2026-12-14 18:42:20.303')
 INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:20.313')

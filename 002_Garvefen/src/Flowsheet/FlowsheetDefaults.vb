@@ -2372,7 +2372,7 @@ Public Class FlowsheetDefaults
 
         With defaultNNMColumnDescriptions
             sTable = "O2View"
-            .CreateTimeDateColumn(sTable, "DataDate", "Date", "")
+            .CreateDateColumn(sTable, "DataDate", "Date", "")
             .CreateTimeDateColumn(sTable, "DataTime", "Time", "")
         End With
 
