@@ -469,6 +469,8 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
         Public Property Col As Integer
             Get
                 LayoutNow()
+                ' As in C1, a grid with no current cell (no rows) still has a current column, the first.
+                If CurrentCell Is Nothing Then Return 0
                 Return CurrentColIndex()
             End Get
             Set(value As Integer)
