@@ -14,8 +14,8 @@ Public Class frmEventFlowsheetsSetup
     Private WithEvents lstTypes As New ListBox
     Friend ReadOnly txtEventType As New TextBox
     Friend ReadOnly txtDescription As New TextBox
-    Friend ReadOnly chkActive As New CheckBox With {.Text = "Active"}
-    Friend ReadOnly chkAllowComments As New CheckBox With {.Text = "Allow Comments"}
+    Friend ReadOnly chkActive As New CheckBox With {.Text = "Active", .AutoSize = True}
+    Friend ReadOnly chkAllowComments As New CheckBox With {.Text = "Allow Comments", .AutoSize = True}
     Friend ReadOnly txtStoreComments As New TextBox
     Private WithEvents cmdNew As New Button
     Private WithEvents cmdSave As New Button
@@ -52,7 +52,7 @@ Public Class frmEventFlowsheetsSetup
         For Each b As Button In New Button() {cmdNew, cmdSave, cmdEditGrid, cmdCompare, cmdMoveToProduction, cmdClose}
             b.AutoSize = True
             b.Location = New Point(x, 340)
-            x += 96
+            x += Math.Max(b.PreferredSize.Width, b.Width) + 12
         Next
         cmdClose.DialogResult = DialogResult.Cancel
         Me.CancelButton = cmdClose
