@@ -2276,7 +2276,8 @@ CREATE TABLE FeedingMethods (
     FeedingMethodID nvarchar(50) NOT NULL PRIMARY KEY,
     Description nvarchar(max) NULL,
     Intakes nvarchar(255) NULL,
-    Type int NULL
+    Type nvarchar(10) NULL,
+    Active bit NOT NULL DEFAULT 1
 )
 
 CREATE TABLE FlowsheetReportRecords (
@@ -5174,6 +5175,12 @@ ALTER TABLE NrsVitals1 ADD InternalCuffSiteID varchar(500) NULL, InternalArtSite
 GO
 ALTER TABLE NursingFlowsheetCodes ADD DeleteNotAllowed bit NULL, InactiveNotAllowed bit NULL, WorkingSelectFlag bit NULL
 GO
+-- The A&B entry types the A&Bs tab requires and the note formatter reads (EVENT, OTHERENT, SUMMARY); the
+-- codes list lets no user add or delete them (clsListNursingFlowsheetCodes), so they ship.
+INSERT INTO NursingFlowsheetCodes (CodeType, Code, CodeDescription, Active, SortSequence, DeleteNotAllowed) VALUES ('ABsEntryType', 'EVENT', 'Event', 1, 1, 1)
+INSERT INTO NursingFlowsheetCodes (CodeType, Code, CodeDescription, Active, SortSequence, DeleteNotAllowed) VALUES ('ABsEntryType', 'OTHERENT', 'Other entry', 1, 2, 1)
+INSERT INTO NursingFlowsheetCodes (CodeType, Code, CodeDescription, Active, SortSequence, DeleteNotAllowed) VALUES ('ABsEntryType', 'SUMMARY', 'Summary', 1, 3, 1)
+GO
 ALTER TABLE NursingFlowsheetCodeTypes ADD CodeType nvarchar(255) NULL
 GO
 ALTER TABLE Reminders ADD TaskQualDesc nvarchar(max) NULL
@@ -7235,7 +7242,7 @@ INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDesc
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:20.313')
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:20.320')
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:20.337')
-INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'DietID', 'Diet', 'Diet', 3, 'Formulas', 'Garvefen', '2026-12-14 18:42:20.347')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, SpecialType, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'DietID', 'Diet', 'Diet', 5, 10, 'Garvefen', '2026-12-14 18:42:20.347')
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'CaloriesPerOunce', 'Calories Per Ounce', 'Calories Per Ounce', 2, 3, 'Garvefen', '2026-12-14 18:42:20.357')
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'MethodID', 'Method', 'Method', 3, 'FeedingMethods', 'Garvefen', '2026-12-14 18:42:20.373')
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'FeedingCues', 'Feeding Cues', 'Feeding Cues', 4, 'FeedingCues', 'Garvefen', '2026-12-14 18:42:20.390')
@@ -7627,7 +7634,7 @@ INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, Shor
 INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'DataDate', '', 'Date', 9, 'Garvefen', '2026-12-14 18:42:20.313')
 INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'DataTime', '', 'Time', 6, 'Garvefen', '2026-12-14 18:42:20.320')
 INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'Revision', '', '', 8, 'Garvefen', '2026-12-14 18:42:20.337')
-INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'DietID', 'Diet', 'Diet', 3, 'Formulas', 'Garvefen', '2026-12-14 18:42:20.347')
+INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, SpecialType, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'DietID', 'Diet', 'Diet', 5, 10, 'Garvefen', '2026-12-14 18:42:20.347')
 INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, NumDecimalPlaces, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'CaloriesPerOunce', 'Calories Per Ounce', 'Calories Per Ounce', 2, 3, 'Garvefen', '2026-12-14 18:42:20.357')
 INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'MethodID', 'Method', 'Method', 3, 'FeedingMethods', 'Garvefen', '2026-12-14 18:42:20.373')
 INSERT INTO NNMColumnDescriptionsDRAFT (OrgID, NNMTableName, NNMColumnName, ShortDescription, PrintLabel, Type, FlowsheetListCode, UpdatedBy, UpdatedOn) VALUES ('GARV', 'NrsIntakes', 'FeedingCues', 'Feeding Cues', 'Feeding Cues', 4, 'FeedingCues', 'Garvefen', '2026-12-14 18:42:20.390')

@@ -2382,7 +2382,7 @@ Public Class FlowsheetDefaults
             .CreateDateColumn(sTable, "DataDate", "Date", "")
             .CreateTimeDateColumn(sTable, "DataTime", "Time", "")
             .CreateColumn(sTable, "Revision", GridColumnType.CalculatedField, "", "")
-            .CreateSingleSelectColumn(sTable, "DietID", "Formulas", "Diet", "Diet")
+            .CreateSpecialColumn(sTable, "DietID", GridSpecialColumnType.Diet, Nothing, "Diet", "Diet")
             .CreateNumericColumn(sTable, "CaloriesPerOunce", Nothing, 3, "Calories Per Ounce", "Calories Per Ounce")
             .CreateSingleSelectColumn(sTable, "MethodID", "FeedingMethods", "Method", "Method")
             .CreateMultiSelectColumn(sTable, "FeedingCues", "FeedingCues", "Feeding Cues", "Feeding Cues")

@@ -170,7 +170,10 @@ Public Class frmNursingFlowsheetCodesMaintainChoose
         Panel.Controls.Add(New Label With {.Text = "Code type", .AutoSize = True})
         Panel.Controls.Add(cmbCodeType)
         AddHandler Load, Sub()
-                             Using r As IDataReader = frmCodeListEditor.ParamCommand("SELECT DISTINCT CodeType FROM NursingFlowsheetCodes ORDER BY CodeType").ExecuteReader()
+                             ' The code types that have codes, those the flowsheet columns name and the lists made in the
+                             ' grid designer; Formulas, FeedingMethods and O2DeliveryModes are lists with their own Setup screens.
+                             Using r As IDataReader = frmCodeListEditor.ParamCommand("SELECT CodeType FROM NursingFlowsheetCodes UNION SELECT FlowsheetListCode FROM NNMColumnDescriptions WHERE FlowsheetListCode NOT IN (@p0, @p1, @p2) UNION SELECT TypeID FROM NursingFlowsheetCodeTypes ORDER BY CodeType",
+                                                                                     "Formulas", "FeedingMethods", "O2DeliveryModes").ExecuteReader()
                                  While r.Read()
                                      cmbCodeType.Items.Add(GenericADO.DbStr(r(0)))
                                  End While
