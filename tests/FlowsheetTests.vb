@@ -227,4 +227,64 @@ Public Class FlowsheetTests
         Assert.Equal({"HR: 90"}, lines.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("LineText"))).ToArray())
     End Sub
 
+    ''' <summary>
+    ''' Job 19 on a new database: Setup > Flowsheet Codes offers the A&amp;B Activity list before it has a code (not the
+    ''' Formulas list, which has its own screen); with a formula, a feeding method and an activity made, an Intake entry
+    ''' (refused without its Diet) and an A&amp;B event (its entry type from the shipped list) are saved and read back.
+    ''' </summary>
+    <Fact>
+    Public Sub IntakeAndABEventRecordedWithCodesMadeInSetup()
+        Dim infant As NNMInfant = AdmittedInfant(Connect())
+        For Each sql As String In {"DELETE FROM NrsIntakes WHERE PatientID = " & PatientID, "DELETE FROM NrsABs WHERE PatientID = " & PatientID,
+                                   "DELETE FROM NursingFlowsheetCodes WHERE CodeType = 'ABsActivity'", "DELETE FROM Formulas WHERE FormulaID = 'T19F'", "DELETE FROM FeedingMethods WHERE FeedingMethodID = 'T19M'"}
+            Assert.True(ICLADO.ExecNonQuery(sql, True, ""))
+        Next
+        Using choose As New frmNursingFlowsheetCodesMaintainChoose()
+            choose.Show()
+            Dim types = choose.Controls(0).Controls.OfType(Of ComboBox)().First().Items.Cast(Of String)().ToList()
+            Assert.Contains("ABsActivity", types)
+            Assert.DoesNotContain("Formulas", types)
+        End Using
+        For Each sql As String In {"INSERT INTO Formulas (FormulaID, FormulaName, CaloriesPerOunce) VALUES ('T19F', 'Formula T19', 20)",
+                                   "INSERT INTO FeedingMethods (FeedingMethodID, Description, Type) VALUES ('T19M', 'Tube T19', 'NG')",
+                                   "INSERT INTO NursingFlowsheetCodes (CodeType, Code, CodeDescription) VALUES ('ABsActivity', 'QS', 'Quiet sleep')"}
+            Assert.True(ICLADO.ExecNonQuery(sql, True, ""))
+        Next
+        NursingFlowsheetCodes.ClearCodes()
+        Dim start As DateTime = Date.Today.AddDays(-1) + CDate(NNMConfig.NNMConfigItem("FlowsheetStartTime")).TimeOfDay
+        Dim frame As String = NDDateTime.SQLTimeframe("DataDate", "DataTime", start, start.AddDays(1).AddMinutes(-1))
+
+        Dim intakes As New mstFlowsheetIntakes(infant, FlowsheetGridDefinitions.gridDefinitions("NrsIntakes"), frame)
+        CType(intakes, mstFlowsheet).NewEntry(start.Date, False)
+        Dim intake As mdlFlowsheet = CType(intakes.CurrentEntry, mdlFlowsheet)
+        intake("DataDate") = start.Date
+        intake("DataTime") = "10:00"
+        intake("Amount") = 20
+        Assert.False(intake.ValidateEntryForCommit())
+        intake("DietID") = "T19F"
+        intake("CaloriesPerOunce") = 20
+        intake("MethodID") = "T19M"
+        Assert.True(intake.ValidateEntryForCommit() AndAlso intake.Commit(), If(intake.Err Is Nothing, "", intake.Err.Description))
+
+        Dim abs As New mstFlowsheetABs(infant, FlowsheetGridDefinitions.gridDefinitions("NrsABs"), frame)
+        CType(abs, mstFlowsheet).NewEntry(start.Date, False)
+        Dim ev As mdlFlowsheet = CType(abs.CurrentEntry, mdlFlowsheet)
+        ev("DataDate") = start.Date
+        ev("DataTime") = "10:00"
+        ev("HR") = 80
+        ev("Activity") = "QS"
+        ev("InternalActivity") = NursingFlowsheetCodes.GetInternalIDsFromCodesList("ABsActivity", "QS")
+        Dim entryType As DataRowView = NursingFlowsheetCodes.GetFlowsheetCodes("ABsEntryType", True)(0)
+        ev("EntryType") = entryType("Code")
+        ev("InternalEntryType") = entryType("NursingFlowsheetCodeID")
+        Assert.True(ev.ValidateEntryForCommit() AndAlso ev.Commit(), If(ev.Err Is Nothing, "", ev.Err.Description))
+
+        intakes = New mstFlowsheetIntakes(infant, FlowsheetGridDefinitions.gridDefinitions("NrsIntakes"), frame)
+        Assert.Equal("T19F", CType(intakes(0), mdlFlowsheet).FieldStr("DietID"))
+        abs = New mstFlowsheetABs(infant, FlowsheetGridDefinitions.gridDefinitions("NrsABs"), frame)
+        Dim reread As mdlFlowsheet = CType(abs(0), mdlFlowsheet)
+        Assert.Equal("EVENT", reread.FieldStr("EntryType"))
+        Assert.Equal("Quiet sleep (QS)", NursingFlowsheetCodes.GetEntriesSTRINGFromFlowsheetCodeIDList(reread.FieldStr("InternalActivity")))
+    End Sub
+
 End Class
