@@ -8560,3 +8560,8 @@ INSERT INTO GridColumnDefinitions (GridID, SplitID, SplitIndex, SortOrder, GridT
 INSERT INTO GridColumnDefinitionsDRAFT (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable, ActiveDateHistory) VALUES (4, -1, -1, 999, 'NrsVitals', 'NrsVitals', 'RespiratoryTreatment', 'Resp Treatment', 52, 52, 52.0, 0, 0, 1, '<DocumentElement><History><StartDateTime>0001-01-01T00:00:00</StartDateTime><endDateTime>2000-01-01T07:00:00</endDateTime></History></DocumentElement>')
 INSERT INTO GridColumnDefinitionsDRAFT (GridID, SplitID, SplitIndex, SortOrder, GridTable, DBTableName, DBColumnName, Caption, MinWidth, MaxWidth, Proportion, CopyForward, CurrentlyActive, UserConfigurable, ActiveDateHistory) VALUES (4, -1, -1, 999, 'NrsVitals', 'NrsVitals', 'TcPO2', 'TcPO2', 34, 34, 34.0, 0, 0, 1, '<DocumentElement><History><StartDateTime>0001-01-01T00:00:00</StartDateTime><endDateTime>2000-01-01T07:00:00</endDateTime></History></DocumentElement>')
 GO
+-- A code-list type row for each list the flowsheet columns name, as FlowsheetInactiveColumnBuilder.AddFlowsheetCodesList
+-- writes one (TypeID and CodeType the list's name, UserMaintainable its default): the column's "Edit Flowsheet Codes"
+-- (FlowsheetGrid EditFlowsheetCodes) and the grid designer's new column read them. The three system lists have their own tables.
+INSERT INTO NursingFlowsheetCodeTypes (TypeID, CodeType) SELECT DISTINCT FlowsheetListCode, FlowsheetListCode FROM NNMColumnDescriptions WHERE FlowsheetListCode IS NOT NULL AND FlowsheetListCode NOT IN ('Formulas', 'FeedingMethods', 'O2DeliveryModes')
+GO

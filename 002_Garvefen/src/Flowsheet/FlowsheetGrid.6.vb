@@ -214,9 +214,10 @@ Partial Public Class FlowsheetGrid
         End If
 
         If ctx.MenuItems.Count > 0 Then
-            ctx.Show(grd, grd.PointToClient(Control.MousePosition))
-            ' The menu handlers read this column, so it is set only when a menu is actually shown.
+            ' The menu handlers read this column, so it is set only when a menu is actually shown,
+            ' before it shows (under Mono the chosen item's handler runs within Show).
             currentColumnForContextMenu = dCol.Definition()
+            ctx.Show(grd, grd.PointToClient(Control.MousePosition))
         End If
 
 
