@@ -854,17 +854,23 @@ Namespace C1.Win.C1Input
 
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             ' An AutoSize label keeps its text on one line, as Windows draws it (Mono sizes it by another measure).
-            Dim flags = If(AutoSize, TextFormatFlags.SingleLine, TextFormatFlags.WordBreak) Or TextFormatFlags.NoPrefix
-            Select Case TextAlign
+            Dim flags = If(AutoSize, TextFormatFlags.SingleLine, TextFormatFlags.WordBreak) Or TextFormatFlags.NoPrefix Or AlignmentFlags(TextAlign)
+            TextRenderer.DrawText(e.Graphics, FormattedText(), Font, ClientRectangle, If(Enabled, ForeColor, SystemColors.GrayText), flags)
+        End Sub
+
+        ''' <summary>The text flags that place text as the alignment says (top left adds none).</summary>
+        Friend Shared Function AlignmentFlags(ByVal align As ContentAlignment) As TextFormatFlags
+            Dim flags As TextFormatFlags = TextFormatFlags.Default
+            Select Case align
                 Case ContentAlignment.TopCenter, ContentAlignment.MiddleCenter, ContentAlignment.BottomCenter : flags = flags Or TextFormatFlags.HorizontalCenter
                 Case ContentAlignment.TopRight, ContentAlignment.MiddleRight, ContentAlignment.BottomRight : flags = flags Or TextFormatFlags.Right
             End Select
-            Select Case TextAlign
+            Select Case align
                 Case ContentAlignment.MiddleLeft, ContentAlignment.MiddleCenter, ContentAlignment.MiddleRight : flags = flags Or TextFormatFlags.VerticalCenter
                 Case ContentAlignment.BottomLeft, ContentAlignment.BottomCenter, ContentAlignment.BottomRight : flags = flags Or TextFormatFlags.Bottom
             End Select
-            TextRenderer.DrawText(e.Graphics, FormattedText(), Font, ClientRectangle, If(Enabled, ForeColor, SystemColors.GrayText), flags)
-        End Sub
+            Return flags
+        End Function
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub

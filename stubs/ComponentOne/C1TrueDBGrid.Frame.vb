@@ -309,16 +309,9 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
         End Sub
 
         Private Shared Sub DrawText(g As Graphics, text As String, cs As DataGridViewCellStyle, r As Rectangle)
-            Dim a = cs.Alignment, f = TextFormatFlags.WordBreak Or TextFormatFlags.NoPrefix
-            Select Case a
-                Case DataGridViewContentAlignment.TopCenter, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.BottomCenter : f = f Or TextFormatFlags.HorizontalCenter
-                Case DataGridViewContentAlignment.TopRight, DataGridViewContentAlignment.MiddleRight, DataGridViewContentAlignment.BottomRight : f = f Or TextFormatFlags.Right
-            End Select
-            Select Case a
-                Case DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.TopCenter, DataGridViewContentAlignment.TopRight
-                Case DataGridViewContentAlignment.BottomLeft, DataGridViewContentAlignment.BottomCenter, DataGridViewContentAlignment.BottomRight : f = f Or TextFormatFlags.Bottom
-                Case Else : f = f Or TextFormatFlags.VerticalCenter
-            End Select
+            ' The two alignments share their values; a style with none set is centred vertically.
+            Dim a = If(cs.Alignment = DataGridViewContentAlignment.NotSet, ContentAlignment.MiddleLeft, CType(cs.Alignment, ContentAlignment))
+            Dim f = TextFormatFlags.WordBreak Or TextFormatFlags.NoPrefix Or C1.Win.C1Input.C1Label.AlignmentFlags(a)
             TextRenderer.DrawText(g, text, If(cs.Font, Control.DefaultFont), Rectangle.Inflate(r, -2, -1), If(cs.ForeColor.IsEmpty, SystemColors.ControlText, cs.ForeColor), f)
         End Sub
 #End Region
