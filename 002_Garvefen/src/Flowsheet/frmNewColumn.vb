@@ -164,14 +164,7 @@ Public Class frmNewColumn
         Next
 
         Dim col As mdlGridColumnDefinition = _split.CreateColumn(tableName, colName, txtCaption.Text.Trim, True, CInt(numMinWidth.Value), CInt(numMaxWidth.Value), CInt(numDefaultWidth.Value), False)
-        col.FieldInt("GridID") = _split.FieldInt("GridID")
-        col.FieldInt("SplitID") = _split.FieldInt("SplitID")
-        col.FieldStr("GridTable") = _gridDef.FieldStr("TableName")
-        For Each gc As mdlGridColumnDefinition In _split.Columns
-            ' Columns at or after the new position move one place right.
-            If gc IsNot col AndAlso gc.FieldInt("SortOrder") >= _sortOrder Then gc.FieldInt("SortOrder") += 1
-        Next
-        col.FieldInt("SortOrder") = _sortOrder
+        PlaceInSplit(col, _split, _gridDef, _sortOrder)
 
         Dim colDesc As mdlColumnDescriptions = If(col.IsDraft, ColumnDescriptions.CreateNewDRAFTColDesc(), ColumnDescriptions.CreateNewColDesc())
         colDesc.SetValues(NNMGlobals.CurrentUser.OrgID, tableName, colName, SelectedType, modFlowsheetEnums.GridSpecialColumnType.BPText,
@@ -180,6 +173,17 @@ Public Class frmNewColumn
         col.DBColDef = colDesc
         Return True
     End Function
+
+    ''' <summary>Places a column made in the split at the sort order; the columns at or after it move one place right.</summary>
+    Friend Shared Sub PlaceInSplit(ByVal col As mdlGridColumnDefinition, ByVal split As mdlGridSplitDefinition, ByVal gridDef As mdlGridDefinition, ByVal sortOrder As Integer)
+        col.FieldInt("GridID") = split.FieldInt("GridID")
+        col.FieldInt("SplitID") = split.FieldInt("SplitID")
+        col.FieldStr("GridTable") = gridDef.FieldStr("TableName")
+        For Each gc As mdlGridColumnDefinition In split.Columns
+            If gc IsNot col AndAlso gc.FieldInt("SortOrder") >= sortOrder Then gc.FieldInt("SortOrder") += 1
+        Next
+        col.FieldInt("SortOrder") = sortOrder
+    End Sub
 End Class
 
 ''' <summary>
@@ -231,14 +235,7 @@ Public Class frmNewColumnEventGrid
         End If
         Dim src As mdlGridColumnDefinition = _columns(lstColumns.SelectedIndex)
         Dim col As mdlGridColumnDefinition = _split.CreateColumn(src.DBTableName, src.DBColumnname, src.FieldStr("Caption"), True, src.FieldInt("MinWidth"), src.FieldInt("MaxWidth"), src.FieldInt("Proportion"), False)
-        col.FieldInt("GridID") = _split.FieldInt("GridID")
-        col.FieldInt("SplitID") = _split.FieldInt("SplitID")
-        col.FieldStr("GridTable") = _gridDef.FieldStr("TableName")
-        For Each gc As mdlGridColumnDefinition In _split.Columns
-            ' Columns at or after the new position move one place right.
-            If gc IsNot col AndAlso gc.FieldInt("SortOrder") >= _sortOrder Then gc.FieldInt("SortOrder") += 1
-        Next
-        col.FieldInt("SortOrder") = _sortOrder
+        frmNewColumn.PlaceInSplit(col, _split, _gridDef, _sortOrder)
         Me.DialogResult = DialogResult.OK
         Me.Close()
     End Sub
