@@ -170,10 +170,9 @@ Public Class frmNursingFlowsheetCodesMaintainChoose
         Panel.Controls.Add(New Label With {.Text = "Code type", .AutoSize = True})
         Panel.Controls.Add(cmbCodeType)
         AddHandler Load, Sub()
-                             ' The code types that have codes, those the flowsheet columns name and the lists made in the
-                             ' grid designer; Formulas, FeedingMethods and O2DeliveryModes are lists with their own Setup screens.
-                             Using r As IDataReader = frmCodeListEditor.ParamCommand("SELECT CodeType FROM NursingFlowsheetCodes UNION SELECT FlowsheetListCode FROM NNMColumnDescriptions WHERE FlowsheetListCode NOT IN (@p0, @p1, @p2) UNION SELECT TypeID FROM NursingFlowsheetCodeTypes ORDER BY CodeType",
-                                                                                     "Formulas", "FeedingMethods", "O2DeliveryModes").ExecuteReader()
+                             ' The code types that have codes and the code lists the flowsheet knows (NursingFlowsheetCodeTypes:
+                             ' one for each list its columns name, and those made in the grid designer).
+                             Using r As IDataReader = frmCodeListEditor.ParamCommand("SELECT CodeType FROM NursingFlowsheetCodes UNION SELECT TypeID FROM NursingFlowsheetCodeTypes ORDER BY CodeType").ExecuteReader()
                                  While r.Read()
                                      cmbCodeType.Items.Add(GenericADO.DbStr(r(0)))
                                  End While
