@@ -82,6 +82,39 @@ Public Class ClinicalTests
         Dim reread As New NNMInfant(orgID, PatientID, "frminitialentry.load_patient_info")
         Assert.True(reread.Admissions.LastAdmission.IsDischarged)
         Assert.Equal(Date.Today.AddDays(-1).AddHours(10), reread.Admissions.LastAdmission.DischargeDateTime.Value)
+        ' Patient Central's Disposition reads the description of the code the discharge screen wrote.
+        Assert.Equal("Home", reread.Admissions.LastAdmission.DischargeDisposition)
+    End Sub
+
+    <Fact>
+    Public Sub BallardScoreOfAnAdmittedInfantIsSavedUnderItsAdmission()
+        Dim orgID As String = Connect()
+        Dim infant As NNMInfant = NewInfant(orgID)
+        infant.ActiveAdmission = Admit(infant)
+        Dim scores As New MstBallardTool(infant)
+        scores.Fill()
+        Dim ballard As mdlBase = scores.NewEntry()
+        ballard("DataDate") = Date.Today
+        ballard("DataTime") = "10:00"
+        For Each f As String In {"Posture", "SquareWindow", "ArmRecoil", "PoplitealAngle", "ScarfSign", "HeelToEar", "Skin", "Lanugo", "PlantarSurface", "Breast", "EyeEar", "GenitalsFemale"}
+            ballard(f) = 3
+        Next
+        Assert.True(ballard.ValidateEntryForCommit() AndAlso ballard.Commit(), If(ballard.Err Is Nothing, "", ballard.Err.Description))
+        Assert.Equal(infant.ActiveAdmission.AdmitID, CInt(ICLADO.ExecScalar("SELECT AdmitID FROM NewBallard WHERE PatientID = " & PatientID, Nothing, False)))
+    End Sub
+
+    ''' <summary>Discharge Planning's referrals list shows each referral's own Referred For, not its organisation's service.</summary>
+    <Fact>
+    Public Sub ReferralIsListedWithItsOwnReferredFor()
+        Dim orgID As String = Connect()
+        Exec("DELETE FROM InfantReferrals WHERE PatientID = " & PatientID)
+        Exec("DELETE FROM SupportServices WHERE SupportServiceID IN ('T1', 'T2')")
+        Exec("DELETE FROM LongTermProviders WHERE LongTermProviderID = 'T9001'")
+        Exec("INSERT INTO SupportServices (SupportServiceID, Name) VALUES ('T1', 'Audiology')")
+        Exec("INSERT INTO SupportServices (SupportServiceID, Name) VALUES ('T2', 'Cardiology')")
+        Exec("INSERT INTO LongTermProviders (LongTermProviderID, Name, SupportServiceID) VALUES ('T9001', 'Clinic', 'T1')")
+        Exec("INSERT INTO InfantReferrals (InfantReferralID, OrgID, PatientID, LongTermProviderID, SupportServiceID) VALUES (9001, " & GenericADO.SQLStr(orgID) & ", " & PatientID & ", 'T9001', 'T2')")
+        Assert.Equal("Cardiology", ICLADO.ExecScalar("SELECT SupportServiceName FROM ListInfantReferrals WHERE InfantReferralID = 9001", Nothing, False))
     End Sub
 
     <Fact>

@@ -4368,6 +4368,7 @@ CREATE TABLE NeoProfile (
 
 CREATE TABLE NewBallard (
     NewBallardID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
@@ -4589,6 +4590,13 @@ CREATE TABLE DischargeDispositionCodes (
     DischargeDispositionCodeID nvarchar(50) NOT NULL PRIMARY KEY,
     DispositionDescription nvarchar(max) NULL
 )
+-- The six dispositions the discharge screen (frmInfantDischargeShort) writes; no Setup list fills them
+INSERT INTO DischargeDispositionCodes (DischargeDispositionCodeID, DispositionDescription) VALUES ('Home', 'Home')
+INSERT INTO DischargeDispositionCodes (DischargeDispositionCodeID, DispositionDescription) VALUES ('OtherHosp', 'Other Hospital')
+INSERT INTO DischargeDispositionCodes (DischargeDispositionCodeID, DispositionDescription) VALUES ('LTCare', 'Long Term Care Provider')
+INSERT INTO DischargeDispositionCodes (DischargeDispositionCodeID, DispositionDescription) VALUES ('OthrAgncy', 'Other Agency')
+INSERT INTO DischargeDispositionCodes (DischargeDispositionCodeID, DispositionDescription) VALUES ('OtherDept', 'Other Department')
+INSERT INTO DischargeDispositionCodes (DischargeDispositionCodeID, DispositionDescription) VALUES ('Died', 'Died')
 
 CREATE TABLE DoctorGroupTypes (
     DoctorGroupTypeID nvarchar(100) NOT NULL PRIMARY KEY,
@@ -5287,7 +5295,7 @@ SELECT r.*, ms.FullNameLastFirstMiddle AS DoctorName, l.Name AS LongTermProvider
        l.AddressLine1 AS LTAddressLine1, l.AddressLine2 AS LTAddressLine2, l.City AS LTCity, l.StateCode AS LTStateID, l.Zip5 AS LTZip5, l.Phone AS LTPhone, l.DirectionsTo AS LTDirectionsTo
 FROM InfantReferrals r LEFT JOIN MedicalStaff ms ON ms.MedicalStaffID = r.DoctorID
      LEFT JOIN LongTermProviders l ON l.LongTermProviderID = r.LongTermProviderID
-     LEFT JOIN SupportServices ss ON ss.SupportServiceID = l.SupportServiceID
+     LEFT JOIN SupportServices ss ON ss.SupportServiceID = r.SupportServiceID
 GO
 CREATE VIEW ListBloodGasesActive AS
 SELECT g.* FROM NrsBloodGases g WHERE g.Revised = 0
