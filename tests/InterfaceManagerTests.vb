@@ -1,4 +1,5 @@
 Imports System.Reflection
+Imports System.Runtime.Serialization
 Imports System.Windows.Forms
 Imports Garvefen.HL7
 
@@ -113,6 +114,107 @@ Public Class InterfaceManagerTests
             form.ShowDialog()
         End Using
         Assert.True(watch.ElapsedMilliseconds < 15000)
+    End Sub
+
+    ' Answers the dialogs the map form opens: its message boxes are closed (their text kept), the file dialog opens
+    ' fileToOpen as typed into its file name box, the XML window's text is kept, and the map line dialog takes
+    ' newAttributes and OK.
+    Private fileToOpen, newAttributes, shownXml As String
+    Private Sub AnswerDialogs(sender As Object, e As EventArgs)
+        CloseMessageBoxes(sender, e)
+        For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            Dim owner As FieldInfo = form.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)
+            If TypeOf form Is InterfaceManager.frmDisplayXML Then
+                shownXml = form.Controls(0).Text
+                form.Close()
+            ElseIf TypeOf form Is InterfaceManager.frmMapLineEdit Then
+                form.Controls.OfType(Of TextBox)().Single().Text = newAttributes
+                DirectCast(form.AcceptButton, Button).PerformClick()
+            ElseIf owner IsNot Nothing AndAlso TypeOf owner.GetValue(form) Is OpenFileDialog Then
+                Dim dialog As Object = owner.GetValue(form)
+                Dim field = Function(name As String) GetType(FileDialog).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog)
+                DirectCast(field("fileNameComboBox"), ComboBox).Text = fileToOpen
+                DirectCast(field("openSaveButton"), Button).PerformClick()
+            End If
+        Next
+    End Sub
+
+    ' Issue 36: the map form on the inbound ADT map of ndinterface.cfg's hospital (under an ID of its own), on the
+    ' stand-in. Its licence key is refused, so the test makes the map and the receiver as Hospital's constructor does
+    ' past the check (the receiver's Jet log kept closed as in HL7InterfaceTests), and makes it the current hospital.
+    Private Function OpenAdtMap() As InterfaceManager.frmConfigureMap
+        HL7ADO.TargetApplication = Garvefen.GarvefenAppsEnum.appNeodata
+        Config.configFile = New Xml.XmlDocument
+        Config.configFile.Load(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "InterfaceManager", "ndinterface.cfg"))
+        Dim node As Xml.XmlNode = Config.configFile.SelectSingleNode("/Config/Hospital")
+        node("HospitalID").InnerText = Guid.NewGuid().ToString()
+        node("ConnectionString").InnerText = String.Format("Server=127.0.0.1,{0};Database={1};User ID=sa;Password=x;", Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"), Environment.GetEnvironmentVariable("SQLSTANDIN_DATABASE"))
+        node("ReceiverConfig")("LoggingLevel").InnerText = "0"
+        Dim hospital As New Hospital(node)
+        Assert.Equal("Invalid License Key", hospital.IsValidReason)
+        Dim ado As New HL7ADO(hospital.ConnectionString)
+        Assert.True(ado.CreateMap(hospital.GetDefaultMap(HL7Enumerations.TransmissionTypeEnum.Admission, "2.3"), hospital.HospitalID, hospital.GetApplicationFields()), ado.ErrorMessage)
+        Assert.True(hospital.RefreshMaps())
+        Dim cn = DirectCast(FormatterServices.GetUninitializedObject(GetType(OleDb.OleDbConnection)), OleDb.OleDbConnection)
+        GC.SuppressFinalize(cn)
+        Dim logConnection As FieldInfo = GetType(clsLogging).GetField("_connection", BindingFlags.NonPublic Or BindingFlags.Static)
+        logConnection.SetValue(Nothing, cn)
+        GetType(Hospital).GetField("_receiver", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(hospital, New HL7Receiver(node("ReceiverConfig"), hospital))
+        logConnection.SetValue(Nothing, Nothing)
+        GetType(InterfaceManager.frmInterfaceHospital).Assembly.GetType("InterfaceManager.modGlobals").GetField("currentHospital").SetValue(Nothing, hospital)
+        Dim form As New InterfaceManager.frmConfigureMap With {.Map = hospital.GetReceiverMap(HL7Enumerations.TransmissionTypeEnum.Admission)}
+        form.Show()
+        Return form
+    End Function
+
+    ' Issue 36: Test HL7 File converts a file of two ADT messages against the hospital's ADT map and shows the XML.
+    <Fact>
+    Public Sub TestHL7FileShowsTheXmlOfBothAdtMessages()
+        fileToOpen = Path.GetTempFileName()
+        File.WriteAllText(fileToOpen, "MSH|^~\&|HIS|GENERAL|NEODATA|GARVEFEN|202612141015||ADT^A01|MSG1|T|2.3" & vbCr & "PID|1||111111^^^GEN^MR||Garden^Anna||20261214|F" & vbCr & "PV1|1|I|NICU^12^1" & vbCr &
+                                  "MSH|^~\&|HIS|GENERAL|NEODATA|GARVEFEN|202612141020||ADT^A01|MSG2|T|2.3" & vbCr & "PID|1||222222^^^GEN^MR||Brook^Ben||20261214|M" & vbCr & "PV1|1|I|NICU^14^1" & vbCr)
+        Dim closer As New Timer With {.Interval = 200}
+        AddHandler closer.Tick, AddressOf AnswerDialogs
+        closer.Start()
+        Try
+            Using form = OpenAdtMap()
+                DirectCast(form.Controls.Find("cmdTestHL7File", True)(0), Button).PerformClick()
+            End Using
+        Finally
+            closer.Stop()
+            File.Delete(fileToOpen)
+        End Try
+        Assert.Equal({"Would you like to save your changes before testing an HL7 file?"}, messages)
+        Dim xml As New Xml.XmlDocument
+        xml.LoadXml(shownXml)
+        Assert.Equal({"111111", "222222"}, xml.SelectNodes("//MedRecId").Cast(Of Xml.XmlNode).Select(Function(n) n.InnerText))
+        Assert.Equal({"Garden", "Brook"}, xml.SelectNodes("//LastName").Cast(Of Xml.XmlNode).Select(Function(n) n.InnerText))
+    End Sub
+
+    ' Issue 36: a map line edited and saved writes a CHANGE MAP audit entry with its old and new values.
+    <Fact>
+    Public Sub MapLineEditIsAudited()
+        newAttributes = "Default=" & Guid.NewGuid().ToString("N")
+        Dim closer As New Timer With {.Interval = 200}
+        AddHandler closer.Tick, AddressOf AnswerDialogs
+        closer.Start()
+        Dim oldAttributes As String
+        Try
+            Using form = OpenAdtMap()
+                Dim grid = DirectCast(form.Controls.Find("grdMap", True)(0), DataGridView)
+                Dim row = grid.Rows.Cast(Of DataGridViewRow).First(Function(r) DirectCast(r.DataBoundItem, InterfaceManager.MapLineGroup).OutputFieldName = "LastName")
+                grid.ClearSelection()
+                row.Selected = True
+                oldAttributes = DirectCast(row.DataBoundItem, InterfaceManager.MapLineGroup).AttributeString
+                DirectCast(form.Controls.Find("cmdEditLine", True)(0), Button).PerformClick()
+                DirectCast(form.Controls.Find("cmdSave", True)(0), Button).PerformClick()
+            End Using
+        Finally
+            closer.Stop()
+        End Try
+        Dim log As String = CStr(GetType(InterfaceManager.frmConfigureMap).Assembly.GetType("InterfaceManager.Audit").GetMethod("ReadAuditLog", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, New Object() {Date.Today, Date.Today}))
+        Assert.Empty(messages)
+        Assert.Contains("CHANGE MAP    ___LastName Attributes:|" & oldAttributes & "|" & newAttributes & " |", log)
     End Sub
 
 End Class

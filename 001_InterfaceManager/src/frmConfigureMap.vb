@@ -159,6 +159,8 @@ Public Class frmConfigureMap
 
                 If Message.ValidateAndParseHL7 Then
 
+                    ' RunFilters sets the message's map (the hospital's receiver map), as the receiver runs it.
+                    Message.RunFilters()
                     Message.ConvertMessageToXML()
                     If Message.XMLDocReady Then
                         Dim myXML As New frmDisplayXML
@@ -413,7 +415,7 @@ Public Class frmConfigureMap
         Next
         grdMap.DataSource = sourceItems
         ' The snapshot taken here is the baseline SaveMap compares against.
-        AuditOldMap = New isoCollection(Of MapLineGroup)(sourceItems)
+        AuditOldMap = New isoCollection(Of MapLineGroup)(sourceItems.Select(Function(g) DirectCast(g.Clone(), MapLineGroup)))
 
     End Sub
 
@@ -448,7 +450,7 @@ Public Class frmConfigureMap
         End If
         ' The baseline moves to the saved state, so a second save does not log the same change
         ' again.
-        AuditOldMap = New isoCollection(Of MapLineGroup)(newItems)
+        AuditOldMap = New isoCollection(Of MapLineGroup)(newItems.Select(Function(g) DirectCast(g.Clone(), MapLineGroup)))
 
         ado.SaveMap(TargetMap)
         _saved = True

@@ -292,12 +292,11 @@ Public Class frmInterfaceMain
                 MsgBox("You can not overwrite the existing file.")
                 Exit Sub
             End If
-            ' If the config file does not exist, nothing is copied and no message is shown. CopyTo
-            ' is called without the overwrite argument, so an existing target file is never
-            ' replaced.
+            ' If the config file does not exist, nothing is copied and no message is shown. An
+            ' existing target file is replaced, as the save dialog has asked.
             Dim fi As New IO.FileInfo(Garvefen.HL7.Config.GetConfigFilePath)
             If fi.Exists Then
-                fi.CopyTo(SaveDlg.FileName)
+                fi.CopyTo(SaveDlg.FileName, True)
                 MsgBox("Copy completed successfully.")
             End If
         End If
