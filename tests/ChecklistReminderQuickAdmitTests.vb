@@ -151,6 +151,28 @@ Public Class ChecklistReminderQuickAdmitTests
     End Sub
 
     <Fact>
+    Public Sub QuickAdmitOpensWithEveryFieldItsSetUpOffers()
+        ConnectAndLogIn()
+        Flowsheet.FlowsheetGridDefinitions.ClearDefinitions()
+        Dim before As String = QuickAdmitConfig.SelectedFields
+        ' Every field Quick Admit Setup lists (Account Number among them), as if moved to production.
+        QuickAdmitConfig.SelectedFields = String.Join(";", FieldDefinitions.Items.Select(Function(f) f.FieldName))
+        Try
+            Dim data As New QuickAdmitData()
+            data.FieldStr("InfantAdmits.AccountNumber") = "ACC9101"
+            Using frm As New frmNNMQuickAdmit(data)
+                frm.Show()
+                Dim all As Func(Of Control, IEnumerable(Of Control)) = Nothing
+                all = Function(c) c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(all(x)))
+                ' The account number's box, its length the column's (nvarchar(50)) from its description.
+                Assert.Equal(50, all(frm).OfType(Of ISOTextBox).Single(Function(t) t.Text = "ACC9101").MaxLength)
+            End Using
+        Finally
+            QuickAdmitConfig.SelectedFields = before
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AnADTRowIsAdmittedThroughTheHostsEntryClass()
         ConnectAndLogIn()
         Flowsheet.FlowsheetGridDefinitions.ClearDefinitions()

@@ -3,7 +3,7 @@ Namespace NNM
 ''' An IV lipid of the Lipids code list, edited by frmLipids.
 ''' </summary>
 Public Class mdlLipid
-    Inherits mdlSetupBaseWithClassifiers
+    Inherits mdlSetupBase
 
     Public Shared Function GetLipid(ByVal LipidsID As String) As Garvefen.NNM.mdlLipid
         Dim DataSeed As ModelDataSeed = ModelDataSeed.GetEntrySeedWhereNoRecordFoundIsOK( _
