@@ -29,5 +29,16 @@ Friend Module FlowsheetSQL
         End Using
     End Function
 
+    ''' <summary>A statement that returns no rows.</summary>
+    Friend Sub ExecuteSql(ByVal sql As String, ByVal ParamArray values() As Object)
+        ICLADO.EnsureCnOpen()
+        Using cmd As IDbCommand = ICLADO.GetConnection().CreateCommand()
+            cmd.CommandText = sql
+            cmd.Transaction = ICLADO.CnGetTransaction()
+            AddParameters(cmd, values)
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
 End Module
 End Namespace

@@ -111,10 +111,12 @@ Public Class frmO2DeliveryModes
         _current.FieldBool("IsCPAP") = chkCPAP.Checked
         _current.FieldBool("IsCannula") = chkCannula.Checked
         _current.FieldBool("IsHood") = chkHood.Checked
-        ' ValidateEntryForCommit shows what is refused (required, unique, room air, one type).
+        ' What ValidateEntryForCommit refuses (required, unique, room air, one type) is told from the entry's error.
         If _current.ValidateEntryForCommit() AndAlso _current.Commit() Then
             O2DeliveryModes.ReloadCodes()
             LoadModes()
+        ElseIf _current.HasError Then
+            MsgBox(_current.Err.Description, MsgBoxStyle.Exclamation, _current.Err.Title)
         End If
     End Sub
 
