@@ -91,14 +91,43 @@ Public Class frmNoteTemplatesFind
         ' With no item selected, the combo's value is DBNull.
         If cmbTemplateName.ValueIsDbNull Then
             MsgBox("Please select a template from the drop down menu.", MsgBoxStyle.OkOnly, "Error Message")
+        Else
+            ' The copy, its lines and their comments under the next TemplateID, owned by the current user in this list.
+            Dim newID As Integer = DbInt(ExecScalar("SELECT MAX(TemplateID) FROM NoteTemplateHeaders")) + 1
+            RunInTransaction("INSERT INTO NoteTemplateHeaders (TemplateID, TemplateDescription, AllUsers, UserID) VALUES (@p0, @p1, @p2, @p3)",
+                             New Object() {newID, "Copy of " & cmbTemplateName.Text, DoingForAll, CurrentUser.MedicalStaffID},
+                             "INSERT INTO NoteTemplateLines (TemplateID, TemplateLineID, NoteLineCodeID, ProblemNumber, PrintOnNote, PrintDescriptionFrom, PrintNumber) SELECT @p0, TemplateLineID, NoteLineCodeID, ProblemNumber, PrintOnNote, PrintDescriptionFrom, PrintNumber FROM NoteTemplateLines WHERE TemplateID = @p1",
+                             New Object() {newID, TemplateID},
+                             "INSERT INTO NoteTemplateLineComments (orgid, TemplateID, TemplateLineID, AutoBuiltFromClinicalData, CommentNumber, DischargeComment, LabPlannedDate, LabTime, LabTypePlanned, PatientNoteComment, PlanFlag) SELECT orgid, @p0, TemplateLineID, AutoBuiltFromClinicalData, CommentNumber, DischargeComment, LabPlannedDate, LabTime, LabTypePlanned, PatientNoteComment, PlanFlag FROM NoteTemplateLineComments WHERE TemplateID = @p1",
+                             New Object() {newID, TemplateID})
+            RefreshCombo()
+            cmbTemplateName.Value = newID
         End If
+    End Sub
+
+    ''' <summary>Runs each statement (its SQL, then its values) in one transaction, rolled back if one fails.</summary>
+    Private Sub RunInTransaction(ByVal ParamArray sqlAndValues() As Object)
+        ICLADO.CnBeginTransaction()
+        Try
+            For i As Integer = 0 To sqlAndValues.Length - 1 Step 2
+                Flowsheet.FlowsheetSQL.ExecuteSql(CStr(sqlAndValues(i)), CType(sqlAndValues(i + 1), Object()))
+            Next
+            ICLADO.CnGetTransaction().Commit()
+        Catch
+            ICLADO.CnRollbackTransaction()
+            Throw
+        End Try
     End Sub
 
     Private Sub cmdDelete_Click(sender As Object, e As EventArgs) Handles cmdDelete.Click
         If cmbTemplateName.ValueIsDbNull Then
             MsgBox("Select a template to delete.", MsgBoxStyle.OkOnly, "Error Message")
-        Else
-            MsgBox("Are you sure you want to delete the " & Me.cmbTemplateName.Text & " template?", MsgBoxStyle.YesNo, "Status Message")
+        ElseIf MsgBox("Are you sure you want to delete the " & Me.cmbTemplateName.Text & " template?", MsgBoxStyle.YesNo, "Status Message") = MsgBoxResult.Yes Then
+            ' Line comments, then lines, then the header, as a staff member's templates are deleted (mdlMedicalStaff).
+            RunInTransaction("DELETE FROM NoteTemplateLineComments WHERE TemplateID = @p0", New Object() {TemplateID},
+                             "DELETE FROM NoteTemplateLines WHERE TemplateID = @p0", New Object() {TemplateID},
+                             "DELETE FROM NoteTemplateHeaders WHERE TemplateID = @p0", New Object() {TemplateID})
+            RefreshCombo()
         End If
     End Sub
 
