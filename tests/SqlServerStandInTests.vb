@@ -46,6 +46,14 @@ Public Class SqlServerStandInTests
         Assert.Equal(GetType(Date), result.Columns(0).DataType)
     End Sub
 
+    ' Issue 33: the general tasks report's task list; Tasks.StartTime is text, though a datetime in other tables.
+    <Fact>
+    Public Sub AColumnIsTypedByItsOwnTable()
+        Dim cn = Open()
+        GenericADO.ExecNonQuery(cn, "INSERT INTO Tasks (TaskID, OrgID, PatientID, TaskDescription, StartDate, StartTime) VALUES (3301, 'GARV', 3301, 'Hearing screen', '2026-12-14', '10:30')", "")
+        Assert.Equal("Hearing screen (12/14/2026 10:30)", GenericADO.ExecScalar(cn, "SELECT TaskDescription + ' (' + convert(varchar, (StartDate), 101) + ' ' + StartTime + ')' AS DescriptionDateTime FROM Tasks WHERE PatientID = 3301", Nothing, True))
+    End Sub
+
     <Fact>
     Public Sub MissingTableRaisesInvalidObjectName()
         Dim cn = Open()

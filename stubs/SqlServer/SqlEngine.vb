@@ -190,7 +190,7 @@ Public Class SqlEngine
                     If r.GetInt64(4) > 0 AndAlso r.GetInt64(6) = 1 AndAlso ty = "integer" Then identityColumns.Add(r.GetString(2) & "." & r.GetString(0))
                     If r.GetInt64(4) > 0 OrElse r.GetInt64(5) > 0 Then notNullColumns.Add(r.GetString(2) & "." & r.GetString(0))
                     If IsDateType(ty) Then dateColumns.Add(r.GetString(0))
-                    If ty.Contains("char") OrElse ty.Contains("text") OrElse ty.Contains("uniqueidentifier") OrElse ty.Contains("xml") OrElse ty.Contains("sysname") Then stringColumns.Add(r.GetString(0))
+                    If IsStringType(ty) Then stringColumns.Add(r.GetString(0))
                 End While
             End Using
         End Using
@@ -255,9 +255,26 @@ Public Class SqlEngine
                 t.Insert(k, v)
             End If
         Next
-        Return TSql.Rewrite(t, Function(x) If(x.Kind = TK.Var, params.ContainsKey(x.Text) AndAlso TypeOf params(x.Text) Is String, stringColumns.Contains(x.Text)),
-                            Function(x) If(x.Kind = TK.Var, params.ContainsKey(x.Text) AndAlso TypeOf params(x.Text) Is Date,
-                                If(declaredTypes.ContainsKey(x.Text), IsDateType(declaredTypes(x.Text)), dateColumns.Contains(x.Text))))
+        ' A column is typed as the statement's own tables declare it (a name may be a datetime in one table and text in
+        ' another); a name none of them declares (a view's or alias's column) by any table's.
+        Dim tables = t.Where(Function(x, k) k > 0 AndAlso x.IsName AndAlso (t(k - 1).IsWord("FROM", "JOIN", "UPDATE", "INTO") OrElse t(k - 1).IsOp(",") OrElse t(k - 1).IsOp("."))).Select(Function(x) x.Text & ".").ToList()
+        Dim ownType = Function(x As Tok) tables.Where(Function(tb) declaredTypes.ContainsKey(tb & x.Text)).Select(Function(tb) declaredTypes(tb & x.Text)).ToList()
+        Return TSql.Rewrite(t, Function(x)
+                                   If x.Kind = TK.Var Then Return params.ContainsKey(x.Text) AndAlso TypeOf params(x.Text) Is String
+                                   Dim own = ownType(x)
+                                   Return If(own.Count > 0, own.Any(AddressOf IsStringType), stringColumns.Contains(x.Text))
+                               End Function,
+                            Function(x)
+                                If x.Kind = TK.Var Then Return params.ContainsKey(x.Text) AndAlso TypeOf params(x.Text) Is Date
+                                If declaredTypes.ContainsKey(x.Text) Then Return IsDateType(declaredTypes(x.Text))
+                                Dim own = ownType(x)
+                                Return If(own.Count > 0, own.Any(AddressOf IsDateType), dateColumns.Contains(x.Text))
+                            End Function)
+    End Function
+
+    ' A declared type (lower case) that holds text.
+    Private Shared Function IsStringType(ty As String) As Boolean
+        Return ty.Contains("char") OrElse ty.Contains("text") OrElse ty.Contains("uniqueidentifier") OrElse ty.Contains("xml") OrElse ty.Contains("sysname")
     End Function
 
     Private Function Command(t As List(Of Tok), params As Dictionary(Of String, Object)) As SqliteCommand
