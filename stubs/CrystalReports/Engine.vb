@@ -1,9 +1,12 @@
 ' Stand-in for CrystalDecisions.CrystalReports.Engine (the Crystal Reports document and its parts), which no
 ' registry serves: only the types and members the project calls. The report is not rendered: a ReportDocument keeps
 ' what the code gives it (selection formula, title, comments, formula field values, table logon, subreports) and
-' export, preview and print write that out as text lines, with the rows of the report's tables. A report file here is
-' text whose "Table <name>" lines name the tables the report reads (Load reads them when the file exists); the code's
-' table logon then reaches them as Crystal does. A formula field the code names is created on first use.
+' export, preview and print write that out as text lines, with the rows of the report's tables that its record selection
+' keeps (Selection.vb). A report file here is text whose "Table <name>" lines name the tables the report reads, "Link
+' <Table.Field> = <Table.Field>" lines join a table's rows to another's, "Formula <name>" lines name the report's formula
+' fields and a "Selection <formula>" line gives its own record selection (Load reads them when the file exists); the
+' code's table logon then reaches the tables as Crystal does. A formula field the file doesn't name is created on first
+' use, beside the report's own.
 Imports System.IO
 Imports System.Text
 Imports CrystalDecisions.Shared
@@ -21,6 +24,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
         Private ReadOnly m_SummaryInfo As New SummaryInfo
         Private ReadOnly m_PrintOptions As New PrintOptions
         Private ReadOnly m_FormatEngine As FormatEngine
+        Private ReadOnly m_Links As New List(Of TableLink)
 
         Public Sub New()
             m_FormatEngine = New FormatEngine(Me)
@@ -30,8 +34,11 @@ Namespace CrystalDecisions.CrystalReports.Engine
             m_FileName = filename
             m_Name = Path.GetFileNameWithoutExtension(filename)
             If File.Exists(filename) Then
-                For Each line As String In File.ReadAllLines(filename).Where(Function(l) l.StartsWith("Table "))
-                    m_Database.Tables.Add(New Table(line.Substring(6).Trim()))
+                For Each line As String In File.ReadAllLines(filename)
+                    If line.StartsWith("Table ") Then m_Database.Tables.Add(New Table(line.Substring(6).Trim()))
+                    If line.StartsWith("Link ") Then m_Links.Add(TableLink.Parse(line.Substring(5)))
+                    If line.StartsWith("Formula ") Then m_DataDefinition.FormulaFields.Add(New FormulaFieldDefinition(line.Substring(8).Trim(), ""))
+                    If line.StartsWith("Selection ") Then RecordSelectionFormula = line.Substring(10).Trim()
                 Next
             End If
             m_IsLoaded = True
@@ -129,13 +136,14 @@ Namespace CrystalDecisions.CrystalReports.Engine
                 sb.AppendLine("Subreport: " & m_Name)
             End If
             sb.AppendLine(indent & "Record selection: " & RecordSelectionFormula)
-            For Each f As FormulaFieldDefinition In m_DataDefinition.FormulaFields
+            For Each f As FormulaFieldDefinition In m_DataDefinition.FormulaFields.Concat(m_DataDefinition.FormulaFields.Added)
                 sb.AppendLine(indent & "Formula " & f.Name & " = " & f.Text)
             Next
+            Dim rows As Dictionary(Of Table, List(Of String)) = RecordSet.Read(m_Database.Tables, m_Links, RecordSelectionFormula, m_DataDefinition.FormulaFields)
             For Each t As Table In m_Database.Tables
                 Dim c As ConnectionInfo = t.LogOnInfo.ConnectionInfo
                 sb.AppendLine(indent & "Table " & t.Name & ": server " & c.ServerName & ", database " & c.DatabaseName & ", user " & c.UserID)
-                For Each row As String In TableRows(t)
+                For Each row As String In rows(t)
                     sb.AppendLine(indent & "    " & row)
                 Next
             Next
@@ -143,22 +151,6 @@ Namespace CrystalDecisions.CrystalReports.Engine
                 s.AppendText(sb, indent & "    ")
             Next
         End Sub
-
-        ''' <summary>The rows of the table, read through its logon; none before the code has given one.</summary>
-        Private Shared Function TableRows(ByVal t As Table) As List(Of String)
-            Dim rows As New List(Of String)
-            Dim c As ConnectionInfo = t.LogOnInfo.ConnectionInfo
-            If String.IsNullOrEmpty(c.ServerName) Then Return rows
-            Using cn As New SqlClient.SqlConnection(String.Format("Data Source={0};Initial Catalog={1};User ID={2};Password={3}", c.ServerName, c.DatabaseName, c.UserID, c.Password))
-                cn.Open()
-                Using cmd As New SqlClient.SqlCommand("SELECT * FROM [" & t.Name & "]", cn), r As SqlClient.SqlDataReader = cmd.ExecuteReader()
-                    While r.Read()
-                        rows.Add(String.Join("; ", Enumerable.Range(0, r.FieldCount).Select(Function(i) r.GetName(i) & ": " & Convert.ToString(r.GetValue(i)))))
-                    End While
-                End Using
-            End Using
-            Return rows
-        End Function
     End Class
 
     Public Class Subreports
@@ -221,16 +213,20 @@ Namespace CrystalDecisions.CrystalReports.Engine
         End Property
     End Class
 
+    ''' <summary>The report's own formula fields (those its file names), as Crystal lists them from the loaded report.</summary>
     Public Class FormulaFieldDefinitions
         Inherits List(Of FormulaFieldDefinition)
+
+        ''' <summary>The fields made on first use of a name the file doesn't give; not listed with the report's own.</summary>
+        Friend ReadOnly Added As New List(Of FormulaFieldDefinition)
 
         ''' <summary>The formula field of that name, created on first use.</summary>
         Default Public Overloads ReadOnly Property Item(ByVal name As String) As FormulaFieldDefinition
             Get
-                Dim f As FormulaFieldDefinition = Find(Function(d) String.Compare(d.Name, name, True) = 0)
+                Dim f As FormulaFieldDefinition = If(Find(Function(d) String.Compare(d.Name, name, True) = 0), Added.Find(Function(d) String.Compare(d.Name, name, True) = 0))
                 If f Is Nothing Then
                     f = New FormulaFieldDefinition(name, "")
-                    Add(f)
+                    Added.Add(f)
                 End If
                 Return f
             End Get

@@ -3800,7 +3800,16 @@ CREATE TABLE Diagnoses (
 )
 
 CREATE TABLE MeasuresReportLines (
-    MeasuresReportLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY
+    MeasuresReportLineID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Objective nvarchar(255) NULL,
+    NumDesc nvarchar(max) NULL,
+    DenomDesc nvarchar(max) NULL,
+    Num nvarchar(50) NULL,
+    NumManual bit NULL,
+    Denom nvarchar(50) NULL,
+    DenomManual bit NULL,
+    Percentage nvarchar(50) NULL,
+    SortOrder int NULL
 )
 
 CREATE TABLE Medications (
@@ -5131,7 +5140,8 @@ CREATE TABLE UserReportsJobCategories (
     UserReportsJobCategoryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     StaffTypeID nvarchar(50) NULL,
     topicauthorized bit NOT NULL DEFAULT 0,
-    UserReportsID int NULL
+    UserReportsID int NULL,
+    OrgID nvarchar(50) NULL
 )
 
 CREATE TABLE Users (
@@ -5239,6 +5249,11 @@ FROM InfantDepartmentStays s LEFT JOIN Departments d ON d.OrgID = s.OrgID AND d.
      LEFT JOIN InfantAdmits a ON a.AdmitID = s.AdmitID
      LEFT JOIN Infants i ON i.OrgID = s.OrgID AND i.PatientID = s.PatientID
      LEFT JOIN InfantDischarges dis ON dis.AdmitID = s.AdmitID
+GO
+-- Each infant's last department stay (the general tasks report's on-service and department selection).
+CREATE VIEW ListLastDepartmentStay AS
+SELECT s.* FROM InfantDepartmentStays s
+WHERE s.InfantDepartmentStayID = (SELECT MAX(l.InfantDepartmentStayID) FROM InfantDepartmentStays l WHERE l.PatientID = s.PatientID)
 GO
 CREATE VIEW ListPatientNotes AS
 SELECT n.*, t.NoteTypeDescription, cf.FullNameLastFirstMiddle AS CreatedFor, cb.FullNameLastFirstMiddle AS CreatedBy,

@@ -4,42 +4,42 @@ Namespace NNM
 Public Class rptAvgDailyCensus
     Inherits frmReportForm
     Public Sub New()
-        MyBase.New("Average Daily Census.rpt", "Census Statistics", "{InfantAdmits.AdmitDateTime}")
+        MyBase.New("Average Daily Census.rpt", "Census Statistics", "{InfantAdmits.AdmitDate}")
     End Sub
 End Class
 
 Public Class rptDischargeDispositions
     Inherits frmReportForm
     Public Sub New()
-        MyBase.New("Discharge Dispositions.rpt", "Discharge Dispositions", "{InfantDischarges.DischargeDateTime}")
+        MyBase.New("Discharge Dispositions.rpt", "Discharge Dispositions", "{InfantDischarges.DischargeDate}")
     End Sub
 End Class
 
 Public Class rptInfantClassification
     Inherits frmReportForm
     Public Sub New()
-        MyBase.New("Infant Classifications.rpt", "Infant Classifications", "{InfantAdmits.AdmitDateTime}")
+        MyBase.New("Infant Classifications.rpt", "Infant Classifications", "{InfantAdmits.AdmitDate}")
     End Sub
 End Class
 
 Public Class rptInfantMedications
     Inherits frmReportForm
     Public Sub New()
-        MyBase.New("Infant Medications.rpt", "Medications by Patient", "{InfantMedications.StartDate}")
+        MyBase.New("Infant Medications.rpt", "Medications by Patient", "{InfantMedications.DateStarted}")
     End Sub
 End Class
 
 Public Class rptInfantProblems
     Inherits frmReportForm
     Public Sub New()
-        MyBase.New("Infant Problems.rpt", "Problems by Patient", "{InfantProblems.OnsetDate}")
+        MyBase.New("Infant Problems.rpt", "Problems by Patient", "{InfantProblems.DateIdentified}")
     End Sub
 End Class
 
 Public Class rptInfantProcedures
     Inherits frmReportForm
     Public Sub New()
-        MyBase.New("Infant Procedures.rpt", "Procedures by Patient", "{InfantProcedures.ProcedureDate}")
+        MyBase.New("Infant Procedures.rpt", "Procedures by Patient", "{InfantProcedures.DateStarted}")
     End Sub
 End Class
 
@@ -60,7 +60,7 @@ End Class
 Public Class rptReminders
     Inherits frmReportForm
     Public Sub New()
-        MyBase.New("Reminders.rpt", "Reminders", "{Reminders.DueDate}")
+        MyBase.New("Reminders.rpt", "Reminders", "{Reminders.TargetDate}")
     End Sub
 End Class
 
@@ -82,7 +82,7 @@ End Class
 Public Class rptInfectionReports
     Inherits frmReportForm
     Public Sub New(ByVal purpose As String)
-        MyBase.New(StrConv(purpose, VbStrConv.ProperCase) & ".rpt", purpose, "{InfantProcedures.ProcedureDate}")
+        MyBase.New(StrConv(purpose, VbStrConv.ProperCase) & ".rpt", purpose, "{InfantProcedures.DateStarted}")
     End Sub
 End Class
 End Namespace

@@ -195,7 +195,7 @@ Public Class frmNNMPrintClassifications
     Inherits frmReportForm
 
     Public Sub New(ByVal passParams As String)
-        MyBase.New("Infant Classifications.rpt", "Infant Classifications", "{InfantAdmits.AdmitDateTime}")
+        MyBase.New("Infant Classifications.rpt", "Infant Classifications", "{InfantAdmits.AdmitDate}")
     End Sub
 End Class
 

@@ -1,0 +1,104 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports Garvefen
+Imports Garvefen.NNM
+
+''' <summary>
+''' Issue 33: the reports of the Reports menus, through the program's own report code and the Crystal Reports stand-in,
+''' on the database that build.sh makes from the shipped schema on the SQL Server stand-in.
+''' </summary>
+Public Class ReportTests
+
+    Private Shared Sub ConnectAndLogIn()
+        Dim err As String = ""
+        Assert.True(ICLADO.CnCreateAndOpen(String.Format("Data Source=127.0.0.1,{0};Initial Catalog={1};User ID=sa;Password=x",
+                                                        Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"),
+                                                        Environment.GetEnvironmentVariable("SQLSTANDIN_DATABASE")), True, err), err)
+        NNMConfig.ClearCachedConfiguration()
+        Dim host As New NNMInterop
+        host.InitializeICL()
+        host.SetCurrentUser("admin")
+        host.SetCrystalReportsDbCn("127.0.0.1," & Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"), Environment.GetEnvironmentVariable("SQLSTANDIN_DATABASE"), "sa", "x")
+    End Sub
+
+    Private Shared Sub Exec(ByVal sql As String, ParamArray values As Object())
+        Dim cmd = ICLADO.GetConnection().CreateCommand()
+        cmd.CommandText = sql
+        For i As Integer = 0 To values.Length - 1
+            Dim p = cmd.CreateParameter()
+            p.ParameterName = "@p" & i
+            p.Value = values(i)
+            cmd.Parameters.Add(p)
+        Next
+        cmd.ExecuteNonQuery()
+    End Sub
+
+    ''' <summary>Runs a preview and gives the text of the report it shows (exported by the preview's report), closing each modal form.</summary>
+    Private Shared Function PreviewText(ByVal preview As Action) As String
+        Dim file As String = Path.GetTempFileName()
+        Using t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                       Dim p = TryCast(f, frmReportPreview)
+                                       If p IsNot Nothing Then
+                                           p.Report.SetExportOptions(file, CrystalDecisions.Shared.ExportFormatType.Text)
+                                           p.Report.Export(False)
+                                       End If
+                                       f.Close()
+                                   Next
+                               End Sub
+            t.Start()
+            preview()
+        End Using
+        Return IO.File.ReadAllText(file)
+    End Function
+
+    <Fact>
+    Public Sub ReminderReportListsOnlyTheRemindersOfTheChosenDates()
+        ConnectAndLogIn()
+        Exec("DELETE FROM Reminders WHERE PatientID = 3301")
+        Exec("UPDATE Settings SET CurrentValue = @p0 WHERE Setting = 'SQLServerReportsFolder'", Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "002_Garvefen", "Reports")))
+        NNMConfig.ClearCachedConfiguration()
+        Exec("INSERT INTO Reminders (OrgID, ReminderID, PatientID, ReminderText, TargetDate) VALUES ('GARV', 3301, 3301, 'Hep B due', @p0)", Date.Today)
+        Exec("INSERT INTO Reminders (OrgID, ReminderID, PatientID, ReminderText, TargetDate) VALUES ('GARV', 3302, 3301, 'Long past', @p0)", Date.Today.AddDays(-90))
+        ' Twice, as a user previews again from the same form (the default range: the last 30 days).
+        Using frm As New rptReminders
+            For i As Integer = 1 To 2
+                Dim text As String = PreviewText(AddressOf frm.PrintPreview)
+                Assert.Contains("ReminderText: Hep B due", text)
+                Assert.DoesNotContain("Long past", text)
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>The flowsheet print resets its formula fields for each day after setting them on the first.</summary>
+    <Fact>
+    Public Sub FormulaFieldsSetAfterLoadAreResetForTheNextRun()
+        Using cr As New CrystalReport
+            Assert.True(cr.Load(Path.Combine(Path.GetTempPath(), "no-such-report.rpt")), cr.ErrorMsg)
+            cr.SetFormulaField("StartDateTime", Date.Today)
+            cr.ResetAllParameters()
+            cr.SetFormulaField("StartDateTime", Date.Today.AddDays(1))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MeasuresReportLinesHoldTheGridsNumbers()
+        ConnectAndLogIn()
+        Dim gen As New MeasuresGenerator(Date.Today.AddYears(-1), Date.Today, MeasuresReportStageFlag.Stage1)
+        PreviewText(AddressOf gen.ShowPrintPreview)
+        Dim grid As DataRowView = gen.DvReport(0)
+        Dim dt As DataTable = Nothing
+        Assert.True(ICLADO.CreateAndFillDt("SELECT Objective, Num, Denom, Percentage FROM MeasuresReportLines WHERE SortOrder = 1", dt))
+        Assert.Equal({grid("Objective"), grid("Num"), grid("Denom"), grid("Percentage")}, dt.Rows(0).ItemArray)
+    End Sub
+
+    ''' <summary>User-Defined Reports' New: the screen's report model reads its job categories by organisation.</summary>
+    <Fact>
+    Public Sub NewUserDefinedReportOpens()
+        ConnectAndLogIn()
+        Using frm As New frmUserReport(-1, Nothing)
+            Assert.NotNull(frm)
+        End Using
+    End Sub
+End Class
