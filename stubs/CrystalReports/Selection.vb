@@ -216,11 +216,9 @@ Namespace CrystalDecisions.CrystalReports.Engine
                 Return e
             End If
             If t.StartsWith("{@") Then
+                ' A formula field holds formula text (e.g. '1' for the infant's ID), read as a value.
                 Dim text As String = m_Fields(t.Substring(2, t.Length - 3)).Text
-                Dim f = New SelectionFormula(If(String.IsNullOrEmpty(text), """""", text), m_Fields)
-                f.m_Pos = 0
-                Dim e = f.ParseOr()
-                Return e
+                Return New SelectionFormula(If(String.IsNullOrEmpty(text), """""", text), m_Fields).ParseOr()
             End If
             If t.StartsWith("{") Then
                 Dim parts As String() = t.Trim("{"c, "}"c).Split("."c)
