@@ -76,4 +76,46 @@ Public Class DashboardTests
         Assert.Equal("213", CStr(CType(subscription.Data, Dashboard.Interfaces.ISingleValue).value))
     End Sub
 
+    ''' <summary>
+    ''' A weight changed by SQL while the publisher polls reaches the Current Weight subscriber without a restart: the
+    ''' plug-in's set-up enables change tracking, and the poll reads the changed DailyInfo row through CHANGETABLE.
+    ''' </summary>
+    <Fact>
+    Public Sub WeightChangedBySqlWhilePollingReachesItsSubscriber()
+        Assert.True(ICLADO.CnCreateAndOpen(GenericADO.BuildConnectionStringSQL("127.0.0.1," & Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"), "neodata", "sa", "x"), True, ""))
+        Dashboard.NDDashboardPlugin.PerformInitialDataLoad()
+        ICLADO.ExecNonQuery("INSERT INTO Patients (MedRecNum, LastName, FirstName, Sex, BirthDate) VALUES ('WT-4004', 'Garden', 'Baby', 'Female', '2026-12-12')", "")
+        Dim id As Integer = GenericADO.DbInt(ICLADO.ExecScalar("SELECT PatientID FROM Patients WHERE MedRecNum = 'WT-4004'"))
+        ICLADO.ExecNonQuery("INSERT INTO CurrentPatients (PatientID) VALUES (" & id & ")", "")
+        Dim daily As New SqlCommand("INSERT INTO DailyInfo (PatientID, [Date], DailyWeight) VALUES (@id, @d, 1.45)", CType(ICLADO.GetConnection(), SqlConnection))
+        daily.Parameters.AddWithValue("@id", id)
+        daily.Parameters.AddWithValue("@d", Now.Date)
+        daily.ExecuteNonQuery()
+
+        Dim pub As New Dashboard.NDDataPublisher
+        Dim panel = pub.PanelClasses.Cast(Of Dashboard.NDPanelClass).First(Function(p) p.Name = "Patient")
+        Dim weight = panel.Measurements.Cast(Of Dashboard.NDMeasurementDefinition).First(Function(m) m.Label = "Current Weight")
+        pub.SetSubscribedMeasurements(New List(Of Dashboard.Interfaces.IMeasurementDefinition) From {weight})
+        pub.Start()
+        Dim subscription = pub.GetSubscription(New Dashboard.NDDataObjectToken(panel, id, weight))
+        Dim value = Function() If(subscription.Data Is Nothing, "", CStr(CType(subscription.Data, Dashboard.Interfaces.ISingleValue).value))
+        Dim waited As Integer = 0
+        While value() <> "1.45" AndAlso waited < 10000
+            Threading.Thread.Sleep(200) : waited += 200
+        End While
+        Threading.Thread.Sleep(500)
+        Dim cn As IDbConnection = Nothing
+        GenericADO.CnCreateAndOpen(cn, GenericADO.BuildConnectionStringSQL("127.0.0.1," & Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"), "neodata", "sa", "x"), True, "")
+        GenericADO.ExecNonQuery(cn, Nothing, "UPDATE DailyInfo SET DailyWeight = 1.62 WHERE PatientID = " & id, True, "")
+        GenericADO.CnClose(cn)
+        waited = 0
+        While value() <> "1.62" AndAlso waited < 10000
+            Threading.Thread.Sleep(200) : waited += 200
+        End While
+        Dim timer = CType(GetType(Dashboard.NDDataPublisher).GetField("pollingTimer", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(pub), Timers.Timer)
+        timer.Stop() : Threading.Thread.Sleep(500) : timer.Stop()
+        ICLADO.CnClose()
+        Assert.Equal("1.62", value())
+    End Sub
+
 End Class

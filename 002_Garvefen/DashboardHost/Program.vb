@@ -5,14 +5,15 @@ Imports Garvefen.Dashboard.Interfaces
 ' plug-in its settings (the NeoData config folder that holds neodata.cfg), starts it, asks for its panels, subscribes
 ' to the measures of the home panels, and prints the data that comes back; then it opens the Patient panel of the
 ' first patient in the home panel's patient list and prints that patient's measures.
-' Usage: DashboardHost <NeoData config folder> [seconds to wait for data, default 5] [--setup]
+' Usage: DashboardHost <NeoData config folder> [seconds to wait for data, default 5] [--setup] [--watch SECONDS]
 ' --setup first makes the dashboard's set-up tables in the NeoData database (NDDashboardPlugin.PerformInitialDataLoad,
-' once per database, as an installer would).
+' once per database, as an installer would). --watch then keeps the subscriptions open for SECONDS and prints each
+' change the plug-in delivers (a subscription's DataChanged).
 Module Program
 
     Function Main(args As String()) As Integer
         If args.Length < 1 Then
-            Console.WriteLine("Usage: DashboardHost <NeoData config folder (holds neodata.cfg)> [seconds] [--setup]")
+            Console.WriteLine("Usage: DashboardHost <NeoData config folder (holds neodata.cfg)> [seconds] [--setup] [--watch SECONDS]")
             Return 2
         End If
         Dim config As New HostConfig()
@@ -69,6 +70,21 @@ Module Program
                     Console.WriteLine("Data of " & m.Label & ":")
                     PrintData(s.Data)
                 Next
+            End If
+            Dim watchAt As Integer = Array.IndexOf(args, "--watch")
+            If watchAt > 0 Then
+                Console.WriteLine("Watching for changes for " & args(watchAt + 1) & " seconds ...")
+                For Each s In subscriptions
+                    AddHandler s.DataChanged, Sub(sender, e)
+                                                  Dim changed = DirectCast(sender, IDataPublisherSubscription)
+                                                  SyncLock subscriptions
+                                                      Console.WriteLine(Now.ToString("HH:mm:ss") & " changed: " & changed.DataObjectToken.MeasurementDefinition.Label &
+                                                                        If(changed.DataObjectToken.PanelInstance.InstanceKey > 0, " of patient " & changed.DataObjectToken.PanelInstance.InstanceKey, "") & ":")
+                                                      PrintData(changed.Data)
+                                                  End SyncLock
+                                              End Sub
+                Next
+                System.Threading.Thread.Sleep(1000 * CInt(args(watchAt + 1)))
             End If
             For Each s In subscriptions
                 s.Dispose()

@@ -247,7 +247,7 @@ Public Class SqlEngine
     End Function
 
     Private Function Rewrite(t As List(Of Tok), params As Dictionary(Of String, Object)) As List(Of Tok)
-        t = New List(Of Tok)(t)
+        t = ChangeTracking.Rewrite(cn, New List(Of Tok)(t))
         For k = t.Count - 3 To 0 Step -1
             If t(k).IsWord("HOST_NAME", "CONTEXT_INFO") AndAlso t(k + 1).IsOp("(") AndAlso t(k + 2).IsOp(")") Then
                 Dim v = If(t(k).IsWord("HOST_NAME"), New Tok(TK.Str, HostName), New Tok(TK.Word, "tsql_context_info()"))
@@ -317,7 +317,8 @@ Public Class SqlEngine
                 If second = "TABLE" Then ExecDdl(TSql.RewriteCreateTable(t), params) : Return
                 ExecDdl(t, params) : Return
             Case "ALTER"
-                AlterTable(t, params) : Return
+                If Not ChangeTracking.Alter(cn, t) Then AlterTable(t, params)
+                Return
             Case "DROP"
                 If second = "INDEX" Then
                     ' DROP INDEX t.ix / DROP INDEX ix ON t -> DROP INDEX ix

@@ -454,15 +454,6 @@ Public Class FnDtSub : Inherits SqliteFunction
     End Function
 End Class
 
-' CHANGE_TRACKING_CURRENT_VERSION(): SQLite keeps no change tracking, so the answer is SQL Server's for a
-' database without it, NULL (the ALTER ... CHANGE_TRACKING statements are accepted and do nothing).
-<SqliteFunction(Name:="change_tracking_current_version", Arguments:=0, FuncType:=FunctionType.Scalar)>
-Public Class FnChangeTrackingCurrentVersion : Inherits SqliteFunction
-    Public Overrides Function Invoke(a As Object()) As Object
-        Return DBNull.Value
-    End Function
-End Class
-
 ' HASHBYTES('SHA1', value): the hash of the value's bytes (text as CONVERT(VARBINARY) gives it, UTF-16).
 <SqliteFunction(Name:="tsql_hashbytes", Arguments:=2, FuncType:=FunctionType.Scalar)>
 Public Class FnHashBytes : Inherits SqliteFunction

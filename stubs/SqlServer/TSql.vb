@@ -224,7 +224,7 @@ Public Module TSql
                             keep = prev.IsWord("UNION", "ALL", "EXCEPT", "INTERSECT", "AS") OrElse (first = "INSERT" AndAlso Not seenValues)
                             If first = "INSERT" Then seenValues = True
                         Case "SET"
-                            keep = first = "UPDATE" AndAlso Not seenSet
+                            keep = (first = "UPDATE" OrElse first = "ALTER") AndAlso Not seenSet
                             seenSet = True
                         Case "DELETE", "UPDATE"
                             keep = prev.IsWord("ON", "FOR", "AFTER")
