@@ -109,6 +109,43 @@ Public Class ClinicalTests
         Assert.StartsWith("Admission Note - Test, Baby - ", fmt.GetContent()(0).LineText)
     End Sub
 
+    ''' <summary>
+    ''' The host's call NNM.exe PATIENTID --call Garvefen.NNM.FormatNotesWrap.GetNoteContent NOTEID, as the NNM start makes
+    ''' it after the login: the infant and its admission at the present time are set as the host set them (the note's O2
+    ''' line reads the admission) and the lines returned are written out.
+    ''' </summary>
+    <Fact>
+    Public Sub HostCallSetsTheAdmissionAndWritesTheNotesLines()
+        Dim orgID As String = Connect()
+        Dim adm As AdmissionData = Admit(NewInfant(orgID))
+        Exec("INSERT INTO PatientNotes (PatientNoteID, OrgID, PatientID, AdmitID, NoteTypeID, NoteDate, NoteTime, DailyID, Revision, CreatedByUserID, DataRetrieveStartDate, DataRetrieveStartTime, DataRetrievalEndDate, DataRetrievalEndTime) VALUES (9002, " &
+             GenericADO.SQLStr(orgID) & ", " & PatientID & ", " & adm.AdmitID & ", 'A', " & GenericADO.SQLDate(Date.Today, True) & ", '00:30:00', 1, 0, 'admin', " &
+             GenericADO.SQLDate(Date.Today, True) & ", '00:00:00', " & GenericADO.SQLDate(Date.Today, True) & ", '00:30:00')")
+        Exec("INSERT INTO PatientNoteLines (PatientNoteLineID, OrgID, PatientID, AdmitID, PatientNoteID, ProblemNumber, NoteLineCodeID, PrintOnNote, PrintDescriptionFrom) VALUES (9002, " &
+             GenericADO.SQLStr(orgID) & ", " & PatientID & ", " & adm.AdmitID & ", 9002, 1, 'RESP', 'Yes', 'Note Line Text')")
+        Exec("INSERT INTO PatientNoteLineComments (PatientNoteLineCommentID, OrgID, AdmitID, PatientNoteID, PatientNoteLineID, CommentNumber, PatientNoteComment, LineLevel) VALUES (9002, " &
+             GenericADO.SQLStr(orgID) & ", " & adm.AdmitID & ", 9002, 9002, '1', 'Breathing comfortably in room air', 3)")
+        Dim out As New IO.StringWriter
+        Dim console As IO.TextWriter = System.Console.Out
+        ' An error's prompt is closed, so that a failure ends the call.
+        Using closer As New Timer With {.Interval = 5000}
+            AddHandler closer.Tick, Sub()
+                                        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                            f.Close()
+                                        Next
+                                    End Sub
+            closer.Start()
+            System.Console.SetOut(out)
+            Try
+                NNMStart.HostCall({PatientID.ToString(), "--call", "Garvefen.NNM.FormatNotesWrap.GetNoteContent", "9002"})
+            Finally
+                System.Console.SetOut(console)
+                FormWrapperOnly.modFormWrapper.ClearInfant()
+            End Try
+        End Using
+        Assert.Contains("LineText=Breathing comfortably in room air", out.ToString())
+    End Sub
+
     ''' <summary>New Note's written-for check (the staff type the seed gives the administrator) passes for the seeded admin.</summary>
     <Fact>
     Public Sub SeededAdminCanBeTheNotesWrittenForStaff()

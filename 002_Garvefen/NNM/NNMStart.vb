@@ -6,7 +6,7 @@ Imports Garvefen.NNM.FormWrapperOnly
 ''' initialisation, the database connection from the workstation config file, the login, the caches, the idle
 ''' lock's timer, the main window and, given a patient id, Patient Central for that infant; NNMMisc.QuitNNM on exit.
 ''' </summary>
-Module NNMStart
+Public Module NNMStart
     Private ReadOnly _NNMInterop As New NNMInterop()
 
     ''' <summary>
@@ -15,7 +15,9 @@ Module NNMStart
     ''' working folder's nnmworkstationconfig.txt.
     ''' NNM.exe [PATIENTID] --call CLASS.METHOD [ARGS] makes the host's call instead of opening the main window: after
     ''' the login (and the infant set, given a patient id) CLASS is made as CreateObject makes it (by its ProgId or
-    ''' full name) and METHOD is called late-bound with ARGS.
+    ''' full name) and METHOD is called late-bound with ARGS; each --then METHOD [ARGS] calls a further method on the same
+    ''' object. Given a patient id, the infant's admission at the present time is made active, as the host made it.
+    ''' The value each call returns is written to the standard output.
     ''' </summary>
     <STAThread>
     Public Sub Main(ByVal args As String())
@@ -33,11 +35,8 @@ Module NNMStart
         _NNMInterop.LoadCache()
         _NNMInterop.StartLockoutScreenTimer()
 
-        Dim callAt As Integer = Array.IndexOf(args, "--call")
-        If callAt >= 0 Then
-            If callAt > 0 Then Call New clsFormWrapper().SetInfant(CInt(args(0)), "frmInitialEntry.Load_Patient_Info")
-            Dim className As String = args(callAt + 1).Substring(0, args(callAt + 1).LastIndexOf("."c))
-            CallByName(CreateObject(className), args(callAt + 1).Substring(className.Length + 1), CallType.Method, args.Skip(callAt + 2).ToArray())
+        If args.Contains("--call") Then
+            HostCall(args)
             NNMMisc.QuitNNM()
             Return
         End If
@@ -76,6 +75,46 @@ Module NNMStart
                                                        NNMEncryption.VB6Rijndael.strEncrypt(password)})
         Dim workstationConfig As New NNMWorkstationConfigFile With {.FilePath = IO.Directory.GetCurrentDirectory()}
         workstationConfig("DatabaseConfigFilePath") = IO.Path.GetFullPath(databaseConfigFilePath)
+    End Sub
+
+    ''' <summary>
+    ''' The host's call of NNM.exe [PATIENTID] --call CLASS.METHOD [ARGS] [--then METHOD [ARGS]] ..., after the login.
+    ''' </summary>
+    Public Sub HostCall(ByVal args As String())
+        Dim callAt As Integer = Array.IndexOf(args, "--call")
+        If callAt > 0 Then
+            Dim wrapper As New clsFormWrapper()
+            wrapper.SetInfant(CInt(args(0)), "frmInitialEntry.Load_Patient_Info")
+            wrapper.SetActiveAdmissionByDate(Now)
+        End If
+        Dim className As String = args(callAt + 1).Substring(0, args(callAt + 1).LastIndexOf("."c))
+        Dim target As Object = CreateObject(className)
+        Dim method As String = args(callAt + 1).Substring(className.Length + 1)
+        Dim rest As String() = args.Skip(callAt + 2).ToArray()
+        Do
+            Dim thenAt As Integer = Array.IndexOf(rest, "--then")
+            PrintValue(CallByName(target, method, CallType.Method, rest.Take(If(thenAt < 0, rest.Length, thenAt)).ToArray()))
+            If thenAt < 0 Then Exit Do
+            method = rest(thenAt + 1)
+            rest = rest.Skip(thenAt + 2).ToArray()
+        Loop
+    End Sub
+
+    ''' <summary>
+    ''' A call's value as the host saw it: a plain value as text, an array or list item by item, an object of the library
+    ''' (e.g. a NoteLine) by its public properties.
+    ''' </summary>
+    Private Sub PrintValue(ByVal value As Object)
+        If value Is Nothing Then Return
+        If TypeOf value Is IEnumerable AndAlso Not TypeOf value Is String Then
+            For Each item As Object In CType(value, IEnumerable)
+                PrintValue(item)
+            Next
+        ElseIf value.GetType().GetMethod("ToString", Type.EmptyTypes).DeclaringType Is GetType(Object) Then
+            Console.WriteLine(String.Join(vbTab, value.GetType().GetProperties().Where(Function(p) p.GetIndexParameters().Length = 0).Select(Function(p) p.Name & "=" & Convert.ToString(p.GetValue(value)))))
+        Else
+            Console.WriteLine(Convert.ToString(value))
+        End If
     End Sub
 
     ''' <summary>
