@@ -713,7 +713,7 @@ INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('NotesExportFol
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('NurseAssign', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('NursingDARFormat', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('NursingDefaultPrintRev', '0', 0)
-INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('NursingFlowsheetEnabled', '0', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('NursingFlowsheetEnabled', '1', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('NursingFlowsheetTitle', 'Nursing Flowsheet', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('nursingincludeo2satswithouto2modeonview', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('NursingUseCurrentTime', '0', 0)
