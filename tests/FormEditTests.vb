@@ -149,4 +149,32 @@ Public Class FormEditTests
         Assert.True(importer.MergeList(file, New Dictionary(Of DataRow, ErrBase)), If(importer.Err Is Nothing, "", importer.Err.Description))
     End Sub
 
+    ''' <summary>
+    ''' An extract's data points as a user enters them: the data point picked by its description is saved as its code, and
+    ''' one without a name (the XML element its value is written under) is refused by the data point's rules.
+    ''' </summary>
+    <Fact>
+    Public Sub ExtractDataPointIsSavedAsItsCodeAndNeedsAName()
+        ConnectAndLogIn()
+        Exec("DELETE FROM DataExtractDataPoints WHERE DataExtractID = @p0", 9035)
+        Dim refusals As Integer = 0
+        Using frm As New frmDataExtractDataPoints(9035, "Test"), t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       If f IsNot frm Then refusals += 1 : f.Close()
+                                   Next
+                               End Sub
+            frm.Show()
+            t.Start()
+            Dim row As DataRow = frm.AddRow()
+            row("DataPointCodeID") = "Medical record number"
+            row("SortSeq") = 1
+            Assert.False(frm.SaveList())
+            row("AltAbbreviation") = "MRN"
+            Assert.True(frm.SaveList())
+        End Using
+        Assert.Equal(1, refusals)
+        Assert.Equal("MRN", CStr(ICLADO.ExecScalar("SELECT DataPointCodeID FROM DataExtractDataPoints WHERE DataExtractID = 9035 AND AltAbbreviation = 'MRN'")))
+    End Sub
+
 End Class

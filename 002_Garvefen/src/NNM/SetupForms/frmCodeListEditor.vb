@@ -134,6 +134,11 @@ Public Class frmCodeListEditor
         Return row
     End Function
 
+    ''' <summary>A list whose entries have a model checks a new or changed row by the model's rules here.</summary>
+    Protected Overridable Function RowIsValid(ByVal row As DataRow) As Boolean
+        Return True
+    End Function
+
     ''' <summary>Writes the new and changed rows; a row without its key is refused.</summary>
     Public Function SaveList() As Boolean
         grdList.EndEdit()
@@ -146,6 +151,7 @@ Public Class frmCodeListEditor
                     Return False
                 End If
             Next
+            If Not RowIsValid(row) Then Return False
             If _dt.Columns.Contains("UpdatedBy") AndAlso NNMGlobals.CurrentUser IsNot Nothing Then row("UpdatedBy") = NNMGlobals.CurrentUser.MedicalStaffID
             If _dt.Columns.Contains("UpdatedOn") Then row("UpdatedOn") = Now
             Dim cols As New List(Of DataColumn)
