@@ -25,7 +25,7 @@ Public Class LoginTests
     End Sub
 
     ''' <summary>Runs the action with a timer that closes each message box it shows, and returns their texts.</summary>
-    Private Shared Function ClosingMessageBoxes(ByVal action As Action) As List(Of String)
+    Friend Shared Function ClosingMessageBoxes(ByVal action As Action) As List(Of String)
         Dim texts As New List(Of String)
         Using t As New Timer With {.Interval = 200}
             AddHandler t.Tick, Sub()

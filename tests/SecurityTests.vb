@@ -82,4 +82,56 @@ Public Class SecurityTests
         End Try
     End Sub
 
+    ''' <summary>An added screen is refused, as the first commit's screens are, to a role without its privilege; it opens with it.</summary>
+    <Fact>
+    Public Sub AddedScreenIsRefusedWithoutItsPrivilege()
+        LoginTests.Connect()
+        LoginTests.Exec("UPDATE SecurityInfo SET NormalRoleID = 25 WHERE MedStaffID = 'admin'")
+        Try
+            LogInAdmin()
+            Using frm As New frmUserRoleSelect
+                Assert.NotEmpty(LoginTests.ClosingMessageBoxes(Sub() frm.Show()))
+                Assert.False(frm.Visible)
+                Assert.Equal(DialogResult.Abort, frm.DialogResult)
+            End Using
+            LoginTests.Exec("INSERT INTO UserRoleDetails (RoleID, PermissionID, SecurityLevel) VALUES (25, 'frmResetUserPassword', 4)")
+            NNMGlobals.CurrentUser.ReloadUserRoleDetails()
+            Using frm As New frmResetUserPassword
+                frm.Show()
+                Assert.True(frm.Visible)
+            End Using
+        Finally
+            LoginTests.Exec("UPDATE SecurityInfo SET NormalRoleID = 1 WHERE MedStaffID = 'admin'")
+            LoginTests.Exec("DELETE FROM UserRoleDetails WHERE RoleID = 25")
+        End Try
+    End Sub
+
+    ''' <summary>The lock screen, placed at its screen's origin as modLockScreen places it, covers that screen, on top.</summary>
+    <Fact>
+    Public Sub LockScreenCoversItsScreen()
+        Using frm As New frmLockscreen With {.StartPosition = FormStartPosition.Manual, .Location = Screen.PrimaryScreen.WorkingArea.Location}
+            frm.Show()
+            Assert.Equal(Screen.PrimaryScreen.Bounds, frm.Bounds)
+            Assert.True(frm.TopMost)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Maintain Staff Category's unknown-ID refusal leaves the closed dialog owning no message box: finalized
+    ''' undisposed with one, it ended NNM (GDI+ InvalidParameter on the finalizer thread).
+    ''' </summary>
+    <Fact>
+    Public Sub ClosedDialogOwnsNoMessageBox()
+        LoginTests.Connect()
+        LogInAdmin()
+        Dim frm As New frmMaintainStaffCategory
+        AddHandler frm.Shown, Sub()
+                                  frm.Controls.Find("txtStaffID", True)(0).Text = "nobody"
+                                  Assert.NotEmpty(LoginTests.ClosingMessageBoxes(Sub() DirectCast(frm.Controls.Find("cmdOK", True)(0), Button).PerformClick()))
+                                  frm.Close()
+                              End Sub
+        frm.ShowDialog()
+        Assert.Empty(frm.OwnedForms)
+    End Sub
+
 End Class

@@ -5,6 +5,7 @@ Public Class frmNNMMedicationEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("MedicationCodes", "MedicationCodeID", "Medications")
+        PermissionID = "frmMedication"
     End Sub
 End Class
 
@@ -12,6 +13,7 @@ Public Class frmNNMMedicationCodesGenEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("MedicationCodesGeneral", "Code", "Medication General Codes")
+        PermissionID = "frmMedicationCodesGen"
     End Sub
 End Class
 

@@ -75,6 +75,13 @@ Partial Public Class frmNNMBase
 
     Protected Overrides Sub OnFormClosed(e As FormClosedEventArgs)
         MyBase.OnFormClosed(e)
+        ' Mono makes the dialog the owner of each message box and dialog shown over it and keeps them; a closed
+        ' dialog left undisposed is then finalized with its owned forms, and Mono's Form.Dispose(False) clears
+        ' their owner by laying the dialog out again, with its fonts already finalized (GDI+ InvalidParameter
+        ' on the finalizer thread ends the program). The closed ones are let go here, while the dialog is whole.
+        For Each owned As Form In OwnedForms
+            If Not owned.Visible Then owned.Owner = Nothing
+        Next
         ' Released only while this user and workstation still hold it, so a lock an administrator
         ' overrode, or one the form never took, is left alone.
         If SupportsFeatureLock AndAlso Not DesignMode Then

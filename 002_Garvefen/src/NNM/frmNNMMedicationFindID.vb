@@ -10,6 +10,7 @@ Public Class frmNNMMedicationFindID
 
     Public Sub New(ByVal SetupMode As Boolean)
         MyBase.New("MedicationCodes", "MedicationCodeID", "Find Medication")
+        PermissionID = If(SetupMode, "frmMedication", "")
         cmdNew.Visible = SetupMode
         cmdSave.Visible = SetupMode
         Dim cmdSelect As New Button With {.Text = "Select"}

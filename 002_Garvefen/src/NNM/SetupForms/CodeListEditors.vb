@@ -5,6 +5,7 @@ Public Class frmCodeClassifierEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("CodeClassifiers", "CodeClassifierID", "Code Classifiers")
+        PermissionID = "CodeClassifiers"
     End Sub
 End Class
 
@@ -12,6 +13,7 @@ Public Class frmCountyEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("CountyCodes", "CountyID", "Counties")
+        PermissionID = "CountyCodes"
     End Sub
 End Class
 
@@ -19,6 +21,7 @@ Public Class frmDataExtractEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("DataExtracts", "DataExtractID", "Data Extracts")
+        PermissionID = "DataExtract"
         RecordScreen = Function(id) If(id Is Nothing, New frmDataExtract(), New frmDataExtract(CInt(id)))
     End Sub
 End Class
@@ -28,6 +31,7 @@ Public Class frmDepartmentEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("Departments", "DepartmentID", "Departments")
+        PermissionID = "Departments"
     End Sub
 End Class
 
@@ -35,6 +39,7 @@ Public Class frmEthnicEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("Ethnics", "EthnicID", "Ethnicities")
+        PermissionID = "Ethnics"
     End Sub
 End Class
 
@@ -42,6 +47,7 @@ Public Class frmFeedingMethodEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("FeedingMethods", "FeedingMethodID", "Feeding Methods")
+        PermissionID = "FeedingMethods"
     End Sub
 End Class
 
@@ -49,6 +55,7 @@ Public Class frmFormulaEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("Formulas", "FormulaID", "Formulas")
+        PermissionID = "Formulas"
     End Sub
 End Class
 
@@ -56,6 +63,7 @@ Public Class frmHospitalEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("Hospitals", "HospitalID", "Hospitals")
+        PermissionID = "frmHospital"
         RecordScreen = Function(id) If(id Is Nothing, New frmHospital(), New frmHospital(CStr(id)))
     End Sub
 End Class
@@ -64,6 +72,7 @@ Public Class frmIVTemplateEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("IVDetailsTemplate", "IVDetailTemplateID", "IV Solutions")
+        PermissionID = "IVSolutionsTemplates"
     End Sub
 End Class
 
@@ -71,6 +80,7 @@ Public Class frmLipidsEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("Lipids", "LipidsID", "IV Lipids")
+        PermissionID = "Lipids"
         RecordScreen = Function(id) If(id Is Nothing, New frmLipids(), New frmLipids(CStr(id)))
     End Sub
 End Class
@@ -79,6 +89,7 @@ Public Class frmMaternalComplicationEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("MaternalComplications", "MaternalComplicationsID", "Maternal Complications")
+        PermissionID = "frmMaternalComp"
     End Sub
 End Class
 
@@ -86,6 +97,7 @@ Public Class frmMaternalMedicationEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("MaternalMedications", "MaternalMedicationsID", "Maternal Medications")
+        PermissionID = "frmMaternalMeds"
     End Sub
 End Class
 
@@ -93,6 +105,7 @@ Public Class frmMaternalRiskEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("MaternalRiskFactors", "MaternalRiskFactorsID", "Maternal Risk Factors")
+        PermissionID = "frmMaternalRisk"
     End Sub
 End Class
 
@@ -100,6 +113,7 @@ Public Class frmMaternalScreenEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("MaternalScreens", "MaternalScreensID", "Maternal Screens")
+        PermissionID = "frmMaternalScreen"
     End Sub
 End Class
 
@@ -107,6 +121,7 @@ Public Class frmMedicationRouteEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("MedicationRoutes", "MedicationRouteCode", "Medication Routes")
+        PermissionID = "MedicationRoutesMaintain"
     End Sub
 End Class
 
@@ -114,6 +129,7 @@ Public Class frmNNMProcedureEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("ProcedureCodes", "ProcedureCodeID", "Procedure Codes")
+        PermissionID = "frmProcedure"
     End Sub
 End Class
 
@@ -121,6 +137,7 @@ Public Class frmOtherAgencyEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("OtherAgencies", "OtherAgencyID", "Other Agencies")
+        PermissionID = "frmOtherAgencies"
     End Sub
 End Class
 
@@ -128,6 +145,7 @@ Public Class frmPathogenEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("Pathogens", "PathogenID", "Pathogens")
+        PermissionID = "Pathogens"
     End Sub
 End Class
 
@@ -142,6 +160,7 @@ Public Class frmRaceEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("Races", "RaceID", "Races")
+        PermissionID = "RacesInformation"
     End Sub
 End Class
 
@@ -149,6 +168,7 @@ Public Class frmReferenceSourceEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("ReferenceSources", "ReferenceSourceID", "Reference Sources")
+        PermissionID = "frmReferencesList"
     End Sub
 End Class
 
@@ -156,6 +176,7 @@ Public Class frmReminderRuleEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("TaskReminderRules", "TaskReminderRuleID", "Reminder Generation Rules")
+        PermissionID = "ReminderGenRules"
     End Sub
 End Class
 
@@ -163,6 +184,7 @@ Public Class frmResuscitationProcedureEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("ResuscitationProcedures", "ResuscitationProcID", "Resuscitation Procedures")
+        PermissionID = "frmResuscitations"
     End Sub
 End Class
 
@@ -170,6 +192,7 @@ Public Class frmSigningAuthorityEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("StaffTypeSigningAuthorities", "StaffTypeID", "Signing Authorities")
+        PermissionID = "frmSigningAuthorities"
     End Sub
 End Class
 
@@ -177,6 +200,7 @@ Public Class frmSpecialExamCodeEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("SpecialLabExamCodes", "SpecialExamID", "Special Lab/Exam Codes")
+        PermissionID = "frmSpecialExamCodes"
     End Sub
 End Class
 
@@ -184,6 +208,7 @@ Public Class frmSupportServiceEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("SupportServices", "SupportServiceID", "Support Services")
+        PermissionID = "SupportServices"
     End Sub
 End Class
 
@@ -191,6 +216,7 @@ Public Class frmToxScreenEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("ToxScreenCodes", "ToxScreenCodeID", "Toxicology Screen Codes")
+        PermissionID = "ToxScreenCodes"
     End Sub
 End Class
 
@@ -199,6 +225,7 @@ Public Class frmDataRangeEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("ValueRanges", "RangeTableName, RangeColumnName", "Data Field Limits", "OrgID", NNMConfig.NNMConfigItem("SiteOrgID"))
+        PermissionID = "frmDataRanges"
     End Sub
 End Class
 
@@ -207,6 +234,7 @@ Public Class frmSystemTaskCodeEnterID
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("TaskCodes", "TaskCodeID", "System Task Codes", "SystemUse", True)
+        PermissionID = "frmTaskCodesForSystem"
     End Sub
 End Class
 
@@ -215,6 +243,7 @@ Public Class frmMedicalGroupEnterID
     Inherits frmCodeListEditor
     Public Sub New(ByVal groupType As String)
         MyBase.New("MedicalGroups", "MedicalGroupID", If(groupType = "P", "Personnel Agencies", "Medical Groups"), "GroupType", groupType)
+        PermissionID = If(groupType = "P", "PersonnelAgencies", "frmMedicalGroup")
     End Sub
 End Class
 
@@ -223,6 +252,7 @@ Public Class frmMedicalStaffEnterID
     Inherits frmCodeListEditor
     Public Sub New(ByVal staffType As String)
         MyBase.New("MedicalStaff", "MedicalStaffID", staffType, "StaffCategory", StaffCategoryCode(staffType))
+        PermissionID = staffType
     End Sub
 
     ''' <summary>The StaffCategory code frmMaintainStaffCategory writes for that kind of staff.</summary>

@@ -6,6 +6,7 @@ Public Class frmNNMEventLog
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("EventLog", "EventDateTime", "Event Log")
+        PermissionID = "frmEventLog"
         SetReadOnly()
     End Sub
 End Class
@@ -33,6 +34,7 @@ Public Class frmClinicalDataMenuSetup
     Inherits frmCodeListEditor
     Public Sub New()
         MyBase.New("ClinicalDataMenu", "ClinicalDataMenuID", "Clinical Data Menu Setup")
+        PermissionID = "frmClinicalDataMenuSetup"
     End Sub
 End Class
 End Namespace

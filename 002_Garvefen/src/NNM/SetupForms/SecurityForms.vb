@@ -65,6 +65,7 @@ Public Class frmResetUserPassword
 
     Public Sub New()
         MyBase.New("Reset User Password")
+        PermissionID = "frmResetUserPassword"
         txtStaffID = AddField("User ID")
     End Sub
 
@@ -81,8 +82,9 @@ Public Class frmResetUserPassword
 End Class
 
 ''' <summary>
-''' The screen shown on every monitor after idle time: the logged-in user's password (checked as Logins does for
-''' a locked screen) closes all of them through modLockScreen.CloseLockScreens.
+''' The screen shown on every monitor after idle time: placed by modLockScreen at its screen's origin, it covers that
+''' screen, on top, with the prompt in its middle. The logged-in user's password (checked as Logins does for a locked
+''' screen) closes all of them through modLockScreen.CloseLockScreens.
 ''' </summary>
 Public Class frmLockscreen
     Inherits frmPromptForm
@@ -93,9 +95,22 @@ Public Class frmLockscreen
         MyBase.New("NNM Locked")
         TopMost = True
         ControlBox = False
+        AutoSize = False
+        FormBorderStyle = FormBorderStyle.None
+        ShowInTaskbar = False
+        Panel.Dock = DockStyle.None
         AddText("This workstation is locked. User ID: " & If(NNMGlobals.CurrentUser Is Nothing, "", NNMGlobals.CurrentUser.MedicalStaffID))
         txtPassword = AddField("Password", True)
+        ' Shown from the idle timer's thread, whose DoEvents loop gives the form no dialog keys: Enter is taken here.
+        AddHandler txtPassword.KeyDown, Sub(sender, e) If e.KeyCode = Keys.Enter Then cmdOK.PerformClick()
         cmdCancel.Visible = False
+    End Sub
+
+    Protected Overrides Sub OnLoad(e As EventArgs)
+        MyBase.OnLoad(e)
+        Bounds = Screen.FromPoint(Location).Bounds
+        Dim prompt As Size = Panel.PreferredSize
+        Panel.Bounds = New Rectangle((ClientSize.Width - prompt.Width) \ 2, (ClientSize.Height - prompt.Height) \ 2, prompt.Width, prompt.Height)
     End Sub
 
     Protected Overrides Function Accept() As Boolean
@@ -104,6 +119,7 @@ Public Class frmLockscreen
             Return True
         End If
         txtPassword.Text = ""
+        txtPassword.Focus()
         Return False
     End Function
 End Class

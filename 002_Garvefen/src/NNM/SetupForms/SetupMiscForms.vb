@@ -59,6 +59,7 @@ Public Class frmCopyUserSelections
 
     Public Sub New(ByVal medStaffID As String)
         MyBase.New("Copy User Selections")
+        PermissionID = "frmCopyUserSelections"
         _medStaffID = medStaffID
         AddText("Copies the personal comments of " & medStaffID & " to another user.")
         txtToUserID = AddField("To user ID")
@@ -89,6 +90,7 @@ Public Class frmSelectPhysExamCommentType
 
     Public Sub New(ByVal forAll As Boolean)
         MyBase.New("Physical Exam Comments" & If(forAll, " For All", " For Me"))
+        PermissionID = If(forAll, "PhysicalExamCommentsAll", "PhysicalExamCommentsMe")
         _forAll = forAll
         Panel.Controls.Add(New Label With {.Text = "Comment type", .AutoSize = True})
         Panel.Controls.Add(cmbCommentType)
@@ -117,6 +119,7 @@ Public Class frmUserPreferences
 
     Public Sub New(ByVal medStaffID As String)
         MyBase.New("UserPreferences", "UserID", "User Preferences", "UserID", medStaffID)
+        PermissionID = "frmUserPreferences"
         cmdNew.Visible = False
         AddHandler Shown, Sub() If List.Rows.Count = 0 Then AddRow()
     End Sub
@@ -167,6 +170,7 @@ Public Class frmNursingFlowsheetCodesMaintainChoose
 
     Public Sub New()
         MyBase.New("Nursing Flowsheet Codes")
+        PermissionID = "frmMaintainFlowsheetCodes"
         Panel.Controls.Add(New Label With {.Text = "Code type", .AutoSize = True})
         Panel.Controls.Add(cmbCodeType)
         AddHandler Load, Sub()

@@ -3,10 +3,11 @@ Namespace NNM
 ''' A code list in its plainest form: a grid over one table (optionally the rows of one column value), with New,
 ''' Save and Close. The frm...EnterID editors of the Setup menus derive from it and name their table and key.
 ''' New rows are inserted and changed rows updated by their key (one column, or several joined by commas); values go
-''' as parameters.
+''' as parameters. A subclass names its privilege (PermissionID): frmNNMBase refuses the editor to a role without it,
+''' and a read-only grant shows the list read-only.
 ''' </summary>
 Public Class frmCodeListEditor
-    Inherits Form
+    Inherits frmNNMCfgBase
 
     Protected ReadOnly TableName As String
     Protected ReadOnly KeyColumn As String
@@ -56,6 +57,7 @@ Public Class frmCodeListEditor
         AddHandler cmdClose.Click, Sub() Close()
         AddHandler Load, Sub()
                              cmdOK.Visible = RecordScreen IsNot Nothing
+                             If SecurityLevel = UserRoles.NNMPrivilegeSecuirtyLevel.ReadOnlyLevel Then SetReadOnly()
                              LoadList()
                          End Sub
     End Sub

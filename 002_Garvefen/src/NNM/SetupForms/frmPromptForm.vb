@@ -1,10 +1,11 @@
 Namespace NNM
 ''' <summary>
 ''' The plain prompt the small security and tool dialogs share: labelled text boxes in a column with OK and
-''' Cancel. OK calls Accept; a True result closes the dialog with DialogResult.OK.
+''' Cancel. OK calls Accept; a True result closes the dialog with DialogResult.OK. A dialog that names its privilege
+''' (PermissionID) is refused, through frmNNMBase, to a role without it.
 ''' </summary>
 Public MustInherit Class frmPromptForm
-    Inherits Form
+    Inherits frmNNMCfgBase
 
     Protected ReadOnly Panel As New FlowLayoutPanel With {.Dock = DockStyle.Fill, .FlowDirection = FlowDirection.TopDown, .WrapContents = False, .Padding = New Padding(8)}
     Friend ReadOnly cmdOK As New Button With {.Text = "OK"}

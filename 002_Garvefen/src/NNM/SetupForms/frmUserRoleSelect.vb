@@ -10,6 +10,7 @@ Public Class frmUserRoleSelect
 
     Public Sub New()
         MyBase.New("UserRoleDefinitions", "RoleID", "User Role Setup")
+        PermissionID = "frmUserRoleSelect"
         cmdNew.Parent.Controls.Add(cmdPrivileges)
         AddHandler cmdPrivileges.Click, Sub() ShowPrivileges()
     End Sub
