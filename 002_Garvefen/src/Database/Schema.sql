@@ -272,6 +272,7 @@ INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDesc
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'ProblemCodes', 'AgeAllowedHighLimit', 'AgeAllowedHighLimit', 2, 0)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'NoteLineCodes', 'SortSeq', 'Sort order', 2, 0)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, FlowsheetListCode) VALUES ('GARV', 'Pregnancies', 'FeedingPrefCode', 'Feeding preference', 3, 'FeedingPreference')
+INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, FlowsheetListCode) VALUES ('GARV', 'InfantProcedures', 'ProcVerifyMethodID', 'Verify method', 3, 'ProcVerifyMethod')
 -- and of the admission and discharge screens
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantAdmits', 'Weight', 'Weight', 2, 0)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, NumDecimalPlaces) VALUES ('GARV', 'InfantAdmits', 'WorkingWeight', 'Working weight', 2, 0)
@@ -627,6 +628,7 @@ INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('DeptLabel', 'D
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('DisableUsers', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('DischargePlanningTitle', 'Discharge Planning', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('EnableNPORestrictions', '0', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('EyeExamDefaultNormal', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('FailedCheckMinutes', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('FailedLockoutMinutes', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('FeatureLockfrmQuickEntry', '0', 0)
@@ -1905,7 +1907,8 @@ CREATE TABLE GeneralComments (
     PatientID int NULL,
     CommentsByStaffID nvarchar(50) NULL,
     DataDate datetime NULL,
-    DataTime varchar(11) NULL
+    DataTime varchar(11) NULL,
+    GeneralComments nvarchar(max) NULL
 )
 
 CREATE TABLE NoteCommentGroupDetails (
@@ -2786,7 +2789,9 @@ CREATE TABLE NrsBloodGases (
     UpdatedOn datetime NULL,
     VerifiedBy nvarchar(50) NULL,
     VerifiedOn datetime NULL,
-    InternalType varchar(500) NULL
+    InternalType varchar(500) NULL,
+    BloodTaken float NULL,
+    LabText nvarchar(max) NULL
 )
 
 CREATE TABLE NrsEnvironments (
@@ -4240,7 +4245,7 @@ CREATE TABLE InfantProcedures (
     DateStarted datetime NULL,
     EventFlowsheetEnable bit NOT NULL DEFAULT 0,
     InfantProblemID int NULL,
-    InternalProcVerifyMethodID int NULL,
+    InternalProcVerifyMethodID nvarchar(50) NULL,
     NumberField1 nvarchar(255) NULL,
     NumberField2 nvarchar(255) NULL,
     NumberField3 nvarchar(255) NULL,
@@ -4248,8 +4253,8 @@ CREATE TABLE InfantProcedures (
     ProcedureCodeID nvarchar(50) NULL,
     ProcedureOrder nvarchar(255) NULL,
     ProcVerifiedByStaffID nvarchar(50) NULL,
-    ProcVerifyMethodID int NULL,
-    ReasonForDiagnosisCodeID int NULL,
+    ProcVerifyMethodID nvarchar(50) NULL,
+    ReasonForDiagnosisCodeID nvarchar(50) NULL,
     ReminderIDFullfilled int NULL,
     TimeEnded varchar(11) NULL,
     TimeStarted varchar(11) NULL,
@@ -4257,7 +4262,9 @@ CREATE TABLE InfantProcedures (
     YesNoField2 nvarchar(255) NULL,
     YesNoField3 nvarchar(255) NULL,
     ProcedureType nvarchar(10) NULL,
-    PlannedDays int NULL
+    PlannedDays int NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE InformationEvents (
@@ -4455,7 +4462,8 @@ CREATE TABLE SpinalFluidCulture (
     DataDate datetime NULL,
     DataTime varchar(11) NULL,
     LabText nvarchar(max) NULL,
-    Result nvarchar(255) NULL
+    Result nvarchar(255) NULL,
+    ResultSummary nvarchar(max) NULL
 )
 
 CREATE TABLE SpinalFluidCultureResults (
@@ -4880,7 +4888,8 @@ CREATE TABLE MedicationCodes (
     GenericName nvarchar(255) NULL,
     InfantMed bit NOT NULL DEFAULT 0,
     Medication nvarchar(255) NULL,
-    StrengthUOMID nvarchar(50) NULL
+    StrengthUOMID nvarchar(50) NULL,
+    Active bit NOT NULL DEFAULT 1
 )
 
 CREATE TABLE MedicationCodesGeneral (
@@ -5020,7 +5029,10 @@ CREATE TABLE ProcedureCodes (
     InfantTreatment bit NOT NULL DEFAULT 0,
     ProcedureType nvarchar(255) NULL,
     VONSurgeryCode nvarchar(255) NULL,
-    Active bit NOT NULL DEFAULT 1
+    Active bit NOT NULL DEFAULT 1,
+    TimeFrameAllow bit NOT NULL DEFAULT 0,
+    EventFlowsheetEnable bit NOT NULL DEFAULT 0,
+    AdmitProcedure bit NOT NULL DEFAULT 0
 )
 
 CREATE TABLE ProductionCodesGeneral (
@@ -5190,6 +5202,20 @@ GO
 ALTER TABLE TaskCodes ADD AssociatedFlowsheetField nvarchar(255) NULL
 GO
 ALTER TABLE TaskCodesForSystem ADD RelatedForm nvarchar(255) NULL, TriggerWarning bit NULL
+GO
+-- The system task codes the reminders name (RulesProcessor, the reminder subscribers, frmRemindersEnter) and the screens their Do opens
+INSERT INTO TaskCodesForSystem (TaskCodeID, TaskDescription, RelatedForm) VALUES ('General task', 'General task', 'frmTask')
+INSERT INTO TaskCodesForSystem (TaskCodeID, TaskDescription, RelatedForm) VALUES ('Immunization', 'Immunization', 'frmImmunizations2')
+INSERT INTO TaskCodesForSystem (TaskCodeID, TaskDescription, RelatedForm) VALUES ('Medication', 'Medication', 'frmNNMInfantMedications')
+INSERT INTO TaskCodesForSystem (TaskCodeID, TaskDescription, RelatedForm) VALUES ('Procedure', 'Procedure', 'frmNNMInfantProcedures')
+INSERT INTO TaskCodesForSystem (TaskCodeID, TaskDescription, RelatedForm) VALUES ('Referral', 'Referral', 'frmInfantReferrals')
+INSERT INTO TaskCodesForSystem (TaskCodeID, TaskDescription, RelatedForm) VALUES ('Special Lab/Exam', 'Special Lab/Exam', 'frmSpecialExam')
+INSERT INTO TaskCodesForSystem (TaskCodeID, TaskDescription, RelatedForm) VALUES ('Pediatrician', 'Pediatrician', 'frmInfantAdmitShort')
+INSERT INTO TaskCodesForSystem (TaskCodeID, TaskDescription, RelatedForm) VALUES ('Eye exam', 'Eye exam', 'frmNNMEyeExams')
+INSERT INTO TaskCodesForSystem (TaskCodeID, TaskDescription, RelatedForm) VALUES ('Hearing Test', 'Hearing Test', 'frmHearingTest')
+INSERT INTO TaskCodesForSystem (TaskCodeID, TaskDescription, RelatedForm) VALUES ('CT Scan', 'CT Scan', 'frmNNMCTScans')
+INSERT INTO TaskCodesForSystem (TaskCodeID, TaskDescription, RelatedForm) VALUES ('State blood screen', 'State blood screen', 'frmInfantBloodScreen')
+INSERT INTO TaskCodesForSystem (TaskCodeID, TaskDescription, RelatedForm) VALUES ('Head Ultrasound', 'Head Ultrasound', 'frmHeadUltrasound')
 GO
 ALTER TABLE TaskReminderRuleParameters ADD Operator nvarchar(255) NULL
 GO

@@ -12,6 +12,8 @@ Public Class frmNNMClinicalEntry
     Inherits frmNNMStandardExam
 
     Private Shared ReadOnly NotShown As String() = {"orgid", "patientid", "admitid", "updatedby", "updatedon", "revised", "revision", "rowguid"}
+    Private Shared ReadOnly IntegerTypes As Type() = {GetType(Byte), GetType(Short), GetType(Integer), GetType(Long)}
+    Private Shared ReadOnly NumberTypes As Type() = IntegerTypes.Concat({GetType(Single), GetType(Double), GetType(Decimal)}).ToArray()
     Friend ReadOnly pnlFields As New FlowLayoutPanel
 
     Public Sub New(ByVal Exams As mstPTDataBase, ByVal PermissionID As String, ByVal WorkingDateTime As Date, ByVal Caption As String, _
@@ -32,8 +34,8 @@ Public Class frmNNMClinicalEntry
         With CtlManager
             If DateField <> "" Then .AddCtlStrategy(New CtlStrategyDate(DateField, dtDate))
             If TimeField <> "" Then .AddCtlStrategy(New CtlStrategyTime(TimeField, tmStartTime))
-            .AddCtlStrategy(New CtlStrategyUpdatedBy("UpdatedBy", lblUpdatedBy))
-            .AddCtlStrategy(New CtlStrategyLabel("UpdatedOn", lblUpdatedOn, "M/d/yy HH:mm:ss"))
+            If Exams.DataView.Table.Columns.Contains("UpdatedBy") Then .AddCtlStrategy(New CtlStrategyUpdatedBy("UpdatedBy", lblUpdatedBy))
+            If Exams.DataView.Table.Columns.Contains("UpdatedOn") Then .AddCtlStrategy(New CtlStrategyLabel("UpdatedOn", lblUpdatedOn, "M/d/yy HH:mm:ss"))
             For Each col As DataColumn In Exams.DataView.Table.Columns
                 Dim name As String = col.ColumnName
                 If keys.Contains(name.ToLower) OrElse col.AutoIncrement OrElse NotShown.Contains(name.ToLower) _
@@ -42,10 +44,16 @@ Public Class frmNNMClinicalEntry
                     Continue For
                 End If
                 Dim lbl As New Label With {.Text = name, .Width = 120, .TextAlign = ContentAlignment.MiddleRight}
-                Dim txt As New ISOTextBox With {.Name = "txt" & name, .Width = 120}
                 pnlFields.Controls.Add(lbl)
-                pnlFields.Controls.Add(txt)
-                .AddCtlStrategy(New CtlStrategyEntryText(name, txt))
+                If NumberTypes.Contains(col.DataType) Then
+                    Dim num As New ISONumericTextBox With {.Name = "txt" & name, .Width = 120}
+                    pnlFields.Controls.Add(num)
+                    .AddCtlStrategy(New CtlStrategyEntryNumber(name, num, IntegerTypes.Contains(col.DataType)))
+                Else
+                    Dim txt As New ISOTextBox With {.Name = "txt" & name, .Width = 120}
+                    pnlFields.Controls.Add(txt)
+                    .AddCtlStrategy(New CtlStrategyEntryText(name, txt))
+                End If
             Next
         End With
     End Sub
@@ -61,6 +69,28 @@ Public Class frmNNMClinicalEntry
         End Sub
         Protected Overrides Sub SetMaxLength()
             If Entity.FieldMaxLen(FieldName) > 0 Then MyBase.SetMaxLength()
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' A number box over a number column of the entry (letters are refused as typed): its decimal
+    ''' places come from the column description where one gives them, else none for a whole-number
+    ''' column and two for the others.
+    ''' </summary>
+    Private Class CtlStrategyEntryNumber
+        Inherits CtlStrategyNumericTextBox
+        Private ReadOnly _wholeNumber As Boolean
+        Public Sub New(ByVal FieldName As String, ByVal Ctl As ISONumericTextBox, ByVal WholeNumber As Boolean)
+            MyBase.New(FieldName, Ctl)
+            _wholeNumber = WholeNumber
+        End Sub
+        Protected Overrides Sub SetDecimalPlaces()
+            Dim cd As mdlColumnDescriptions = ColumnDescriptions.GetColumnDescription(Entity.TableName, FieldName)
+            If cd IsNot Nothing AndAlso Not cd.FieldIsNull("NumDecimalPlaces") Then
+                MyBase.SetDecimalPlaces()
+            Else
+                Ctl.DecimalPlaces = If(_wholeNumber, 0, 2)
+            End If
         End Sub
     End Class
 
@@ -257,6 +287,32 @@ Public Class frmNNMInfantProcedures
     Inherits frmNNMClinicalEntry
     Public Sub New(ByVal Infant As NNMInfant, ByVal WorkingDateTime As Date)
         MyBase.New(New mstNNMInfantProcedures(Infant), "frmInfantProcedures", WorkingDateTime, "Procedures", "DateStarted", "TimeStarted")
+    End Sub
+
+    ''' <summary>
+    ''' New picks a procedure code and enters the procedure on the procedure entry screen; Edit
+    ''' opens the shown procedure there.
+    ''' </summary>
+    Protected Overrides Sub cmdNew_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Using find As New frmNNMProcedureFindID(False)
+            If find.ShowDialog(Me) <> DialogResult.OK OrElse find.SelectedProcedureCodeID = "" Then Exit Sub
+            ShowProcedureEntry(find.SelectedProcedureCodeID, Nothing)
+        End Using
+    End Sub
+
+    Protected Overrides Sub cmdEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        If CurrentExam Is Nothing Then Exit Sub
+        ShowProcedureEntry(CurrentExam.FieldStr("ProcedureCodeID"), CurrentExam("InfantProcedureID"))
+    End Sub
+
+    Private Sub ShowProcedureEntry(ByVal ProcedureCodeID As String, ByVal InfantProcedureID As Object)
+        Using frm As New frmNNMProcedureEntry(ProcedureCodeID, InfantProcedureID, CType(Infant, NNMInfant), WorkingDateTime)
+            frm.ShowDialog(Me)
+        End Using
+        Exams.Fill()
+        If Exams.Count > 0 Then Exams.MoveLast()
+        ShowCurrentExam()
+        SetDisplayMode()
     End Sub
 End Class
 

@@ -74,7 +74,7 @@ Partial Public Class frmNNMStandardExam
         MyBase.OnLoad(e)
     End Sub
 
-    Private Sub ShowCurrentExam()
+    Protected Sub ShowCurrentExam()
         CtlManager.Entity = CurrentExam
         If CurrentExam Is Nothing Then
             CtlManager.ClearScreenValues()
@@ -83,7 +83,7 @@ Partial Public Class frmNNMStandardExam
         End If
     End Sub
 
-    Private Sub SetDisplayMode()
+    Protected Sub SetDisplayMode()
         _deMode = FormModeEnum.DisplayMode
         CtlManager.DisableInputs()
         Dim canChange As Boolean = (SecurityLevel = UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel)

@@ -20,7 +20,7 @@ Public Class mstNNMInfantProcedures
 
 
     Protected Overrides Function MakeEntry(Dr As System.Data.DataRow) As mdlBase
-        Return Nothing
+        Return New mdlNNMInfantProcedure(New ModelDataSeed(Me.Infant, Me.DataAdapter, Dr), CType(Me.Infant, NNMInfant))
     End Function
 
 End Class
