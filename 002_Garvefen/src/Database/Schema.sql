@@ -3958,7 +3958,9 @@ CREATE TABLE Bili (
     RiskID nvarchar(50) NULL,
     TCValue float NULL,
     Total float NULL,
-    LightLevel float NULL
+    LightLevel float NULL,
+    BloodTaken float NULL,
+    LabText nvarchar(max) NULL
 )
 
 CREATE TABLE BloodCulture (
@@ -4015,7 +4017,9 @@ CREATE TABLE CBC (
     Hct float NULL,
     Pit float NULL,
     ReticAbs float NULL,
-    ReticCorrected float NULL
+    ReticCorrected float NULL,
+    BloodTaken float NULL,
+    LabText nvarchar(max) NULL
 )
 
 CREATE TABLE CTScans (
@@ -4045,7 +4049,8 @@ CREATE TABLE DrugScreen (
     DataDate datetime NULL,
     DataTime varchar(11) NULL,
     ResultSummary nvarchar(max) NULL,
-    Source nvarchar(255) NULL
+    Source nvarchar(255) NULL,
+    LabText nvarchar(max) NULL
 )
 
 CREATE TABLE DrugScreenDetails (
@@ -4192,7 +4197,8 @@ CREATE TABLE InfantBloodScreens (
     ReminderIDGenerated int NULL,
     ReminderIDFullfilled int NULL,
     UpdatedBy nvarchar(50) NULL,
-    UpdatedOn datetime NULL
+    UpdatedOn datetime NULL,
+    BloodTaken float NULL
 )
 
 CREATE TABLE InfantMedications (
@@ -4300,7 +4306,9 @@ CREATE TABLE LFTs (
     AlkPhos float NULL,
     Albumin float NULL,
     TP float NULL,
-    Phosphorus float NULL
+    Phosphorus float NULL,
+    BloodTaken float NULL,
+    LabText nvarchar(max) NULL
 )
 
 CREATE TABLE MedicationAllergies (
@@ -4321,7 +4329,9 @@ CREATE TABLE MedLevel (
     PatientID int NULL,
     DataDate datetime NULL,
     DataTime varchar(11) NULL,
-    ValueSummary nvarchar(max) NULL
+    ValueSummary nvarchar(max) NULL,
+    BloodTaken float NULL,
+    LabText nvarchar(max) NULL
 )
 
 CREATE TABLE MedLevelDetails (
@@ -4370,7 +4380,9 @@ CREATE TABLE NeoProfile (
     IonizedCa float NULL,
     Mg float NULL,
     Triglyceride float NULL,
-    CReactiveProtein float NULL
+    CReactiveProtein float NULL,
+    BloodTaken float NULL,
+    LabText nvarchar(max) NULL
 )
 
 CREATE TABLE NewBallard (
@@ -4451,7 +4463,8 @@ CREATE TABLE SpecialExam (
     LabName nvarchar(255) NULL,
     Normal bit NOT NULL DEFAULT 0,
     Positive bit NOT NULL DEFAULT 0,
-    ReminderIDFullfilled int NULL
+    ReminderIDFullfilled int NULL,
+    BloodTaken float NULL
 )
 
 CREATE TABLE SpinalFluidCulture (
@@ -4496,7 +4509,8 @@ CREATE TABLE Urinalysis (
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
     DataDate datetime NULL,
-    DataTime varchar(11) NULL
+    DataTime varchar(11) NULL,
+    LabText nvarchar(max) NULL
 )
 
 CREATE TABLE UrineCulture (
