@@ -153,4 +153,96 @@ Public Class ClinicalTests
         Assert.True(grid.Splits(0).DisplayColumns("Result").AutoDropDown)
     End Sub
 
+    ''' <summary>The infant admitted yesterday, as the clinical screens get it from Patient Central.</summary>
+    Private Shared Function AdmittedInfant() As NNMInfant
+        Dim orgID As String = Connect()
+        For Each t As String In {"FluidTargets", "InfantProcedures", "NrsBloodGases", "Reminders"}
+            Exec("DELETE FROM " & t & " WHERE PatientID = " & PatientID)
+        Next
+        Admit(NewInfant(orgID))
+        Dim infant As New NNMInfant(orgID, PatientID, "frminitialentry.load_patient_info")
+        infant.ActiveAdmission = infant.AdmissionAsOf(Date.Now)
+        Return infant
+    End Function
+
+    ''' <summary>Fluid Targets (a table without UpdatedBy): New, a number (a letter typed is refused), Save; the entry is stored.</summary>
+    <Fact>
+    Public Sub GenericScreenSavesAnEntryOnATableWithoutUpdatedBy()
+        Dim infant As NNMInfant = AdmittedInfant()
+        Using frm As New frmNNMFluidTargets(infant, Date.Now.AddMinutes(-5))
+            frm.Show()
+            CType(frm.Controls.Find("cmdNew", True)(0), Button).PerformClick()
+            Dim box = CType(frm.Controls.Find("txtMlPerHour", True)(0), ISONumericTextBox)
+            Dim letter As New KeyPressEventArgs("L"c)
+            GetType(ISONumericTextBox).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, {letter})
+            Assert.True(letter.Handled)
+            box.Value = 4.5
+            CType(frm.Controls.Find("cmdSave", True)(0), Button).PerformClick()
+        End Using
+        Assert.Equal(4.5, CDbl(ICLADO.ExecScalar("SELECT MlPerHour FROM FluidTargets WHERE PatientID = " & PatientID, Nothing, False)))
+    End Sub
+
+    ''' <summary>A procedure saved on the procedure entry screen is an entry of the Procedures screen's set.</summary>
+    <Fact>
+    Public Sub ProcedureSavedOnTheEntryScreenIsListed()
+        Dim infant As NNMInfant = AdmittedInfant()
+        Exec("DELETE FROM ProcedureCodes WHERE ProcedureCodeID = 'T9001'")
+        Exec("INSERT INTO ProcedureCodes (ProcedureCodeID, Description, Active) VALUES ('T9001', 'Test puncture', 1)")
+        Using frm As New frmNNMProcedureEntry("T9001", Nothing, infant, Date.Now.AddMinutes(-5))
+            frm.Show()
+            CType(frm.Controls.Find("cmdApply", True)(0), Button).PerformClick()
+        End Using
+        Dim procedures As New mstNNMInfantProcedures(infant)
+        procedures.Fill()
+        procedures.MoveLast()
+        Assert.Equal("T9001", CType(procedures.CurrentEntry, mdlNNMInfantProcedure).FieldStr("ProcedureCodeID"))
+    End Sub
+
+    ''' <summary>Eye Exam New reads the seeded EyeExamDefaultNormal setting.</summary>
+    <Fact>
+    Public Sub EyeExamNewMakesAnEntry()
+        Using frm As New frmNNMEyeExams(AdmittedInfant(), Date.Now.AddMinutes(-5))
+            frm.Show()
+            CType(frm.Controls.Find("cmdNew", True)(0), Button).PerformClick()
+            Assert.True(frm.CurrentExam.IsNewAndUncommited)
+        End Using
+    End Sub
+
+    ''' <summary>Labs View lists a blood gas of its timeframe.</summary>
+    <Fact>
+    Public Sub LabsViewListsABloodGas()
+        Dim infant As NNMInfant = AdmittedInfant()
+        Exec("INSERT INTO NrsBloodGases (NrsBloodGasesID, OrgID, PatientID, AdmitID, DataDate, DataTime, Ph, Revised) VALUES (9001, " & GenericADO.SQLStr(infant.OrgID) & ", " &
+             PatientID & ", " & infant.ActiveAdmission.AdmitID & ", " & GenericADO.SQLDate(Date.Today, True) & ", '08:00:00', 7.3, 0)")
+        Using frm As New frmLabs(infant, Date.Today.AddHours(8))
+            Dim labs = CType(GetType(frmLabs).GetField("dtLabs", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm), DataTable)
+            Assert.Contains(labs.Rows.Cast(Of DataRow), Function(r) GenericADO.DbStr(r("LabType")) = "Blood Gases")
+        End Using
+    End Sub
+
+    ''' <summary>Do on a reminder of a General task rule opens the task screen.</summary>
+    <Fact>
+    Public Sub RemindersDoOpensTheGeneralTask()
+        Dim infant As NNMInfant = AdmittedInfant()
+        Exec("DELETE FROM TaskCodes WHERE TaskCodeID = 'T9001'")
+        Exec("INSERT INTO TaskCodes (TaskCodeID, TaskDescription, TaskType, Active) VALUES ('T9001', 'Test task', 'Single Task', 1)")
+        Exec("INSERT INTO Reminders (OrgID, ReminderID, PatientID, AdmitID, TaskCodeID, TaskCodeQualifierID, ReminderText, TargetDate, ReminderTime, NotNeeded) VALUES (" &
+             GenericADO.SQLStr(infant.OrgID) & ", 9001, " & PatientID & ", " & infant.ActiveAdmission.AdmitID & ", 'General task', 'T9001', 'Test task', " & GenericADO.SQLDate(Date.Today, True) & ", '08:00:00', 0)")
+        Dim opened As String = ""
+        Using frm As New frmReminders(infant, Nothing, Date.Now), t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       If f IsNot frm Then
+                                           opened = f.GetType().Name
+                                           f.Close()
+                                       End If
+                                   Next
+                               End Sub
+            frm.Show()
+            t.Start()
+            CType(frm.Controls.Find("cmdDo", True)(0), Button).PerformClick()
+        End Using
+        Assert.Equal("FrmTask", opened)
+    End Sub
+
 End Class
