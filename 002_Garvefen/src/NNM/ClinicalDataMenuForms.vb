@@ -5,8 +5,8 @@ Namespace NNM
 ''' <summary>
 ''' The entry screens that the clinical data menu rows name and ClinicalDataMenu.CallFormByName
 ''' creates with (NNMInfant, working date and time), each in its plainest form: the standard exam
-''' screen over the form's modelset, with a text box for every column of the entry that is not a
-''' key, the date and time, or the audit columns.
+''' screen over the form's modelset, with a text box (a number box for a number column) for every
+''' column of the entry that is not a key, the date and time, or the audit columns.
 ''' </summary>
 Public Class frmNNMClinicalEntry
     Inherits frmNNMStandardExam
