@@ -18,15 +18,7 @@ Public Class ChecklistReminderQuickAdmitTests
     End Sub
 
     Private Shared Sub ConnectAndLogIn()
-        Dim err As String = ""
-        Assert.True(ICLADO.CnCreateAndOpen(String.Format("Data Source=127.0.0.1,{0};Initial Catalog={1};User ID=sa;Password=x",
-                                                        Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"),
-                                                        Environment.GetEnvironmentVariable("SQLSTANDIN_DATABASE")), True, err), err)
-        NNMConfig.ClearCachedConfiguration()
-        ' As the host does once its user has logged in.
-        Dim host As New NNMInterop
-        host.InitializeICL()
-        host.SetCurrentUser(UserID)
+        LoginTests.ConnectAndLogIn(UserID)
     End Sub
 
     ''' <summary>Runs the action with a timer that closes each message box it shows, and returns their texts.</summary>

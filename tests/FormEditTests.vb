@@ -9,17 +9,10 @@ Imports Garvefen.NNM
 Public Class FormEditTests
 
     Private Shared Sub ConnectAndLogIn()
-        Dim err As String = ""
-        Assert.True(ICLADO.CnCreateAndOpen(String.Format("Data Source=127.0.0.1,{0};Initial Catalog={1};User ID=sa;Password=x",
-                                                        Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"),
-                                                        Environment.GetEnvironmentVariable("SQLSTANDIN_DATABASE")), True, err), err)
-        NNMConfig.ClearCachedConfiguration()
-        Dim host As New NNMInterop
-        host.InitializeICL()
-        host.SetCurrentUser("admin")
+        LoginTests.ConnectAndLogIn()
     End Sub
 
-    Private Shared Sub Exec(ByVal sql As String, ParamArray values As Object())
+    Friend Shared Sub Exec(ByVal sql As String, ParamArray values As Object())
         Dim cmd = ICLADO.GetConnection().CreateCommand()
         cmd.CommandText = sql
         For i As Integer = 0 To values.Length - 1

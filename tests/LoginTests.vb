@@ -20,6 +20,14 @@ Public Class LoginTests
         NNMConfig.ClearCachedConfiguration()
     End Sub
 
+    ''' <summary>Connects, then logs the user in as the host does once its user has logged in.</summary>
+    Friend Shared Sub ConnectAndLogIn(Optional ByVal userID As String = "admin")
+        Connect()
+        Dim host As New NNMInterop
+        host.InitializeICL()
+        host.SetCurrentUser(userID)
+    End Sub
+
     Friend Shared Sub Exec(ByVal sql As String)
         Assert.True(ICLADO.ExecNonQuery(sql, True, ""))
     End Sub

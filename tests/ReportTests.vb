@@ -10,27 +10,13 @@ Imports Garvefen.NNM
 Public Class ReportTests
 
     Private Shared Sub ConnectAndLogIn()
-        Dim err As String = ""
-        Assert.True(ICLADO.CnCreateAndOpen(String.Format("Data Source=127.0.0.1,{0};Initial Catalog={1};User ID=sa;Password=x",
-                                                        Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"),
-                                                        Environment.GetEnvironmentVariable("SQLSTANDIN_DATABASE")), True, err), err)
-        NNMConfig.ClearCachedConfiguration()
+        LoginTests.ConnectAndLogIn()
         Dim host As New NNMInterop
-        host.InitializeICL()
-        host.SetCurrentUser("admin")
         host.SetCrystalReportsDbCn("127.0.0.1," & Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"), Environment.GetEnvironmentVariable("SQLSTANDIN_DATABASE"), "sa", "x")
     End Sub
 
     Private Shared Sub Exec(ByVal sql As String, ParamArray values As Object())
-        Dim cmd = ICLADO.GetConnection().CreateCommand()
-        cmd.CommandText = sql
-        For i As Integer = 0 To values.Length - 1
-            Dim p = cmd.CreateParameter()
-            p.ParameterName = "@p" & i
-            p.Value = values(i)
-            cmd.Parameters.Add(p)
-        Next
-        cmd.ExecuteNonQuery()
+        FormEditTests.Exec(sql, values)
     End Sub
 
     ''' <summary>Runs a preview and gives the text of the report it shows (exported by the preview's report), closing each modal form.</summary>

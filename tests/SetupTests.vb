@@ -10,14 +10,7 @@ Imports Garvefen.NNM
 Public Class SetupTests
 
     Private Shared Sub ConnectAndLogIn()
-        Dim err As String = ""
-        Assert.True(ICLADO.CnCreateAndOpen(String.Format("Data Source=127.0.0.1,{0};Initial Catalog={1};User ID=sa;Password=x",
-                                                        Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"),
-                                                        Environment.GetEnvironmentVariable("SQLSTANDIN_DATABASE")), True, err), err)
-        NNMConfig.ClearCachedConfiguration()
-        Dim host As New NNMInterop
-        host.InitializeICL()
-        host.SetCurrentUser("admin")
+        LoginTests.ConnectAndLogIn()
     End Sub
 
     Private Shared Function Count(ByVal sql As String) As Integer
