@@ -3569,7 +3569,7 @@ CREATE TABLE InterfaceOutboundDocuments (
     Revision int NULL,
     ServiceDateTime datetime NULL,
     TranscriptionDateTime datetime NULL,
-    TranscriptionistID int NULL,
+    TranscriptionistID nvarchar(50) NULL,
     TransmitErrorMessage nvarchar(max) NULL,
     DocumentTypeInternal nvarchar(50) NULL
 )

@@ -2,7 +2,8 @@ Namespace NNM
 ''' <summary>
 ''' The note editor that clsCreateNoteHelper opens for a new, copied, revised or edited note, in
 ''' its plainest form: the note as clsFormatNotes formats it, the outline topics through
-''' frmPatientNoteLines, and on close the note's edit lock given back.
+''' frmPatientNoteLines, Sign Note (the user's password, checked by NNMInterop.ValidatePasswordForNoteSigning,
+''' signs it), and on close the note's edit lock given back.
 ''' </summary>
 Public Class frmNoteDesigner
     Inherits frmNNMPtBase
@@ -14,6 +15,7 @@ Public Class frmNoteDesigner
     Friend ReadOnly cmdClose As New Button
     Friend ReadOnly cmdMyTemplates As New Button
     Friend ReadOnly cmdAllTemplates As New Button
+    Friend ReadOnly cmdSign As New Button
 
     ''' <summary>
     ''' True when the note is only viewed: no topics editing, and the edit lock (never taken) is
@@ -41,12 +43,15 @@ Public Class frmNoteDesigner
         cmdMyTemplates.AutoSize = True
         cmdAllTemplates.Text = "Templates for All..."
         cmdAllTemplates.AutoSize = True
-        buttons.Controls.AddRange(New Control() {cmdClose, cmdTopics, cmdAllTemplates, cmdMyTemplates})
+        cmdSign.Text = "Sign Note..."
+        cmdSign.AutoSize = True
+        buttons.Controls.AddRange(New Control() {cmdClose, cmdSign, cmdTopics, cmdAllTemplates, cmdMyTemplates})
         Me.Controls.Add(txtNote)
         Me.Controls.Add(buttons)
         AddHandler cmdTopics.Click, AddressOf cmdTopics_Click
         AddHandler cmdMyTemplates.Click, Sub() ApplyTemplate(False)
         AddHandler cmdAllTemplates.Click, Sub() ApplyTemplate(True)
+        AddHandler cmdSign.Click, AddressOf cmdSign_Click
         AddHandler cmdClose.Click, Sub() Me.Close()
         AddHandler Me.Load, Sub() ShowNote()
         AddHandler Me.FormClosed, Sub() ReleaseEditLock()
@@ -65,6 +70,7 @@ Public Class frmNoteDesigner
         cmdTopics.Enabled = Not NoteViewOnly
         cmdMyTemplates.Enabled = Not NoteViewOnly
         cmdAllTemplates.Enabled = Not NoteViewOnly
+        cmdSign.Enabled = Not NoteViewOnly
         Dim fn As New clsFormatNotes(Infant, _patientNoteID)
         fn.Format_Note()
         txtNote.Text = fn.ContentText()
@@ -96,15 +102,40 @@ Public Class frmNoteDesigner
     End Sub
 
     ''' <summary>
+    ''' Sign Note: a user whose staff type may sign notes gives the password; once the note is signed the editor closes.
+    ''' </summary>
+    Private Sub cmdSign_Click(ByVal sender As Object, ByVal e As EventArgs)
+        If Not NNMGlobals.CurrentUser.CanSignNote Then
+            MsgBox("You are not authorized to sign notes.", MsgBoxStyle.OkOnly, "Error Message")
+            Exit Sub
+        End If
+        Using frm As New frmNoteSignPassword(Me)
+            If frm.ShowDialog(Me) = DialogResult.OK Then Me.Close()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Signs the note when the password is the current user's (NNMInterop.ValidatePasswordForNoteSigning): the
+    ''' signer, the server's date and time in SignedByUserID, SignedDate and SignedTime, and the edit lock given back.
+    ''' </summary>
+    Public Function SignNote(ByVal Password As String) As Boolean
+        If Not New NNMInterop().ValidatePasswordForNoteSigning(Password) Then Return False
+        Dim signedOn As Date = ICLADO.SQLServerDateTime()
+        Dim cmd As IDbCommand = NoteCommand("UPDATE PatientNotes SET SignedByUserID = @UserID, SignedDate = @SignedDate, SignedTime = @SignedTime, EditNowByID = NULL, EditStartedOn = NULL WHERE PatientNoteID = @PatientNoteID")
+        AddParameter(cmd, "@UserID", NNMGlobals.CurrentUser.MedicalStaffID)
+        AddParameter(cmd, "@SignedDate", signedOn.Date)
+        AddParameter(cmd, "@SignedTime", Format(signedOn, "HH:mm:ss"))
+        cmd.ExecuteNonQuery()
+        Return True
+    End Function
+
+    ''' <summary>
     ''' Gives back the edit lock the current user took on the note when it was opened for editing.
     ''' </summary>
     Private Sub ReleaseEditLock()
         If NoteViewOnly Then Exit Sub
         Dim cmd As IDbCommand = NoteCommand("UPDATE PatientNotes SET EditNowByID = NULL, EditStartedOn = NULL WHERE PatientNoteID = @PatientNoteID AND EditNowByID = @UserID")
-        Dim p As IDbDataParameter = cmd.CreateParameter()
-        p.ParameterName = "@UserID"
-        p.Value = NNMGlobals.CurrentUser.MedicalStaffID
-        cmd.Parameters.Add(p)
+        AddParameter(cmd, "@UserID", NNMGlobals.CurrentUser.MedicalStaffID)
         cmd.ExecuteNonQuery()
     End Sub
 
@@ -113,12 +144,39 @@ Public Class frmNoteDesigner
         Dim cmd As IDbCommand = ICLADO.GetConnection().CreateCommand()
         cmd.CommandText = sql
         cmd.Transaction = ICLADO.CnGetTransaction()
-        Dim p As IDbDataParameter = cmd.CreateParameter()
-        p.ParameterName = "@PatientNoteID"
-        p.Value = _patientNoteID
-        cmd.Parameters.Add(p)
+        AddParameter(cmd, "@PatientNoteID", _patientNoteID)
         Return cmd
     End Function
 
+    Private Shared Sub AddParameter(ByVal cmd As IDbCommand, ByVal name As String, ByVal value As Object)
+        Dim p As IDbDataParameter = cmd.CreateParameter()
+        p.ParameterName = name
+        p.Value = value
+        cmd.Parameters.Add(p)
+    End Sub
+
+End Class
+
+''' <summary>The note editor's Sign Note: the user's password; a wrong one is refused and the note stays unsigned.</summary>
+Public Class frmNoteSignPassword
+    Inherits frmPromptForm
+
+    Private ReadOnly _editor As frmNoteDesigner
+    Friend ReadOnly txtPassword As TextBox
+
+    Public Sub New(ByVal Editor As frmNoteDesigner)
+        MyBase.New("Sign Note")
+        _editor = Editor
+        AddText("Sign this note as " & NNMGlobals.CurrentUser.MedicalStaffID & ".")
+        txtPassword = AddField("Password", True)
+    End Sub
+
+    Protected Overrides Function Accept() As Boolean
+        If _editor.SignNote(txtPassword.Text) Then Return True
+        MsgBox("The password is not correct. The note was not signed.", MsgBoxStyle.OkOnly, "Error Message")
+        txtPassword.Text = ""
+        txtPassword.Focus()
+        Return False
+    End Function
 End Class
 End Namespace

@@ -1,0 +1,72 @@
+Imports Garvefen
+Imports Garvefen.NNM
+
+''' <summary>
+''' Patient notes on the database that build.sh makes from the shipped schema on the SQL Server stand-in.
+''' </summary>
+Public Class NoteTests
+
+    Private Const NoteID As Integer = 9311
+
+    ''' <summary>Issue 31: the note editor signs its note only with the user's password (NNMInterop.ValidatePasswordForNoteSigning).</summary>
+    <Fact>
+    Public Sub EditorSignsTheNoteWithTheUsersPasswordOnly()
+        LoginTests.Connect()
+        Dim salt As String = NNMEncryption.GenerateSalt()
+        LoginTests.Exec("UPDATE SecurityInfo SET Salt = " & GenericADO.SQLStr(salt) & ", PasswordHash = " & GenericADO.SQLStr(NNMEncryption.GeneratePasswordHash(salt & "sign#31")) & " WHERE MedStaffID = 'admin'")
+        Dim host As New NNMInterop
+        host.InitializeICL()
+        host.SetCurrentUser("admin")
+        Dim org As String = NNMGlobals.CurrentUser.OrgID
+        For Each t As String In {"PatientNotes", "InfantLiveBirths", "Infants"}
+            LoginTests.Exec("DELETE FROM " & t & " WHERE PatientID = " & NoteID)
+        Next
+        LoginTests.Exec("INSERT INTO Infants (OrgID, PatientID, LastName, FirstName) VALUES (" & GenericADO.SQLStr(org) & ", " & NoteID & ", 'Test', 'Baby')")
+        LoginTests.Exec("INSERT INTO PatientNotes (PatientNoteID, OrgID, PatientID, NoteTypeID, NoteDate, NoteTime, EditNowByID) VALUES (" & NoteID & ", " & GenericADO.SQLStr(org) & ", " & NoteID & ", 'A', " & GenericADO.SQLDate(Date.Today, True) & ", '08:00:00', 'admin')")
+
+        Dim infant As New NNMInfant(org, NoteID, "frminitialentry.load_patient_info")
+        Using editor As New frmNoteDesigner(infant, NoteID, Date.Today)
+            Assert.False(editor.SignNote("wrong"))
+            Assert.True(IsDBNull(ICLADO.ExecScalar("SELECT SignedByUserID FROM PatientNotes WHERE PatientNoteID = " & NoteID)))
+            Assert.True(editor.SignNote("sign#31"))
+        End Using
+        Dim dt As DataTable = Nothing
+        ICLADO.CreateAndFillDt("SELECT SignedByUserID, SignedDate, SignedTime, EditNowByID FROM PatientNotes WHERE PatientNoteID = " & NoteID, dt)
+        Assert.Equal("admin", dt.Rows(0)("SignedByUserID"))
+        Assert.Equal(ICLADO.SQLServerDateTime().Date, CDate(dt.Rows(0)("SignedDate")))
+        Assert.Matches("^\d\d:\d\d:\d\d$", CStr(dt.Rows(0)("SignedTime")))
+        Assert.True(IsDBNull(dt.Rows(0)("EditNowByID")))
+    End Sub
+
+    ''' <summary>Issue 31: Send to Hospital of a signed note writes its outbound document (the seeded, empty MDMTranscriptionistID too) and lines.</summary>
+    <Fact>
+    Public Sub SignedNoteIsSentToTheHospital()
+        LoginTests.Connect()
+        Dim host As New NNMInterop
+        host.InitializeICL()
+        host.SetCurrentUser("admin")
+        Dim org As String = GenericADO.SQLStr(NNMGlobals.CurrentUser.OrgID)
+        For Each t As String In {"PatientNoteLineComments", "PatientNoteLines", "PatientNotes", "Vitals", "InfantAdmits", "Infants"}
+            LoginTests.Exec("DELETE FROM " & t & " WHERE " & If(t = "PatientNoteLineComments", "PatientNoteID", "PatientID") & " = " & NoteID)
+        Next
+        LoginTests.Exec("DELETE FROM InterfaceOutboundDocumentLines WHERE DocumentID = " & NoteID)
+        LoginTests.Exec("DELETE FROM InterfaceOutboundDocuments WHERE DocumentID = " & NoteID)
+        LoginTests.Exec("INSERT INTO Infants (OrgID, PatientID, LastName, FirstName) VALUES (" & org & ", " & NoteID & ", 'Test', 'Baby')")
+        LoginTests.Exec("INSERT INTO InfantAdmits (AdmitID, OrgID, PatientID, AdmitDate, AdmitTime) VALUES (" & NoteID & ", " & org & ", " & NoteID & ", " & GenericADO.SQLDate(Date.Today, True) & ", '07:00:00')")
+        LoginTests.Exec("INSERT INTO Vitals (OrgID, PatientID, DataDate, DataTime, Weight, WorkingWeight) VALUES (" & org & ", " & NoteID & ", " & GenericADO.SQLDate(Date.Today, True) & ", '07:30:00', 2500, 2500)")
+        LoginTests.Exec(("INSERT INTO PatientNotes (PatientNoteID, OrgID, PatientID, AdmitID, NoteTypeID, NoteDate, NoteTime, CreationDate, CreationTime, DataRetrieveStartDate, DataRetrieveStartTime, DataRetrievalEndDate, DataRetrievalEndTime, InterfaceID, Revision, SignedByUserID, MDMInterfaceState) VALUES (" &
+                        NoteID & ", " & org & ", " & NoteID & ", " & NoteID & ", 'A', @d, '08:00:00', @d, '08:00:00', @d, '07:00:00', @d, '08:00:00', " & NoteID & ", 0, 'admin', " & CInt(MDMInterfaceStateEnum.misPending) & ")").Replace("@d", GenericADO.SQLDate(Date.Today, True)))
+        LoginTests.Exec("INSERT INTO PatientNoteLines (PatientNoteLineID, OrgID, PatientID, AdmitID, PatientNoteID, ProblemNumber, NoteLineCodeID, PrintOnNote, PrintDescriptionFrom) VALUES (" & NoteID & ", " & org & ", " & NoteID & ", " & NoteID & ", " & NoteID & ", 1, 'RESP', 'Yes', 'Note Line Text')")
+        LoginTests.Exec("INSERT INTO PatientNoteLineComments (PatientNoteLineCommentID, OrgID, AdmitID, PatientNoteID, PatientNoteLineID, CommentNumber, PatientNoteComment, LineLevel) VALUES (" & NoteID & ", " & org & ", " & NoteID & ", " & NoteID & ", " & NoteID & ", '1', 'Breathing comfortably in room air', 3)")
+        LoginTests.Exec("UPDATE InterfaceDocTypes SET Enabled = '1' WHERE NoteTypeID = 'A'")
+        Try
+            Dim batch As New clsBatchNoteReports(clsBatchNoteReports.BatchTypeEnum.CurPatientOneNote, BatchNoteReportOutputEnum.MDM) With {.PatientNoteID = NoteID}
+            Assert.True(batch.CreateNoteReport())
+        Finally
+            LoginTests.Exec("UPDATE InterfaceDocTypes SET Enabled = '0' WHERE NoteTypeID = 'A'")
+        End Try
+        Assert.Equal("", CStr(ICLADO.ExecScalar("SELECT TranscriptionistID FROM InterfaceOutboundDocuments WHERE DocumentID = " & NoteID)))
+        Assert.Equal("Breathing comfortably in room air", CStr(ICLADO.ExecScalar("SELECT LineText FROM InterfaceOutboundDocumentLines WHERE DocumentID = " & NoteID & " AND LineText LIKE 'Breathing%'")))
+    End Sub
+
+End Class
