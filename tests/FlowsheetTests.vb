@@ -287,4 +287,65 @@ Public Class FlowsheetTests
         Assert.Equal("Quiet sleep (QS)", NursingFlowsheetCodes.GetEntriesSTRINGFromFlowsheetCodeIDList(reread.FieldStr("InternalActivity")))
     End Sub
 
+    ''' <summary>The texts of a control and of the controls within it.</summary>
+    Private Shared Function TextsOf(ByVal c As Control) As IEnumerable(Of String)
+        Return {c.Text}.Concat(c.Controls.Cast(Of Control)().SelectMany(Function(x) TextsOf(x)))
+    End Function
+
+    ''' <summary>
+    ''' Issue 37: the print preview of a day with an IV, an intake and an output, through the flowsheet's own print
+    ''' (FlowsheetDocEngine on the shipped Flowsheet.rpt), lists the IV, intake and fluid total lines its subreports
+    ''' print, beside the output line.
+    ''' </summary>
+    <Fact>
+    Public Sub PrintPreviewOfADayListsItsIVIntakeAndFluidTotalLines()
+        Dim orgID As String = Connect()
+        Dim infant As NNMInfant = AdmittedInfant(orgID)
+        Dim day As String = GenericADO.SQLDate(Date.Today.AddDays(-1), True)
+        For Each sql As String In {"DELETE FROM NrsIVs WHERE PatientID = 9101", "DELETE FROM NrsIntakes WHERE PatientID = 9101", "DELETE FROM NrsOutputs WHERE PatientID = 9101",
+                                   "DELETE FROM Formulas WHERE FormulaID = 'T37F'", "DELETE FROM FeedingMethods WHERE FeedingMethodID = 'T37M'",
+                                   "INSERT INTO Formulas (FormulaID, FormulaName, CaloriesPerOunce) VALUES ('T37F', 'Formula T37', 20)",
+                                   "INSERT INTO FeedingMethods (FeedingMethodID, Description, Type) VALUES ('T37M', 'Tube T37', 'NG')",
+                                   "INSERT INTO NrsIVs (NrsIVsID, OrgID, PatientID, IVIDUserAssigned, StartDate, StartTime, Revision, ComponentsDescription) VALUES (9101, 'ORG', 9101, 'A1', TODAY, '02:00:00', 0, 'D 10%')",
+                                   "INSERT INTO NrsIntakes (NrsIntakesID, OrgID, PatientID, DataDate, DataTime, Revision, DietID, CaloriesPerOunce, MethodID, Amount) VALUES (9101, 'ORG', 9101, DAY, '10:00', 0, 'T37F', 20, 'T37M', 20)",
+                                   "INSERT INTO NrsOutputs (NrsOutputsID, OrgID, PatientID, DataDate, DataTime, Revision, UrineCC) VALUES (9101, 'ORG', 9101, DAY, '10:00', 0, 12)",
+                                   "UPDATE Settings SET CurrentValue = '" & IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "002_Garvefen", "Reports", "Flowsheet.rpt")) & "' WHERE Setting = 'FlowsheetFileName'"}
+            Assert.True(ICLADO.ExecNonQuery(sql.Replace("'ORG'", GenericADO.SQLStr(orgID)).Replace("TODAY", GenericADO.SQLDate(Date.Today, True)).Replace("DAY", day), True, ""), sql)
+        Next
+        NNMConfig.ClearCachedConfiguration()
+        CrystalReport.SetSQLConnection("127.0.0.1," & Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"), Environment.GetEnvironmentVariable("SQLSTANDIN_DATABASE"), "sa", "x")
+        Dim tabs As DataTable = Nothing
+        ICLADO.CreateAndFillDt("SELECT TabID FROM TabDefinitions WHERE PrimaryTable IN ('NrsIVEntries', 'NrsIntakes', 'NrsOutputs')", tabs)
+        Dim engine As FlowsheetDocEngine = FlowsheetDocEngine.CreateEng_SingleDoc(infant, Date.Today.AddDays(-1), DocumentOutputTypeEnum.Preview, False,
+                                                                                  String.Join(",", tabs.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("TabID")))), False)
+        Dim preview As String = ""
+        Using t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   For Each f As frmReportPreview In Application.OpenForms.OfType(Of frmReportPreview)().ToList()
+                                       preview = TextsOf(f).First(Function(x) x.StartsWith("Report:"))
+                                       f.Close()
+                                   Next
+                               End Sub
+            t.Start()
+            Assert.True(engine.Initialize_Batch() AndAlso engine.Create_Flowsheet(), If(engine.GetError() Is Nothing, "", engine.GetError().Text))
+        End Using
+        Assert.Contains("DataText: Urine ml: 12", preview)
+        Assert.Matches("Subreport: IVs(\r?\n.*)*DataText: IV ID: A1", preview)
+        Assert.Matches("Subreport: Intakes(\r?\n.*)*DataText: .*Amount ml: 20", preview)
+        Assert.Matches("Subreport: FluidTotals(\r?\n.*)*DataText: .*Oral/NG: </b>20", preview)
+    End Sub
+
+    ''' <summary>Issue 37: Event Flowsheet Setup refuses an event type that is empty or longer than its column (20).</summary>
+    <Fact>
+    Public Sub EventTypeSetupRefusesAnEmptyOrOverLongType()
+        Connect()
+        Dim eventType As mdlEventFlowsheetType = CType(New mstEventFlowsheetTypes("SELECT * FROM EventFlowsheetCodesDRAFT WHERE 1 = 0", True).NewEntry(), mdlEventFlowsheetType)
+        eventType.FieldStr("CodeDescription") = "Refused type"
+        For Each id As String In {"", New String("X"c, 21)}
+            eventType.FieldStr("EventType") = id
+            Assert.False(eventType.ValidateEntryForCommit(), id)
+            Assert.Contains("Event Type", eventType.Err.Description)
+        Next
+    End Sub
+
 End Class

@@ -2,8 +2,8 @@
 ' registry serves: only the types and members the project calls. The report is not rendered: a ReportDocument keeps
 ' what the code gives it (selection formula, title, comments, formula field values, table logon, subreports) and
 ' export, preview and print write that out as text lines, with the rows of the report's tables. A report file here is
-' text whose "Table <name>" lines name the tables the report reads (Load reads them when the file exists); the code's
-' table logon then reaches them as Crystal does. A formula field the code names is created on first use.
+' text whose "Table <name>" lines name the tables the report reads and whose "Subreport <name>" lines start its
+' subreports (Load reads them when the file exists); the code's table logon then reaches them as Crystal does. A formula field the code names is created on first use.
 Imports System.IO
 Imports System.Text
 Imports CrystalDecisions.Shared
@@ -30,8 +30,15 @@ Namespace CrystalDecisions.CrystalReports.Engine
             m_FileName = filename
             m_Name = Path.GetFileNameWithoutExtension(filename)
             If File.Exists(filename) Then
-                For Each line As String In File.ReadAllLines(filename).Where(Function(l) l.StartsWith("Table "))
-                    m_Database.Tables.Add(New Table(line.Substring(6).Trim()))
+                ' A "Subreport <name>" line starts a subreport; the Table lines after it are that subreport's.
+                Dim target As ReportDocument = Me
+                For Each line As String In File.ReadAllLines(filename)
+                    If line.StartsWith("Subreport ") Then
+                        target = New ReportDocument With {.m_Name = line.Substring(10).Trim(), .m_IsLoaded = True}
+                        m_Subreports.Add(target)
+                    ElseIf line.StartsWith("Table ") Then
+                        target.Database.Tables.Add(New Table(line.Substring(6).Trim()))
+                    End If
                 Next
             End If
             m_IsLoaded = True
