@@ -653,7 +653,7 @@ INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('GarvefenMonito
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('GarvefenMonitorsInvalidItemBackgroundColor', '12648447', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('GarvefenMonitorsLockColumnsFromMonitor', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('GarvefenMonitorsMatchOnMRN', '0', 0)
-INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('garvefenmonitorsselecteditembackgroundcolor', '0', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('garvefenmonitorsselecteditembackgroundcolor', '12648384', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('GarvefenMonitorsShowValueRanges', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('GarvefenMonitorsSortDESC', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('GarvefenShowFirstViewedDate', '0', 0)
