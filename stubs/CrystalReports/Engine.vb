@@ -5,7 +5,8 @@
 ' keeps (Selection.vb). A report file here is text whose "Table <name>" lines name the tables the report reads, "Link
 ' <Table.Field> = <Table.Field>" lines join a table's rows to another's, "Formula <name>" lines name the report's formula
 ' fields and a "Selection <formula>" line gives its own record selection (Load reads them when the file exists); the
-' code's table logon then reaches the tables as Crystal does. A formula field the file doesn't name is created on first
+' code's table logon then reaches the tables as Crystal does. A "Subreport <name>" line starts a subreport: the lines
+' after it are that subreport's. A formula field the file doesn't name is created on first
 ' use, beside the report's own.
 Imports System.IO
 Imports System.Text
@@ -34,11 +35,17 @@ Namespace CrystalDecisions.CrystalReports.Engine
             m_FileName = filename
             m_Name = Path.GetFileNameWithoutExtension(filename)
             If File.Exists(filename) Then
+                ' A "Subreport <name>" line starts a subreport; the lines after it are that subreport's.
+                Dim target As ReportDocument = Me
                 For Each line As String In File.ReadAllLines(filename)
-                    If line.StartsWith("Table ") Then m_Database.Tables.Add(New Table(line.Substring(6).Trim()))
-                    If line.StartsWith("Link ") Then m_Links.Add(TableLink.Parse(line.Substring(5)))
-                    If line.StartsWith("Formula ") Then m_DataDefinition.FormulaFields.Add(New FormulaFieldDefinition(line.Substring(8).Trim(), ""))
-                    If line.StartsWith("Selection ") Then RecordSelectionFormula = line.Substring(10).Trim()
+                    If line.StartsWith("Subreport ") Then
+                        target = New ReportDocument With {.m_Name = line.Substring(10).Trim(), .m_IsLoaded = True}
+                        m_Subreports.Add(target)
+                    End If
+                    If line.StartsWith("Table ") Then target.m_Database.Tables.Add(New Table(line.Substring(6).Trim()))
+                    If line.StartsWith("Link ") Then target.m_Links.Add(TableLink.Parse(line.Substring(5)))
+                    If line.StartsWith("Formula ") Then target.m_DataDefinition.FormulaFields.Add(New FormulaFieldDefinition(line.Substring(8).Trim(), ""))
+                    If line.StartsWith("Selection ") Then target.RecordSelectionFormula = line.Substring(10).Trim()
                 Next
             End If
             m_IsLoaded = True
