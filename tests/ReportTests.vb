@@ -57,6 +57,21 @@ Public Class ReportTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub UnsignedNotesReportLeavesOutSignedNotes()
+        ConnectAndLogIn()
+        Exec("DELETE FROM PatientNotes WHERE PatientNoteID IN (3311, 3312)")
+        Exec("UPDATE Settings SET CurrentValue = @p0 WHERE Setting = 'SQLServerReportsFolder'", Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "002_Garvefen", "Reports")))
+        NNMConfig.ClearCachedConfiguration()
+        Exec("INSERT INTO PatientNotes (PatientNoteID, OrgID, PatientID, NoteTypeID, NoteDate) VALUES (3311, 'GARV', 3301, 'A', @p0)", Date.Today)
+        Exec("INSERT INTO PatientNotes (PatientNoteID, OrgID, PatientID, NoteTypeID, NoteDate, SignedByUserID) VALUES (3312, 'GARV', 3301, 'A', @p0, 'admin')", Date.Today)
+        Using frm As New rptUnsignedNotes
+            Dim text As String = PreviewText(AddressOf frm.PrintPreview)
+            Assert.Contains("PatientNoteID: 3311;", text)
+            Assert.DoesNotContain("PatientNoteID: 3312;", text)
+        End Using
+    End Sub
+
     ''' <summary>The flowsheet print resets its formula fields for each day after setting them on the first.</summary>
     <Fact>
     Public Sub FormulaFieldsSetAfterLoadAreResetForTheNextRun()

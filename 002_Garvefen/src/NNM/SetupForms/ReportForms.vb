@@ -76,6 +76,10 @@ Public Class rptUnsignedNotes
     Public Sub New()
         MyBase.New("Unsigned Notes.rpt", "Unsigned Notes", "{PatientNotes.NoteDate}")
     End Sub
+    ''' <summary>The notes of the date range that no one has signed.</summary>
+    Protected Overrides Function SelectionFormula() As String
+        Return MyBase.SelectionFormula() & " AND isnull({PatientNotes.SignedByUserID})"
+    End Function
 End Class
 
 ''' <summary>The infection reports; the purpose ("DEVICE USAGE REPORT", "PATIENTS ON LINES REPORT") is the title and picks the report file.</summary>
