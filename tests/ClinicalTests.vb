@@ -252,6 +252,20 @@ Public Class ClinicalTests
         Assert.Equal(4.5, CDbl(ICLADO.ExecScalar("SELECT MlPerHour FROM FluidTargets WHERE PatientID = " & PatientID, Nothing, False)))
     End Sub
 
+    ''' <summary>Urinalysis offers the results Labs View reads (WBC ...) and saves them.</summary>
+    <Fact>
+    Public Sub UrinalysisSavesItsResults()
+        Dim infant As NNMInfant = AdmittedInfant()
+        Exec("DELETE FROM Urinalysis WHERE PatientID = " & PatientID)
+        Using frm As New frmUrinalysis(infant, Date.Now.AddMinutes(-5))
+            frm.Show()
+            CType(frm.Controls.Find("cmdNew", True)(0), Button).PerformClick()
+            CType(frm.Controls.Find("txtWBC", True)(0), ISONumericTextBox).Value = 3
+            CType(frm.Controls.Find("cmdSave", True)(0), Button).PerformClick()
+        End Using
+        Assert.Equal(3.0, CDbl(ICLADO.ExecScalar("SELECT WBC FROM Urinalysis WHERE PatientID = " & PatientID, Nothing, False)))
+    End Sub
+
     ''' <summary>A procedure saved on the procedure entry screen is an entry of the Procedures screen's set.</summary>
     <Fact>
     Public Sub ProcedureSavedOnTheEntryScreenIsListed()

@@ -4520,7 +4520,9 @@ CREATE TABLE Urinalysis (
     PatientID int NULL,
     DataDate datetime NULL,
     DataTime varchar(11) NULL,
-    LabText nvarchar(max) NULL
+    LabText nvarchar(max) NULL,
+    WBC float NULL, SpecificGravity float NULL, pH float NULL, UCR float NULL, UNa float NULL, Osmuosm float NULL, RBC float NULL,
+    Bacteria nvarchar(255) NULL, [Cast] nvarchar(255) NULL, CastType nvarchar(255) NULL, Leucocyte nvarchar(255) NULL, Nitrite nvarchar(255) NULL, Protein nvarchar(255) NULL
 )
 
 CREATE TABLE UrineCulture (
