@@ -117,6 +117,18 @@ Public Class ClinicalTests
         Assert.Equal("Cardiology", ICLADO.ExecScalar("SELECT SupportServiceName FROM ListInfantReferrals WHERE InfantReferralID = 9001", Nothing, False))
     End Sub
 
+    ''' <summary>The referrals screen lists the organisations by name (its grid laid out before it was bound).</summary>
+    <Fact>
+    Public Sub ReferralsScreenListsTheOrganisations()
+        Dim infant As NNMInfant = AdmittedInfant()
+        Exec("DELETE FROM LongTermProviders WHERE LongTermProviderID = 'T9002'")
+        Exec("INSERT INTO LongTermProviders (LongTermProviderID, Active, Name, City) VALUES ('T9002', 1, 'AAA Clinic', 'Town')")
+        Using frm As New frmInfantReferrals(infant, Date.Now)
+            frm.Show()
+            Assert.Equal("AAA Clinic", CType(frm.Controls.Find("grdLongTermProviders", True)(0), DataGridView).Rows(0).Cells(0).FormattedValue)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub CopiedNoteIsFormattedIntoItsLines()
         Dim orgID As String = Connect()

@@ -378,6 +378,8 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
             ' Added after the binding's own handler, so the grid already shows the added row.
             _boundList = TryCast(_list, IBindingList)
             If _boundList IsNot Nothing Then AddHandler _boundList.ListChanged, AddressOf BoundListChanged
+            ' The columns take their fields from the list now bound (a layout built before it bound none).
+            _layoutDirty = True
             LayoutNow()
             _lastRow = CurrentCellAddress.Y : _lastCol = CurrentColIndex()
         End Sub
