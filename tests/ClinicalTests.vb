@@ -117,6 +117,18 @@ Public Class ClinicalTests
         Assert.Equal("Cardiology", ICLADO.ExecScalar("SELECT SupportServiceName FROM ListInfantReferrals WHERE InfantReferralID = 9001", Nothing, False))
     End Sub
 
+    ''' <summary>The referrals screen lists the organisations by name (its grid laid out before it was bound).</summary>
+    <Fact>
+    Public Sub ReferralsScreenListsTheOrganisations()
+        Dim infant As NNMInfant = AdmittedInfant()
+        Exec("DELETE FROM LongTermProviders WHERE LongTermProviderID = 'T9002'")
+        Exec("INSERT INTO LongTermProviders (LongTermProviderID, Active, Name, City) VALUES ('T9002', 1, 'AAA Clinic', 'Town')")
+        Using frm As New frmInfantReferrals(infant, Date.Now)
+            frm.Show()
+            Assert.Equal("AAA Clinic", CType(frm.Controls.Find("grdLongTermProviders", True)(0), DataGridView).Rows(0).Cells(0).FormattedValue)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub CopiedNoteIsFormattedIntoItsLines()
         Dim orgID As String = Connect()
@@ -250,6 +262,20 @@ Public Class ClinicalTests
             CType(frm.Controls.Find("cmdSave", True)(0), Button).PerformClick()
         End Using
         Assert.Equal(4.5, CDbl(ICLADO.ExecScalar("SELECT MlPerHour FROM FluidTargets WHERE PatientID = " & PatientID, Nothing, False)))
+    End Sub
+
+    ''' <summary>Urinalysis offers the results Labs View reads (WBC ...) and saves them.</summary>
+    <Fact>
+    Public Sub UrinalysisSavesItsResults()
+        Dim infant As NNMInfant = AdmittedInfant()
+        Exec("DELETE FROM Urinalysis WHERE PatientID = " & PatientID)
+        Using frm As New frmUrinalysis(infant, Date.Now.AddMinutes(-5))
+            frm.Show()
+            CType(frm.Controls.Find("cmdNew", True)(0), Button).PerformClick()
+            CType(frm.Controls.Find("txtWBC", True)(0), ISONumericTextBox).Value = 3
+            CType(frm.Controls.Find("cmdSave", True)(0), Button).PerformClick()
+        End Using
+        Assert.Equal(3.0, CDbl(ICLADO.ExecScalar("SELECT WBC FROM Urinalysis WHERE PatientID = " & PatientID, Nothing, False)))
     End Sub
 
     ''' <summary>A procedure saved on the procedure entry screen is an entry of the Procedures screen's set.</summary>
