@@ -348,4 +348,15 @@ Public Class FlowsheetTests
         Next
     End Sub
 
+    ''' <summary>Event Flowsheet Setup refuses a description longer than its column (100) instead of ending NNM at the save.</summary>
+    <Fact>
+    Public Sub EventTypeSetupRefusesAnOverLongDescription()
+        Connect()
+        Dim eventType As mdlEventFlowsheetType = CType(New mstEventFlowsheetTypes("SELECT * FROM EventFlowsheetCodesDRAFT WHERE 1 = 0", True).NewEntry(), mdlEventFlowsheetType)
+        eventType.FieldStr("EventType") = "LONGDESC"
+        eventType.FieldStr("CodeDescription") = New String("D"c, 101)
+        Assert.False(eventType.ValidateEntryForCommit())
+        Assert.Contains("Description", eventType.Err.Description)
+    End Sub
+
 End Class

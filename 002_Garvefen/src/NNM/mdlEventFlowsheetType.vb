@@ -90,10 +90,14 @@ Namespace NNM
 			' If the base checks fail, the type-specific checks below do not run.
 			If Not MyBase.ValidateEntryForCommit() Then Return False
 
-			' The type's ID (the key of its row and of its grid "EventsGrid.<type>") is required and fits its column.
+			' The type's ID (the key of its row and of its grid "EventsGrid.<type>") is required and fits its column; the description fits its column.
 			If Not Me.Validate_FieldIsRequired("EventType", "Event Type") Then Return False
 			If Me.FieldMaxLen("EventType") > 0 AndAlso Me.FieldStr("EventType").Length > Me.FieldMaxLen("EventType") Then
 				Me.SetError("Above Maximum Length", "Event Type's length cannot be longer than " & Me.FieldMaxLen("EventType").ToString, "EventType")
+				Return False
+			End If
+			If Me.FieldMaxLen("CodeDescription") > 0 AndAlso Me.FieldStr("CodeDescription").Length > Me.FieldMaxLen("CodeDescription") Then
+				Me.SetError("Above Maximum Length", "Description's length cannot be longer than " & Me.FieldMaxLen("CodeDescription").ToString, "CodeDescription")
 				Return False
 			End If
 
