@@ -165,6 +165,26 @@ Public Class ChecklistReminderQuickAdmitTests
     End Sub
 
     <Fact>
+    Public Sub QuickAdmitDrawsALabelBesideItsField()
+        ConnectAndLogIn()
+        Flowsheet.FlowsheetGridDefinitions.ClearDefinitions()
+        Dim before As String = QuickAdmitConfig.SelectedFields
+        ' A lone field: its row is no taller than the field, so Inside City's label lies beside its check box.
+        QuickAdmitConfig.SelectedFields = "InsideCity"
+        Try
+            Using frm As New frmNNMQuickAdmit(Nothing)
+                frm.Show()
+                Dim all As Func(Of Control, IEnumerable(Of Control)) = Nothing
+                all = Function(c) c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(all(x)))
+                Dim lbl As Control = all(frm).Single(Function(c) c.Text = "Inside City"), chk As Control = all(frm).OfType(Of ISOCheckbox).Single()
+                Assert.InRange(lbl.Top + lbl.Height \ 2 - (chk.Parent.Top + chk.Top + chk.Height \ 2), -chk.Height, chk.Height)
+            End Using
+        Finally
+            QuickAdmitConfig.SelectedFields = before
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AnADTRowIsAdmittedThroughTheHostsEntryClass()
         ConnectAndLogIn()
         Flowsheet.FlowsheetGridDefinitions.ClearDefinitions()

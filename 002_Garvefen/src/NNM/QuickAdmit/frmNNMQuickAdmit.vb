@@ -19,7 +19,7 @@ Public Class frmNNMQuickAdmit
         Public Property AdmitTime As Date
     End Class
 
-    Friend ReadOnly pnlFields As New TableLayoutPanel With {.Dock = DockStyle.Fill, .AutoScroll = True, .ColumnCount = 2}
+    Friend ReadOnly pnlFields As New TableLayoutPanel With {.Dock = DockStyle.Top, .AutoSize = True, .ColumnCount = 2}
     Friend ReadOnly cmdSave As New Button With {.Text = "Save"}
     Friend ReadOnly cmdCancel As New Button With {.Text = "Cancel", .DialogResult = DialogResult.Cancel}
     Private ReadOnly _entity As QuickAdmitData
@@ -32,13 +32,16 @@ Public Class frmNNMQuickAdmit
     Public Sub New(ByVal data As QuickAdmitData)
         MyBase.New("frmQuickAdmit")
         Text = "Quick Admission"
-        Size = New Size(640, 600)
+        Size = New Size(640, Math.Min(600, Screen.PrimaryScreen.WorkingArea.Height))
         StartPosition = FormStartPosition.CenterParent
         Dim buttons As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .Height = 36, .FlowDirection = FlowDirection.RightToLeft}
         buttons.Controls.AddRange(New Control() {cmdCancel, cmdSave})
         pnlFields.ColumnStyles.Add(New ColumnStyle(SizeType.Absolute, 200))
         pnlFields.ColumnStyles.Add(New ColumnStyle(SizeType.Percent, 100))
-        Controls.Add(pnlFields)
+        ' The rows take their fields' heights; the panel around them scrolls, and the window fits the screen.
+        Dim scroller As New Panel With {.Dock = DockStyle.Fill, .AutoScroll = True}
+        scroller.Controls.Add(pnlFields)
+        Controls.Add(scroller)
         Controls.Add(buttons)
         CancelButton = cmdCancel
         AddHandler cmdSave.Click, Sub() If Save() Then Close()
