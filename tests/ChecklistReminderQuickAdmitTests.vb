@@ -185,6 +185,24 @@ Public Class ChecklistReminderQuickAdmitTests
     End Sub
 
     <Fact>
+    Public Sub QuickAdmitStartsANewInfantInItsDefaultCountry()
+        ConnectAndLogIn()
+        Flowsheet.FlowsheetGridDefinitions.ClearDefinitions()
+        Dim before As String = QuickAdmitConfig.SelectedFields
+        QuickAdmitConfig.SelectedFields = "AdrCountry"
+        Try
+            Using frm As New frmNNMQuickAdmit(Nothing)
+                frm.Show()
+                Dim all As Func(Of Control, IEnumerable(Of Control)) = Nothing
+                all = Function(c) c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(all(x)))
+                Assert.Equal("USA", all(frm).OfType(Of ISOComboBox).Single().Value)
+            End Using
+        Finally
+            QuickAdmitConfig.SelectedFields = before
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AnADTRowIsAdmittedThroughTheHostsEntryClass()
         ConnectAndLogIn()
         Flowsheet.FlowsheetGridDefinitions.ClearDefinitions()

@@ -4594,6 +4594,8 @@ CREATE TABLE Countries (
     UpdatedBy nvarchar(50) NULL,
     UpdatedOn datetime NULL
 )
+-- The mother's country that Quick Admit and Demographics default to (a list box that must hold it)
+INSERT INTO Countries (CountryID, Description) VALUES ('USA', 'United States')
 
 CREATE TABLE CountyCodes (
     CountyCodeID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
