@@ -316,6 +316,18 @@ Public Class ClinicalTests
         End Using
     End Sub
 
+    ''' <summary>Labs View's Time column shows the lab's time, not a date.</summary>
+    <Fact>
+    Public Sub LabsViewShowsTheTimeOfABloodGas()
+        Dim infant As NNMInfant = AdmittedInfant()
+        Exec("INSERT INTO NrsBloodGases (NrsBloodGasesID, OrgID, PatientID, AdmitID, DataDate, DataTime, Ph, Revised) VALUES (9001, " & GenericADO.SQLStr(infant.OrgID) & ", " &
+             PatientID & ", " & infant.ActiveAdmission.AdmitID & ", " & GenericADO.SQLDate(Date.Today, True) & ", '08:00:00', 7.3, 0)")
+        Using frm As New frmLabs(infant, Date.Today.AddHours(8))
+            Dim grid = frm.Controls.Find("grpLabsView", True)(0).Controls.OfType(Of DataGridView)().First()
+            Assert.Equal(#8:00:00 AM#.ToLongTimeString(), grid.Rows(0).Cells("DataTime").FormattedValue)
+        End Using
+    End Sub
+
     ''' <summary>Do on a reminder of a General task rule opens the task screen.</summary>
     <Fact>
     Public Sub RemindersDoOpensTheGeneralTask()

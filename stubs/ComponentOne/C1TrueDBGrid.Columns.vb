@@ -125,6 +125,8 @@ Namespace C1.Win.C1TrueDBGrid
             Dim s = Convert.ToString(v)
             Select Case _numberFormat
                 Case "", "General", "Edit Mask"
+                    ' A date is shown as VB's general date: a date without its time, a time without its date.
+                    If TypeOf v Is Date Then s = CStr(v)
                 Case "FormatText Event"
                     Dim c = TryCast(Grid, C1TrueDBGrid)
                     If c IsNot Nothing Then s = c.RaiseFormatText(Me, row, s)
