@@ -117,6 +117,27 @@ Public Class ClinicalTests
         Assert.Equal("Cardiology", ICLADO.ExecScalar("SELECT SupportServiceName FROM ListInfantReferrals WHERE InfantReferralID = 9001", Nothing, False))
     End Sub
 
+    ''' <summary>Discharge Planning's Diagnoses grid (no column headers, rows of 18) draws its first row's text.</summary>
+    <Fact>
+    Public Sub DischargePlanningDrawsTheFirstDiagnosis()
+        Dim infant As NNMInfant = AdmittedInfant()
+        Exec("UPDATE InfantLiveBirths SET GestationalAgeWeeks = 36, GestationalAgeDaysAdd = 2 WHERE PatientID = " & PatientID)
+        Exec("DELETE FROM Mothers WHERE MotherID = 0")
+        Exec("INSERT INTO Mothers (MotherID, OrgID, CurrentLastName) VALUES (0, " & GenericADO.SQLStr(infant.OrgID) & ", 'Test')")
+        Exec("DELETE FROM InfantProblems WHERE PatientID = " & PatientID)
+        Exec("INSERT INTO InfantProblems (InfantProblemID, OrgID, PatientID, AdmitID, ProblemCodeID, DiagnosisStatusCodeID, BillingPriority) VALUES (9001, " &
+             GenericADO.SQLStr(infant.OrgID) & ", " & PatientID & ", " & infant.ActiveAdmission.AdmitID & ", 'T1', 'Active', '1')")
+        Using frm As New frmDischargeTasksView(infant, Date.Now)
+            frm.Show()
+            Dim g = CType(frm.Controls.Find("grdDiagnoses", True)(0), DataGridView)
+            Using bmp As New Drawing.Bitmap(g.Width, g.Height)
+                g.DrawToBitmap(bmp, New Drawing.Rectangle(0, 0, g.Width, g.Height))
+                Dim r = g.GetCellDisplayRectangle(1, 0, False)
+                Assert.Contains(Enumerable.Range(r.Left + 2, r.Width - 4).SelectMany(Function(x) Enumerable.Range(r.Top + 2, r.Height - 4).Select(Function(y) bmp.GetPixel(x, y).GetBrightness())), Function(b) b < 0.5F)
+            End Using
+        End Using
+    End Sub
+
     ''' <summary>The referrals screen lists the organisations by name (its grid laid out before it was bound).</summary>
     <Fact>
     Public Sub ReferralsScreenListsTheOrganisations()

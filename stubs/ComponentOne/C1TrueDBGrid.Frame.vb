@@ -40,6 +40,8 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
                 s.Owner = Me
             Next
             ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.DisableResizing
+            ' No top border on the cells: with no column header above it, Mono gives the first row one, which leaves a row of 18 too low for its text.
+            AdvancedCellBorderStyle.Top = DataGridViewAdvancedCellBorderStyle.None
             SizeHeader()
         End Sub
 
