@@ -325,7 +325,7 @@ Public Class ClinicalTests
         End Using
     End Sub
 
-    ''' <summary>Labs View lists a blood gas of its timeframe.</summary>
+    ''' <summary>Labs View lists a blood gas of its timeframe, and opens with it.</summary>
     <Fact>
     Public Sub LabsViewListsABloodGas()
         Dim infant As NNMInfant = AdmittedInfant()
@@ -334,6 +334,12 @@ Public Class ClinicalTests
         Using frm As New frmLabs(infant, Date.Today.AddHours(8))
             Dim labs = CType(GetType(frmLabs).GetField("dtLabs", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm), DataTable)
             Assert.Contains(labs.Rows.Cast(Of DataRow), Function(r) GenericADO.DbStr(r("LabType")) = "Blood Gases")
+            Dim failure As Exception = Nothing
+            Dim onFailure As Threading.ThreadExceptionEventHandler = Sub(s, e) failure = e.Exception
+            AddHandler Application.ThreadException, onFailure
+            frm.Show()
+            RemoveHandler Application.ThreadException, onFailure
+            Assert.Null(failure)
         End Using
     End Sub
 

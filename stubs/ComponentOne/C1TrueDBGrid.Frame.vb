@@ -485,9 +485,10 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
             End If
         End Sub
 
+        ''' <summary>Laid out before Mono binds again on the new handle: a RowColChange handler reading Col would lay out midway and leave Mono's current cell on no row.</summary>
         Protected Overrides Sub OnHandleCreated(e As EventArgs)
-            MyBase.OnHandleCreated(e)
             If _layoutDirty Then LayoutNow()
+            MyBase.OnHandleCreated(e)
         End Sub
 
         ''' <summary>
