@@ -117,6 +117,27 @@ Public Class ClinicalTests
         Assert.Equal("Cardiology", ICLADO.ExecScalar("SELECT SupportServiceName FROM ListInfantReferrals WHERE InfantReferralID = 9001", Nothing, False))
     End Sub
 
+    ''' <summary>Discharge Planning's Diagnoses grid (no column headers, rows of 18) draws its first row's text.</summary>
+    <Fact>
+    Public Sub DischargePlanningDrawsTheFirstDiagnosis()
+        Dim infant As NNMInfant = AdmittedInfant()
+        Exec("UPDATE InfantLiveBirths SET GestationalAgeWeeks = 36, GestationalAgeDaysAdd = 2 WHERE PatientID = " & PatientID)
+        Exec("DELETE FROM Mothers WHERE MotherID = 0")
+        Exec("INSERT INTO Mothers (MotherID, OrgID, CurrentLastName) VALUES (0, " & GenericADO.SQLStr(infant.OrgID) & ", 'Test')")
+        Exec("DELETE FROM InfantProblems WHERE PatientID = " & PatientID)
+        Exec("INSERT INTO InfantProblems (InfantProblemID, OrgID, PatientID, AdmitID, ProblemCodeID, DiagnosisStatusCodeID, BillingPriority) VALUES (9001, " &
+             GenericADO.SQLStr(infant.OrgID) & ", " & PatientID & ", " & infant.ActiveAdmission.AdmitID & ", 'T1', 'Active', '1')")
+        Using frm As New frmDischargeTasksView(infant, Date.Now)
+            frm.Show()
+            Dim g = CType(frm.Controls.Find("grdDiagnoses", True)(0), DataGridView)
+            Using bmp As New Drawing.Bitmap(g.Width, g.Height)
+                g.DrawToBitmap(bmp, New Drawing.Rectangle(0, 0, g.Width, g.Height))
+                Dim r = g.GetCellDisplayRectangle(1, 0, False)
+                Assert.Contains(Enumerable.Range(r.Left + 2, r.Width - 4).SelectMany(Function(x) Enumerable.Range(r.Top + 2, r.Height - 4).Select(Function(y) bmp.GetPixel(x, y).GetBrightness())), Function(b) b < 0.5F)
+            End Using
+        End Using
+    End Sub
+
     ''' <summary>The referrals screen lists the organisations by name (its grid laid out before it was bound).</summary>
     <Fact>
     Public Sub ReferralsScreenListsTheOrganisations()
@@ -304,7 +325,7 @@ Public Class ClinicalTests
         End Using
     End Sub
 
-    ''' <summary>Labs View lists a blood gas of its timeframe.</summary>
+    ''' <summary>Labs View lists a blood gas of its timeframe, and opens with it.</summary>
     <Fact>
     Public Sub LabsViewListsABloodGas()
         Dim infant As NNMInfant = AdmittedInfant()
@@ -313,6 +334,24 @@ Public Class ClinicalTests
         Using frm As New frmLabs(infant, Date.Today.AddHours(8))
             Dim labs = CType(GetType(frmLabs).GetField("dtLabs", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm), DataTable)
             Assert.Contains(labs.Rows.Cast(Of DataRow), Function(r) GenericADO.DbStr(r("LabType")) = "Blood Gases")
+            Dim failure As Exception = Nothing
+            Dim onFailure As Threading.ThreadExceptionEventHandler = Sub(s, e) failure = e.Exception
+            AddHandler Application.ThreadException, onFailure
+            frm.Show()
+            RemoveHandler Application.ThreadException, onFailure
+            Assert.Null(failure)
+        End Using
+    End Sub
+
+    ''' <summary>Labs View's Time column shows the lab's time, not a date.</summary>
+    <Fact>
+    Public Sub LabsViewShowsTheTimeOfABloodGas()
+        Dim infant As NNMInfant = AdmittedInfant()
+        Exec("INSERT INTO NrsBloodGases (NrsBloodGasesID, OrgID, PatientID, AdmitID, DataDate, DataTime, Ph, Revised) VALUES (9001, " & GenericADO.SQLStr(infant.OrgID) & ", " &
+             PatientID & ", " & infant.ActiveAdmission.AdmitID & ", " & GenericADO.SQLDate(Date.Today, True) & ", '08:00:00', 7.3, 0)")
+        Using frm As New frmLabs(infant, Date.Today.AddHours(8))
+            Dim grid = frm.Controls.Find("grpLabsView", True)(0).Controls.OfType(Of DataGridView)().First()
+            Assert.Equal(#8:00:00 AM#.ToLongTimeString(), grid.Rows(0).Cells("DataTime").FormattedValue)
         End Using
     End Sub
 

@@ -40,6 +40,8 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
                 s.Owner = Me
             Next
             ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.DisableResizing
+            ' No top border on the cells: with no column header above it, Mono gives the first row one, which leaves a row of 18 too low for its text.
+            AdvancedCellBorderStyle.Top = DataGridViewAdvancedCellBorderStyle.None
             SizeHeader()
         End Sub
 
@@ -483,9 +485,10 @@ Namespace C1.Win.C1TrueDBGrid.BaseGrid
             End If
         End Sub
 
+        ''' <summary>Laid out before Mono binds again on the new handle: a RowColChange handler reading Col would lay out midway and leave Mono's current cell on no row.</summary>
         Protected Overrides Sub OnHandleCreated(e As EventArgs)
-            MyBase.OnHandleCreated(e)
             If _layoutDirty Then LayoutNow()
+            MyBase.OnHandleCreated(e)
         End Sub
 
         ''' <summary>
