@@ -92,14 +92,12 @@ Namespace NNM
 
 			' The type's ID (the key of its row and of its grid "EventsGrid.<type>") is required and fits its column; the description fits its column.
 			If Not Me.Validate_FieldIsRequired("EventType", "Event Type") Then Return False
-			If Me.FieldMaxLen("EventType") > 0 AndAlso Me.FieldStr("EventType").Length > Me.FieldMaxLen("EventType") Then
-				Me.SetError("Above Maximum Length", "Event Type's length cannot be longer than " & Me.FieldMaxLen("EventType").ToString, "EventType")
-				Return False
-			End If
-			If Me.FieldMaxLen("CodeDescription") > 0 AndAlso Me.FieldStr("CodeDescription").Length > Me.FieldMaxLen("CodeDescription") Then
-				Me.SetError("Above Maximum Length", "Description's length cannot be longer than " & Me.FieldMaxLen("CodeDescription").ToString, "CodeDescription")
-				Return False
-			End If
+			For Each field As String() In {New String() {"EventType", "Event Type"}, New String() {"CodeDescription", "Description"}}
+				If Me.FieldMaxLen(field(0)) > 0 AndAlso Me.FieldStr(field(0)).Length > Me.FieldMaxLen(field(0)) Then
+					Me.SetError("Above Maximum Length", field(1) & "'s length cannot be longer than " & Me.FieldMaxLen(field(0)).ToString, field(0))
+					Return False
+				End If
+			Next
 
 			If Not Me.Validate_FieldIsUnique("Event Flowsheet Type", "CodeDescription", "Description") Then
 				Return False
