@@ -171,6 +171,8 @@ Public Class InterfaceManagerTests
     <Fact>
     Public Sub TestHL7FileShowsTheXmlOfBothAdtMessages()
         fileToOpen = Path.GetTempFileName()
+        ' Mono's file dialog opens in the folder it last used, else the Desktop, and stops on a message of its own where that is gone.
+        Directory.CreateDirectory(Path.Combine(Environment.GetEnvironmentVariable("HOME"), "Desktop"))
         File.WriteAllText(fileToOpen, "MSH|^~\&|HIS|GENERAL|NEODATA|GARVEFEN|202612141015||ADT^A01|MSG1|T|2.3" & vbCr & "PID|1||111111^^^GEN^MR||Garden^Anna||20261214|F" & vbCr & "PV1|1|I|NICU^12^1" & vbCr &
                                   "MSH|^~\&|HIS|GENERAL|NEODATA|GARVEFEN|202612141020||ADT^A01|MSG2|T|2.3" & vbCr & "PID|1||222222^^^GEN^MR||Brook^Ben||20261214|M" & vbCr & "PV1|1|I|NICU^14^1" & vbCr)
         Dim closer As New Timer With {.Interval = 200}
