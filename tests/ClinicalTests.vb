@@ -325,7 +325,7 @@ Public Class ClinicalTests
         End Using
     End Sub
 
-    ''' <summary>Labs View lists a blood gas of its timeframe, and opens with it.</summary>
+    ''' <summary>Labs View lists a blood gas of its timeframe, opens with it and shows its time.</summary>
     <Fact>
     Public Sub LabsViewListsABloodGas()
         Dim infant As NNMInfant = AdmittedInfant()
@@ -340,16 +340,7 @@ Public Class ClinicalTests
             frm.Show()
             RemoveHandler Application.ThreadException, onFailure
             Assert.Null(failure)
-        End Using
-    End Sub
-
-    ''' <summary>Labs View's Time column shows the lab's time, not a date.</summary>
-    <Fact>
-    Public Sub LabsViewShowsTheTimeOfABloodGas()
-        Dim infant As NNMInfant = AdmittedInfant()
-        Exec("INSERT INTO NrsBloodGases (NrsBloodGasesID, OrgID, PatientID, AdmitID, DataDate, DataTime, Ph, Revised) VALUES (9001, " & GenericADO.SQLStr(infant.OrgID) & ", " &
-             PatientID & ", " & infant.ActiveAdmission.AdmitID & ", " & GenericADO.SQLDate(Date.Today, True) & ", '08:00:00', 7.3, 0)")
-        Using frm As New frmLabs(infant, Date.Today.AddHours(8))
+            ' Its Time column shows the lab's time, not a date.
             Dim grid = frm.Controls.Find("grpLabsView", True)(0).Controls.OfType(Of DataGridView)().First()
             Assert.Equal(#8:00:00 AM#.ToLongTimeString(), grid.Rows(0).Cells("DataTime").FormattedValue)
         End Using

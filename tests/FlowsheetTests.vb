@@ -335,7 +335,7 @@ Public Class FlowsheetTests
         Assert.Matches("Subreport: FluidTotals(\r?\n.*)*DataText: .*Oral/NG: </b>20", preview)
     End Sub
 
-    ''' <summary>Issue 37: Event Flowsheet Setup refuses an event type that is empty or longer than its column (20).</summary>
+    ''' <summary>Issue 37: Event Flowsheet Setup refuses an event type that is empty or longer than its column (20), and an over-long description.</summary>
     <Fact>
     Public Sub EventTypeSetupRefusesAnEmptyOrOverLongType()
         Connect()
@@ -346,13 +346,7 @@ Public Class FlowsheetTests
             Assert.False(eventType.ValidateEntryForCommit(), id)
             Assert.Contains("Event Type", eventType.Err.Description)
         Next
-    End Sub
-
-    ''' <summary>Event Flowsheet Setup refuses a description longer than its column (100) instead of ending NNM at the save.</summary>
-    <Fact>
-    Public Sub EventTypeSetupRefusesAnOverLongDescription()
-        Connect()
-        Dim eventType As mdlEventFlowsheetType = CType(New mstEventFlowsheetTypes("SELECT * FROM EventFlowsheetCodesDRAFT WHERE 1 = 0", True).NewEntry(), mdlEventFlowsheetType)
+        ' A description longer than its column (100) is refused too, instead of ending NNM at the save.
         eventType.FieldStr("EventType") = "LONGDESC"
         eventType.FieldStr("CodeDescription") = New String("D"c, 101)
         Assert.False(eventType.ValidateEntryForCommit())
