@@ -72,6 +72,47 @@ Public Class ReportTests
         End Using
     End Sub
 
+    ''' <summary>NICU Patients on Service and the Signout Sheet list an infant still on service, not one discharged (its last stay ended).</summary>
+    <Fact>
+    Public Sub PatientsOnServiceReportsLeaveOutADischargedInfant()
+        ConnectAndLogIn()
+        Exec("DELETE FROM InfantDepartmentStays WHERE PatientID IN (3321, 3322)")
+        Exec("UPDATE Settings SET CurrentValue = @p0 WHERE Setting = 'SQLServerReportsFolder'", Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "002_Garvefen", "Reports")))
+        NNMConfig.ClearCachedConfiguration()
+        Exec("INSERT INTO InfantDepartmentStays (AdmitID, OrgID, PatientID, DateStarted, DepartmentID) VALUES (3321, 'GARV', 3321, @p0, 'NICU')", Date.Today)
+        Exec("INSERT INTO InfantDepartmentStays (AdmitID, OrgID, PatientID, DateStarted, DateEnded, DepartmentID) VALUES (3322, 'GARV', 3322, @p0, @p0, 'NICU')", Date.Today)
+        For Each frm As frmReportForm In {New rptPatientsOnService, New rptSignout}
+            Using frm
+                Dim text As String = PreviewText(AddressOf frm.PrintPreview)
+                Assert.Contains("PatientID: 3321;", text)
+                Assert.DoesNotContain("PatientID: 3322;", text)
+            End Using
+        Next
+    End Sub
+
+    ''' <summary>A report is refused to a role without the privilege NNMPrivilegeCollection names for it; admin opens it.</summary>
+    <Fact>
+    Public Sub ReportIsRefusedWithoutItsPrivilege()
+        LoginTests.Connect()
+        Exec("UPDATE SecurityInfo SET NormalRoleID = 25 WHERE MedStaffID = 'admin'")
+        Try
+            ConnectAndLogIn()
+            For Each frm As Form In {New rptAvgDailyCensus, New rptDischargeDispositions}
+                Using frm
+                    Assert.NotEmpty(LoginTests.ClosingMessageBoxes(Sub() frm.Show()))
+                    Assert.False(frm.Visible)
+                End Using
+            Next
+        Finally
+            Exec("UPDATE SecurityInfo SET NormalRoleID = 1 WHERE MedStaffID = 'admin'")
+        End Try
+        ConnectAndLogIn()
+        Using frm As New rptAvgDailyCensus
+            frm.Show()
+            Assert.True(frm.Visible)
+        End Using
+    End Sub
+
     ''' <summary>The flowsheet print resets its formula fields for each day after setting them on the first.</summary>
     <Fact>
     Public Sub FormulaFieldsSetAfterLoadAreResetForTheNextRun()

@@ -199,7 +199,7 @@ Public Class frmNNMPrintClassifications
     Inherits frmReportForm
 
     Public Sub New(ByVal passParams As String)
-        MyBase.New("Infant Classifications.rpt", "Infant Classifications", "{InfantAdmits.AdmitDate}")
+        MyBase.New("Infant Classifications.rpt", "Infant Classifications", "{InfantAdmits.AdmitDate}", "rptInfantClassification")
     End Sub
 End Class
 

@@ -2,10 +2,11 @@ Namespace NNM
 ''' <summary>
 ''' A report of the Reports menu in its plainest form: a date range, then Preview loads the report file from the
 ''' reports folder (SQLServerReportsFolder) through CrystalReport, selects the records of that range on the
-''' report's date field and shows the print preview.
+''' report's date field and shows the print preview. A report kind names its privilege (permissionID): frmNNMBase
+''' refuses the form to a role without it.
 ''' </summary>
 Public Class frmReportForm
-    Inherits Form
+    Inherits frmNNMCfgBase
 
     Protected ReadOnly ReportFile As String
     Protected ReadOnly ReportTitle As String
@@ -16,7 +17,8 @@ Public Class frmReportForm
     Friend ReadOnly cmdClose As New Button
 
     ''' <param name="dateField">The report's date field in Crystal syntax, as {Table.Column}; empty for no range.</param>
-    Public Sub New(ByVal reportFile As String, ByVal reportTitle As String, ByVal dateField As String)
+    Public Sub New(ByVal reportFile As String, ByVal reportTitle As String, ByVal dateField As String, ByVal permissionID As String)
+        MyBase.New(permissionID)
         Me.ReportFile = reportFile
         Me.ReportTitle = reportTitle
         Me.DateField = dateField
@@ -40,7 +42,7 @@ Public Class frmReportForm
         AddHandler cmdClose.Click, Sub() Close()
     End Sub
 
-    ''' <summary>The record selection formula: the date range on DateField.</summary>
+    ''' <summary>The record selection formula: the date range on DateField; none keeps the report file's own.</summary>
     Protected Overridable Function SelectionFormula() As String
         If DateField = "" Then Return ""
         Return DateField & " >= DateTime(" & dtStartDate.Value.ToString("yyyy, MM, dd") & ", 0, 0, 0) AND " &
@@ -57,7 +59,7 @@ Public Class frmReportForm
             MsgBox(cr.ErrorMsg)
             Exit Sub
         End If
-        cr.SetRecordSelectionFormula(SelectionFormula())
+        If SelectionFormula() <> "" Then cr.SetRecordSelectionFormula(SelectionFormula())
         cr.SetTitle(ReportTitle)
         If DateField <> "" Then cr.SetReportComments("From " & dtStartDate.Value.ToShortDateString() & " through " & dtEndDate.Value.ToShortDateString())
         cr.SetAuditingParams(CrystalReportAuditTypeEnum.MultipleInfants, Nothing, ReportTitle)
