@@ -22,6 +22,7 @@ Public Class NoteTests
             LoginTests.Exec("DELETE FROM " & t & " WHERE PatientID = " & NoteID)
         Next
         LoginTests.Exec("INSERT INTO Infants (OrgID, PatientID, LastName, FirstName) VALUES (" & GenericADO.SQLStr(org) & ", " & NoteID & ", 'Test', 'Baby')")
+        LoginTests.Exec("INSERT INTO InfantLiveBirths (OrgID, PatientID) VALUES (" & GenericADO.SQLStr(org) & ", " & NoteID & ")")
         LoginTests.Exec("INSERT INTO PatientNotes (PatientNoteID, OrgID, PatientID, NoteTypeID, NoteDate, NoteTime, EditNowByID) VALUES (" & NoteID & ", " & GenericADO.SQLStr(org) & ", " & NoteID & ", 'A', " & GenericADO.SQLDate(Date.Today, True) & ", '08:00:00', 'admin')")
 
         Dim infant As New NNMInfant(org, NoteID, "frminitialentry.load_patient_info")
@@ -36,6 +37,41 @@ Public Class NoteTests
         Assert.Equal(ICLADO.SQLServerDateTime().Date, CDate(dt.Rows(0)("SignedDate")))
         Assert.Matches("^\d\d:\d\d:\d\d$", CStr(dt.Rows(0)("SignedTime")))
         Assert.True(IsDBNull(dt.Rows(0)("EditNowByID")))
+    End Sub
+
+    ''' <summary>Issue 44: signing freezes the header (NoteHeaderTemplateSigned) and the signer's NoteMiscLines as the comment rows clsFormatNotes prints (line IDs 0 and 999999999); a signer without a line gets none.</summary>
+    <Fact>
+    Public Sub SigningWritesTheHeaderAndTheSignersSignatureRows()
+        LoginTests.Connect()
+        LoginTests.Exec("DELETE FROM MedicalStaff WHERE MedicalStaffID = 'nosig44'")
+        LoginTests.Exec("DELETE FROM SecurityInfo WHERE MedStaffID = 'nosig44'")
+        LoginTests.Exec("INSERT INTO MedicalStaff (MedicalStaffID, StaffCategory, LastName, FirstName, Active) VALUES ('nosig44', 'D', 'Nosig', 'Ned', 1)")
+        LoginTests.Exec("INSERT INTO SecurityInfo (MedStaffID, PrimaryOrgID, StaffTypeID, ActiveFlag, NormalRoleID) VALUES ('nosig44', 'GARV', 'Attend', 1, 1)")
+        Dim salt As String = NNMEncryption.GenerateSalt()
+        LoginTests.Exec("UPDATE SecurityInfo SET Salt = " & GenericADO.SQLStr(salt) & ", PasswordHash = " & GenericADO.SQLStr(NNMEncryption.GeneratePasswordHash(salt & "sign#44")) & " WHERE MedStaffID IN ('admin', 'nosig44')")
+        Dim host As New NNMInterop
+        host.InitializeICL()
+        host.SetCurrentUser("admin")
+        Dim org As String = GenericADO.SQLStr(NNMGlobals.CurrentUser.OrgID)
+        LoginTests.Exec("DELETE FROM PatientNoteLineComments WHERE PatientNoteID IN (9344, 9345)")
+        For Each t As String In {"PatientNotes", "InfantLiveBirths", "Infants"}
+            LoginTests.Exec("DELETE FROM " & t & " WHERE PatientID = 9344")
+        Next
+        LoginTests.Exec("INSERT INTO Infants (OrgID, PatientID, LastName, FirstName) VALUES (" & org & ", 9344, 'Test', 'Baby')")
+        LoginTests.Exec("INSERT INTO InfantLiveBirths (OrgID, PatientID) VALUES (" & org & ", 9344)")
+        Dim infant As New NNMInfant(NNMGlobals.CurrentUser.OrgID, 9344, "frminitialentry.load_patient_info")
+        For Each signer As String In {"admin", "nosig44"}
+            Dim id As Integer = If(signer = "admin", 9344, 9345)
+            LoginTests.Exec("INSERT INTO PatientNotes (PatientNoteID, OrgID, PatientID, NoteTypeID, NoteDate, NoteTime) VALUES (" & id & ", " & org & ", 9344, 'A', " & GenericADO.SQLDate(#12/14/2026#, True) & ", '08:00:00')")
+            host.SetCurrentUser(signer)
+            Using editor As New frmNoteDesigner(infant, id, Date.Today)
+                Assert.True(editor.SignNote("sign#44"))
+            End Using
+        Next
+        Dim dt As DataTable = Nothing
+        ICLADO.CreateAndFillDt("SELECT PatientNoteID, PatientNoteLineID, PatientNoteComment FROM PatientNoteLineComments WHERE PatientNoteID IN (9344, 9345) ORDER BY PatientNoteID, PatientNoteLineID", dt)
+        Assert.Matches("^9344 0 Admission Note - Test, Baby - 12/14/26 08:00\|9344 999999999 Electronically signed by System Administrator on \d\d/\d\d/\d\d \d\d:\d\d\|9345 0 Admission Note - Test, Baby - 12/14/26 08:00$",
+                       String.Join("|", dt.Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & r(1) & " " & CStr(r(2)))))
     End Sub
 
     ''' <summary>Issue 31: Send to Hospital of a signed note writes its outbound document (the seeded, empty MDMTranscriptionistID too) and lines.</summary>

@@ -708,6 +708,7 @@ INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('NeoDataSQLServ
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('NoteDateRangeDays', '30', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('NoteExportEnabled', '0', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('NoteFileName', '', 0)
+INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('NoteHeaderTemplateSigned', '%DocType% - %PTName% - %DocDateTime%', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('NoteHeaderTemplateUnsigned', '%DocType% - %PTName% - %DocDateTime% (unsigned)', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('NotesExportFileFormat', 'PDF', 0)
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('NotesExportFileNameFormat', '', 0)
@@ -1964,6 +1965,7 @@ CREATE TABLE NoteMiscLines (
     NoteMiscLineType nvarchar(255) NULL,
     UserID nvarchar(50) NULL
 )
+INSERT INTO NoteMiscLines (NoteMiscLineID, LineText, NoteMiscLineType, UserID) VALUES ('1', 'Electronically signed by %SignerName% on %CurDateTime%', 'Signature', 'admin')
 
 CREATE TABLE NoteTemplateHeaders (
     NoteTemplateHeaderID int IDENTITY(1,1) NOT NULL PRIMARY KEY,

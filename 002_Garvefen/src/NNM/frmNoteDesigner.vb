@@ -126,8 +126,25 @@ Public Class frmNoteDesigner
         AddParameter(cmd, "@SignedDate", signedOn.Date)
         AddParameter(cmd, "@SignedTime", Format(signedOn, "HH:mm:ss"))
         cmd.ExecuteNonQuery()
+        ' Frozen as clsFormatNotes prints a signed note: the header on line ID 0, the signer's signature lines on 999999999.
+        AddSignedComment(0, 1, NNMConfig.NNMConfigItem("NoteHeaderTemplateSigned"))
+        Dim lines As DataTable = Nothing
+        ICLADO.CreateAndFillDt("SELECT NoteMiscLineID FROM NoteMiscLines WHERE UserID = " & SQLStr(NNMGlobals.CurrentUser.MedicalStaffID) & " ORDER BY NoteMiscLineID", lines)
+        For i As Integer = 0 To lines.Rows.Count - 1
+            AddSignedComment(999999999, i + 1, mdlSignatureText.GetSignatureText(NNMGlobals.CurrentUser.MedicalStaffID, CInt(lines.Rows(i)(0))).FieldStr("LineText"))
+        Next
         Return True
     End Function
+
+    Private Sub AddSignedComment(ByVal LineID As Integer, ByVal Number As Integer, ByVal Template As String)
+        Dim cmd As IDbCommand = NoteCommand("INSERT INTO PatientNoteLineComments (PatientNoteLineCommentID, OrgID, AdmitID, PatientNoteID, PatientNoteLineID, CommentNumber, PatientNoteComment, UpdatedBy, UpdatedOn) SELECT ISNULL(MAX(PatientNoteLineCommentID), 0) + 1, @OrgID, (SELECT AdmitID FROM PatientNotes WHERE PatientNoteID = @PatientNoteID), @PatientNoteID, @LineID, @Number, @Text, @UserID, GETDATE() FROM PatientNoteLineComments")
+        AddParameter(cmd, "@OrgID", NNMGlobals.CurrentUser.OrgID)
+        AddParameter(cmd, "@LineID", LineID)
+        AddParameter(cmd, "@Number", CStr(Number))
+        AddParameter(cmd, "@Text", FormatTextParametersForNote(Template, _patientNoteID, False, NNMGlobals.CurrentUser.MedicalStaffID))
+        AddParameter(cmd, "@UserID", NNMGlobals.CurrentUser.MedicalStaffID)
+        cmd.ExecuteNonQuery()
+    End Sub
 
     ''' <summary>
     ''' Gives back the edit lock the current user took on the note when it was opened for editing.
