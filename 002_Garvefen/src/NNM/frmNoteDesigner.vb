@@ -128,10 +128,16 @@ Public Class frmNoteDesigner
         cmd.ExecuteNonQuery()
         ' Frozen as clsFormatNotes prints a signed note: the header on line ID 0, the signer's signature lines on 999999999.
         AddSignedComment(0, 1, NNMConfig.NNMConfigItem("NoteHeaderTemplateSigned"))
-        Dim lines As DataTable = Nothing
-        ICLADO.CreateAndFillDt("SELECT NoteMiscLineID FROM NoteMiscLines WHERE UserID = " & SQLStr(NNMGlobals.CurrentUser.MedicalStaffID) & " ORDER BY NoteMiscLineID", lines)
-        For i As Integer = 0 To lines.Rows.Count - 1
-            AddSignedComment(999999999, i + 1, mdlSignatureText.GetSignatureText(NNMGlobals.CurrentUser.MedicalStaffID, CInt(lines.Rows(i)(0))).FieldStr("LineText"))
+        cmd = NoteCommand("SELECT NoteMiscLineID FROM NoteMiscLines WHERE UserID = @UserID ORDER BY NoteMiscLineID")
+        AddParameter(cmd, "@UserID", NNMGlobals.CurrentUser.MedicalStaffID)
+        Dim lines As New List(Of Integer)
+        Using r As IDataReader = cmd.ExecuteReader()
+            While r.Read()
+                lines.Add(CInt(r(0)))
+            End While
+        End Using
+        For i As Integer = 0 To lines.Count - 1
+            AddSignedComment(999999999, i + 1, mdlSignatureText.GetSignatureText(NNMGlobals.CurrentUser.MedicalStaffID, lines(i)).FieldStr("LineText"))
         Next
         Return True
     End Function
