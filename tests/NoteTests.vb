@@ -74,6 +74,38 @@ Public Class NoteTests
                        String.Join("|", dt.Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & r(1) & " " & CStr(r(2)))))
     End Sub
 
+    ''' <summary>A user who neither wrote nor is the written-for of an unsigned note may edit it by the staff type of its written-for user (ListMedicalStaffWithAuthorities) and the signing authorities.</summary>
+    <Fact>
+    Public Sub OthersUnsignedNoteIsEditableBySigningAuthority()
+        LoginTests.Connect()
+        For Each t As String In {"MedicalStaff WHERE MedicalStaffID", "SecurityInfo WHERE MedStaffID", "StaffTypeSigningAuthorities WHERE StaffTypeID"}
+            LoginTests.Exec("DELETE FROM " & t & " = 'auth46'")
+        Next
+        LoginTests.Exec("INSERT INTO MedicalStaff (MedicalStaffID, StaffCategory, LastName, FirstName, Active) VALUES ('auth46', 'D', 'Auth', 'Ada', 1)")
+        LoginTests.Exec("INSERT INTO SecurityInfo (MedStaffID, PrimaryOrgID, StaffTypeID, ActiveFlag, NormalRoleID) VALUES ('auth46', 'GARV', 'auth46', 1, 1)")
+        LoginTests.ConnectAndLogIn("auth46")
+        Dim org As String = GenericADO.SQLStr(NNMGlobals.CurrentUser.OrgID)
+        For Each t As String In {"InfantAdmits", "Infants"}
+            LoginTests.Exec("DELETE FROM " & t & " WHERE PatientID = 9346")
+        Next
+        LoginTests.Exec("INSERT INTO Infants (OrgID, PatientID, LastName, FirstName) VALUES (" & org & ", 9346, 'Test', 'Baby')")
+        LoginTests.Exec("INSERT INTO InfantAdmits (AdmitID, OrgID, PatientID, AdmitDate, AdmitTime) VALUES (9346, " & org & ", 9346, " & GenericADO.SQLDate(Date.Today, True) & ", '07:00:00')")
+        Dim note As New DataTable
+        For Each c As String In {"Revised", "voiduserid", "SignedByUserID", "CreatedByUserID", "CreatedForUserID", "NoteDate"}
+            note.Columns.Add(c, If(c = "NoteDate", GetType(Date), GetType(Object)))
+        Next
+        Dim row As DataRow = note.Rows.Add(False, DBNull.Value, DBNull.Value, "admin", "admin", Date.Today)
+        Dim infant As New NNMInfant(NNMGlobals.CurrentUser.OrgID, 9346, "frminitialentry.load_patient_info")
+        infant.ActiveAdmission = infant.LastAdmission
+        Dim helper As New clsCreateNoteHelper(infant, Date.Today)
+        Dim signed, canEdit, canRevise As Boolean
+        For Each authority As Boolean In {False, True}
+            If authority Then LoginTests.Exec("INSERT INTO StaffTypeSigningAuthorities (OrgID, Active, CanSignForStaffTypeID, StaffTypeID) VALUES (" & org & ", 1, 'Attend', 'auth46')")
+            helper.CheckNoteStatus(row, signed, canEdit, canRevise)
+            Assert.Equal(authority, canEdit)
+        Next
+    End Sub
+
     ''' <summary>Issue 31: Send to Hospital of a signed note writes its outbound document (the seeded, empty MDMTranscriptionistID too) and lines.</summary>
     <Fact>
     Public Sub SignedNoteIsSentToTheHospital()

@@ -3905,11 +3905,6 @@ CREATE TABLE ListLastWeightForDate (
     Weight float NULL
 )
 
-CREATE TABLE ListMedicalStaffWithAuthorities (
-    ListMedicalStaffWithAuthorityID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    MedicalStaffID nvarchar(50) NULL
-)
-
 CREATE TABLE ListNrsInfantMedications (
     ListNrsInfantMedicationID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     AdmitID int NULL,
@@ -5290,6 +5285,11 @@ SELECT i.* FROM Infants i
 GO
 CREATE VIEW ListLongTermProviders AS
 SELECT l.* FROM LongTermProviders l
+GO
+-- Each medical staff member with the staff type that signing authorities are kept by (a note's written-for user).
+CREATE VIEW ListMedicalStaffWithAuthorities AS
+SELECT ms.*, si.StaffTypeID
+FROM MedicalStaff ms LEFT JOIN SecurityInfo si ON si.MedStaffID = ms.MedicalStaffID
 GO
 CREATE VIEW ListMedicalStaffWithSpecialties AS
 SELECT ms.*, x.SpecialtyID, ms.FullNameLastFirstMiddle AS Name, si.StaffTypeID
