@@ -86,21 +86,24 @@ Public Class ClinicalTests
         Assert.Equal("Home", reread.Admissions.LastAdmission.DischargeDisposition)
     End Sub
 
+    ''' <summary>The Ballard screen: New, the sections, Save; the entry is saved under the admission, its Score the sections' total.</summary>
     <Fact>
     Public Sub BallardScoreOfAnAdmittedInfantIsSavedUnderItsAdmission()
         Dim orgID As String = Connect()
         Dim infant As NNMInfant = NewInfant(orgID)
         infant.ActiveAdmission = Admit(infant)
-        Dim scores As New MstBallardTool(infant)
-        scores.Fill()
-        Dim ballard As mdlBase = scores.NewEntry()
-        ballard("DataDate") = Date.Today
-        ballard("DataTime") = "10:00"
-        For Each f As String In {"Posture", "SquareWindow", "ArmRecoil", "PoplitealAngle", "ScarfSign", "HeelToEar", "Skin", "Lanugo", "PlantarSurface", "Breast", "EyeEar", "GenitalsFemale"}
-            ballard(f) = 3
-        Next
-        Assert.True(ballard.ValidateEntryForCommit() AndAlso ballard.Commit(), If(ballard.Err Is Nothing, "", ballard.Err.Description))
+        Exec("DELETE FROM NewBallard WHERE PatientID = " & PatientID)
+        Using frm As New FrmBallardTool(infant, Date.Now.AddMinutes(-5))
+            frm.Show()
+            CType(frm.Controls.Find("cmdNew", True)(0), Button).PerformClick()
+            For Each f As String In {"Posture", "SquareWindow", "ArmRecoil", "PoplitealAngle", "ScarfSign", "HeelToEar", "Skin", "Lanugo", "PlantarSurface", "Breast", "EyeEar", "GenitalsFemale"}
+                CType(frm.Controls.Find("txt" & f, True)(0), ISONumericTextBox).Value = 3
+            Next
+            CType(frm.Controls.Find("cmdSave", True)(0), Button).PerformClick()
+            Assert.Equal(36, CInt(CType(frm.Controls.Find("txtScore", True)(0), ISONumericTextBox).Value))
+        End Using
         Assert.Equal(infant.ActiveAdmission.AdmitID, CInt(ICLADO.ExecScalar("SELECT AdmitID FROM NewBallard WHERE PatientID = " & PatientID, Nothing, False)))
+        Assert.Equal(36, CInt(ICLADO.ExecScalar("SELECT Score FROM NewBallard WHERE PatientID = " & PatientID, Nothing, False)))
     End Sub
 
     ''' <summary>Discharge Planning's referrals list shows each referral's own Referred For, not its organisation's service.</summary>

@@ -118,6 +118,22 @@ Public Class FlowsheetTests
         Assert.Contains("HR: 152", shown(0))
     End Sub
 
+    ''' <summary>A digit typed into the empty Vitals 2 grid (its SaO2 column current, no row yet) is only filtered.</summary>
+    <Fact>
+    Public Sub DigitTypedIntoAnEmptyGridIsFiltered()
+        Dim infant As NNMInfant = AdmittedInfant(Connect())
+        Using frm As New frmFlowsheet(infant, Date.Today.AddDays(-1).AddHours(12))
+            frm.Show()
+            CType(frm.Controls.Find("tabFSTabs", True)(0), TabControl).SelectedTab = CType(frm.Controls.Find("tabNrsVitals", True)(0), TabPage)
+            Application.DoEvents()
+            Dim grid As FlowsheetGrid = CType(frm.Controls.Find("grdNrsVitals", True)(0), FlowsheetGrid)
+            grid.SplitIndex = 1
+            Dim seven As New KeyPressEventArgs("7"c)
+            GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {seven})
+            Assert.False(seven.Handled)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub HeartRateBeyondItsAbsoluteRangeIsRefused()
         Connect()

@@ -78,11 +78,12 @@ Namespace C1.Win.C1TrueDBGrid
             If Grid IsNot Nothing Then Grid.LayoutChanged()
         End Sub
 
-        ''' <summary>The value of this column in the current row (the value being typed while the cell is edited).</summary>
+        ''' <summary>The value of this column in the current row (the value being typed while the cell is edited); DBNull, as in C1, when the grid has no current row.</summary>
         Public Property Value As Object
             Get
                 If Grid Is Nothing Then Return Nothing
                 If Grid.PendingColumn Is Me Then Return Grid.PendingValue
+                If Grid.RowItem(Grid.Row) Is Nothing Then Return DBNull.Value
                 Return CellValue(Grid.Row)
             End Get
             Set(value As Object)

@@ -349,7 +349,7 @@ Public Class FrmBallardTool
 
     ''' <summary>
     ''' The gestational age the entry on screen scores: the sum of its neuromuscular and physical
-    ''' scores, through the Ballard table.
+    ''' scores, through the Ballard table. The entry's Score is kept at that sum.
     ''' </summary>
     Public ReadOnly Property TotalGestAge As String
         Get
@@ -359,9 +359,18 @@ Public Class FrmBallardTool
                                                     "Skin", "Lanugo", "PlantarSurface", "Breast", "EyeEar", "GenitalsMale", "GenitalsFemale"}
                 total += DbInt(CurrentExam.Field(fld))
             Next
+            CurrentExam.Field("Score") = total
             Return clsBallardTool.Get_Gestational_Age(total)
         End Get
     End Property
+
+    ''' <summary>Save stores, and the Score box shows, the total of the sections entered.</summary>
+    Protected Overrides Sub Save_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        CtlManager.GetScreenValues()
+        Dim gestAge As String = TotalGestAge
+        CtlManager.SetScreenValue("Score")
+        MyBase.Save_Click(sender, e)
+    End Sub
 End Class
 
 End Namespace
