@@ -2640,15 +2640,21 @@ CREATE TABLE InfantO2TherapyRuns (
     LongProngsEver bit NOT NULL DEFAULT 0,
     MaxMAPEver float NULL,
     MaxPeakPressureEver float NULL,
+    MaxPeakPressureGT2Hrs float NULL,
     MaxPEEPEver float NULL,
+    MaxPeepGT2Hrs float NULL,
     MaxPercentEver float NULL,
+    MaxPercentGT2Hrs float NULL,
     MaxRateEver float NULL,
+    MaxRateGT2Hrs float NULL,
     NitricOxide bit NOT NULL DEFAULT 0,
     PATIENTIDS nvarchar(255) NULL,
     RunComplete bit NOT NULL DEFAULT 0,
     ShortProngsEver bit NOT NULL DEFAULT 0,
     StartDate datetime NULL,
-    StartTime varchar(11) NULL
+    StartTime varchar(11) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE IVDetailsTemplate (
