@@ -2629,7 +2629,7 @@ CREATE TABLE InfantO2TherapyRunDetails (
 )
 
 CREATE TABLE InfantO2TherapyRuns (
-    InfantO2TherapyRunID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    InfantO2TherapyRunID int NOT NULL PRIMARY KEY,
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
