@@ -685,10 +685,10 @@ Public Module modFNMisc
                     O2PercentText = ""
                 Else
                     O2PercentText = "  (Max O2: " &
-                                    ToStrISODecimalPlaces(PreviousModeMaxPercent, , "NrsVitals", "O2Percent") & "%)"
+                                    ToStrISODecimalPlaces(PreviousModeMaxPercent, -1, "NrsVitals", "O2Percent") & "%)"
                     If PreviousModeMaxPercentGT2Hrs <> 0 Then
                         O2PercentText = O2PercentText & "  (Max O2 > 2 hours: " &
-                                        ToStrISODecimalPlaces(PreviousModeMaxPercentGT2Hrs, , "NrsVitals", "O2Percent") &
+                                        ToStrISODecimalPlaces(PreviousModeMaxPercentGT2Hrs, -1, "NrsVitals", "O2Percent") &
                                         "%)"
                     End If
                 End If
@@ -720,10 +720,10 @@ Public Module modFNMisc
 
             ' The overall maximum is shown only when no run is ongoing.
             If String_otf = "" Then
-                O2PercentText = "  (Max O2: " & ToStrISODecimalPlaces(TotalMaxPercent, , "NrsVitals", "O2Percent") & "%)"
+                O2PercentText = "  (Max O2: " & ToStrISODecimalPlaces(TotalMaxPercent, -1, "NrsVitals", "O2Percent") & "%)"
                 If TotalMaxPercentGT2Hrs <> 0 Then
                     O2PercentText = O2PercentText & "  (Max O2 > 2 hours: " &
-                                    ToStrISODecimalPlaces(TotalMaxPercentGT2Hrs, , "NrsVitals", "O2Percent") & "%)"
+                                    ToStrISODecimalPlaces(TotalMaxPercentGT2Hrs, -1, "NrsVitals", "O2Percent") & "%)"
                 End If
             Else
                 O2PercentText = ""
