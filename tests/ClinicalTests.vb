@@ -371,4 +371,27 @@ Public Class ClinicalTests
         Assert.Equal("FrmTask", opened)
     End Sub
 
+    ''' <summary>
+    ''' O2 Run Analysis (frmO2RunAnalysis calls NNMInterop.Update_O2_Max_Values for each run) on a finished run with the
+    ''' nursing flowsheet on: 40% held 08:00-10:30, 60% for half an hour, then 30% to the run's end at 12:00, at 1 LPM; a note's
+    ''' O2 therapy summary (modFNMisc) then prints both maxima.
+    ''' </summary>
+    <Fact>
+    Public Sub O2RunAnalysisWritesTheMaximaHeldOverTwoHours()
+        Dim orgID As String = Connect()
+        Dim infant As NNMInfant = NewInfant(orgID)
+        infant.ActiveAdmission = Admit(infant)
+        Exec("DELETE FROM InfantO2TherapyRunDetails WHERE InfantO2TherapyRunID = 9001")
+        Exec("DELETE FROM InfantO2TherapyRuns WHERE InfantO2TherapyRunID = 9001")
+        FormEditTests.Exec("INSERT INTO InfantO2TherapyRuns (InfantO2TherapyRunID, OrgID, PatientID, AdmitID, DeliveryMode, StartDate, StartTime, EndDate, EndTime, RunComplete) VALUES (9001, @p0, @p1, @p3, 'NC', @p2, '08:00:00', @p2, '12:00:00', 1)", orgID, PatientID, Date.Today, infant.ActiveAdmission.AdmitID)
+        For Each d In {New With {.ID = 9001, .Time = "08:00:00", .Pct = 40}, New With {.ID = 9002, .Time = "10:30:00", .Pct = 60}, New With {.ID = 9003, .Time = "11:00:00", .Pct = 30}}
+            FormEditTests.Exec("INSERT INTO InfantO2TherapyRunDetails (InfantO2TherapyRunDetailsID, OrgID, PatientID, InfantO2TherapyRunID, DataDate, DataTime, DeliveryMode, O2Percent, FlowRate) VALUES (@p0, @p1, @p2, 9001, @p3, @p4, 'NC', @p5, 1)", d.ID, orgID, PatientID, Date.Today, d.Time, d.Pct)
+        Next
+        Call New NNMInterop().Update_O2_Max_Values(9001)
+        Dim dt As DataTable = Nothing
+        ICLADO.CreateAndFillDt("SELECT * FROM InfantO2TherapyRuns WHERE InfantO2TherapyRunID = 9001", dt)
+        Assert.Equal({60.0, 40.0, 1.0, 0.0}, {"MaxPercentEver", "MaxPercentGT2Hrs", "MaxRateGT2Hrs", "MaxPeepGT2Hrs"}.Select(Function(c) GenericADO.DbDbl(dt.Rows(0)(c))))
+        Assert.Contains("(Max O2: 60%)  (Max O2 > 2 hours: 40%)", modFNMisc.O2TherapySummary(infant, False, False))
+    End Sub
+
 End Class
