@@ -2631,7 +2631,7 @@ CREATE TABLE InfantO2TherapyRunDetails (
 )
 
 CREATE TABLE InfantO2TherapyRuns (
-    InfantO2TherapyRunID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    InfantO2TherapyRunID int NOT NULL PRIMARY KEY,
     AdmitID int NULL,
     OrgID nvarchar(50) NULL,
     PatientID int NULL,
@@ -2642,15 +2642,21 @@ CREATE TABLE InfantO2TherapyRuns (
     LongProngsEver bit NOT NULL DEFAULT 0,
     MaxMAPEver float NULL,
     MaxPeakPressureEver float NULL,
+    MaxPeakPressureGT2Hrs float NULL,
     MaxPEEPEver float NULL,
+    MaxPeepGT2Hrs float NULL,
     MaxPercentEver float NULL,
+    MaxPercentGT2Hrs float NULL,
     MaxRateEver float NULL,
+    MaxRateGT2Hrs float NULL,
     NitricOxide bit NOT NULL DEFAULT 0,
     PATIENTIDS nvarchar(255) NULL,
     RunComplete bit NOT NULL DEFAULT 0,
     ShortProngsEver bit NOT NULL DEFAULT 0,
     StartDate datetime NULL,
-    StartTime varchar(11) NULL
+    StartTime varchar(11) NULL,
+    UpdatedBy nvarchar(50) NULL,
+    UpdatedOn datetime NULL
 )
 
 CREATE TABLE IVDetailsTemplate (
