@@ -134,6 +134,40 @@ Public Class FlowsheetTests
         End Using
     End Sub
 
+    Private Declare Function XOpenDisplay Lib "libX11.so.6" (ByVal name As IntPtr) As IntPtr
+    Private Declare Function XSetInputFocus Lib "libX11.so.6" (ByVal display As IntPtr, ByVal window As IntPtr, ByVal revertTo As Integer, ByVal time As IntPtr) As Integer
+    Private Declare Function XCloseDisplay Lib "libX11.so.6" (ByVal display As IntPtr) As Integer
+
+    ''' <summary>
+    ''' A heart rate typed into a new Vitals 1 entry is saved as typed: the F2 the grid sends on entering the cell (a "q"
+    ''' under Mono's SendKeys) puts the cell into edit mode and adds nothing to it.
+    ''' </summary>
+    <Fact>
+    Public Sub HeartRateTypedIntoANewEntryAfterTheGridsF2IsSavedAsTyped()
+        Dim infant As NNMInfant = AdmittedInfant(Connect())
+        Dim start As DateTime
+        Using frm As New frmFlowsheet(infant, Date.Today.AddDays(-1).AddHours(12)), t As New Timer With {.Interval = 200}
+            ' A refused value's message is closed.
+            AddHandler t.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToList().ForEach(Sub(f) f.Close())
+            t.Start()
+            frm.Show()
+            ' The X input focus on the form (as a click gives it), where Mono's SendKeys sends its keys.
+            Dim display As IntPtr = XOpenDisplay(IntPtr.Zero)
+            XSetInputFocus(display, frm.Handle, 2, IntPtr.Zero)
+            XCloseDisplay(display)
+            CType(frm.Controls.Find("tabFSTabs", True)(0), TabControl).SelectedTab = CType(frm.Controls.Find("tabNrsVitals1", True)(0), TabPage)
+            Application.DoEvents()
+            CType(frm.Controls.Find("cmdNewNrsVitals1", True)(0), Button).PerformClick()
+            Dim grid As DataGridView = CType(frm.Controls.Find("grdNrsVitals1", True)(0), FlowsheetGrid)
+            grid.CurrentCell = grid.Rows(grid.Rows.Count - 1).Cells("HeartRate")
+            Application.DoEvents()
+            Assert.True(grid.IsCurrentCellInEditMode)
+            grid.EditingControl.Text &= "150"
+            CType(frm.Controls.Find("cmdSaveNrsVitals1", True)(0), Button).PerformClick()
+        End Using
+        Assert.Equal(150.0, GenericADO.DbDbl(VitalsOfYesterday(infant, start)(0)("HeartRate")))
+    End Sub
+
     <Fact>
     Public Sub HeartRateBeyondItsAbsoluteRangeIsRefused()
         Connect()

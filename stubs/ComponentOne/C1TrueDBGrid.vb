@@ -39,6 +39,7 @@ Namespace C1.Win.C1TrueDBGrid
 
         Private _committed As Boolean
         Private _moveDc As C1DisplayColumn, _buttonWasCurrent As Boolean
+        Private _f2Sent As Boolean, _qDown As Integer, _qStray As Integer
 
         Public Sub New()
             SelectedRows = New SelectedRowCollection(Me)
@@ -88,7 +89,23 @@ Namespace C1.Win.C1TrueDBGrid
 
         Protected Overrides Sub OnRowColChange(e As RowColChangeEventArgs)
             RaiseEvent RowColChange(Me, e)
+            _f2Sent = True
         End Sub
+
+        ''' <summary>
+        ''' Mono's SendKeys on X11 sends "{F2}" (VK 0x71) as the key "q": key-down and key-up of Q, then its character
+        ''' (the key-down already starts editing). So after RowColChange a "q" whose key-up comes before its character
+        ''' is dropped (one for each F2 sent); a typed "q" gives its character before its key-up and passes.
+        ''' </summary>
+        Protected Overrides Function ProcessKeyPreview(ByRef m As Message) As Boolean
+            If m.Msg = &H100 AndAlso CInt(m.WParam) = Keys.Q Then _qDown += 1
+            If m.Msg = &H101 AndAlso CInt(m.WParam) = Keys.Q AndAlso _qDown > 0 AndAlso _f2Sent Then _qStray += 1
+            If m.Msg = &H102 AndAlso CInt(m.WParam) = &H71 Then
+                _qDown = Math.Max(_qDown - 1, 0)
+                If _qStray > 0 Then _qStray -= 1 : _f2Sent = _qStray > 0 : Return True
+            End If
+            Return MyBase.ProcessKeyPreview(m)
+        End Function
 
         Protected Overridable Sub OnBeforeColEdit(e As BeforeColEditEventArgs)
             RaiseEvent BeforeColEdit(Me, e)
