@@ -82,6 +82,40 @@ Public Class SecurityTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Audit Trail Integrity's check takes its wait window down at its end while the screen is the active window, as a
+    ''' window manager keeps it: Mono refused the wait window's Close then, and it stayed over the results.
+    ''' </summary>
+    <Fact>
+    Public Sub AuditIntegrityCheckLeavesNoWaitWindow()
+        LoginTests.Connect()
+        LogInAdmin()
+        Dim frm As New frmNNMAuditIntegrity
+        Dim retrieval = Sub(name As String) GetType(frmNNMAuditIntegrity).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, Nothing)
+        AddHandler frm.Shown, Sub()
+                                  retrieval("StartRetreival")
+                                  SetActiveWindow(frm.Handle)
+                                  retrieval("EndRetreival")
+                                  SetActiveWindow(IntPtr.Zero)
+                                  Assert.False(frm.frmWaitStatus.Visible)
+                                  frm.Close()
+                              End Sub
+        frm.ShowDialog()
+    End Sub
+
+    Private Declare Function XOpenDisplay Lib "libX11.so.6" (ByVal name As IntPtr) As IntPtr
+    Private Declare Function XDefaultRootWindow Lib "libX11.so.6" (ByVal display As IntPtr) As IntPtr
+    Private Declare Function XInternAtom Lib "libX11.so.6" (ByVal display As IntPtr, ByVal name As String, ByVal onlyIfExists As Boolean) As IntPtr
+    Private Declare Function XChangeProperty Lib "libX11.so.6" (ByVal display As IntPtr, ByVal w As IntPtr, ByVal prop As IntPtr, ByVal type As IntPtr, ByVal format As Integer, ByVal mode As Integer, ByVal data() As IntPtr, ByVal n As Integer) As Integer
+    Private Declare Function XCloseDisplay Lib "libX11.so.6" (ByVal display As IntPtr) As Integer
+
+    ''' <summary>Names the active window (type WINDOW) on the root window, as a window manager does.</summary>
+    Private Shared Sub SetActiveWindow(ByVal handle As IntPtr)
+        Dim display As IntPtr = XOpenDisplay(IntPtr.Zero)
+        XChangeProperty(display, XDefaultRootWindow(display), XInternAtom(display, "_NET_ACTIVE_WINDOW", False), New IntPtr(33), 32, 0, {handle}, 1)
+        XCloseDisplay(display)
+    End Sub
+
     ''' <summary>An added screen is refused, as the first commit's screens are, to a role without its privilege; it opens with it.</summary>
     <Fact>
     Public Sub AddedScreenIsRefusedWithoutItsPrivilege()
@@ -132,6 +166,34 @@ Public Class SecurityTests
                               End Sub
         frm.ShowDialog()
         Assert.Empty(frm.OwnedForms)
+    End Sub
+
+    ''' <summary>
+    ''' Closed screens are not left to the finalizer, whose Form.Dispose(False) lays out one that owns another with its
+    ''' fonts maybe already finalized (GDI+ InvalidParameter ended NNM after Referral Organizations).
+    ''' </summary>
+    <Fact>
+    Public Sub ClosedDialogIsNotLeftToTheFinalizer()
+        LoginTests.Connect()
+        LogInAdmin()
+        Dim laidOut(0) As Boolean
+        ShowAndClose(laidOut)
+        For i As Integer = 1 To 3
+            Application.DoEvents()
+            GC.Collect()
+            GC.WaitForPendingFinalizers()
+        Next
+        Assert.False(laidOut(0))
+    End Sub
+
+    Private Shared Sub ShowAndClose(ByVal laidOut() As Boolean)
+        Dim frm As New frmLongTermProvidersEnterID, over As New frmMaintainStaffCategory
+        AddHandler frm.Shown, Sub() frm.Close()
+        AddHandler over.Shown, Sub() over.Close()
+        frm.ShowDialog()
+        over.ShowDialog()
+        frm.AddOwnedForm(over)
+        AddHandler frm.Layout, Sub() laidOut(0) = True
     End Sub
 
 End Class

@@ -175,6 +175,7 @@ Public Class frmNNMAuditIntegrity
 
             If DtAllRecords.Rows.Count = 0 Then MsgBox("All audit records passed integrity checks within the selected date range.", MsgBoxStyle.Information, "Neonatal Notes Manager")
         Catch exp As Exception
+            EndRetreival()
             GenericErrorPrompt(exp, "", True, False)
         End Try
     End Sub
@@ -223,8 +224,9 @@ Public Class frmNNMAuditIntegrity
         cmdViewButton.Enabled = False
     End Sub
     Private Sub EndRetreival()
+        ' Disposed, not closed: Mono's Close leaves a form up while a modal one (this screen) is the active form.
         If Not frmWaitStatus Is Nothing Then
-            frmWaitStatus.Close()
+            frmWaitStatus.Dispose()
         End If
 
         ' ENABLE CONTROLS

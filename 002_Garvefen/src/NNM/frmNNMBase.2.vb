@@ -75,10 +75,11 @@ Partial Public Class frmNNMBase
 
     Protected Overrides Sub OnFormClosed(e As FormClosedEventArgs)
         MyBase.OnFormClosed(e)
-        ' Mono makes the dialog the owner of each message box and dialog shown over it and keeps them; a closed
-        ' dialog left undisposed is then finalized with its owned forms, and Mono's Form.Dispose(False) clears
-        ' their owner by laying the dialog out again, with its fonts already finalized (GDI+ InvalidParameter
-        ' on the finalizer thread ends the program). The closed ones are let go here, while the dialog is whole.
+        ' Mono's Form.Dispose(False), run by the finalizer on a closed form left undisposed (a dialog after
+        ' ShowDialog) or on a message box it owns, lays the form out again with its fonts maybe already finalized
+        ' (GDI+ InvalidParameter on the finalizer thread ends the program). So the closed form is kept from the
+        ' finalizer, and its closed owned forms are let go here, while the form is whole.
+        GC.SuppressFinalize(Me)
         For Each owned As Form In OwnedForms
             If Not owned.Visible Then owned.Owner = Nothing
         Next
