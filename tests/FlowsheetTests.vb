@@ -134,9 +134,7 @@ Public Class FlowsheetTests
         End Using
     End Sub
 
-    Private Declare Function XOpenDisplay Lib "libX11.so.6" (ByVal name As IntPtr) As IntPtr
     Private Declare Function XSetInputFocus Lib "libX11.so.6" (ByVal display As IntPtr, ByVal window As IntPtr, ByVal revertTo As Integer, ByVal time As IntPtr) As Integer
-    Private Declare Function XCloseDisplay Lib "libX11.so.6" (ByVal display As IntPtr) As Integer
 
     ''' <summary>
     ''' A heart rate typed into a new Vitals 1 entry is saved as typed: the F2 the grid sends on entering the cell (a "q"
@@ -152,9 +150,9 @@ Public Class FlowsheetTests
             t.Start()
             frm.Show()
             ' The X input focus on the form (as a click gives it), where Mono's SendKeys sends its keys.
-            Dim display As IntPtr = XOpenDisplay(IntPtr.Zero)
+            Dim display As IntPtr = SecurityTests.XOpenDisplay(IntPtr.Zero)
             XSetInputFocus(display, frm.Handle, 2, IntPtr.Zero)
-            XCloseDisplay(display)
+            SecurityTests.XCloseDisplay(display)
             CType(frm.Controls.Find("tabFSTabs", True)(0), TabControl).SelectedTab = CType(frm.Controls.Find("tabNrsVitals1", True)(0), TabPage)
             Application.DoEvents()
             CType(frm.Controls.Find("cmdNewNrsVitals1", True)(0), Button).PerformClick()
