@@ -9,10 +9,13 @@ Imports Garvefen.NNM
 ''' </summary>
 Public Class ReportTests
 
+    ''' <summary>Logs admin in, with the reports folder set to the shipped report files.</summary>
     Private Shared Sub ConnectAndLogIn()
         LoginTests.ConnectAndLogIn()
         Dim host As New NNMInterop
         host.SetCrystalReportsDbCn("127.0.0.1," & Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"), Environment.GetEnvironmentVariable("SQLSTANDIN_DATABASE"), "sa", "x")
+        Exec("UPDATE Settings SET CurrentValue = @p0 WHERE Setting = 'SQLServerReportsFolder'", Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "002_Garvefen", "Reports")))
+        NNMConfig.ClearCachedConfiguration()
     End Sub
 
     Private Shared Sub Exec(ByVal sql As String, ParamArray values As Object())
@@ -43,8 +46,6 @@ Public Class ReportTests
     Public Sub ReminderReportListsOnlyTheRemindersOfTheChosenDates()
         ConnectAndLogIn()
         Exec("DELETE FROM Reminders WHERE PatientID = 3301")
-        Exec("UPDATE Settings SET CurrentValue = @p0 WHERE Setting = 'SQLServerReportsFolder'", Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "002_Garvefen", "Reports")))
-        NNMConfig.ClearCachedConfiguration()
         Exec("INSERT INTO Reminders (OrgID, ReminderID, PatientID, ReminderText, TargetDate) VALUES ('GARV', 3301, 3301, 'Hep B due', @p0)", Date.Today)
         Exec("INSERT INTO Reminders (OrgID, ReminderID, PatientID, ReminderText, TargetDate) VALUES ('GARV', 3302, 3301, 'Long past', @p0)", Date.Today.AddDays(-90))
         ' Twice, as a user previews again from the same form (the default range: the last 30 days).
@@ -61,8 +62,6 @@ Public Class ReportTests
     Public Sub UnsignedNotesReportLeavesOutSignedNotes()
         ConnectAndLogIn()
         Exec("DELETE FROM PatientNotes WHERE PatientNoteID IN (3311, 3312)")
-        Exec("UPDATE Settings SET CurrentValue = @p0 WHERE Setting = 'SQLServerReportsFolder'", Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "002_Garvefen", "Reports")))
-        NNMConfig.ClearCachedConfiguration()
         Exec("INSERT INTO PatientNotes (PatientNoteID, OrgID, PatientID, NoteTypeID, NoteDate) VALUES (3311, 'GARV', 3301, 'A', @p0)", Date.Today)
         Exec("INSERT INTO PatientNotes (PatientNoteID, OrgID, PatientID, NoteTypeID, NoteDate, SignedByUserID) VALUES (3312, 'GARV', 3301, 'A', @p0, 'admin')", Date.Today)
         Using frm As New rptUnsignedNotes
@@ -77,8 +76,6 @@ Public Class ReportTests
     Public Sub PatientsOnServiceReportsLeaveOutADischargedInfant()
         ConnectAndLogIn()
         Exec("DELETE FROM InfantDepartmentStays WHERE PatientID IN (3321, 3322)")
-        Exec("UPDATE Settings SET CurrentValue = @p0 WHERE Setting = 'SQLServerReportsFolder'", Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "002_Garvefen", "Reports")))
-        NNMConfig.ClearCachedConfiguration()
         Exec("INSERT INTO InfantDepartmentStays (AdmitID, OrgID, PatientID, DateStarted, DepartmentID) VALUES (3321, 'GARV', 3321, @p0, 'NICU')", Date.Today)
         Exec("INSERT INTO InfantDepartmentStays (AdmitID, OrgID, PatientID, DateStarted, DateEnded, DepartmentID) VALUES (3322, 'GARV', 3322, @p0, @p0, 'NICU')", Date.Today)
         For Each frm As frmReportForm In {New rptPatientsOnService, New rptSignout}
