@@ -21,8 +21,8 @@ Public Class ResourceTests
     ''' frmNNMDemographicsOBHistory (an infant); frmO2Therapy (its flowsheet times); frmDataExtractTranslateSetup (a
     ''' translate definition); frmEventFlowsheet, frmImmunizations2Entry, frmRemindersEnter, frmNNMProcedureComments,
     ''' frmGridDesigner (their model); frmUserReport (a UserReports row). Left out, failing for a reason outside
-    ''' resources: frmLocationsHistory, frmNNMMedStaffFindID (the grid columns their designers name are not made by the
-    ''' grid stand-in). frmCompareTabs opens in BaseFormTests.
+    ''' resources: frmLocationsHistory (the grid columns its designer names are not made by the grid stand-in).
+    ''' frmCompareTabs opens in BaseFormTests.
     ''' </summary>
     <Fact>
     Public Sub FormsWithResourcesAreMade()
@@ -46,6 +46,7 @@ Public Class ResourceTests
             {"frmPatientNoteLines", {Nothing, Nothing, d}}, {"frmPtResources", {Nothing}}, {"frmRelinkMother", {Nothing, False}},
             {"frmReminders", {Nothing, "", d}}, {"frmSQLProcessor", {}}, {"frmUserReportList", {Nothing, False}},
             {"FrmFlowsheetPrint", {}}, {"FrmNrsIVComponents", {Nothing, Nothing}}, {"FrmTask", {}}, {"frmMaintainStaffCategory", {}},
+            {"frmNNMMedStaffFindID", {"admin", "D"}},
             {"frmNewColumnQuickView", {Nothing, Nothing, 0}}, {"rptAuditTrail", {Nothing, d}}}
         Dim types = GetType(Crypto).Assembly.GetTypes()
         For Each f In forms

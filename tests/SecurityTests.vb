@@ -169,6 +169,20 @@ Public Class SecurityTests
     End Sub
 
     ''' <summary>
+    ''' The staff finder (Maintain Staff Category's Staff ID button and the other screens' staff look-ups) lists the staff
+    ''' in its designed grid columns: without them it ended NNM ("No column named MedicalStaffID").
+    ''' </summary>
+    <Fact>
+    Public Sub StaffFinderPicksStaff()
+        LoginTests.Connect()
+        LogInAdmin()
+        Dim frm As New frmNNMMedStaffFindID(New frmNNMMedStaffFindID.MedStaffFindSettings("D", "", True))
+        AddHandler frm.Shown, Sub() DirectCast(frm.Controls.Find("cmdSelect", True)(0), Button).PerformClick()
+        Assert.Equal(DialogResult.OK, frm.ShowDialog())
+        Assert.Contains(frm.FoundUserID, {"admin", "unk"})
+    End Sub
+
+    ''' <summary>
     ''' Closed screens are not left to the finalizer, whose Form.Dispose(False) lays out one that owns another with its
     ''' fonts maybe already finalized (GDI+ InvalidParameter ended NNM after Referral Organizations).
     ''' </summary>
