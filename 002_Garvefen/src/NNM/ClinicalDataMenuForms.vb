@@ -349,25 +349,29 @@ Public Class FrmBallardTool
 
     ''' <summary>
     ''' The gestational age the entry on screen scores: the sum of its neuromuscular and physical
-    ''' scores, through the Ballard table. The entry's Score is kept at that sum.
+    ''' scores, through the Ballard table.
     ''' </summary>
     Public ReadOnly Property TotalGestAge As String
         Get
             If CurrentExam Is Nothing Then Return ""
-            Dim total As Integer = 0
-            For Each fld As String In New String() {"Posture", "SquareWindow", "ArmRecoil", "PoplitealAngle", "ScarfSign", "HeelToEar", _
-                                                    "Skin", "Lanugo", "PlantarSurface", "Breast", "EyeEar", "GenitalsMale", "GenitalsFemale"}
-                total += DbInt(CurrentExam.Field(fld))
-            Next
-            CurrentExam.Field("Score") = total
-            Return clsBallardTool.Get_Gestational_Age(total)
+            Return clsBallardTool.Get_Gestational_Age(SectionsTotal())
         End Get
     End Property
+
+    ''' <summary>The sum of the entry's neuromuscular and physical scores.</summary>
+    Private Function SectionsTotal() As Integer
+        Dim total As Integer = 0
+        For Each fld As String In New String() {"Posture", "SquareWindow", "ArmRecoil", "PoplitealAngle", "ScarfSign", "HeelToEar", _
+                                                "Skin", "Lanugo", "PlantarSurface", "Breast", "EyeEar", "GenitalsMale", "GenitalsFemale"}
+            total += DbInt(CurrentExam.Field(fld))
+        Next
+        Return total
+    End Function
 
     ''' <summary>Save stores, and the Score box shows, the total of the sections entered.</summary>
     Protected Overrides Sub Save_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         CtlManager.GetScreenValues()
-        Dim gestAge As String = TotalGestAge
+        CurrentExam.Field("Score") = SectionsTotal()
         CtlManager.SetScreenValue("Score")
         MyBase.Save_Click(sender, e)
     End Sub

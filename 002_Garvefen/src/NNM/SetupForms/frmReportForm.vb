@@ -59,7 +59,8 @@ Public Class frmReportForm
             MsgBox(cr.ErrorMsg)
             Exit Sub
         End If
-        If SelectionFormula() <> "" Then cr.SetRecordSelectionFormula(SelectionFormula())
+        Dim selection As String = SelectionFormula()
+        If selection <> "" Then cr.SetRecordSelectionFormula(selection)
         cr.SetTitle(ReportTitle)
         If DateField <> "" Then cr.SetReportComments("From " & dtStartDate.Value.ToShortDateString() & " through " & dtEndDate.Value.ToShortDateString())
         cr.SetAuditingParams(CrystalReportAuditTypeEnum.MultipleInfants, Nothing, ReportTitle)
