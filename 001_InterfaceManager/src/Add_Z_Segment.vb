@@ -97,7 +97,7 @@ Public Class Add_Z_Segment
         For Each ElementPosition In arrPosition
             ' An empty part, as in "3." or ".2", fails IsNumeric, so every dot must sit between
             ' digits.
-            If Not IsNumeric(ElementPosition) Then
+            If Not System.Text.RegularExpressions.Regex.IsMatch(ElementPosition, "\A[0-9]+\z") Then
                 MsgBox("Invalid Position")
                 txtPosition.Focus()
                 Exit Sub
@@ -158,7 +158,7 @@ Public Class Add_Z_Segment
             If Me.Map.Direction = HL7Enumerations.MapDirection.dirOutbound Then
                 'If the HL7 Field entered isn't defined in the HL7 Specification but it is a Z Segment field, assume it is
                 'user defined and allow the user to continue
-                Me.passIsUserDefined = True
+                Me.passIsUserDefined = (oHL7FieldDef Is Nothing)
                 Me.DialogResult = DialogResult.OK
                 Me.Close()
 
@@ -234,6 +234,7 @@ Public Class Add_Z_Segment
 
         For Each oHL7FieldDef In oHL7FieldDefs
             If oHL7FieldDef.DisplayField = passPosition Then
+                OUTHL7FieldDef = oHL7FieldDef
                 HL7FieldDefReplaced = True
                 Exit For
             End If
