@@ -333,11 +333,12 @@ Public Class Audit
         Try
             ' Order matters here. The TOC must exist before CreateDailyLog opens it, and the day
             ' file must exist before it is opened with FileMode.Open.
+            Dim LogDay As Date = Date.Today
             CreateTOC()
-            CreateDailyLog(Date.Today)
-            Dim Fs As FileStream = OpenAuditFile(GetPathForDay(Date.Today), FileMode.Open, FileAccess.ReadWrite)
+            CreateDailyLog(LogDay)
+            Dim Fs As FileStream = OpenAuditFile(GetPathForDay(LogDay), FileMode.Open, FileAccess.ReadWrite)
             Dim Log As String = ReadEncryptedFile(Fs)
-            ValidateDailyLog(Log, GetFilenameForDay(Date.Today))
+            ValidateDailyLog(Log, GetFilenameForDay(LogDay))
 
             Log = Log & Date.Now.ToString("MM/dd/yy HH:mm:ss") & "___"
             Log = Log & PadOrEllipsify(Environment.UserName, 12, 2, 5) & "___"
