@@ -67,7 +67,7 @@ Public Class frmAuditLogView
                 ClearDatePicker(dtCtrl)
             Case Keys.ShiftKey, Keys.ControlKey 'Shift or Ctrl key
             ' do nothing
-            Case Keys.LShiftKey, Keys.RShiftKey, Keys.LControlKey, Keys.RControlKey, Keys.Shift, Keys.Control, Keys.Alt
+            Case Keys.LShiftKey, Keys.RShiftKey, Keys.LControlKey, Keys.RControlKey, Keys.Shift, Keys.Control, Keys.Alt, Keys.Menu, Keys.LMenu, Keys.RMenu
             'Do nothing
             Case Else
                 UnclearDatePicker(dtCtrl)
