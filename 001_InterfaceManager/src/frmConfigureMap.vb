@@ -50,6 +50,7 @@ Public Class frmConfigureMap
 
     Private Sub cmdEditLine_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEditLine.Click
         ' A row must be selected. LoadMap selects the first row when there is one.
+        If grdMap.SelectedRows.Count = 0 Then Exit Sub
         Dim group As MapLineGroup = DirectCast(grdMap.SelectedRows(0).DataBoundItem, MapLineGroup)
         'Does the map decide the HL7 Version?  Or does the HL7 Version decide the map?
 
@@ -250,6 +251,7 @@ Public Class frmConfigureMap
 
     Private Sub cmdClearMapLine_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClearMapLine.Click
 
+        If grdMap.SelectedRows.Count = 0 Then Exit Sub
         Dim group As MapLineGroup = DirectCast(grdMap.SelectedRows(0).DataBoundItem, MapLineGroup)
 
         Dim appField As HL7.ApplicationField = currentHospital.GetApplicationField(group.OutputFieldName)
