@@ -141,6 +141,8 @@ Public Class frmConfigureMapChoose
 
             ' We must check if there is already a map with this type (inbound/outbound) with this
             ' transmission type
+            Dim mapsToDelete As New List(Of HL7Map)
+
             If Not maps Is Nothing AndAlso maps.Count > 0 Then
 
                 For Each existingMap As HL7Map In maps
@@ -151,12 +153,7 @@ Public Class frmConfigureMapChoose
                         ' stops the whole import.
                         If (existingMap.Direction = map.Direction OrElse map.Direction = HL7Enumerations.MapDirection.dirBoth OrElse existingMap.Direction = HL7Enumerations.MapDirection.dirBoth) Then
                             If MsgBox("Are you sure you want to overwrite your existing map with the one you are importing?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                                ado.DeleteMap(existingMap.MapID)
-
-                                If ado.HasError Then
-                                    MsgBox("An unexpected error occurred.  Please contact Garvefen Technical Support and report the following error: " & ado.ErrorMessage & ".  This program will now end")
-                                    End
-                                End If
+                                mapsToDelete.Add(existingMap)
                             Else
                                 MsgBox("Import Cancelled.")
                                 Exit Sub
@@ -167,6 +164,15 @@ Public Class frmConfigureMapChoose
                 Next
 
             End If
+
+            For Each existingMap As HL7Map In mapsToDelete
+                ado.DeleteMap(existingMap.MapID)
+
+                If ado.HasError Then
+                    MsgBox("An unexpected error occurred.  Please contact Garvefen Technical Support and report the following error: " & ado.ErrorMessage & ".  This program will now end")
+                    End
+                End If
+            Next
 
             ' The audit entry is written before SaveMap, so it exists even when the save then
             ' fails.
