@@ -16,6 +16,7 @@ Public Class frmConfigureReceiver
         If receiverHeadNode Is Nothing Then
             MsgBox("This hospital does not have a receiver configuration section.  " & _
                             "This should not have happened.  Please contact Garvefen Technical Support.  This program will now exit.")
+            Me.Close()
             Exit Sub
         End If
 
@@ -330,10 +331,10 @@ Public Class frmConfigureReceiver
             For Each prt As String In Port.Text.Split(",")
                 prt = prt.Trim()
 
-                ' Range 1 to 65536 inclusive as coded. An empty piece, such as after the trailing
-                ' comma in "5000,", fails IsNumeric and is rejected.
-                If (IsNumeric(prt) = False) OrElse (Convert.ToInt32(prt) < 1) OrElse Convert.ToInt32(prt) > 65536 Then
-                    MsgBox("ADT/Lab ports must be between 1 and 65,536")
+                ' Range 1 to 65535 inclusive. An empty piece, such as after the trailing
+                ' comma in "5000,", is not a whole number and is rejected.
+                If Not IsValidPort(prt) Then
+                    MsgBox("ADT/Lab ports must be between 1 and 65,535")
                     Return False
                 ElseIf PortNumbersUsed.Contains(Convert.ToInt32(prt)) Then
                     MsgBox("All port numbers must be unique.  " & prt & " is used more than once.", , "Error")
@@ -351,8 +352,8 @@ Public Class frmConfigureReceiver
             For Each prt As String In BTHPort.Text.Split(",")
                 prt = prt.Trim()
 
-                If (IsNumeric(prt) = False) OrElse (Convert.ToInt32(prt) < 1) OrElse Convert.ToInt32(prt) > 65536 Then
-                    MsgBox("Birth Data ports must be between 1 and 65,536")
+                If Not IsValidPort(prt) Then
+                    MsgBox("Birth Data ports must be between 1 and 65,535")
                     Return False
                 ElseIf PortNumbersUsed.Contains(Convert.ToInt32(prt)) Then
                     MsgBox("All port numbers must be unique.  " & prt & " is used more than once.", , "Error")
@@ -369,8 +370,8 @@ Public Class frmConfigureReceiver
             For Each prt As String In MonitorPort.Text.Split(",")
                 prt = prt.Trim()
 
-                If (IsNumeric(prt) = False) OrElse (Convert.ToInt32(prt) < 1) OrElse Convert.ToInt32(prt) > 65536 Then
-                    MsgBox("Monitor ports must be between 1 and 65,536")
+                If Not IsValidPort(prt) Then
+                    MsgBox("Monitor ports must be between 1 and 65,535")
                     Return False
                 ElseIf PortNumbersUsed.Contains(Convert.ToInt32(prt)) Then
                     MsgBox("All port numbers must be unique.  " & prt & " is used more than once.", , "Error")
@@ -387,8 +388,8 @@ Public Class frmConfigureReceiver
             For Each prt As String In DailyDataPort.Text.Split(",")
                 prt = prt.Trim()
 
-                If (IsNumeric(prt) = False) OrElse (Convert.ToInt32(prt) < 1) OrElse Convert.ToInt32(prt) > 65536 Then
-                    MsgBox("Vitals ports must be between 1 and 65,536")
+                If Not IsValidPort(prt) Then
+                    MsgBox("Vitals ports must be between 1 and 65,535")
                     Return False
                 ElseIf PortNumbersUsed.Contains(Convert.ToInt32(prt)) Then
                     MsgBox("All port numbers must be unique.  " & prt & " is used more than once.", , "Error")
@@ -419,6 +420,11 @@ Public Class frmConfigureReceiver
         Return True
 
 
+    End Function
+
+    Private Function IsValidPort(ByVal prt As String) As Boolean
+        Dim portNumber As Integer
+        Return Integer.TryParse(prt, portNumber) AndAlso portNumber >= 1 AndAlso portNumber <= 65535
     End Function
 
     Private Function ValidateLogFile() As Boolean
