@@ -31,6 +31,7 @@ Public Class frmConfigureTransmitter
     Private Sub frmConfigureTransmitter_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If transmitterHeadNode Is Nothing Then
             MsgBox("This hospital does not have a transmitter configuration section.  This should not have happened.  Please contact Garvefen Technical Support.  This program will now exit.")
+            End
             Exit Sub
         End If
         ' Combo boxes must be bound before PopulateFromConfigFile runs, because setting
@@ -242,6 +243,7 @@ Public Class frmConfigureTransmitter
     Private Function ValidateBasicfields() As Boolean
         Dim OutboundNotesRequeryTimeValue As Integer
         Dim AppSettingsRefreshRateValue As Integer
+        Dim DestinationPortValue As Integer
         If DestinationIP.Text.Length < 1 OrElse DestinationIP.Text.Length > 40 Then
             MsgBox("Invalid Destination IP Address")
             Return False
@@ -260,12 +262,12 @@ Public Class frmConfigureTransmitter
             MsgBox("Invalid Destination IP Address")
             Return False
         End Try
-        ' Port text is limited to 1 to 5 characters and a value from 1 to 65536.
+        ' Port text is limited to 1 to 5 characters and a value from 1 to 65535.
         If DestinationPort.Text.Length < 1 OrElse DestinationPort.Text.Length > 5 Then
-            MsgBox("Destination Port must be between 1 and 65,536")
+            MsgBox("Destination Port must be between 1 and 65,535")
             Return False
-        ElseIf Not (IsNumeric(DestinationPort.Text)) OrElse Convert.ToInt32(DestinationPort.Text) < 1 OrElse Convert.ToInt32(DestinationPort.Text) > 65536 Then
-            MsgBox("Destination Port must be between 1 and 65,536")
+        ElseIf Not Int32.TryParse(DestinationPort.Text, DestinationPortValue) OrElse DestinationPortValue < 1 OrElse DestinationPortValue > 65535 Then
+            MsgBox("Destination Port must be between 1 and 65,535")
             Return False
         ElseIf Int32.TryParse(OutboundNotesRequeryTime.Text, OutboundNotesRequeryTimeValue) Then
             If OutboundNotesRequeryTimeValue < 1 Or OutboundNotesRequeryTimeValue > 3600 Then
