@@ -250,6 +250,11 @@ Public Class frmManageTransmitters
       Exit Sub
     End If
 
+    If CType(cmbTransmitters.SelectedItem, TransmitterHolder).Node.SelectSingleNode("TransmissionType").InnerText = CStr(CInt(HL7Enumerations.TransmissionTypeEnum.Note)) Then
+      MsgBox("Only one recipient with the Documents data type allowed.")
+      Exit Sub
+    End If
+
     Me.Cursor = Cursors.WaitCursor
     Dim TransNode = currentHospital.AddTransmitterToConfig()
     Dim selTrans = CType(cmbTransmitters.SelectedItem, TransmitterHolder)
