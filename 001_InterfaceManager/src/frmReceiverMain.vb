@@ -7,9 +7,10 @@ Public Class frmReceiverMain
         lblHospital.Text = currentHospital.Name
         dontRunUntil = Date.Now
 
-        dtFromDate.Value = Now.Date
+        Dim fromTime As Date = Now.AddHours(-1)
+        dtFromDate.Value = fromTime.Date
         ' The default range is the hour before now.
-        dtFromTime.Value = Now.Date.Add(Now().TimeOfDay.Subtract(New TimeSpan(1, 0, 0)))
+        dtFromTime.Value = fromTime
         dtToDate.Value = Now.Date
         dtToTime.Value = Now.Date.Add(Now().TimeOfDay)
 
@@ -64,6 +65,7 @@ Public Class frmReceiverMain
     Private formLoaded As Boolean = False
     Private forcedClose As Boolean = False
     Private dontRunUntil As Date
+    Private startRequested As Boolean
 
     Private _logViewOnly As Boolean
 
@@ -143,7 +145,9 @@ Public Class frmReceiverMain
         If formLoaded Then
             If Not rbRealtime.Checked Then
                 ' Only the broadcaster subscription is dropped; eh stays wired to WriteToLog.
-                RemoveHandler bcaster.MessageArrived, AddressOf eh.HandleMessage
+                If bcaster IsNot Nothing Then
+                    RemoveHandler bcaster.MessageArrived, AddressOf eh.HandleMessage
+                End If
                 Me.txtOutput.Clear()
                 Me.txtOutput2.Clear()
                 VerboseLineCount = 0
@@ -175,6 +179,7 @@ Public Class frmReceiverMain
         ' or inactive state.
         dontRunUntil = System.DateTime.Now.AddSeconds(6)
 
+        startRequested = (cmdStopListen.Text = "Start Receiver")
         Dim trdListener As New Threading.Thread(AddressOf ChangeReceiverStatus)
 
         If cmdStopListen.Text = "Start Receiver" Then
@@ -187,17 +192,21 @@ Public Class frmReceiverMain
     End Sub
 
     ''' <summary>
-    ''' Runs on a worker thread started by the button click. It reads the button text as it was when
-    ''' clicked; the text changes only in the timer, which is held off for six seconds.
+    ''' Runs on a worker thread started by the button click. It uses the choice recorded from the
+    ''' button text when clicked; the text changes only in the timer, which is held off for six seconds.
     ''' </summary>
     Private Sub ChangeReceiverStatus()
-        If cmdStopListen.Text = "Start Receiver" Then
-            hManager.StartReceiver(currentHospital.HospitalID)
+        Try
+            If startRequested Then
+                hManager.StartReceiver(currentHospital.HospitalID)
 
-        Else
-            hManager.StopReceiver(currentHospital.HospitalID)
+            Else
+                hManager.StopReceiver(currentHospital.HospitalID)
 
-        End If
+            End If
+        Catch ex As Exception
+            ' The status timer reports a lost connection and closes the form.
+        End Try
     End Sub
 
     Private Sub cmdHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdHelp.Click
