@@ -33,7 +33,7 @@ Public Class frmSelectDataType
             End If
         Next
 
-        If DefaultMaps.Count > 0 Then
+        If Me.cmbDataTypes.Items.Count > 0 Then
             Me.cmbDataTypes.SelectedIndex = 0
         End If
     End Sub
