@@ -52,11 +52,11 @@ Public Class frmTranslateTable
             ' Nothing must be caught here, before the Trim calls below, which would otherwise
             ' throw.
             If item.Value Is Nothing Then
-                MsgBox("You must enter a value for the column HIS Value")
+                MsgBox("You must enter a value for the column " & grdTranslate.Columns(0).HeaderText)
                 Exit Sub
             End If
             If item.Text Is Nothing Then
-                MsgBox("You must enter a value for the column Application Value")
+                MsgBox("You must enter a value for the column " & grdTranslate.Columns(1).HeaderText)
                 Exit Sub
             End If
             ' Trimmed values are written back, so the caller reads trimmed text, and a
@@ -64,11 +64,11 @@ Public Class frmTranslateTable
             item.Value = item.Value.Trim
             item.Text = item.Text.Trim
             If item.Value = "" Then
-                MsgBox("You must enter a value for the column HIS Value")
+                MsgBox("You must enter a value for the column " & grdTranslate.Columns(0).HeaderText)
                 Exit Sub
             End If
             If item.Text = "" Then
-                MsgBox("You must enter a value for the column Application Value")
+                MsgBox("You must enter a value for the column " & grdTranslate.Columns(1).HeaderText)
                 Exit Sub
             End If
         Next
