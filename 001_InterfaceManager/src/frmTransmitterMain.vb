@@ -16,6 +16,7 @@ Public Class frmTransmitterMain
     Private _transmitterID As Guid
     Private _logViewOnly As Boolean ' If we open it up just to view the log file, not to watch the live event stream.
     Private VerboseLineCount As Integer
+    Private _startRequested As Boolean
     Const VERBOSE_LINE_COUNT_MAX As Integer = 10000
 
     Public Property TransmitterID As Guid
@@ -71,10 +72,11 @@ Public Class frmTransmitterMain
             lblReceived.Text = "No Connection."
         End If
 
-        dtFromDate.Value = Now.Date
+        Dim fromDefault As Date = Now.AddHours(-1)
+        dtFromDate.Value = fromDefault.Date
         ' Only the hours and minutes of this value are used in cmdRefresh_Click. The window
         ' defaults to the last hour.
-        dtFromTime.Value = Now.Date.Add(Now.TimeOfDay.Subtract(New TimeSpan(1, 0, 0)))
+        dtFromTime.Value = fromDefault
         dtToDate.Value = Now.Date
         dtToTime.Value = Now.Date.Add(Now.TimeOfDay)
 
@@ -200,7 +202,8 @@ Public Class frmTransmitterMain
         ' Start and stop run off the UI thread. The audit entry is written first, before the
         ' result is known.
         Dim t As New Thread(AddressOf ChangeTransmitterStatus)
-        If cmdStopListen.Text = "Start Transmitter" Then
+        _startRequested = (cmdStopListen.Text = "Start Transmitter")
+        If _startRequested Then
             Audit.AddLogEntry(currentHospital.Name, lblTransmitterName.Text, "START")
         Else
             Audit.AddLogEntry(currentHospital.Name, lblTransmitterName.Text, "STOP")
@@ -211,11 +214,15 @@ Public Class frmTransmitterMain
     End Sub
 
     Private Sub ChangeTransmitterStatus()
-        If cmdStopListen.Text = "Start Transmitter" Then
-            hManager.StartTransmitter(currentHospital.HospitalID, TransmitterID)
-        Else
-            hManager.StopTransmitter(currentHospital.HospitalID, TransmitterID)
-        End If
+        Try
+            If _startRequested Then
+                hManager.StartTransmitter(currentHospital.HospitalID, TransmitterID)
+            Else
+                hManager.StopTransmitter(currentHospital.HospitalID, TransmitterID)
+            End If
+        Catch ex As Exception
+            ' A lost connection is reported by the status poll in tmrUpdateStatusLabels_Tick.
+        End Try
     End Sub
 
     Private Sub cmdHelp_Click(sender As Object, e As EventArgs) Handles cmdHelp.Click
