@@ -256,7 +256,7 @@ Partial Public Class FrmTask
                 Dim tag As TaskNodeData = tvChecklist.SelectedNodes(0).Tag
                 ' Create is offered on multi-action nodes and their action nodes. Delete is
                 ' offered only on action nodes.
-                If tag.IsMultiAction OrElse tag.IsActionNode Then
+                If EditMode AndAlso (tag.IsMultiAction OrElse tag.IsActionNode) Then
                     If tag.IsActionNode Then
                         cmdDeleteAction.Visible = True
                     Else
@@ -313,6 +313,12 @@ Partial Public Class FrmTask
                 cmdCreateAction.Visible = False
                 cmdDeleteAction.Visible = False
 
+            ElseIf tvChecklist.SelectedNodes.Count > 0 Then
+                ' Entering edit mode on an already selected node offers its action buttons, as
+                ' selecting it in edit mode does.
+                Dim SelTag As TaskNodeData = tvChecklist.SelectedNodes(0).Tag
+                cmdCreateAction.Visible = SelTag.IsMultiAction OrElse SelTag.IsActionNode
+                cmdDeleteAction.Visible = SelTag.IsActionNode
             End If
         Catch ex As Exception
 
