@@ -35,8 +35,8 @@ Public Class ISOComboBox
 						Me.Clear()
 					Else
 						MyBase.Value = value
+						MyBase.Text = value
 					End If
-					MyBase.Text = value
 				End If
 			Else
 				Me.Value = value
@@ -279,7 +279,7 @@ Public Class ISOComboBox
 		' In the default style with detached text, typed text that differs from the value is
 		' committed when focus leaves.
 		If MyBase.TextDetached And MyBase.DropDownStyle = DropDownStyle.Default Then
-			If Not Value.ToString = Text Then
+			If Not Convert.ToString(Value) = Text Then
 				MyBase.UpdateValueWithCurrentText()
 			End If
 		End If
@@ -394,7 +394,7 @@ Public Class ISOComboBox
 					If CompareSystemTypeObjects(val, v) = 0 Then
 						index = i
 						Exit For
-					ElseIf IsNothing(val) Or IsDBNull(val) AndAlso IsNothing(v) Or IsDBNull(v) Then
+					ElseIf (IsNothing(val) Or IsDBNull(val)) AndAlso (IsNothing(v) Or IsDBNull(v)) Then
 						index = i
 						Exit For
 					End If
@@ -451,7 +451,7 @@ Public Class ISOComboBox
 					If CompareSystemTypeObjects(text, v) = 0 Then
 						index = i
 						Exit For
-					ElseIf IsNothing(text) Or IsDBNull(text) AndAlso IsNothing(v) Or IsDBNull(v) Then
+					ElseIf (IsNothing(text) Or IsDBNull(text)) AndAlso (IsNothing(v) Or IsDBNull(v)) Then
 						index = i
 						Exit For
 					End If
@@ -535,8 +535,8 @@ Public Class ISOComboBox
 				Dim pd As PropertyDescriptor = TypeDescriptor.GetProperties(fillList(0)).Find(sVMember, False)
 				If pd IsNot Nothing Then
 					' Search for value starting with value selected and ending with list end starting from the selected item
-					For i As Integer = Math.Max(0, MyBase.SelectedIndex) + 1 To fillList.Count - 1
-						Dim v As Object = pd.GetValue(fillList(i)).ToString
+					For i As Integer = MyBase.SelectedIndex + 1 To fillList.Count - 1
+						Dim v As Object = Convert.ToString(pd.GetValue(fillList(i)))
 						If v.ToString.StartsWith(DisplayValueStartsWith, StringComparison.InvariantCultureIgnoreCase) Then
 							index = i
 							Exit For
@@ -545,7 +545,7 @@ Public Class ISOComboBox
 					If index < 0 Then
 						' Search for value starting with beginning of list through to selected item
 						For i As Integer = 0 To Math.Max(0, MyBase.SelectedIndex)
-							Dim v As Object = pd.GetValue(fillList(i)).ToString
+							Dim v As Object = Convert.ToString(pd.GetValue(fillList(i)))
 							If v.ToString.StartsWith(DisplayValueStartsWith, StringComparison.InvariantCultureIgnoreCase) Then
 								index = i
 								Exit For
@@ -559,7 +559,7 @@ Public Class ISOComboBox
 		Else	' Searching for matching value in items collection
 			If MyBase.Items IsNot Nothing AndAlso MyBase.Items.Count > 0 Then
 				' Search for value starting with value selected and ending with list end starting from the selected item
-				For i As Integer = Math.Max(0, MyBase.SelectedIndex) + 1 To MyBase.Items.Count - 1
+				For i As Integer = MyBase.SelectedIndex + 1 To MyBase.Items.Count - 1
 					Dim v As Object = CType(MyBase.Items(i), Object).ToString
 					If v.ToString.StartsWith(DisplayValueStartsWith, StringComparison.InvariantCultureIgnoreCase) Then
 						index = i
