@@ -521,10 +521,11 @@ Namespace NNM
                         Static fldRef4 As FieldInfo = decimalParserR.GetType().GetField("b", BindingFlags.Instance Or BindingFlags.NonPublic)
                         Static fldRef5 As FieldInfo = decimalParserR.GetType().GetField("c", BindingFlags.Instance Or BindingFlags.NonPublic)
 
-                        ' The text is split on a literal ".", not on the culture's decimal
+                        ' The text, without its negative sign, is split on the culture's decimal
                         ' separator. With a single part the whole text counts as integer digits,
                         ' e.g. "123" stores bytes {1,2,3} and length 3 in both "b" and "c".
-                        Dim decimalParts = Text.Split({"."c})
+                        Dim nfi As NumberFormatInfo = CultureInfo.CurrentCulture.NumberFormat
+                        Dim decimalParts = Text.Replace(nfi.NegativeSign, "").Split({nfi.NumberDecimalSeparator}, StringSplitOptions.None)
                         If decimalParts.Count > 0 Then
                             If decimalParts.Count = 1 Then
                                 Dim numChars = decimalParts(0).ToCharArray()
