@@ -79,7 +79,12 @@ Imports System.Runtime.InteropServices
 	Protected Friend Shared Sub GetConfigStr(CfgStr As String, TName As String, ByRef TValue As String, DValue As String)
 		TValue = DValue
 		Dim Pos1, Pos2 As Integer
-		Pos1 = CfgStr.IndexOf(TName & "=")
+		If CfgStr.StartsWith(TName & "=", StringComparison.Ordinal) Then
+			Pos1 = 0
+		Else
+			Pos1 = CfgStr.IndexOf("|" & TName & "=", StringComparison.Ordinal)
+			If Pos1 >= 0 Then Pos1 += 1
+		End If
 		If Pos1 >= 0 Then
 			Pos1 += TName.Length + 1
 			Pos2 = CfgStr.IndexOf("|", Pos1)
@@ -121,6 +126,7 @@ Imports System.Runtime.InteropServices
 
 	Public Function InnerCompare(ByRef Twin As ConfigCollectionBase) As Boolean
 		If Me.GetType Is Twin.GetType Then
+			If List.Count <> Twin.List.Count Then Return False
 			For n As Integer = 0 To List.Count - 1
 				If Not List(n).Equals(Twin.List(n)) Then
 					Return False
