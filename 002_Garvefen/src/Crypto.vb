@@ -46,7 +46,7 @@ Imports System.Runtime.InteropServices
 		csEncrypt.Write(bytesToEncrypt, 0, PlainStream.Length)
 		csEncrypt.FlushFinalBlock()
 		csEncrypt.Close()
-		Return outStream
+		Return New MemoryStream(outStream.ToArray())
 	End Function
 
 
@@ -104,7 +104,7 @@ Imports System.Runtime.InteropServices
 		csEncrypt.Write(bytesToEncrypt, 0, PlainStream.Length)
 		csEncrypt.FlushFinalBlock()
 		csEncrypt.Close()
-		Return outStream
+		Return New MemoryStream(outStream.ToArray())
 	End Function
 
 	'Decrypts an encrypted stream.
