@@ -50,6 +50,9 @@ Namespace Dashboard.FHIR
                 endDateTime = New DateTimeType()
                 endDateTime.ReadXml(reader)
             End If
+            If reader.MoveToContent = XmlNodeType.EndElement Then
+                reader.ReadEndElement()
+            End If
         End Sub
         ''' <summary>
         ''' startDateTime must be set before writing. The end element is left out when endDateTime
