@@ -18,8 +18,10 @@ Namespace Dashboard.FHIR
         ''' DerivedType.
         ''' </summary>
         Public Overrides Function Equals(obj As Object) As Boolean
+            Dim other As Object = obj
+            If TypeOf obj Is GenericResource(Of T) Then other = DirectCast(obj, GenericResource(Of T)).obj
             If FHIRUtilities.SerializeResourceToXmlText(Me.obj, DerivedType) <> _
-                FHIRUtilities.SerializeResourceToXmlText(obj, DerivedType) Then
+                FHIRUtilities.SerializeResourceToXmlText(other, DerivedType) Then
                 Return False
             Else
                 Return True
