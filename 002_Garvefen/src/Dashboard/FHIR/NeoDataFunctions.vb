@@ -130,7 +130,7 @@ Namespace Dashboard.FHIR
                     ptText = GenericADO.DbStr(.Item("LastName"))
                     ' The summary text joins LastName, the first two characters of Sex, Twin and
                     ' then MedRecNum through modStringFunctions.CC.
-                    ptText = modStringFunctions.CC(ptText, modStringFunctions.CC(GenericADO.DbStr(.Item("Sex")).Substring(0, 2), GenericADO.DbStr(.Item("Twin"))))
+                    ptText = modStringFunctions.CC(ptText, modStringFunctions.CC(Microsoft.VisualBasic.Strings.Left(GenericADO.DbStr(.Item("Sex")), 2), GenericADO.DbStr(.Item("Twin"))))
                 End With
                 ptText = modStringFunctions.CC(ptText, GenericADO.DbStr(drPatient("MedRecNum")))
                 .text = ptText
