@@ -126,7 +126,11 @@ Public Class NDDashboardPlugin
         cnStr = GenericADO.BuildConnectionStringSQL(NeoDataConfig("SQLServerName").ValueStr, NeoDataConfig("SQLDatabaseName").ValueStr, NeoDataConfig("SQLSysLoginID").ValueStr, NeoDataConfig("SQLSysPassword").ValueStr, 60, "DBMSSOCN", False)
 
         ' Closing any connection that is already open lets a repeated StartPlugin replace it
-        ' instead of failing.
+        ' instead of failing. A publisher from an earlier start is disposed first.
+        If _dataPub IsNot Nothing Then
+            _dataPub.Dispose()
+            _dataPub = Nothing
+        End If
         If ICLADO.IsCnOpen() Then
             ICLADO.CnClose()
         End If
@@ -267,7 +271,7 @@ Public Class NDDashboardPlugin
 
         Dim ptGestAgeMeasure As NDMeasurementDefinition
         Dim ptGestAgeData As New DataPublisherDataObjectSingleValue(198, Now.Date, Nothing, ValueTypeEnum.Number)
-        ptGestAgeMeasure = NDMeasurementDefinition.CreateCalculatedFieldMeasure("Gest Age Days", Nothing, Nothing, "GAgeDays", True)
+        ptGestAgeMeasure = NDMeasurementDefinition.CreateCalculatedFieldMeasure("Gest Age Days", ptGestAgeData, Nothing, "GAgeDays", True)
         WritePanelMeasureRelationToDB(pnlQuickview.PanelClassGUID, ptGestAgeMeasure.MeasurementDefID)
         WritePanelMeasureRelationToDB(pnlPatient.PanelClassGUID, ptGestAgeMeasure.MeasurementDefID)
         WriteMeasureToDB(ptGestAgeMeasure)
@@ -320,9 +324,9 @@ Public Class NDDashboardPlugin
         End With
 
         curPtColInfo.Clear()
-        curPtColInfo.Add(New NDMeasurementDefinition.TableColumnInfo("Diagnosis", "Diagnosis", ValueTypeEnum.Date, "code/text", 70))
+        curPtColInfo.Add(New NDMeasurementDefinition.TableColumnInfo("Diagnosis", "Diagnosis", ValueTypeEnum.Text, "code/text", 70))
         curPtColInfo.Add(New NDMeasurementDefinition.TableColumnInfo("Onset", "Start Date", ValueTypeEnum.Date, "onsetdateTime", 30))
-        Dim allDiagMeasure As NDMeasurementDefinition = NDMeasurementDefinition.CreateTableMeasure("All Diagnosis", Nothing, Nothing, "Diagnoses", "DiagnosisID", curPtColInfo, GetType(FHIR.Condition).ToString)
+        Dim allDiagMeasure As NDMeasurementDefinition = NDMeasurementDefinition.CreateTableMeasure("All Diagnosis", diagDO, Nothing, "Diagnoses", "DiagnosisID", curPtColInfo, GetType(FHIR.Condition).ToString)
         WritePanelMeasureRelationToDB(pnlPatient.PanelClassGUID, allDiagMeasure.MeasurementDefID)
         WriteMeasureToDB(allDiagMeasure)
 
