@@ -14,7 +14,7 @@ Module FileFunctions
 					'don't copy a file already in the local folder.
 					Dim tempFolder As String = IO.Path.GetTempPath
 					If Directory.Exists(tempFolder) Then
-						Dim tFileName As String = Path.GetFileName(TFile)
+						Dim tFileName As String = TempNameFor(TFile)
 						tempFolder = Path.Combine(tempFolder, tFileName)
 						' Copy only when no temp copy exists or the source is newer. A failed copy
 						' is ignored, so an older temp copy can still be used.
@@ -34,5 +34,12 @@ Module FileFunctions
 			GenericErrorPrompt(ex, "", False, False)
 		End Try
 	End Sub
+
+	Private Function TempNameFor(ByVal sourcePath As String) As String
+		Using sha As System.Security.Cryptography.SHA256 = System.Security.Cryptography.SHA256.Create()
+			Dim hash As Byte() = sha.ComputeHash(System.Text.Encoding.UTF8.GetBytes(Path.GetFullPath(sourcePath).ToLowerInvariant()))
+			Return BitConverter.ToString(hash, 0, 8).Replace("-", "") & "_" & Path.GetFileName(sourcePath)
+		End Using
+	End Function
 
 End Module
