@@ -49,7 +49,7 @@ Public Class FlowsheetBuilder
       ' or Parts has one element and Parts(1) throws. The new field is inserted before the first
       ' occurrence. Example: "select a, b from T" with newFieldName "T.X" becomes "select a, b,
       ' T.X from T".
-      Dim Parts() As String = definitions.Split(New String() {" from "}, StringSplitOptions.None)
+      Dim Parts() As String = definitions.Split(New String() {" from "}, 2, StringSplitOptions.None)
       definitions = Parts(0) & ", " & newFieldName & " from " & Parts(1)
       If Parts.Count > 2 Then
         definitions &= Parts(2)
@@ -2097,6 +2097,7 @@ Public Class FlowsheetBuilder
       isOuter = True
     End If
 
+    Try
     '  Delete any records where the parent NursingCares record doesn't exist.
     Dim dt As DataTable = Nothing
     ' Orphans are wounds with no NrsNursingCares row at the same OrgID, PatientID, DataDate and
@@ -2159,6 +2160,13 @@ Public Class FlowsheetBuilder
       tran.Commit()
       tran = Nothing
     End If
+    Catch
+      If isOuter AndAlso tran IsNot Nothing Then
+        tran.Rollback()
+        tran.Dispose()
+      End If
+      Throw
+    End Try
 
     Return True
   End Function
