@@ -812,8 +812,8 @@ Public Class FlowsheetDocEngine
                             "for the patient " & WorkingInfant.FullName & " (MRN: " & GenericADO.SQLStr(Me.WorkingInfant.MedicalRecordNumber) & ")" & vbNewLine & vbNewLine & _
                             "This could be because a flowsheet entry was not created for this date, or that the Documents Interface was not enabled on this date." & vbNewLine & _
                             "Do you wish to continue?", DocEngineErrType.AskToContinue)
-                            Return False
                         End If
+                        Return False
                     End If
                 End If
             Case Else
@@ -1360,12 +1360,16 @@ Public Class FlowsheetDocEngine
                 errMsg = String.Format(errMsg, IIf(_batchType = DocumentBatchTypeEnum.OnePatientOneDay, "the flowsheet is complete", "all flowsheets are complete"))
                 Me.SetError(errMsg, DocEngineErrType.MustExit)
                 Return False
+            Catch ex As Exception
+                trx.Rollback()
+                Throw
             Finally
                 ' The transaction is detached from all three adapters whether the commit succeeded
                 ' or failed, so later updates do not reuse it.
                 ICLADO.SetDataAdapterTransaction(_daFlowsheets, Nothing)
                 ICLADO.SetDataAdapterTransaction(daInterfaceOutboundDocuments, Nothing)
                 ICLADO.SetDataAdapterTransaction(daInterfaceOutboundDocumentLines, Nothing)
+                trx.Dispose()
             End Try
         End If
 
@@ -1873,7 +1877,7 @@ Public Class FlowsheetDocEngine
                 End If
 
                 If EntityID <> curEntityID Then
-                    Dim tmp As String = j & Join(Enumerable.Repeat(Of String)("-  ", (MaxCommentLineLength - i.Length) / 4).ToArray)
+                    Dim tmp As String = j & Join(Enumerable.Repeat(Of String)("-  ", (MaxCommentLineLength - j.Length) / 4).ToArray)
                     AddToReportStr(reportText, tmp, False)
                     curEntityID = EntityID
                 End If
@@ -1893,11 +1897,9 @@ Public Class FlowsheetDocEngine
 
         If dtRecords.Rows.Count > 0 Then
             If curSectionTextLine2 <> "" Then
-                If curSectionTextLine2 <> "" Then
-                    AddToReportStr(reportText, curSectionTextLine2, True)
-                End If
-                AddToReportStr(reportText, i & DottedLine(MaxCommentLineLength, i.Length), False)
+                AddToReportStr(reportText, curSectionTextLine2, True)
             End If
+            AddToReportStr(reportText, i & DottedLine(MaxCommentLineLength, i.Length), False)
         End If
     End Sub
 
