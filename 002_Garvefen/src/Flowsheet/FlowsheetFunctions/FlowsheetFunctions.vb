@@ -1236,6 +1236,12 @@ Friend Module FlowsheetFunctions
                     End If
 
 
+                    ' Grids that skip the step above may still have no production description, so
+                    ' the draft description supplies the type.
+                    If prodColDesc Is Nothing Then
+                        prodColDesc = draftColDesc
+                    End If
+
                     ' Create the datatype string
                     Dim dataType As String = GetDataTypeString(prodColDesc.Type, prodColDesc.SpecialType)
 
@@ -1764,7 +1770,7 @@ Friend Module FlowsheetFunctions
             AddToTableLog(dtDifferences, currentObjectNameForReport, currentIndentForReport, "Allow Default Column Values", draftGrid.FieldBool("AllowDefaultColumnValues"), "")
             AddToTableLog(dtDifferences, currentObjectNameForReport, currentIndentForReport, "Allow Personal Column Order", draftGrid.FieldBool("AllowPersonalColumnOrder"), "")
             If draftGrid.DBTableName = "NrsVitals" Then
-                AddToTableLog(dtDifferences, currentObjectNameForReport, currentIndentForReport, "O2 Copy Forward Strategy", draftGrid.FieldBool("AllowPersonalColumnOrder"), "")
+                AddToTableLog(dtDifferences, currentObjectNameForReport, currentIndentForReport, "O2 Copy Forward Strategy", modFlowsheetEnums.EnumExtensions.GetDescriptionFromValueISO(Of modFlowsheetEnums.FlowsheetCopyForwardStrategy)(CType(draftGrid.FieldStr("O2CopyForwardStrategy"), modFlowsheetEnums.FlowsheetCopyForwardStrategy)), "")
             End If
 
             Return False
@@ -2309,8 +2315,8 @@ Friend Module FlowsheetFunctions
             End While
 
             ' Get more space up to the default widths
-            Dim leftSideHasGridsDefaultWidthsBeenMet As Boolean = leftContainerOrigGBWidth = defaultLeftGBWidth
-            Dim rightSideHasGridsDefaultWidthsBeenMet As Boolean = rightContainerOrigGBWidth = defaultRightGBWidth
+            Dim leftSideHasGridsDefaultWidthsBeenMet As Boolean = leftContainerOrigGBWidth >= defaultLeftGBWidth
+            Dim rightSideHasGridsDefaultWidthsBeenMet As Boolean = rightContainerOrigGBWidth >= defaultRightGBWidth
 
             While totalGBWidth > 0 AndAlso (leftSideHasGridsDefaultWidthsBeenMet = False OrElse rightSideHasGridsDefaultWidthsBeenMet = False)
                 ' Get more space for NEXT grids
@@ -2347,7 +2353,7 @@ Friend Module FlowsheetFunctions
         leftContainer.Width = leftContainerOrigGBWidth
         rightContainer.Width = rightContainerOrigGBWidth
         ' Only the right container is moved; the left container keeps its position.
-        rightContainer.Left = rightContainer.Parent.Right - 2 - rightContainer.Width
+        rightContainer.Left = rightContainer.Parent.Width - 2 - rightContainer.Width
     End Sub
 
     ''' <summary>
