@@ -117,6 +117,7 @@ Public Class FlowsheetInactiveColumnBuilder
         Catch ex As Exception
             ' The exception is shown and swallowed, so the caller carries on with the fields as
             ' they stand. A partly built pair is caught later by the checks in Commit.
+            gridColDef = Nothing
             GenericErrorPrompt(ex)
         Finally
             ' CurrentUser is cleared even when an error was prompted.
@@ -509,6 +510,7 @@ Public Class FlowsheetInactiveColumnBuilder
         '
         ' Comments : Saves all of the changes permanently.
         '*******************************************************************************
+        Dim trans As IDbTransaction = Nothing
         Try
             CurrentUser = NNMUser.LoadGarvefen
 
@@ -537,7 +539,7 @@ Public Class FlowsheetInactiveColumnBuilder
             ' An open transaction is reused if one exists; otherwise one is begun on
             ' GetConnection. Either way this method commits or rolls it back, so a caller's open
             ' transaction ends here.
-            Dim trans As IDbTransaction = CnGetTransaction()
+            trans = CnGetTransaction()
 
             If trans Is Nothing Then
                 trans = GenericADO.CnBeginTransaction(GetConnection)
@@ -595,6 +597,9 @@ Public Class FlowsheetInactiveColumnBuilder
         Catch ex As Exception
             ' Errors are shown to the user and not rethrown, so the caller cannot tell from this
             ' method whether anything was saved.
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then
+                trans.Rollback()
+            End If
             GenericErrorPrompt(ex)
         Finally
             CurrentUser = Nothing
