@@ -287,7 +287,7 @@ Partial Public Class FlowsheetGrid
             Case "datatime", "starttime"
                 ' Not every table has LongComments, so the column's existence is checked first. A
                 ' time shown in bold means the row has a long comment.
-                If grid.Data.Table.Columns.Contains("LongComments") AndAlso DbStr(grid.Data(e.Row)("LongComments")).Trim <> "" Then e.CellStyle.Font = New Font(e.CellStyle.Font, FontStyle.Bold)
+                If grid.Data.Table.Columns.Contains("LongComments") AndAlso DbStr(grid.Data(e.Row)("LongComments")).Trim <> "" Then e.CellStyle.Font = GetBoldFont(e.CellStyle.Font)
                 e.CellStyle.Trimming = StringTrimming.None
                 Exit Sub
         End Select
@@ -554,6 +554,25 @@ Partial Public Class FlowsheetGrid
                 End Select
 
         End Select
+    End Sub
+
+    Private ReadOnly _boldFonts As New Dictionary(Of String, Font)
+
+    Private Function GetBoldFont(baseFont As Font) As Font
+        Dim key As String = baseFont.ToString()
+        Dim bold As Font = Nothing
+        If Not _boldFonts.TryGetValue(key, bold) Then
+            bold = New Font(baseFont, FontStyle.Bold)
+            _boldFonts.Add(key, bold)
+        End If
+        Return bold
+    End Function
+
+    Private Sub FlowsheetGrid_BoldFontsDisposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        For Each f As Font In _boldFonts.Values
+            f.Dispose()
+        Next
+        _boldFonts.Clear()
     End Sub
 
 #End Region
