@@ -82,7 +82,7 @@ Partial Public Class FlowsheetGrid
 
                 ' Boolean columns and barcode check columns are not put into edit mode, but F2 is
                 ' still sent for every column while entering new rows.
-                If CurrentColumn.Definition.DBColDef.Type <> GridColumnType.Boolean Then
+                If CurrentColumn.Definition IsNot Nothing AndAlso CurrentColumn.Definition.DBColDef IsNot Nothing AndAlso CurrentColumn.Definition.DBColDef.Type <> GridColumnType.Boolean Then
                     If CurrentColumn.Definition.DBColDef.Type <> GridColumnType.Special OrElse CurrentColumn.Definition.DBColDef.SpecialType <> GridSpecialColumnType.BreastMilkBarcodeCheck Then
                         EditActive() = True
                     End If
@@ -101,9 +101,6 @@ Partial Public Class FlowsheetGrid
         If Caption <> "" Then ht = CaptionHeight Else ht = 0
         ' Add the first split's caption height to the beginning of the splits.
         ht += Me.Splits(0).CaptionHeight
-        If grid.Caption.Trim() <> "" Then
-            ht += grid.CaptionHeight
-        End If
         ' The column captions from split 0 end the header.
         Dim lastInHeaderRows As Integer = ht + grid.Splits(0).ColumnCaptionHeight
 
@@ -403,6 +400,7 @@ Partial Public Class FlowsheetGrid
                                     ' text is wider than the column, meaning the cell text is cut
                                     ' off.
                                     Dim textWidth As Single = gr.MeasureString(clickColH.CellText(rowIdx), Me.Splits(splitIdx).DisplayColumns(visIdx).Style.Font).Width
+                                    gr.Dispose()
                                     Dim cellWidth As Single = Me.Splits(splitIdx).DisplayColumns(visIdx).Width
                                     If textWidth > cellWidth Then
                                         Dim htmlText As String = Me.columnHeaderToolTipTemplate.Replace("DESCRIPTION", clickColH.CellText(rowIdx))
@@ -414,6 +412,7 @@ Partial Public Class FlowsheetGrid
                         If IsImportFromMonitorsGrid Then
                             Dim gr As Graphics = Me.CreateGraphics()
                             Dim textWidth As Single = gr.MeasureString(clickColH.CellText(rowIdx), Me.Splits(splitIdx).DisplayColumns(visIdx).Style.Font).Width
+                            gr.Dispose()
                             Dim cellWidth As Single = Me.Splits(splitIdx).DisplayColumns(visIdx).Width
                             If textWidth > cellWidth Then
                                 Dim htmlText As String = Me.columnHeaderToolTipTemplate.Replace("DESCRIPTION", clickColH.CellText(rowIdx))
@@ -523,6 +522,7 @@ Partial Public Class FlowsheetGrid
                                     ' See if the amount of text in the cell for a calculated field would be cut off.
                                     Dim gr As Graphics = Me.CreateGraphics()
                                     Dim textWidth As Single = gr.MeasureString(clickColH.CellText(rowIdx), Me.Splits(splitIdx).DisplayColumns(visIdx).Style.Font).Width
+                                    gr.Dispose()
                                     Dim cellWidth As Single = Me.Splits(splitIdx).DisplayColumns(visIdx).Width
                                     If textWidth > cellWidth Then
                                         Dim htmlText As String = Me.columnHeaderToolTipTemplate.Replace("DESCRIPTION", clickColH.CellText(rowIdx))
