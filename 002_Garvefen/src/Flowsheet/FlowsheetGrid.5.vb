@@ -529,10 +529,10 @@ Namespace Flowsheet
                     Select Case enteredTime.ToString.Trim.Length
                         Case 3  'value should could be a time, i.e 934 (934 = 09:34)
                             ' Example: "934" becomes "0" & "9" & ":" & "34", giving "09:34".
-                            enteredTime = "0" & enteredTime.ToString.Substring(0, 1) & ":" & enteredTime.ToString.Substring(1, 2)
+                            enteredTime = "0" & enteredTime.ToString.Trim.Substring(0, 1) & ":" & enteredTime.ToString.Trim.Substring(1, 2)
 
                         Case 4  'value should could be a time, i.e 0934 (0934 = 09:34)
-                            enteredTime = enteredTime.ToString.Substring(0, 2) & ":" & enteredTime.ToString.Substring(2, 2)
+                            enteredTime = enteredTime.ToString.Trim.Substring(0, 2) & ":" & enteredTime.ToString.Trim.Substring(2, 2)
 
                     End Select
                 Else
