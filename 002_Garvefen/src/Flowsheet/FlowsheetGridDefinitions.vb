@@ -180,22 +180,22 @@ Public Class FlowsheetGridDefinitions
     Private Shared Sub SetupParentChildGridRelationships()
         'Setup parent/child grid relationships 
         gridDefinitions("NrsIVs").ChildGridDef = gridDefinitions("NrsIVEntries")
-        gridDefinitions("NrsIVEntries").ParentGridDef = gridDefinitions("NrsIVs").ChildGridDef
+        gridDefinitions("NrsIVEntries").ParentGridDef = gridDefinitions("NrsIVs")
 
         gridDefinitions("NrsNursingCares").ChildGridDef = gridDefinitions("NrsWounds")
-        gridDefinitions("NrsWounds").ParentGridDef = gridDefinitions("NrsNursingCares").ChildGridDef
+        gridDefinitions("NrsWounds").ParentGridDef = gridDefinitions("NrsNursingCares")
 
         gridDefinitions("NrsIntakes").ChildGridDef = gridDefinitions("IntakeTotals")
-        gridDefinitions("IntakeTotals").ParentGridDef = gridDefinitions("NrsIntakes").ChildGridDef
+        gridDefinitions("IntakeTotals").ParentGridDef = gridDefinitions("NrsIntakes")
 
         gridDRAFTDefinitions("NrsIVs").ChildGridDef = gridDRAFTDefinitions("NrsIVEntries")
-        gridDRAFTDefinitions("NrsIVEntries").ParentGridDef = gridDRAFTDefinitions("NrsIVs").ChildGridDef
+        gridDRAFTDefinitions("NrsIVEntries").ParentGridDef = gridDRAFTDefinitions("NrsIVs")
 
         gridDRAFTDefinitions("NrsNursingCares").ChildGridDef = gridDRAFTDefinitions("NrsWounds")
-        gridDRAFTDefinitions("NrsWounds").ParentGridDef = gridDRAFTDefinitions("NrsNursingCares").ChildGridDef
+        gridDRAFTDefinitions("NrsWounds").ParentGridDef = gridDRAFTDefinitions("NrsNursingCares")
 
         gridDRAFTDefinitions("NrsIntakes").ChildGridDef = gridDRAFTDefinitions("IntakeTotals")
-        gridDRAFTDefinitions("IntakeTotals").ParentGridDef = gridDRAFTDefinitions("NrsIntakes").ChildGridDef
+        gridDRAFTDefinitions("IntakeTotals").ParentGridDef = gridDRAFTDefinitions("NrsIntakes")
     End Sub
 
     ''' <summary>
