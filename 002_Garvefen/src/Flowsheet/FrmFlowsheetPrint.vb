@@ -462,6 +462,7 @@ Public Class FrmFlowsheetPrint
                 LeaveBatchUI()
                 Exit Sub
             End If
+            _docEngine.ClearError()
         End If
         ' Positions are 0-based, so five documents give a maximum of 4, and an empty batch still
         ' gets a valid maximum of 0.
