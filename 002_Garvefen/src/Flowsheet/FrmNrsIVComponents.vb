@@ -255,13 +255,14 @@ Partial Public Class FrmNrsIVComponents
             MsgBox("There are no IV Templates that exist within the database.  Templates can be created through the IV Solutions Template Setup Screen.", , "Error Message")
             Exit Sub
         Else
-            Dim frm As New frmMultiSelect("Select Template", msg, dt, "TemplateName", "IVDetailTemplateID", True, Nothing)
+            Using frm As New frmMultiSelect("Select Template", msg, dt, "TemplateName", "IVDetailTemplateID", True, Nothing)
             If frm.ShowDialog() = DialogResult.OK Then
                 ' Skips a non-numeric or non-positive value, so no template lookup is run for it.
                 If IsNumeric(frm.Value) AndAlso DbInt(frm.Value) > 0 Then
                     QuickEntry_Fill(DbInt(frm.Value))
                 End If
             End If
+            End Using
         End If
 
     End Sub
@@ -284,7 +285,7 @@ Partial Public Class FrmNrsIVComponents
         For Each col As DataColumn In dt.Columns
             Dim clmName As String = col.ColumnName.ToLower
             Select Case clmName
-                Case "IVDetailTemplateID", "TemplateName", "TemplateType", "UpdatedBy", "UpdatedOn"
+                Case "ivdetailtemplateid", "templatename", "templatetype", "updatedby", "updatedon"
                 Case Else
                     Dim strat As ICtlStrategy
                     ' Template columns are matched to strategies by field name, so they must carry
