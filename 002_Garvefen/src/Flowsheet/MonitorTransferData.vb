@@ -78,6 +78,13 @@ Public Class MonitorTransferData
 
         Private Sub Deserialize(auditData As String)
             Dim results = auditData.Split(FieldSeparator)
+            ' A caption holding µ, as in a unit label, is split into several parts. Serialize
+            ' writes six fields and a trailing µ, so the parts between the value and the last
+            ' three fields are joined back into the caption.
+            If results.Count > 7 Then
+                Dim caption As String = String.Join(CStr(FieldSeparator), results, 2, results.Count - 6)
+                results = {results(0), results(1), caption, results(results.Count - 4), results(results.Count - 3), results(results.Count - 2), ""}
+            End If
             Dim fieldCount = results.Count
             ' Field order must match Serialize: date, value, caption, table, field, revision.
             ' Fields missing from a shorter string keep the defaults set in New.
