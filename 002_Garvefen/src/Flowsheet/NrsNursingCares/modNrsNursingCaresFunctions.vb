@@ -126,9 +126,14 @@ Module modNrsNursingCaresFunctions
             Else
                 '  need to use find nursingCareid, else use the next to last record or previous record not revised...
                 If currentEntry.copyFromNursingCareID = 0 AndAlso mst.DataView.Count > 1 Then
-                    ' With no copy source set, the row before the last one is used.
-                    mdlOldNursingCare = DirectCast(mst(mst.DataView.Count - 2), mdlFlowsheetNursingCares)
-                    TemplateFound = True
+                    ' With no copy source set, the latest non-revised row before the last one is used.
+                    For i As Integer = mst.DataView.Count - 2 To 0 Step -1
+                        mdlOldNursingCare = DirectCast(mst(i), mdlFlowsheetNursingCares)
+                        If Not mdlOldNursingCare.FieldBool("Revised") Then
+                            TemplateFound = True
+                            Exit For
+                        End If
+                    Next
                 Else
                     If mst.DataView.Count > 1 Then
                         For i As Integer = mst.DataView.Count - 1 To 0 Step -1
