@@ -307,7 +307,7 @@ ShowDisplay:
         ' that have only pre or post sats are taken too.
         If tableName = "NrsVitals" Then
             If CBool(NNMConfig.NNMConfigItem("nursingincludeo2satswithouto2modeonview")) Then
-                whereclause = "AND ((O2Mode IS NOT NULL AND O2Mode <> '') OR (O2SatPre IS NOT NULL OR O2SatPost IS NOT NULL))"
+                whereclause = " AND ((O2Mode IS NOT NULL AND O2Mode <> '') OR (O2SatPre IS NOT NULL OR O2SatPost IS NOT NULL))"
             Else
                 whereclause = " AND (O2Mode IS NOT NULL AND O2Mode <> '')"
             End If
