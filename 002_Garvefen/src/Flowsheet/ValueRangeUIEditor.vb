@@ -26,7 +26,9 @@ Public Class ValueRangeUIEditor
         Else
             Dim rangeColor As System.Drawing.Color
             rangeColor = NNM.NNMDataRangeChecking.GetValueRangeColor(valueOnCloudType)
-            e.Graphics.FillRectangle(New System.Drawing.SolidBrush(rangeColor), e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
+            Using rangeBrush As New System.Drawing.SolidBrush(rangeColor)
+                e.Graphics.FillRectangle(rangeBrush, e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
+            End Using
         End If
     End Sub
 
