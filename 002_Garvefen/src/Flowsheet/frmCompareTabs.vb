@@ -97,7 +97,11 @@ Public Class frmCompareTabs
     End Sub
 
     Public Overrides Sub GiveXButtonErrorMessage()
-        modMsgBox.MsgBox("Please use the '" & cmdProceed.Text & "' or '" & cmdCancel.Text & "' button to leave this screen.", MsgBoxStyle.OkOnly, "Status Message")
+        If cmdCancel.Visible Then
+            modMsgBox.MsgBox("Please use the '" & cmdProceed.Text & "' or '" & cmdCancel.Text & "' button to leave this screen.", MsgBoxStyle.OkOnly, "Status Message")
+        Else
+            modMsgBox.MsgBox("Please use the '" & cmdProceed.Text & "' button to leave this screen.", MsgBoxStyle.OkOnly, "Status Message")
+        End If
 
     End Sub
 End Class
