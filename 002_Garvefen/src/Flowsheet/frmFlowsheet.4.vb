@@ -14,7 +14,7 @@ Partial Public Class frmFlowsheet
         With tabDef
 
             If tabDef Is Nothing Then
-                Throw New Exception("Trying to RefreshCurrentTab on a tab without a definition - TabEnum " & .FieldInt("TabEnum") & "   This should not have happened.  Please contact Garvefen Technical Support and report this error.")
+                Throw New Exception("Trying to RefreshCurrentTab on a tab without a definition - tab index " & tabFSTabs.SelectedIndex & "   This should not have happened.  Please contact Garvefen Technical Support and report this error.")
             End If
 
 
@@ -139,11 +139,11 @@ Partial Public Class frmFlowsheet
                             DoGridResize = True
                         End If
 
-                        'resize grid to fit and remember it
-                        If DoGridResize Then
-                            uiGrid.ResizeGrid()
-                        End If
+                    End If
 
+                    'resize grid to fit and remember it
+                    If DoGridResize Then
+                        uiGrid.ResizeGrid()
                     End If
 
                 End With 'gridDef
@@ -281,7 +281,7 @@ Partial Public Class frmFlowsheet
             With tabDef
 
                 If tabDef Is Nothing Then
-                    Throw New Exception("Trying to RefreshData on a tab without a definition - TabEnum " & .FieldInt("TabEnum") & "   This should not have happened.  Please contact Garvefen Technical Support and report this error.")
+                    Throw New Exception("Trying to RefreshData on a tab without a definition - tab index " & tabFSTabs.SelectedIndex & "   This should not have happened.  Please contact Garvefen Technical Support and report this error.")
                 End If
 
                 If gridDef.DBTableName = .FieldStr("PrimaryTable") Then
@@ -325,7 +325,7 @@ Partial Public Class frmFlowsheet
                 With tabDef
 
                     If tabDef Is Nothing Then
-                        Throw New Exception("Trying to RefreshData on a tab without a definition - TabEnum " & .FieldInt("TabEnum") & "   This should not have happened.  Please contact Garvefen Technical Support and report this error.")
+                        Throw New Exception("Trying to RefreshData on a tab without a definition - tab index " & tabFSTabs.SelectedIndex & "   This should not have happened.  Please contact Garvefen Technical Support and report this error.")
                     End If
 
                     If childGridDef.DBTableName = .FieldStr("PrimaryTable") Then
