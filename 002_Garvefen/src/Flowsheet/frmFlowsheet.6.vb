@@ -39,9 +39,10 @@ Namespace Flowsheet
 
         Private Sub cmdWeight_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdWeight.Click
             If Not FlowsheetUpdateInProgress(False) Then
-                Dim wtFrm As New NNM.frmNNMNrsWeight(Infant, Me.CurrentWorkingDateTime)
+                Using wtFrm As New NNM.frmNNMNrsWeight(Infant, Me.CurrentWorkingDateTime)
 
-                wtFrm.ShowDialog()
+                    wtFrm.ShowDialog()
+                End Using
 
                 ' Totals are recalculated after the weight dialog closes, whether it was saved or
                 ' not, because weight and targets feed the fluid totals.
