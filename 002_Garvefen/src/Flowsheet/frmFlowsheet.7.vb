@@ -59,10 +59,11 @@ Partial Public Class frmFlowsheet
                         If aGrid.DEMode <> modNNMForms.FormModeEnum.DisplayMode Then
                             ' The staff lookup starts from the current user's staff ID. The row is
                             ' written only when the lookup returns OK.
-                            Dim frmStaffID As New frmNNMMedStaffFindID(NNMGlobals.CurrentUser.MedicalStaffID, "N")
-                            If frmStaffID.ShowDialog = DialogResult.OK Then
-                                aGrid.Modelset.CurrentEntry.Item(aGrid.Column(e.ColIndex).Definition.DBColumnname) = frmStaffID.FoundUserID
-                            End If
+                            Using frmStaffID As New frmNNMMedStaffFindID(NNMGlobals.CurrentUser.MedicalStaffID, "N")
+                                If frmStaffID.ShowDialog = DialogResult.OK Then
+                                    aGrid.Modelset.CurrentEntry.Item(aGrid.Column(e.ColIndex).Definition.DBColumnname) = frmStaffID.FoundUserID
+                                End If
+                            End Using
                         End If
                     Case GridSpecialColumnType.O2Details
                         ' In View mode with no O2Mode there is nothing to display. In edit modes
@@ -165,17 +166,19 @@ Partial Public Class frmFlowsheet
                             End If
                         End If
                         Using frmIvComponents As New FrmNrsIVComponents(aGrid.Modelset.CurrentEntry.Infant, aGrid.Modelset.CurrentEntry)
-                            frmIvComponents.ShowDialog()
-                            aGrid.Modelset.CurrentEntry.Item("ComponentsDescription") = frmIvComponents.ivComponentText
+                            If frmIvComponents.ShowDialog = DialogResult.OK Then
+                                aGrid.Modelset.CurrentEntry.Item("ComponentsDescription") = frmIvComponents.ivComponentText
+                            End If
                         End Using
                     Case GridSpecialColumnType.BagHungBy
                         If aGrid.Modelset.CurrentEntry Is Nothing OrElse e.KeyChar = ControlChars.Tab OrElse DEMode = FormModeEnum.DisplayMode Then
                             Exit Sub
                         End If
-                        Dim frmStaffID As New frmNNMMedStaffFindID(NNMGlobals.CurrentUser.MedicalStaffID, "N")
-                        If frmStaffID.ShowDialog = DialogResult.OK Then
-                            aGrid.Modelset.CurrentEntry.Item("BagHungBy") = frmStaffID.FoundUserID
-                        End If
+                        Using frmStaffID As New frmNNMMedStaffFindID(NNMGlobals.CurrentUser.MedicalStaffID, "N")
+                            If frmStaffID.ShowDialog = DialogResult.OK Then
+                                aGrid.Modelset.CurrentEntry.Item("BagHungBy") = frmStaffID.FoundUserID
+                            End If
+                        End Using
                     Case GridSpecialColumnType.BreastMilkBarcodeCheck
                         If aGrid.Modelset.CurrentEntry Is Nothing OrElse e.KeyChar = ControlChars.Tab Then
                             Exit Sub
