@@ -111,8 +111,8 @@ Public Class frmFlowsheetEntryCopyFromPrompt
         Else
             ' With no entries at all, the form picks None and clicks OK itself during Load. A
             ' blank entry is made and the dialog closes before the user sees a choice.
-            Me.rbNone.Select()
-            Me.cmdOK.PerformClick()
+            Me.rbNone.Checked = True
+            Me.cmdOK_Click(Me.cmdOK, EventArgs.Empty)
         End If
     End Sub
 
