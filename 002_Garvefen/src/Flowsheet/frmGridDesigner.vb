@@ -72,7 +72,7 @@ Public Class frmGridDesigner
         ' the next day. Example: with a start of 07:00, the window runs from 07:00 on
         ' MyCurrentDate to 06:59 the next day. The filter takes rows dated MyCurrentDate at or
         ' after 07:00, or dated the next day before 07:00.
-        FlowsheetTimeFrameSelect = " AND  ( (DataDate = " & SQLDate(MyCurrentDate, True) & "            AND DataTime >= " & SQLStr(FlowsheetStartTime.ToString("hh:mm")) & ")    OR  (DataDate = " & SQLDate(MyCurrentDate.AddDays(1), True) & " AND DataTime <  " & SQLStr(FlowsheetStartTime.ToString("hh:mm")) & ")       )"
+        FlowsheetTimeFrameSelect = " AND  ( (DataDate = " & SQLDate(MyCurrentDate, True) & "            AND DataTime >= " & SQLStr(FlowsheetStartTime.ToString("HH:mm")) & ")    OR  (DataDate = " & SQLDate(MyCurrentDate.AddDays(1), True) & " AND DataTime <  " & SQLStr(FlowsheetStartTime.ToString("HH:mm")) & ")       )"
     End Sub
 
     Private Sub LoadGrid()
@@ -100,7 +100,9 @@ Public Class frmGridDesigner
         ' controls are removed, so IsoLabel1 stays.
         For idx = containerControlToLoadGridIn.Controls.Count - 1 To 0 Step -1
             If TypeOf containerControlToLoadGridIn.Controls(idx) Is FlowsheetGrid Then
+                Dim oldGrid As Control = containerControlToLoadGridIn.Controls(idx)
                 containerControlToLoadGridIn.Controls.RemoveAt(idx)
+                oldGrid.Dispose()
             End If
         Next
         containerControlToLoadGridIn.Controls.Add(gridToLoad)
@@ -162,9 +164,12 @@ Public Class frmGridDesigner
         For Each thisCol As mdlGridColumnDefinition In CurrentGridDef.ColumnDefinitionsCurrentlyActive
             If thisCol.DBColDef IsNot Nothing Then
                 ' Only columns with a type definition receive a sample value. A value that cannot
-                ' convert to the column's type makes this assignment throw.
+                ' convert to the column's type is skipped, and the cell stays empty.
                 If thisCol.FieldStr("SampleValue") <> "" Then
-                    row(thisCol.DBColumnname) = thisCol.FieldStr("SampleValue")
+                    Try
+                        row(thisCol.DBColumnname) = thisCol.FieldStr("SampleValue")
+                    Catch ex As Exception
+                    End Try
                 End If
             End If
         Next
@@ -531,14 +536,12 @@ Public Class frmGridDesigner
     End Sub
 
     Public Sub ConvertSingleSelectToMultiSelect()
-        ' The column converted is the grid's first selected column.
-        If currentGrid.SelectedCols.Count = 0 Then
+        ' The column converted is the currently selected column definition.
+        If Not TypeOf CurrentlySelectedObject Is mdlGridColumnDefinition Then
             Exit Sub
         End If
 
-        Dim selectedCol As C1.Win.C1TrueDBGrid.C1DataColumn
-        selectedCol = currentGrid.SelectedCols(0)
-        Dim col As mdlGridColumnDefinition = selectedCol.Definition
+        Dim col As mdlGridColumnDefinition = CType(CurrentlySelectedObject, mdlGridColumnDefinition)
 
         ' CurrentlySelectedObject must be a column definition here; the menu item is enabled only
         ' in that case.
@@ -548,7 +551,7 @@ Public Class frmGridDesigner
         End If
 
         ' The lookup key is "table.field", built from the grid's database table name.
-        If MustBeSingleSelect.Contains(CurrentGridDef.DBTableName & "." & selectedCol.DataField) Then
+        If MustBeSingleSelect.Contains(CurrentGridDef.DBTableName & "." & col.DBColumnname) Then
             MsgBox("This column cannot be converted to a multi select", vbOKOnly, "Not Allowed")
             Exit Sub
         End If
@@ -969,7 +972,9 @@ Public Class frmGridDesigner
             ' run yet. The old split is read again from the reloaded definitions to check whether
             ' it is now empty.
             oldsplit = CType(CurrentGridDef.Splits(currentGrid.SplitIndex), mdlGridSplitDefinition)
+            Dim newSplitIdx As Integer = selectedCol.FieldInt("SplitIndex") - 1
             If oldsplit.Columns.Count = 0 Then
+                If newSplitIdx >= oldsplit.FieldInt("SortOrder") Then newSplitIdx -= 1
                 For Each thisSplit As mdlGridSplitDefinition In CurrentGridDef.Splits
                     ' Splits after the emptied one move down one place, and their columns follow.
                     If thisSplit.FieldInt("SortOrder") > oldsplit.FieldInt("SortOrder") Then
@@ -989,7 +994,7 @@ Public Class frmGridDesigner
             CurrentGridDef.LoadSplitAndColumnDefinitionsFromDatabase()
             LoadGrid()
 
-            SetColumnSelected(selectedCol.FieldInt("SplitIndex") - 1, CType(selectedCol, mdlGridColumnDefinition).FieldInt("SortOrder") - 1)
+            SetColumnSelected(newSplitIdx, CType(selectedCol, mdlGridColumnDefinition).FieldInt("SortOrder") - 1)
         Else
             MsgBox("You must first select a column.  You can select a column using the Columns Menu or by clicking on a column header on the grid.", MsgBoxStyle.OkOnly, "Select a Column")
         End If
@@ -1421,6 +1426,7 @@ Public Class frmGridDesigner
         ' Zoom is held at 1.0 during the preview and left at 1.0 afterwards.
         NNMGlobals.CurrentUser.ZoomFactor = 1.0!
         myform.ShowDialog()
+        myform.Dispose()
         Me.CurrentGridDef.Grid = myPrevGrid
         NNMGlobals.CurrentUser.ZoomFactor = 1.0!
     End Sub
