@@ -143,7 +143,11 @@ Public Class frmImportFromMonitor
                     EditItem.Item("DataTime") = DbDateTime(rw.Item("ObservationDateTime")).ToStrISOTimeFmt
                     NewRowCreated = True
                 End If
-                EditItem.Item(DbStr(rw.Item("OurFieldName"))) = DbStr(rw.Item("Result"))
+                If DbStr(rw.Item("Result")) = "" Then
+                    EditItem.Item(DbStr(rw.Item("OurFieldName"))) = DBNull.Value
+                Else
+                    EditItem.Item(DbStr(rw.Item("OurFieldName"))) = DbStr(rw.Item("Result"))
+                End If
                 ' A new row is added only after its first value is set. Existing rows are edited
                 ' in place.
                 If NewRowCreated Then dtMonitorData.Rows.Add(EditItem)
