@@ -45,7 +45,7 @@ Public Class frmMonitorInterfaceTranslateItem
         modNNMForms.FillComboBoxSQL( _
         cmbField, _
         "SELECT GridColumnDefinitions.GridTable, GridColumnDefinitions.DbTableName, " + _
-        " CASE WHEN GridSplitDefinitions.Caption = '' THEN '' ELSE GridSplitDefinitions.Caption " & _
+        " CASE WHEN GridSplitDefinitions.Caption IS NULL OR GridSplitDefinitions.Caption = '' THEN '' ELSE GridSplitDefinitions.Caption " & _
         " + ' - ' END " & _
         " + GridColumnDefinitions.Caption As Caption" + _
         ", GridColumnDefinitions.DbColumnName" + _
