@@ -25,7 +25,7 @@ Public Class frmMonitorInterfaceTranslateTable
         ' definition; its captions then come back null. A split caption gets " - " only when
         ' non-empty, e.g. "Left" and "BP" give "Left - BP", "" and "BP" give "BP".
         sSql = "SELECT MonitorEntryID, HospCode, TabDefinitions.TabID AS TabID, TabDefinitions.Caption AS TabCaption, GridDefinitions.Caption AS TableCaption, " & _
-            " CASE WHEN GridSplitDefinitions.Caption = '' THEN '' ELSE GridSplitDefinitions.Caption  + ' - ' END  + GridColumnDefinitions.Caption AS FieldCaption" & _
+            " CASE WHEN COALESCE(GridSplitDefinitions.Caption, '') = '' THEN '' ELSE GridSplitDefinitions.Caption  + ' - ' END  + GridColumnDefinitions.Caption AS FieldCaption" & _
             " FROM InterfaceMonitorTrans LEFT JOIN GridDefinitions ON InterfaceMonitorTrans.OurTableName = GridDefinitions.TableName" & _
             " LEFT JOIN TabDefinitions ON GridDefinitions.TabID = TabDefinitions.TabID" & _
             " LEFT JOIN GridColumnDefinitions ON InterfaceMonitorTrans.OurFieldName = GridColumnDefinitions.DbColumnName AND GridDefinitions.GridID = GridColumnDefinitions.GridID" & _
@@ -98,9 +98,9 @@ Public Class frmMonitorInterfaceTranslateTable
         Dim Mdl As mdlInterfaceMonitorTrans
         Dim drv As DataRowView
 
-        ' There is no row-range check here. The only guard is Delete being disabled on an empty
-        ' list.
-        If MsgBox("Are you sure you want to delete this entry?", MsgBoxStyle.YesNo, "Delete Confirmation") = MsgBoxResult.Yes Then
+        ' EmptyRows shows blank rows past the data, so Row can point outside DvTrans.
+        If grdTranslations.Row >= 0 AndAlso grdTranslations.Row < DvTrans.Count AndAlso _
+            MsgBox("Are you sure you want to delete this entry?", MsgBoxStyle.YesNo, "Delete Confirmation") = MsgBoxResult.Yes Then
             drv = DvTrans.Item(grdTranslations.Row)
             Mdl = CType(Mst.FindByKeys(drv("MonitorEntryID")), mdlInterfaceMonitorTrans)
 
