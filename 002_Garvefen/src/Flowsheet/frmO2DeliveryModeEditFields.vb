@@ -219,7 +219,7 @@ Public Class frmO2DeliveryModeEditFields
                 If ypos < 30 Then
                     droppedOnRow = 0 'Top
                 Else
-                    droppedOnRow = _dtO2AssignedFields.Rows.Count
+                    droppedOnRow = GenericADO.DbInt(_dtO2AssignedFields.Compute("MAX(SortOrder)", ""))
                 End If
             End If
 
@@ -280,7 +280,7 @@ Public Class frmO2DeliveryModeEditFields
 
                 Dim dt As DataTable = _dtO2AssignedFields
                 ' If DragOver never set a target, the row moves to the end of the list.
-                If droppedOnRow = -1 Then MoveTo = dt.Rows.Count
+                If droppedOnRow = -1 Then MoveTo = GenericADO.DbInt(dt.Compute("MAX(SortOrder)", ""))
 
                 ' Moving down, rows after the source up to MoveTo close the gap. Moving from 2 to
                 ' 5 turns 3,4,5 into 2,3,4, and the source becomes 5.
@@ -423,7 +423,7 @@ Public Class frmO2DeliveryModeEditFields
                 If ypos < 30 Then
                     droppedOnRow = 0 'Top
                 Else
-                    droppedOnRow = _dtRTAssignedFields.Rows.Count 'Bottom
+                    droppedOnRow = GenericADO.DbInt(_dtRTAssignedFields.Compute("MAX(SortOrder)", "")) 'Bottom
                 End If
             End If
 
@@ -476,7 +476,7 @@ Public Class frmO2DeliveryModeEditFields
                 Dim MovedFrom As Integer = GenericADO.DbInt(source("SortOrder"))
 
                 Dim dt As DataTable = _dtRTAssignedFields
-                If droppedOnRow = -1 Then MoveTo = dt.Rows.Count
+                If droppedOnRow = -1 Then MoveTo = GenericADO.DbInt(dt.Compute("MAX(SortOrder)", ""))
 
                 If MovedFrom < MoveTo Then
                     'movedown
@@ -700,10 +700,10 @@ Public Class frmO2DeliveryModeEditFields
             Exit Sub
         End If
 
-        ' Without a drag target the field is appended. With 4 assigned rows, droppedOnRow becomes
-        ' 4 and the new field gets SortOrder 5.
+        ' Without a drag target the field is appended. droppedOnRow becomes the highest SortOrder
+        ' and the new field gets the next value after it.
         If droppedOnRow = -1 OrElse _dragRow = -1 Then
-            droppedOnRow = dtAssigned.Rows.Count
+            droppedOnRow = GenericADO.DbInt(dtAssigned.Compute("MAX(SortOrder)", ""))
         End If
 
         'adjust the sort orders
