@@ -88,7 +88,6 @@ Public Class frmO2Therapy
             grpRT.Text &= "  (Read Only)"
             DisableInputsOnPeripheralData()
             o2vitals2CtlMgr.DisableInputs()
-            grpO2Delivery.Text &= "  (Read Only)"
         Else
             ' On a new entry, RT staff edit both peripheral and RT fields and everyone else sees
             ' them read only. On a revision, peripheral data is always read only and only RT staff
@@ -434,6 +433,9 @@ Public Class frmO2Therapy
         SendMessage(pnlParent.Handle, WM_SETREDRAW, 0, 0)
 
         pnl.Visible = False
+        For i As Integer = pnl.Controls.Count - 1 To 0 Step -1
+            pnl.Controls(i).Dispose()
+        Next
         pnl.Controls.Clear()
         pnl.RowStyles.Clear()
         pnl.ColumnStyles.Clear()
