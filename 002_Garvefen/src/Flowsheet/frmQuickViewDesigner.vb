@@ -70,7 +70,7 @@ Public Class frmQuickViewDesigner
         FlowsheetEndDateTime = (MyCurrentDate.AddDays(1) + FlowsheetStartTime.TimeOfDay).AddMinutes(-1)
         ' Matches rows on the current date at or after the start time, or on the next date before
         ' it, because the day spans two DataDate values.
-        FlowsheetTimeFrameSelect = " AND  ( (DataDate = " & GenericADO.SQLDate(MyCurrentDate) & "            AND DataTime >= " & GenericADO.SQLStr(FlowsheetStartTime.ToString("hh:mm")) & ")    OR  (DataDate = " & GenericADO.SQLDate(MyCurrentDate.AddDays(1)) & " AND DataTime <  " & GenericADO.SQLStr(FlowsheetStartTime.ToString("hh:mm")) & ")       )"
+        FlowsheetTimeFrameSelect = " AND  ( (DataDate = " & GenericADO.SQLDate(MyCurrentDate) & "            AND DataTime >= " & GenericADO.SQLStr(FlowsheetStartTime.ToString("HH:mm")) & ")    OR  (DataDate = " & GenericADO.SQLDate(MyCurrentDate.AddDays(1)) & " AND DataTime <  " & GenericADO.SQLStr(FlowsheetStartTime.ToString("HH:mm")) & ")       )"
     End Sub
 
     ''' <summary>
@@ -812,7 +812,7 @@ Public Class frmQuickViewDesigner
             GridDefOriginal.FieldDate("LastMovedToProductionOn") = ICLADO.SQLServerDateTime
             GridDefOriginal.Commit()
             'This would clear any existing instructions already on the draft
-            ICLADO.ExecNonQuery("DELETE FROM GridColumnDefinitions WHERE GridTable='QuickView' AND SplitID=-1", t)
+            ICLADO.ExecNonQuery("DELETE FROM GridColumnDefinitionsDRAFT WHERE GridTable='QuickView' AND SplitID=-1", t)
             'This would clear any instructions that currently exist on Production
             ICLADO.ExecNonQuery("UPDATE GridColumnDefinitions SET ActiveDateHistory = NULL WHERE GridTable='QuickView' ", t)
 
@@ -951,6 +951,7 @@ Public Class frmQuickViewDesigner
         NNM.NNMGlobals.CurrentUser.ZoomFactor = 1.0!
 
         frm.ShowDialog()
+        frm.Dispose()
         NNM.NNMGlobals.CurrentUser.ZoomFactor = 1.0!
     End Sub
 End Class
