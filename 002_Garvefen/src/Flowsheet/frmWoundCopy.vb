@@ -71,6 +71,7 @@ Public Class frmWoundCopy
 			.Dock = DockStyle.None
 
 			.SuspendLayout()
+			Dim commentsAdded As Boolean = False
 			For Each gridSplit As mdlGridSplitDefinition In woundsDef.Splits
 				' Splits flagged Fixed get no fields on this dialog.
 				If Not gridSplit.FieldBool("Fixed") Then
@@ -153,6 +154,9 @@ Public Class frmWoundCopy
 										x.Infant = currentWoundEntry.Infant
 										.Controls.Add(x)
 										ctlMgr.AddCtlStrategy(New NNM.CtlStrategyChecklistGeneralTask(colName, x, gridColumn))
+									Case Else
+										' An empty placeholder keeps the label paired with one cell.
+										.Controls.Add(New Label())
 								End Select
 
 							Case modFlowsheetEnums.GridColumnType.Number
@@ -250,8 +254,9 @@ Public Class frmWoundCopy
 
 					Next
 
-					' This row is added once per non-Fixed split, and every copy binds to the same
+					' This row is added once, after the first non-Fixed split, and binds to the
 					' "LongComments" field.
+					If Not commentsAdded Then
 					Dim lblColComments As New ISOLabel
 					lblColComments.VisualStyle = C1.Win.C1Input.VisualStyle.Office2010Blue
 					lblColComments.Height = CONTROL_HEIGHT
@@ -278,6 +283,8 @@ Public Class frmWoundCopy
 					txtColComments.EndInit()
 					' Input is capped at 2000 characters by MaxLength.
 					ctlMgr.AddCtlStrategy(New NNM.CtlStrategyTextBox("LongComments", txtColComments))
+					commentsAdded = True
+					End If
 				End If
 			Next
 			For Each col As ColumnStyle In .ColumnStyles
