@@ -324,6 +324,8 @@ Namespace Flowsheet
                         SetError("Timeout Error", "There was a delay in saving your data." & vbNewLine & vbNewLine & _
                                  "Please try again.  If this continues to happen please contact Garvefen Technical Support.", "", True)
                         Return False
+                    Else
+                        Throw
                     End If
                 Catch ex As Exception
                     RollbackIfNeeded(passingTrans, bCloseTrans)
@@ -394,7 +396,7 @@ Namespace Flowsheet
         ''' </summary>
         Public Overrides Function Delete() As Boolean
             If IsNewAndUncommited Then
-                MyBase.Delete()
+                Return MyBase.Delete()
             Else
                 Throw New NotSupportedException("You cannot delete flowsheet entries." & _
                                   "     This should not have happened.  Please contact Garvefen Technical Support and report this error.")
@@ -473,7 +475,7 @@ Namespace Flowsheet
                                 'Code inserted to deal with the fact that a lot of old digital L&D entries do not have EntityID set (and we want to use them as revision sources)
                                 Me("EntityID") = Me(IDColumnName)
                             Else
-                                If Me.FieldExists("EntityID") And Me.FieldBool("Revised") And Me.FieldInt("Revision") = 0 Then
+                                If Me.FieldExists("EntityID") And Me.FieldBool("Revised") And Me.FieldInt("Revision") = 0 AndAlso EntityID_SetOnCommit Then
                                     Me("EntityID") = Me(IDColumnName)
                                 End If
                             End If
