@@ -331,7 +331,7 @@ Public Class mdlFlowsheetIVEntries : Inherits mdlFlowsheet
                     " AND NrsIVs.Revised=0 and nrsivs.orgid = " & GenericADO.SQLStr(mdl.FieldStr("OrgID")) & " and nrsivs.patientid = " & mdl.FieldInt("PatientID") & _
                     " and nrsivs.startdate + nrsivs.starttime >= " & GenericADO.SQLDateTime(FlowsheetFunctions.FlowsheetFunctions.DetermineFlowsheetStartDateTimeForDateTime(mdl.FieldDate("DataDateTime")).AddDays(1), True) & _
                     " and nrsivs.startdate + nrsivs.starttime < " & GenericADO.SQLDateTime(FlowsheetFunctions.FlowsheetFunctions.DetermineFlowsheetStartDateTimeForDateTime(mdl.FieldDate("DataDateTime")).AddDays(2), True) & _
-                    " and nrsivs.revised = 0 and nrsiventries.revised = 0  and nrsiventries.amtonpump is not null order by datadate + datatime desc"
+                    " and nrsivs.revised = 0 and nrsiventries.revised = 0  and nrsiventries.amtonpump is not null order by datadate + datatime"
 
 
             Dim dtTomorrow As DataTable = Nothing
@@ -425,7 +425,7 @@ Public Class mdlFlowsheetIVEntries : Inherits mdlFlowsheet
                     " AND NrsIVs.Revised=0 and nrsivs.orgid = " & GenericADO.SQLStr(revisedMdl.FieldStr("OrgID")) & " and nrsivs.patientid = " & revisedMdl.FieldInt("PatientID") & _
                     " and nrsivs.startdate + nrsivs.starttime >= " & GenericADO.SQLDateTime(FlowsheetFunctions.FlowsheetFunctions.DetermineFlowsheetStartDateTimeForDateTime(revisedMdl.FieldDate("DataDateTime")).AddDays(1), True) & _
                     " and nrsivs.startdate + nrsivs.starttime < " & GenericADO.SQLDateTime(FlowsheetFunctions.FlowsheetFunctions.DetermineFlowsheetStartDateTimeForDateTime(revisedMdl.FieldDate("DataDateTime")).AddDays(2), True) & _
-                    " and nrsivs.revised = 0 and nrsiventries.revised = 0  and nrsiventries.amtonpump is not null order by datadate + datatime desc"
+                    " and nrsivs.revised = 0 and nrsiventries.revised = 0  and nrsiventries.amtonpump is not null order by datadate + datatime"
 
             Dim dtTomorrow_Transfusion As DataTable = Nothing
             ICLADO.CreateAndFillDt(strSQL_Tomorrow_Transfusion, dtTomorrow_Transfusion, Nothing)
