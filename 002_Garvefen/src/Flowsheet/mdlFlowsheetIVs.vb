@@ -182,7 +182,7 @@ Public Class mdlFlowsheetIVs
 
             sql = "SELECT COUNT(*) FROM NrsIVEntries WHERE  orgid = " & GenericADO.SQLStr(Infant.OrgID) & _
                    " and patientid = " & Infant.PatientID & _
-                   " and NrsIVsID = " & FieldInt("NrsIVsID") & _
+                   " and NrsIVsID = " & If(mdlBeingRevised Is Nothing, FieldInt("NrsIVsID"), mdlBeingRevised.FieldInt("NrsIVsID")) & _
                    " and Revised = 0  and DataDate + DataTime > " & GenericADO.SQLDateTime(NDDateTime.DateAndTime(FieldDate("StopDate"), FieldDate("StopTime")), True)
 
             If GenericADO.DbInt(ICLADO.ExecScalar(sql, Nothing, False)) > 0 Then SetError("Stop time cannot be earlier than any of the IV entries.") : Return False
