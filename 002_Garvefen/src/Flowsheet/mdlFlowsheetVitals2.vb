@@ -126,19 +126,31 @@ Namespace Flowsheet
                 'Vitals1 requires one of HeartRate or Respirations
                 If Not Vitals1Record Is Nothing Then
                     With Vitals1Record
-                        If Not .FieldIsNull("HeartRate") OrElse Not .FieldIsNull("Respirations") Then .Commit()
+                        If (Not .FieldIsNull("HeartRate") OrElse Not .FieldIsNull("Respirations")) AndAlso Not .Commit() Then
+                            SetError(.Err)
+                            Return False
+                        End If
                     End With
                     'Assess1 requires one of Respiratory Color (RespColor) or Respiratory Retractions (RespRetractions)
                     With Assess1Record
-                        If Not .FieldIsNull("RespColor") OrElse Not .FieldIsNull("RespRetractions") Then .Commit()
+                        If (Not .FieldIsNull("RespColor") OrElse Not .FieldIsNull("RespRetractions")) AndAlso Not .Commit() Then
+                            SetError(.Err)
+                            Return False
+                        End If
                     End With
                     'Assess2 requires NeuroActivity
                     With Assess2Record
-                        If Not .FieldIsNull("NeuroActivity") Then .Commit()
+                        If Not .FieldIsNull("NeuroActivity") AndAlso Not .Commit() Then
+                            SetError(.Err)
+                            Return False
+                        End If
                     End With
                     'Environment requires ConchaTempBed
                     With EnvRecord
-                        If Not .FieldIsNull("ConchaTempBed") Then .Commit()
+                        If Not .FieldIsNull("ConchaTempBed") AndAlso Not .Commit() Then
+                            SetError(.Err)
+                            Return False
+                        End If
                     End With
                 End If
             End If
