@@ -401,6 +401,8 @@ Namespace Flowsheet
                 t = GenericADO.CnBeginTransaction(cn)
             End If
 
+            Try
+
             'determine tabid from associate tab defintions
             If Me.IsNewAndUncommited Then
                 ' Only a new grid gets its TabID, taken from the first tab whose primary or
@@ -432,9 +434,15 @@ Namespace Flowsheet
                     'also for modules since we don't render those columns in draft mode we simply delete instead of disabling
                     If cd.FieldStr("GridTable") = "QuickView" OrElse cd.FieldStr("GridTable") = "O2View" OrElse _
                         cd.FieldStr("GridTable").StartsWith("EventsGrid") Then
-                        cd.Delete()
+                        If Not cd.Delete() Then
+                            If ownTransaction Then t.Rollback()
+                            Return False
+                        End If
                     Else
-                        cd.Commit()
+                        If Not cd.Commit() Then
+                            If ownTransaction Then t.Rollback()
+                            Return False
+                        End If
                     End If
                 Next
 
@@ -442,6 +450,10 @@ Namespace Flowsheet
                 If ownTransaction Then t.Commit()
                 Return True
             End If
+            Catch
+                If ownTransaction Then t.Rollback()
+                Throw
+            End Try
         End Function
 
         Public Overrides Function Delete() As Boolean
