@@ -79,8 +79,8 @@ Public Class mdlGridSplitDefinition
 			Return _isdraft
 		End Get
 		Set(ByVal value As Boolean)
-			' Any assignment to IsDraft, true or false, sets PreventAuditing.
-			MyBase.PreventAuditing = True
+			' Only a draft split sets PreventAuditing.
+			If value Then MyBase.PreventAuditing = True
 			_isdraft = value
 		End Set
 	End Property
