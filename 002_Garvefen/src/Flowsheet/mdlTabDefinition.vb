@@ -99,12 +99,18 @@ Public Class mdlTabDefinition
 			trn = CnBeginTransaction(Connection)
 		End If
 
-		If Not MyBase.Commit() Then
-			Return False ' don't rollback - only the creator (parent) of this tran should rollback.
-		Else
-			If FirstTimeIn Then trn.Commit()
-			Return True
-		End If
+		Try
+			If Not MyBase.Commit() Then
+				If FirstTimeIn Then trn.Rollback()
+				Return False ' only the creator (parent) of this tran should rollback.
+			Else
+				If FirstTimeIn Then trn.Commit()
+				Return True
+			End If
+		Catch
+			If FirstTimeIn Then trn.Rollback()
+			Throw
+		End Try
 	End Function
 	Protected Overrides Sub SetDefaultValues()
 		MyBase.SetDefaultValues()
