@@ -68,7 +68,7 @@ Namespace Flowsheet
         Public Sub Highlight(tbox As C1NumericEdit)
             If tbox.Enabled Then
                 tbox.SelectAll()
-                Dim pieces() As String = tbox.FormatNumber.Split(".")(1).Split(";")
+                Dim pieces() As String = (tbox.FormatNumber & ".").Split(".")(1).Split(";")
                 If pieces.Length > 1 Then
                     tbox.formatnumber = "0.000;(0.000)"
                 End If
@@ -78,7 +78,7 @@ Namespace Flowsheet
 
         <Runtime.CompilerServices.Extension()>
         Public Sub Normal(tbox As C1NumericEdit)
-            Dim pieces() As String = tbox.FormatNumber.Split(".")(1).Split(";")
+            Dim pieces() As String = (tbox.FormatNumber & ".").Split(".")(1).Split(";")
             If pieces.Length > 1 Then
                 tbox.formatnumber = "0.000;0.000"
             End If
