@@ -25,7 +25,7 @@ Module modGridPreview
 
         Next
         ' The items follow the order of Resolutions, so the first offered entry is selected.
-        cmb.SelectedIndex = 0
+        If CType(cmb.Items, List(Of Object)).Count > 0 Then cmb.SelectedIndex = 0
     End Sub
 
     Public Sub HandleResolutionChanged(ByVal frm As Form, ByVal cmb As ISOComboBox)
