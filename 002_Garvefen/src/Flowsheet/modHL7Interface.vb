@@ -92,7 +92,7 @@ Module modHL7Interface
             errMsg = DbStr(dr("LastName"))
         End If
         If dr.IsNull("Sex") Then
-            If Not dr.IsNull("GenderCodeID") Then
+            If infant.GenderCodeID <> "" Then
                 errMsg &= ", " & NNM.NNMMisc.GetGenderAbbreviation(infant.GenderCodeID)
             End If
         Else
