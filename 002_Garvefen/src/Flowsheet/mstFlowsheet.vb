@@ -61,7 +61,7 @@ Public Class mstFlowsheet
         ' With no infant the query is keyed on fixed OrgID and PatientID values rather than a
         ' patient's.
         If Infant Is Nothing Then
-            strQU = "SELECT * FROM " + Me.GridDef.DBTableName + _
+            strQU = "SELECT *, isnull(EntityDateTime, DataDate + DataTime) As SortDateTime FROM " + Me.GridDef.DBTableName + _
                                      " WHERE OrgID = " + GenericADO.SQLStr("zzz") + _
                                      " AND PatientID = " + GenericADO.SQLInt(-999)
         Else
@@ -99,6 +99,12 @@ Public Class mstFlowsheet
         If Count > 0 Then
 
             Me.CurrentEntry = Me.EntryViaDataViewIndex(0)
+
+        Else
+
+            If GridDef.Grid.CommentsBox IsNot Nothing Then
+                GridDef.Grid.CommentsBox.Text = ""
+            End If
 
         End If
 
