@@ -836,6 +836,7 @@ Imports System.Text
             Else
 
                 'The connection type was not recognized.
+                Return False
 
             End If
 
@@ -844,6 +845,7 @@ Imports System.Text
             ' A bare Throw keeps the original stack trace.
             If ReThrowEx Then Throw
             GenericErrorPrompt(ex)
+            Return False
 
         End Try
 
@@ -1878,16 +1880,20 @@ Imports System.Text
         For Each Col As DataColumn In Cols
             'Temporary duplicate variable for futurs use
             ColName = "[" & Col.ColumnName & "]"
-            ' String and Date columns are chosen by column type first. The remaining cases are
-            ' chosen by testing the row value.
+            ' String, Date and Boolean columns are chosen by column type first. The remaining
+            ' cases are chosen by testing the row value.
             If Col.DataType Is GetType(String) Then
                 str = CCM(str, SQLStrWC(ColName, Dr(Col.ColumnName)), " AND ")
             ElseIf Col.DataType Is GetType(Date) Then
                 str = CCM(str, ColName & " = " & GenericADO.SQLDate(Dr(Col.ColumnName), IsSqlCn), " AND ")
-            ElseIf IsNumeric(Dr(Col.ColumnName)) Then
-                str = CCM(str, ColName & " = " & GenericADO.SQLInt(Dr(Col.ColumnName)), " AND ")
             ElseIf Col.DataType Is GetType(Boolean) Then
                 str = CCM(str, ColName & " = " & GenericADO.SQLBool(Dr(Col.ColumnName), IsSqlCn), " AND ")
+            ElseIf IsNumeric(Dr(Col.ColumnName)) Then
+                If Col.DataType Is GetType(Decimal) OrElse Col.DataType Is GetType(Double) OrElse Col.DataType Is GetType(Single) Then
+                    str = CCM(str, ColName & " = " & Convert.ToString(Dr(Col.ColumnName), Globalization.CultureInfo.InvariantCulture), " AND ")
+                Else
+                    str = CCM(str, ColName & " = " & GenericADO.SQLInt(Dr(Col.ColumnName)), " AND ")
+                End If
             ElseIf IsDBNull(Dr(Col.ColumnName)) Then
                 str = CCM(str, ColName & " is NULL", " AND ")
             Else
@@ -2669,7 +2675,7 @@ Imports System.Text
         End If
         sql &= " WHERE AppName = " & SQLStr(appName)
 
-        If Not ExecNonQuery(cn, sql) Then
+        If ExecNonQuery(cn, sql) Then
             Return True
         End If
 
