@@ -274,6 +274,7 @@ Public Class BirthDataCollection
 
                                 localHeaderString = BuildHeader(False)
                                 DetailSectionBuilder.Append(localHeaderString)
+                                CurrentMessageControlID = birthdatum.MessageControlID
 
 
                             Else
