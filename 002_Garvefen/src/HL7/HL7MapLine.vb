@@ -238,7 +238,7 @@ Public Class HL7MapLine
     End Sub
 
     ''' <summary>
-    ''' Copy constructor. The Attributes collection is assigned as is, while translate items are
+    ''' Copy constructor. Attributes and translate items are both
     ''' rebuilt as new isoListItem objects from Value and Text.
     ''' </summary>
     Public Sub New(ByVal l As HL7MapLine)
@@ -249,7 +249,11 @@ Public Class HL7MapLine
         _Field = l.Field
         _Component = l.Component
         _SubComponent = l.SubComponent
-        _Attributes = l.Attributes
+        If l.Attributes IsNot Nothing Then
+            For Each aitem As isoListItem In l.Attributes
+                _Attributes.Add(New isoListItem(aitem.Value, aitem.Text))
+            Next
+        End If
         _OutputFieldName = l.OutputFieldName
         _DisplayGroup = l.DisplayGroup
         _DisplayFieldName = l.DisplayFieldName
@@ -276,7 +280,11 @@ Public Class HL7MapLine
         _Field = l.Field
         _Component = l.Component
         _SubComponent = l.SubComponent
-        _Attributes = l.Attributes
+        If l.Attributes IsNot Nothing Then
+            For Each aitem As isoListItem In l.Attributes
+                _Attributes.Add(New isoListItem(aitem.Value, aitem.Text))
+            Next
+        End If
         _OutputFieldName = l.OutputFieldName
         _hasValue = l.HasValue
 
@@ -342,8 +350,8 @@ Public Class HL7MapLine
                 p2 = parms(1).Trim
             End If
             ' Strips one pair of surrounding quotes: "value 2" in quotes becomes value 2.
-            If p1.StartsWith("""") AndAlso p1.EndsWith("""") Then p1 = p1.Substring(1, p1.Length - 2)
-            If p2.StartsWith("""") AndAlso p2.EndsWith("""") Then p2 = p2.Substring(1, p2.Length - 2)
+            If p1.Length > 1 AndAlso p1.StartsWith("""") AndAlso p1.EndsWith("""") Then p1 = p1.Substring(1, p1.Length - 2)
+            If p2.Length > 1 AndAlso p2.StartsWith("""") AndAlso p2.EndsWith("""") Then p2 = p2.Substring(1, p2.Length - 2)
             Dim li As New isoListItem(p1, p2)
             newAttributes.Add(li)
         Next
@@ -351,17 +359,19 @@ Public Class HL7MapLine
     End Function
 
     ''' <summary>
-    ''' Nothing yields "". Items with an empty name or value are skipped, so flag attributes are not
-    ''' written. Each pair gets a trailing space, and values are written unquoted. (A,1),(B,x y)
+    ''' Nothing yields "". Items with an empty name are skipped; an item with an empty value is
+    ''' written as a flag by name only. Each pair gets a trailing space, and values are written unquoted. (A,1),(B,x y)
     ''' gives "A=1 ,B=x y ".
     ''' </summary>
     Public Shared Function BuildAttributeStringFromAttributes(ByVal Attributes As isoCollection(Of isoListItem)) As String
         If Attributes Is Nothing Then Return ""
         Dim ss As New Text.StringBuilder
         For Each litem As isoListItem In Attributes
-            If Not String.IsNullOrEmpty(litem.Text) AndAlso Not String.IsNullOrEmpty(litem.Value) Then
+            If Not String.IsNullOrEmpty(litem.Value) Then
                 If ss.ToString.Length > 1 Then ss.Append(",")
-                ss.Append(litem.Value).Append("=").Append(litem.Text).Append(" ")
+                ss.Append(litem.Value)
+                If Not String.IsNullOrEmpty(litem.Text) Then ss.Append("=").Append(litem.Text)
+                ss.Append(" ")
             End If
         Next
         Return ss.ToString
