@@ -796,7 +796,7 @@ Namespace HL7
                                         End If
                                         newField.Component = fcount + 1
                                         newField.Subcomponent = 1
-                                        newField.Value = fields(y)
+                                        newField.Value = components(fcount)
                                         HL7Fields.Add(newField)
                                         fieldElement = _xmlMessage.CreateElement("x" & newField.Component.ToString)
                                         fieldElement.SetAttribute("Segment", segmentName)
@@ -1193,9 +1193,9 @@ Namespace HL7
                         If Not ProcessElement(_map, subfield, n, obxDataType) Then Return False
                         subfield.RemoveChild(subfield.FirstChild)
                         For Each subsubfield As XmlElement In subfield.ChildNodes
-                            subsubfield.RemoveChild(subsubfield.FirstChild)
                             If Not SetupMapLineFilterForSegment(_map, subsubfield) Then Return False
                             If Not ProcessElement(_map, subsubfield, n, obxDataType) Then Return False
+                            subsubfield.RemoveChild(subsubfield.FirstChild)
                         Next
                     Next
                 Next
@@ -1311,6 +1311,7 @@ Namespace HL7
                     If existingAddress.SelectSingleNode("LabMnemonic").InnerText = currentAddress.LabMnemonic Then
                         parent = existingAddress 'Use this parent
                         existingLine = True
+                        Exit For
                     Else
                         parent = _outputFile.CreateElement("LabAddress")
                     End If
@@ -1781,9 +1782,9 @@ Namespace HL7
         Try
 
             ' Applies every map line that passed the current filter. A False result from one line
-            ' does not stop the loop; its error stays in _errorMessage.
+            ' stops the loop and is returned; its error stays in _errorMessage.
             For Each ml As HL7MapLine In map.MapLines
-                ProcessElement(ml, elementToProcess, currentParent, obxDataType)
+                If Not ProcessElement(ml, elementToProcess, currentParent, obxDataType) Then Return False
 
             Next
 
@@ -2317,7 +2318,7 @@ Namespace HL7
 
                             Dim noteline As String = notebuildersb.ToString
                             If Not noteline.Trim = "" Then
-                                noteline = noteline.Substring(0, noteline.Length - 1)
+                                noteline = noteline.Substring(0, noteline.Length - Len(OBXSeparator))
                             End If
 
                             interfaceOutboundFields = New isoCollection(Of HL7Field)
