@@ -125,8 +125,8 @@ Partial Public Class HL7Receiver
         Dim ErrorMessageText As String = ""
 
         Dim HospCodeValTmp As String = ""
-        ' Only an exception leads to another attempt. Every pass that gets past the query returns
-        ' True.
+        ' An exception or a failed query leads to another attempt. Every pass whose query succeeds
+        ' returns True.
         For Attempt = 1 To 3
             Try
                 SelectCommand = "SELECT NDField FROM InterfaceBirthDataTrans"
@@ -136,6 +136,7 @@ Partial Public Class HL7Receiver
                     ErrorMessageText = "ERROR MESSAGE: 61" & vbCrLf &
                             DatabaseAccessError("Could not query the InterfaceBirthDataTrans table.  The error was: " & ha.ErrorMessage)
                     ha.CloseConnection()
+                    Continue For
                 Else
                     Do While dr.Read
                         HospCodeValTmp = GenericADO.DbStr(dr.Item("NDField"))
