@@ -232,21 +232,22 @@ Namespace HL7
           ' actually used.
           WriteLogEntry(Thread.CurrentThread.Name & ": Purged " & recsDeleted & " records  prior to " & Now.AddDays(-NumDaysBeforePurge).ToString, HL7Enumerations.Logging.Serial)
 
+          Dim cn As IDbConnection = Nothing
           Try
-            Dim cn As IDbConnection = Nothing
             ' The third argument is False only when the connection string contains "jet", in any
             ' case.
             If GenericADO.CnCreateAndOpen(cn, ConnectionString, (Not ConnectionString.ToLower.Contains("jet")), Nothing, False) Then
               ' IMPORTANT: Logging INSTANCE routines CANNOT be expected to use transactions!!  The reason is that log entries are not privileged;
               ' the log entry WRITES, and is committed all in the space of one function call.
               Logging.SyncAuxInterfaceLog(cn)
-              GenericADO.CnCloseAndDispose(cn)
             End If
 
           Catch ex As Exception
             ' A sync failure is logged and the loop continues. Errors outside this inner block end
             ' the thread.
             WriteCriticalLogEntry("Failed to Sync AuxInterfaceLog.  The error was: " & ex.ToString)
+          Finally
+            If cn IsNot Nothing Then GenericADO.CnCloseAndDispose(cn)
           End Try
 
           ' The loop condition is checked again only after this sleep. A stop can therefore wait
@@ -342,6 +343,8 @@ Namespace HL7
               WriteCriticalLogEntry(_errorMessage)
               ' A failed delete ends the purging thread instead of waiting for the next pass.
               Return False
+            Finally
+              If g.Connection IsNot Nothing Then g.Connection.Dispose()
             End Try
 
             WriteLogEntry(Thread.CurrentThread.Name & ": Purged " & rowsEffected & " stale monitor data records prior to " & Now.AddHours(-MonitorDataPurgeHours).ToString, HL7Enumerations.Logging.Full)
