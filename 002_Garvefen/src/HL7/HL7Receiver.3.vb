@@ -65,6 +65,9 @@ Partial Public Class HL7Receiver
                         _errorMessage = "An error occurred purging the stale Daily data.  The error was: " & ex.ToString
                         WriteCriticalLogEntry(_errorMessage)
                         Return False
+                    Finally
+                        cmd.Dispose()
+                        ado.CloseConnection()
                     End Try
                     ' Now is read again here, so the cutoff shown in the log can be slightly later
                     ' than the one used in the delete.
