@@ -77,15 +77,14 @@ Partial Public Class HL7Receiver
                     ' Read returns as soon as some bytes arrive, so a message can come in over
                     ' several reads. If the buffer holds a start block but no end block yet, pause
                     ' 500 ms so the rest has a chance to arrive before DataAvailable is checked
-                    ' again. If nothing more arrives, the loop still exits and the partial text is
-                    ' processed as it stands.
+                    ' again. The loop keeps reading until the end block arrives.
                     If Not currentStream.DataAvailable Then
                         If hl7Str.ToString.StartsWith(StartBlockChar) And Not hl7Str.ToString.EndsWith(EndBlockChar) Then
                             WriteLogEntry(Thread.CurrentThread.Name & ": message missing start or end block, waiting for more data", 4)
                             Thread.Sleep(500)
                         End If
                     End If
-                Loop While currentStream.DataAvailable
+                Loop While currentStream.DataAvailable OrElse (hl7Str.ToString.StartsWith(StartBlockChar) AndAlso Not hl7Str.ToString.EndsWith(EndBlockChar))
                 'if we stopped listening while this thread was running just exit out 
                 If Not ActiveAndListening Or isStopping Then
                     RemoveStreamFromActiveStreams(currentStream)
@@ -125,8 +124,8 @@ Partial Public Class HL7Receiver
 
                         ' Counts every message that validates and parses, including duplicates and
                         ' filtered ones, so it can be higher than successful plus filtered.
-                        _numReceived += 1 'counter used to track UI information
-                        SendCounterUpdate(_numReceived.ToString) 'update the count for this receiver on the gui
+                        Dim receivedCount = Interlocked.Increment(_numReceived) 'counter used to track UI information
+                        SendCounterUpdate(receivedCount.ToString) 'update the count for this receiver on the gui
                         ' The ACK goes out before the duplicate check, the filters and the
                         ' database step. The sender is told the message was accepted even when it
                         ' is later ignored or fails processing.
@@ -144,7 +143,7 @@ Partial Public Class HL7Receiver
 
                         'see if we recieved this message before
                         If prevControlQueue.Contains(newMsg.MessageControlID) Then
-                            _numFiltered += 1
+                            Interlocked.Increment(_numFiltered)
                             WriteMessageLogEntry(Thread.CurrentThread.Name & ": Message Control ID: " & newMsg.MessageControlID & " ignored because it was already received, Writing HL7 To Log:" & vbCrLf & newMsg.MessageText, 2)
                         Else 'see if we need to adjust the size of the queue
                             ' Keeps the duplicate history bounded by dropping the oldest IDs
@@ -158,7 +157,7 @@ Partial Public Class HL7Receiver
 
                             'run the filters on the message
                             If Not newMsg.RunFilters() Then
-                                _numFiltered += 1
+                                Interlocked.Increment(_numFiltered)
                                 prevControlQueue.Enqueue(newMsg.MessageControlID)
                                 If LogIgnoredHL7 Then
                                     WriteMessageLogEntry(Thread.CurrentThread.Name & ": Message Control ID: " & newMsg.MessageControlID & " ignored due to " & newMsg.ErrorMessage & ", Writing HL7 To Log Per Configuration" & vbCrLf & newMsg.MessageText, 3)
@@ -174,7 +173,7 @@ Partial Public Class HL7Receiver
                                     Exit Sub
                                 Else
                                     If ReceivedMessage(newMsg) Then 'Then process the message content 
-                                        _numSuccessful += 1
+                                        Interlocked.Increment(_numSuccessful)
                                         prevControlQueue.Enqueue(newMsg.MessageControlID)
                                     End If
                                 End If
@@ -219,6 +218,10 @@ Partial Public Class HL7Receiver
             If Not String.IsNullOrEmpty(messageText) Then WriteCriticalLogEntry(Thread.CurrentThread.Name & " thread aborting before a message was finished processing. Writing HL7 To Log:" & vbCrLf & messageText)
         Catch ex As Exception
             WriteCriticalLogEntry(Thread.CurrentThread.Name & ": Critical Error in MonitorConnection - " & ex.ToString & modStringFunctions.IfStr(Not String.IsNullOrEmpty(messageText), vbCrLf & "Writing HL7 To Log" & vbCrLf & messageText))
+            If Not currentStream Is Nothing Then
+                currentStream.Close()
+                RemoveStreamFromActiveStreams(currentStream)
+            End If
         End Try
     End Sub
 
