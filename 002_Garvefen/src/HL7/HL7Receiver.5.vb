@@ -438,6 +438,9 @@ Partial Public Class HL7Receiver
                     Case Else
                         motherlastname = ""
                         motherfirstname = ""
+                        mothermiddlename = ""
+                        mothercountry = ""
+                        motherphone = ""
                         motheraddress = ""
                         motheraddress2 = ""
                         mothercity = ""
