@@ -60,6 +60,7 @@ Partial Public Class HL7Receiver
                         HL7ADOAccess.CloseConnection()
                     Else
                         CriticalError = False
+                        HL7ADOAccess.CloseConnection()
                         Return True
                     End If
                 End If
@@ -74,6 +75,7 @@ Partial Public Class HL7Receiver
             ' Only an exception is critical, since the write may have partly applied; stored data
             ' must then be cleared and the file imported again.
             CriticalError = True
+            HL7ADOAccess.CloseConnection()
             Return False
         End Try
 
