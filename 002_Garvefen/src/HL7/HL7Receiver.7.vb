@@ -235,6 +235,7 @@ Partial Public Class HL7Receiver
                         sPhysicianofRecordID = ""
                         sPhysicianofRecordFirstName = ""
                         sPhysicianofRecordLastName = ""
+                        sPhysicianName = ""
                         sReportReleaseDateTime = ""
                         sSpecimenCollectDate = ""
                         sSpecimenSource = ""
@@ -982,7 +983,7 @@ Partial Public Class HL7Receiver
                                         If sObxLabTable.ToLower = "BloodGases".ToLower OrElse sObxLabTable.ToLower = "frmBloodGas".ToLower OrElse sObxLabTable.ToLower = "frmDrugScreen".ToLower Then
 
                                             ' *** Add Observation Date to the Array for the LabPanels Table
-                                            If setValueBloodGas Is Nothing OrElse setTimeBloodGas Is Nothing OrElse Array.IndexOf(setValueBloodGas, sObservationDate) = -1 OrElse Array.IndexOf(setTimeBloodGas, sObservationTime) = -1 Then
+                                            If setValueBloodGas Is Nothing OrElse setTimeBloodGas Is Nothing OrElse Not ContainsDateTimePair(setValueBloodGas, setTimeBloodGas, sObservationDate, sObservationTime) Then
 
                                                 Dim iItemCount As Integer = 0
 
@@ -1215,6 +1216,17 @@ Partial Public Class HL7Receiver
 
         End If
 
+    End Function
+
+    ''' <summary>
+    ''' Returns True when the same index holds both the given date and the given time.
+    ''' </summary>
+    Private Shared Function ContainsDateTimePair(ByVal dates As String(), ByVal times As String(), ByVal sDate As String, ByVal sTime As String) As Boolean
+        If dates Is Nothing OrElse times Is Nothing Then Return False
+        For k As Integer = 0 To Math.Min(dates.Length, times.Length) - 1
+            If dates(k) = sDate AndAlso times(k) = sTime Then Return True
+        Next k
+        Return False
     End Function
 #End Region
 
