@@ -254,7 +254,7 @@ Partial Public Class HL7Receiver
                     Return False
                 End If
 
-                If Not Me.ValidateString(message, comments_BD, "Comments", 0, 64) Then
+                If Not Me.ValidateString(message, commentOBR, "Comments", 0, 2500) Then
                     Return False
                 End If
 
@@ -612,7 +612,7 @@ Partial Public Class HL7Receiver
 
             ' The whole query array is handed over in one call. A False result marks the message
             ' as failed, using whatever text WriteToDB holds.
-            If ORUWriteToDatabase(query, "BirthData", WriteToDB.Replace(vbNewLine, "|"), valuesWritten) = False Then
+            If ORUWriteToDatabase(query, "BirthData", WriteToDB, valuesWritten) = False Then
                 ADO.WriteMessageToDB(message, HL7Enumerations.TransactionStatusEnum.traFail, WriteToDB)
                 Return False
             Else
