@@ -414,7 +414,7 @@ Partial Public Class Hospital
             End If
         End SyncLock
 
-
+        Return True
     End Function
     ''' <summary>
     ''' A plain reload with no repair. Unlike RefreshMapsAndRepair, ado errors are not checked here,
@@ -747,8 +747,8 @@ Partial Public Class Hospital
         Return (True)
     End Function
     ''' <summary>
-    ''' The first map met for each key is kept. Every other map with the same TransmissionType, and
-    ''' the same TransmitterID when outbound, is marked. Example: maps 5, 7 and 9 share a key; at
+    ''' The first map met for each key is kept. Every other map with the same TransmissionType and
+    ''' Direction, and the same TransmitterID when outbound, is marked. Example: maps 5, 7 and 9 share a key; at
     ''' map 5, maps 7 and 9 are marked, and both are skipped when the outer loop reaches them.
     ''' </summary>
     Private Sub ValidateMapsRemoveDuplicates()
@@ -766,6 +766,7 @@ Partial Public Class Hospital
                 ' The previous map's filter is cleared before the next one is built.
                 potiential.RemoveFilter()
                 potiential.Filter = "TransmissionType=" & map.TransmissionType
+                potiential.Filter = "Direction = " & map.Direction
                 If map.Direction = HL7Enumerations.MapDirection.dirOutbound Then potiential.Filter = "TransmitterID='" & map.TransmitterID & "'"
                 potiential.Filter = "MapID<>" & map.MapID
                 duplicateMaps.AddRange(potiential)
@@ -872,9 +873,7 @@ Partial Public Class Hospital
                     mapLine.SubComponent = dml.SubComponent
                     mapLine.AttributeString = dml.AttributeString
 
-                    currentMap.MapLines.Add(mapLine)
-
-                    For Each li As isoListItem In mapLine.TranslateItems
+                    For Each li As isoListItem In dml.TranslateItems
                         Dim newLi As New isoListItem(li.Value, li.Text)
                         mapLine.TranslateItems.Add(newLi)
                     Next
@@ -1125,7 +1124,7 @@ Partial Public Class Hospital
                 For Each r As DataRow In rowsToRemove
                     ' Rows are removed only after the loop because changing Rows while enumerating
                     ' it throws.
-                    ds.Tables(0).Rows.Remove(r)
+                    r.Delete()
                 Next
                 If ds.HasChanges Then
                     da.Update(ds.Tables(0))
@@ -1870,7 +1869,7 @@ Partial Public Class Hospital
             ' WriteExportToDB logs and handles its own errors, so the log entry and
             ' DailyExtractLastDay update below run whether or not the export row was written.
             WriteExportToDB(exportData, runDate, connectionString, tableName, dateColName, xmlColName)
-            DailyExtractLogWrite(ICLADO.GetConnection, "Daily Extract complete for " & patients.Split(",").Count & " patients for " & runDate.ToStrISODateFmt)
+            DailyExtractLogWrite(ICLADO.GetConnection, "Daily Extract complete for " & patients.Split(New Char() {","c}, StringSplitOptions.RemoveEmptyEntries).Count & " patients for " & runDate.ToStrISODateFmt)
             Dim rows As Integer = -1
             GenericADO.ExecNonQuery(ICLADO.GetConnection, Nothing, "UPDATE InterfaceSettings SET OptionValue = " & GenericADO.SQLStr(runDate.ToStrISODateFmt) &
                                     " WHERE optionField = 'DailyExtractLastDay'", False, rows, "Updating InterfaceSettings for DailyExtarct")
