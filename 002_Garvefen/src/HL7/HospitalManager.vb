@@ -75,6 +75,8 @@ Partial Public Class HospitalManager
                     ' Only the interfaces that were running before the reload are restarted;
                     ' AutoStart settings are not used here.
                     If hospital.IsValid Then
+                        hospital.StartInterfaceLogPurge()
+
                         ' start the receiver and transmitters
                         If wasReceiverActive Then
                             hospital.StartReceiver()
@@ -137,6 +139,7 @@ Partial Public Class HospitalManager
                     hospital.StartDailyExtract()
                 End If
 
+                Return True
             End If
         Next ' for each hospital node
         Return Nothing
@@ -184,6 +187,7 @@ Partial Public Class HospitalManager
                 hospital.StartDailyExtract()
             End If
         Next
+        Return True
     End Function
 
     Public Function RemoveHospital(hospitalID As String) As Boolean Implements IHospitalManager.RemoveHospital
