@@ -540,18 +540,18 @@ Namespace HL7
 				response.AppendLine("First Viewed Date/Time: " & _firstViewedDateTime)
 			End If
 			If Not String.IsNullOrEmpty(_specimentCollectDate) Then
-				' CDate parses the stored text with the current culture and throws
-				' InvalidCastException on text it cannot read, which aborts the whole report. In
-				' the output format, "/" becomes the culture's date separator.
-				response.AppendLine("Specimen Collection Date/Time: " & CDate(_specimentCollectDate).ToString("MM/dd/yy HH:mm"))
+				' The stored text is read with the current culture, then the invariant culture,
+				' then the compact message timestamp forms; text none of them read is printed as
+				' given. In the output format, "/" becomes the culture's date separator.
+				response.AppendLine("Specimen Collection Date/Time: " & FormatReportDate(_specimentCollectDate))
 			End If
 			If Not String.IsNullOrEmpty(_specimenSource) Then
 				response.AppendLine("Specimen Source: " & _specimenSource)
 			End If
 			If Not String.IsNullOrEmpty(_reportReleaseDate) Then
-				' Parsed and formatted the same way as the collection date, with the same risk of
-				' throwing on unreadable text.
-				response.AppendLine("Report Release Date/Time: " & CDate(_reportReleaseDate).ToString("MM/dd/yy HH:mm"))
+				' Parsed and formatted the same way as the collection date, with unreadable text
+				' printed as given.
+				response.AppendLine("Report Release Date/Time: " & FormatReportDate(_reportReleaseDate))
 			End If
 			If Not String.IsNullOrEmpty(_physicianName) Then
 				response.AppendLine("Physician of Record: " & _physicianName)
@@ -578,6 +578,17 @@ Namespace HL7
 			End If
 
 			Return response.ToString
+		End Function
+
+		Private Shared Function FormatReportDate(ByVal value As String) As String
+			Dim parsed As DateTime
+			Dim formats() As String = {"yyyyMMddHHmmss", "yyyyMMddHHmm", "yyyyMMdd"}
+			If DateTime.TryParse(value, parsed) OrElse _
+				DateTime.TryParse(value, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, parsed) OrElse _
+				DateTime.TryParseExact(value.Trim(), formats, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, parsed) Then
+				Return parsed.ToString("MM/dd/yy HH:mm")
+			End If
+			Return value
 		End Function
 
 		''' <summary>
