@@ -217,7 +217,7 @@ Partial Public Class clsHL7DataLoad
         ' The availability, confidentiality, storage and content presentation rows have the second
         ' trailing flag True, as the other coded rows do.
         If Not ado.AddInterfaceFieldsAvailable("Document Header", "DocumentAvailabilityStatus", "Document Availability Status", "TXA-19", "ALL", 19, 0, 0, "String", False, "TXA, OBR", False, True, True, True) Then Return False
-        If Not ado.AddInterfaceFieldsAvailable("Document Header", "DocumentConfidentialityStatus", "Document Confidentiality Status", "TXA-19", "ALL", 19, 0, 0, "String", False, "TXA, OBR", False, True, True, True) Then Return False
+        If Not ado.AddInterfaceFieldsAvailable("Document Header", "DocumentConfidentialityStatus", "Document Confidentiality Status", "TXA-18", "ALL", 18, 0, 0, "String", False, "TXA, OBR", False, True, True, True) Then Return False
         If Not ado.AddInterfaceFieldsAvailable("Document Header", "DocumentType", "Document Type", "TXA-2", "ALL", 2, 0, 0, "String", False, "TXA, OBR", False, False, True, True) Then Return False
         If Not ado.AddInterfaceFieldsAvailable("Document Header", "DocumentStorageStatus", "Document Storage Status", "TXA-20", "ALL", 20, 0, 0, "String", False, "TXA, OBR", False, True, True, True) Then Return False
         If Not ado.AddInterfaceFieldsAvailable("Document Header", "DocumentContentPresentation", "Document Content Presentation", "TXA-3", "ALL", 3, 0, 0, "String", False, "TXA, OBR", False, True, True, True) Then Return False
@@ -367,7 +367,7 @@ Partial Public Class clsHL7DataLoad
 
         ' Problem reads DG1 fields.
         If Not ado.AddInterfaceFieldsAvailable("Problem", "DG1ID", "DG1 Set ID", "DG1-1", "ALL", 1, 0, 0, "ID", False, "DG1", True, False, False, True) Then Return False
-        If Not ado.AddInterfaceFieldsAvailable("Problem", "DiagCodeMethod", "Diagnosis Code Method", "DG1-2", "ALL", 1, 0, 0, "ID", False, "DG1", False, True, False, True) Then Return False
+        If Not ado.AddInterfaceFieldsAvailable("Problem", "DiagCodeMethod", "Diagnosis Code Method", "DG1-2", "ALL", 2, 0, 0, "ID", False, "DG1", False, True, False, True) Then Return False
         ' ICD9 and ICD10 both read all of DG1-3. Nothing in these arguments separates them beyond
         ' the name and label.
         If Not ado.AddInterfaceFieldsAvailable("Problem", "ICD9", "ICD9 Code", "DG1-3", "ALL", 3, 0, 0, "String", False, "DG1", False, False, False, True) Then Return False
@@ -383,7 +383,7 @@ Partial Public Class clsHL7DataLoad
         ' last name is component 2.
         If Not ado.AddInterfaceFieldsAvailable("TPN Order", "OrderedByDictationCode", "Prescriber ID", "PV1-17.1", "ALL", 17, 1, 0, "String", False, "PV1", False, False, False, True) Then Return False
         If Not ado.AddInterfaceFieldsAvailable("TPN Order", "OrderedByLastName", "Prescriber Last Name", "PV1-17.2", "ALL", 17, 2, 0, "String", False, "PV1", False, False, False, True) Then Return False
-        If Not ado.AddInterfaceFieldsAvailable("TPN Order", "OrderedByFirstName", "Prescriber First Name", "PV1-17.3", "ALL", 17, 2, 0, "String", False, "PV1", False, False, False, True) Then Return False
+        If Not ado.AddInterfaceFieldsAvailable("TPN Order", "OrderedByFirstName", "Prescriber First Name", "PV1-17.3", "ALL", 17, 3, 0, "String", False, "PV1", False, False, False, True) Then Return False
         If Not ado.AddInterfaceFieldsAvailable("TPN Order", "OrderType", "Order Status", "ORC-1.1", "ALL", 1, 1, 0, "String", False, "ORC", False, False, False, True) Then Return False
         If Not ado.AddInterfaceFieldsAvailable("TPN Order", "OrderNumber", "Order Number", "ORC-2.1", "ALL", 2, 1, 0, "String", False, "ORC", False, False, False, True) Then Return False
         ' In HL7 v2, RXE-1 is quantity and timing, with the start at component 4 and the end at
@@ -397,9 +397,9 @@ Partial Public Class clsHL7DataLoad
         ' separate String rows where present.
         If Not ado.AddInterfaceFieldsAvailable("TPN Order", "Volume", "Volume", "RXE-10.1", "ALL", 10, 1, 0, "Number", False, "RXE", False, False, False, True) Then Return False
         If Not ado.AddInterfaceFieldsAvailable("TPN Order", "Overfill", "Overfill", "RXE-11.1", "ALL", 11, 1, 0, "Number", False, "RXE", False, False, False, True) Then Return False
-        ' NumHours and DurationUnits both read RXE-22 with component 1 in their numeric arguments.
+        ' NumHours and DurationUnits both read RXE-22, with components 1 and 2 in their numeric arguments.
         If Not ado.AddInterfaceFieldsAvailable("TPN Order", "NumHours", "Duration", "RXE-22.1", "ALL", 22, 1, 0, "Number", False, "RXE", False, False, False, True) Then Return False
-        If Not ado.AddInterfaceFieldsAvailable("TPN Order", "DurationUnits", "Duration Units", "RXE-22.2", "ALL", 22, 1, 0, "String", False, "RXE", False, False, False, True) Then Return False
+        If Not ado.AddInterfaceFieldsAvailable("TPN Order", "DurationUnits", "Duration Units", "RXE-22.2", "ALL", 22, 2, 0, "String", False, "RXE", False, False, False, True) Then Return False
         If Not ado.AddInterfaceFieldsAvailable("TPN Order", "Rate", "Rate", "RXE-23.1", "ALL", 23, 1, 0, "Number", False, "RXE", False, False, False, True) Then Return False
         If Not ado.AddInterfaceFieldsAvailable("TPN Order", "RateUnits", "Rate Units", "RXE-24.1", "ALL", 24, 1, 0, "String", False, "RXE", False, False, False, True) Then Return False
         If Not ado.AddInterfaceFieldsAvailable("TPN Order", "NumBags", "Number of Bags", "RXE-25.1", "ALL", 25, 1, 0, "Number", False, "RXE", False, False, False, True) Then Return False
@@ -451,7 +451,7 @@ Partial Public Class clsHL7DataLoad
 
         ' The allergy rows are registered under the TPN Order group. Allergy reads component 2 of
         ' AL1-3.
-        If Not ado.AddInterfaceFieldsAvailable("TPN Order", "ALSetID", " AL1 Set-ID", "AL1-1", "ALL", 1, 0, 0, "SI", False, "FT1", True, False, False, True) Then Return False
+        If Not ado.AddInterfaceFieldsAvailable("TPN Order", "ALSetID", " AL1 Set-ID", "AL1-1", "ALL", 1, 0, 0, "SI", False, "AL1", True, False, False, True) Then Return False
         If Not ado.AddInterfaceFieldsAvailable("TPN Order", "Allergy", "Allergy", "AL1-3.2", "ALL", 3, 2, 0, "String", False, "AL1", False, False, False, True) Then Return False
 
         ' This is reached only when every add above returned True.
