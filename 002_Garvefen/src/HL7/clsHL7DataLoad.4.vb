@@ -577,6 +577,8 @@ Namespace HL7
             blnResult = False
          ElseIf Not ado.AddInterfaceHL7FieldDefinitions("2.1", "OBR", "15", "6", "4", "NULL", "ID", "", "", "", "NULL", "alternate identifier") Then
             blnResult = False
+         ElseIf Not ado.AddInterfaceHL7FieldDefinitions("2.1", "OBR", "15", "6", "5", "NULL", "ST", "", "", "", "NULL", "alternate text") Then
+            blnResult = False
          ElseIf Not ado.AddInterfaceHL7FieldDefinitions("2.1", "OBR", "15", "6", "6", "NULL", "ST", "", "", "", "NULL", "name of alternate coding system") Then
             blnResult = False
          ElseIf Not ado.AddInterfaceHL7FieldDefinitions("2.1", "OBR", "16", "0", "0", "120", "XCN", "O ", "Y ", "", "NULL", "Ordering Provider ") Then
@@ -994,6 +996,8 @@ Namespace HL7
             blnResult = False
          ElseIf Not ado.AddInterfaceHL7FieldDefinitions("2.1", "OBR", "35", "1", "7", "NULL", "ST", "", "", "", "NULL", """degree (e.g., MD)""") Then
             blnResult = False
+         ElseIf Not ado.AddInterfaceHL7FieldDefinitions("2.1", "OBR", "35", "1", "8", "NULL", "ID", "", "", "0297", "NULL", "source table") Then
+            blnResult = False
          ElseIf Not ado.AddInterfaceHL7FieldDefinitions("2.1", "OBR", "35", "1", "9", "NULL", "HD", "", "", "", "NULL", "assigning authority") Then
             blnResult = False
          ElseIf Not ado.AddInterfaceHL7FieldDefinitions("2.1", "OBR", "35", "2", "0", "NULL", "TS", "", "", "", "NULL", "start date/time") Then
@@ -1198,6 +1202,8 @@ Namespace HL7
          ElseIf Not ado.AddInterfaceHL7FieldDefinitions("2.1", "OBX", "16", "9", "0", "NULL", "HD", "", "", "", "NULL", "assigning authority") Then
             blnResult = False
          ElseIf Not ado.AddInterfaceHL7FieldDefinitions("2.1", "OBX", "16", "9", "1", "NULL", "IS", "", "", "0300", "NULL", "namespace ID") Then
+            blnResult = False
+         ElseIf Not ado.AddInterfaceHL7FieldDefinitions("2.1", "OBX", "16", "9", "2", "NULL", "ST", "", "", "", "NULL", "universal ID") Then
             blnResult = False
          ElseIf Not ado.AddInterfaceHL7FieldDefinitions("2.1", "OBX", "16", "9", "3", "NULL", "ID", "", "", "0301", "NULL", "universal ID type") Then
             blnResult = False
