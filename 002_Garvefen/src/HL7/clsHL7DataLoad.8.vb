@@ -162,13 +162,13 @@ Partial Public Class clsHL7DataLoad
         If Not ado.AddInterfaceDefaultMapLines(mapToAddTo, "MSH", 4, 0, 0, "Literal=Garvefen", "SendingFacility") Then Return False
         If Not ado.AddInterfaceDefaultMapLines(mapToAddTo, "MSH", 7, 0, 0, "HISFormat=yyyyMMddHHmmss", "MessageDateTime", 30) Then Return False
         If Not ado.AddInterfaceDefaultMapLines(mapToAddTo, "MSH", 9, 1, 0, "Literal=DFT", "MDMMessageType", 40) Then Return False
-        If Not ado.AddInterfaceDefaultMapLines(mapToAddTo, "MSH", 9, 2, 0, "Literal=PO3", "MDMTrigger", 50) Then Return False
+        If Not ado.AddInterfaceDefaultMapLines(mapToAddTo, "MSH", 9, 2, 0, "Literal=P03", "MDMTrigger", 50) Then Return False
         If Not ado.AddInterfaceDefaultMapLines(mapToAddTo, "MSH", 10, 0, 0, "", "MessageControlID", 5) Then Return False
         If Not ado.AddInterfaceDefaultMapLines(mapToAddTo, "MSH", 11, 0, 0, "", "ProcessingID") Then Return False
         If Not ado.AddInterfaceDefaultMapLines(mapToAddTo, "MSH", 12, 0, 0, "", "HL7Version") Then Return False
 
         ' EVN-1 repeats the trigger from MSH-9.2 and must be changed along with it.
-        If Not ado.AddInterfaceDefaultMapLines(mapToAddTo, "EVN", 1, 0, 0, "Literal=PO3", "ADTEVNTrigger") Then Return False
+        If Not ado.AddInterfaceDefaultMapLines(mapToAddTo, "EVN", 1, 0, 0, "Literal=P03", "ADTEVNTrigger") Then Return False
         If Not ado.AddInterfaceDefaultMapLines(mapToAddTo, "EVN", 2, 0, 0, "HISFormat=yyyyMMddHHmmss", "ADTEVNMessageDateTime") Then Return False
 
 
