@@ -83,6 +83,8 @@ Namespace HL7
                 End If
             Catch
                 'This error here is ok, we've rolled back our open query
+            Finally
+                ado.CloseReader(dr)
             End Try
 
             'Check to do direct Iso data update
@@ -756,6 +758,8 @@ Namespace HL7
             End If
         Catch
             'This error here is ok, we've rolled back our open query
+        Finally
+            ado.CloseReader(dr)
         End Try
 
 
@@ -977,7 +981,7 @@ Namespace HL7
             ado.ExecNonQuery(s, Nothing, 30)
 
             s = "INSERT INTO UpgradeFailure (err)"
-            s &= " VALUES (" & SQLStr(err) & ")"
+            s &= " VALUES (" & SQLStr(If(ado.IsSQLProvider, Left(err, 2000), err)) & ")"
             ado.ExecNonQuery(s, Nothing, 30)
         Catch
         End Try
