@@ -71,6 +71,7 @@ Public Class clsLogging
         ' The connection is shared. Only the first instance opens it, and later instances reopen
         ' it if it was closed. A failed open leaves a closed connection object that EnsureCnOpen
         ' can retry.
+        SyncLock _lockLogFile
         If _connection Is Nothing Then
             Dim filePath As String = LogFilePath()
 
@@ -91,6 +92,7 @@ Public Class clsLogging
         Else
             EnsureCnOpen()
         End If
+        End SyncLock
     End Sub
 #End Region
 
@@ -234,6 +236,7 @@ Public Class clsLogging
                 messageEntry = True
             End If
             Try
+                EnsureCnOpen()
                 Dim cmd As OleDb.OleDbCommand = BuildInterfaceLogCmd(entryLine, eventSource, verboseMessage, messageEntry, hospitalID)
                 ' A failed insert triggers a file repair and one retry. The command is rebuilt so
                 ' the retry runs against whatever _connection holds after the repair.
@@ -383,7 +386,7 @@ Public Class clsLogging
             ' This removes this hospital and source's rows that are either more than MaxLogLimit
             ' sequence numbers behind the newest row in the whole table, or older than
             ' numDaysToKeep. With a newest SequenceNum of 500000, rows at 300000 or below go.
-            Dim cmd As New OleDb.OleDbCommand("Delete from InterfaceLog where HospitalID=? and EventSource = ? and (SequenceNum <= (SELECT MAX(SequenceNum) FROM InterfaceLog) - " & clsLogging.MaxLogLimit & " OR EntryDateTime < #" & Now.AddDays(0 - numDaysToKeep) & "#)", _connection)
+            Dim cmd As New OleDb.OleDbCommand("Delete from InterfaceLog where HospitalID=? and EventSource = ? and (SequenceNum <= (SELECT MAX(SequenceNum) FROM InterfaceLog) - " & clsLogging.MaxLogLimit & " OR EntryDateTime < #" & Now.AddDays(0 - numDaysToKeep).ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#)", _connection)
             ' OLE DB binds the ? placeholders by position, so these must stay in the order of the
             ' SQL.
             cmd.Parameters.AddWithValue("HospitalID", hospitalId)
@@ -466,10 +469,13 @@ Public Class clsLogging
         If Not Me.disposedValue Then
             If disposing Then
                 ' The connection is shared, so disposing any instance closes logging for all of
-                ' them.
+                ' them until the next write opens a new connection.
+                SyncLock _lockLogFile
                 If _connection IsNot Nothing Then
                     _connection.Dispose()
+                    _connection = Nothing
                 End If
+                End SyncLock
             End If
         End If
         Me.disposedValue = True
@@ -492,13 +498,13 @@ Public Class clsLogging
             Dim newFilePath As String = System.IO.Path.Combine(location, existingBackupName)
 
             If File.Exists(newFilePath) Then
-                CriticalErrorHandler("Failed to repair ndinterface.mdb. There is already a file with the same name, '" & existingBackupName & "' in this location: " & location & ".", _hl7interface.LoggingID)
+                CriticalErrorHandler("Failed to repair ndinterface.mdb. There is already a file with the same name, '" & existingBackupName & "' in this location: " & location & ".", LoggingID)
                 Exit Sub
             Else
                 Try
                     File.Move(LogFilePath(), newFilePath)
                 Catch ex As Exception
-                    CriticalErrorHandler("Failed to repair ndinterface.mdb, could not move " & LogFilePath() & " to " & newFilePath & "." & vbCrLf & "This could be because the Interface Manager is currently open.  Restart the service while the Interface Manager is closed." & vbCrLf & vbCrLf & "The error was: " & ex.ToString, _hl7interface.LoggingID)
+                    CriticalErrorHandler("Failed to repair ndinterface.mdb, could not move " & LogFilePath() & " to " & newFilePath & "." & vbCrLf & "This could be because the Interface Manager is currently open.  Restart the service while the Interface Manager is closed." & vbCrLf & vbCrLf & "The error was: " & ex.ToString, LoggingID)
                 End Try
 
                 'Recreating the database
@@ -507,13 +513,13 @@ Public Class clsLogging
                 'Now recreate the Interface log
                 Dim err As String = "Unable to create the AuxInterfaceLog table."
                 If Not MaintainAndValidate(err) Then
-                    CriticalErrorHandler(err, _hl7interface.LoggingID)
+                    CriticalErrorHandler(err, LoggingID)
                 End If
 
                 CriticalEventLog("Log File Repair Successful.  Backup to: " & newFilePath)
             End If
         Catch ex As Exception
-            CriticalErrorHandler("Failed to repair ndinterface.mdb. The error was: " & ex.ToString, _hl7interface.LoggingID)
+            CriticalErrorHandler("Failed to repair ndinterface.mdb. The error was: " & ex.ToString, LoggingID)
         End Try
     End Sub
 
@@ -536,7 +542,7 @@ Public Class clsLogging
             writer.Close()
             str.Close()
         Catch ex As Exception
-            CriticalErrorHandler("Could not create a new ndinterface.mdb file. The error was: " & ex.ToString, _hl7interface.LoggingID)
+            CriticalErrorHandler("Could not create a new ndinterface.mdb file. The error was: " & ex.ToString, LoggingID)
 
         End Try
     End Sub
@@ -582,7 +588,7 @@ Public Class clsLogging
             WriteToWindowsLog("Garvefen Interface", EventLogEntryType.Information, msg)
             WriteToConsole(msg)
             If bcast IsNot Nothing Then
-                bcast.BroadcastMessage(msg, "Critical" & _hl7interface.LoggingID, hospitalID)
+                bcast.BroadcastMessage(msg, "Critical" & LoggingID, hospitalID)
             End If
         Catch ex As Exception
             'Just ignore
