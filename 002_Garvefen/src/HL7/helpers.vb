@@ -8,7 +8,7 @@ Namespace HL7
         ' Any failure while writing to the event log is swallowed, so a logging error never
         ' reaches the caller.
         Try
-            Dim objEventLog As EventLog = New EventLog()
+            Using objEventLog As EventLog = New EventLog()
 
             Const LogSourceName As String = "Garvefen Interface"
             objEventLog.Source = LogSourceName
@@ -20,9 +20,11 @@ Namespace HL7
             errorMsg = ProcessDBConnectionString(errorMsg)
 
             objEventLog.WriteEntry(errorMsg, severity)
+            End Using
+            Return True
 
         Catch ex As Exception
-
+            Return False
         End Try
 
     End Function
@@ -41,12 +43,13 @@ Namespace HL7
                 ' Empty and whitespace-only parts are dropped, so an empty message comes back as
                 ' "".
                 If (Not connPart.Trim.Length < 1) Then
-                    If (Not connPart.TrimStart().StartsWith("Password=", StringComparison.OrdinalIgnoreCase)) Then
+                    Dim connKey As String = connPart.Split("="c)(0).Trim()
+                    If (Not (connPart.Contains("=") AndAlso (connKey.Equals("Password", StringComparison.OrdinalIgnoreCase) OrElse connKey.Equals("Pwd", StringComparison.OrdinalIgnoreCase)))) Then
                         connectionStrings &= connPart & ";"
                     Else
                         ' just add password masked
 
-                        Dim passwordLength As Integer = connPart.Length() - "Password=".Length
+                        Dim passwordLength As Integer = connPart.Length() - connPart.IndexOf("="c) - 1
 
                         connectionStrings &= "Password="
 
