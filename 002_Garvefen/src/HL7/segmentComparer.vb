@@ -28,7 +28,9 @@ Namespace HL7
                 intY = lstSequence.IndexOf(yDesig)
             End If
             ' A type missing from lstSequence gets -1 and sorts after listed types.
-            If intX = -1 Then
+            If intX = intY Then
+                Return 0
+            ElseIf intX = -1 Then
                 Return 1
             ElseIf intY = -1 Then
                 Return -1
