@@ -51,8 +51,12 @@ Public Class ICLADO
     Public Shared Overloads Function CnCreateAndOpen(ByRef ConnectionString As String, ByVal IsSQL As Boolean, ByRef ErrorMessage As String) As Boolean
         ' Settings are parsed before the open is attempted, so they are replaced even when the
         ' open fails. The builder throws if the string has keywords that SqlClient does not
-        ' recognise.
-        _connectionSettings = New SQLConnectionSettings(ConnectionString)
+        ' recognise; for a non-SQL connection the settings are then left as Nothing.
+        Try
+            _connectionSettings = New SQLConnectionSettings(ConnectionString)
+        Catch ex As ArgumentException When Not IsSQL
+            _connectionSettings = Nothing
+        End Try
         Return GenericADO.CnCreateAndOpen(GlobalDbConnection, ConnectionString, IsSQL, ErrorMessage, False)
     End Function
     Public Shared Overloads Sub CreateDaAndFillDs(ByRef Da As System.Data.Common.DbDataAdapter, ByVal SQL As String, ByVal Dac As GenericADO.DaCommands, ByVal AddWithKey As Boolean, ByRef Ds As DataSet, ByVal TName As String, Optional ByVal Trans As IDbTransaction = Nothing)
