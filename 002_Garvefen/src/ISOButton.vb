@@ -11,6 +11,7 @@ Public Class ISOButton
     Inherits C1Button
 
     Private _font As Font
+    Private _boldFont As Font
 
     Public Sub New()
         MyBase.New()
@@ -45,17 +46,19 @@ Public Class ISOButton
             If _font Is Nothing Then
                 _font = MyBase.Font
             End If
-            ' The bold copy is stored back in _font, so later reads return bold even after the
-            ' button stops being the accept button or is disabled.
+            ' The bold copy is returned without replacing _font, so later reads return the base
+            ' font once the button stops being the accept button or is disabled.
             If (MyBase.DesignMode = False) And (Me.IsAcceptButton = True) And MyBase.Enabled = True Then
                 If _font.Bold = False Then
-                    _font = New Font(_font, FontStyle.Bold)
+                    If _boldFont Is Nothing Then _boldFont = New Font(_font, FontStyle.Bold)
+                    Return _boldFont
                 End If
             End If
             Return _font
         End Get
         Set(ByVal Value As Font)
             _font = Value
+            _boldFont = Nothing
             MyBase.Font = Value
         End Set
     End Property
