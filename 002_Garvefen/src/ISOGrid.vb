@@ -23,6 +23,7 @@ Public Class ISOGrid
     ''' that.
     ''' </summary>
     Private _SortStr As String = ""
+    Private _ListChangedView As DataView = Nothing
 
     ''' <summary>
     ''' Sort String for the current TDBGRID
@@ -50,6 +51,9 @@ Public Class ISOGrid
                         ' Example: "LastName DESC, BirthDate asc" gives lastname descending
                         ' and birthdate ascending. Only a Nothing direction or "asc" sorts
                         ' ascending; any other text sorts descending.
+                        For Each clr As C1DataColumn In Columns
+                            clr.SortDirection = SortDirEnum.None
+                        Next
                         Dim sortColumns() As String = _SortStr.ToLower().Split(","c)
                         For Each sortItem As String In sortColumns
                             sortItem = sortItem.Trim()
@@ -243,14 +247,18 @@ Public Class ISOGrid
     Protected Overrides Sub SetDataSource(ByVal datasource As Object, ByVal newDisplayMember As BindingMemberInfo, ByVal force As Boolean)
         MyBase.SetDataSource(datasource, newDisplayMember, force)
 
+        If _ListChangedView IsNot Nothing Then RemoveHandler _ListChangedView.ListChanged, AddressOf ListChanged
+        _ListChangedView = Nothing
         If TypeOf datasource Is DataView Then
             SortStr = DirectCast(datasource, DataView).Sort
             ' SortStr is set before the handler is added, so that assignment raises no
             ' ListChanged callback.
             AddHandler DirectCast(datasource, DataView).ListChanged, AddressOf ListChanged
+            _ListChangedView = DirectCast(datasource, DataView)
         ElseIf TypeOf datasource Is DataTable Then
             SortStr = DirectCast(datasource, DataTable).DefaultView.Sort
             AddHandler DirectCast(datasource, DataTable).DefaultView.ListChanged, AddressOf ListChanged
+            _ListChangedView = DirectCast(datasource, DataTable).DefaultView
         ElseIf datasource Is Nothing Then
             _SortStr = Nothing
         End If
@@ -451,12 +459,12 @@ Public Class ISOGrid
         If zf > 1.0 And ZoomFactorOld <> zf Then
             For Each sp As Split In Splits
                 For Each dc As C1DisplayColumn In sp.DisplayColumns
-                    dc.Width = CInt(zf * dc.Width)
+                    dc.Width = CInt((zf / ZoomFactorOld) * dc.Width)
                     dc.Style.VerticalAlignment = C1.Win.C1TrueDBGrid.AlignVertEnum.Center
                 Next
-                sp.ColumnCaptionHeight = CInt(zf * sp.ColumnCaptionHeight)
+                sp.ColumnCaptionHeight = CInt((zf / ZoomFactorOld) * sp.ColumnCaptionHeight)
             Next
-            Me.RowHeight = CInt(zf * Me.RowHeight)
+            Me.RowHeight = CInt((zf / ZoomFactorOld) * Me.RowHeight)
 
             ZoomFactorOld = zf
             _AllowZoomFontChange = True 'NOTE: the fonts are resized by the Font property setter on its next call.
