@@ -304,17 +304,19 @@ Public Partial Class ISOSpinButton
       If rect.Height = 0 OrElse rect.Width = 0 Then
          Return
       ElseIf colors.ButtonBackgroundColors.Length = 1 Then
-         Dim background As New SolidBrush(colors.ButtonBackgroundColors(0))
-         g.FillRectangle(background, rect)
+         Using background As New SolidBrush(colors.ButtonBackgroundColors(0))
+            g.FillRectangle(background, rect)
+         End Using
       Else
          Dim blend As New Drawing2D.ColorBlend(colors.ButtonBackgroundColors.Length)
          blend.Colors = colors.ButtonBackgroundColors
          blend.Positions = colors.GradientRanges
 
          ' The Empty end colours are replaced by InterpolationColors.
-         Dim lgBrush As New Drawing2D.LinearGradientBrush(rect, Color.Empty, Color.Empty, gradAngle)
-         lgBrush.InterpolationColors = blend
-         g.FillRectangle(lgBrush, rect)
+         Using lgBrush As New Drawing2D.LinearGradientBrush(rect, Color.Empty, Color.Empty, gradAngle)
+            lgBrush.InterpolationColors = blend
+            g.FillRectangle(lgBrush, rect)
+         End Using
 
          ' The shadow is drawn only for gradients, with a mask that is set and not transparent,
          ' and only when requested.
