@@ -117,8 +117,8 @@ Public Class ModelDataSeed
     ''' ArgumentException before any query runs.
     ''' </summary>
     Protected Shared Sub CreateDaAndGetDr(ByRef Cn As IDbConnection, ByVal TableName As String, ByVal WhereClause As String, ByRef Da As DbDataAdapter, ByRef Dr As DataRow)
-        If TableName Is Nothing = True Or TableName.Length = 0 Then Throw New ArgumentException("TableName can not be empty.", "TableName")
-        If WhereClause Is Nothing = True Or WhereClause.Length = 0 Then Throw New ArgumentException("WhereClause can not be empty.", "WhereClause")
+        If TableName Is Nothing = True OrElse TableName.Length = 0 Then Throw New ArgumentException("TableName can not be empty.", "TableName")
+        If WhereClause Is Nothing = True OrElse WhereClause.Length = 0 Then Throw New ArgumentException("WhereClause can not be empty.", "WhereClause")
         'Get a Da and Dr for the line in question
         Dim sSelect As String = "SELECT TOP 1 * FROM " & TableName & " WHERE " & WhereClause
         Dim dt As DataTable = Nothing
@@ -157,7 +157,7 @@ Public Class ModelDataSeed
     End Function
 
     Protected Shared Sub CreateDaAndCreateDr(ByRef Cn As IDbConnection, ByVal TableName As String, ByRef Da As DbDataAdapter, ByRef Dr As DataRow)
-        If TableName Is Nothing = True Or TableName.Length = 0 Then Throw New ArgumentException("TableName can not be empty.", "TableName")
+        If TableName Is Nothing = True OrElse TableName.Length = 0 Then Throw New ArgumentException("TableName can not be empty.", "TableName")
         'Get a Da and Dr for the line in question
         Dim sSelect As String = "SELECT * FROM " & TableName & " WHERE 0 = 1"
         Dim dt As DataTable = Nothing
@@ -182,8 +182,8 @@ Public Class ModelDataSeed
     ''' Nothing and never throws RecordNotFoundException.
     ''' </summary>
     Public Shared Function GetOrCreateEntrySeed(ByVal Cn As IDbConnection, ByVal DbApp As GarvefenAppsEnum, ByVal UserID As String, ByVal Infant As IInfant, ByVal TableName As String, ByVal WhereClause As String) As Garvefen.ModelDataSeed
-        If TableName Is Nothing = True Or TableName.Length = 0 Then Throw New ArgumentException("TableName can not be empty.", "TableName")
-        If WhereClause Is Nothing = True Or WhereClause.Length = 0 Then Throw New ArgumentException("WhereClause can not be empty.", "WhereClause")
+        If TableName Is Nothing = True OrElse TableName.Length = 0 Then Throw New ArgumentException("TableName can not be empty.", "TableName")
+        If WhereClause Is Nothing = True OrElse WhereClause.Length = 0 Then Throw New ArgumentException("WhereClause can not be empty.", "WhereClause")
 
         'Objects
         Dim da As DbDataAdapter = Nothing
