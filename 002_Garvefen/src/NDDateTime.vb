@@ -277,7 +277,7 @@ Public Class NDDateTime
                     Select Case SysDateOrder
                         Case "ymd", "ydm"
                             TText = TText.Insert(5, DateSeparator)
-                            TText = TText.Insert(3, DateSeparator)
+                            TText = TText.Insert(4, DateSeparator)
                         Case "myd", "dym"
                             TText = TText.Insert(5, DateSeparator)
                             TText = TText.Insert(2, DateSeparator)
@@ -313,7 +313,10 @@ Public Class NDDateTime
     Friend Shared Function AddTimeSeparator(ByVal TText As String) As String
         If TText.IndexOf(TimeSeparator) = -1 Then
             Select Case TText.Length
-                Case 2, 3  ' HH, hmm or HHm
+                Case 2  ' HH
+                    TText = TText & TimeSeparator & "00"
+
+                Case 3  ' hmm or HHm
                     TText = TText.Insert(1, TimeSeparator)
 
                 Case 4  ' hhmm or HHmm
