@@ -138,6 +138,7 @@ Partial Public Class AdmissionData
         End If
 
         'If O2 therapy active at time of discharge inform user and record info in NrsVitals
+        _NrsVitals2ForDCO2 = Nothing
         StringObj = ""
         Dim sSQL As String
         ' Finds the latest non-revised O2 detail with a delivery mode. The comparison is strictly
