@@ -79,7 +79,7 @@ Partial Public Class AdmissionData
         ICLADO.CreateAndFillDt(SelCmd, DT, Nothing)
         ' No matching staff row is treated the same as inactive.
         If DT.Rows.Count = 0 Then Return False
-        Return GenericADO.DbBool(DT(0)("Active"))
+        Return GenericADO.DbBool(DT.Rows(0)("Active"))
     End Function
 
     Friend Function MaintainAdmissionDataEntries(ByRef RetErr As ErrBase) As Boolean
@@ -472,7 +472,7 @@ Partial Public Class AdmissionData
                 If RetObj IsNot Nothing Then
                     errText = " Account number is already being used on patient with MRN of " & GenericADO.DbStr(RetObj)
                     SetError(errText)
-                    Err.FieldName = "AdmitDate"
+                    Err.FieldName = "AccountNumber"
                     Return False
                 End If
             End If
