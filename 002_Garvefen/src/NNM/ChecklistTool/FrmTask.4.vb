@@ -179,6 +179,7 @@ Partial Public Class FrmTask
 
             m_IsRefreshing = False
         Catch ex As Exception
+            m_IsRefreshing = False
             GenericErrorPrompt(ex, "", True, False)
         End Try
     End Sub
