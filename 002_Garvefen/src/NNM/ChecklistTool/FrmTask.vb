@@ -342,7 +342,7 @@ Partial Public Class FrmTask
             ' AndAlso evaluates IsDischarged first, so the task lookup only happens for a
             ' discharged infant with a default code. With no infant, IsDischarged is False and the
             ' check is skipped.
-            If Not String.IsNullOrEmpty(m_DefaultTaskCode) AndAlso IsDischarged AndAlso Not ModTask.FindTask(m_DefaultTaskCode).AllowAfterDischarge Then
+            If Not String.IsNullOrEmpty(m_DefaultTaskCode) AndAlso IsDischarged AndAlso ModTask.FindTask(m_DefaultTaskCode) IsNot Nothing AndAlso Not ModTask.FindTask(m_DefaultTaskCode).AllowAfterDischarge Then
                 modMsgBox.MsgBox("Creating, editing and deleting of this task is not allowed after discharge.", MsgBoxStyle.OkOnly, "General Tasks")
                 ' Exiting before the base call means the form is never shown. _firstLoadDone stays
                 ' False.
