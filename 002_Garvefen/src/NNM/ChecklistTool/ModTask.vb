@@ -80,11 +80,11 @@ Public Module ModTask
         Return SQLServerDateTime(Cn, Trans)
     End Function
     ''' <summary>
-    ''' The string is converted back to Date, so the time becomes 00:00, e.g. 14:30 on a day gives
+    ''' The time part is dropped, so the time becomes 00:00, e.g. 14:30 on a day gives
     ''' 00:00 on that day.
     ''' </summary>
     Public Function GetDateComponent(ByVal dt As Date) As Date
-        Return dt.ToString("MM/dd/yyyy")
+        Return dt.Date
     End Function
 
     ''' <summary>
@@ -275,10 +275,9 @@ Public Module ModTask
 
             Return result
         Catch ex As Exception
-            ' This rolls back the caller's transaction. Trans is ByVal, so the caller's variable
-            ' still refers to the rolled-back transaction.
-            If Trans IsNot Nothing Then Trans.Rollback() : Trans = Nothing
-            GenericErrorPrompt(ex, "", True, False)
+            ' The caller's transaction is left to the caller, which rolls it back and shows the
+            ' error.
+            Throw
         End Try
     End Function
 
@@ -450,13 +449,13 @@ Public Module ModTask
                               ByVal PatientID As Integer, ByVal KeyFields() As String, ByVal SkipFields() As String,
                               ByVal Trans As IDbTransaction, Optional ByVal ExtraChanges As String = "")
 
+        Dim MyOwnTransaction As Boolean = False
         Try
             Dim Da As DbDataAdapter = Nothing
             Dim Ds As New DataSet
             CreateDaAndFillDs(Da, "SELECT * FROM AuditTrail WHERE MyKey = 0", DaCommands.dacAll, True, Ds, "AuditTrail", Trans)
 
             Dim Dv As New DataView(Ds.Tables(0))
-            Dim MyOwnTransaction As Boolean = False
             ' A transaction opened here is committed only after the audit row saves. A transaction
             ' supplied by the caller is never committed here.
             If Trans Is Nothing Then MyOwnTransaction = True : Trans = CnBeginTransaction()
@@ -511,9 +510,9 @@ Public Module ModTask
             End If
 
         Catch ex As Exception
-            ' A caller-supplied transaction is rolled back here too. Trans is ByVal, so the caller
+            ' A caller-supplied transaction is left untouched here. Trans is ByVal, so the caller
             ' still holds a reference to it.
-            If Trans IsNot Nothing Then Trans.Rollback() : Trans = Nothing
+            If MyOwnTransaction AndAlso Trans IsNot Nothing Then Trans.Rollback() : Trans = Nothing
             GenericErrorPrompt(ex, "", True, False)
         End Try
 
@@ -530,7 +529,8 @@ Public Module ModTask
         Dim PrintString As String = Col & NNMAuditSep
 
         If DbStr(OldRow(Col)) <> DbStr(NewRow(Col)) Then
-            If NewRow.DataView.Table.Columns.Item(Col).DataType Is GetType(Boolean) Then
+            If NewRow.DataView.Table.Columns.Item(Col).DataType Is GetType(Boolean) AndAlso
+                Not IsDBNull(OldRow(Col)) AndAlso Not IsDBNull(NewRow(Col)) Then
                 ' The Boolean pair is derived from the old value alone: old True gives True then
                 ' False.
                 If DbBool(OldRow(Col)) Then
