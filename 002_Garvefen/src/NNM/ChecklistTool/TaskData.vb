@@ -102,9 +102,9 @@ Public Class TaskData
             Return m_StartDate
         End Get
         Set(ByVal Value As Date)
-            ' Rebuilding the date from its "MM/dd/yyyy" text drops the time of day. For example,
+            ' Only the date part is kept; the time of day is dropped. For example,
             ' 03/05/2024 14:30 is stored as 03/05/2024 00:00.
-            m_StartDate = CType(Value.ToString("MM/dd/yyyy"), Date)
+            m_StartDate = Value.Date
         End Set
     End Property
     Public Property StartTime() As String
@@ -122,7 +122,7 @@ Public Class TaskData
         Set(ByVal Value As Date)
             ' As with StartDate, only the date part is kept; the time lives separately in
             ' CompletionTime.
-            m_CompletionDate = CType(value.ToString("MM/dd/yyyy"), Date)
+            m_CompletionDate = value.Date
         End Set
     End Property
     Public Property CompletionTime() As String
