@@ -119,7 +119,7 @@ Namespace NNM.ChecklistTool
         End Get
         Set(ByVal value As Date)
             ' Truncate to date only
-            m_DoneDate = CDate(value.ToString("MM/dd/yyyy"))
+            m_DoneDate = value.Date
         End Set
     End Property
 
