@@ -41,7 +41,7 @@ Namespace NNM.ChecklistTool
             m_AllowTimeframe = o.m_AllowTimeframe
             m_SingleResultOnly = o.m_SingleResultOnly
             m_DischargePlanningTask = o.m_DischargePlanningTask
-            m_SingleResultOnly = o.m_SingleResultOnly
+            m_EventFlowsheetEnable = o.m_EventFlowsheetEnable
             m_RequiresResult = o.m_RequiresResult
             m_SystemUse = o.m_SystemUse
             m_AllowAfterDischarge = o.m_AllowAfterDischarge
