@@ -551,6 +551,12 @@ Partial Public Class FrmTask
                             Next
                         End If
                         If Not AuditDeleteTaskNNM(DvTasks(RowIndex), AuditString, Trans) Then
+                            If Trans IsNot Nothing Then
+                                Trans.Rollback()
+                                Trans = Nothing
+                            End If
+                            ModTask.SetDataAdapterTransaction(DaResults, Nothing)
+                            Me.Close()
                             Exit Sub
                         End If
                 End Select
