@@ -195,12 +195,13 @@ Partial Public Class FrmTask
 
     Private Sub cmdFindStaffID_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdFindStaffID.Click
         Try
-            Dim frmIDFind As New frmNNMMedStaffFindID(CurrentUserID, "")
+            Using frmIDFind As New frmNNMMedStaffFindID(CurrentUserID, "")
             If frmIDFind.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 txtCompletedUserID.Text = frmIDFind.FoundUserID
                 m_CurrentTask.CompletedByUserID = frmIDFind.FoundUserID
                 UpdatePerformedByName()
             End If
+            End Using
         Catch ex As Exception
             GenericErrorPrompt(ex, "", True, False)
         End Try
@@ -521,7 +522,7 @@ Partial Public Class FrmTask
 
     Private Sub cmdCheckFindStaffID_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCheckFindStaffID.Click
         Try
-            Dim frmIDFind As New frmNNMMedStaffFindID(CurrentUserID, "")
+            Using frmIDFind As New frmNNMMedStaffFindID(CurrentUserID, "")
             If frmIDFind.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 Me.txtCheckUserID.Text = frmIDFind.FoundUserID
                 ' This relies on a selected checklist node. With none, SelectedNodes(0) throws and
@@ -535,6 +536,7 @@ Partial Public Class FrmTask
                     txtCheckUserID.Focus()
                 End If
             End If
+            End Using
 
         Catch ex As Exception
             GenericErrorPrompt(ex, "", True, False)
