@@ -350,9 +350,9 @@ Namespace NNM
         ''' <summary>
         ''' Names without a dot get the Garvefen.NNM prefix, so "frmScoringSummary" becomes
         ''' "Garvefen.NNM.frmScoringSummary"; dotted names are used as given. Type.GetType without an
-        ''' assembly name searches only the calling assembly and mscorlib. Any failure returns
-        ''' Nothing: an unknown type, no constructor matching argsList, or an exception thrown
-        ''' inside the constructor.
+        ''' assembly name searches only the calling assembly and mscorlib. An unknown type or no
+        ''' constructor matching argsList returns Nothing. An exception thrown inside the constructor
+        ''' is passed on to the caller, wrapped in a TargetInvocationException.
         ''' </summary>
         Private Shared Function CreateForm(ByVal formName As String, argsList As Object()) As Object
             Try
@@ -360,6 +360,8 @@ Namespace NNM
                     formName = "Garvefen.NNM." & formName
                 End If
                 Return Activator.CreateInstance(Type.GetType(formName), argsList)
+            Catch ex As System.Reflection.TargetInvocationException
+                Throw
             Catch ex As Exception
                 Return Nothing
             End Try
