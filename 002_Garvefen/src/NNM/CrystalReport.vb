@@ -124,6 +124,7 @@ Public Class CrystalReport
         ' Each step sets ErrorMsg and returns False on failure, skipping the steps after it.
         Try
             'Load the report
+            If _report IsNot Nothing AndAlso _report.IsLoaded Then _report.Close()
             _report = New ReportDocument()
             _report.Load(FileName)
         Catch ex As Exception
@@ -263,8 +264,8 @@ Public Class CrystalReport
         If logoFileLocation <> "" Then
             Try
                 ' The image is opened only to read its aspect ratio.
-                Dim logoStream As New System.IO.FileStream(logoFileLocation, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
-                Dim bmp As New System.Drawing.Bitmap(logoStream)
+                Using logoStream As New System.IO.FileStream(logoFileLocation, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
+                Using bmp As New System.Drawing.Bitmap(logoStream)
                 ratio = bmp.Width / bmp.Height
                 ' Wrapped in double quotes so the formula evaluates to a string literal.
                 logoFile.Text = """" & logoFileLocation & """"
@@ -275,6 +276,8 @@ Public Class CrystalReport
                 logoObj.ObjectFormat.EnableCanGrow = False
                 logoStream.Close()
                 Return True
+                End Using
+                End Using
             Catch
                 If MsgBox("Logo file " & logoFileLocation & " could not be loaded.  Do you want to continue with the default Garvefen logo?", MsgBoxStyle.YesNo, "Warning Message") = MsgBoxResult.No Then
                     ErrorMsg = "User canceled loading of the report."
@@ -778,8 +781,11 @@ Public Class CrystalReport
             ' class and reused, so a handler left attached would let earlier printer objects draw
             ' into later jobs.
             AddHandler PrinterDocument.PrintPage, AddressOf PrintPageEventHander
-            PrinterDocument.Print()
-            RemoveHandler PrinterDocument.PrintPage, AddressOf PrintPageEventHander
+            Try
+                PrinterDocument.Print()
+            Finally
+                RemoveHandler PrinterDocument.PrintPage, AddressOf PrintPageEventHander
+            End Try
         End Sub
 
         Private Sub PrintPageEventHander(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
