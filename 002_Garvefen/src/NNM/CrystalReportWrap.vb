@@ -363,6 +363,9 @@ End Function
     Public Sub CallStandardReportFullParams(ByVal reportfilename As String, ByVal PassCRSelectFormula As String, ByVal PassCRReportTitle As String, ByVal PassCRReportComments As String, _
                                             ByVal CurrentInfantID As Integer, ByVal CurrentInfantAdmitID As Integer, _
                                             ByVal PassRptOptionShowUser As Boolean, ByVal PassRptOptionShowComments As Boolean, ByVal AuditMultPts As Boolean)
+        Dim OldInfant As NNMInfant = Nothing
+        Dim oldMother As Integer = 0
+        Dim restoreInfant As Boolean = False
         Try
             UseWaitCursor = True
 
@@ -380,9 +383,10 @@ End Function
             Dim CurrentInfant As NNMInfant = Nothing
             ' The previous patient and admission are captured before any switch, so they can be
             ' put back after the preview; oldMother holds the admission ID.
-            Dim OldInfant As NNMInfant = FormWrapperOnly.modFormWrapper.GetInfant()
+            OldInfant = FormWrapperOnly.modFormWrapper.GetInfant()
             Dim oldInfantID As Integer = FW.GetInfantID()
-            Dim oldMother As Integer = FW.GetAdmitID()
+            oldMother = FW.GetAdmitID()
+            restoreInfant = True
             ' An ID of zero or less clears the active patient. CurrentInfant stays Nothing, so the
             ' patient-specific block below is skipped and the common fields are set with Nothing.
             If CurrentInfantID > 0 Then
@@ -506,14 +510,6 @@ End Function
         ' The wait cursor is turned off before the preview is shown.
         UseWaitCursor = False
         rptTrue.ShowPrintPreview(CurrentInfant, True, True)
-        ' This restores the patient and admission that were active on entry, through the module
-        ' functions rather than FW. When none was active, it clears instead.
-        If Not OldInfant Is Nothing Then
-            FormWrapperOnly.modFormWrapper.SetInfant(OldInfant)
-            FormWrapperOnly.modFormWrapper.SetActiveAdmissionByID(oldMother)
-        Else
-            FormWrapperOnly.modFormWrapper.ClearInfant()
-        End If
 
         Catch ex As Exception
 		GenericErrorPrompt(ex, "", True, False)
@@ -521,6 +517,20 @@ End Function
             ' This runs on every exit, including the early Return after a failed load and any
             ' caught exception.
             UseWaitCursor = False
+            ' This restores the patient and admission that were active on entry, through the module
+            ' functions rather than FW. When none was active, it clears instead.
+            If restoreInfant Then
+                Try
+                    If Not OldInfant Is Nothing Then
+                        FormWrapperOnly.modFormWrapper.SetInfant(OldInfant)
+                        FormWrapperOnly.modFormWrapper.SetActiveAdmissionByID(oldMother)
+                    Else
+                        FormWrapperOnly.modFormWrapper.ClearInfant()
+                    End If
+                Catch ex As Exception
+                    GenericErrorPrompt(ex, "", True, False)
+                End Try
+            End If
         End Try
 
 
