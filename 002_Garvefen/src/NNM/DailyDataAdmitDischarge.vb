@@ -172,7 +172,7 @@ Public Class mstAdmissionDataForDate : Inherits mstPTDataBase
             GetOrCreateForDate = Me.NewEntry
             GetOrCreateForDate.Field("DoctorIDPrimary") = LastEntry.Field("DoctorIDPrimary")
             GetOrCreateForDate.Field("ResidentID") = LastEntry.Field("ResidentID")
-            GetOrCreateForDate.Field("DataDate") = asOfDate
+            GetOrCreateForDate.Field("DataDate") = asOfDate.Date
             GetOrCreateForDate.Commit()
         End If
 
