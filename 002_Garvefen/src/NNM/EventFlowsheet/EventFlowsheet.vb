@@ -121,14 +121,19 @@ Public Class mdlEventFlowsheet
 
         ' Entries are unlinked before the base delete, using this record's StartDate, StartTime
         ' and EventFlowsheetID.
-        ClearEntryIDFromFlowsheetTables(Me)
+        Try
+            ClearEntryIDFromFlowsheetTables(Me)
 
-        If Not MyBase.Delete Then
-            If TransStartedHere Then
-                trans.Rollback()
+            If Not MyBase.Delete Then
+                If TransStartedHere Then
+                    trans.Rollback()
+                End If
+                Return False
             End If
-            Return False
-        End If
+        Catch
+            If TransStartedHere Then trans.Rollback()
+            Throw
+        End Try
 
         If TransStartedHere Then
             trans.Commit()
@@ -267,6 +272,8 @@ Module EventFlowsheetFunctions
             trans = GenericADO.CnBeginTransaction(Cn)
         End If
 
+        Try
+
         Dim daGrids As Data.Common.DbDataAdapter = Nothing
         Dim daSplits As Data.Common.DbDataAdapter = Nothing
         Dim daColumns As Data.Common.DbDataAdapter = Nothing
@@ -310,7 +317,7 @@ Module EventFlowsheetFunctions
         newTable.FieldInt("TabID") = 0
         newTable.FieldStr("LastMovedToProductionBy") = NNMGlobals.CurrentUser.MedicalStaffID
         newTable.FieldDate("LastMovedToProductionOn") = ICLADO.SQLServerDateTime
-        newTable.Commit()
+        If Not newTable.Commit() Then Throw New ApplicationException("The grid definition could not be saved.")
 
         'also set up the default column order.
         sql = ""
@@ -319,18 +326,22 @@ Module EventFlowsheetFunctions
         For Each cd As mdlGridColumnDefinition In newTable.ColumnDefinitionsCurrentlyActive
             sql = CCM(sql, cd.DBColumnname, ",")
         Next
-        Dim co As mdlColumnOrder = New mstColumnOrder(isDraft:=False).NewEntry
+        Dim co As mdlColumnOrder = New mstColumnOrder(isDraft:=isDraft).NewEntry
         co("GridTable") = newTable.FieldStr("TableName")
         co("OrderType") = ColumnOrderType.Default
         co("ColOrder") = sql
         co("UpdatedBy") = "garvefen"
-        co.Commit()
+        If Not co.Commit() Then Throw New ApplicationException("The default column order could not be saved.")
         ' When a caller owns the transaction, that caller commits it and no cached definitions are
         ' cleared here.
         If TransStartedHere Then
             trans.Commit()
             FlowsheetGridDefinitions.ClearDefinitions()
         End If
+        Catch
+            If TransStartedHere Then trans.Rollback()
+            Throw
+        End Try
 
     End Sub
 
