@@ -52,8 +52,14 @@ Friend Class EventFlowsheetPseudoModel
             If FieldName.ToLower = "Revision".ToLower Then
                 Return 0  ' newly committed row will be "acquired" by the model with revision number 0.
             Else
-                ' Reads always come from DrEntry, including for the vitals fields that the setter
-                ' sends to NrsVitals1.
+                ' Reads come from DrEntry, except for the vitals fields that the setter
+                ' sends to NrsVitals1, which are read back from that model.
+                If {"CuffSiteID", "InternalCuffSiteID", "CuffSyst", "CuffDias", "CuffMean",
+                    "ArtSiteID", "InternalArtSiteID", "ArtSyst", "ArtDias", "ArtMean", "ArtCalib",
+                    "UACSyst", "UACDias", "UACMean", "UACCalib",
+                    "ObsID", "InternalObsID"}.Contains(FieldName) Then
+                    Return modelMgr.CurrentModelCollection.Item("NrsVitals1").Item(FieldName)
+                End If
                 Return DrEntry.Item(FieldName)
             End If
         End Get
