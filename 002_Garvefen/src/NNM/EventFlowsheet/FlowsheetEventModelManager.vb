@@ -322,11 +322,11 @@ Namespace NNM.EventFlowsheet
                 If Not CurrentModelCollection.ContainsKey(tableDefinition.TableName) Then
                     'if no model for a given table exists at the timeframe being viewed, create a new modelset just as if an entry were being created.
                     Dim newMdl As mdlFlowsheet = tableDefinition.Modelset.NewEntry()
-                    ' Takes DataDate and DataTime from newRow as filled so far. Only tables that
-                    ' already had a model write DataTime into newRow, so these values depend on
-                    ' which tables came earlier in this loop.
-                    newMdl("DataDate") = newRow("DataDate")
-                    newMdl("DataTime") = newRow("DataTime")
+                    ' Takes DataDate and DataTime from a model of the entry being revised, so the
+                    ' values do not depend on which tables came earlier in this loop.
+                    Dim srcMdl As mdlFlowsheet = CurrentModelCollection.Values.First()
+                    newMdl("DataDate") = srcMdl("DataDate")
+                    newMdl("DataTime") = srcMdl("DataTime")
                     newMdl("EventFlowsheetID") = EventID
                     newModels.Add(tableDefinition.TableName, newMdl)
                 Else
@@ -530,14 +530,15 @@ Namespace NNM.EventFlowsheet
                                                         "ArtSiteID", "InternalArtSiteID", "ArtSyst", "ArtDias", "ArtMean", "ArtCalib", _
                                                         "UACSyst", "UACDias", "UACMean", "UACCalib", _
                                                        "ObsID", "InternalObsID"}
-                            ' Assumes the previous entry has a model for this table; the
-                            ' dictionary indexer throws KeyNotFoundException otherwise.
-                            Dim tmpVitalsMdl As mdlFlowsheet = CurrentModelCollection(colDef.DBTableName)
-                            ' The BP display column is read-only text, so the underlying Cuff, Art
-                            ' and UAC fields are copied model to model before the row copy below.
-                            For Each fld As String In fieldlist
-                                newMdl(fld) = tmpVitalsMdl(fld)
-                            Next
+                            ' Copied only when the previous entry has a model for this table.
+                            If CurrentModelCollection.ContainsKey(colDef.DBTableName) Then
+                                Dim tmpVitalsMdl As mdlFlowsheet = CurrentModelCollection(colDef.DBTableName)
+                                ' The BP display column is read-only text, so the underlying Cuff, Art
+                                ' and UAC fields are copied model to model before the row copy below.
+                                For Each fld As String In fieldlist
+                                    newMdl(fld) = tmpVitalsMdl(fld)
+                                Next
+                            End If
                         End If
 
                         ' Only the grid row is written here. The new model receives these values
@@ -692,9 +693,11 @@ Namespace NNM.EventFlowsheet
         End Sub
         Public Function LatestRecordDateTime() As DateTime
             If Me.dtEventFlowsheet IsNot Nothing AndAlso Me.dtEventFlowsheet.Rows.Count > 0 Then
-                ' Relies on rows being in DataDate, DataTime order, as ReloadData leaves them.
-                ' Rows added by CreateEntry or ReviseEntry are appended at the end.
-                Dim lastRow As DataRow = Me.dtEventFlowsheet.Rows(Me.dtEventFlowsheet.Rows.Count - 1)
+                ' Rows added by CreateEntry or ReviseEntry are appended at the end, so the rows
+                ' are sorted by DataDate, DataTime before taking the last one.
+                Dim dv As DataView = New DataView(Me.dtEventFlowsheet)
+                dv.Sort = "DataDate ASC, DataTime ASC"
+                Dim lastRow As DataRow = dv.Item(dv.Count - 1).Row
 
                 Return GenericADO.DbDateTimeCombine(lastRow("DataDate"), lastRow("DataTime"))
             Else
