@@ -353,6 +353,10 @@ Public Class frmEventFlowsheet
                 ' is never swapped out.
                 modelMgr.RowChanged(DbStr(uiGrid.Data(uiGrid.Row)("DataTime")))
             End If
+        ElseIf uiGrid.Data.Count > 0 AndAlso modelMgr.currentRow IsNot Nothing AndAlso uiGrid.Data(uiGrid.Row).Row IsNot modelMgr.currentRow Then
+            ' During an edit the comments box keeps the edited entry's comment when another row is selected.
+            If uiGrid.CommentsBox IsNot Nothing Then modelMgr.currentRow("LongComments") = uiGrid.CommentsBox.Text
+            Exit Sub
         End If
 
         UpdateCommentsBox()
@@ -526,7 +530,7 @@ Public Class frmEventFlowsheet
 
     Private Sub cmdEditEvent_Click(sender As System.Object, e As System.EventArgs) Handles cmdEditEvent.Click
         Dim saveDate As DateTime = FlowsheetStartDateTime
-        Dim eFormPicker As New frmEventFlowsheetPicker(EventObject)
+        Using eFormPicker As New frmEventFlowsheetPicker(EventObject)
 
         If eFormPicker.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' The grid's timeframe comes from the start time, so a full rebuild is needed only
@@ -537,6 +541,7 @@ Public Class frmEventFlowsheet
                 SetCaptions()
             End If
         End If
+        End Using
     End Sub
 
     Private Sub cmdSave_Click(sender As System.Object, e As System.EventArgs) Handles cmdSave.Click
