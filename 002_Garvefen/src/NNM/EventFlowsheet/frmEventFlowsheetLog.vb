@@ -107,8 +107,9 @@ Public Class frmEventFlowsheetLog
         Dim EventFlowsheet As mdlEventFlowsheet = frmEventFlowsheetPicker.NewEventFlowsheet(Infant, Nothing, Nothing)
 
         If Not EventFlowsheet Is Nothing Then
-            Dim frm As New frmEventFlowsheet(EventFlowsheet)
-            frm.ShowDialog()
+            Using frm As New frmEventFlowsheet(EventFlowsheet)
+                frm.ShowDialog()
+            End Using
         End If
         ' Refreshes even when the picker returns Nothing.
         Fill_Grid()
@@ -121,8 +122,9 @@ Public Class frmEventFlowsheetLog
             Dim EventFlowsheet As mdlEventFlowsheet = mdlEventFlowsheet.GetEventFlowsheet(CInt(_dtEventFlowsheets.DefaultView(grdEvents.Bookmark).Row("EventFlowsheetID")), Infant)
 
             If Not EventFlowsheet Is Nothing Then
-                Dim frm As New frmEventFlowsheet(EventFlowsheet)
-                frm.ShowDialog()
+                Using frm As New frmEventFlowsheet(EventFlowsheet)
+                    frm.ShowDialog()
+                End Using
             Else
                 modMsgBox.MsgBox("Could not find the Event Flowsheet selected.  Someone else has made changes to the information that you are viewing." + vbNewLine + "Clicking OK will refresh the screen with current data.", MsgBoxStyle.OkOnly, "Error Message")
             End If
