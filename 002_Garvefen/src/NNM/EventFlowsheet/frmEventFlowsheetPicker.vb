@@ -22,7 +22,7 @@ Public Class frmEventFlowsheetPicker
         mdl.FieldStr("StartTime") = startdtm.ToStrISOTimeFmt
         mdl.FieldStr("LinkedID") = LinkedID
 
-        Dim d As New frmEventFlowsheetPicker(mdl)
+        Using d As New frmEventFlowsheetPicker(mdl)
         ' Only OK returns the model. Cancel, and the Abort set after a failed commit, both return
         ' Nothing.
         If d.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -30,6 +30,7 @@ Public Class frmEventFlowsheetPicker
         Else
             Return Nothing
         End If
+        End Using
 
     End Function
 
