@@ -106,7 +106,7 @@ Public Class frmEventsReport
  
         For Each drow As DataRow In dtEventFlowsheets.Rows
             Dim efld As mdlEventFlowsheet = mdlEventFlowsheet.GetEventFlowsheet(GenericADO.DbInt(drow("EventFlowsheetID")), Infant)
-            If efld Is Nothing Then Exit Sub
+            If efld Is Nothing Then Continue For
             Dim efld_manager As New FlowsheetEventModelManager(efld)
             Dim PrintDataView As DataTable = efld_manager.GeneratePrintLines()
             ' A flowsheet with no print table is skipped and the loop moves on to the next one.
@@ -161,7 +161,7 @@ Public Class frmEventsReport
 
         For Each drow As DataRow In dtEventFlowsheets.Rows
             Dim efld As mdlEventFlowsheet = mdlEventFlowsheet.GetEventFlowsheet(GenericADO.DbInt(drow("EventFlowsheetID")), Infant)
-            If efld Is Nothing Then Exit Sub
+            If efld Is Nothing Then Continue For
             Dim efld_manager As New FlowsheetEventModelManager(efld)
             Dim PrintDataView As DataTable = efld_manager.GeneratePrintLines()
             If PrintDataView Is Nothing Then Continue For
@@ -219,7 +219,7 @@ Public Class frmEventsReport
 
         For Each drow As DataRow In dtEventFlowsheets.Rows
             Dim efld As mdlEventFlowsheet = mdlEventFlowsheet.GetEventFlowsheet(GenericADO.DbInt(drow("EventFlowsheetID")), Infant)
-            If efld Is Nothing Then Exit Sub
+            If efld Is Nothing Then Continue For
             Dim efld_manager As New FlowsheetEventModelManager(efld)
             Dim PrintDataView As DataTable = efld_manager.GeneratePrintLines()
             If PrintDataView Is Nothing Then Continue For
