@@ -1265,6 +1265,7 @@ Public Class FNCalcs
             ' remaining distinct formula and description pair appears once, sorted, as "formula by
             ' description".
             Dim dvFormula As New DataView(dtView, "NPOClassifier IS NULL", "FormulaName, Description", DataViewRowState.CurrentRows)
+            Me._EnteralFeedsByRoute = ""
             For Each drv As DataRowView In dvFormula
                 CommaList(_EnteralFeedsByRoute, DbStr(drv("FormulaName")) & " by " & DbStr(drv("Description")))
             Next
@@ -1277,6 +1278,8 @@ Public Class FNCalcs
             Dim FormulaAmount As Double = 0
             ' Cleared so a recalculation rebuilds the detail text from nothing.
             Me._EnteralAmtPerKgByTypeWithDetails = "" 'TFS36679
+            Me._EnteralAmtByType = ""
+            Me._EnteralAmtPerKgByType = ""
             For Each drv As DataRowView In dvFormulaByFormula
                 FormulaAmount = DbDbl(dtListIntakes.Compute("sum(Amount)", "FormulaName = " & SQLStr(DbStr(drv("FormulaName")))))
                 If FormulaAmount <> 0 Then
@@ -1388,6 +1391,7 @@ Public Class FNCalcs
             ' Includes every formula name ever recorded, even one with a zero amount.
             Dim dvFormulaAll As New DataView(dtViewAll)
             dvFormulaAll.Sort = "FormulaName"
+            Me._EnteralTypes = ""
             For Each drv As DataRowView In dvFormulaAll
                 CommaList(_EnteralTypes, DbStr(drv("FormulaName")))
             Next
@@ -1507,6 +1511,7 @@ Public Class FNCalcs
             ' The two branches handle two shapes of the IV table. With a LipidsID column, each
             ' lipid product gives its own concentration and calories per ml. Without it, the
             ' Lipids column is a percentage at 10 calories per gram.
+            _LipidTypesInTimeframe = Nothing
             If dtAllNrsIVEntries.Columns.Contains("LipidsID") Then
 
                 'TFS39796
