@@ -198,6 +198,7 @@ Public Class FNCalcsNonNursing
           Case "Fortified 27" : CalsPerCC = 0.9
           Case Else : CalsPerCC = 0
         End Select
+        _BreastMilkCaloriesPerCC = CalsPerCC
         _BreastMilkCalories = Math.Round(DbDbl(Me.drFluidNutrition("BreastMilkDayVolume")) * CalsPerCC, 1)
       End If
       'Formula
@@ -211,6 +212,7 @@ Public Class FNCalcsNonNursing
           Case "1/4 Strength" : StrengthDivisor = 0.25
           Case "1/2 Strength" : StrengthDivisor = 0.5
         End Select
+        _FormulaStrength = StrengthDivisor
         Dim dtForm As DataTable = Nothing
         ICLADO.CreateAndFillDt("Select * from Formulas where  FormulaID = " & SQLStr(DbStr(Me.drFluidNutrition("FormulaID"))), dtForm, Nothing)
         ' If no Formulas row matches, the formula calories stay 0 while the volume still counts as
