@@ -21,6 +21,7 @@ Public Class FNCalcsWrapper
     ''' </summary>
     Public Sub InitializeCalc(startDateTime As DateTime, endDateTime As DateTime, WorkingWeight As Double)
         Try
+            _calc = Nothing
             Dim infant = GetInfant()
             If infant Is Nothing Then
                 Throw New InvalidOperationException("The current infant is nothing. FormWrapper.SetInfant must be called first.")
@@ -40,7 +41,7 @@ Public Class FNCalcsWrapper
                 Dim dt As DataTable = Nothing
                 ICLADO.CreateAndFillDt(sql, dt, Nothing)
                 ' If no row falls in the range, Rows(0) throws, the error is prompted, and _calc
-                ' keeps its earlier value.
+                ' stays Nothing.
                 _calc = New FNCalcsNonNursing(infant, dt.Rows(0), WorkingWeight)
             End If
         Catch ex As Exception
