@@ -61,8 +61,9 @@ Namespace NNM
                 End If
 
             Catch ex As Exception
-                ' Errors are shown here and never reach the COM caller. PassKey then keeps its
-                ' earlier value.
+                ' Errors are shown here and never reach the COM caller. PassKey is then left
+                ' empty.
+                Me.PassKey = ""
                 GenericErrorPrompt(ex, "", True, False)
             End Try
 
