@@ -160,15 +160,15 @@ Namespace NNM
             ' non-empty.
             Dim params As String = ""
             If CodeSystemOID <> "" Then
-                params = CCM(params, "mainSearchCriteria.v.cs=" & CodeSystemOID, "&")
+                params = CCM(params, "mainSearchCriteria.v.cs=" & System.Uri.EscapeDataString(CodeSystemOID), "&")
             End If
 
             If CodeOID <> "" Then
-                params = CCM(params, "mainSearchCriteria.v.c=" & CodeOID, "&")
+                params = CCM(params, "mainSearchCriteria.v.c=" & System.Uri.EscapeDataString(CodeOID), "&")
             End If
 
             If Desciption <> "" Then
-                params = CCM(params, "mainSearchCriteria.v.dn=" & Desciption, "&")
+                params = CCM(params, "mainSearchCriteria.v.dn=" & System.Uri.EscapeDataString(Desciption), "&")
             End If
 
             Call DisplayFileWithIE(CCM(url, params, "?"))
