@@ -83,7 +83,7 @@ Namespace NNM
                         If List.ValidateRowForCommit(NewRow) Then
                             If List.CommitRow Then
                                 If dt.Columns.Contains(ListImporter.NewKeyColName) = True Then
-                                    SourceRow(ListImporter.NewKeyColName) = NewRow("ListID")
+                                    SourceRow(ListImporter.NewKeyColName) = NewRow(List.ListIDColName)
                                 End If
                                 MergedRecNum += 1
                             Else
@@ -363,7 +363,7 @@ Namespace NNM
                                 ' CDate and the numeric conversions use the current culture. A
                                 ' value that fails to convert throws and is reported as an invalid
                                 ' format. Columns of any type not listed here, such as Decimal,
-                                ' are left unset.
+                                ' are converted by the type's converter.
                                 If colType Is GetType(System.String) Then
                                     drNew.Item(iCol) = sValStr
                                 ElseIf colType Is GetType(Date) Then
@@ -382,6 +382,8 @@ Namespace NNM
                                     drNew.Item(iCol) = CDbl(sValStr)
                                 ElseIf colType Is GetType(Boolean) Then
                                     drNew.Item(iCol) = CBool(sValStr)
+                                Else
+                                    drNew.Item(iCol) = System.ComponentModel.TypeDescriptor.GetConverter(colType).ConvertFromString(sValStr)
                                 End If
                             Next
                             ' dtOut is a Clone of the list table and carries its constraints, so a
