@@ -16,17 +16,18 @@ Public Class LongStringEditor
         Try
 
 
-            Dim oNewForm As New frmLongStringPopup
+            Using oNewForm As New frmLongStringPopup
             oNewForm.Text = context.PropertyDescriptor.DisplayName & " Entry"
-            ' A Nothing value or missing context ends in the Catch, which reports the error and
-            ' returns Nothing.
-            oNewForm.Value = value.ToString
+            ' A missing context ends in the Catch, which reports the error and
+            ' returns Nothing. A Nothing value is edited as an empty string.
+            oNewForm.Value = Convert.ToString(value)
             If oNewForm.ShowDialog() = DialogResult.OK Then
                 Return oNewForm.Value
             Else
                 ' Cancelling returns the original value, leaving the property unchanged.
                 Return value
             End If
+            End Using
 
         Catch ex As Exception
             Dim ErrMsg As String = ""
