@@ -52,7 +52,9 @@ Public Class MeasuresGenerator
 
     Public ReadOnly Property DvReport() As DataView
         Get
-            Return DtReport.DefaultView
+            Dim dt As DataTable = DtReport
+            If dt Is Nothing Then Return InitDataTable().DefaultView
+            Return dt.DefaultView
         End Get
     End Property
     '##########################################################################
@@ -607,6 +609,7 @@ Public Class MeasuresGenerator
                     GenericErrorPrompt(ex, "")
                 End Try
             End If
+            If _patientIDs Is Nothing Then Return New List(Of String)
             Return _patientIDs
         End Get
     End Property
