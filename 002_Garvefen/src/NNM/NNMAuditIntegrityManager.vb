@@ -13,9 +13,9 @@ Public Class NNMAuditIntegrityManager
     Public Function EnableAuditIntegrity() As Boolean
         Try
             If ICLADO.EnsureCnOpen Then
-                ' The hash table is not created here; without it enabling does nothing and returns
+                ' The hash tables are not created here; without them enabling does nothing and returns
                 ' False.
-                If Not ICLADO.TableExist("AuditTrail_Hash", True) Then
+                If Not ICLADO.TableExist("AuditTrail_Hash", True) OrElse Not ICLADO.TableExist("AuditPatientDataEvents_Hash", True) Then
                     Return False
                 End If
 
