@@ -48,12 +48,15 @@ Public Class NNMConfig
 
         ' Double-checked load: the outer test skips the lock once the table is cached, and the
         ' inner test stops a thread that waited on the lock from loading it again.
-        If DtSettings Is Nothing Then
+        Dim dt As DataTable = DtSettings
+        If dt Is Nothing Then
             SyncLock (DBValueLock)
-                If DtSettings Is Nothing Then
+                dt = DtSettings
+                If dt Is Nothing Then
                     If EnsureCnOpen() Then
                         Dim sql As String = "Select Setting, CurrentValue, Attributes from Settings"
-                        CreateAndFillDt(sql, DtSettings, True, CnGetTransaction())
+                        CreateAndFillDt(sql, dt, True, CnGetTransaction())
+                        DtSettings = dt
                     Else
                         Throw New ExceptionDBUnavailable(GetConnection())
                     End If
@@ -63,7 +66,7 @@ Public Class NNMConfig
 
         ' Find looks rows up by the table's primary key; a name with no row raises the
         ' ArgumentException below.
-        Dim RowSetting As DataRow = DtSettings.Rows.Find(Name)
+        Dim RowSetting As DataRow = dt.Rows.Find(Name)
 
 
         If RowSetting IsNot Nothing Then
