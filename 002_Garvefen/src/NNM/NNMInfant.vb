@@ -319,11 +319,11 @@ Partial Public Class NNMInfant
         End If
 
 
-        ' Or does not short-circuit, so every one of these seven private fields is dereferenced
-        ' and all must be loaded by this point. The stamp goes on the infant row even when only a
+        ' Each child field is tested for Nothing first, since a model not yet loaded has no
+        ' changes. The stamp goes on the infant row even when only a
         ' child model changed.
-        If Me._InfantModel.HasChanges Or Me._infantlivebirthmodel.HasChanges Or Me._mothermodel.HasChanges Or Me._pregnancyModel.HasChanges Or _
-            Me._pregnancyMotherDemogModel.HasChanges Or Me._pregnancyCommentsModel.HasChanges Or Me._pregnancydeliverystatisticsModel.HasChanges Then
+        If Me._InfantModel.HasChanges OrElse (Me._infantlivebirthmodel IsNot Nothing AndAlso Me._infantlivebirthmodel.HasChanges) OrElse (Me._mothermodel IsNot Nothing AndAlso Me._mothermodel.HasChanges) OrElse (Me._pregnancyModel IsNot Nothing AndAlso Me._pregnancyModel.HasChanges) OrElse _
+            (Me._pregnancyMotherDemogModel IsNot Nothing AndAlso Me._pregnancyMotherDemogModel.HasChanges) OrElse (Me._pregnancyCommentsModel IsNot Nothing AndAlso Me._pregnancyCommentsModel.HasChanges) OrElse (Me._pregnancydeliverystatisticsModel IsNot Nothing AndAlso Me._pregnancydeliverystatisticsModel.HasChanges) Then
             'now keep the infant class update linkage
             Me.InfantModel.FieldObj("InfantClassUpdatedBy") = NNMGlobals.CurrentUser.MedicalStaffID
             Me.InfantModel.FieldObj("InfantClassUpdatedOn") = IclADO.SQLServerDateTime
@@ -593,6 +593,7 @@ Partial Public Class NNMInfant
         Dim idbTrans As System.Data.IDbTransaction = Nothing
 
         IclADO.TransOpenChk(closetrans, idbTrans)
+        Try
 
         'Capture the original IDs in their current state (linked to the infant we'll save)
         OldPregnancyID = Me.PregnancyModel.FieldInt("PregnancyID")
@@ -615,8 +616,16 @@ Partial Public Class NNMInfant
             Return
         End If
 
-        Me.RelinkCleanupOldMotherPregnancyData(OldMotherID, OldPregnancyID)
+        If Not Me.RelinkCleanupOldMotherPregnancyData(OldMotherID, OldPregnancyID) Then
+            IclADO.TransRollbackChk(closetrans, idbTrans)
+            Me.Err = New ErrNNMInfant("Pregnancy", "The previous mother and pregnancy data could not be removed.  Relink not saved.", "PregnancyID", "PregnancyModel")
+            Return
+        End If
         IclADO.TransCommitChk(closetrans, idbTrans)
+        Catch ex As Exception
+            IclADO.TransRollbackChk(closetrans, idbTrans)
+            Throw
+        End Try
     End Sub
     ''' <summary>
     ''' Moves the infant to an existing mother under a new pregnancy copied from the current one.
@@ -640,6 +649,7 @@ Partial Public Class NNMInfant
         Dim closetrans As Boolean = False
         Dim idbTrans As System.Data.IDbTransaction = Nothing
         IclADO.TransOpenChk(closetrans, idbTrans)
+        Try
 
         'ReLink new Mom and new Preg and Fix comments, demog, and Delivery data from new mother
         If Not Me.PregnancyModel.Commit Then
@@ -673,6 +683,10 @@ Partial Public Class NNMInfant
 
         IclADO.TransCommitChk(closetrans, idbTrans)
         Return True
+        Catch ex As Exception
+            IclADO.TransRollbackChk(closetrans, idbTrans)
+            Throw
+        End Try
     End Function
 
     ''' <summary>
@@ -699,6 +713,7 @@ Partial Public Class NNMInfant
         Dim closetrans As Boolean = False
         Dim idbTrans As System.Data.IDbTransaction = Nothing
         IclADO.TransOpenChk(closetrans, idbTrans)
+        Try
 
         If Not Me.motherModel.Commit Then
             IclADO.TransRollbackChk(closetrans, idbTrans)
@@ -742,6 +757,10 @@ Partial Public Class NNMInfant
 
 
         Return True
+        Catch ex As Exception
+            IclADO.TransRollbackChk(closetrans, idbTrans)
+            Throw
+        End Try
     End Function
     ''' <summary>
     ''' Swaps the pregnancy and its three child models for new unsaved entries. The pregnancy takes
