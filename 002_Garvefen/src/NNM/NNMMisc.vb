@@ -413,7 +413,7 @@ Public Module NNMMisc
             If LCase(strRuleParmaterType) <> "or" And LCase(strRuleParmaterType) <> "and" Then
                 Return "Error: There are multiple rules but no 'and' or 'or' parameter in the rule set."
             End If
-            If LCase(DbStr(dtRuleParameters.Rows(dtRuleParameters.Rows.Count - 1).Item("DataPointCodeID"))) = "diagonsetdol" Then
+            If dtRuleParameters.Columns.Contains("DataPointCodeID") AndAlso LCase(DbStr(dtRuleParameters.Rows(dtRuleParameters.Rows.Count - 1).Item("DataPointCodeID"))) = "diagonsetdol" Then
                 ExecNonQuery("Delete from DataExtractRuleParameters where DataExtractDataPointID = " & DataExtractDataPointID, "")
                 Return ""
             End If
@@ -623,7 +623,7 @@ Public Module NNMMisc
             If PaFiRatioLowest = -1 Then
                 PaFiRatioLowest = decPaFiRatio
             Else
-                If decPaFiRatio < PaFiRatioLowest Then
+                If decPaFiRatio <> -1 AndAlso decPaFiRatio < PaFiRatioLowest Then
                     PaFiRatioLowest = decPaFiRatio
                 End If
             End If
