@@ -121,6 +121,7 @@ Public Class mdlNNMVitals
             CType(Me.Infant, NNMInfant).ActiveAdmission = CType(Me.Infant, NNMInfant).AdmissionAsOf(Me.FieldDateTime("datadate", "datatime"))
             '---------------------------------------------------------------
             If Not MyBase.Commit Then
+                CType(Me.Infant, NNMInfant).ActiveAdmission = SaveActiveAdmission
                 Call TransRollbackChk(bOpen, Tx)
                 Return False
             End If
@@ -234,7 +235,7 @@ Public Class mdlNNMVitals
                 Return False
             End If
             If Me.FieldDateTime("DataDate", "DataTime") < Admit.AdmitDateTime.Value Then
-                Me.SetError("Error Message", "Date/Time cannot be prior to the admit date/time, which is: " & CType(Me.Infant.ActiveAdmission.AdmitDateTime, Date).ToStrISODateTimeFmt & ".", "DataDate")
+                Me.SetError("Error Message", "Date/Time cannot be prior to the admit date/time, which is: " & CType(Admit.AdmitDateTime, Date).ToStrISODateTimeFmt & ".", "DataDate")
                 Return False
             End If
         End If
