@@ -81,6 +81,7 @@ Public Class NNMWorkstationConfigFile
         ' Stops the load from fetching any external DTD or entity the file names.
         doc.XmlResolver = Nothing
         doc.Load(_filePath & "\" & fileName)
+        settings = New isoCollection(Of isoListItem)
         ' Each child of the document's first node is one setting: element name as setting name,
         ' inner text as value.
         For Each rootnode As XmlNode In doc.ChildNodes(0).ChildNodes
