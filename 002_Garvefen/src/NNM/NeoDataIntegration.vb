@@ -38,8 +38,12 @@ Module NeoDataIntegration
 
 		' The key row is written before Shell starts NeoData, so it already exists when the
 		' program starts. KeyTime uses the server clock.
-		ExecNonQuery(Cn, "INSERT INTO SecurityAccessKeys (UserID, AccessKey, KeyTime) VALUES (" & SQLStr(NNMGlobals.CurrentUser.MedicalStaffID) & ", '{" _
-					 & AccessKey.ToString & "}', GetDate() )")
+		Try
+			ExecNonQuery(Cn, "INSERT INTO SecurityAccessKeys (UserID, AccessKey, KeyTime) VALUES (" & SQLStr(NNMGlobals.CurrentUser.MedicalStaffID) & ", '{" _
+						 & AccessKey.ToString & "}', GetDate() )")
+		Finally
+			Cn.Dispose()
+		End Try
 		Shell(NeoDataInstruction, AppWinStyle.NormalFocus)
 	End Sub
 
