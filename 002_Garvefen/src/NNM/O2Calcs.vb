@@ -335,8 +335,8 @@ Public Class O2Calcs
         Dim loopValue As Decimal = -1
         Dim priorTime As DateTime
 
-        ' Rows are taken in table order, not sorted, so they must already be in time order.
-        For Each drrecord As DataRow In dtDetails.Rows
+        ' Rows are taken sorted by date and time, whatever order the table holds them in.
+        For Each drrecord As DataRow In dtDetails.Select("", "DataDate, DataTime")
 
             ' -1 means nothing is held yet. The first row with a non-null value seeds the value
             ' and its time, even a row that is then skipped for an empty DeliveryMode.
