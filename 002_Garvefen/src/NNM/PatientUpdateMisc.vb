@@ -101,8 +101,11 @@ Module NNMUpdateMisc
 
 		Dim tables() As String = New String() {"LFTs", "Bili", "SpecialExam"}
 		Dim maxID As Integer = GenericADO.DbInt(ICLADO.ExecScalar("select max(PatientID) from Infants", Nothing, False))
-		' Only one OrgID is updated: whichever the server returns first from Infants.
-		Dim OrgID As String = GenericADO.DbStr(ICLADO.ExecScalar("Select top 1 OrgID from Infants", Nothing, False))
+		' Each OrgID found in Infants is updated in turn.
+		Dim DtOrgs As DataTable = Nothing
+		ICLADO.CreateAndFillDt("Select distinct OrgID from Infants", DtOrgs, Nothing)
+		For Each DrOrg As DataRow In DtOrgs.Rows
+		Dim OrgID As String = GenericADO.DbStr(DrOrg("OrgID"))
 		For Each item As String In tables
 			Dim startID As Integer = 0
 			' PatientIDs are updated in inclusive ranges of 500. For example, maxID 1200 gives
@@ -114,6 +117,7 @@ Module NNMUpdateMisc
 				ICLADO.ExecNonQuery(sql, stackmessage)
 				startID = EndID
 			Loop
+		Next
 		Next
 
 		FeatureImplementations.SetFeatureImplemented("LabTimesFix15051")
