@@ -789,14 +789,14 @@ Public Class ComplexDataEntry_BloodType
   ''' </summary>
   Public Function MeetsIsRequiredCondition(Entity As QuickAdmitData, ByRef ErrFieldName As String) As Boolean Implements IComplexDataEntry.MeetsIsRequiredCondition
     'See if isRequired is satisfied for type
-    If Entity.FieldIsNull(_typeFieldName) Then
-      ErrFieldName = _typeFieldName
+    If Entity.FieldIsNull(_fieldDef.NNMTableName & "." & _typeFieldName) Then
+      ErrFieldName = _fieldDef.NNMTableName & "." & _typeFieldName
       Return False
     End If
 
     'See if isRequired is satisfied for rh
-    If Entity.FieldIsNull(_rhFieldName) Then
-      ErrFieldName = _rhFieldName
+    If Entity.FieldIsNull(_fieldDef.NNMTableName & "." & _rhFieldName) Then
+      ErrFieldName = _fieldDef.NNMTableName & "." & _rhFieldName
       Return False
     End If
 
