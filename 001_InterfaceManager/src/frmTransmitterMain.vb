@@ -171,7 +171,9 @@ Public Class frmTransmitterMain
         ' toggles are ignored until then.
         If formLoaded Then
             If rbRealtime.Checked = False Then
-                RemoveHandler bcaster.MessageArrived, AddressOf eh.HandleMessage
+                If bcaster IsNot Nothing Then
+                    RemoveHandler bcaster.MessageArrived, AddressOf eh.HandleMessage
+                End If
                 txtOutput.Clear()
                 txtOutput2.Clear()
                 VerboseLineCount = 0
