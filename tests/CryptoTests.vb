@@ -21,4 +21,14 @@ Public Class CryptoTests
         End Try
         Assert.NotEqual("secret text", wrongResult)
     End Sub
+
+    ' Issue 48: the stream EncryptStream or EncryptStreamDES3 returns is read as it is returned, here by the decrypting call.
+    <Fact>
+    Public Sub EncryptedStreamIsReadableAsReturned()
+        Dim c As New Crypto("a pass phrase")
+        Dim dec = c.DecryptStream(c.EncryptStream(New MemoryStream(Text.Encoding.UTF8.GetBytes("Neonatal note 42"))))
+        Assert.Equal("Neonatal note 42", Text.Encoding.UTF8.GetString(dec.ToArray()))
+        Dim decDES3 = c.DecryptStreamDES3(c.EncryptStreamDES3(New MemoryStream(Text.Encoding.UTF8.GetBytes("Neonatal note 43"))))
+        Assert.Equal("Neonatal note 43", Text.Encoding.UTF8.GetString(decDES3.ToArray()))
+    End Sub
 End Class

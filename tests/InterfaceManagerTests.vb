@@ -219,4 +219,47 @@ Public Class InterfaceManagerTests
         Assert.Contains("CHANGE MAP    ___LastName Attributes:|" & oldAttributes & "|" & newAttributes & " |", log)
     End Sub
 
+    ' Issue 48: Edit and Clear with no row of the map selected leave the map form as it was, with no message.
+    <Fact>
+    Public Sub EditAndClearWithNoRowSelectedDoNothing()
+        Dim closer As New Timer With {.Interval = 200}
+        AddHandler closer.Tick, AddressOf AnswerDialogs
+        closer.Start()
+        Try
+            Using form = OpenAdtMap()
+                DirectCast(form.Controls.Find("grdMap", True)(0), DataGridView).ClearSelection()
+                DirectCast(form.Controls.Find("cmdEditLine", True)(0), Button).PerformClick()
+                DirectCast(form.Controls.Find("cmdClearMapLine", True)(0), Button).PerformClick()
+                Assert.True(form.Visible)
+            End Using
+        Finally
+            closer.Stop()
+        End Try
+        Assert.Empty(messages)
+    End Sub
+
+    ' Issue 48: a receiver port typed with a decimal point is refused with the ports message, and nothing is saved.
+    <Fact>
+    Public Sub ReceiverPortWithADecimalPointIsRefused()
+        HL7ADO.TargetApplication = Garvefen.GarvefenAppsEnum.appNeodata
+        Config.configFile = New Xml.XmlDocument
+        Config.configFile.Load(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "InterfaceManager", "ndinterface.cfg"))
+        Dim node As Xml.XmlNode = Config.configFile.SelectSingleNode("/Config/Hospital")
+        node("ConnectionString").InnerText = String.Format("Server=127.0.0.1,{0};Database={1};User ID=sa;Password=x;", Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"), Environment.GetEnvironmentVariable("SQLSTANDIN_DATABASE"))
+        Dim oldPort As String = node("ReceiverConfig")("Port").InnerText
+        GetType(InterfaceManager.frmInterfaceHospital).Assembly.GetType("InterfaceManager.modGlobals").GetField("currentHospital").SetValue(Nothing, New Hospital(node))
+        Dim closer As New Timer With {.Interval = 200}
+        AddHandler closer.Tick, AddressOf CloseMessageBoxes
+        closer.Start()
+        Try
+            Using form As New InterfaceManager.frmConfigureReceiver
+                Save(form, New Dictionary(Of String, String) From {{"Port", "2301.5"}})
+            End Using
+        Finally
+            closer.Stop()
+        End Try
+        Assert.Equal({"ADT/Lab ports must be between 1 and 65,535"}, messages)
+        Assert.Equal(oldPort, node("ReceiverConfig")("Port").InnerText)
+    End Sub
+
 End Class
