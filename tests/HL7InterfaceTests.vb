@@ -179,4 +179,34 @@ Public Class HL7InterfaceTests
         Assert.False(receiver.Active)
     End Sub
 
+    ' A recipient row whose transmitter is gone from the configuration is deleted from the table.
+    <Fact>
+    Public Sub RecipientOfARemovedTransmitterIsDeleted()
+        HL7ADO.TargetApplication = Garvefen.GarvefenAppsEnum.appNeodata
+        Dim hospital As New Hospital()
+        hospital.ConnectionString = ConnectionString()
+        Using db As New SqlClient.SqlConnection(ConnectionString()),
+              insert As New SqlClient.SqlCommand("INSERT INTO InterfaceOutboundRecipients (HospitalID, TransID, Recipient, DataType, Condition, Active, SendItems) VALUES (@hospital, @trans, 'Old Lab', 1, 'TRUE', 1, '')", db),
+              count As New SqlClient.SqlCommand("SELECT COUNT(*) FROM InterfaceOutboundRecipients WHERE HospitalID = @hospital", db)
+            insert.Parameters.AddWithValue("@hospital", hospital.HospitalID)
+            insert.Parameters.AddWithValue("@trans", Guid.NewGuid().ToString())
+            count.Parameters.AddWithValue("@hospital", hospital.HospitalID)
+            db.Open()
+            insert.ExecuteNonQuery()
+            Assert.True(hospital.UpdateRecipientsTable())
+            Assert.Equal(0, CInt(count.ExecuteScalar()))
+        End Using
+    End Sub
+
+    ' A lab report whose collection and release dates are message timestamps (yyyyMMddHHmm) is written.
+    <Fact>
+    Public Sub LabReportShowsMessageTimestampDates()
+        Dim lab As New LabResult()
+        lab.SpecimenCollectDate = "202612141015"
+        lab.ReportReleaseDate = "202612141130"
+        Dim report As String = lab.GenerateReport()
+        Assert.Contains("Specimen Collection Date/Time: " & New Date(2026, 12, 14, 10, 15, 0).ToString("MM/dd/yy HH:mm"), report)
+        Assert.Contains("Report Release Date/Time: " & New Date(2026, 12, 14, 11, 30, 0).ToString("MM/dd/yy HH:mm"), report)
+    End Sub
+
 End Class
