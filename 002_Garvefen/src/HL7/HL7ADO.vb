@@ -2357,9 +2357,9 @@ Partial Public Class HL7ADO
             Try
                 InterfaceLogCn.Open()
                 ' OLE DB parameters are positional, so the ? takes the single parameter added
-                ' below whatever its name. The dates are written as # literals using the
-                ' DateTime's default string form.
-                Dim aCMD As New OleDbCommand("select * from InterfaceLog where HospitalID = ? and EntryDateTime >= #" & startDateTime & "# and EntryDateTime <= #" & endDateTime & "# ORDER BY SequenceNum", InterfaceLogCn)
+                ' below whatever its name. The dates are written as # literals in the month-first
+                ' form Jet reads, whatever the culture.
+                Dim aCMD As New OleDbCommand("select * from InterfaceLog where HospitalID = ? and EntryDateTime >= #" & startDateTime.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "# and EntryDateTime <= #" & endDateTime.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "# ORDER BY SequenceNum", InterfaceLogCn)
                 aCMD.Parameters.AddWithValue("Hospital ID", hosptialID)
                 Dim dt As New DataTable
                 Dim aDA As New OleDbDataAdapter(aCMD)
