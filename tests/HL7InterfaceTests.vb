@@ -209,4 +209,39 @@ Public Class HL7InterfaceTests
         Assert.Contains("Report Release Date/Time: " & New Date(2026, 12, 14, 11, 30, 0).ToString("MM/dd/yy HH:mm"), report)
     End Sub
 
+    ' Issue 48: a map line on a subcomponent (PID-3.1.1) of a field sent with subcomponents maps that subcomponent.
+    <Fact>
+    Public Sub MapLineOnASubcomponentIsMapped()
+        Dim hospital As Hospital = NewHospital()
+        Dim medRecId As HL7MapLine = hospital.GetReceiverMap(HL7Enumerations.TransmissionTypeEnum.Admission).MapLines.FindObject("OutputFieldName='MedRecId'")
+        Dim subComponent As Integer = medRecId.SubComponent
+        medRecId.SubComponent = 1
+        Try
+            Dim message As New HL7Message(SB & ADT.Replace("|123456^^^GEN^MR|", "|123456&GEN^^^GEN^MR|") & EB, New MessageSettings(NewReceiver()), Nothing, hospital)
+            Assert.True(message.ValidateAndParseHL7(), message.ErrorMessage)
+            Assert.True(message.RunFilters(), message.ErrorMessage)
+            Assert.True(message.ConvertMessageToXML(), message.ErrorMessage)
+            Assert.Equal("123456", message.XMLDoc.SelectSingleNode("//MedRecId").InnerText)
+            Assert.Equal("Baby", message.XMLDoc.SelectSingleNode("//LastName").InnerText)
+        Finally
+            medRecId.SubComponent = subComponent
+        End Try
+    End Sub
+
+    ' Issue 48: a map line's flag attribute (a name without a value) survives saving, and a copied line has its own attributes.
+    <Fact>
+    Public Sub MapLineKeepsFlagAttributesAndCopiesOwnAttributes()
+        Dim line As New HL7MapLine()
+        line.AttributeString = "Translate,MaxLength=10"
+        Dim saved As New HL7MapLine()
+        saved.AttributeString = line.AttributeString
+        Assert.True(saved.HasAttribute("Translate"), saved.AttributeString)
+        Assert.Equal("10", saved.GetAttribute("MaxLength").Text)
+
+        Dim copy As New HL7MapLine(line)
+        copy.Attributes.Add(New Garvefen.isoListItem("Trim", "true"))
+        Assert.False(line.HasAttribute("Trim"))
+        Assert.True(line.HasAttribute("Translate"))
+    End Sub
+
 End Class
