@@ -244,4 +244,89 @@ Public Class HL7InterfaceTests
         Assert.True(line.HasAttribute("Translate"))
     End Sub
 
+    ' Issue 48: an ADT^A01 whose second half arrives a second after its first over MLLP is taken as one message:
+    ' acknowledged with AA and the infant written, as when it comes in one piece.
+    <Fact>
+    Public Sub ReceiverJoinsAnAdtThatArrivesInTwoParts()
+        Dim cn = DirectCast(FormatterServices.GetUninitializedObject(GetType(OleDb.OleDbConnection)), OleDb.OleDbConnection)
+        GC.SuppressFinalize(cn)
+        Dim logConnection As FieldInfo = GetType(clsLogging).GetField("_connection", BindingFlags.NonPublic Or BindingFlags.Static)
+        Dim listener As New TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        Dim port As Integer = CType(listener.LocalEndpoint, IPEndPoint).Port
+        listener.Stop()
+        HL7ADO.TargetApplication = Garvefen.GarvefenAppsEnum.appNeodata
+        Config.configFile = New Xml.XmlDocument
+        Config.configFile.Load(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "InterfaceManager", "ndinterface.cfg"))
+        Dim node As Xml.XmlNode = Config.configFile.SelectSingleNode("/Config/Hospital")
+        node("ConnectionString").InnerText = ConnectionString()
+        node("ReceiverConfig")("Port").InnerText = port.ToString()
+        node("ReceiverConfig")("LoggingLevel").InnerText = "0"
+        Dim hospital As New Hospital(node)
+        Dim ado As New HL7ADO(hospital.ConnectionString)
+        Assert.True(ado.CreateMap(hospital.GetDefaultMap(HL7Enumerations.TransmissionTypeEnum.Admission, "2.3"), hospital.HospitalID, hospital.GetApplicationFields()), ado.ErrorMessage)
+        Assert.True(hospital.RefreshMaps())
+        Using db As New SqlClient.SqlConnection(ConnectionString()),
+              cmd As New SqlClient.SqlCommand("DELETE FROM InterfaceSettings WHERE optionField = @name; INSERT INTO InterfaceSettings (optionField, optionValue) VALUES (@name, @value)", db)
+            cmd.Parameters.AddWithValue("@name", "GarvefenADT")
+            cmd.Parameters.AddWithValue("@value", "True")
+            db.Open()
+            cmd.ExecuteNonQuery()
+        End Using
+        logConnection.SetValue(Nothing, cn)
+        Dim receiver As New HL7Receiver(node("ReceiverConfig"), hospital)
+        logConnection.SetValue(Nothing, Nothing)
+        Assert.False(receiver.HasError, receiver.ErrorMessage)
+        Dim receiving As New Threading.Thread(Sub() receiver.StartListening()) With {.IsBackground = True}
+        receiving.Start()
+        Try
+            Dim client As TcpClient = Nothing
+            For i = 1 To 100
+                Try
+                    client = New TcpClient("127.0.0.1", port)
+                    Exit For
+                Catch ex As SocketException
+                    Threading.Thread.Sleep(100)
+                End Try
+            Next
+            Assert.True(client IsNot Nothing, receiver.ErrorMessage)
+            Using client
+                Dim stream = client.GetStream()
+                stream.ReadTimeout = 20000
+                Dim framed As String = SB & ADT.Replace("MSG00001", "MSG04802").Replace("123456^^^GEN^MR", "480200^^^GEN^MR").Replace("|P|2.3", "|T|2.3").Replace("|M" & vbCr, "|M||||||||||A4802" & vbCr) & New String("|"c, 41) & "202612141015" & vbCr & EB
+                Dim half As Integer = framed.IndexOf("PID|")
+                Dim bytes = Text.Encoding.ASCII.GetBytes(framed.Substring(0, half))
+                stream.Write(bytes, 0, bytes.Length)
+                Threading.Thread.Sleep(1500)
+                bytes = Text.Encoding.ASCII.GetBytes(framed.Substring(half))
+                stream.Write(bytes, 0, bytes.Length)
+                Dim ack As String = ""
+                Dim buffer(4095) As Byte
+                Do Until ack.EndsWith(EB)
+                    Dim n = stream.Read(buffer, 0, buffer.Length)
+                    If n = 0 Then Exit Do
+                    ack &= Text.Encoding.ASCII.GetString(buffer, 0, n)
+                Loop
+                Assert.Contains(vbCr & "MSA|AA|MSG04802", ack)
+            End Using
+            Dim lastName As Object = Nothing
+            Using db As New SqlClient.SqlConnection(ConnectionString()),
+                  cmd As New SqlClient.SqlCommand("SELECT LastName FROM ADTData WHERE MedRecID = @mrn AND AssignedLocation = @location", db)
+                cmd.Parameters.AddWithValue("@mrn", "480200")
+                cmd.Parameters.AddWithValue("@location", "NICU")
+                db.Open()
+                For i = 1 To 100
+                    lastName = cmd.ExecuteScalar()
+                    If lastName IsNot Nothing Then Exit For
+                    Threading.Thread.Sleep(100)
+                Next
+            End Using
+            Assert.Equal("Baby", lastName)
+        Finally
+            receiver.StopInterface()
+            receiving.Join(10000)
+        End Try
+        Assert.False(receiver.Active)
+    End Sub
+
 End Class
