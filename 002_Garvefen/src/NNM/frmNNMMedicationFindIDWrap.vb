@@ -20,8 +20,8 @@ Public Class frmNNMMedicationFindIDWrap
 #End Region
 
     ''' <summary>
-    ''' Sets PassKey to the selected code on OK and to empty otherwise; an exception leaves PassKey
-    ''' unchanged.
+    ''' Sets PassKey to the selected code on OK and to empty otherwise; an exception also leaves
+    ''' PassKey empty.
     ''' </summary>
     Public Sub ShowFrm(ByVal SetupMode As Boolean)
         Try
@@ -31,6 +31,7 @@ Public Class frmNNMMedicationFindIDWrap
             'If press enter then select and close
             If frm.DialogResult = System.Windows.Forms.DialogResult.OK Then PassKey = frm.SelectedMedicationCodeID Else PassKey = String.Empty
         Catch ex As Exception
+            PassKey = String.Empty
             modError.GenericErrorPrompt(ex)
         End Try
     End Sub
