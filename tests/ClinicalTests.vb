@@ -397,4 +397,46 @@ Public Class ClinicalTests
         Assert.Contains("(Max O2: 60%)  (Max O2 > 2 hours: 40%)", modFNMisc.O2TherapySummary(infant, False, False))
     End Sub
 
+    ''' <summary>
+    ''' Issue 48: an admitted infant with its mother, pregnancy and fetus, read from the database (their models not yet
+    ''' loaded), validates without a null reference.
+    ''' </summary>
+    <Fact>
+    Public Sub InfantWithChildModelsNotLoadedValidates()
+        Dim orgID As String = Connect()
+        For Each t As String In {"Mothers", "Pregnancies", "Fetuses", "PregnancyDeliveryStatistics"}
+            Exec("DELETE FROM " & t & " WHERE " & If(t = "Mothers", "MotherID", If(t = "Fetuses", "FetusID", "PregnancyID")) & " = " & PatientID)
+        Next
+        Admit(NewInfant(orgID))
+        FormEditTests.Exec("INSERT INTO Mothers (MotherID, OrgID, CurrentFirstName, CurrentLastName) VALUES (@p0, @p1, 'Mum', 'Test')", PatientID, orgID)
+        FormEditTests.Exec("INSERT INTO Pregnancies (PregnancyID, OrgID, MotherID) VALUES (@p0, @p1, @p0)", PatientID, orgID)
+        FormEditTests.Exec("INSERT INTO Fetuses (FetusID, OrgID, PregnancyID) VALUES (@p0, @p1, @p0)", PatientID, orgID)
+        FormEditTests.Exec("INSERT INTO PregnancyDeliveryStatistics (OrgID, PregnancyID) VALUES (@p1, @p0)", PatientID, orgID)
+        Exec("UPDATE Infants SET MotherID = " & PatientID & ", PregnancyID = " & PatientID & ", FetusID = " & PatientID & " WHERE PatientID = " & PatientID)
+        Dim infant As New NNMInfant(orgID, PatientID, "frminitialentry.load_patient_info")
+        infant.ActiveAdmission = infant.AdmissionAsOf(Date.Now)
+        Assert.True(infant.Validate(), If(infant.Err Is Nothing, "", infant.Err.Description))
+    End Sub
+
+    ''' <summary>
+    ''' Issue 48: the run details of O2RunAnalysisWritesTheMaximaHeldOverTwoHours, stored latest first, give the same
+    ''' maxima held over two hours.
+    ''' </summary>
+    <Fact>
+    Public Sub O2RunAnalysisTakesDetailsInTimeOrder()
+        Dim orgID As String = Connect()
+        Dim infant As NNMInfant = NewInfant(orgID)
+        infant.ActiveAdmission = Admit(infant)
+        Exec("DELETE FROM InfantO2TherapyRunDetails WHERE InfantO2TherapyRunID = 9001")
+        Exec("DELETE FROM InfantO2TherapyRuns WHERE InfantO2TherapyRunID = 9001")
+        FormEditTests.Exec("INSERT INTO InfantO2TherapyRuns (InfantO2TherapyRunID, OrgID, PatientID, AdmitID, DeliveryMode, StartDate, StartTime, EndDate, EndTime, RunComplete) VALUES (9001, @p0, @p1, @p3, 'NC', @p2, '08:00:00', @p2, '12:00:00', 1)", orgID, PatientID, Date.Today, infant.ActiveAdmission.AdmitID)
+        For Each d In {New With {.ID = 9001, .Time = "11:00:00", .Pct = 30}, New With {.ID = 9002, .Time = "10:30:00", .Pct = 60}, New With {.ID = 9003, .Time = "08:00:00", .Pct = 40}}
+            FormEditTests.Exec("INSERT INTO InfantO2TherapyRunDetails (InfantO2TherapyRunDetailsID, OrgID, PatientID, InfantO2TherapyRunID, DataDate, DataTime, DeliveryMode, O2Percent, FlowRate) VALUES (@p0, @p1, @p2, 9001, @p3, @p4, 'NC', @p5, 1)", d.ID, orgID, PatientID, Date.Today, d.Time, d.Pct)
+        Next
+        Call New NNMInterop().Update_O2_Max_Values(9001)
+        Dim dt As DataTable = Nothing
+        ICLADO.CreateAndFillDt("SELECT * FROM InfantO2TherapyRuns WHERE InfantO2TherapyRunID = 9001", dt)
+        Assert.Equal({60.0, 40.0, 1.0, 0.0}, {"MaxPercentEver", "MaxPercentGT2Hrs", "MaxRateGT2Hrs", "MaxPeepGT2Hrs"}.Select(Function(c) GenericADO.DbDbl(dt.Rows(0)(c))))
+    End Sub
+
 End Class

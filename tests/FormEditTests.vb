@@ -142,6 +142,24 @@ Public Class FormEditTests
         Assert.True(importer.MergeList(file, New Dictionary(Of DataRow, ErrBase)), If(importer.Err Is Nothing, "", importer.Err.Description))
     End Sub
 
+    ''' <summary>Issue 48: a new code merged into a list keyed by its own ID column (BloodScreenCodeID) is stored and its key given back.</summary>
+    <Fact>
+    Public Sub MergedListEntryGetsItsNewKey()
+        ConnectAndLogIn()
+        Exec("DELETE FROM BloodScreenCodes WHERE BloodScreenCodeID = @p0", "TSTKEY")
+        Dim source As New DataTable
+        For Each c As String In {"BloodScreenCodeID", "Description", "Active", ListImporter.NewKeyColName}
+            source.Columns.Add(c, If(c = "Active", GetType(Boolean), GetType(String)))
+        Next
+        source.Rows.Add("TSTKEY", "Key test screen", True, Nothing)
+        Dim importer As New ListImporter(ICLADO.GetConnection(), GarvefenAppsEnum.appNNM, "admin", "BloodScreenCodes")
+        Dim errors As New Dictionary(Of DataRow, ErrBase)
+        Assert.True(importer.MergeList(source, errors))
+        Assert.Empty(errors)
+        Assert.Equal("TSTKEY", CStr(source.Rows(0)(ListImporter.NewKeyColName)))
+        Assert.Equal("Key test screen", CStr(ICLADO.ExecScalar("SELECT Description FROM BloodScreenCodes WHERE BloodScreenCodeID = 'TSTKEY'")))
+    End Sub
+
     ''' <summary>
     ''' An extract's data points as a user enters them: the data point picked by its description is saved as its code, and
     ''' one without a name (the XML element its value is written under) is refused by the data point's rules.
