@@ -427,8 +427,8 @@ Namespace NNM.ChecklistTool
 
             If Not m_IsDeleted Then
 
-                ' The new-ID lookup runs on the adapter's insert transaction. The Catch rolls back
-                ' this same transaction.
+                ' The new-ID lookup runs on the adapter's insert transaction. The caller's Catch rolls
+                ' back this same transaction.
                 Trans = DaResults.InsertCommand.Transaction
 
                 ' Try to locate node in table with same ID.
@@ -566,11 +566,8 @@ Namespace NNM.ChecklistTool
             Return ModTask.DbErrorEnum.OK
 
         Catch ex As Exception
-            If Trans IsNot Nothing Then
-                Trans.Rollback()
-                Trans = Nothing
-            End If
-            modError.GenericErrorPrompt(ex, "", True, False)
+            ' The transaction belongs to the caller, which rolls it back and shows the error.
+            Throw
         End Try
 
     End Function
