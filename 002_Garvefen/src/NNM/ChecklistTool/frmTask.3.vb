@@ -180,9 +180,8 @@ Partial Public Class FrmTask
     Private Sub cmdNow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNow.Click
         Try
             Dim CurrentDateTime As DateTime = ModTask.GetCurrentDateTime(Nothing)
-            ' Formatting as MM/dd/yyyy and parsing back with CDate drops the time part, so the
-            ' date field holds midnight of the current day.
-            Me.dtDoneDate.Value = CDate(CurrentDateTime.ToString("MM/dd/yyyy"))
+            ' The time part is dropped, so the date field holds midnight of the current day.
+            Me.dtDoneDate.Value = CurrentDateTime.Date
             m_CurrentTask.CompletionDate = CDate(dtDoneDate.Value)
 
             ' Moving from the add time to the getserver time
