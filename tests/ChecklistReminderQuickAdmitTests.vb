@@ -65,6 +65,32 @@ Public Class ChecklistReminderQuickAdmitTests
     End Sub
 
     <Fact>
+    Public Sub ACopiedTaskCodeKeepsItsEventFlowsheetSetting()
+        Dim source As New TaskSettings("TSTCOPY", "Line care", TaskSettings.TypeEnum.SingleTask)
+        source.EventFlowsheetEnable = True
+        Assert.True(New TaskSettings(source).EventFlowsheetEnable)
+    End Sub
+
+    <Fact>
+    Public Sub ATasksDatesKeepDayAndMonthUnderADayFirstRegionalSetting()
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Try
+            Dim task As New TaskData(Nothing)
+            task.StartDate = New Date(2026, 3, 25, 14, 30, 0)
+            task.CompletionDate = New Date(2026, 4, 5, 8, 0, 0)
+            Dim node As New TaskNodeData(task, New TaskNodeSettings("Dressing"), False)
+            node.DoneDate = New Date(2026, 4, 5, 9, 15, 0)
+
+            Assert.Equal(New Date(2026, 3, 25), task.StartDate)
+            Assert.Equal(New Date(2026, 4, 5), task.CompletionDate)
+            Assert.Equal(New Date(2026, 4, 5), node.DoneDate)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AdmitRunsTheReminderRulesAndOnlyTheMatchingRuleMakesAReminder()
         ConnectAndLogIn()
         Dim org As String = NNMGlobals.CurrentUser.OrgID
