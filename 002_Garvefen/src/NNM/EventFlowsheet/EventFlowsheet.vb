@@ -404,8 +404,9 @@ Public Class frmEventFlowsheetPickerWrap
 
             Dim mdlEvent As mdlEventFlowsheet = frmEventFlowsheetPicker.NewEventFlowsheet(GetInfant(), Nothing, Nothing)
             If mdlEvent Is Nothing Then Exit Sub
-            Dim frm As New frmEventFlowsheet(mdlEvent)
-            frm.ShowDialog()
+            Using frm As New frmEventFlowsheet(mdlEvent)
+                frm.ShowDialog()
+            End Using
         Catch ex As Exception
             GenericErrorPrompt(ex, "", True, False)
         End Try
@@ -423,15 +424,17 @@ Public Class frmEventFlowsheetPickerWrap
             Dim mdlEvent As mdlEventFlowsheet = mdlEventFlowsheet.GetEventFlowsheet(GetInfant(), "procedure", InfantProcedureID.ToString())
             ' An existing flowsheet for the procedure opens directly, without the picker.
             If mdlEvent IsNot Nothing Then
-                Dim frm1 As New frmEventFlowsheet(mdlEvent)
-                frm1.ShowDialog()
+                Using frm1 As New frmEventFlowsheet(mdlEvent)
+                    frm1.ShowDialog()
+                End Using
                 Return True
             End If
 
             mdlEvent = frmEventFlowsheetPicker.NewEventFlowsheet(GetInfant(), "procedure", InfantProcedureID.ToString())
             If mdlEvent IsNot Nothing Then
-                Dim frm2 As New frmEventFlowsheet(mdlEvent)
-                frm2.ShowDialog()
+                Using frm2 As New frmEventFlowsheet(mdlEvent)
+                    frm2.ShowDialog()
+                End Using
                 Return True
             End If
 
