@@ -519,6 +519,11 @@ Namespace Dashboard
 #Region "Dispose Code"
 
         Protected Overridable Sub Dispose(disposing As Boolean)
+            If pollingTimer IsNot Nothing Then
+                pollingTimer.Stop()
+                pollingTimer.Dispose()
+                pollingTimer = Nothing
+            End If
             disposedValue = True
         End Sub
 
