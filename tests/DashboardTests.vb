@@ -118,4 +118,19 @@ Public Class DashboardTests
         Assert.Equal("1.62", value())
     End Sub
 
+    ''' <summary>
+    ''' Issue 48: a patient whose sex is not recorded yet (Sex NULL) still builds its FHIR Patient, with gender unknown.
+    ''' </summary>
+    <Fact>
+    Public Sub PatientWithNoSexRecordedBuildsWithGenderUnknown()
+        Dim dt As New DataTable
+        For Each c As String In {"PatientID", "MedRecNum", "LastName", "FirstName", "Sex", "Twin", "Address1", "Address2", "City", "State", "Zip", "County", "BirthDate"}
+            dt.Columns.Add(c)
+        Next
+        dt.Rows.Add(7, "FHIR-0048", "Garden", "Baby", DBNull.Value, "", "1 Main St", "", "Provo", "UT", "84601", "", "2026-12-12")
+        Dim doc = FHIRUtilities.SerializeResourceToXMLDoc(NeoDataFunctions.BuildPatient(dt.Rows(0)), GetType(Patient))
+        Assert.Equal("unknown", FHIRUtilities.SearchForStringValue(doc, "/Patient/gender"))
+        Assert.Equal("Garden", FHIRUtilities.SearchForStringValue(doc, "/Patient/name/family"))
+    End Sub
+
 End Class

@@ -188,4 +188,17 @@ Public Class FormEditTests
         Assert.Equal("MRN", CStr(ICLADO.ExecScalar("SELECT DataPointCodeID FROM DataExtractDataPoints WHERE DataExtractID = 9035 AND AltAbbreviation = 'MRN'")))
     End Sub
 
+    ''' <summary>Issue 48: a combo box of plain items whose value is cleared shows no item, not the first one.</summary>
+    <Fact>
+    Public Sub ComboBoxOfPlainItemsClearedSelectsNoItem()
+        Using box As New ISOComboBox
+            box.Items.Add("Male")
+            box.Items.Add("Female")
+            box.Value = "Female"
+            Assert.Equal(1, box.SelectedIndex)
+            box.Value = Nothing
+            Assert.Equal(-1, box.SelectedIndex)
+        End Using
+    End Sub
+
 End Class
