@@ -29,7 +29,7 @@ Public Class frmNewColumnQuickView
                             " ShortDescription as ShortDescription  from NNMColumnDescriptions " &
                             " WHERE NNMTableName IN ('Bili','CBC','LFTs','NeoProfile','NrsBloodGases') AND NNMColumnName NOT IN ('DataTime','Revision','UpdatedBy')  " &
                             " union " &
-                            " select 'Flowsheet:  ' + GridDefinitions.Caption + ' - ' + CASE WHEN GridSplitDefinitions.Caption = '' THEN '' ELSE GridSplitDefinitions.Caption  + ' - ' END  + GridColumnDefinitions.Caption As DisplayValue, " &
+                            " select 'Flowsheet:  ' + GridDefinitions.Caption + ' - ' + CASE WHEN GridSplitDefinitions.Caption IS NULL OR GridSplitDefinitions.Caption = '' THEN '' ELSE GridSplitDefinitions.Caption  + ' - ' END  + GridColumnDefinitions.Caption As DisplayValue, " &
                             " NNMTableName + '.' + NNMColumnName as codeValue, ShortDescription As ShortDescription from nnmcolumndescriptions " &
                             " left join griddefinitions on NNMColumnDescriptions.NNMTableName = GridDefinitions.TableName " &
                             " left join GridColumnDefinitions ON GridDefinitions.TableName = GridColumnDefinitions.GridTable AND GridColumnDefinitions.DbColumnName = NNMColumnDescriptions.NNMColumnName   " &
