@@ -49,8 +49,8 @@ Public Class frmEventGridDesigner
         FlowsheetStartDateTime = Now.AddMinutes(-30)
         FlowsheetEndDateTime = Now
         FlowsheetTimeFrameSelect = " AND  ( (DataDate = " & SQLDate(FlowsheetStartTime, True) & " " &
-                                       "           AND DataTime >= " & SQLStr(FlowsheetStartTime.ToString("hh:mm")) & ")    OR " &
-                                       " (DataDate = " & SQLDate(FlowsheetStartTime.AddDays(1), True) & " AND DataTime <  " & SQLStr(FlowsheetStartTime.ToString("hh:mm")) & ")       )"
+                                       "           AND DataTime >= " & SQLStr(FlowsheetStartTime.ToString("HH:mm")) & ")    OR " &
+                                       " (DataDate = " & SQLDate(FlowsheetStartTime.AddDays(1), True) & " AND DataTime <  " & SQLStr(FlowsheetStartTime.ToString("HH:mm")) & ")       )"
     End Sub
 
     Private Sub BuildInternalTableStructure()
@@ -102,7 +102,10 @@ Public Class frmEventGridDesigner
         For Each c As mdlGridColumnDefinition In currentGridDef.ColumnDefinitionsCurrentlyActive
             If Not c.DBColDef Is Nothing Then
                 If Not c.FieldStr("SampleValue") = "" Then
-                    row(c.DBColumnname) = c.FieldStr("SampleValue")
+                    Try
+                        row(c.DBColumnname) = c.FieldStr("SampleValue")
+                    Catch ex As Exception
+                    End Try
                 End If
             End If
         Next
@@ -137,7 +140,9 @@ Public Class frmEventGridDesigner
         ' Controls are removed in reverse order so that RemoveAt does not skip the next control.
         For i = parent.Controls.Count - 1 To 0 Step -1
             If TypeOf parent.Controls.Item(i) Is FlowsheetGrid Then
+                Dim oldGrid As Control = parent.Controls.Item(i)
                 parent.Controls.RemoveAt(i)
+                oldGrid.Dispose()
             End If
         Next
         parent.Controls.Add(currentGrid)
