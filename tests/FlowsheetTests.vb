@@ -401,4 +401,20 @@ Public Class FlowsheetTests
         Assert.Contains("Description", eventType.Err.Description)
     End Sub
 
+    ''' <summary>
+    ''' Issue 48: a monitor value whose grid caption holds the micro sign, as in a unit label, is read back from the
+    ''' audit text with its caption, table, field and revision in their places.
+    ''' </summary>
+    <Fact>
+    Public Sub MonitorAuditOfACaptionWithAMicroSignReadsBackItsFields()
+        Dim data As New MonitorTransferData("")
+        data.Add(New MonitorTransferData.MonitorTransferDataPoint(#1/2/2026 10:00:00 AM#, 12.5D, "Dopamine µg/kg/min", "NrsVitals1", "Dopamine", 2))
+        Dim point As MonitorTransferData.MonitorTransferDataPoint = New MonitorTransferData(data.Serialize()).MonitorDataTransferred(0)
+        Assert.Equal("Dopamine µg/kg/min", point.GridCaptionAtTimeOfTransfer)
+        Assert.Equal("NrsVitals1", point.DBTableName)
+        Assert.Equal("Dopamine", point.DBFieldName)
+        Assert.Equal(2, point.RevisionNum)
+        Assert.Equal(12.5D, point.ValueFromMonitor)
+    End Sub
+
 End Class
