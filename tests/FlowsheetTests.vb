@@ -417,4 +417,26 @@ Public Class FlowsheetTests
         Assert.Equal(12.5D, point.ValueFromMonitor)
     End Sub
 
+    ''' <summary>
+    ''' Issue 48: the grid designer opens on the Vitals 1 grid when its heart rate column keeps a sample value that is not
+    ''' a number; that cell stays empty.
+    ''' </summary>
+    <Fact>
+    Public Sub GridDesignerOpensWhenASampleValueIsNotANumber()
+        Connect()
+        Const setSample As String = "UPDATE GridColumnDefinitionsDRAFT SET SampleValue = {0} WHERE GridTable = 'NrsVitals1' AND DBColumnName = 'HeartRate'"
+        Assert.True(ICLADO.ExecNonQuery(String.Format(setSample, "'150 bpm'"), True, ""))
+        Try
+            FlowsheetGridDefinitions.ClearDefinitions()
+            Dim tab As mdlTabDefinition = New mstTabDefinition("SELECT * FROM TabDefinitionsDRAFT WHERE PrimaryTable = 'NrsVitals1'", True).Cast(Of mdlTabDefinition)().First()
+            Using designer As New frmGridDesigner(FlowsheetGridDefinitions.gridDRAFTDefinitions("NrsVitals1"), tab)
+                designer.Show()
+                Assert.True(designer.Visible)
+            End Using
+        Finally
+            ICLADO.ExecNonQuery(String.Format(setSample, "NULL"), True, "")
+            FlowsheetGridDefinitions.ClearDefinitions()
+        End Try
+    End Sub
+
 End Class
