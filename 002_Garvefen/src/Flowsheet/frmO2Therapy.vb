@@ -531,6 +531,9 @@ Public Class frmO2Therapy
                                     pnl.Controls.Add(ctl)
                                     ctlMgr.AddCtlStrategy(New CtlStrategyChecklistGeneralTask(radColumnName, ctl, radColDefn))
 
+                                Case Else
+                                    ' An empty placeholder keeps the label paired with one cell.
+                                    pnl.Controls.Add(New Label())
                             End Select
                         Case GridColumnType.Number
                             Dim ctl As New ISONumericTextBox
