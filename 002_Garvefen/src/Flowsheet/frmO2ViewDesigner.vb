@@ -67,7 +67,7 @@ Public Class frmO2ViewDesigner
             gd.FieldDate("LastMovedToProductionOn") = movedOn
             gd.Commit()
         Next
-        FlowsheetSQL.ExecuteSql("DELETE FROM GridColumnDefinitions WHERE GridTable = @p0 AND SplitID = -1", tableName)
+        FlowsheetSQL.ExecuteSql("DELETE FROM GridColumnDefinitionsDRAFT WHERE GridTable = @p0 AND SplitID = -1", tableName)
         FlowsheetSQL.ExecuteSql("UPDATE GridColumnDefinitions SET ActiveDateHistory = NULL WHERE GridTable = @p0", tableName)
         t.Commit()
         FlowsheetGridDefinitions.ClearDefinitions()
