@@ -196,6 +196,7 @@ Public Class mdlGridSplitDefinition
 			FirstTimeIn = True
 			trn = CnBeginTransaction(Connection)
 		End If
+		Try
 		If Not MyBase.Commit() Then
 			If FirstTimeIn Then trn.Rollback()
 			Return False
@@ -227,6 +228,10 @@ Public Class mdlGridSplitDefinition
 
 		If FirstTimeIn Then trn.Commit()
 		Return True
+		Catch
+			If FirstTimeIn Then trn.Rollback()
+			Throw
+		End Try
 	End Function
 	Public Overrides Function Delete() As Boolean
 		If IsDefaultGrid Then
