@@ -860,6 +860,8 @@ Public Class frmEventGridDesigner
         ' ZoomFactor is 1 while the preview is open and is set to 1 again once it closes.
         CurrentUser.ZoomFactor = 1
         frm.ShowDialog()
+        frm.Dispose()
+        currentGridDef.Grid = previewGrid
         CurrentUser.ZoomFactor = 1
     End Sub
 End Class
