@@ -383,6 +383,32 @@ Public Class FlowsheetTests
         Assert.Matches("Subreport: FluidTotals(\r?\n.*)*DataText: .*Oral/NG: </b>20", preview)
     End Sub
 
+    ''' <summary>
+    ''' A day with a commented entry, then a day with none: the grid's comments box, which showed the entry's comment,
+    ''' is emptied when the modelset is refreshed to the empty day.
+    ''' </summary>
+    <Fact>
+    Public Sub RefreshToADayWithoutEntriesEmptiesTheCommentsBox()
+        Dim infant As NNMInfant = AdmittedInfant(Connect())
+        Dim start As DateTime
+        RecordHeartRate(infant, start)
+        Assert.True(ICLADO.ExecNonQuery("UPDATE NrsVitals1 SET LongComments = 'Settled after feed' WHERE PatientID = " & PatientID, True, ""))
+        Dim vitals As mstFlowsheetVitals1 = VitalsOfYesterday(infant, start)
+        Dim grid As FlowsheetGrid = CType(GetType(mdlGridDefinition).GetProperty("Grid", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(FlowsheetGridDefinitions.gridDefinitions("NrsVitals1")), FlowsheetGrid)
+        Using box As New TextBox
+            grid.CommentsBox = box
+            Try
+                vitals.RefreshModelset(NDDateTime.SQLTimeframe("DataDate", "DataTime", start, start.AddDays(1).AddMinutes(-1)))
+                Assert.Equal("Settled after feed", box.Text)
+                vitals.RefreshModelset(NDDateTime.SQLTimeframe("DataDate", "DataTime", start.AddDays(-1), start.AddMinutes(-1)))
+                Assert.Equal(0, vitals.Count)
+                Assert.Equal("", box.Text)
+            Finally
+                grid.CommentsBox = Nothing
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>Issue 37: Event Flowsheet Setup refuses an event type that is empty or longer than its column (20), and an over-long description.</summary>
     <Fact>
     Public Sub EventTypeSetupRefusesAnEmptyOrOverLongType()
