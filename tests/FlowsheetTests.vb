@@ -409,6 +409,29 @@ Public Class FlowsheetTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' An IV started at 08:00 of yesterday's flowsheet day, with a pump entry at 10:00, revised with a stop time of
+    ''' 09:00: the stop time earlier than the IV's entry is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub RevisedIVStoppedBeforeItsPumpEntryIsRefused()
+        Dim orgID As String = Connect()
+        Dim infant As NNMInfant = AdmittedInfant(orgID)
+        Dim start As DateTime = Date.Today.AddDays(-1) + CDate(NNMConfig.NNMConfigItem("FlowsheetStartTime")).TimeOfDay
+        For Each sql As String In {"DELETE FROM NrsIVs WHERE PatientID = 9101", "DELETE FROM NrsIVEntries WHERE PatientID = 9101",
+                                   "INSERT INTO NrsIVs (NrsIVsID, OrgID, PatientID, IVIDUserAssigned, StartDate, StartTime, Revision, ComponentsDescription) VALUES (9102, 'ORG', 9101, 'B1', DAY, '08:00:00', 0, 'D 10%')",
+                                   "INSERT INTO NrsIVEntries (NrsIVEntriesID, OrgID, PatientID, NrsIVsID, IVIDUserAssigned, DataDate, DataTime, Revision, AmtOnPump) VALUES (9102, 'ORG', 9101, 9102, 'B1', DAY, '10:00', 0, 5)"}
+            Assert.True(ICLADO.ExecNonQuery(sql.Replace("'ORG'", GenericADO.SQLStr(orgID)).Replace("DAY", GenericADO.SQLDate(start.Date, True)), True, ""), sql)
+        Next
+        Dim ivs As New mstFlowsheetIVs(infant, FlowsheetGridDefinitions.gridDefinitions("NrsIVs"), NDDateTime.SQLTimeframe("DataDate", "DataTime", start, start.AddDays(1).AddMinutes(-1)))
+        Assert.Equal(1, ivs.Count)
+        Dim revision As mdlFlowsheet = ivs.NewEntryAsRevision(ivs(0))
+        revision("StopDate") = start.Date
+        revision("StopTime") = "09:00"
+        Assert.False(revision.ValidateEntryForCommit())
+        Assert.Contains("Stop time cannot be earlier", revision.Err.Description)
+    End Sub
+
     ''' <summary>Issue 37: Event Flowsheet Setup refuses an event type that is empty or longer than its column (20), and an over-long description.</summary>
     <Fact>
     Public Sub EventTypeSetupRefusesAnEmptyOrOverLongType()
