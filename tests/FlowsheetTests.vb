@@ -432,6 +432,44 @@ Public Class FlowsheetTests
         Assert.Contains("Stop time cannot be earlier", revision.Err.Description)
     End Sub
 
+    ''' <summary>
+    ''' An IV of yesterday's flowsheet day continued on today's, whose first reading today is 10 ml and last 30 ml: a
+    ''' last reading of 20 ml yesterday is refused, as it is more than the first reading today.
+    ''' </summary>
+    <Fact>
+    Public Sub LastIVReadingAboveTheFirstReadingOfItsContinuationIsRefused()
+        Dim orgID As String = Connect()
+        Dim infant As NNMInfant = AdmittedInfant(orgID)
+        Dim start As DateTime = Date.Today.AddDays(-1) + CDate(NNMConfig.NNMConfigItem("FlowsheetStartTime")).TimeOfDay
+        For Each sql As String In {"DELETE FROM NrsIVs WHERE PatientID = 9101", "DELETE FROM NrsIVEntries WHERE PatientID = 9101",
+                                   "INSERT INTO NrsIVs (NrsIVsID, OrgID, PatientID, IVIDUserAssigned, StartDate, StartTime, Revision, ComponentsDescription) VALUES (9103, 'ORG', 9101, 'C1', DAY, '08:00:00', 0, 'D 10%')",
+                                   "INSERT INTO NrsIVs (NrsIVsID, OrgID, PatientID, IVIDUserAssigned, continuedfromid, StartDate, StartTime, Revision, ComponentsDescription) VALUES (9104, 'ORG', 9101, 'C2', 'C1', NEXT, NEXTSTART, 0, 'D 10%')",
+                                   "INSERT INTO NrsIVEntries (NrsIVEntriesID, OrgID, PatientID, NrsIVsID, IVIDUserAssigned, DataDate, DataTime, Revision, AmtOnPump) VALUES (9103, 'ORG', 9101, 9103, 'C1', DAY, '10:00', 0, 5)",
+                                   "INSERT INTO NrsIVEntries (NrsIVEntriesID, OrgID, PatientID, NrsIVsID, IVIDUserAssigned, DataDate, DataTime, Revision, AmtOnPump) VALUES (9104, 'ORG', 9101, 9104, 'C2', NEXT, FIRST, 0, 10)",
+                                   "INSERT INTO NrsIVEntries (NrsIVEntriesID, OrgID, PatientID, NrsIVsID, IVIDUserAssigned, DataDate, DataTime, Revision, AmtOnPump) VALUES (9105, 'ORG', 9101, 9104, 'C2', NEXT, LAST, 0, 30)"}
+            Assert.True(ICLADO.ExecNonQuery(sql.Replace("'ORG'", GenericADO.SQLStr(orgID)).Replace("NEXTSTART", GenericADO.SQLStr(start.AddMinutes(30).ToString("HH:mm"))).Replace("NEXT", GenericADO.SQLDate(start.Date.AddDays(1), True)).Replace("DAY", GenericADO.SQLDate(start.Date, True)).Replace("FIRST", GenericADO.SQLStr(start.AddHours(1).ToString("HH:mm"))).Replace("LAST", GenericADO.SQLStr(start.AddHours(5).ToString("HH:mm"))), True, ""), sql)
+        Next
+        Dim ivs As New mstFlowsheetIVs(infant, FlowsheetGridDefinitions.gridDefinitions("NrsIVs"), NDDateTime.SQLTimeframe("DataDate", "DataTime", start, start.AddDays(1).AddMinutes(-1)))
+        Assert.Equal(1, ivs.Count)
+        Dim entries As New mstFlowsheetIVEntries(infant, FlowsheetGridDefinitions.gridDefinitions("NrsIVEntries"), CType(ivs(0), mdlFlowsheetIVs))
+        Dim entry As mdlFlowsheet = entries.NewEntry()
+        entry("DataDate") = start.Date
+        entry("DataTime") = start.AddHours(13).ToString("HH:mm")
+        entry("AmtOnPump") = 20
+        Dim valid As Boolean
+        Using t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                       f.Close()
+                                   Next
+                               End Sub
+            t.Start()
+            valid = entry.ValidateEntryForCommit()
+        End Using
+        Assert.False(valid)
+        Assert.Contains("(10)", entry.Err.Description)
+    End Sub
+
     ''' <summary>Issue 37: Event Flowsheet Setup refuses an event type that is empty or longer than its column (20), and an over-long description.</summary>
     <Fact>
     Public Sub EventTypeSetupRefusesAnEmptyOrOverLongType()
