@@ -383,6 +383,93 @@ Public Class FlowsheetTests
         Assert.Matches("Subreport: FluidTotals(\r?\n.*)*DataText: .*Oral/NG: </b>20", preview)
     End Sub
 
+    ''' <summary>
+    ''' A day with a commented entry, then a day with none: the grid's comments box, which showed the entry's comment,
+    ''' is emptied when the modelset is refreshed to the empty day.
+    ''' </summary>
+    <Fact>
+    Public Sub RefreshToADayWithoutEntriesEmptiesTheCommentsBox()
+        Dim infant As NNMInfant = AdmittedInfant(Connect())
+        Dim start As DateTime
+        RecordHeartRate(infant, start)
+        Assert.True(ICLADO.ExecNonQuery("UPDATE NrsVitals1 SET LongComments = 'Settled after feed' WHERE PatientID = " & PatientID, True, ""))
+        Dim vitals As mstFlowsheetVitals1 = VitalsOfYesterday(infant, start)
+        Dim grid As FlowsheetGrid = CType(GetType(mdlGridDefinition).GetProperty("Grid", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(FlowsheetGridDefinitions.gridDefinitions("NrsVitals1")), FlowsheetGrid)
+        Using box As New TextBox
+            grid.CommentsBox = box
+            Try
+                vitals.RefreshModelset(NDDateTime.SQLTimeframe("DataDate", "DataTime", start, start.AddDays(1).AddMinutes(-1)))
+                Assert.Equal("Settled after feed", box.Text)
+                vitals.RefreshModelset(NDDateTime.SQLTimeframe("DataDate", "DataTime", start.AddDays(-1), start.AddMinutes(-1)))
+                Assert.Equal(0, vitals.Count)
+                Assert.Equal("", box.Text)
+            Finally
+                grid.CommentsBox = Nothing
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' An IV started at 08:00 of yesterday's flowsheet day, with a pump entry at 10:00, revised with a stop time of
+    ''' 09:00: the stop time earlier than the IV's entry is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub RevisedIVStoppedBeforeItsPumpEntryIsRefused()
+        Dim orgID As String = Connect()
+        Dim infant As NNMInfant = AdmittedInfant(orgID)
+        Dim start As DateTime = Date.Today.AddDays(-1) + CDate(NNMConfig.NNMConfigItem("FlowsheetStartTime")).TimeOfDay
+        For Each sql As String In {"DELETE FROM NrsIVs WHERE PatientID = 9101", "DELETE FROM NrsIVEntries WHERE PatientID = 9101",
+                                   "INSERT INTO NrsIVs (NrsIVsID, OrgID, PatientID, IVIDUserAssigned, StartDate, StartTime, Revision, ComponentsDescription) VALUES (9102, 'ORG', 9101, 'B1', DAY, '08:00:00', 0, 'D 10%')",
+                                   "INSERT INTO NrsIVEntries (NrsIVEntriesID, OrgID, PatientID, NrsIVsID, IVIDUserAssigned, DataDate, DataTime, Revision, AmtOnPump) VALUES (9102, 'ORG', 9101, 9102, 'B1', DAY, '10:00', 0, 5)"}
+            Assert.True(ICLADO.ExecNonQuery(sql.Replace("'ORG'", GenericADO.SQLStr(orgID)).Replace("DAY", GenericADO.SQLDate(start.Date, True)), True, ""), sql)
+        Next
+        Dim ivs As New mstFlowsheetIVs(infant, FlowsheetGridDefinitions.gridDefinitions("NrsIVs"), NDDateTime.SQLTimeframe("DataDate", "DataTime", start, start.AddDays(1).AddMinutes(-1)))
+        Assert.Equal(1, ivs.Count)
+        Dim revision As mdlFlowsheet = ivs.NewEntryAsRevision(ivs(0))
+        revision("StopDate") = start.Date
+        revision("StopTime") = "09:00"
+        Assert.False(revision.ValidateEntryForCommit())
+        Assert.Contains("Stop time cannot be earlier", revision.Err.Description)
+    End Sub
+
+    ''' <summary>
+    ''' An IV of yesterday's flowsheet day continued on today's, whose first reading today is 10 ml and last 30 ml: a
+    ''' last reading of 20 ml yesterday is refused, as it is more than the first reading today.
+    ''' </summary>
+    <Fact>
+    Public Sub LastIVReadingAboveTheFirstReadingOfItsContinuationIsRefused()
+        Dim orgID As String = Connect()
+        Dim infant As NNMInfant = AdmittedInfant(orgID)
+        Dim start As DateTime = Date.Today.AddDays(-1) + CDate(NNMConfig.NNMConfigItem("FlowsheetStartTime")).TimeOfDay
+        For Each sql As String In {"DELETE FROM NrsIVs WHERE PatientID = 9101", "DELETE FROM NrsIVEntries WHERE PatientID = 9101",
+                                   "INSERT INTO NrsIVs (NrsIVsID, OrgID, PatientID, IVIDUserAssigned, StartDate, StartTime, Revision, ComponentsDescription) VALUES (9103, 'ORG', 9101, 'C1', DAY, '08:00:00', 0, 'D 10%')",
+                                   "INSERT INTO NrsIVs (NrsIVsID, OrgID, PatientID, IVIDUserAssigned, continuedfromid, StartDate, StartTime, Revision, ComponentsDescription) VALUES (9104, 'ORG', 9101, 'C2', 'C1', NEXT, NEXTSTART, 0, 'D 10%')",
+                                   "INSERT INTO NrsIVEntries (NrsIVEntriesID, OrgID, PatientID, NrsIVsID, IVIDUserAssigned, DataDate, DataTime, Revision, AmtOnPump) VALUES (9103, 'ORG', 9101, 9103, 'C1', DAY, '10:00', 0, 5)",
+                                   "INSERT INTO NrsIVEntries (NrsIVEntriesID, OrgID, PatientID, NrsIVsID, IVIDUserAssigned, DataDate, DataTime, Revision, AmtOnPump) VALUES (9104, 'ORG', 9101, 9104, 'C2', NEXT, FIRST, 0, 10)",
+                                   "INSERT INTO NrsIVEntries (NrsIVEntriesID, OrgID, PatientID, NrsIVsID, IVIDUserAssigned, DataDate, DataTime, Revision, AmtOnPump) VALUES (9105, 'ORG', 9101, 9104, 'C2', NEXT, LAST, 0, 30)"}
+            Assert.True(ICLADO.ExecNonQuery(sql.Replace("'ORG'", GenericADO.SQLStr(orgID)).Replace("NEXTSTART", GenericADO.SQLStr(start.AddMinutes(30).ToString("HH:mm"))).Replace("NEXT", GenericADO.SQLDate(start.Date.AddDays(1), True)).Replace("DAY", GenericADO.SQLDate(start.Date, True)).Replace("FIRST", GenericADO.SQLStr(start.AddHours(1).ToString("HH:mm"))).Replace("LAST", GenericADO.SQLStr(start.AddHours(5).ToString("HH:mm"))), True, ""), sql)
+        Next
+        Dim ivs As New mstFlowsheetIVs(infant, FlowsheetGridDefinitions.gridDefinitions("NrsIVs"), NDDateTime.SQLTimeframe("DataDate", "DataTime", start, start.AddDays(1).AddMinutes(-1)))
+        Assert.Equal(1, ivs.Count)
+        Dim entries As New mstFlowsheetIVEntries(infant, FlowsheetGridDefinitions.gridDefinitions("NrsIVEntries"), CType(ivs(0), mdlFlowsheetIVs))
+        Dim entry As mdlFlowsheet = entries.NewEntry()
+        entry("DataDate") = start.Date
+        entry("DataTime") = start.AddHours(13).ToString("HH:mm")
+        entry("AmtOnPump") = 20
+        Dim valid As Boolean
+        Using t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                       f.Close()
+                                   Next
+                               End Sub
+            t.Start()
+            valid = entry.ValidateEntryForCommit()
+        End Using
+        Assert.False(valid)
+        Assert.Contains("(10)", entry.Err.Description)
+    End Sub
+
     ''' <summary>Issue 37: Event Flowsheet Setup refuses an event type that is empty or longer than its column (20), and an over-long description.</summary>
     <Fact>
     Public Sub EventTypeSetupRefusesAnEmptyOrOverLongType()
@@ -399,6 +486,44 @@ Public Class FlowsheetTests
         eventType.FieldStr("CodeDescription") = New String("D"c, 101)
         Assert.False(eventType.ValidateEntryForCommit())
         Assert.Contains("Description", eventType.Err.Description)
+    End Sub
+
+    ''' <summary>
+    ''' Issue 48: a monitor value whose grid caption holds the micro sign, as in a unit label, is read back from the
+    ''' audit text with its caption, table, field and revision in their places.
+    ''' </summary>
+    <Fact>
+    Public Sub MonitorAuditOfACaptionWithAMicroSignReadsBackItsFields()
+        Dim data As New MonitorTransferData("")
+        data.Add(New MonitorTransferData.MonitorTransferDataPoint(#1/2/2026 10:00:00 AM#, 12.5D, "Dopamine µg/kg/min", "NrsVitals1", "Dopamine", 2))
+        Dim point As MonitorTransferData.MonitorTransferDataPoint = New MonitorTransferData(data.Serialize()).MonitorDataTransferred(0)
+        Assert.Equal("Dopamine µg/kg/min", point.GridCaptionAtTimeOfTransfer)
+        Assert.Equal("NrsVitals1", point.DBTableName)
+        Assert.Equal("Dopamine", point.DBFieldName)
+        Assert.Equal(2, point.RevisionNum)
+        Assert.Equal(12.5D, point.ValueFromMonitor)
+    End Sub
+
+    ''' <summary>
+    ''' Issue 48: the grid designer opens on the Vitals 1 grid when its heart rate column keeps a sample value that is not
+    ''' a number; that cell stays empty.
+    ''' </summary>
+    <Fact>
+    Public Sub GridDesignerOpensWhenASampleValueIsNotANumber()
+        Connect()
+        Const setSample As String = "UPDATE GridColumnDefinitionsDRAFT SET SampleValue = {0} WHERE GridTable = 'NrsVitals1' AND DBColumnName = 'HeartRate'"
+        Assert.True(ICLADO.ExecNonQuery(String.Format(setSample, "'150 bpm'"), True, ""))
+        Try
+            FlowsheetGridDefinitions.ClearDefinitions()
+            Dim tab As mdlTabDefinition = New mstTabDefinition("SELECT * FROM TabDefinitionsDRAFT WHERE PrimaryTable = 'NrsVitals1'", True).Cast(Of mdlTabDefinition)().First()
+            Using designer As New frmGridDesigner(FlowsheetGridDefinitions.gridDRAFTDefinitions("NrsVitals1"), tab)
+                designer.Show()
+                Assert.True(designer.Visible)
+            End Using
+        Finally
+            ICLADO.ExecNonQuery(String.Format(setSample, "NULL"), True, "")
+            FlowsheetGridDefinitions.ClearDefinitions()
+        End Try
     End Sub
 
 End Class

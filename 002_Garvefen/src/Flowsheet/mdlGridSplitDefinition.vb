@@ -79,8 +79,8 @@ Public Class mdlGridSplitDefinition
 			Return _isdraft
 		End Get
 		Set(ByVal value As Boolean)
-			' Any assignment to IsDraft, true or false, sets PreventAuditing.
-			MyBase.PreventAuditing = True
+			' Only a draft split sets PreventAuditing.
+			If value Then MyBase.PreventAuditing = True
 			_isdraft = value
 		End Set
 	End Property
@@ -196,6 +196,7 @@ Public Class mdlGridSplitDefinition
 			FirstTimeIn = True
 			trn = CnBeginTransaction(Connection)
 		End If
+		Try
 		If Not MyBase.Commit() Then
 			If FirstTimeIn Then trn.Rollback()
 			Return False
@@ -227,6 +228,10 @@ Public Class mdlGridSplitDefinition
 
 		If FirstTimeIn Then trn.Commit()
 		Return True
+		Catch
+			If FirstTimeIn Then trn.Rollback()
+			Throw
+		End Try
 	End Function
 	Public Overrides Function Delete() As Boolean
 		If IsDefaultGrid Then

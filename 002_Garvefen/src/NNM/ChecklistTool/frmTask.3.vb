@@ -180,9 +180,8 @@ Partial Public Class FrmTask
     Private Sub cmdNow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNow.Click
         Try
             Dim CurrentDateTime As DateTime = ModTask.GetCurrentDateTime(Nothing)
-            ' Formatting as MM/dd/yyyy and parsing back with CDate drops the time part, so the
-            ' date field holds midnight of the current day.
-            Me.dtDoneDate.Value = CDate(CurrentDateTime.ToString("MM/dd/yyyy"))
+            ' The time part is dropped, so the date field holds midnight of the current day.
+            Me.dtDoneDate.Value = CurrentDateTime.Date
             m_CurrentTask.CompletionDate = CDate(dtDoneDate.Value)
 
             ' Moving from the add time to the getserver time
@@ -195,12 +194,13 @@ Partial Public Class FrmTask
 
     Private Sub cmdFindStaffID_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdFindStaffID.Click
         Try
-            Dim frmIDFind As New frmNNMMedStaffFindID(CurrentUserID, "")
+            Using frmIDFind As New frmNNMMedStaffFindID(CurrentUserID, "")
             If frmIDFind.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 txtCompletedUserID.Text = frmIDFind.FoundUserID
                 m_CurrentTask.CompletedByUserID = frmIDFind.FoundUserID
                 UpdatePerformedByName()
             End If
+            End Using
         Catch ex As Exception
             GenericErrorPrompt(ex, "", True, False)
         End Try
@@ -521,7 +521,7 @@ Partial Public Class FrmTask
 
     Private Sub cmdCheckFindStaffID_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCheckFindStaffID.Click
         Try
-            Dim frmIDFind As New frmNNMMedStaffFindID(CurrentUserID, "")
+            Using frmIDFind As New frmNNMMedStaffFindID(CurrentUserID, "")
             If frmIDFind.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 Me.txtCheckUserID.Text = frmIDFind.FoundUserID
                 ' This relies on a selected checklist node. With none, SelectedNodes(0) throws and
@@ -535,6 +535,7 @@ Partial Public Class FrmTask
                     txtCheckUserID.Focus()
                 End If
             End If
+            End Using
 
         Catch ex As Exception
             GenericErrorPrompt(ex, "", True, False)
