@@ -102,7 +102,8 @@ Public Class mstFlowsheet
 
         Else
 
-            If GridDef.Grid.CommentsBox IsNot Nothing Then
+            ' GridIsNothing is tested first, so a refresh with no grid shown builds none.
+            If Not GridDef.GridIsNothing AndAlso GridDef.Grid.CommentsBox IsNot Nothing Then
                 GridDef.Grid.CommentsBox.Text = ""
             End If
 
