@@ -20,6 +20,13 @@ Friend Class EventFlowsheetPseudoModel
     Friend Property EventFlowsheetGridDef As mdlGridDefinition
     Public Property modelMgr As FlowsheetEventModelManager
 
+    ' The vitals and observation fields that live on the NrsVitals1 model rather than on DrEntry:
+    ' the field getter and setter, GetTableForField and GetColDefForField all route them there.
+    Private Shared ReadOnly Vitals1Fields As String() = {"CuffSiteID", "InternalCuffSiteID", "CuffSyst", "CuffDias", "CuffMean",
+        "ArtSiteID", "InternalArtSiteID", "ArtSyst", "ArtDias", "ArtMean", "ArtCalib",
+        "UACSyst", "UACDias", "UACMean", "UACCalib",
+        "ObsID", "InternalObsID"}
+
     Sub New(dr As DataRow, eventFlowsheetGridDef As mdlGridDefinition, mm As FlowsheetEventModelManager)
         Me.DrEntry = dr
         Me.EventFlowsheetGridDef = eventFlowsheetGridDef
@@ -54,10 +61,7 @@ Friend Class EventFlowsheetPseudoModel
             Else
                 ' Reads come from DrEntry, except for the vitals fields that the setter
                 ' sends to NrsVitals1, which are read back from that model.
-                If {"CuffSiteID", "InternalCuffSiteID", "CuffSyst", "CuffDias", "CuffMean",
-                    "ArtSiteID", "InternalArtSiteID", "ArtSyst", "ArtDias", "ArtMean", "ArtCalib",
-                    "UACSyst", "UACDias", "UACMean", "UACCalib",
-                    "ObsID", "InternalObsID"}.Contains(FieldName) Then
+                If Vitals1Fields.Contains(FieldName) Then
                     Return modelMgr.CurrentModelCollection.Item("NrsVitals1").Item(FieldName)
                 End If
                 Return DrEntry.Item(FieldName)
@@ -66,13 +70,8 @@ Friend Class EventFlowsheetPseudoModel
 
         Set(value As Object)
             ' These vitals and observation fields are written to the NrsVitals1 model rather than
-            ' to DrEntry. The same list is repeated in GetTableForField and GetColDefForField, so
-            ' all three must stay in step. The match is case-sensitive, unlike the column search
-            ' further down.
-            If {"CuffSiteID", "InternalCuffSiteID", "CuffSyst", "CuffDias", "CuffMean", 
-                "ArtSiteID", "InternalArtSiteID", "ArtSyst", "ArtDias", "ArtMean", "ArtCalib", 
-                "UACSyst", "UACDias", "UACMean", "UACCalib", 
-                "ObsID", "InternalObsID"}.Contains(FieldName) Then
+            ' to DrEntry. The match is case-sensitive, unlike the column search further down.
+            If Vitals1Fields.Contains(FieldName) Then
 
                 ' This requires CurrentModelCollection to already hold a model keyed "NrsVitals1".
                 modelMgr.CurrentModelCollection.Item("NrsVitals1").Item(FieldName) = value
@@ -156,10 +155,7 @@ Friend Class EventFlowsheetPseudoModel
 
     Public Function GetTableForField(fieldName As String) As String
 
-        If {"CuffSiteID", "InternalCuffSiteID", "CuffSyst", "CuffDias", "CuffMean",
-                          "ArtSiteID", "InternalArtSiteID", "ArtSyst", "ArtDias", "ArtMean", "ArtCalib",
-                          "UACSyst", "UACDias", "UACMean", "UACCalib",
-                          "ObsID", "InternalObsID"}.Contains(fieldName) Then
+        If Vitals1Fields.Contains(fieldName) Then
             Return "NrsVitals1"
         Else
             ' The first column whose name matches, ignoring case, wins, in the order the
@@ -177,10 +173,7 @@ Friend Class EventFlowsheetPseudoModel
 
     Public Function GetColDefForField(fieldName As String) As mdlColumnDescriptions
 
-        If {"CuffSiteID", "InternalCuffSiteID", "CuffSyst", "CuffDias", "CuffMean",
-                          "ArtSiteID", "InternalArtSiteID", "ArtSyst", "ArtDias", "ArtMean", "ArtCalib",
-                          "UACSyst", "UACDias", "UACMean", "UACCalib",
-                          "ObsID", "InternalObsID"}.Contains(fieldName) Then
+        If Vitals1Fields.Contains(fieldName) Then
             Return ColumnDescriptions.GetColumnDescription("NrsVitals1", fieldName)
         Else
             For Each fs In Me.modelMgr.FlowsheetTableDefinitions.Values
