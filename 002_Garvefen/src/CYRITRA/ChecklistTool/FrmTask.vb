@@ -254,19 +254,6 @@ Partial Public Class FrmTask
                 txtCheckUserID.Text = ""
             Else
                 Dim tag As TaskNodeData = tvChecklist.SelectedNodes(0).Tag
-                ' Create is offered on multi-action nodes and their action nodes. Delete is
-                ' offered only on action nodes.
-                If EditMode AndAlso (tag.IsMultiAction OrElse tag.IsActionNode) Then
-                    If tag.IsActionNode Then
-                        cmdDeleteAction.Visible = True
-                    Else
-                        cmdDeleteAction.Visible = False
-                    End If
-                    cmdCreateAction.Visible = True
-                Else
-                    cmdDeleteAction.Visible = False
-                    cmdCreateAction.Visible = False
-                End If
                 dtCheckDate.Value = ConvertDateToDbFormat(tag.DoneDate)
                 txtCheckTime.Text = tag.DoneTime
                 txtCheckUserID.Text = tag.UserID
@@ -314,8 +301,9 @@ Partial Public Class FrmTask
                 cmdDeleteAction.Visible = False
 
             ElseIf tvChecklist.SelectedNodes.Count > 0 Then
-                ' Entering edit mode on an already selected node offers its action buttons, as
-                ' selecting it in edit mode does.
+                ' In edit mode, Create is offered on multi-action nodes and their action nodes, and
+                ' Delete only on action nodes. This runs both on selecting a node and on entering
+                ' edit mode with a node already selected.
                 Dim SelTag As TaskNodeData = tvChecklist.SelectedNodes(0).Tag
                 cmdCreateAction.Visible = SelTag.IsMultiAction OrElse SelTag.IsActionNode
                 cmdDeleteAction.Visible = SelTag.IsActionNode
