@@ -98,85 +98,7 @@ Public Class HL7InterfaceTests
     ' connection is one that is never opened (taken away afterwards: without one the log purge has nothing to purge).
     <Fact>
     Public Sub ReceiverAcknowledgesAdtOverMllpAndWritesTheInfant()
-        Dim cn = DirectCast(FormatterServices.GetUninitializedObject(GetType(OleDb.OleDbConnection)), OleDb.OleDbConnection)
-        GC.SuppressFinalize(cn)
-        Dim logConnection As FieldInfo = GetType(clsLogging).GetField("_connection", BindingFlags.NonPublic Or BindingFlags.Static)
-        Dim listener As New TcpListener(IPAddress.Loopback, 0)
-        listener.Start()
-        Dim port As Integer = CType(listener.LocalEndpoint, IPEndPoint).Port
-        listener.Stop()
-        HL7ADO.TargetApplication = Garvefen.GarvefenAppsEnum.appNeodata
-        Config.configFile = New Xml.XmlDocument
-        Config.configFile.Load(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "InterfaceManager", "ndinterface.cfg"))
-        Dim node As Xml.XmlNode = Config.configFile.SelectSingleNode("/Config/Hospital")
-        node("ConnectionString").InnerText = ConnectionString()
-        node("ReceiverConfig")("Port").InnerText = port.ToString()
-        node("ReceiverConfig")("LoggingLevel").InnerText = "0"
-        Dim hospital As New Hospital(node)
-        Assert.Equal("Invalid License Key", hospital.IsValidReason)
-        Dim ado As New HL7ADO(hospital.ConnectionString)
-        Assert.True(ado.CreateMap(hospital.GetDefaultMap(HL7Enumerations.TransmissionTypeEnum.Admission, "2.3"), hospital.HospitalID, hospital.GetApplicationFields()), ado.ErrorMessage)
-        Assert.True(hospital.RefreshMaps())
-
-        ' The site's database turns its ADT interface on.
-        Using db As New SqlClient.SqlConnection(ConnectionString()),
-              cmd As New SqlClient.SqlCommand("DELETE FROM InterfaceSettings WHERE optionField = @name; INSERT INTO InterfaceSettings (optionField, optionValue) VALUES (@name, @value)", db)
-            cmd.Parameters.AddWithValue("@name", "GarvefenADT")
-            cmd.Parameters.AddWithValue("@value", "True")
-            db.Open()
-            cmd.ExecuteNonQuery()
-        End Using
-        logConnection.SetValue(Nothing, cn)
-        Dim receiver As New HL7Receiver(node("ReceiverConfig"), hospital)
-        logConnection.SetValue(Nothing, Nothing)
-        Assert.False(receiver.HasError, receiver.ErrorMessage)
-        Dim receiving As New Threading.Thread(Sub() receiver.StartListening()) With {.IsBackground = True}
-        receiving.Start()
-        Try
-            Dim client As TcpClient = Nothing
-            For i = 1 To 100
-                Try
-                    client = New TcpClient("127.0.0.1", port)
-                    Exit For
-                Catch ex As SocketException
-                    Threading.Thread.Sleep(100)
-                End Try
-            Next
-            Assert.True(client IsNot Nothing, receiver.ErrorMessage)
-            Using client
-                Dim stream = client.GetStream()
-                stream.ReadTimeout = 20000
-                ' The configuration's processing ID (T), and the account number (PID-18) and admit date (PV1-44) the load requires.
-                Dim bytes = Text.Encoding.ASCII.GetBytes(SB & ADT.Replace("|P|2.3", "|T|2.3").Replace("|M" & vbCr, "|M||||||||||A1001" & vbCr) & New String("|"c, 41) & "202612141015" & vbCr & EB)
-                stream.Write(bytes, 0, bytes.Length)
-                Dim ack As String = ""
-                Dim buffer(4095) As Byte
-                Do Until ack.EndsWith(EB)
-                    Dim n = stream.Read(buffer, 0, buffer.Length)
-                    If n = 0 Then Exit Do
-                    ack &= Text.Encoding.ASCII.GetString(buffer, 0, n)
-                Loop
-                Assert.Contains(vbCr & "MSA|AA|MSG00001", ack)
-            End Using
-            ' The ACK goes back before the message is processed.
-            Dim lastName As Object = Nothing
-            Using db As New SqlClient.SqlConnection(ConnectionString()),
-                  cmd As New SqlClient.SqlCommand("SELECT LastName FROM ADTData WHERE MedRecID = @mrn AND AssignedLocation = @location", db)
-                cmd.Parameters.AddWithValue("@mrn", "123456")
-                cmd.Parameters.AddWithValue("@location", "NICU")
-                db.Open()
-                For i = 1 To 100
-                    lastName = cmd.ExecuteScalar()
-                    If lastName IsNot Nothing Then Exit For
-                    Threading.Thread.Sleep(100)
-                Next
-            End Using
-            Assert.Equal("Baby", lastName)
-        Finally
-            receiver.StopInterface()
-            receiving.Join(10000)
-        End Try
-        Assert.False(receiver.Active)
+        ReceiveAdtOverMllp("MSG00001", "123456", "A1001", False)
     End Sub
 
     ' A recipient row whose transmitter is gone from the configuration is deleted from the table.
@@ -248,6 +170,12 @@ Public Class HL7InterfaceTests
     ' acknowledged with AA and the infant written, as when it comes in one piece.
     <Fact>
     Public Sub ReceiverJoinsAnAdtThatArrivesInTwoParts()
+        ReceiveAdtOverMllp("MSG04802", "480200", "A4802", True)
+    End Sub
+
+    ' Sends an ADT^A01 over MLLP to the receiver the configuration's hospital makes (in one piece, or split before PID
+    ' with a pause between the parts), then checks its AA acknowledgement and the infant written into ADTData.
+    Private Sub ReceiveAdtOverMllp(controlID As String, mrn As String, account As String, inTwoParts As Boolean)
         Dim cn = DirectCast(FormatterServices.GetUninitializedObject(GetType(OleDb.OleDbConnection)), OleDb.OleDbConnection)
         GC.SuppressFinalize(cn)
         Dim logConnection As FieldInfo = GetType(clsLogging).GetField("_connection", BindingFlags.NonPublic Or BindingFlags.Static)
@@ -263,9 +191,12 @@ Public Class HL7InterfaceTests
         node("ReceiverConfig")("Port").InnerText = port.ToString()
         node("ReceiverConfig")("LoggingLevel").InnerText = "0"
         Dim hospital As New Hospital(node)
+        Assert.Equal("Invalid License Key", hospital.IsValidReason)
         Dim ado As New HL7ADO(hospital.ConnectionString)
         Assert.True(ado.CreateMap(hospital.GetDefaultMap(HL7Enumerations.TransmissionTypeEnum.Admission, "2.3"), hospital.HospitalID, hospital.GetApplicationFields()), ado.ErrorMessage)
         Assert.True(hospital.RefreshMaps())
+
+        ' The site's database turns its ADT interface on.
         Using db As New SqlClient.SqlConnection(ConnectionString()),
               cmd As New SqlClient.SqlCommand("DELETE FROM InterfaceSettings WHERE optionField = @name; INSERT INTO InterfaceSettings (optionField, optionValue) VALUES (@name, @value)", db)
             cmd.Parameters.AddWithValue("@name", "GarvefenADT")
@@ -293,13 +224,16 @@ Public Class HL7InterfaceTests
             Using client
                 Dim stream = client.GetStream()
                 stream.ReadTimeout = 20000
-                Dim framed As String = SB & ADT.Replace("MSG00001", "MSG04802").Replace("123456^^^GEN^MR", "480200^^^GEN^MR").Replace("|P|2.3", "|T|2.3").Replace("|M" & vbCr, "|M||||||||||A4802" & vbCr) & New String("|"c, 41) & "202612141015" & vbCr & EB
-                Dim half As Integer = framed.IndexOf("PID|")
+                ' The configuration's processing ID (T), and the account number (PID-18) and admit date (PV1-44) the load requires.
+                Dim framed As String = SB & ADT.Replace("MSG00001", controlID).Replace("123456^^^GEN^MR", mrn & "^^^GEN^MR").Replace("|P|2.3", "|T|2.3").Replace("|M" & vbCr, "|M||||||||||" & account & vbCr) & New String("|"c, 41) & "202612141015" & vbCr & EB
+                Dim half As Integer = If(inTwoParts, framed.IndexOf("PID|"), framed.Length)
                 Dim bytes = Text.Encoding.ASCII.GetBytes(framed.Substring(0, half))
                 stream.Write(bytes, 0, bytes.Length)
-                Threading.Thread.Sleep(1500)
-                bytes = Text.Encoding.ASCII.GetBytes(framed.Substring(half))
-                stream.Write(bytes, 0, bytes.Length)
+                If inTwoParts Then
+                    Threading.Thread.Sleep(1500)
+                    bytes = Text.Encoding.ASCII.GetBytes(framed.Substring(half))
+                    stream.Write(bytes, 0, bytes.Length)
+                End If
                 Dim ack As String = ""
                 Dim buffer(4095) As Byte
                 Do Until ack.EndsWith(EB)
@@ -307,12 +241,13 @@ Public Class HL7InterfaceTests
                     If n = 0 Then Exit Do
                     ack &= Text.Encoding.ASCII.GetString(buffer, 0, n)
                 Loop
-                Assert.Contains(vbCr & "MSA|AA|MSG04802", ack)
+                Assert.Contains(vbCr & "MSA|AA|" & controlID, ack)
             End Using
+            ' The ACK goes back before the message is processed.
             Dim lastName As Object = Nothing
             Using db As New SqlClient.SqlConnection(ConnectionString()),
                   cmd As New SqlClient.SqlCommand("SELECT LastName FROM ADTData WHERE MedRecID = @mrn AND AssignedLocation = @location", db)
-                cmd.Parameters.AddWithValue("@mrn", "480200")
+                cmd.Parameters.AddWithValue("@mrn", mrn)
                 cmd.Parameters.AddWithValue("@location", "NICU")
                 db.Open()
                 For i = 1 To 100
