@@ -251,20 +251,22 @@ Namespace NNM.QuickAdmit
                     dtLMP = LMPDateStrategy.Ctl
                 End If
 
-                ' There is no Nothing check here, so the birth date field has to be on the screen
-                ' for this handler.
+                ' The birth date field may also be absent. dtDOB then stays Nothing and no LMP
+                ' is calculated.
                 Dim DOBDateStrategy As CtlStrategyDate = EnvData.CtlManager.FindStrategy("InfantLiveBirths.BirthDate")
-                dtDOB = DOBDateStrategy.Ctl
+                If Not DOBDateStrategy Is Nothing Then
+                    dtDOB = DOBDateStrategy.Ctl
 
-                ' Changing the birth date recalculates LMP as well.
-                AddHandler dtDOB.Validated, AddressOf OnValidated
+                    ' Changing the birth date recalculates LMP as well.
+                    AddHandler dtDOB.Validated, AddressOf OnValidated
+                End If
             End Sub
 
             'autofill dtLMP with GA data
             Private Sub OnValidated(sender As Object, e As EventArgs)
                 ' This needs weeks above zero, days zero or more, a basis of "LMP" in any letter
                 ' case, and a birth date.
-                If ctlGA.ValueWeeks > 0 AndAlso ctlGA.ValueDays >= 0 AndAlso ctlGA.cmbBasis.Value.ToString.ToUpper = "LMP" AndAlso Not dtDOB.ValueIsDbNull Then
+                If ctlGA.ValueWeeks > 0 AndAlso ctlGA.ValueDays >= 0 AndAlso ctlGA.cmbBasis.Value.ToString.ToUpper = "LMP" AndAlso Not dtDOB Is Nothing AndAlso Not dtDOB.ValueIsDbNull Then
                     Dim LMP As DateTime = QuickAdmitData.LMPDateCalc(dtDOB.ValueAsDateTime, ctlGA.ValueWeeks, ctlGA.ValueDays)
 
                     ' An LMP control on the screen is overwritten every time, even if the user
