@@ -120,7 +120,7 @@ Namespace NNM.QuickAdmit
                 Return False
             ElseIf Entity.FieldStr("Pregnancies.AssignedEDCBasedOn") = "" AndAlso Entity.FieldDate("Pregnancies.AssignedEDC") <> NDDateTime.NullDate Then
                 MsgBox("Assigned EDC Based On needs to be entered if Assigned EDC was entered.", MsgBoxStyle.OkOnly, "Error")
-                CtlManager.FocusCtl("Pregnancies.EDCBasedOn")
+                CtlManager.FocusCtl("Pregnancies.AssignedEDCBasedOn")
                 Return False
             End If
 
@@ -210,7 +210,7 @@ Namespace NNM.QuickAdmit
                 Dim s As String = Entity.FieldStr(fld.TableColumnName)
                 If s.Length > maxLen Then
                     MsgBox(fld.Description & " must be less than " & maxLen & " characters long.", vbOKOnly, "Error Message")
-                    CtlManager.FocusCtl(fld.FieldName)
+                    CtlManager.FocusCtl(fld.TableColumnName)
                     Return False
                 End If
             Next
@@ -340,7 +340,7 @@ Namespace NNM.QuickAdmit
                 End If
                 ' A flowsheet is saved only when its date is set, and validation has already
                 ' required the time along with it.
-                If Not Vitals1.FieldIsNull("DataDate") Then
+                If Vitals1 IsNot Nothing AndAlso Not Vitals1.FieldIsNull("DataDate") Then
                     SetFlowsheetCommonValues(Vitals1)
                     If Not DirectCast(Vitals1, mdlFlowsheet).Commit Then
                         TransRollbackChk(TransOpen, Trans)
@@ -349,7 +349,7 @@ Namespace NNM.QuickAdmit
                     End If
                 End If
 
-                If Not Assess2.FieldIsNull("DataDate") Then
+                If Assess2 IsNot Nothing AndAlso Not Assess2.FieldIsNull("DataDate") Then
                     SetFlowsheetCommonValues(Assess2)
                     If Not Assess2.Commit Then
                         TransRollbackChk(TransOpen, Trans)
