@@ -113,7 +113,7 @@ Public Class QuickAdmitConfig
                 End If
             End If
 
-            Return _dtSelectedFields(0)
+            Return _dtSelectedFields.Rows(0)
         End Function
 
         ''' <summary>
@@ -250,6 +250,7 @@ Public Class QuickAdmitConfig
                 Dim da As System.Data.Common.DbDataAdapter = Nothing
                 Dim tr As System.Data.IDbTransaction = CnBeginTransaction()
                 Dim cn As System.Data.IDbConnection = GetConnection()
+                Try
 
                 ' The adapter selects the same single row by setting name, so its commands match
                 ' the cached table.
@@ -261,6 +262,13 @@ Public Class QuickAdmitConfig
                 GenericADO.SetDataAdapterTransaction(da, tr)
                 da.Update(_dtSelectedFields)
                 tr.Commit()
+                Catch
+                    tr.Rollback()
+                    Throw
+                Finally
+                    If da IsNot Nothing Then da.Dispose()
+                    tr.Dispose()
+                End Try
             End If
         End Sub
 
