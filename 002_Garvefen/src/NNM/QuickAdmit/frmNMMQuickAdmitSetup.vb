@@ -415,6 +415,11 @@ Public Class frmNMMQuickAdmitSetup
             If _dragFrom.ToLower = "grdassigned" Then
                 Dim currentDrv As System.Data.DataRowView = CType(e.Data.GetData(GetType(DataRowView)), DataRowView)
 
+                ' A drop past the last row moves the dragged row to the last position.
+                If droppedOnSortOrder > _dtAssignedFields.Rows.Count Then
+                    droppedOnSortOrder = _dtAssignedFields.Rows.Count
+                End If
+
                 Dim oldSortOrder As Integer = DbInt(currentDrv("SortOrder"))
 
                 ' Moving down: the rows between the old and new positions move up one to fill the
@@ -466,8 +471,9 @@ Public Class frmNMMQuickAdmitSetup
         ' OrElse and AndAlso keep this short. With no changes the dialog opens directly. Otherwise
         ' SaveDraft runs only after Yes, and the dialog opens only if the save succeeds.
         If changesFound = False OrElse (MsgBox("You must save draft before continuing. Do you want to save draft and continue?", MsgBoxStyle.YesNo, "Warning Message") = MsgBoxResult.Yes AndAlso SaveDraft() = True) Then
-            Dim frmSetupCompare As New frmSetupCompare(True)
-            frmSetupCompare.ShowDialog()
+            Using frmSetupCompare As New frmSetupCompare(True)
+                frmSetupCompare.ShowDialog()
+            End Using
         End If
     End Sub
 
