@@ -93,13 +93,14 @@ Public Module ReminderFulfillment
         Else
             ' With more than one reminder the user picks from a list. Cancelling the form returns
             ' 0.
-            Dim frmTmp = New FrmNNMChooseReminder()
+            Using frmTmp = New FrmNNMChooseReminder()
             frmTmp.TaskDescription = TaskDescription
             frmTmp.DvReminders = ReminderSet.DataView
 
             If frmTmp.ShowDialog = DialogResult.OK Then
                 Return frmTmp.ReminderID
             End If
+            End Using
 
         End If
 
