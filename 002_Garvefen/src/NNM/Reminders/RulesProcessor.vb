@@ -293,7 +293,7 @@ Public Module RulesProcessor
                                                 " where vitals.OrgID = " & GenericADO.SQLStr(RuleOrgID) &
                                                 " and vitals.PatientID = " & RuleInfant.PatientID &
                                                 " and (gestationalageweeks * 7) + gestationalagedaysadd + datediff(d,birthdate,datadate) >= " & GenericADO.SQLDbl(GenericADO.DbDbl(drParmsForRule.Item("Value1")) * 7) &
-                                                " and (gestationalageweeks * 7) + gestationalagedaysadd + datediff(d,birthdate,datadate) <= " & GenericADO.SQLInt(GenericADO.DbInt(drParmsForRule.Item("Value2")) * 7) &
+                                                " and (gestationalageweeks * 7) + gestationalagedaysadd + datediff(d,birthdate,datadate) <= " & GenericADO.SQLDbl(GenericADO.DbDbl(drParmsForRule.Item("Value2")) * 7) &
                                                 " and datadate + datatime = " & GenericADO.SQLDateTime(EventDateTime, True)
                             Case Else
                                 sWhereClause = "select vitals.patientid from vitals left join infantlivebirths" &
@@ -362,7 +362,7 @@ Public Module RulesProcessor
                         Select Case LCase(GenericADO.DbStr(drParmsForRule.Item("Value1")))
                             Case "any"
                                 sWhereClause = "Select patientid from InfantAdmits where  OrgID = " & GenericADO.SQLStr(RuleOrgID) & " and PatientID = " & RuleInfant.PatientID &
-                                                    " and HospitalIDTransferedFrom is not null   and AdmitDate + AdmitTime = '" & EventDateTime & "'"
+                                                    " and HospitalIDTransferedFrom is not null   and AdmitDate + AdmitTime = " & GenericADO.SQLDateTime(EventDateTime, True)
                             Case "none"
                                 sWhereClause = "Select patientid from InfantAdmits where  OrgID = " & GenericADO.SQLStr(RuleOrgID) & " and PatientID = " & RuleInfant.PatientID &
                                                     " and HospitalIDTransferedFrom is null   and AdmitDate + AdmitTime = '" & EventDateTime & "'"
@@ -905,7 +905,7 @@ Public Module RulesProcessor
                                                     " where infantmedications.OrgID = " & GenericADO.SQLStr(RuleOrgID) &
                                                     " and infantmedications.PatientID = " & RuleInfant.PatientID &
                                                     " and (gestationalageweeks * 7) + gestationalagedaysadd + datediff(d,birthdate,ordereddate) >= " & GenericADO.SQLDbl(GenericADO.DbDbl(drParmsForRule.Item("Value1")) * 7) &
-                                                    " and (gestationalageweeks * 7) + gestationalagedaysadd + datediff(d,birthdate,ordereddate) <= " & GenericADO.SQLInt(GenericADO.DbInt(drParmsForRule.Item("Value2")) * 7) &
+                                                    " and (gestationalageweeks * 7) + gestationalagedaysadd + datediff(d,birthdate,ordereddate) <= " & GenericADO.SQLDbl(GenericADO.DbDbl(drParmsForRule.Item("Value2")) * 7) &
                                                     " and medicationgivenid = " & PrimaryKeyValue
                             Case Else
                                 sWhereClause = "select infantmedications.patientid from infantmedications left join infantlivebirths" &
@@ -1078,7 +1078,7 @@ Public Module RulesProcessor
                     Return True
                 ElseIf dtO2Start.Rows.Count = 0 Then
                     Return False
-                ElseIf InStr(1, GenericADO.DbStr(drParmsForRule.Item("Value1")), GenericADO.DbStr(dtO2Start.Rows(0).Item("deliverymode")), CompareMethod.Text) > 0 Then
+                ElseIf InStr(1, GenericADO.DbStr(drParmsForRule.Item("Value1")), "'" & GenericADO.DbStr(dtO2Start.Rows(0).Item("deliverymode")) & "'", CompareMethod.Text) > 0 Then
                     Return True
                 Else
                     Return False
@@ -1465,7 +1465,7 @@ Public Module RulesProcessor
                                 " on infantadmits.orgid = infantlivebirths.orgid and infantadmits.patientid = infantlivebirths.patientid " &
                                 " where InfantAdmits.OrgID = " & GenericADO.SQLStr(RuleOrgID) & " and InfantAdmits.PatientID = " & RuleInfant.PatientID &
                                 " and (gestationalageweeks * 7) + gestationalagedaysadd + datediff(d,birthdate,admitdate) >= " & GenericADO.SQLDbl(GenericADO.DbDbl(drParmsForRule.Item("Value1")) * 7) &
-                                " and (gestationalageweeks * 7) + gestationalagedaysadd + datediff(d,birthdate,admitdate) <= " & GenericADO.SQLInt(GenericADO.DbInt(drParmsForRule.Item("Value2")) * 7) &
+                                " and (gestationalageweeks * 7) + gestationalagedaysadd + datediff(d,birthdate,admitdate) <= " & GenericADO.SQLDbl(GenericADO.DbDbl(drParmsForRule.Item("Value2")) * 7) &
                                 " and infantadmits.AdmitId = " & RuleInfant.ActiveAdmission.AdmitID
             Case Else
                 sSQLQuery = "select infantadmits.patientid from InfantAdmits left join infantlivebirths" &
@@ -1641,7 +1641,7 @@ Public Module RulesProcessor
                                 " and TaskCodeID = " & GenericADO.SQLStr(sTask) & " and DataDate is not null "
                 Case "in"
                     sSQLQuery = "Select patientid from tasks where  OrgID = " & GenericADO.SQLStr(RuleOrgID) & " and PatientID = " & RuleInfant.PatientID & _
-                                                    " and " & GenericADO.DbStr(drParmsForRule.Item("MyField")) & " in " & GenericADO.SQLStr(drParmsForRule.Item("Value1")) & _
+                                                    " and " & GenericADO.DbStr(drParmsForRule.Item("MyField")) & " in " & GenericADO.DbStr(drParmsForRule.Item("Value1")) & _
                                                     " and TaskCodeID = '" & sTask & "' "
                 Case Else
                     sSQLQuery = "Select patientid from tasks where  OrgID = " & GenericADO.SQLStr(RuleOrgID) & " and PatientID = " & RuleInfant.PatientID & _
