@@ -236,12 +236,12 @@ Public Module SQLProcessorAudit
                     Case "oral"
                         Return True
                 End Select
-            Case "gridcolumndefinition"
+            Case "gridcolumndefinitions"
                 Select Case LCase(FieldName)
                     Case "splitid", "activedatehistory"
                         Return True
                 End Select
-            Case "griddefinition", "tabdefinition"
+            Case "griddefinitions", "tabdefinitions"
                 Select Case LCase(FieldName)
                     Case "activedatehistory"
                         Return True
@@ -452,7 +452,7 @@ Public Module SQLProcessorAudit
                         If dc.ColumnName.ToLower <> "orgid" Then
                             ' Each primary key column is labelled with its own column name, as it
                             ' appears in the table.
-                            rv &= dc.ColumnName & ": " & DbInt(dr(dc.ColumnName, RowVer)).ToString
+                            rv &= dc.ColumnName & ": " & DbInt(dr(dc.ColumnName, RowVer)).ToString & " "
                         End If
                     Next
                 End If
