@@ -413,6 +413,7 @@ Public Class clsBatchNoteReports
 
             'Load the current note
             Me.PatientNoteID = GenericADO.DbInt(drNote("PatientNoteID"))
+            UpdateInfant()
             If WriteContentForGraphicalNote() = False Then Return False
 
         Next
