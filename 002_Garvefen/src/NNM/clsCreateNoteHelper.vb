@@ -125,7 +125,11 @@ Public Class clsCreateNoteHelper
                 WorkingDateTime = FrmNewNote.NoteDate + WorkingDateTime.TimeOfDay
                 ' The note must be committed first, because the template and discharge steps below
                 ' need its PatientNoteID.
-                Call NewEntry.Commit()
+                If Not NewEntry.Commit() Then
+                    MsgBox("Your note was not created. It is possible that another user was creating a note at the same time as you were." & vbCrLf & vbCrLf & _
+                    "Please try to create your note again.", vbOKOnly, "Error Message")
+                    Exit Sub
+                End If
 
                 'If templates exist, prompt and apply the chosen template
                 Dim frm As New frmNoteApplyTemplate
@@ -796,7 +800,7 @@ Public Class clsCreateNoteHelper
                     Exit Sub
                 End If
 
-            ElseIf DbInt(CheckWeight.Rows(0).Item("WorkingWeight")) = 0 Then
+            ElseIf CheckWeight.Select("WorkingWeight <> 0").Length = 0 Then
                 MsgBox("Working weight must exist within 48 hours prior to the end of your timeframe which is " & _
                        Format(theTime, "MM/dd/yy HH:mm") & ".  Enter a weight for this time period using either " & _
                        "Vitals screen or Weight screen before working with this note.", MsgBoxStyle.OkOnly, "Error Message")
@@ -940,6 +944,11 @@ Public Class clsCreateNoteHelper
     End Sub
 
     Public Sub ReviseNote(ByVal ReviseNoteID As Integer)
+
+        If GetNNMPrivilegeLevel("PatientNotes") < 4 Then
+            DisplayPermissionDenied("PatientNotes")
+            Exit Sub
+        End If
 
         ' Any answer other than No continues.
         If MsgBox("You are about to create a revision to this note.  Would you like to continue?", _
