@@ -117,7 +117,7 @@ Partial Public Class clsFormatNotes
                 ' uses 0 places rather than the per-column setting.
                 If Not IsDBNull(.Item("BPsyst")) Then
                     strLine = strLine & "BP: " & GenericADO.DbDbl(.Item("BPsyst")).ToStrISODecimalPlaces(, "Vitals", "BPsyst") & _
-                        "/" & GenericADO.DbDbl(.Item("BPdiast")).ToStrISODecimalPlaces(0) & "    "
+                        If(IsDBNull(.Item("BPdiast")), "", "/" & GenericADO.DbDbl(.Item("BPdiast")).ToStrISODecimalPlaces(0)) & "    "
                     If Not IsDBNull(.Item("bpmean")) Then
                         strLine = strLine & "M: " & GenericADO.DbDbl(.Item("bpmean")).ToStrISODecimalPlaces(, "Vitals", "bpmean") & "    "
                     End If
@@ -172,7 +172,7 @@ Partial Public Class clsFormatNotes
 
         For Each dcSymptons As DataColumn In drPhysicalExam.Table.Columns
             Select Case dcSymptons.ColumnName
-                Case "OrgID", "PatientID", "AdmitID", "DataDate", "DataTime", "UpdatedBy", "UpdatedOn", "PerformedByStaffID", "VerifiedBy", "VerifiedOn", "PerformedBy", "LastName", "Firstname"
+                Case "OrgID", "PatientID", "AdmitID", "DataDate", "DataTime", "UpdatedBy", "UpdatedOn", "PerformedByStaffID", "VerifiedBy", "VerifiedOn", "PerformedBy", "LastName", "Firstname", "Middlename"
                     strNewColName = ""
                 Case "Throat" : strNewColName = "Oropharanx"
                 Case "Tone" : strNewColName = "Back/spine"
