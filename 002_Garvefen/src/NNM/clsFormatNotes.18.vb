@@ -875,10 +875,10 @@ Partial Public Class clsFormatNotes
                 Print_Line(myFormatLine, 3, LineTypeEnum.DataLine)
             End If
 
-            ' BirthDateTime.Value is read from Infant without the IsNot Nothing check used for
-            ' myInfant above. Nullable.Value throws InvalidOperationException when there is no
-            ' value, so this branch needs a recorded birth date and time.
-            myFormatLine = "BirthDate: " & Infant.BirthDateTime.Value.ToStrISODateFmt
+            ' BirthDateTime is read from Infant with the same IsNot Nothing check used for
+            ' myInfant above, so a missing birth date and time prints the label alone.
+            myFormatLine = "BirthDate: "
+            If Infant.BirthDateTime IsNot Nothing Then myFormatLine = "BirthDate: " & Infant.BirthDateTime.Value.ToStrISODateFmt
             Print_Line(myFormatLine, 3, LineTypeEnum.DataLine)
             ' This shows the retrieval window. The working weight above was taken at its end.
             myFormatLine = "Note TimeFrame: " & DataRetrievalStartDateTime.ToStrISODateTimeFmt & " to " & DataRetrievalEndDateTime.ToStrISODateTimeFmt
