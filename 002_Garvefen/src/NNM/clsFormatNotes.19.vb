@@ -292,8 +292,8 @@ Partial Public Class clsFormatNotes
         If ShowBW Then
             If Infant.BirthWeight.HasValue Then
                 S &= "       BW " & ToStrISODecimalPlaces(Infant.BirthWeight.Value, -1, "infantlivebirths", "birthweight") & " grams"
-                Print_Line(S, LineIndent, LineTypeEnum.DataLine)
             End If
+            Print_Line(S, LineIndent, LineTypeEnum.DataLine)
         Else
             Print_Line(S, LineIndent, LineTypeEnum.DataLine)
         End If
