@@ -195,8 +195,9 @@ Namespace NNM
                         Call Print_Line(l, 4, LineTypeEnum.DataLine)
                     Else
                         l = "Urine: 0 ml/kg/hour"
+                        Call Print_Line(l, 4, LineTypeEnum.DataLine)
                     End If
-                    l = l & "Stools: " & myFNCalcs.StoolAllCount.ToStrISODecimalPlaces(5) & " times "
+                    l = "Stools: " & myFNCalcs.StoolAllCount.ToStrISODecimalPlaces(5) & " times "
                     Call Print_Line(l, 4, LineTypeEnum.DataLine)
 
                 End If
@@ -326,6 +327,19 @@ Namespace NNM
                     ' added into the next.
                     TotalNeuromuscularScore = 0
                     TotalPhysicalScore = 0
+                    BallardPosture = 0
+                    BallardSquareWindow = ""
+                    BallardArmRecoil = ""
+                    BallardPopliteal = ""
+                    BallardScarfSign = ""
+                    BallardHeelToEar = ""
+                    BallardSkin = ""
+                    BallardLanugo = ""
+                    BallardSurface = ""
+                    BallardBreast = ""
+                    BallardEyeEar = ""
+                    BallardGenitalsMale = ""
+                    BallardGenitalsFemale = ""
                     l = DbDateTimeCombineStr(r("DataDate"), r("DataTime"))
                     ' The gestational age comes from the stored Score column, not from the
                     ' subtotals worked out below.
