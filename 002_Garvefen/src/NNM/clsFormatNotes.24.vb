@@ -178,6 +178,7 @@ Partial Public Class clsFormatNotes
         Dim lrow As Integer
         For lrow = 0 To EventFlowsheetAry.Count - 1
             flowsheetModel = EventFlowsheetAry(lrow)
+            strLineEventType = ""
             mdlEventFlowsheetModels = flowsheetModel.FlowsheetEventModelManager
             Dim ICL As String
             ' The LEFT JOIN keeps the flowsheet row even without a matching code. CodeDescription
