@@ -48,7 +48,9 @@ Partial Public Class clsFormatNotes
                     ' is then the non-"DCO2" entry.
                     dt = Nothing
                     ICLADO.CreateAndFillDt(l_Sql, dt, Nothing)
-                    r = dt.Rows(0)
+                    If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then
+                        r = dt.Rows(0)
+                    End If
                 End If
             End If
 
