@@ -231,7 +231,7 @@ Partial Public Class clsFormatNotes
       ' Without the flowsheet, this prints only the total/direct text, with no Tc, risk,
       ' timestamp, trend or D: prefix. The phototherapy lines are then added by the caller.
       If Not NursingFlowsheetEnabled Then
-         Print_Line(WorkText, 3, LineTypeEnum.DataLine)
+         If WorkText <> "" Then Print_Line(WorkText, 3, LineTypeEnum.DataLine)
          Exit Sub
       End If
 
