@@ -11,10 +11,9 @@ Partial Public Class clsFormatNotes
             ' Worked example: started on the 1st with planneddays 7 gives a planned end on the
             ' 8th.
             Dim PlannedEndDate As Date = DateStarted.AddDays(DbInt(dr.Item("planneddays")))
-            ' The prompt fires only when the planned end date falls exactly on the retrieval end
-            ' date and no end date is recorded; a note run on any later day shows the course as
-            ' still running.
-            If PlannedEndDate = DataRetrievalEndDateTime.Date And IsDBNull(dr.Item("DateEnded")) Then
+            ' The prompt fires when the planned end date falls on or before the retrieval end
+            ' date and no end date is recorded.
+            If PlannedEndDate <= DataRetrievalEndDateTime.Date And IsDBNull(dr.Item("DateEnded")) Then
                 modMsgBox.MsgBox($"The planned days for {MedName(dr)} have been exceeded.  When you press OK you will be taken to the medication update screen to confirm the complete date or extend the planned days.", MsgBoxStyle.OkOnly, "Status Message")
                 Dim Medication As New frmNNMPatientMedications(Me.Infant, CInt(dr.Item("MedicationGivenID")))
                 Medication.ShowDialog()
@@ -24,11 +23,13 @@ Partial Public Class clsFormatNotes
                 For Each dc As DataColumn In Medication.Entry.DataTable.Columns
                     dr.Item(dc.ColumnName) = Medication.Entry.Item(dc.ColumnName)
                 Next
+                Medication.Dispose()
             End If
             ' And does not short-circuit, so DbDate also receives DBNull when the course has not
-            ' ended. A course counts as completed only if it ended on or before the retrieval
-            ' start day; one that ends later still shows as "Day n of m".
-            If Not IsDBNull(dr.Item("DateEnded")) And DbDate(dr.Item("DateEnded")) < DataRetrievalStartDateTime.Date.AddDays(1) Then
+            ' ended. A course counts as completed if it ended on or before the retrieval start
+            ' day, or before the retrieval end day; one that ends on the end day or later still
+            ' shows as "Day n of m".
+            If Not IsDBNull(dr.Item("DateEnded")) And (DbDate(dr.Item("DateEnded")) < DataRetrievalStartDateTime.Date.AddDays(1) Or DbDate(dr.Item("DateEnded")) < DataRetrievalEndDateTime.Date) Then
                 ' A completed course prints only when ContinuePrinting is set; otherwise s stays
                 ' empty and the check below drops the line.
                 If DbBool(dr.Item("ContinuePrinting")) Then
