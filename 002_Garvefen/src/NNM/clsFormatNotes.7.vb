@@ -356,6 +356,9 @@ Partial Public Class clsFormatNotes
                                   " Where orgid = " & GenericADO.SQLStr(Infant.OrgID) & " and patientid = " & GenericADO.SQLInt(Infant.PatientID) & ClinicalDataTimeFrame & " and AdmitID = " & GenericADO.SQLInt(Infant.ActiveAdmission.AdmitID) & _
                                " order by DataDate + DataTime"
 
+                Case Else
+                    Exit Sub
+
             End Select
         End If
 
