@@ -229,7 +229,7 @@ Partial Public Class clsFormatNotes
         strPrint = "Next exam in " & DbDbl(drExam("NextExamIn")).ToStrISODecimalPlaces(5, Nothing, Nothing) & " " & DbStr(drExam("NextExamUOM")) & "      "
         ' The target date is DataDate plus the count times the unit. For example, 2 Weeks gives 14
         ' days. The time of the exam is not used.
-        strPrint = strPrint & "Approximate target date: " & (DbDate(drExam("DataDate")).AddDays(intValue * DbInt(drExam("NextExamIn")))).ToStrISODateFmt
+        strPrint = strPrint & "Approximate target date: " & (DbDate(drExam("DataDate")).AddDays(intValue * DbDbl(drExam("NextExamIn")))).ToStrISODateFmt
 
         If DarFormat Then strPrint = "D:  " & strPrint
         Print_Line(strPrint, PrintLevel, LineTypeEnum.DataLine)
