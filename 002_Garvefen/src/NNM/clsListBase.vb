@@ -130,7 +130,7 @@ Public Class clsListBase
                     SetStringParams("UpdatedBy", "Updated By", False, False, True)
                     SetDateTimeParams("UpdatedOn", "Updated On", False, True, True, True)
                     SetAddInUseSearchDef("LocationsHistory", "CurrentLocation1ID", "Location History")
-                    SetAddConfigInUseDef("DefaultLocation1", "Default " & NNMConfigItem("Location1Label"))
+                    SetAddConfigInUseDef("DefaultLocation1", "Default " & StrIfEmpty(NNMConfigItem("Location1Label"), "Location 1"))
                     SetFieldColumnWidth("Description", 340)
                     SetMergeMatchOrder("Location1ID")
                     SetDisallowEditAfterNew("Location1ID")
