@@ -444,6 +444,7 @@ Public Class clsNNMAudit
         Try
             Dim OverrideTableKey As String = ""
             Dim OverrideTableKeyLiterals As String = ""
+            If SkippedColumns Is Nothing Then SkippedColumns = New List(Of String)
             For Each dr As DataRow In dt.Rows
                 ' Reset for each row so key values do not carry over from the previous row.
                 OverrideTableKey = ""
