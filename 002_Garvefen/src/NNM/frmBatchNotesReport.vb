@@ -802,11 +802,11 @@ Public Class frmBatchNotesReport
         End If
         If Not dtStartDate.ValueIsDbNull AndAlso Not dtEndDate.ValueIsDbNull Then
             ' Equal dates compare NoteDate alone. Different dates compare the note date plus note
-            ' time against the two control values.
+            ' time from the start value up to the end of the end date's day.
             If dtStartDate.ValueAsDateTime = dtEndDate.ValueAsDateTime Then
                 LocalQ &= "          AND  NoteDate = " & GenericADO.SQLDate(dtStartDate.ValueAsDateTime, True) & ControlChars.CrLf
             Else
-                LocalQ &= "          AND  (NoteDate + NoteTime BETWEEN " & GenericADO.SQLDateTime(dtStartDate.ValueAsDateTime, True) & " AND " & GenericADO.SQLDateTime(dtEndDate.ValueAsDateTime, True) & ")" & ControlChars.CrLf
+                LocalQ &= "          AND  (NoteDate + NoteTime >= " & GenericADO.SQLDateTime(dtStartDate.ValueAsDateTime, True) & " AND NoteDate + NoteTime < " & GenericADO.SQLDateTime(dtEndDate.ValueAsDateTime.Date.AddDays(1), True) & ")" & ControlChars.CrLf
             End If
         ElseIf Not dtStartDate.ValueIsDbNull Then
             LocalQ &= "          AND  NoteDate >= " & GenericADO.SQLDate(dtStartDate.ValueAsDateTime, True) & ControlChars.CrLf
