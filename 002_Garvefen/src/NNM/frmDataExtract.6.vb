@@ -153,7 +153,7 @@ Partial Public Class frmDataExtract
         Dim PreviousFlowsheetDate As DateTime = #1/1/1960#
 
         Dim dt As DataTable = Nothing
-        ICLADO.CreateAndFillDt("select distinct (convert (varchar,(datadate + datatime) - " & DayFraction & ",1)) as FlowsheetDate" &
+        ICLADO.CreateAndFillDt("select distinct convert(datetime, convert (varchar,(datadate + datatime) - " & DayFraction & ",1)) as FlowsheetDate" &
                                " from NrsOutputs " &
                                " cross apply BuildNrsChildTable('StoolType',InternalStoolType) " &
                                " Where NrsOutputs.OrgID = " & GenericADO.SQLStr(NNMGlobals.CurrentUser.OrgID) &
@@ -182,23 +182,24 @@ Partial Public Class frmDataExtract
 
         ' -1 means no weight was found; callers must test for it before using the value.
         Dim WorkingWeight As Decimal = -1
+        Dim LatestDateTime As DateTime = DateTime.MinValue
         LoadWeightsAndAges(InfantID, DayFraction)
 
         For intX = 0 To _dtWeightsAndAges.Rows.Count - 1
-            If GenericADO.DbDate(_dtWeightsAndAges.Rows(intX)("FlowsheetDate")) = FlowsheetDate Then
+            If GenericADO.DbDate(_dtWeightsAndAges.Rows(intX)("FlowsheetDate")) = FlowsheetDate AndAlso GenericADO.DbDate(_dtWeightsAndAges.Rows(intX)("DataDateTime")) > LatestDateTime Then
                 'The weight measured on this flowsheet date
                 WorkingWeight = GenericADO.DbDec(_dtWeightsAndAges.Rows(intX)("WorkingWeight"))
-                Exit For
+                LatestDateTime = GenericADO.DbDate(_dtWeightsAndAges.Rows(intX)("DataDateTime"))
             End If
         Next
         ' Falls back only one flowsheet date; if neither date has a weight, -1 is returned.
         If WorkingWeight = -1 Then
             ' No weight for this flowsheet date.  Look for the latest weight measured the previous flowsheet date
             For intX = 0 To _dtWeightsAndAges.Rows.Count - 1
-                If GenericADO.DbDate(_dtWeightsAndAges.Rows(intX)("FlowsheetDate")) = FlowsheetDate.AddDays(-1) Then
+                If GenericADO.DbDate(_dtWeightsAndAges.Rows(intX)("FlowsheetDate")) = FlowsheetDate.AddDays(-1) AndAlso GenericADO.DbDate(_dtWeightsAndAges.Rows(intX)("DataDateTime")) > LatestDateTime Then
 
                     WorkingWeight = GenericADO.DbDec(_dtWeightsAndAges.Rows(intX)("WorkingWeight"))
-                    Exit For
+                    LatestDateTime = GenericADO.DbDate(_dtWeightsAndAges.Rows(intX)("DataDateTime"))
                 End If
             Next
         End If
@@ -211,24 +212,25 @@ Partial Public Class frmDataExtract
 
         _ActualWeight = -1
         _ActualWeightDate = Nothing
+        Dim LatestDateTime As DateTime = DateTime.MinValue
         For intX = 0 To _dtWeightsAndAges.Rows.Count - 1
-            If GenericADO.DbDate(_dtWeightsAndAges.Rows(intX)("FlowsheetDate")) = FlowsheetDate Then
+            If GenericADO.DbDate(_dtWeightsAndAges.Rows(intX)("FlowsheetDate")) = FlowsheetDate AndAlso GenericADO.DbDate(_dtWeightsAndAges.Rows(intX)("DataDateTime")) > LatestDateTime Then
                 'The weight measured on this flowsheet date
                 _ActualWeight = GenericADO.DbDec(_dtWeightsAndAges.Rows(intX)("Weight"))
                 ' Time is dropped so the stored date compares by calendar day.
                 _ActualWeightDate = GenericADO.DbDate(_dtWeightsAndAges.Rows(intX)("DataDateTime")).Date
-                Exit For
+                LatestDateTime = GenericADO.DbDate(_dtWeightsAndAges.Rows(intX)("DataDateTime"))
             End If
         Next
         If _ActualWeight = -1 Then
             ' No weight for this flowsheet date.  Look for the latest weight measured the previous flowsheet date
             For intX = 0 To _dtWeightsAndAges.Rows.Count - 1
-                If GenericADO.DbDate(_dtWeightsAndAges.Rows(intX)("FlowsheetDate")) = FlowsheetDate.AddDays(-1) Then
+                If GenericADO.DbDate(_dtWeightsAndAges.Rows(intX)("FlowsheetDate")) = FlowsheetDate.AddDays(-1) AndAlso GenericADO.DbDate(_dtWeightsAndAges.Rows(intX)("DataDateTime")) > LatestDateTime Then
                     'The most recent weight measured on the previous flowsheet date
 
                     _ActualWeight = GenericADO.DbDec(_dtWeightsAndAges.Rows(intX)("Weight"))
                     _ActualWeightDate = GenericADO.DbDate(_dtWeightsAndAges.Rows(intX)("DataDateTime")).Date
-                    Exit For
+                    LatestDateTime = GenericADO.DbDate(_dtWeightsAndAges.Rows(intX)("DataDateTime"))
                 End If
             Next
         End If
