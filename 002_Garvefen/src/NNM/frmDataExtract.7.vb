@@ -269,10 +269,10 @@ Partial Public Class frmDataExtract
                 StayEndDate = DbDateTime(rw("AdjustedDischargeDate")).Date
             End If
 
-            ' The raw admit and discharge times are passed here, not the shifted dates. One stay
+            ' The shifted flowsheet dates are passed here, not the raw times. One stay
             ' returning -1 (a window past today or a day with no working weight) abandons the
             ' whole export with no data point.
-            AvgMilk24hr = AvgBreastMilkPerDay(DbDateTime(rw("AdmitdateTime")), StayEndDateTime)
+            AvgMilk24hr = AvgBreastMilkPerDay(DbDateTime(rw("AdjustedAdmitDate")).Date, StayEndDate)
             If AvgMilk24hr = -1 Then
                 Return
             End If
@@ -286,8 +286,10 @@ Partial Public Class frmDataExtract
             DaysMilk += PeriodDaysMilk
         Next
 
-        ' With no hospital stays, DaysCount stays 0 and this Decimal division throws a
-        ' DivideByZeroException.
+        ' With no hospital stays, DaysCount stays 0 and no data point is written.
+        If DaysCount = 0 Then
+            Return
+        End If
         AvgMilk = DaysMilk / DaysCount
 
         Call CreateSimpleDataPoint(_AltAbbreviation, AvgMilk.ToStrISODecimalPlaces(-1, "NrsIntakes", "Amount"), "string", Nothing)
