@@ -65,7 +65,7 @@ Partial Public Class frmDataExtract
                 ' Breast minutes alone count as a breast-milk feeding, even with 0 mL recorded.
                 If DbDec(dr("BreastMilkML")) > 0 Or (DbDec(dr("BreastMinutes")) > 0) Then   'Must have a breast milk feeding
                     If DbDec(dr("NonBreastMilkML")) = 0 Then    'No non-milk enteral feed
-                        If (DbDec(dr("CaloriesTPNPerKg24hr")) + DbDec(dr("OtherIVCalories")) + DbDec(dr("IVLipidCalories"))) = 0 Then  'No IVs containing calories
+                        If (DbDec(dr("CaloriesTPN24hr")) + DbDec(dr("OtherIVCalories")) + DbDec(dr("IVLipidCalories"))) = 0 Then  'No IVs containing calories
                             BreastMilkExclusiveCount += 1
                         End If
                     End If
