@@ -385,6 +385,7 @@ Partial Public Class frmDataExtract
         _dtServiceStayFlowsheetDays = Nothing
 
         StartOutput()
+        Try
         ' The bar counts every selected infant, but it advances only for infants that are written.
         ' It is set to full after the loop so skipped infants still let it finish.
         ProgressBar1.Maximum = Infants.Rows.Count
@@ -428,6 +429,10 @@ Partial Public Class frmDataExtract
                 ProgressBar1.Value = _PatientCount
             End If
         Next
+        Catch
+            If OutputType = OutputOption.XML Then MyXMLwriter.Close()
+            Throw
+        End Try
 
         ProgressBar1.Value = ProgressBar1.Maximum
 
