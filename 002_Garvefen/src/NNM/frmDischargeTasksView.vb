@@ -186,16 +186,18 @@ Partial Public Class frmDischargeTasksView
         Load_Patient_Info()
     End Sub
     Private Sub cmdReferrals_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdReferrals.Click
-        Dim form As New frmInfantReferrals(Infant, WorkingDateTime)
-        form.ShowDialog()
+        Using form As New frmInfantReferrals(Infant, WorkingDateTime)
+            form.ShowDialog()
+        End Using
         ' The patient header and reminders are reloaded so that changes made on the child screen
         ' show here.
         Load_Patient_Info()
         Load_Reminders()
     End Sub
     Private Sub cmdDischargeInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDischargeInfo.Click
-        Dim form As New frmDischargeInformation(Infant, WorkingDateTime)
-        form.ShowDialog()
+        Using form As New frmDischargeInformation(Infant, WorkingDateTime)
+            form.ShowDialog()
+        End Using
         Load_Patient_Info()
         Load_Reminders()
     End Sub
@@ -218,8 +220,9 @@ Partial Public Class frmDischargeTasksView
     Private Sub cmdAddReminder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddReminder.Click
 
         Dim reminder As New Reminders.mdlReminder(ModelDataSeed.CreateEntrySeed(Infant, "Reminders"))
-        Dim form As New frmRemindersEnter(reminder)
-        form.ShowDialog()
+        Using form As New frmRemindersEnter(reminder)
+            form.ShowDialog()
+        End Using
         Load_Reminders()
 
     End Sub
@@ -232,8 +235,9 @@ Partial Public Class frmDischargeTasksView
             Dim itm As ModelDataSeed = ModelDataSeed.GetEntrySeedWhereNoRecordFoundIsOK("Reminders", strWhere, Infant)
             If itm Is Nothing = False Then
                 Dim reminder As New Reminders.mdlReminder(itm)
-                Dim form As New frmRemindersEnter(reminder)
-                form.ShowDialog()
+                Using form As New frmRemindersEnter(reminder)
+                    form.ShowDialog()
+                End Using
             Else
                 MsgBox("The selected reminder could not be located for editing.", vbOKOnly, "Status Message")
             End If
@@ -334,9 +338,10 @@ Partial Public Class frmDischargeTasksView
             mBuilder.AppendLine()
         Next
 
-        Dim frm As New frmTextBoxDisplayTest(mBuilder.ToString)
-        frm.Text = "Discharge Planning Minutes"
-        frm.ShowDialog()
+        Using frm As New frmTextBoxDisplayTest(mBuilder.ToString)
+            frm.Text = "Discharge Planning Minutes"
+            frm.ShowDialog()
+        End Using
 
     End Sub
     Private Sub cmdSelectMinutes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSelectMinutes.Click
@@ -484,8 +489,9 @@ Partial Public Class frmDischargeTasksView
                     form.ReadOnlyMode = NNMPrivileges.GetNNMPrivilegeLevel("frmTask") = UserRoles.NNMPrivilegeSecuirtyLevel.ReadOnlyLevel
                     form.Show(1)
                 ElseIf strForm = "frmInfantAdmitShort" Then
-                    Dim form As frmMaintainPediatrician = New frmMaintainPediatrician(Infant, WorkingDateTime)
-                    form.ShowDialog()
+                    Using form As frmMaintainPediatrician = New frmMaintainPediatrician(Infant, WorkingDateTime)
+                        form.ShowDialog()
+                    End Using
                 Else
                     ClinicalDataMenu.CallFormByName(Me, strForm, New Object() {Infant, WorkingDateTime}, False, False)
                 End If
@@ -543,8 +549,9 @@ Partial Public Class frmDischargeTasksView
                         MsgBox("Related entry for the selected reminder could not be found.", vbOKOnly, "Warning Message")
                     Else
                         Dim imm As New mdlImmunization(itm)
-                        Dim frm As New frmImmunizations2Entry(imm)
-                        frm.ShowDialog()
+                        Using frm As New frmImmunizations2Entry(imm)
+                            frm.ShowDialog()
+                        End Using
                     End If
                 ElseIf strForm = "frmInfantReferrals" Then
                     Dim dt As DataTable = Nothing
@@ -553,14 +560,15 @@ Partial Public Class frmDischargeTasksView
                         MsgBox("Related entry for the selected reminder could not be found.", vbOKOnly, "Warning Message")
                     Else
                         Dim dr As DataRow = dt.Rows(0)
-                        Dim frm As New frmInfantReferralDetail(GenericADO.DbStr(dr("DoctorID")), _
+                        Using frm As New frmInfantReferralDetail(GenericADO.DbStr(dr("DoctorID")), _
                                                                GenericADO.DbStr(dr("LongTermProviderID")), _
                                                                "", _
                                                                GenericADO.DbInt(dr("InfantReferralID")), _
                                                                Infant, _
                                                                WorkingDateTime, _
                                                                GenericADO.DbStr(dr("ReferredTo")))
-                        frm.ShowDialog()
+                            frm.ShowDialog()
+                        End Using
                     End If
                 ElseIf strForm = "frmNNMInfantProcedures" Then
                     Dim dt As DataTable = Nothing
@@ -569,13 +577,15 @@ Partial Public Class frmDischargeTasksView
                         MsgBox("Related entry for the selected reminder could not be found.", vbOKOnly, "Warning Message")
                     Else
                         Dim dr As DataRow = dt.Rows(0)
-                        Dim frm As New frmNNMProcedureEntry(GenericADO.DbStr(dr("ProcedureCodeID")), GenericADO.DbStr(dr("InfantProcedureID")), Infant, WorkingDateTime)
-                        frm.ShowDialog()
+                        Using frm As New frmNNMProcedureEntry(GenericADO.DbStr(dr("ProcedureCodeID")), GenericADO.DbStr(dr("InfantProcedureID")), Infant, WorkingDateTime)
+                            frm.ShowDialog()
+                        End Using
                     End If
 
                 ElseIf strForm = "frmInfantAdmitShort" Then
-                    Dim form As frmMaintainPediatrician = New frmMaintainPediatrician(Infant, WorkingDateTime)
-                    form.ShowDialog()
+                    Using form As frmMaintainPediatrician = New frmMaintainPediatrician(Infant, WorkingDateTime)
+                        form.ShowDialog()
+                    End Using
                 Else
                     ' Other forms get the reminder ID through CallFormParameters so they can find
                     ' their linked entry.
