@@ -172,7 +172,7 @@ Public Class frmGroupNoteComments
 		End If
 		If cmbOutline.ValueIsDbNull OrElse Trim(DbStr(cmbOutline.Value)) = "" Then
 			Call MsgBox("An outline topic must be selected.", vbOKOnly, "Error Message")
-			cmbSelect.Select()
+			cmbOutline.Select()
 			Exit Sub
 		End If
 
@@ -268,13 +268,16 @@ Public Class frmGroupNoteComments
 
 			Select Case _dragFrom
 				Case "grdPossibleComments"
-					If Me.cmbSelect.ValueIsDbNull Then
+					If Me.cmbSelect.ValueIsDbNull OrElse Trim(DbStr(cmbSelect.Value)) = "" Then
 						MsgBox("You must select or create a group before you drag up comments.", , "Error")
 						Exit Sub
 					End If
 					AddDroppedComment(sourceRow("MyKey"))
 
 				Case "grdPatientNoteComments"
+					If SecurityLevel < 2 Then
+						Exit Select
+					End If
 					' A drop below the last row gives Rows.Count, which is moved back to the last
 					' row index.
 					If DirectCast(grdPatientNoteComments.DataSource, DataTable).Rows.Count = droppedOnRow Then
@@ -287,6 +290,9 @@ Public Class frmGroupNoteComments
 					LoadGroupComments()
 					' Converts the 1-based sort order to a 0-based grid row.
 					newRow -= 1
+					If newRow >= DirectCast(grdPatientNoteComments.DataSource, DataTable).Rows.Count Then
+						newRow = droppedOnRow
+					End If
 					grdPatientNoteComments.Row = newRow
 			End Select
 		End If
@@ -309,7 +315,11 @@ Public Class frmGroupNoteComments
 		Dim adp As DataTable = DirectCast(grdPatientNoteComments.DataSource, DataTable)
 		Dim SrcRow As Integer = adp.Rows.Count
 		If drSrcRow IsNot Nothing Then
-			SrcRow = adp.Rows.IndexOf(drSrcRow)
+			For i As Integer = 0 To adp.DefaultView.Count - 1
+				If adp.DefaultView.Item(i).Row Is drSrcRow Then
+					SrcRow = i
+				End If
+			Next
 		End If
 		If SrcRow = droppedOnRow Then
 			retRow = adp.Rows.Count + 1
