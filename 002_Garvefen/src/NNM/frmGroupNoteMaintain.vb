@@ -97,6 +97,7 @@ Public Class frmGroupNoteMaintain
         If MsgBox("Are you sure you want to delete this note comment group and all related comments?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "Delete Confirmation") = MsgBoxResult.No Then Exit Sub
         ' The transaction is committed only after every detail and the group have been deleted.
         Dim DBT As IDbTransaction = CnBeginTransaction()
+        Try
         Dim compList As mstNoteCommentGroupDetails = New mstNoteCommentGroupDetails(CommentGroupID)
         compList.Fill()
         ' Copies the details into a separate list so the deletes do not run while compList is
@@ -113,6 +114,11 @@ Public Class frmGroupNoteMaintain
         Dim DeleteGroup As mdlNoteCommentGroups = New mdlNoteCommentGroups(ModelDataSeed.GetEntrySeed("NoteCommentGroups", KeyStr))
         DeleteGroup.Delete()
         DBT.Commit()
+        Catch
+            DBT.Rollback()
+            DBT.Dispose()
+            Throw
+        End Try
         ' Zero with DialogResult OK tells the caller the group was deleted rather than saved.
         Me.CommentGroupID = 0
         DialogResult = Windows.Forms.DialogResult.OK
