@@ -204,6 +204,7 @@ Public Class frmInfantDischargeShort
         Else
             'Do nothing...they didn't use the screen
         End If
+        findPedID.Dispose()
     End Sub
 
     Private Sub txtDischargeDoctorID_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDischargeDoctorID.Validated
@@ -294,6 +295,7 @@ Public Class frmInfantDischargeShort
                         With New frmDischargeTasksView(Infant, WorkingDateTime)
                             .ShowOpenRemindersAtStart = True
                             .ShowDialog()
+                            .Dispose()
                         End With
                     End If
                     InfantDischargeCtlManager.FocusCtl(.Err.FieldName)
