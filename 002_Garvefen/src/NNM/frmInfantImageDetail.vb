@@ -63,7 +63,6 @@ Public Class frmInfantImageDetail
         ElseIf Not [mdlInfantImage].Commit() Then
             ErrorFound = True
             If Not [mdlInfantImage].Err Is Nothing Then modMsgBox.MsgBox([mdlInfantImage].Err.Description, MsgBoxStyle.Critical, [mdlInfantImage].Err.Title)
-            Me.Close()
         End If
         ' This runs after a validation failure as well as after a successful save, so the screen
         ' is reloaded from the model either way.
@@ -79,11 +78,12 @@ Public Class frmInfantImageDetail
     End Sub
 
     Private Sub cmdBrowse_Click(sender As System.Object, e As System.EventArgs) Handles cmdBrowse.Click
-        Dim dialog As New OpenFileDialog()
-        Dim DialogResult As DialogResult = dialog.ShowDialog()
-        If DialogResult = DialogResult.OK Then
-            txtFile.Text = dialog.FileName
-        End If
+        Using dialog As New OpenFileDialog()
+            Dim DialogResult As DialogResult = dialog.ShowDialog()
+            If DialogResult = DialogResult.OK Then
+                txtFile.Text = dialog.FileName
+            End If
+        End Using
     End Sub
 
     Private Sub cmdView_Click(sender As System.Object, e As System.EventArgs) Handles cmdView.Click
