@@ -93,15 +93,20 @@ Public Class frmInfantReassign
     Private Sub cmdSaveAndClose_Click(sender As Object, e As EventArgs) Handles cmdSaveAndClose.Click
         ' On False, edits already written into the in-memory entries are still there. The requery
         ' reloads the entries so those edits are not kept.
-        If DoReassign() Then
-            ' We are done
+        Try
+            If DoReassign() Then
+                ' We are done
 
-            Me.Close()
-        Else
-            ' There was a problem of some kind with the reassignment
+                Me.Close()
+            Else
+                ' There was a problem of some kind with the reassignment
+                Me.AdmissionData.AdmissionDataForDates.Requery()
+
+            End If
+        Catch ex As System.Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Attending Assignment")
             Me.AdmissionData.AdmissionDataForDates.Requery()
-
-        End If
+        End Try
     End Sub
     Private Sub cmdHelp_Click(sender As System.Object, e As System.EventArgs) Handles cmdHelp.Click
         Call ShowNNMHelp(Me, "Reassign_Patient_Screen.htm")
