@@ -258,7 +258,7 @@ Public Class frmInfantReferrals
         ' The payload is the boxed Integer row number put there by DoDragDrop.
         Dim row As Integer = e.Data.GetData(GetType(Integer))
 
-        grdMedStaff.Row = row
+        If _draggedFrom = "grdMedStaff" Then grdMedStaff.Row = row
         ' Add the item.
         Select Case _draggedFrom
             Case "grdMedStaff"
