@@ -89,11 +89,12 @@ Public Class frmInfoControlEvents
     Private Sub cmdFind_Click(sender As Object, e As EventArgs) Handles cmdFind.Click
         ' The lookup runs only while adding or editing. In other modes the button does nothing.
         If DEMode = FormModeEnum.NewEntryMode OrElse DEMode = FormModeEnum.EditEntryMode Then
-            Dim medST As New frmNNMMedStaffFindID(CurrentUser.MedicalStaffID, "D")
-            If medST.ShowDialog = Windows.Forms.DialogResult.OK Then
-                txtStatusDetBy.Text = medST.FoundUserID
-                txtStatusDetBy_Validated(Nothing, Nothing)
-            End If
+            Using medST As New frmNNMMedStaffFindID(CurrentUser.MedicalStaffID, "D")
+                If medST.ShowDialog = Windows.Forms.DialogResult.OK Then
+                    txtStatusDetBy.Text = medST.FoundUserID
+                    txtStatusDetBy_Validated(Nothing, Nothing)
+                End If
+            End Using
         End If
     End Sub
 
