@@ -107,6 +107,7 @@ Public Class frmLocationsHistory
 
             frmLocationTransfer = New frmInfantDepartmentTransfer(Infant)
             frmLocationTransfer.ShowDialog()
+            frmLocationTransfer.Dispose()
 
             ' The grid refreshes however the dialog closed, since it may have saved a transfer.
             RefreshGrid()
@@ -128,7 +129,7 @@ Public Class frmLocationsHistory
 
         ' Bookmark is used as a row index into dtLocationsHistory, which holds only while the grid
         ' is bound straight to that table in the same row order.
-        thisrow = dtLocationsHistory(grdLocationsHistory.Bookmark)
+        thisrow = dtLocationsHistory.Rows(grdLocationsHistory.Bookmark)
 
         If MsgBox("Are you sure you want to delete this entry?", vbYesNo, "Delete Confirmation") = vbNo Then Exit Sub
 
