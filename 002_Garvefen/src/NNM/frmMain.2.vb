@@ -15,16 +15,19 @@ Partial Public Class frmMain
         ' ShowDialog blocks until the diagnosis screen closes, so the main window stays inactive
         ' while codes are being maintained.
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub mnuProcedureCodes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuProcedureCodes.Click
         Dim frm As New frmNNMProcedureEnterID()
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub mnuFlowsheetCodes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFlowsheetCodes.Click
         Dim frm As New frmNursingFlowsheetCodesMaintainChoose()
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub mnuGeneralTaskCodes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuGeneralTaskCodes.Click
