@@ -590,11 +590,12 @@ Namespace NNM
         Private Sub LoginProcess()
             InterfaceMenuFilter()
             LoadReferencesMenu()
-            ' AndAlso skips reading BreakGlassRoleID when break-glass is not allowed. This branch
-            ' only ever enables the item and nothing here disables it, so a later run that fails
-            ' the test leaves the item as it was.
+            ' AndAlso skips reading BreakGlassRoleID when break-glass is not allowed. The item is
+            ' enabled when the test passes and disabled when a later run fails it.
             If CBool(NNMConfig.NNMConfigItem("BreakGlassAllowed")) AndAlso Not IsNothing(CurrentUser.BreakGlassRoleID) Then
                 mnuInitiateBreakGlass.Enabled = True
+            Else
+                mnuInitiateBreakGlass.Enabled = False
             End If
         End Sub
 
