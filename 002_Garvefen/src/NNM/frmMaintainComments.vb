@@ -283,7 +283,7 @@ Public Class frmMaintainComments
 
     Private Sub cmdCopy_Click(sender As Object, e As EventArgs) Handles cmdCopy.Click
 
-        Dim frm As New frmSelectUser
+        Using frm As New frmSelectUser
         frm.ShowDialog()
         If frm.SelectedUserID <> "" Then
             Dim dt As DataTable = Nothing
@@ -340,6 +340,7 @@ Public Class frmMaintainComments
         Else
             MsgBox("No user was selected.", MsgBoxStyle.OkOnly, "Warning")
         End If
+        End Using
 
     End Sub
 End Class
