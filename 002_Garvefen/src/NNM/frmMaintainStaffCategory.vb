@@ -115,7 +115,7 @@ Public Class frmMaintainStaffCategory
                 End Select
 
                 lblStaff.Text = CC(DbStr(dr("FirstName")), CC(DbStr(dr("MiddleName")), DbStr(dr("LastName"))))
-                Criteria = " MedicalStaffID = " & GenericADO.SQLStr(txtStaffID.Text)
+                Criteria = " MedicalStaffID = " & GenericADO.SQLStr(txtStaffID.Text.Trim)
                 MedicalStaffModel = New mdlMedicalStaff(ModelDataSeed.GetEntrySeed("MedicalStaff", Criteria), SelectedStaffCategory, SelectedStaffDescription)
 
 
