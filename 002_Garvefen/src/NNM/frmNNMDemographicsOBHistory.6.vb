@@ -23,6 +23,7 @@ Namespace NNM
             Dim TmpForm As New frmTextCommentTemplateFind With {.ShowInsertButton = True}
             TmpForm.ShowDialog()
             Result = TmpForm.TemplateText
+            TmpForm.Dispose()
             If Result = "" Then
             ElseIf Len(txtPregnancyComments.Text & Result) > 500 Then
                 MsgBox("Text cannot exceed 500 characters", MsgBoxStyle.OkOnly, "Error Message")
