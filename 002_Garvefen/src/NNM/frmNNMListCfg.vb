@@ -329,9 +329,9 @@ Public Class frmNNMListCfg
                         Dim headerSize As SizeF = g.MeasureString(dataCol.Caption, grdList.Font)
                         If Not fDef.IsDateOnly And Not fDef.IsTimeOnly Then
                             If fDef.ShowTimeSeconds Then
-                                ' Date plus time with seconds: at least 58 + 28 + 2*6 + 2 = 100
+                                ' Date plus time with seconds: at least 58 + 36 + 16 + 2*6 + 2 = 124
                                 ' pixels, or header width + 2 if wider. AM/PM adds 6 + 16 = 22.
-                                dispCol.Width = Math.Max((DateWidth + TimeWidth + (2 * SpaceWidth) + ExtraWidth), headerSize.Width + ExtraWidth)
+                                dispCol.Width = Math.Max((DateWidth + 36 + TimeSecondsWidth + (2 * SpaceWidth) + ExtraWidth), headerSize.Width + ExtraWidth)
                             Else
                                 dispCol.Width = Math.Max((DateWidth + 36 + (2 * SpaceWidth) + ExtraWidth), headerSize.Width + ExtraWidth)
                             End If
@@ -345,7 +345,7 @@ Public Class frmNNMListCfg
                             dispCol.Width = Math.Max(DateWidth, headerSize.Width + ExtraWidth)
                         Else
                             If fDef.ShowTimeSeconds Then
-                                dispCol.Width = Math.Max((TimeWidth), headerSize.Width + ExtraWidth)
+                                dispCol.Width = Math.Max((44 + TimeSecondsWidth), headerSize.Width + ExtraWidth)
                             Else
                                 dispCol.Width = Math.Max(44, headerSize.Width + ExtraWidth)
                             End If
@@ -363,6 +363,7 @@ Public Class frmNNMListCfg
                 width += dispCol.Width + 1
             End If
         Next fDef
+        g.Dispose()
         'set size
         width += grdList.RecordSelectorWidth + 1
         width += SystemInformation.VerticalScrollBarWidth + 1
@@ -610,7 +611,7 @@ Public Class frmNNMListCfg
 
         Dim fromSortOrder As Integer = DbInt(draggedItem.Item(List.DragAndDropSortFName))
 
-        If droppedOnRow = -1 Then
+        If droppedOnRow = -1 OrElse droppedOnRow >= dv.Count() Then
             'auto-validated into last position
             sortOrder = dv.Count()
         End If
