@@ -184,6 +184,12 @@ Public Class frmNNMMeasuresReport
             ' screen while the message is shown.
             Me.Cursor = Cursors.Default
 
+            Me.btnGenerate.Enabled = True
+
+            Me.btnClose.Enabled = True
+
+            Me.btnPrint.Enabled = ReportGenerator IsNot Nothing
+
             Call GenericErrorPrompt(loadEx)
 
         End Try
