@@ -377,7 +377,7 @@ Public Class frmNNMMedStaffFindID
             WhereString = CCM("(StaffCategory = 'D' or StaffTypeID = 'NP')", WhereString, " AND ")
         Else
             ' Commas in the category list become separators between quoted IN items.
-            WhereString = CCM("StaffCategory IN (" & SQLStr(StaffCategory.Replace(",", "','")) & ")", WhereString, " AND ")
+            WhereString = CCM("StaffCategory IN (" & String.Join(", ", Array.ConvertAll(Of String, String)(StaffCategory.Split(","c), Function(C As String) SQLStr(C.Trim))) & ")", WhereString, " AND ")
         End If
 
         SQLList = CCM(SQLList, WhereString, " WHERE ")
