@@ -218,6 +218,7 @@ Public Class frmNNMProcedureComments
       Me.txtStaffID.Text = FindFrm.FoundUserID
       Me.txtStaffID_Validated(Nothing, Nothing)
     End If
+    FindFrm.Dispose()
   End Sub
 
   Private Sub cmdGenerateText_Click(sender As Object, e As EventArgs) Handles cmdGenerateText.Click
@@ -261,12 +262,14 @@ Public Class frmNNMProcedureComments
 
     Dim Frm As New frmMaintainProcedureComment(txtSetup)
     Frm.ShowDialog()
+    Frm.Dispose()
 
   End Sub
 
   Private Sub cmdDiag_Click(sender As System.Object, e As System.EventArgs) Handles cmdDiag.Click
     Dim Dialog As New frmNNMInfantDiagnoses(_Infant, _WorkingDateTime)
     Dialog.ShowDialog()
+    Dialog.Dispose()
   End Sub
 
 
