@@ -493,7 +493,7 @@ Public Class frmNNMProcedureEntry
         _ignoreEventFlowsheetClick = False
         _frmEventFlowsheet.Dispose()
         _frmEventFlowsheet = Nothing
-        Me.cmdOk.Enabled = True
+        Me.cmdOk.Enabled = (Me.SecurityLevel <> UserRoles.NNMPrivilegeSecuirtyLevel.ReadOnlyLevel)
         Me.cmdCancel.Enabled = True
     End Sub
     ''' <summary>
