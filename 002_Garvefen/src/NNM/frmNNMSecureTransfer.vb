@@ -116,7 +116,9 @@ Public Class frmNNMSecureTransfer
                         ' Bytes become dash-separated uppercase hex with the dashes then removed,
                         ' e.g. 0A FF gives "0A-FF" and then "0AFF", matching the format SendFile
                         ' writes.
-                        strCalcHashValue = BitConverter.ToString(Crypto.GenerateSHA2Hash(fleFile.OpenRead))
+                        Using fsFile As IO.FileStream = fleFile.OpenRead
+                            strCalcHashValue = BitConverter.ToString(Crypto.GenerateSHA2Hash(fsFile))
+                        End Using
                         strCalcHashValue = strCalcHashValue.Replace("-", "").Trim
                     Catch ex As Exception
                         ' A read failure puts a message in the hash column instead of stopping, so
@@ -218,18 +220,25 @@ Public Class frmNNMSecureTransfer
                 MsgBox("The file already exists in the destination.  This utility will not overwrite existing files.", MsgBoxStyle.Critical, "Error Message")
                 blnError = True
             Else
-                'All set to create the destination file
-                fleSelected.CopyTo(fleDest)
-                'Create the Hash File
-                strHashValue = BitConverter.ToString(Crypto.GenerateSHA2Hash(dlgOpen.OpenFile))
-                strHashValue = strHashValue.Replace("-", "").Trim
-                Dim strHashFile As String = IO.Path.Combine(OutboundFolderName, fleSelected.Name & ".hash")
-                If IO.File.Exists(strHashFile) = False Then
-                    Dim swHash As IO.StreamWriter = IO.File.CreateText(strHashFile)
-                    swHash.WriteLine(strHashValue)
-                    swHash.Flush()
-                    swHash.Close()
-                End If
+                Try
+                    'All set to create the destination file
+                    fleSelected.CopyTo(fleDest)
+                    'Create the Hash File
+                    Using fsSelected As IO.Stream = dlgOpen.OpenFile
+                        strHashValue = BitConverter.ToString(Crypto.GenerateSHA2Hash(fsSelected))
+                    End Using
+                    strHashValue = strHashValue.Replace("-", "").Trim
+                    Dim strHashFile As String = IO.Path.Combine(OutboundFolderName, fleSelected.Name & ".hash")
+                    If IO.File.Exists(strHashFile) = False Then
+                        Using swHash As IO.StreamWriter = IO.File.CreateText(strHashFile)
+                            swHash.WriteLine(strHashValue)
+                            swHash.Flush()
+                        End Using
+                    End If
+                Catch ex As Exception
+                    blnError = True
+                    GenericErrorPrompt(ex, "", False, False)
+                End Try
             End If
 
             ' The disconnect runs whether or not the copy step set blnError.
