@@ -1250,10 +1250,10 @@ Namespace NNM
                             Else
                                 ' Without the flowsheet, a breast milk strength text containing
                                 ' one of the fortified terms gives 3. Any other strength, or any
-                                ' other breast milk entry, gives 1. A formula on the same row then
-                                ' applies the percentage rules.
+                                ' other breast milk entry, gives 1, or 3 after a formula row. A
+                                ' formula on the same row then applies the percentage rules.
                                 If Not IsDBNull(dr.Item("BreastMilkStrength")) AndAlso GenericADO.DbStr(dr.Item("BreastMilkStrength")) <> " " Then
-                                    If GenericADO.DbStr(dr.Item("BreastMilkStrength")).ToLower.Contains("fortified") OrElse GenericADO.DbStr(dr.Item("BreastMilkStrength")).ToLower.Contains("neosure") Then
+                                    If GenericADO.DbStr(dr.Item("BreastMilkStrength")).ToLower.Contains("fortified") OrElse GenericADO.DbStr(dr.Item("BreastMilkStrength")).ToLower.Contains("neosure") OrElse VONEntFeed = 2 OrElse VONEntFeed = 3 Then
                                         VONEntFeed = 3
                                     Else
                                         VONEntFeed = 1
@@ -1263,7 +1263,11 @@ Namespace NNM
                                     (Not IsDBNull(dr.Item("BreastMilkFrequency")) AndAlso GenericADO.DbStr(dr.Item("BreastMilkFrequency")) <> " ") Or
                                     (Not IsDBNull(dr.Item("BreastMilkRoute")) AndAlso GenericADO.DbStr(dr.Item("BreastMilkRoute")) <> " ") Or
                                     (Not IsDBNull(dr.Item("BreastMilkPOFrequency")) AndAlso GenericADO.DbStr(dr.Item("BreastMilkPOFrequency")) <> " ") Then
-                                    VONEntFeed = 1
+                                    If VONEntFeed = 2 OrElse VONEntFeed = 3 Then
+                                        VONEntFeed = 3
+                                    Else
+                                        VONEntFeed = 1
+                                    End If
                                 End If
                                 ' Both a single space and DBNull count as blank, matching the
                                 ' query's filter.
@@ -1281,7 +1285,7 @@ Namespace NNM
                                             If Not IsDBNull(dr.Item("MotherMilkPercent")) Then VonMotherMilk2 = GenericADO.DbSng(dr.Item("MotherMilkPercent"))
                                             If Not IsDBNull(dr.Item("DonorMilkPercent")) Then VonDonorMilk2 = GenericADO.DbSng(dr.Item("DonorMilkPercent"))
                                             If VonMotherMilk2 + VonDonorMilk2 = 100 Then
-                                                If VONEntFeed = 3 Then
+                                                If VONEntFeed = 2 OrElse VONEntFeed = 3 Then
                                                     VONEntFeed = 3
                                                 Else
                                                     VONEntFeed = 1
@@ -1873,7 +1877,7 @@ Namespace NNM
                                     CoolHead = True
                                 End If
                             ElseIf (NDDateTime.DateOnly(RunStartTime) >= AdmissionDates(1) AndAlso NDDateTime.DateOnly(RunStartTime) < DischargeDates(1).AddDays(1)) OrElse
-                                (NDDateTime.DateOnly(RunStartTime) >= AdmissionDates(2) AndAlso (AdmissionTypeCodeID(2).ToLower = "atrnsprt" OrElse AdmissionTypeCodeID(2).ToLower = "ctrnsprt" OrElse AdmissionTypeCodeID(2).ToLower = "srvctrns")) Then
+                                (TotalNumberOfAdmissions > 1 AndAlso NDDateTime.DateOnly(RunStartTime) >= AdmissionDates(2) AndAlso (AdmissionTypeCodeID(2).ToLower = "atrnsprt" OrElse AdmissionTypeCodeID(2).ToLower = "ctrnsprt" OrElse AdmissionTypeCodeID(2).ToLower = "srvctrns")) Then
                                 CoolHead = True
                             End If
                         End If
@@ -1884,7 +1888,7 @@ Namespace NNM
                                     CoolBody = True
                                 End If
                             ElseIf (NDDateTime.DateOnly(RunStartTime) >= AdmissionDates(1) AndAlso NDDateTime.DateOnly(RunStartTime) < DischargeDates(1).AddDays(1)) OrElse
-                                (NDDateTime.DateOnly(RunStartTime) >= AdmissionDates(2) AndAlso (AdmissionTypeCodeID(2).ToLower = "atrnsprt" OrElse AdmissionTypeCodeID(2).ToLower = "ctrnsprt" OrElse AdmissionTypeCodeID(2).ToLower = "srvctrns")) Then
+                                (TotalNumberOfAdmissions > 1 AndAlso NDDateTime.DateOnly(RunStartTime) >= AdmissionDates(2) AndAlso (AdmissionTypeCodeID(2).ToLower = "atrnsprt" OrElse AdmissionTypeCodeID(2).ToLower = "ctrnsprt" OrElse AdmissionTypeCodeID(2).ToLower = "srvctrns")) Then
                                 CoolBody = True
                             End If
                         End If
@@ -2830,6 +2834,11 @@ Namespace NNM
                     InsertField("NCFFINAL_GT_2L", modStringFunctions.IfStr(NCFFinalGt2L, "1", "0"), Nothing)
                 End If
 
+            Else
+                MessageBox.Show("The Neonatal Notes Manager database cannot be opened." & vbCrLf & vbCrLf &
+                                "Vermont Oxford information cannot be extracted.", "No Patient Information Found")
+                bln_ReturnValue = False
+                GoTo ExitFunction
             End If
 
             InsertField("SourceApplication", Settings.ApplicationName, Nothing)
