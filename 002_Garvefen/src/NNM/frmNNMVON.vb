@@ -200,6 +200,11 @@ Partial Friend Class frmNNMVON
     End Sub
 
     Private Sub CmdRefreshEligible_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmdRefreshEligible.Click
+        If DvEnrolledPts Is Nothing Then
+            MessageBox.Show("The Enrolled Patients list could not be loaded, so the Eligible Patients list cannot be refreshed.", _
+                            "Eligible Patient List Blank")
+            Exit Sub
+        End If
         InitializeDsEligiblePts()
         RefreshEligibleGridList()
     End Sub
@@ -240,10 +245,11 @@ Partial Friend Class frmNNMVON
             ' external record for each MRN is the one shown.
             GenericADO.CreateAndFillDt(CnVO, "Select [Data] FROM tblExternalData ORDER BY Created DESC ", DtExternalData, Nothing)
 
+            Dim SkippedRecords As Int32 = 0
             For Each row As DataRow In DtExternalData.Rows
                 ' A record that fails to parse, or lacks any of the DOB, BWGT, DELDIE, LOCATE or
-                ' FDISP nodes, throws on the direct reads below. It is then skipped without a
-                ' message.
+                ' FDISP nodes, throws on the direct reads below. It is then skipped and counted,
+                ' and a message follows the loop.
                 Try
                     Dim dvVON6Doc As XmlDocument = New XmlDocument()
                     ' No external DTDs or entities are fetched while the stored XML is parsed.
@@ -330,8 +336,14 @@ Partial Friend Class frmNNMVON
                         End If
                     End If
                 Catch
+                    SkippedRecords += 1
                 End Try
             Next
+            If SkippedRecords > 0 Then
+                MessageBox.Show("One or more stored external records could not be read. " & vbCrLf & vbCrLf & _
+                                "Some enrolled patients may be missing from the Enrolled Patients list and may appear as eligible.", _
+                                "Enrolled Patient List Incomplete")
+            End If
             If Not (DtSentEnrolledPts Is Nothing) AndAlso DtSentEnrolledPts.Rows.Count > 0 Then
                 ' Rows are added by ItemArray, so the columns built at 238-245 must stay in the
                 ' same order as the SELECT list at 211-214. The reverse loop puts the oldest
@@ -445,7 +457,7 @@ Partial Friend Class frmNNMVON
             ' Outborn infants also need their first admission no later than birth date plus 27
             ' days. Born on the 1st, an admission on the 28th qualifies and one on the 29th does
             ' not.
-            SelectClause = SelectClause & " AND FirstInfantAdmitDateTime <= DateAdd(day, 27, ListInfantMotherBirth.BirthDate)))"
+            SelectClause = SelectClause & " AND DATEDIFF(day, ListInfantMotherBirth.BirthDate, FirstInfantAdmitDateTime) <= 27))"
 
             If Settings.UseExpanded Then
 
@@ -453,7 +465,7 @@ Partial Friend Class frmNNMVON
 
                 ' The expanded rule adds infants over 1500 g, of any gestational age, who were
                 ' admitted or died within the same 27-day window.
-                SelectClause = SelectClause & "  ((ListInfantMotherBirth.BirthWeight > 1500 AND FirstInfantAdmitDateTime <= DateAdd(day, 27, ListInfantMotherBirth.BirthDate)) "
+                SelectClause = SelectClause & "  ((ListInfantMotherBirth.BirthWeight > 1500 AND DATEDIFF(day, ListInfantMotherBirth.BirthDate, FirstInfantAdmitDateTime) <= 27) "
                 SelectClause = SelectClause & " OR (ListInfantMotherBirth.BirthWeight > 1500 AND InfantDischarges.DischargeDispositionCodeID = 'Died' "
                 SelectClause = SelectClause & "AND InfantDischarges.DischargeDate <= DateAdd(day, 27, ListInfantMotherBirth.BirthDate))))"
             Else
