@@ -177,8 +177,9 @@ Public Class frmNeoDataDiagnoses
 
         ElseIf chkActive.Checked AndAlso Not chkResolved.Checked AndAlso chkInactive.Checked Then
             ' Active with Inactive keeps every diagnosis not ended before the working date,
-            ' whatever its InactiveDate.
-            RowFilter = "(EndDate IS NULL OR EndDate >= " & NDDateTime.DateToSQL(_workingDate, True) & ")"
+            ' plus every diagnosis inactivated before it.
+            RowFilter = "((EndDate IS NULL OR EndDate >= " & NDDateTime.DateToSQL(_workingDate, True) & ") OR " & _
+                "(InactiveDate IS NOT NULL AND InactiveDate < " & NDDateTime.DateToSQL(_workingDate, True) & "))"
 
         ElseIf Not chkActive.Checked AndAlso chkResolved.Checked AndAlso chkInactive.Checked Then
             RowFilter = "((EndDate IS NOT NULL AND EndDate < " & NDDateTime.DateToSQL(_workingDate, True) & ") OR " & _
