@@ -293,7 +293,7 @@ Public Class frmNewNote
         ' The limit is the server date plus NoteDateRangeDays. With 2 days and today 03/10 the
         ' limit is 03/12.
         Maxlimit = Maxlimit.AddDays(CInt(NNMConfig.NNMConfigItem("NoteDateRangeDays"))).Date
-        If dtNoteDate.ValueIsDbNull = False AndAlso dtNoteDate.ValueAsDateTime > NDDateTime.MaxDate Then
+        If dtNoteDate.ValueIsDbNull = False AndAlso dtNoteDate.ValueAsDateTime > Maxlimit Then
             MsgBox("You cannot create a note past " & CStr(Maxlimit) & ".", MsgBoxStyle.OkOnly, "Max Note Date Exceeded")
             dtNoteDate.Value = Maxlimit
         End If
@@ -428,7 +428,8 @@ Public Class frmNewNote
         ' end. An end of 03/10 06:59 searches back to 03/08 06:59.
         Dim strSql As String = "Select * from Vitals where orgid = " & GenericADO.SQLStr(Me.Infant.OrgID) & " and PatientID = " & Me.Infant.PatientID & _
                                         " and DataDate + DataTime < = " & GenericADO.SQLDateTime(clinicalEndDT, True) & _
-                                        " and DataDate + DataTime > = " & GenericADO.SQLDateTime(clinicalEndDT.AddDays(-2), True)
+                                        " and DataDate + DataTime > = " & GenericADO.SQLDateTime(clinicalEndDT.AddDays(-2), True) & _
+                                        " order by case when isnull(WorkingWeight, 0) > 0 then 0 else 1 end, DataDate + DataTime desc"
         Call ICLADO.CreateAndFillDt(strSql, dt, Nothing)
         If dt.Rows.Count = 0 Then
             ' Type "G" may proceed without any vitals row, but a row whose weight is 0 still
@@ -480,11 +481,12 @@ Public Class frmNewNote
         ' it stops validation. Every other type gets -1.
         If CStr(cmbNoteType.Value) = "C" Then
             If Me.RequestedProcedureID <= 0 Then
-                Dim frmProc As New frmNoteChooseProcedure(Me.Infant)
-                If frmProc.ShowDialog = Windows.Forms.DialogResult.Cancel Then
-                    Return False
-                End If
-                Me.InfantProcedureID = frmProc.InfantProcedureID
+                Using frmProc As New frmNoteChooseProcedure(Me.Infant)
+                    If frmProc.ShowDialog = Windows.Forms.DialogResult.Cancel Then
+                        Return False
+                    End If
+                    Me.InfantProcedureID = frmProc.InfantProcedureID
+                End Using
             Else : Me.InfantProcedureID = Me.RequestedProcedureID
             End If
         Else : Me.InfantProcedureID = -1
