@@ -150,8 +150,15 @@ Public Class frmNoteLineCodes
         End If
 
         Dim sqlTrans As IDbTransaction = ICLADO.CnBeginTransaction()
-        mdlNoteLine.Commit()
-        sqlTrans.Commit()
+        Try
+            mdlNoteLine.Commit()
+            sqlTrans.Commit()
+        Catch
+            sqlTrans.Rollback()
+            Throw
+        Finally
+            sqlTrans.Dispose()
+        End Try
         cmdAddNew.Enabled = True
         cmdDelete.Enabled = True
 
@@ -222,9 +229,10 @@ Public Class frmNoteLineCodes
     End Sub
 
     Private Sub cmdAddNew_Click(sender As Object, e As EventArgs) Handles cmdAddNew.Click
-        ' The ApplyChanges result is not checked, so the blank topic replaces the current one
-        ' either way.
-        ApplyChanges()
+        ' The blank topic replaces the current one only if the current one was saved.
+        If Not ApplyChanges() Then
+            Return
+        End If
         CreateNewTopic()
     End Sub
 
