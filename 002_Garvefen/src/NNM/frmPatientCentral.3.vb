@@ -254,16 +254,19 @@ Partial Public Class FrmPatientCentral
     Private Sub GrowthChartToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GrowthChartToolStripMenuItem.Click
         Dim gc As New frmGrowthChart(Infant, GrowthChartEnum.Weight)
         gc.ShowDialog()
+        gc.Dispose()
     End Sub
 
     Private Sub HeadCircumferenceChartToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HeadCircumferenceChartToolStripMenuItem.Click
         Dim gc As New frmGrowthChart(Infant, GrowthChartEnum.HeadCirc)
         gc.ShowDialog()
+        gc.Dispose()
     End Sub
 
     Private Sub LengthChartToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LengthChartToolStripMenuItem.Click
         Dim gc As New frmGrowthChart(Infant, GrowthChartEnum.Length)
         gc.ShowDialog()
+        gc.Dispose()
     End Sub
 
     Private Sub EventFlowsheetsReportToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EventFlowsheetsReportToolStripMenuItem.Click
@@ -314,7 +317,7 @@ Partial Public Class FrmPatientCentral
         End If
         ' Admission and discharge measurements are filled only for an admission that has a
         ' discharge date and time.
-        If Infant.ActiveAdmission.DischargeDateTime.HasValue Then
+        If Infant.ActiveAdmission IsNot Nothing AndAlso Infant.ActiveAdmission.DischargeDateTime.HasValue Then
             Dim dischargeDT As Date
             If rpt.HasFormulaField("AdmitTemp") Then
                 Dim admitDT As Date = Infant.ActiveAdmission.AdmitDateTime.Value
