@@ -24,6 +24,7 @@ Partial Public Class FrmPatientCentral
     Private Sub AuditTrailToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AuditTrailToolStripMenuItem.Click
         Dim rptAuditTrail As New Garvefen.NNM.rptAuditTrail(Infant, WorkingDateTime)
         rptAuditTrail.ShowDialog()
+        rptAuditTrail.Dispose()
     End Sub
 
     Private Sub MnuLogout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuLogout.Click
@@ -202,6 +203,7 @@ End Sub
         End If
 
         If MsgBox("This function should only be used to re-open a service stay when a discharge was done inadvertantly.   If this is a new service stay (re-admission), use the Admit Patient button.   Do you want to proceed with the discharge reversal? ", MsgBoxStyle.YesNo, "Warning Message") = MsgBoxResult.No Then
+            cmdRefresh_Click(sender, e)
             Exit Sub
         End If
 
@@ -338,6 +340,7 @@ End Sub
 
         form = New frmRelinkMother(Infant, True)
         form.ShowDialog()
+        form.Dispose()
         cmdRefresh_Click(sender, e)
 
     End Sub
