@@ -603,7 +603,7 @@ Public Class frmPatientNoteLineComments
                 MsgBox("Only user-specific comments groups can be maintained from this screen.  Use the Setup menu from the Main screen to maintain global comment groups.", MsgBoxStyle.OkOnly, "Warning Message")
                 Return
             End If
-            groupID = DbInt(_dtCommentGroups(grdNoteGroups.Row).Item("NoteCommentGroupID"))
+            groupID = DbInt(_dtCommentGroups.Rows(grdNoteGroups.Row).Item("NoteCommentGroupID"))
         Else
             MsgBox("Comment groups maintained using this button will be for you only. Use the Setup menu from the Main screen to maintain global comment groups.", MsgBoxStyle.OkOnly, "Warning Message")
         End If
