@@ -278,6 +278,7 @@ Public Class frmPatientNoteLines
                 ' Links the dropped diagnosis to the existing line under the pointer and switches
                 ' its printed description. mnuClearDiagnosisText undoes both.
                 Case "grdInfantProblems"
+                    If droppedOnRow >= _dtListNoteLines.DefaultView.Count Then Exit Select
                     Dim PatientNoteLineID As Integer = DbInt(_dtListNoteLines.DefaultView(droppedOnRow).Item("PatientNoteLineID"))
                     Dim drSource As DataRow = CType(e.Data.GetData(GetType(DataRow)), DataRow)
                     Dim mdl = CType(_mstNoteLines.FindEntry("PatientNoteLineID = " & PatientNoteLineID, ""), mdlPatientNoteLines)
@@ -327,10 +328,10 @@ Public Class frmPatientNoteLines
         ' view keeps the query's ProblemNumber order, with no sort or filter.
         If Not drSrcRow Is Nothing Then SRC = _dtListNoteLines.Rows.IndexOf(drSrcRow) 'Get the row where this note line line came from
 
-        ' A new line dropped below the last row (droppedOnRow = Rows.Count) is appended as Count +
-        ' 1 with no renumbering. A row dropped back on itself changes nothing.
+        ' A new line dropped below the last row (droppedOnRow = Rows.Count) is appended after the
+        ' highest ProblemNumber with no renumbering. A row dropped back on itself changes nothing.
         If SRC = droppedOnRow Then
-            DropReorderNoteLines = _dtListNoteLines.Rows.Count + 1
+            DropReorderNoteLines = Math.Max(_dtListNoteLines.Rows.Count, DbInt(_dtListNoteLines.Compute("Max(ProblemNumber)", ""))) + 1
         ElseIf _dtListNoteLines.Rows.Count = 0 Then
             DropReorderNoteLines = 1
         Else
@@ -469,8 +470,8 @@ Public Class frmPatientNoteLines
         Dim HelpScreen As New frmNoteHelp
         ' Rows of _dtCodes are matched to the grid row by position, which holds while the grid
         ' cannot be sorted.
-        Dim HelpDescription As String = DbStr(_dtCodes(grdNoteLineCodes.Row).Item("HelpDescription"))
-        Dim NoteLineDescription As String = DbStr(_dtCodes(grdNoteLineCodes.Row).Item("NoteLineDescription"))
+        Dim HelpDescription As String = DbStr(_dtCodes.Rows(grdNoteLineCodes.Row).Item("HelpDescription"))
+        Dim NoteLineDescription As String = DbStr(_dtCodes.Rows(grdNoteLineCodes.Row).Item("NoteLineDescription"))
         If Trim(HelpDescription) = "" Then
             HelpScreen.HelpText = NoteLineDescription & " No clinical data is retrieved for this note line."
         Else
