@@ -274,6 +274,7 @@ Partial Public Class frmPhysicalExam
         ' ShowDialog is modal, so the refill runs only after the user has closed the maintenance
         ' form and any changes are stored.
         CommentsMe.ShowDialog()
+        CommentsMe.Dispose()
         Refill_Combobox(ComboToRefillName)
 
     End Sub
@@ -289,6 +290,7 @@ Partial Public Class frmPhysicalExam
                 ' directly. It must accept Nothing for sender and e.
                 txtPerformedBy_Validated(Nothing, Nothing)
             End If
+            MedicalStaffForm.Dispose()
         End If
     End Sub
 
