@@ -159,7 +159,7 @@ Partial Public Class frmPtResources
                 Dim DR As DataRow = dtGrid.Rows(RowCounter)
                 grdResources.SetActiveCell(RowCounter, 2)
                 If GenericADO.DbBool(DR("ResourceSelect")) = True Then
-                    ' Counts every selected row, including skipped or failed ones. The success
+                    ' Counts every selected row up to a Cancel, including skipped or failed ones. The success
                     ' message below is shown only when none failed, so the count is accurate
                     ' there.
                     FileCount += 1
@@ -192,7 +192,7 @@ Partial Public Class frmPtResources
                                     Case 4 : FailedFiles &= vbCrLf & FileName : ApplyAll = True : Continue For
                                     ' Stops the loop, but the summaries below still report the
                                     ' files handled so far.
-                                    Case 5 : Exit For
+                                    Case 5 : FileCount -= 1 : Exit For
                                     Case Else : Continue For
                                 End Select
                             End If
