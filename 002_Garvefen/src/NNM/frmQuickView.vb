@@ -550,6 +550,11 @@ Public Class frmQuickView
         ' Clear textboxes if they are not calculable
         txtEnv.Clear()
         lblEnvAsOf.Text = ""
+        LblOutputAsOf.Text = ""
+        If envToolTip IsNot Nothing Then
+            envToolTip.Dispose()
+            envToolTip = Nothing
+        End If
 
         If myWW.fo.WeightFound Then
             myFNCalc = New FNCalcs(Infant, FlowsheetStartDateTime, FlowsheetEndDateTime, True, myWW.fo.Value) 'NNM-590, NNM-591
@@ -614,6 +619,7 @@ Public Class frmQuickView
 
             ' Set up tooltip for Environment
             Dim tooltipEnv As New C1.Win.C1SuperTooltip.C1SuperTooltip()
+            envToolTip = tooltipEnv
             Dim tooltipStringEnv As String = gdQuickView.Grid.multiSelectToolTipTemplateStart.Replace("COLUMNNAME", "Environment")
             txtEnv.Text = DbStr(drEnv("TempEnvID"))
             Dim dvEnv As DataView = Garvefen.Flowsheet.NursingFlowsheetCodes.GetEntriesFromFlowsheetCodeIDList(DbStr(drEnv("InternalTempEnvID")))
@@ -628,14 +634,24 @@ Public Class frmQuickView
         End If
     End Sub
 
+    Private envToolTip As C1.Win.C1SuperTooltip.C1SuperTooltip = Nothing
+
+    Private Sub frmQuickView_FormClosedEnvToolTip(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        If envToolTip IsNot Nothing Then
+            envToolTip.Dispose()
+            envToolTip = Nothing
+        End If
+    End Sub
+
     Private Sub CmdNutrCalc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdNutrCalc.Click
         Using frmNC As New frmNutritionCalculations(Infant, FlowsheetStartDateTime.Date)
             frmNC.ShowDialog()
         End Using
     End Sub
     Private Sub CmdScorSum_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdScorSum.Click
-        Dim fssummaryscore As New frmScoringSummary(Infant, FlowsheetStartDateTime, FlowsheetEndDateTime, False)
-        fssummaryscore.ShowDialog()
+        Using fssummaryscore As New frmScoringSummary(Infant, FlowsheetStartDateTime, FlowsheetEndDateTime, False)
+            fssummaryscore.ShowDialog()
+        End Using
     End Sub
 
     ' handle the showtooltip event for the grid - show the event, return append text to tooltip
@@ -758,7 +774,7 @@ Public Class frmQuickView
         ' period can still be chosen because its start is already past.
         If proposedFSStartDateTime > SQLServerDateTime() Then
             skipDatePickerValueChange = True
-            fsDatePicker.Value = currentWorkingDateTime.Date
+            fsDatePicker.Value = datePickerDate
             MsgBox("You are not allowed to view into the future.", vbOKOnly, "Error")
             Exit Sub
         End If
@@ -770,29 +786,28 @@ Public Class frmQuickView
         ' is rejected; choosing 3/5 is allowed.
         If proposedFSEndDateTime < Infant.BirthDateTime Then
             skipDatePickerValueChange = True
-            fsDatePicker.Value = currentWorkingDateTime.Date
+            fsDatePicker.Value = datePickerDate
             MsgBox("You can not view flowsheets earlier than the birth day of the patient")
             Exit Sub
         End If
 
         ' datePickerDate is not updated until further down, so FlowsheetStartDateTime and
-        ' FlowsheetEndDateTime here still describe the period shown before this change. The first
-        ' lookup also uses currentWorkingDateTime, which is likewise the old value. Infant is
+        ' FlowsheetEndDateTime here still describe the period shown before this change; the
+        ' lookups therefore use the proposed period. Infant is
         ' shared with the rest of the program, so ActiveAdmission is saved first and put back if
         ' no admission is found.
         previousAdmission = Infant.ActiveAdmission
-        Dim CDT As Date = currentWorkingDateTime
+        Dim CDT As Date = proposedFSStartDateTime
         Infant.ActiveAdmission = Infant.AdmissionAsOf(CDT)
         If Infant.ActiveAdmission Is Nothing Then
-            Infant.ActiveAdmission = Infant.AdmissionAsOf(FlowsheetEndDateTime)
-            If Infant.ActiveAdmission Is Nothing Then Infant.ActiveAdmission = Infant.AdmissionAsOf(FlowsheetStartDateTime)
+            Infant.ActiveAdmission = Infant.AdmissionAsOf(proposedFSEndDateTime)
         End If
 
         If Infant.ActiveAdmission Is Nothing Then
             skipDatePickerValueChange = True
             MsgBox("You can not view flowsheets earlier than the admit day of the patient")
             Infant.ActiveAdmission = previousAdmission
-            fsDatePicker.Value = currentWorkingDateTime.Date
+            fsDatePicker.Value = datePickerDate
             Exit Sub
         End If
 
