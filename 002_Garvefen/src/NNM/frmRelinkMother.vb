@@ -214,7 +214,7 @@ Public Class frmRelinkMother
                              "mothers.DateOfBirth, " & _
                              " mothers.CurrentLastName + ', ' + mothers.CurrentFirstName AS MotherFullName, " & _
                              "mothers.MedicalRecordNumber as MomMRN from " & _
-                             "mothers left join infants ON infants.motherID = mothers.motherID AND infants.OrgID = mothers.OrgID left join infantlivebirths on infantlivebirths.patientid = infants.patientid WHERE Mothers.CurrentLastName LIKE '" & Replace(Infant.LastName, "'", "''") & _
+                             "mothers left join infants ON infants.motherID = mothers.motherID AND infants.OrgID = mothers.OrgID left join infantlivebirths on infantlivebirths.patientid = infants.patientid WHERE Mothers.MotherID <> " & SQLInt(Infant.MotherID) & " AND Mothers.CurrentLastName LIKE '" & Replace(Infant.LastName, "'", "''") & _
                              "%' AND " & OutsideOfBirthDateRangeSQL & _
                              " AND infants.OrgID = " & SQLStr(Infant.OrgID)
 
@@ -473,10 +473,12 @@ InsideOfBirthDateRangeSQL & " And Infants.PatientID <> " & SQLInt(Infant.Patient
 
         End Select
 
-        ' Clears the slot that the next Next would write, then steps back a level.
+        ' Clears the slot that the next Next would write, steps back a level, and clears the
+        ' caption of the question being asked again.
         BreadCrumbArray(BreadCrumbLevel, 0) = ""
         BreadCrumbArray(BreadCrumbLevel, 1) = ""
         BreadCrumbLevel -= 1
+        BreadCrumbArray(BreadCrumbLevel, 1) = ""
 
         CreateBreadCrumbText()
 
@@ -518,7 +520,7 @@ InsideOfBirthDateRangeSQL & " And Infants.PatientID <> " & SQLInt(Infant.Patient
         For I = 0 To BreadCrumbLevel
             If lblBreadCrumbs.Text = "" Then
                 lblBreadCrumbs.Text = BreadCrumbArray(I, 1)
-            Else
+            ElseIf BreadCrumbArray(I, 1) <> "" Then
                 lblBreadCrumbs.Text = lblBreadCrumbs.Text & " >> " & BreadCrumbArray(I, 1)
             End If
         Next
