@@ -391,7 +391,7 @@ Public Class frmRemindersEnter
                 Entity.Field("RemindUserID") = Nothing
                 Entity.Field("RemindStaffTypeID") = cmbStaffType.Value
             ElseIf rbJustMe.Checked Then
-                Entity.Field("RemindUserID") = CurrentUser.MedicalStaffID
+                Entity.Field("RemindUserID") = lblReminderUserId.Value
                 Entity.Field("RemindStaffTypeID") = Nothing
             Else
                 ' Reached only if none of the three buttons is checked.
