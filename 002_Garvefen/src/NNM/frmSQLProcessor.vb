@@ -155,7 +155,7 @@ Public Class frmSQLProcessor
         Try
             Dim lFound As Boolean = False
             Dim I As Integer
-            For I = 0 To _dt.DefaultView.Count
+            For I = 0 To _dt.DefaultView.Count - 1
                 If _dt.DefaultView(I).Row Is dr Then
                     lFound = True
                     Exit For
@@ -232,7 +232,7 @@ Public Class frmSQLProcessor
     End Sub
 
     Private Sub grdTable_FetchCellStyle(sender As Object, e As FetchCellStyleEventArgs) Handles grdTable.FetchCellStyle
-        Dim dr As DataRow = _dt.AsEnumerable().ElementAtOrDefault(e.Row)
+        Dim dr As DataRow = _dt.DefaultView(e.Row).Row
 
         If Not e.Condition.HasFlag(CellStyleFlag.SelectedRow) Then
             ' Reading a field of a deleted row throws, so deleted rows skip the null check. Null
@@ -271,7 +271,7 @@ Public Class frmSQLProcessor
                 If dc IsNot Nothing Then
                     If Not dcol.Locked Then
                         If _dt.Columns(dc.DataField).AllowDBNull Then
-                            _dt.AsEnumerable().ElementAtOrDefault(.Row)(dc.DataField) = DBNull.Value
+                            _dt.DefaultView(.Row).Row(dc.DataField) = DBNull.Value
                         Else
                             MsgBox(dc.DataField & " does not allow nulls.", MsgBoxStyle.OkOnly, "Error Message")
                         End If
@@ -286,7 +286,7 @@ Public Class frmSQLProcessor
             grdTable.EditActive = False
             ' The pending cell edit is ended when focus leaves, so it reaches _dt before Save
             ' reads the changes.
-            CType(grdTable.DataSource, DataTable).Rows(grdTable.Row).EndEdit()
+            CType(grdTable.DataSource, DataTable).DefaultView(grdTable.Row).Row.EndEdit()
             grdTable.UpdateData()
             Application.DoEvents()
         End If
