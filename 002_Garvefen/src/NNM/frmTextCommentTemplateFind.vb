@@ -56,11 +56,11 @@ Public Class frmTextCommentTemplateFind
         Dim model As New mstTextCommentTemplate
         Dim dataSeed As mdlTextCommentTemplates = model.NewEntry
         ' From the insert dialog a new template is personal. Otherwise it is global when
-        ' ShowForGlobal is set.
+        ' the global list is shown.
         If Me.ShowInsertButton = True Then
             dataSeed("UserID") = NNMGlobals.CurrentUser.MedicalStaffID
         Else
-            If ShowForGlobal = True Then
+            If Not ShowForCurrentUser Then
                 dataSeed("UserID") = ""
             Else
                 dataSeed("UserID") = NNMGlobals.CurrentUser.MedicalStaffID
@@ -89,6 +89,7 @@ Public Class frmTextCommentTemplateFind
                 TextBlockEditor.CanEditTemplate = False
             End If
             TextBlockEditor.ShowDialog()
+            TextBlockEditor.Dispose()
             Refresh_Combobox()
         Else
             MsgBox("Select a template to " & Me.cmdEdit.Text.ToLower & ".", MsgBoxStyle.OkOnly, "Error Message")
@@ -159,9 +160,10 @@ Public Class frmTextCommentTemplateFind
             'if Insert button is available - the available owners of comments will depend on the config settings
             Dim OwnerClause As String = ""
             ' The owner list holds the current user's ID, the empty global owner, or both,
-            ' depending on the config.
+            ' depending on the config. When neither is allowed it matches no rows.
             If NNMConfig.NNMConfigItem("AllowPersonalTextCommentTemplates") Then OwnerClause = modStringFunctions.CCM(OwnerClause, GenericADO.SQLStr(NNMGlobals.CurrentUser.MedicalStaffID), ",")
             If NNMConfig.NNMConfigItem("AllowGlobalTextCommentTemplates") Then OwnerClause = modStringFunctions.CCM(OwnerClause, "''", ",")
+            If OwnerClause = "" Then OwnerClause = "NULL"
 
             whereclause = " WHERE (UserID IN (" & OwnerClause & "))"
 
@@ -190,7 +192,7 @@ Public Class frmTextCommentTemplateFind
 
             ' At read-only level the dialog is view-only for every template. The early exit skips
             ' the global-template check below.
-            If Me.SecurityLevel = UserRoles.NNMPrivilegeSecuirtyLevel.ReadOnlyLevel Then
+            If Me.SecurityLevel <= UserRoles.NNMPrivilegeSecuirtyLevel.ReadOnlyLevel Then
                 Me.cmdEdit.Text = "View"
                 Me.cmdDelete.Enabled = False
                 Exit Sub
