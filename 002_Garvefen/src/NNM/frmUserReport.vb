@@ -155,7 +155,9 @@ Public Class frmUserReport
                 Me.Close()
             Else
                 MsgBox(Entity.Err.Description, MsgBoxStyle.Critical, Entity.Err.Title)
-                Me.Close()
+                ' After a concurrency error the form closes; for other failures it stays open so
+                ' the entry can be corrected and saved again.
+                If Entity.Err.ConcurrencyProblem Then Me.Close()
             End If
         Else
             MsgBox(Entity.Err.Description, MsgBoxStyle.Critical, Entity.Err.Title)
