@@ -124,6 +124,7 @@ Public Class mdlCodeClassifier
             End If
 
             If Not MyBase.Delete() Then
+                If Controlled Then Trans.Rollback()
                 Return False
             End If
 
