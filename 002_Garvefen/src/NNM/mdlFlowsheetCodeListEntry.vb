@@ -59,10 +59,6 @@ Public Class mdlFlowsheetCodeListEntry
                             Return False
                         End If
                     End If
-                    ' This runs for every change to an existing item, not only for deactivation.
-                    If Not Validate_NotUsedInInterface() Then
-                        Return False
-                    End If
                 End If
 
                 ' This runs for any saved existing tempenv row whose Active is False, not only on
@@ -266,7 +262,7 @@ Public Class mdlFlowsheetCodeListEntry
                     End If
                 End If
                 If dbConcurrenceProblem Then
-                    LclError.ConcurrencyProblem = True
+                    LclError2.ConcurrencyProblem = True
                     SetError(LclError2)
                     Return False
                 End If
