@@ -57,6 +57,7 @@ Public Class mdlInfant
         Me("insplanidprimary") = ""
         Me("insplanidsecondary") = ""
         Me("referredby") = ""
+        Me("fatherfirstname") = ""
         Me("fatherlastname") = ""
         Me("alternateid") = ""
         Me("infantlanguageid") = ""
