@@ -72,7 +72,7 @@ Public Class mdlInfantDepartmentStay : Inherits mdlPTDataBase
                 ' Only new entries are checked, unless skipped, and the check runs only when an
                 ' earlier stay row exists. An equal start is rejected too, so a new stay must
                 ' start strictly after the value returned.
-                Dim lastDeptStayStartDateObj As Object = ExecScalar("Select top 1 DateStarted + TimeStarted from InfantDepartmentStays  where OrgID = " & SQLStr(Infant.OrgID) & " and PatientID = " & SQLInt(Infant.PatientID) & " and AdmitID = " & SQLInt(Me("AdmitID")) & " order by DateEnded + TimeEnded desc ", Nothing, False)
+                Dim lastDeptStayStartDateObj As Object = ExecScalar("Select top 1 DateStarted + TimeStarted from InfantDepartmentStays  where OrgID = " & SQLStr(Infant.OrgID) & " and PatientID = " & SQLInt(Infant.PatientID) & " and AdmitID = " & SQLInt(Me("AdmitID")) & " order by DateStarted + TimeStarted desc ", Nothing, False)
                 If lastDeptStayStartDateObj IsNot Nothing Then
                     If DbDateTimeCombine(Me("DateStarted"), Me("TimeStarted")) <= DbDateTime(lastDeptStayStartDateObj) Then
                         Me.setError(DeptLabel & " start date/time must be later than any other " & DeptLabel & " stay. The most current " & DeptLabel & " stay " & _
