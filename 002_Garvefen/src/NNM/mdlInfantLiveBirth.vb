@@ -362,7 +362,7 @@ Public Class mdlInfantLiveBirth
         End If
 
         If Not IsDBNull(Me.Field("BirthOrder")) Then
-            If dbInt(Me.Field("BirthOrder")) < 0 Or dbInt(Me.Field("BirthOrder")) > 100 Then
+            If dbInt(Me.Field("BirthOrder")) < 1 Or dbInt(Me.Field("BirthOrder")) > 100 Then
                 Me.SetError("Birth order must be between 1 and 100.")
                 Err.FieldName = "BirthOrder"
                 Return False
@@ -423,7 +423,7 @@ Public Class mdlInfantLiveBirth
                     "Not Yet Specified"
             Case Else
                 SetError("Size vs. Gestational age is invalid.")
-                Err.FieldName = "GestationalAgeWeeks"
+                Err.FieldName = "SizeVSGestationalAge"
                 Return False
         End Select
 
