@@ -272,6 +272,7 @@ Namespace NNM
         End If
       Catch ex As System.Exception
         Call GenericErrorPrompt(ex)
+        Return True
       End Try
     End Function
 
