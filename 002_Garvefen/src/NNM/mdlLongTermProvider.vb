@@ -24,12 +24,12 @@ Public Class mdlLongTermProvider
         MyBase.New(DataSeed)
     End Sub
     ''' <summary>
-    ''' Audit output lists the supportserviceid column under this name instead.
+    ''' Audit output lists the longtermproviderid column under this name instead.
     ''' </summary>
     Public Overrides ReadOnly Property AuditRenamedColumns As System.Collections.Specialized.StringDictionary
         Get
             Dim out As New StringDictionary
-            out.Add("supportserviceid", "ReferralOrganziationID")
+            out.Add("longtermproviderid", "ReferralOrganziationID")
             Return out
         End Get
     End Property
