@@ -224,7 +224,7 @@ Public Class mdlMedLevel
 			For Each dr As DataRow In Dt.Rows
 				' A result that is blank or only spaces counts as unused, and the row is deleted
 				' and not saved.
-				If DbStr(dr("Result")).Trim.Length = 0 Then Unused.Add(dr)
+				If dr.RowState <> DataRowState.Deleted AndAlso DbStr(dr("Result")).Trim.Length = 0 Then Unused.Add(dr)
 			Next
 
 			For Each Row As DataRow In Unused
