@@ -301,7 +301,10 @@ Public Class mdlMedicalStaff
         ' in one transaction. Any exception rolls it back and is rethrown to the caller.
         Dim trans As IDbTransaction = ICLADO.CnBeginTransaction()
         Try
-            If Not MyBase.Delete() Then Return False
+            If Not MyBase.Delete() Then
+                ICLADO.CnRollbackTransaction()
+                Return False
+            End If
             ' A staff member with no security entry is not an error; only a failed security delete
             ' is. If that model reports no error, the throw sends control to the Catch, so the
             ' transaction is still rolled back.
