@@ -13,7 +13,7 @@ Namespace NNM
       Return New mdlSignatureText(dsNoteMiscLine)
     End Function
     Public Shared Function GetOrCreateSignatureText(ByVal MedicalStaffID As String, ByVal NoteMiscLineID As String) As mdlSignatureText
-      Dim dsNoteMiscLine As ModelDataSeed = ModelDataSeed.GetEntrySeedWhereNoRecordFoundIsOK("NoteMiscLines", "MedStaffID = " & SQLStr(MedicalStaffID), Nothing)
+      Dim dsNoteMiscLine As ModelDataSeed = ModelDataSeed.GetEntrySeedWhereNoRecordFoundIsOK("NoteMiscLines", "UserID = " & SQLStr(MedicalStaffID) & " and NoteMiscLineID = " & SQLStr(NoteMiscLineID), Nothing)
       ' With no existing record, the caller gets a new entry that nothing here commits.
       If IsNothing(dsNoteMiscLine) Then
         Return CreateSignatureText(MedicalStaffID)
