@@ -49,7 +49,7 @@ Partial Public Class mdlNNMTemplate
     End If
     ' An exam before the admit time is only a warning. Answering Yes, which is the default button,
     ' keeps the save going; only No cancels it.
-    If NDDateTime.DateAndTime(FieldDate("DataDate"), FieldDate("DataTime")) < Infant.ActiveAdmission.AdmitDateTime.Value Then
+    If Infant.ActiveAdmission IsNot Nothing AndAlso NDDateTime.DateAndTime(FieldDate("DataDate"), FieldDate("DataTime")) < Infant.ActiveAdmission.AdmitDateTime.Value Then
       If InquirePrompt("Date/Time of Exam is prior to the admit date/time, which is: " & Infant.ActiveAdmission.AdmitDateTime.Value.ToStrISODateTimeFmt & ".  Do you want to proceed anyway?", "Error Message", MessageBoxButtons.YesNo, DialogResult.Yes) = DialogResult.No Then
         SetError("Save Canceled.")
         Return False
