@@ -150,7 +150,8 @@ Public Class mdlPatientNoteLineComments
                             End Select
                         End Try
                     Loop
-                    If i < 1000 Then Return True
+                    If Not RecordAdded Then Return True
+                    If AutoCommitTransaction Then GenericADO.CnRollbackTransaction(Connection)
                     SetError("Database Commit Error", "Over 1000 attempts were made to update the database without success.")
                     Return False
                 End If
