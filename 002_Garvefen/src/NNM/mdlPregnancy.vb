@@ -360,7 +360,7 @@ Public Class mdlPregnancy
                     ' A birth on the LMP date passes; only a birth date strictly earlier fails.
                     If DbDate(MyParentInfant.InfantLiveBirthModel("BirthDate")) < DbDate(Me("LastMenstrualPeriodDate")) Then
                         SetError("LMP cannot be after birth date.")
-                        Err.FieldName = "LMP"
+                        Err.FieldName = "LastMenstrualPeriodDate"
                         result = False
                     Else
                         result = True
