@@ -38,6 +38,7 @@ Public Class mdlPregnancyMotherDemog
         Field("motherprimarylanguageid") = ""
         Field("mothersecondlanguageid") = ""
         Field("motherhosproomphone") = ""
+        Field("insplanidprimary") = ""
         Field("insplanidsecondary") = ""
         Field("motherreligionid") = ""
         Field("motherindustryid") = ""
