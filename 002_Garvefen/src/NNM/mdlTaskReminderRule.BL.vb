@@ -170,6 +170,9 @@ Public Class mdlTaskReminderRule
 
     Public Overrides Function Commit() As Boolean
 
+        Dim boolTransBegun As Boolean = False
+        Dim Trans As IDbTransaction = Nothing
+
         If IsNewAndUncommited Then
 
             ' New keys are the current maximum plus one, so a table whose highest ID is 41 gives
@@ -183,6 +186,13 @@ Public Class mdlTaskReminderRule
             'Ensure that parameters for deleted/changed triggers do not remain.
             Dim strTrig As String = ""
 
+            'Begin Transaction for safe updating
+            Trans = CnGetTransaction(Connection)
+            If Trans Is Nothing Then
+                boolTransBegun = True
+                Trans = CnBeginTransaction(Connection)
+            End If
+
             ' Parameters belong to a trigger slot by EventNumber. When slot 3 changes or is
             ' cleared, only the rows with EventNumber 3 are deleted, and the other slots keep
             ' theirs.
@@ -194,7 +204,7 @@ Public Class mdlTaskReminderRule
                     ICLADO.ExecNonQuery("Delete from TaskReminderRuleParameters where " & _
                                     " OrgID = " & SQLStr(CurrentUser.OrgID) & _
                                     " and TaskReminderRuleid = " & SQLInt(Me("TaskReminderRuleID")) & _
-                                    " and EventNumber = " & SQLInt(intTrig), "")
+                                    " and EventNumber = " & SQLInt(intTrig), Trans, "")
 
                 End If
             Next
@@ -202,7 +212,15 @@ Public Class mdlTaskReminderRule
         End If
         ' The base commit runs after the new key is set or the stale trigger parameters are
         ' removed.
-        Return MyBase.Commit()
+        Dim boolOK As Boolean = False
+        Try
+            boolOK = MyBase.Commit()
+        Finally
+            If boolTransBegun AndAlso Trans.Connection IsNot Nothing Then
+                If boolOK Then Trans.Commit() Else Trans.Rollback()
+            End If
+        End Try
+        Return boolOK
 
     End Function
 
