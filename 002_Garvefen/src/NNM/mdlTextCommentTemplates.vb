@@ -54,13 +54,16 @@ Namespace NNM
             ICLADO.CreateAndFillDt(strSQL, dt, ICLADO.CnGetTransaction)
 
             ' A new row has no stored ID to exclude, so any matching name is a clash. A new
-            ' personal template is only blocked by a global one with the same name.
+            ' personal template is blocked by a global one or by the current user's own.
             If IsNewAndUncommited Then
                 If dt.Select("UserID = ''").Count > 0 Then
                     SetError("Duplicate", "There is a global comment template already with this name.", "Description")
                     Return False
                 ElseIf IsGlobalTemplate AndAlso dt.Select("UserID <> ''").Count > 0 Then
                     SetError("Duplicate", "At least one user already has a personal comment template with this name.", "Description")
+                    Return False
+                ElseIf Not IsGlobalTemplate AndAlso dt.Select("UserID = " & SQLStr(CurrentUser.MedicalStaffID)).Count > 0 Then
+                    SetError("Duplicate", "You already have a personal comment template with this name.", "Description")
                     Return False
                 End If
 
