@@ -574,7 +574,7 @@ Public Module modFNMisc
             End If
 
 
-            Select Case LCase(SQLStr(Infant.OrgID))
+            Select Case LCase(Infant.OrgID)
                 Case "chs"
                     InitialText = "As of " & ToStrISODateFmt(DbDate(r("StartDate"))) & LastLine & " the infant was on either CPAP support or intubated and being given ventilator support.  "
                 Case Else
@@ -927,7 +927,7 @@ Public Module modFNMisc
             TimeframeValue = Nothing
         Else
             ' Filter refers to the MyValue alias and is applied to the DataTable, not in SQL.
-            Dim Matches() As DataRow = RetrieveTable.Select(Filter, "DataDate, DataTime")
+            Dim Matches() As DataRow = RetrieveTable.Select(Filter, "DataDate " & Sort & ", DataTime " & Sort)
             If Matches.Count > 0 Then
                 TimeframeValue = Matches(0).Item("MyValue")
             End If
