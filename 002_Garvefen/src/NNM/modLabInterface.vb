@@ -43,6 +43,7 @@ Module modLabInterface
       ' True limits the report to result rows with Reviewed = 2.
       i.txtMsg.Text = modLabInterface.GenerateReport(ent, True)
       i.ShowDialog()
+      i.Dispose()
     End Sub
 
 
@@ -160,10 +161,10 @@ Module modLabInterface
     HL7Rpt.HidePatientIDs = False
     HL7Rpt.SpecimenType = SpecType
     HL7Rpt.SpecimenID = sessionNum
-    HL7Rpt.LabDateTime = Format(LabDate, "MM/dd/yyyy") & "  " & Format(LabTime, "hh:mm")
+    HL7Rpt.LabDateTime = Format(LabDate, "MM/dd/yyyy") & "  " & Format(LabTime, "HH:mm")
     If NNMConfig.NNMConfigItem("GarvefenShowFirstViewedDate") Then
       HL7Rpt.ShowFirstViewedDate = True
-      HL7Rpt.FirstViewedDateTime = Format(drInfo("FirstViewedDate"), "MM/dd/yyyy") & "  " & Format(drInfo("FirstViewedTime"), "hh:mm:ss")
+      HL7Rpt.FirstViewedDateTime = Format(drInfo("FirstViewedDate"), "MM/dd/yyyy") & "  " & Format(drInfo("FirstViewedTime"), "HH:mm:ss")
     Else
       HL7Rpt.ShowFirstViewedDate = False
     End If
