@@ -223,8 +223,8 @@ Public Class mdlLocationsHistory : Inherits mdlPTDataBase
                 Case "currentlocation1id", "currentlocation2id"
                     ' if there is a location field that is saved as an empty string,
                     ' it will break the FK constraint...
-                    If IsDBNull(value) Then
-                        MyBase.Field(FieldName) = String.Empty
+                    If IsDBNull(value) OrElse (TypeOf value Is String AndAlso CStr(value) = String.Empty) Then
+                        MyBase.Field(FieldName) = DBNull.Value
                     Else
                         MyBase.Field(FieldName) = value
                     End If
