@@ -184,11 +184,12 @@ Friend Module modNNMInfant
 
         Catch e As DBConcurrencyException
 
-            ' Concurrency conflicts are rolled back without any prompt and are not passed on to
+            ' Concurrency conflicts are rolled back and shown to the user, and are not passed on to
             ' the caller.
             If TransStartedHere Then
                 CnRollbackTransaction()
             End If
+            GenericErrorPrompt(e)
             'Note: Do not refresh form here, leave it up to the main app to do so
             '      Doing so here leaves the form in a mess that cannot be repaired
 
