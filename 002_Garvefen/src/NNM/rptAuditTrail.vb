@@ -608,9 +608,9 @@ Public Class rptAuditTrail
                                     ", MyKey, TableName, TableKey"
             End If
             If rbPatient.Checked Then
-                strSQL = strSQL & " ORDER BY LastName" & _
+                strSQL = strSQL & " ORDER BY [Last]" & _
                                     IfStr(chkDescSort.Checked = True, " DESC", "") & _
-                                    ", FirstName" & _
+                                    ", [First]" & _
                                     IfStr(chkDescSort.Checked = True, " DESC", "") & _
                                     ", MRN, MyKey, TableName, TableKey"
             End If
