@@ -77,11 +77,15 @@ Public Module NNMMedStaff
     End Function
 
     Public Function GetStaffType(MedStaffID As String) As String
-        Return DbStr(DrSecurityInfo(MedStaffID)("StaffTypeID"))
+        Dim dr As DataRow = DrSecurityInfo(MedStaffID)
+        If dr Is Nothing Then Return ""
+        Return DbStr(dr("StaffTypeID"))
     End Function
 
     Public Function GetStaffTypeDescription(MedStaffID As String) As String
-        Return DbStr(DrSecurityInfo(MedStaffID)("Description"))
+        Dim dr As DataRow = DrSecurityInfo(MedStaffID)
+        If dr Is Nothing Then Return ""
+        Return DbStr(dr("Description"))
     End Function
 
 
