@@ -80,6 +80,7 @@ Public Class NDConfigDefinition
         xTopNode.Load(XMLr)
         ' Replaces any previously loaded root.
         Me.RootNode = xTopNode.DocumentElement
+        Return True
 
     End Function
 End Class
