@@ -157,6 +157,7 @@ Public MustInherit Class ActBase
     ''' </summary>
     Protected Function ToXMLBase(ByVal xmlDoc As System.Xml.XmlDocument) As System.Xml.XmlElement
         Dim element As System.Xml.XmlElement = xmlDoc.CreateElement(Me.TagName)
+        Me._firstRelatedEntryNode = Nothing
         ' classCode and moodCode are attributes, so their position relative to child elements does
         ' not matter.
         If Me.ClassCode IsNot Nothing AndAlso Me.ClassCode.HasData Then
@@ -413,6 +414,8 @@ Public Class SubstanceAdministration
     End Function
     Public Overrides Function HasData() As Boolean
         If MyBase.HasData Then
+            Return True
+        ElseIf Me.FrequencyTime.HasData Then
             Return True
         ElseIf Me.RouteCode.HasData Then
             Return True
