@@ -431,6 +431,7 @@ Public Class CDADocument
             ValidateAndDefaultRequiredDocumentElements()
             GenerateDocumentHeader()
             GenerateDocumentBody()
+            Return True
         Catch ex As Exception
             AddErrorMsg("An unexpected error occurred generating the document.  The error (in cdaModule.GenerateDocument) was: " & ex.ToString, True)
         End Try
