@@ -268,6 +268,8 @@ Public Class PerformerParticipant
             Return True
         ElseIf Me.FunctionCode.HasData Then
             Return True
+        ElseIf Me.Time.HasData Then
+            Return True
         ElseIf Me.AssignedEntity.HasData Then
             Return True
         Else
