@@ -321,7 +321,7 @@ Public Class AssignedEntityRole
             Return True
         ElseIf Me.PhoneNumber.HasData Then
             Return True
-        ElseIf Me.AssignedEntityPerson.HasData Then
+        ElseIf Me.AssignedEntityPerson IsNot Nothing AndAlso Me.AssignedEntityPerson.HasData Then
             Return True
         ElseIf Me.RepresentedOrganization.HasData Then
             Return True
