@@ -201,8 +201,10 @@ Namespace cdaModule.CDASections
             Next
 
             ' Closes the last open table. Earlier tables are closed when the date changes.
-            textBuilder.AppendLine("   </tbody>")
-            textBuilder.AppendLine("</table>")
+            If textBuilder.Length > 0 Then
+                textBuilder.AppendLine("   </tbody>")
+                textBuilder.AppendLine("</table>")
+            End If
 
             Return textBuilder.ToString
 
@@ -378,9 +380,11 @@ Namespace cdaModule.CDASections
                         TableTitle = Battery.BatteryTypeCode.ToString()
                     End If
 
-                    ' Reads the first observation's date, so every battery needs at least one
-                    ' observation by the time it reaches this point.
-                    TableTitle = String.Concat(TableTitle, " at ", Battery.ObservationCollection(0).ObservationDate.ToString())
+                    ' Reads the first observation's date. A battery with no observations keeps
+                    ' its title without a date.
+                    If Battery.ObservationCollection.Count > 0 Then
+                        TableTitle = String.Concat(TableTitle, " at ", Battery.ObservationCollection(0).ObservationDate.ToString())
+                    End If
 
                     'start the table
                     textBuilder.AppendLine("<table border='1' width='100%'>")
@@ -614,6 +618,7 @@ Namespace cdaModule.CDASections
             Me.ProblemCode = prob.ProblemCode
             Me.ProblemDescription = prob.ProblemDescription
             Me.ProblemCodeSystem = prob.ProblemCodeSystem
+            Me.StatusCode = prob.StatusCode
             Me.StatusDescription = prob.StatusDescription
             Me.TextReferenceID = prob.TextReferenceID
             Me.ProblemID = prob.ProblemID
