@@ -118,6 +118,9 @@ Public Class EntityName
         If Not String.IsNullOrEmpty(MiddleName) Then
             str.Append(MiddleName & " ")
         End If
+        If Not String.IsNullOrEmpty(LastName) Then
+            str.Append(LastName & " ")
+        End If
         If Not String.IsNullOrEmpty(Suffix) Then
             str.Append(Suffix)
         End If
@@ -180,6 +183,8 @@ Public Class EntityName
         ElseIf Not String.IsNullOrEmpty(Me.FirstName) Then
             Return True
         ElseIf Not String.IsNullOrEmpty(Me.MiddleName) Then
+            Return True
+        ElseIf Not String.IsNullOrEmpty(Me.LastName) Then
             Return True
         ElseIf Not String.IsNullOrEmpty(Me.Suffix) Then
             Return True
