@@ -403,14 +403,14 @@ Public Class LivingSubject
         ' Only True is written. Nothing and False both leave the deceasedInd attribute out.
         If DeceasedIndicator IsNot Nothing Then
             If DeceasedIndicator.Value = True Then
-                node.SetAttribute("deceasedInd", DeceasedIndicator.Value.ToString)
+                node.SetAttribute("deceasedInd", XmlConvert.ToString(DeceasedIndicator.Value))
             End If
         End If
         If DeceasedTime <> Date.MinValue Then
             node.AppendChild(XMLHelpers.CreateElementWithValue(xmlDoc, "deceasedTime", DeceasedTime.ToHL7DateTimeStamp))
         End If
         If MultipleBirthInd IsNot Nothing Then
-            node.SetAttribute("multipleBirthInd", MultipleBirthInd.Value.ToString)
+            node.SetAttribute("multipleBirthInd", XmlConvert.ToString(MultipleBirthInd.Value))
         End If
 
         ' 0 is the unset value, so a birth order of 0 can never be written.
@@ -419,7 +419,7 @@ Public Class LivingSubject
         End If
 
         If OrganDonorInd IsNot Nothing Then
-            node.SetAttribute("organDonorInd", OrganDonorInd.Value.ToString)
+            node.SetAttribute("organDonorInd", XmlConvert.ToString(OrganDonorInd.Value))
 
         End If
 
