@@ -16,6 +16,9 @@ Public Class PersonName
         If Not String.IsNullOrEmpty(MiddleName) Then
             str.Append(MiddleName & " ")
         End If
+        If Not String.IsNullOrEmpty(LastName) Then
+            str.Append(LastName & " ")
+        End If
         If Not String.IsNullOrEmpty(Suffix) Then
             str.Append(Suffix)
         End If
