@@ -66,7 +66,7 @@ Public Class PostalAddress
     ''' </summary>
     Friend Function ToXML(xmlDoc As XmlDocument) As XmlElement Implements IToXML.ToXML
         Dim xmlNode As XmlElement
-        xmlNode = xmlDoc.CreateElement("addr")
+        xmlNode = xmlDoc.CreateElement(Me.TagName)
         If Not String.IsNullOrEmpty(Me.StreetAddress1) Then
             xmlNode.AppendChild(XMLHelpers.CreateElementWithInnerText(xmlDoc, "streetAddressLine", Me.StreetAddress1, False))
         End If
