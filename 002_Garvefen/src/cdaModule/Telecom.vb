@@ -41,7 +41,7 @@ Public Class Telecom
                 xmlNode.SetAttribute("value", Me.TypePrefix & ":" & Me.Number)
             End If
             If Not String.IsNullOrEmpty(Me.Value) Then
-                xmlNode.SetAttribute("value", Me.TypePrefix & ":" & Me.Number)
+                xmlNode.SetAttribute("value", Me.Value)
             End If
             ' The use attribute is written only for a known type. Unknown, which the constructor
             ' sets, omits it.
@@ -53,10 +53,12 @@ Public Class Telecom
 
     End Function
     ''' <summary>
-    ''' Only Number or NullFlavor makes the contact count as present.
+    ''' Number, Value or NullFlavor makes the contact count as present.
     ''' </summary>
     Public Function HasData() As Boolean Implements IToXML.HasData
         If Not String.IsNullOrEmpty(Me.Number) Then
+            Return True
+        ElseIf Not String.IsNullOrEmpty(Me.Value) Then
             Return True
         ElseIf Not String.IsNullOrEmpty(Me.NullFlavor) Then
             Return True
