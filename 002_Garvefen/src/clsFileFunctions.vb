@@ -123,6 +123,7 @@ Public Class clsFileFunctions
     Private Function InternalPrintWordFile(ByVal FPath As String, ByRef ErrStr As String, ByVal Settings As PrinterSettings) As Boolean
         ' Starts a separate hidden Word instance, which is quit at the end.
         Dim WordApp As New Microsoft.Office.Interop.Word.Application
+        Try
         WordApp.Visible = False
         Dim WordDocs As Microsoft.Office.Interop.Word.Documents = WordApp.Documents
         Dim WordDoc As Microsoft.Office.Interop.Word.Document
@@ -150,9 +151,10 @@ Public Class clsFileFunctions
 
         WordDoc.Close(SaveChanges:=Microsoft.Office.Interop.Word.WdSaveOptions.wdDoNotSaveChanges)
 
-        WordApp.Quit()
-
         Return True
+        Finally
+            WordApp.Quit(SaveChanges:=Microsoft.Office.Interop.Word.WdSaveOptions.wdDoNotSaveChanges)
+        End Try
     End Function
 
     Public Function CanPrintDocx(ByRef ErrStr As String) As Boolean
@@ -164,6 +166,7 @@ Public Class clsFileFunctions
                 Return False
             End If
 
+            key.Close()
             Return True
         Catch ex As Exception
             GenericErrorPrompt(ex, ErrStr, True, False)
@@ -199,6 +202,7 @@ Public Class clsFileFunctions
                     key = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("acrobat\\shell\\open\\ddeexec\\topic")
                     If key IsNot Nothing Then
                         dde_control = CStr(key.GetValue(""))
+                        key.Close()
                     End If
                 End If
             End If
@@ -408,6 +412,10 @@ Public Class clsFileFunctions
                 Client.Disconnect()
             Else
                 ErrStr = "Could not connect to " & System.IO.Path.GetFileName(KeyValue)
+                If StartedNewApp Then
+                    If Not AcrobatApp.HasExited Then AcrobatApp.Kill()
+                    AcrobatApp.Close()
+                End If
                 Return False
             End If
 
@@ -463,9 +471,9 @@ Public Class clsFileFunctions
     End Function
 
     Private Sub PrintImagePage(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs)
-        Dim img As System.Drawing.Image
-        img = System.Drawing.Image.FromFile(DirectCast(sender, NDPrintDocument).FilePath)
-        e.Graphics.DrawImage(img, 0, 0)
+        Using img As System.Drawing.Image = System.Drawing.Image.FromFile(DirectCast(sender, NDPrintDocument).FilePath)
+            e.Graphics.DrawImage(img, 0, 0)
+        End Using
     End Sub
 
     Private Class NDPrintDocument
