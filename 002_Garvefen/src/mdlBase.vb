@@ -570,12 +570,8 @@ Public MustInherit Class mdlBase : Implements IIsoDataObject
                 'This will ensure as to read the last row for the most recent parent-child key relationships (in the case of master later systems.)
                 'Example: "insert into Drugs (field1, field2, field3) values (?, ?, ?); select max(ID) from Drugs WHERE field1 = ? AND field2 = ?"
                 Dim PKValueObj As Object
-                Dim CMD As String = ""
-                If CnIsSQL(Connection) Then
-                    CMD = "SELECT IDENT_CURRENT(" & SQLStr(TableName) & ")"
-                Else
-                    CMD = "SELECT @@Identity"
-                End If
+                ' @@Identity is the last identity made on this connection, so another user's insert is not read.
+                Dim CMD As String = "SELECT @@Identity"
                 PKValueObj = ExecScalar(Connection, CMD, CnGetTransaction(Connection), False, 30)
                 If PKValueObj Is Nothing OrElse IsDBNull(PKValueObj) Then Throw New Exception("Could not find the current identity for the table: " & TableName)
                 Dim isReadOnly As Boolean = dcPKcol.ReadOnly
@@ -1077,7 +1073,7 @@ Public MustInherit Class mdlBase : Implements IIsoDataObject
     End Function
     Public Overridable Function Validate_FieldIsRequired(FieldName As String, FieldDesc As String) As Boolean
         Dim ControlValue As Object = Me(FieldName)
-        Dim ControlValueType = ControlValue.GetType
+        Dim ControlValueType As Type = If(ControlValue Is Nothing, Nothing, ControlValue.GetType)
         Dim RequiredErr As New ErrBase("Error Message", FieldDesc & " must be entered.", FieldName, False)
         If ControlValue Is Nothing OrElse IsDBNull(ControlValue) Then
             SetError(RequiredErr)
