@@ -24,22 +24,32 @@ Public Class mdlFlowsheetCodeType
 			AutoTransaction = True
 			tr = GenericADO.CnBeginTransaction(Connection)
 		End If
-		If (Not MyBase.Delete) Then
-			Return False
-		End If
-		Dim da As Common.DbDataAdapter = Nothing
-		Dim dt As DataTable = Nothing
-		ICLADO.CreateDaAndFillDs(da, "SELECT * FROM NursingFlowsheetCodes WHERE CodeType=" & GenericADO.SQLStr(typeID), GenericADO.DaCommands.dacDelete, True, dt, tr, False)
-		For Each dr As DataRow In dt.Rows
-			NNM.clsNNMAudit.AuditNNMCreateDeleteRecord(ICLADO.GetConnection, NNM.NNMGlobals.CurrentUser.MedicalStaffID, 0, "NursingFlowsheetCodes", dr)
-			dr.Delete()
-		Next
-		da.Update(dt)
-		' Commit only the transaction started here. A caller's transaction is left for the caller
-		' to finish.
-		If (AutoTransaction) Then
-			tr.Commit()
-		End If
+		Try
+			If (Not MyBase.Delete) Then
+				If (AutoTransaction) Then
+					tr.Rollback()
+				End If
+				Return False
+			End If
+			Dim da As Common.DbDataAdapter = Nothing
+			Dim dt As DataTable = Nothing
+			ICLADO.CreateDaAndFillDs(da, "SELECT * FROM NursingFlowsheetCodes WHERE CodeType=" & GenericADO.SQLStr(typeID), GenericADO.DaCommands.dacDelete, True, dt, tr, False)
+			For Each dr As DataRow In dt.Rows
+				NNM.clsNNMAudit.AuditNNMCreateDeleteRecord(ICLADO.GetConnection, NNM.NNMGlobals.CurrentUser.MedicalStaffID, 0, "NursingFlowsheetCodes", dr)
+				dr.Delete()
+			Next
+			da.Update(dt)
+			' Commit only the transaction started here. A caller's transaction is left for the caller
+			' to finish.
+			If (AutoTransaction) Then
+				tr.Commit()
+			End If
+		Catch
+			If (AutoTransaction) Then
+				tr.Rollback()
+			End If
+			Throw
+		End Try
 		Return True
 	End Function
 
