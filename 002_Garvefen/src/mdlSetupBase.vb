@@ -216,7 +216,7 @@ Public MustInherit Class mdlSetupBaseWithClassifiers : Inherits mdlSetupBase
       Else
         Dim da As System.Data.Common.DbDataAdapter = Nothing
         Dim ds As DataTable = Nothing
-        SQL = "select * from CodeClassifications WHERE CodeValue = " & GenericADO.SQLStr(Me.ClassifierCodeID)
+        SQL = "select * from CodeClassifications WHERE CodeValue = " & GenericADO.SQLStr(Me.ClassifierCodeID) & " AND CodeType = " & GenericADO.SQLStr(Me.ClassifierCodeType)
 
         Dim dsActiveCodeClassifiers As DataTable = Nothing
 
@@ -288,7 +288,7 @@ Public MustInherit Class mdlSetupBaseWithClassifiers : Inherits mdlSetupBase
       Dim SQL As String = ""
       Dim da As System.Data.Common.DbDataAdapter = Nothing
       Dim ds As DataTable = Nothing
-      SQL = "select * from CodeClassifications WHERE CodeValue = " & GenericADO.SQLStr(Me.ClassifierCodeID)
+      SQL = "select * from CodeClassifications WHERE CodeValue = " & GenericADO.SQLStr(Me.ClassifierCodeID) & " AND CodeType = " & GenericADO.SQLStr(Me.ClassifierCodeType)
 
       'See if someone started a transaction
       Tx = GenericADO.CnGetTransaction(Me.Connection)
