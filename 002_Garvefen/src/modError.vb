@@ -74,8 +74,8 @@ Public Module modError
                 DistReportingGenericErrorPrompt(Ex, Msg, DoExit, LogOnly, ErrorLogFile)
 
             Case GarvefenAppsEnum.appHL7Interface
-                ' Rethrowing the same object makes its StackTrace start again from this method.
-                Throw Ex
+                ' Rethrowing through ExceptionDispatchInfo keeps the exception's original StackTrace.
+                System.Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(Ex).Throw()
 
             Case Else
                 ' The report text is embedded in the message so the original error is not lost
