@@ -365,15 +365,15 @@ Public Module RulesProcessor
                                                     " and HospitalIDTransferedFrom is not null   and AdmitDate + AdmitTime = " & GenericADO.SQLDateTime(EventDateTime, True)
                             Case "none"
                                 sWhereClause = "Select patientid from InfantAdmits where  OrgID = " & GenericADO.SQLStr(RuleOrgID) & " and PatientID = " & RuleInfant.PatientID &
-                                                    " and HospitalIDTransferedFrom is null   and AdmitDate + AdmitTime = '" & EventDateTime & "'"
+                                                    " and HospitalIDTransferedFrom is null   and AdmitDate + AdmitTime = " & GenericADO.SQLDateTime(EventDateTime, True)
                             Case Else
                                 Select Case LCase(GenericADO.DbStr(drParmsForRule.Item("MyOperator")))
                                     Case "in"
                                         sWhereClause = "Select patientid from InfantAdmits where  OrgID = " & GenericADO.SQLStr(RuleOrgID) & " and PatientID = " & RuleInfant.PatientID &
-                                                    " and HospitalIDTransferedFrom in " & GenericADO.DbStr(drParmsForRule.Item("Value1")) & " and AdmitDate + AdmitTime = '" & EventDateTime & "'"
+                                                    " and HospitalIDTransferedFrom in " & GenericADO.DbStr(drParmsForRule.Item("Value1")) & " and AdmitDate + AdmitTime = " & GenericADO.SQLDateTime(EventDateTime, True)
                                     Case Else 'whether the operator is = or <> the test is the same.  Either the value is one of the hospitals the infant was transfered from or it is not
                                         sWhereClause = "Select patientid from InfantAdmits where  OrgID = " & GenericADO.SQLStr(RuleOrgID) & " and PatientID = " & RuleInfant.PatientID &
-                                                    " and HospitalIDTransferedFrom = " & GenericADO.SQLStr(drParmsForRule.Item("Value1")) & " and AdmitDate + AdmitTime = '" & EventDateTime & "'"
+                                                    " and HospitalIDTransferedFrom = " & GenericADO.SQLStr(drParmsForRule.Item("Value1")) & " and AdmitDate + AdmitTime = " & GenericADO.SQLDateTime(EventDateTime, True)
                                 End Select
                         End Select
                     Case "AdmitGestationalAge"
@@ -412,10 +412,10 @@ Public Module RulesProcessor
                         Select Case LCase(GenericADO.DbStr(drParmsForRule.Item("Value1")))
                             Case "any"
                                 sWhereClause = "Select patientid from InfantAdmits where  OrgID = " & GenericADO.SQLStr(RuleOrgID) & " and PatientID = " & RuleInfant.PatientID &
-                                        " and DoctorIDPediatrician is not null and DoctorIDPediatrician <> 'unk'  and AdmitDate + AdmitTime = '" & EventDateTime & "'"
+                                        " and DoctorIDPediatrician is not null and DoctorIDPediatrician <> 'unk'  and AdmitDate + AdmitTime = " & GenericADO.SQLDateTime(EventDateTime, True)
                             Case "none"
                                 sWhereClause = "Select patientid from InfantAdmits where  OrgID = " & GenericADO.SQLStr(RuleOrgID) & " and PatientID = " & RuleInfant.PatientID &
-                                        " and (DoctorIDPediatrician is null or DoctorIDPediatrician = 'unk')  and AdmitDate + AdmitTime = '" & EventDateTime & "'"
+                                        " and (DoctorIDPediatrician is null or DoctorIDPediatrician = 'unk')  and AdmitDate + AdmitTime = " & GenericADO.SQLDateTime(EventDateTime, True)
                         End Select
                     Case Else
                         If sTableName = "Infants" Then
@@ -447,13 +447,13 @@ Public Module RulesProcessor
                                     sWhereClause = "Select patientid from InfantAdmits where  OrgID = " & GenericADO.SQLStr(RuleOrgID) & " and PatientID = " & RuleInfant.PatientID &
                                                     " and " & GenericADO.DbStr(drParmsForRule.Item("MyField")) & " >= " & GenericADO.SQLDbl(drParmsForRule.Item("Value1")) &
                                                     " and " & GenericADO.DbStr(drParmsForRule.Item("MyField")) & " <= " & GenericADO.SQLDbl(drParmsForRule.Item("Value2")) &
-                                                    " and AdmitDate + AdmitTime = '" & EventDateTime & "'"
+                                                    " and AdmitDate + AdmitTime = " & GenericADO.SQLDateTime(EventDateTime, True)
                                 Case "in"
                                     'nothing to do
                                 Case Else
                                     sWhereClause = "Select patientid from InfantAdmits where  OrgID = " & GenericADO.SQLStr(RuleOrgID) & " and PatientID = " & RuleInfant.PatientID &
                                                     " and " & GenericADO.DbStr(drParmsForRule.Item("MyField")) & " " & GenericADO.DbStr(drParmsForRule.Item("MyOperator")) & " " & GenericADO.SQLStr(drParmsForRule.Item("Value1")) &
-                                                    " and AdmitDate + AdmitTime = '" & EventDateTime & "'"
+                                                    " and AdmitDate + AdmitTime = " & GenericADO.SQLDateTime(EventDateTime, True)
                             End Select
                         End If
                 End Select
@@ -827,12 +827,12 @@ Public Module RulesProcessor
                     Case "in"
                         sWhereClause = "Select PatientID from InfantDischarges where  OrgID = " & GenericADO.SQLStr(RuleOrgID) & " and PatientID = " & RuleInfant.PatientID &
                                         " and " & GenericADO.DbStr(drParmsForRule.Item("MyField")) & " in " & GenericADO.DbStr(drParmsForRule.Item("Value1")) &
-                                        " and DischargeDate + DischargeTime = '" & EventDateTime & "'"
+                                        " and DischargeDate + DischargeTime = " & GenericADO.SQLDateTime(EventDateTime, True)
 
                     Case Else
                         sWhereClause = "Select PatientID from InfantDischarges where  OrgID = " & GenericADO.SQLStr(RuleOrgID) & " and PatientID = " & RuleInfant.PatientID &
                                         " and " & GenericADO.DbStr(drParmsForRule.Item("MyField")) & " " & GenericADO.DbStr(drParmsForRule.Item("MyOperator")) & " " & GenericADO.SQLStr(drParmsForRule.Item("Value1")) &
-                                        " and DischargeDate + DischargeTime = '" & EventDateTime & "'"
+                                        " and DischargeDate + DischargeTime = " & GenericADO.SQLDateTime(EventDateTime, True)
                 End Select
 
                 ICLADO.CreateAndFillDt(sWhereClause, dtTest, CurrentTransaction)
@@ -1515,12 +1515,12 @@ Public Module RulesProcessor
             Case "range"
                 sSQLQuery = "select gestationalageweeks from infantlivebirths  " &
                                 " where OrgID = " & GenericADO.SQLStr(RuleOrgID) & " and PatientID = " & RuleInfant.PatientID &
-                                " and (gestationalageweeks * 7) + gestationalagedaysadd +  DateDiff(d, birthdate,'" & EventDateTime & "') >= " & GenericADO.SQLDbl(GenericADO.DbDbl(drParmsForRule.Item("Value1")) * 7) &
-                                "  and (gestationalageweeks * 7) + gestationalagedaysadd +  DateDiff(d, birthdate,'" & EventDateTime & "') <= " & GenericADO.SQLDbl(GenericADO.DbDbl(drParmsForRule.Item("Value2")) * 7) & " "
+                                " and (gestationalageweeks * 7) + gestationalagedaysadd +  DateDiff(d, birthdate," & GenericADO.SQLDateTime(EventDateTime, True) & ") >= " & GenericADO.SQLDbl(GenericADO.DbDbl(drParmsForRule.Item("Value1")) * 7) &
+                                "  and (gestationalageweeks * 7) + gestationalagedaysadd +  DateDiff(d, birthdate," & GenericADO.SQLDateTime(EventDateTime, True) & ") <= " & GenericADO.SQLDbl(GenericADO.DbDbl(drParmsForRule.Item("Value2")) * 7) & " "
             Case Else
                 sSQLQuery = "select gestationalageweeks from infantlivebirths  " &
                                 " where OrgID = " & GenericADO.SQLStr(RuleOrgID) & " and PatientID = " & RuleInfant.PatientID &
-                                " and (gestationalageweeks * 7) + gestationalagedaysadd +  DateDiff(d, birthdate,'" & EventDateTime & "') " & GenericADO.DbStr(drParmsForRule.Item("MyOperator")) & " " & GenericADO.SQLDbl(GenericADO.DbDbl(drParmsForRule.Item("Value1")) * 7) & " "
+                                " and (gestationalageweeks * 7) + gestationalagedaysadd +  DateDiff(d, birthdate," & GenericADO.SQLDateTime(EventDateTime, True) & ") " & GenericADO.DbStr(drParmsForRule.Item("MyOperator")) & " " & GenericADO.SQLDbl(GenericADO.DbDbl(drParmsForRule.Item("Value1")) * 7) & " "
         End Select
         Dim dtResults As DataTable = Nothing
         ICLADO.CreateAndFillDt(sSQLQuery, dtResults, CurrentTransaction)
@@ -1536,11 +1536,11 @@ Public Module RulesProcessor
         Select Case LCase(GenericADO.DbStr(drParmsForRule.Item("MyOperator")))
             Case "range"
                 sSQLQuery = "select gestationalageweeks from infantlivebirths  where OrgID = " & GenericADO.SQLStr(RuleOrgID) & " and PatientID = " & RuleInfant.PatientID &
-                                " and abs(datediff(day, '" & EventDateTime & "', birthdate))+1  >= " & GenericADO.SQLDbl(GenericADO.DbDbl(drParmsForRule.Item("Value1"))) &
-                                " and abs(datediff(day, '" & EventDateTime & "', birthdate))+1  <= " & GenericADO.SQLDbl(GenericADO.DbDbl(drParmsForRule.Item("Value2")))
+                                " and abs(datediff(day, " & GenericADO.SQLDateTime(EventDateTime, True) & ", birthdate))+1  >= " & GenericADO.SQLDbl(GenericADO.DbDbl(drParmsForRule.Item("Value1"))) &
+                                " and abs(datediff(day, " & GenericADO.SQLDateTime(EventDateTime, True) & ", birthdate))+1  <= " & GenericADO.SQLDbl(GenericADO.DbDbl(drParmsForRule.Item("Value2")))
             Case Else
                 sSQLQuery = "select gestationalageweeks from infantlivebirths  where OrgID = " & GenericADO.SQLStr(RuleOrgID) & " and PatientID = " & RuleInfant.PatientID &
-                                " and abs(datediff(day, '" & EventDateTime & "', birthdate))+1 " & GenericADO.DbStr(drParmsForRule.Item("MyOperator")) & GenericADO.SQLDbl(GenericADO.DbDbl(drParmsForRule.Item("Value1")))
+                                " and abs(datediff(day, " & GenericADO.SQLDateTime(EventDateTime, True) & ", birthdate))+1 " & GenericADO.DbStr(drParmsForRule.Item("MyOperator")) & GenericADO.SQLDbl(GenericADO.DbDbl(drParmsForRule.Item("Value1")))
         End Select
         Dim dtResults As DataTable = Nothing
         ICLADO.CreateAndFillDt(sSQLQuery, dtResults, CurrentTransaction)
@@ -1583,7 +1583,7 @@ Public Module RulesProcessor
         Dim sSQLQuery As String
         Dim dtResults As DataTable = Nothing
         sSQLQuery = "Select top 1 NrsVitals1ID from NrsVitals1 where  OrgID = " & GenericADO.SQLStr(RuleOrgID) & " and PatientID = " & RuleInfant.PatientID & _
-                            " and revised = 0  and datadate + datatime <= '" & EventDateTime & "' and datadate + datatime >= '" & DateAdd(DateInterval.Hour, (NumHoursToSearchBackwards * -1), EventDateTime) & "' and TempEnvID is not null  order by datadate + datatime desc "
+                            " and revised = 0  and datadate + datatime <= " & GenericADO.SQLDateTime(EventDateTime, True) & " and datadate + datatime >= " & GenericADO.SQLDateTime(DateAdd(DateInterval.Hour, (NumHoursToSearchBackwards * -1), EventDateTime), True) & " and TempEnvID is not null  order by datadate + datatime desc "
         ICLADO.CreateAndFillDt(sSQLQuery, dtResults, CurrentTransaction)
         If dtResults.Rows.Count = 0 Then
             Return False
