@@ -487,9 +487,12 @@ Public Class frmNMMQuickAdmitSetup
         Next
 
         If changesFound = False OrElse (MsgBox("You must save draft before continuing. Do you want to save draft and continue?", MsgBoxStyle.YesNo, "Warning Message") = MsgBoxResult.Yes AndAlso SaveDraft() = True) Then
-            Dim frmSetupCompare As New frmSetupCompare(False)
+            Dim compareResult As DialogResult
+            Using frmSetupCompare As New frmSetupCompare(False)
+                compareResult = frmSetupCompare.ShowDialog()
+            End Using
             ' Production is written only when the dialog returns OK.
-            If frmSetupCompare.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            If compareResult = System.Windows.Forms.DialogResult.OK Then
 
                 'Save our changes to the production config
                 QuickAdmitConfig.SelectedFields = QuickAdmitConfigDraft.SelectedFields
