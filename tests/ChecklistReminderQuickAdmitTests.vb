@@ -124,6 +124,48 @@ Public Class ChecklistReminderQuickAdmitTests
     End Sub
 
     <Fact>
+    Public Sub AnAdmitRuleOnATransferredInfantMakesItsReminderUnderADayFirstRegionalSetting()
+        ConnectAndLogIn()
+        Dim org As String = NNMGlobals.CurrentUser.OrgID
+        ' An infant of its own, so its admission row stays out of the other tests' infant.
+        Const PatientID As Integer = 9103
+        For Each table As String In {"Reminders", "InfantAdmits", "InfantLiveBirths", "Infants"}
+            Exec("DELETE FROM " & table & " WHERE PatientID = " & PatientID)
+        Next
+        Exec("DELETE FROM TaskReminderRuleParameters WHERE TaskReminderRuleID IN (9101, 9102, 9103)")
+        Exec("DELETE FROM TaskReminderRules WHERE TaskReminderRuleID IN (9101, 9102, 9103)")
+        Exec("DELETE FROM TaskCodes WHERE TaskCodeID = 'TSTHEAR'")
+        Exec("INSERT INTO Infants (OrgID, PatientID, FirstName, LastName) VALUES (" & GenericADO.SQLStr(org) & ", " & PatientID & ", 'Baby', 'Rules')")
+        Exec("INSERT INTO InfantLiveBirths (OrgID, PatientID, BirthWeight) VALUES (" & GenericADO.SQLStr(org) & ", " & PatientID & ", 1000)")
+        Exec("INSERT INTO InfantAdmits (AdmitID, OrgID, PatientID, AdmitDate, AdmitTime, HospitalIDTransferedFrom) VALUES (9103, " & GenericADO.SQLStr(org) & ", " & PatientID & ", '2026-03-02', '08:30', 'OTHER')")
+        Exec("INSERT INTO TaskCodes (TaskCodeID, TaskDescription, TaskType, RemindHoursBefore) VALUES ('TSTHEAR', 'Hearing screen', 'Single Task', 4)")
+        Exec("INSERT INTO TaskReminderRules (OrgID, TaskReminderRuleID, RuleDescription, DisplayDescription, TaskCodeID, TaskCodeQualifierID, TriggerEventCodeID1, ReminderTargetQualifier, ReminderTargetDays, Active) VALUES (" &
+             GenericADO.SQLStr(org) & ", 9103, 'Hearing screen after a transfer', 'Hearing screen', 'General task', 'TSTHEAR', 'admit', 'days from event', 28, 1)")
+        Exec("INSERT INTO TaskReminderRuleParameters (OrgID, TaskReminderRuleParameterID, TaskReminderRuleID, EventNumber, SortOrder, MyField, MyOperator, Value1) VALUES (" &
+             GenericADO.SQLStr(org) & ", 9103, 9103, 1, 1, 'HospitalIDTransferedFrom', '=', 'any')")
+        ReminderGenerationRulesCache.ClearCodes()
+
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Try
+            Dim infant As New NNMInfant(org, PatientID, "dataextract")
+            Reminders.RulesProcessor.Process_Event(org, infant, "admit", New Date(2026, 3, 2, 8, 30, 0))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+            ' The rule and the admission go again, so the other admit tests see only their own.
+            Exec("DELETE FROM InfantAdmits WHERE AdmitID = 9103")
+            Exec("DELETE FROM TaskReminderRuleParameters WHERE TaskReminderRuleID = 9103")
+            Exec("DELETE FROM TaskReminderRules WHERE TaskReminderRuleID = 9103")
+            ReminderGenerationRulesCache.ClearCodes()
+        End Try
+
+        Dim made As DataTable = Nothing
+        ICLADO.CreateAndFillDt("SELECT GeneratingRuleID FROM Reminders WHERE PatientID = " & PatientID, made)
+        Assert.Equal(1, made.Rows.Count)
+        Assert.Equal(9103, CInt(made.Rows(0)("GeneratingRuleID")))
+    End Sub
+
+    <Fact>
     Public Sub QuickAdmitRefusesAnInfantWithARequiredFieldLeftEmpty()
         ConnectAndLogIn()
         Flowsheet.FlowsheetGridDefinitions.ClearDefinitions()
@@ -204,6 +246,25 @@ Public Class ChecklistReminderQuickAdmitTests
                 all = Function(c) c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(all(x)))
                 Dim lbl As Control = all(frm).Single(Function(c) c.Text = "Inside City"), chk As Control = all(frm).OfType(Of ISOCheckbox).Single()
                 Assert.InRange(lbl.Top + lbl.Height \ 2 - (chk.Parent.Top + chk.Top + chk.Height \ 2), -chk.Height, chk.Height)
+            End Using
+        Finally
+            QuickAdmitConfig.SelectedFields = before
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub QuickAdmitOpensWithGestationalAgeButNoBirthDateField()
+        ConnectAndLogIn()
+        Flowsheet.FlowsheetGridDefinitions.ClearDefinitions()
+        Dim before As String = QuickAdmitConfig.SelectedFields
+        ' Gestational age alone: the screen has no birth date field to work out the LMP from.
+        QuickAdmitConfig.SelectedFields = "GA"
+        Try
+            Using frm As New frmNNMQuickAdmit(Nothing)
+                frm.Show()
+                Dim all As Func(Of Control, IEnumerable(Of Control)) = Nothing
+                all = Function(c) c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(all(x)))
+                Assert.Single(all(frm).OfType(Of ISOGestationAge)())
             End Using
         Finally
             QuickAdmitConfig.SelectedFields = before
