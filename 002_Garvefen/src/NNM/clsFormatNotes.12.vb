@@ -302,7 +302,7 @@ Partial Public Class clsFormatNotes
         ' With no exams, the timeframe version prints nothing. The summary prints the expected
         ' first-exam date, which is the birth date plus 42 days (six weeks).
         If dtEyeExam.Rows.Count = 0 Then
-            If Not Timeframe Then
+            If Not Timeframe AndAlso Infant.BirthDateTime IsNot Nothing Then
                 iLine = "First exam due at approximately 6 weeks of life, around: " & (Infant.BirthDateTime.Value.Date.AddDays(42)).ToStrISODateFmt
                 If DarFormat Then
                     iLine = "D:  " & iLine
