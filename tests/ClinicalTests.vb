@@ -439,4 +439,40 @@ Public Class ClinicalTests
         Assert.Equal({60.0, 40.0, 1.0, 0.0}, {"MaxPercentEver", "MaxPercentGT2Hrs", "MaxRateGT2Hrs", "MaxPeepGT2Hrs"}.Select(Function(c) GenericADO.DbDbl(dt.Rows(0)(c))))
     End Sub
 
+    ''' <summary>An unsigned note of yesterday 11:00 written for STAFFID, its one outline topic CODE, formatted.</summary>
+    Private Shared Function FormatNoteWithTopic(ByVal infant As NNMInfant, ByVal code As String, ByVal staffID As String) As clsFormatNotes
+        Dim yesterday As Date = Date.Today.AddDays(-1)
+        FormEditTests.Exec("INSERT INTO PatientNotes (PatientNoteID, OrgID, PatientID, AdmitID, NoteTypeID, NoteDate, NoteTime, DailyID, Revision, CreatedByUserID, CreatedForUserID, DataRetrieveStartDate, DataRetrieveStartTime, DataRetrievalEndDate, DataRetrievalEndTime) VALUES (9003, @p0, @p1, @p2, 'A', @p3, '11:00:00', 1, 0, 'admin', @p4, @p3, '09:30:00', @p3, '11:00:00')",
+                           infant.OrgID, PatientID, infant.ActiveAdmission.AdmitID, yesterday, staffID)
+        FormEditTests.Exec("INSERT INTO PatientNoteLines (PatientNoteLineID, OrgID, PatientID, AdmitID, PatientNoteID, ProblemNumber, NoteLineCodeID, PrintOnNote, PrintDescriptionFrom) VALUES (9003, @p0, @p1, @p2, 9003, 1, @p3, 'Yes', 'Note Line Text')",
+                           infant.OrgID, PatientID, infant.ActiveAdmission.AdmitID, code)
+        Dim fmt As New clsFormatNotes(infant, 9003)
+        fmt.Format_Note()
+        Return fmt
+    End Function
+
+    ''' <summary>The New Ballard topic prints each exam with its own items: an older exam's item left empty prints empty, not the newer exam's value.</summary>
+    <Fact>
+    Public Sub BallardTopicPrintsEachExamsOwnItems()
+        Dim infant As NNMInfant = AdmittedInfant()
+        Exec("DELETE FROM NewBallard WHERE PatientID = " & PatientID)
+        Dim yesterday As Date = Date.Today.AddDays(-1)
+        FormEditTests.Exec("INSERT INTO NewBallard (OrgID, PatientID, AdmitID, DataDate, DataTime, Posture, SquareWindow, Score) VALUES (@p0, @p1, @p2, @p3, '10:30', 3, 2, 5)",
+                           infant.OrgID, PatientID, infant.ActiveAdmission.AdmitID, yesterday)
+        FormEditTests.Exec("INSERT INTO NewBallard (OrgID, PatientID, AdmitID, DataDate, DataTime, Posture, Score) VALUES (@p0, @p1, @p2, @p3, '10:00', 3, 3)",
+                           infant.OrgID, PatientID, infant.ActiveAdmission.AdmitID, yesterday)
+        Dim fmt As clsFormatNotes = FormatNoteWithTopic(infant, "NEWBLRD", UserID)
+        Assert.Equal({"Square Window: 2", "Square Window: "}, fmt.GetContent().Where(Function(l) l.LineText.StartsWith("Square Window")).Select(Function(l) l.LineText))
+    End Sub
+
+    ''' <summary>The General Comments topic of a note written for a nurse, with the seeded GeneralCommentsPrint setting (none of its three options): the note is formatted.</summary>
+    <Fact>
+    Public Sub GeneralCommentsTopicOfANursesNoteWithTheSeededSetting()
+        Dim infant As NNMInfant = AdmittedInfant()
+        Exec("DELETE FROM MedicalStaff WHERE MedicalStaffID = 'T9001N'")
+        Exec("INSERT INTO MedicalStaff (MedicalStaffID, StaffCategory, LastName, FirstName, Active) VALUES ('T9001N', 'N', 'Nurse', 'Test', 1)")
+        Dim fmt As clsFormatNotes = FormatNoteWithTopic(infant, "GENERAL", "T9001N")
+        Assert.Contains(fmt.GetContent(), Function(l) l.LineType = LineTypeEnum.OutlineTopic)
+    End Sub
+
 End Class
