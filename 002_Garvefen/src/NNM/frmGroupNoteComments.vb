@@ -304,7 +304,7 @@ Public Class frmGroupNoteComments
 	''' moved or new comment should take. With no source row, SrcRow is Rows.Count, so the call
 	''' opens a gap for an insert. For example, with 3 rows and a drop on row 1, the rows become 1,
 	''' 3 and 4, and 2 is returned. A drop below the last row makes SrcRow equal droppedOnRow, so
-	''' nothing is renumbered and Count + 1 is returned.
+	''' nothing is renumbered and one past the highest sort order (at least Count + 1) is returned.
 	''' </summary>
 	Private Function DropReorderComments(ByVal trans As IDbTransaction, Optional ByVal drSrcRow As DataRow = Nothing) As Integer
 		Dim retRow As Integer
@@ -322,7 +322,11 @@ Public Class frmGroupNoteComments
 			Next
 		End If
 		If SrcRow = droppedOnRow Then
-			retRow = adp.Rows.Count + 1
+			retRow = adp.Rows.Count
+			For Each dr As DataRow In adp.Rows
+				retRow = Math.Max(retRow, DbInt(dr(sortField)))
+			Next
+			retRow += 1
 		Else
 			If adp.Rows.Count = 0 Then
 				retRow = 1
@@ -393,8 +397,8 @@ Public Class frmGroupNoteComments
 		Trans.Commit()
 
 		LoadGroupComments()
-		' Sort orders start at 1 and grid rows start at 0.
-		grdPatientNoteComments.Row = newSortVal - 1
+		' The new comment sits at the row it was dropped on.
+		grdPatientNoteComments.Row = droppedOnRow
 
 	End Sub
 

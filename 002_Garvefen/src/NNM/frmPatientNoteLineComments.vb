@@ -331,9 +331,13 @@ Public Class frmPatientNoteLineComments
         If Not drSrcRow Is Nothing Then Pos = dt.Rows.IndexOf(drSrcRow)
 
         ' Dropping below the last row, or onto itself, renumbers nothing. A new comment then gets
-        ' Count + 1 and is appended.
+        ' one past the highest number (at least Count + 1) and is appended.
         If Pos = droppedOnRow Then
-            Return dt.Rows.Count + 1
+            sortPos = dt.Rows.Count
+            For Each dr As DataRow In dt.Rows
+                sortPos = Math.Max(sortPos, DbInt(dr(CommentNumField)))
+            Next
+            Return sortPos + 1
         ElseIf dt.Rows.Count = 0 Then
             Return 1 'there is nothing to drop on yet
         Else
