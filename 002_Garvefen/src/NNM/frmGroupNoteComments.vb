@@ -134,6 +134,7 @@ Public Class frmGroupNoteComments
 		If newGroup.ShowDialog = Windows.Forms.DialogResult.OK Then
 			_currentNoteCommentGroupID = newGroup.NoteCommentGroupID
 		End If
+		newGroup.Dispose()
 
 		LoadCommentGroups()
 	End Sub
@@ -183,6 +184,7 @@ Public Class frmGroupNoteComments
 		If newGroup.ShowDialog = Windows.Forms.DialogResult.OK Then
 			_currentNoteCommentGroupID = newGroup.NoteCommentGroupID
 		End If
+		newGroup.Dispose()
 
 		LoadCommentGroups()
 	End Sub

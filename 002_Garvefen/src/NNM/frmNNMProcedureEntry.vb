@@ -289,6 +289,7 @@ Public Class frmNNMProcedureEntry
             Me.txtCompletedBy.Text = frmMedStaffFindID.FoundUserID
             Me.txtCompletedBy_Validated(Nothing, Nothing)
         End If
+        frmMedStaffFindID.Dispose()
     End Sub
 
 
@@ -314,6 +315,7 @@ Public Class frmNNMProcedureEntry
             Me.txtStartedBy.Text = frmMedStaffFindID.FoundUserID
             Me.txtStartedBy_Validated(Nothing, Nothing)
         End If
+        frmMedStaffFindID.Dispose()
     End Sub
 
     Private Sub txtVerifiedBy_Validated(sender As Object, e As EventArgs) Handles txtVerifiedBy.Validated
@@ -339,6 +341,7 @@ Public Class frmNNMProcedureEntry
             Me.txtVerifiedBy.Text = frmMedStaffFindID.FoundUserID
             Me.txtVerifiedBy_Validated(Nothing, Nothing)
         End If
+        frmMedStaffFindID.Dispose()
 
     End Sub
 #End Region

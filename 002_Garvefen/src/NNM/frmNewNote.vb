@@ -575,6 +575,7 @@ Public Class frmNewNote
             ' The handler is called directly so the picked ID is looked up and any error is shown.
             Call txtStaffID_LostFocus(Nothing, Nothing)
         End If
+        ff1.Dispose()
     End Sub
     Private Sub cmdOK_Click(sender As Object, e As EventArgs) Handles cmdOK.Click
         If ValidateData() Then

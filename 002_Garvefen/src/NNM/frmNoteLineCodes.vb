@@ -353,6 +353,7 @@ Public Class frmNoteLineCodes
 
         End If
         noteHelp.ShowDialog()
+        noteHelp.Dispose()
     End Sub
 
 End Class

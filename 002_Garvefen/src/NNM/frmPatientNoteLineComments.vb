@@ -489,6 +489,7 @@ Public Class frmPatientNoteLineComments
         End If
         Dim f2 As New frmCopyComments("NoteLineComments", CurrentNoteLineType, False)
         f2.ShowDialog()
+        f2.Dispose()
         RefreshPossibleComments()
     End Sub
 
@@ -582,6 +583,7 @@ Public Class frmPatientNoteLineComments
     Private Sub cmdInfantProblems_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdInfantProblems.Click
         Dim f As New frmNNMInfantDiagnoses(Infant, WorkingDateTime)
         f.ShowDialog()
+        f.Dispose()
         RefreshInfantProblems()
     End Sub
 
@@ -614,6 +616,7 @@ Public Class frmPatientNoteLineComments
 
         Dim f2 As New frmGroupNoteComments(False, CurrentNoteLineType, groupID)
         f2.ShowDialog()
+        f2.Dispose()
         RefreshCommentGroups()
     End Sub
 

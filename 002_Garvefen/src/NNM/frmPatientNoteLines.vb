@@ -418,6 +418,7 @@ Public Class frmPatientNoteLines
         ' ShowDialog is modal, so the diagnoses grid refills only after that screen closes,
         ' picking up its changes.
         frm.ShowDialog()
+        frm.Dispose()
         Call FillInfantProblems()
     End Sub
     Sub RefreshNoteLines()
@@ -478,6 +479,7 @@ Public Class frmPatientNoteLines
             HelpScreen.HelpText = NoteLineDescription & " - " & HelpDescription
         End If
         HelpScreen.ShowDialog()
+        HelpScreen.Dispose()
     End Sub
 
 
@@ -497,12 +499,14 @@ Public Class frmPatientNoteLines
         Dim row As DataRow = _dtListNoteLines.Rows(grdPatientNoteLines.Row)
         Dim frm As New frmPatientNoteLineComments(Infant, DbInt(row("PatientNoteLineID")), _workingDateTime)
         frm.ShowDialog()
+        frm.Dispose()
         FillInfantProblems()
     End Sub
 
     Private Sub mnuOutlineTopic_Click(sender As Object, e As EventArgs) Handles mnuOutlineTopic.Click
         Dim frm As New frmNoteLineCodesList
         frm.ShowDialog()
+        frm.Dispose()
         ' Refilled after the topic list editor closes so added or changed codes show.
         FillNoteLineCodes()
     End Sub

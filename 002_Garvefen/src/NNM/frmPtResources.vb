@@ -214,6 +214,7 @@ Partial Public Class frmPtResources
             If String.IsNullOrEmpty(ErrorMsg) And String.IsNullOrEmpty(FailedFiles) Then MsgBox(FileCount & " files successfully copied.",
                                                                                                 MsgBoxStyle.OkOnly, "File Copy Success")
         End If
+        FolderDiag.Dispose()
     End Sub
 
     Private Function TranslateError(ErrMsg As String) As String
