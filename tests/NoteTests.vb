@@ -137,4 +137,22 @@ Public Class NoteTests
         Assert.Equal("Breathing comfortably in room air", CStr(ICLADO.ExecScalar("SELECT LineText FROM InterfaceOutboundDocumentLines WHERE DocumentID = " & NoteID & " AND LineText LIKE 'Breathing%'")))
     End Sub
 
+    ''' <summary>Issue 50: a new personal text comment template may not take the name of one of the user's own templates (mdlTextCommentTemplates.ValidateEntryForCommit).</summary>
+    <Fact>
+    Public Sub NewPersonalTemplateNamedLikeTheUsersOwnIsRefused()
+        LoginTests.Connect()
+        Dim host As New NNMInterop
+        host.InitializeICL()
+        host.SetCurrentUser("admin")
+        LoginTests.Exec("DELETE FROM TextCommentTemplates WHERE TextCommentTemplatesID = 9350")
+        LoginTests.Exec("INSERT INTO TextCommentTemplates (TextCommentTemplatesID, Description, TextBlock, UserID) VALUES (9350, 'Rounds 50', 'Stable overnight', " & GenericADO.SQLStr(NNMGlobals.CurrentUser.MedicalStaffID) & ")")
+        Dim template As mdlTextCommentTemplates = New mstTextCommentTemplate().NewEntry()
+        template("Description") = "Rounds 50"
+        template("TextBlock") = "Feeding well"
+        template("UserID") = NNMGlobals.CurrentUser.MedicalStaffID
+        Assert.False(template.ValidateEntryForCommit())
+        Assert.Equal("Duplicate", template.Err.Title)
+    End Sub
+
+
 End Class
