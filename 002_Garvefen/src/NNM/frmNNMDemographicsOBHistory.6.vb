@@ -64,6 +64,7 @@ Namespace NNM
             End Select
             Dim tmpForm As New frmGrowthChart(Infant, GrowthChartType)
             tmpForm.ShowDialog()
+            tmpForm.Dispose()
         End Sub
 
         Private Sub mnuGrowthChartImage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
