@@ -369,7 +369,7 @@ Public Class mdlInfantLiveBirth
             End If
         End If
         If Not IsDBNull(Me.Field("OutOfTotalBirths")) Then
-            If dbInt(Me.Field("OutOfTotalBirths")) < 0 Or dbInt(Me.Field("OutOfTotalBirths")) > 100 Then
+            If dbInt(Me.Field("OutOfTotalBirths")) < 1 Or dbInt(Me.Field("OutOfTotalBirths")) > 100 Then
                 Me.SetError("Birth order out of must be between 1 and 100.")
                 Err.FieldName = "OutOfTotalBirths"
                 Return False
