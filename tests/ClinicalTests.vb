@@ -475,4 +475,24 @@ Public Class ClinicalTests
         Assert.Contains(fmt.GetContent(), Function(l) l.LineType = LineTypeEnum.OutlineTopic)
     End Sub
 
+    ''' <summary>Issue 50: a new department stay must start after the open stay, not only after an earlier stay that has ended.</summary>
+    <Fact>
+    Public Sub NewDepartmentStayStartingBeforeTheOpenStayIsRefused()
+        Dim orgID As String = Connect()
+        Dim adm As AdmissionData = Admit(NewInfant(orgID))
+        Dim yesterday As Date = Date.Today.AddDays(-1)
+        ' The admission's stay (from 09:00) ended at 11:00, and a second stay is open from 11:00.
+        Exec("UPDATE InfantDepartmentStays SET DateEnded = " & GenericADO.SQLDate(yesterday, True) & ", TimeEnded = '11:00:00' WHERE PatientID = " & PatientID)
+        Exec("INSERT INTO InfantDepartmentStays (AdmitID, OrgID, PatientID, DateStarted, TimeStarted, DepartmentID) VALUES (" & adm.AdmitID & ", " &
+             GenericADO.SQLStr(orgID) & ", " & PatientID & ", " & GenericADO.SQLDate(yesterday, True) & ", '11:00:00', 'T9001')")
+        adm.DepartmentStays.Requery()
+        Dim stay As mdlInfantDepartmentStay = CType(adm.DepartmentStays.NewEntry, mdlInfantDepartmentStay)
+        stay.WorkingAdmission = adm
+        stay("DateStarted") = yesterday
+        stay("TimeStarted") = "10:00:00"
+        stay("DepartmentID") = "T9001"
+        Assert.False(stay.ValidateEntryForCommit())
+        Assert.Equal("DateStarted", stay.Err.FieldName)
+    End Sub
+
 End Class
