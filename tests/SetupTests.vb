@@ -69,4 +69,33 @@ Public Class SetupTests
         Assert.Equal(1, Count("SELECT COUNT(*) FROM NoteTemplateLineComments WHERE TemplateID >= 9101"))
     End Sub
 
+    ''' <summary>
+    ''' Issue 50: with the lab interface on, a blood gas type that has an interface translation is still edited like any
+    ''' other code (here its sort order): the save is not refused as if the code were being deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub ABloodGasTypeWithAnInterfaceTranslationCanBeEdited()
+        ConnectAndLogIn()
+        Assert.True(ICLADO.ExecNonQuery("DELETE FROM InterfaceLabNameTrans WHERE NeoDataValue = 'TSTBG'", True, ""))
+        Assert.True(ICLADO.ExecNonQuery("DELETE FROM NursingFlowsheetCodes WHERE Code = 'TSTBG'", True, ""))
+        Assert.True(ICLADO.ExecNonQuery("INSERT INTO NursingFlowsheetCodes (CodeType, Code, CodeDescription, Active, SortSequence, ResetBloodBalance) VALUES ('BloodGasType', 'TSTBG', 'Test gas', 1, 90, 0)", True, ""))
+        Assert.True(ICLADO.ExecNonQuery("INSERT INTO InterfaceLabNameTrans (ForeignLabID, LabTable, NeoDataValue) VALUES ('TG', 'frmBloodGas', 'TSTBG')", True, ""))
+        Assert.True(ICLADO.ExecNonQuery("UPDATE Settings SET CurrentValue = '1' WHERE Setting = 'GarvefenLabs'", True, ""))
+        NNMConfig.ClearCachedConfiguration()
+        Try
+            ' As the list screen (Setup, Blood Gas Type) saves the edited row: its checks, then its commit.
+            Dim list As clsListBase = clsListBase.CreateList(ICLADO.GetConnection(), GarvefenAppsEnum.appNNM, "admin", "nursingflowsheetcodes", "CodeType = 'BloodGasType'")
+            list.TableModifier = "BloodGasType"
+            Dim dr As DataRow = list.DataView.Table.Select("Code = 'TSTBG'")(0)
+            dr("SortSequence") = 91
+            Assert.True(list.ValidateRowForCommit(dr), If(list.HasError, list.Err.Description, ""))
+            Assert.True(list.CommitRow(), If(list.HasError, list.Err.Description, ""))
+        Finally
+            Assert.True(ICLADO.ExecNonQuery("UPDATE Settings SET CurrentValue = '0' WHERE Setting = 'GarvefenLabs'", True, ""))
+            NNMConfig.ClearCachedConfiguration()
+        End Try
+        Assert.Equal(91, Count("SELECT SortSequence FROM NursingFlowsheetCodes WHERE Code = 'TSTBG'"))
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM InterfaceLabNameTrans WHERE NeoDataValue = 'TSTBG'"))
+    End Sub
+
 End Class
