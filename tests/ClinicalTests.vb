@@ -495,4 +495,25 @@ Public Class ClinicalTests
         Assert.Equal("DateStarted", stay.Err.FieldName)
     End Sub
 
+    ''' <summary>
+    ''' Issue 50: a medication level whose detail row (one of its drugs) is deleted is saved, and the row is gone.
+    ''' </summary>
+    <Fact>
+    Public Sub MedicationLevelIsSavedAfterADrugRowIsDeleted()
+        Dim infant As NNMInfant = AdmittedInfant()
+        Exec("DELETE FROM MedLevelDetails WHERE MedLevelID = 9001")
+        Exec("DELETE FROM MedLevel WHERE PatientID = " & PatientID)
+        FormEditTests.Exec("INSERT INTO MedLevel (MedLevelID, AdmitID, OrgID, PatientID, DataDate, DataTime, ValueSummary) VALUES (9001, @p0, @p1, @p2, @p3, '12:00', '')", infant.ActiveAdmission.AdmitID, infant.OrgID, PatientID, Date.Today.AddDays(-1))
+        Exec("INSERT INTO MedLevelDetails (MedLevelDetailsID, OrgID, MedicationCodeID, MedLevelID, Result, Timing) VALUES (9001, " & GenericADO.SQLStr(infant.OrgID) & ", 'GENT', 9001, '1.5', 'pre')")
+        Exec("INSERT INTO MedLevelDetails (MedLevelDetailsID, OrgID, MedicationCodeID, MedLevelID, Result, Timing) VALUES (9002, " & GenericADO.SQLStr(infant.OrgID) & ", 'VANC', 9001, '12', 'post')")
+        Dim levels As New mstMedLevel(infant)
+        levels.Fill()
+        levels.MoveLast()
+        Dim level = CType(levels.CurrentEntry, mdlMedLevel)
+        level.MedLevelDetails.Select("MedLevelDetailsID = 9002")(0).Delete()
+        Assert.True(level.ValidateEntryForCommit(), If(level.HasError, level.Err.Description, ""))
+        Assert.True(level.Commit(), If(level.HasError, level.Err.Description, ""))
+        Assert.Equal(1, CInt(ICLADO.ExecScalar("SELECT COUNT(*) FROM MedLevelDetails WHERE MedLevelID = 9001", Nothing, False)))
+    End Sub
+
 End Class
