@@ -73,7 +73,10 @@ Public Class mdlPtResource
         ' commits at the end.
         Tran = GenericADO.CnGetTransaction(Connection) : If Tran Is Nothing Then ownTrans = True : Tran = GenericADO.CnBeginTransaction(Connection)
         PatientResourceRuleID = GenericADO.DbInt(Me("PatientResourceRuleID"))
-        If Not MyBase.Delete Then Return False
+        If Not MyBase.Delete Then
+            If ownTrans Then Tran.Rollback()
+            Return False
+        End If
         ' The resource's parameter rules are removed in the same transaction as the resource.
         If Not ICLADO.ExecNonQuery("delete from PatientResourceParmRules where PatientResourceRuleid = " & GenericADO.SQLInt(PatientResourceRuleID), Tran, "") Then Tran.Rollback() : Return False
         If ownTrans Then Tran.Commit()
