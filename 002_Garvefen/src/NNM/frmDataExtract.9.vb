@@ -50,7 +50,7 @@ Partial Public Class frmDataExtract
 
             ' A day qualifies when there is any enteral volume or breastfeeding and zero TPN,
             ' other IV and lipid calories together.
-            If (DbDec(dRow("BreastMilkML")) + DbDec(dRow("NonBreastMilkML")) > 0 Or DbDec(dRow("BreastMinutes")) > 0) AndAlso DbDec(dRow("CaloriesTPNPerKg24hr")) + DbDec(dRow("OtherIVCalories")) + DbDec(dRow("IVLipidCalories")) = 0 Then
+            If (DbDec(dRow("BreastMilkML")) + DbDec(dRow("NonBreastMilkML")) > 0 Or DbDec(dRow("BreastMinutes")) > 0) AndAlso DbDec(dRow("CaloriesTPN24hr")) + DbDec(dRow("OtherIVCalories")) + DbDec(dRow("IVLipidCalories")) = 0 Then
                 Dim Flowsheetdaydate As Date = DbDate(_dtServiceStayFlowsheetDays.Rows(_dtServiceStayFlowsheetDays.Rows.IndexOf(dRow))("FlowsheetDate")).Date
                 CreateSimpleDataPoint(_AltAbbreviation, Flowsheetdaydate.ToStrISODateFmt(), "string")
                 Exit Sub
