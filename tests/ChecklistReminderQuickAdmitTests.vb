@@ -135,14 +135,14 @@ Public Class ChecklistReminderQuickAdmitTests
         Exec("DELETE FROM TaskReminderRuleParameters WHERE TaskReminderRuleID IN (9101, 9102, 9103)")
         Exec("DELETE FROM TaskReminderRules WHERE TaskReminderRuleID IN (9101, 9102, 9103)")
         Exec("DELETE FROM TaskCodes WHERE TaskCodeID = 'TSTHEAR'")
-        Exec("INSERT INTO Infants (OrgID, PatientID, FirstName, LastName) VALUES (" & GenericADO.SQLStr(org) & ", " & PatientID & ", 'Baby', 'Rules')")
-        Exec("INSERT INTO InfantLiveBirths (OrgID, PatientID, BirthWeight) VALUES (" & GenericADO.SQLStr(org) & ", " & PatientID & ", 1000)")
-        Exec("INSERT INTO InfantAdmits (AdmitID, OrgID, PatientID, AdmitDate, AdmitTime, HospitalIDTransferedFrom) VALUES (9103, " & GenericADO.SQLStr(org) & ", " & PatientID & ", '2026-03-02', '08:30', 'OTHER')")
+        FormEditTests.Exec("INSERT INTO Infants (OrgID, PatientID, FirstName, LastName) VALUES (@p0, @p1, 'Baby', 'Rules')", org, PatientID)
+        FormEditTests.Exec("INSERT INTO InfantLiveBirths (OrgID, PatientID, BirthWeight) VALUES (@p0, @p1, 1000)", org, PatientID)
+        FormEditTests.Exec("INSERT INTO InfantAdmits (AdmitID, OrgID, PatientID, AdmitDate, AdmitTime, HospitalIDTransferedFrom) VALUES (9103, @p0, @p1, '2026-03-02', '08:30', 'OTHER')", org, PatientID)
         Exec("INSERT INTO TaskCodes (TaskCodeID, TaskDescription, TaskType, RemindHoursBefore) VALUES ('TSTHEAR', 'Hearing screen', 'Single Task', 4)")
-        Exec("INSERT INTO TaskReminderRules (OrgID, TaskReminderRuleID, RuleDescription, DisplayDescription, TaskCodeID, TaskCodeQualifierID, TriggerEventCodeID1, ReminderTargetQualifier, ReminderTargetDays, Active) VALUES (" &
-             GenericADO.SQLStr(org) & ", 9103, 'Hearing screen after a transfer', 'Hearing screen', 'General task', 'TSTHEAR', 'admit', 'days from event', 28, 1)")
-        Exec("INSERT INTO TaskReminderRuleParameters (OrgID, TaskReminderRuleParameterID, TaskReminderRuleID, EventNumber, SortOrder, MyField, MyOperator, Value1) VALUES (" &
-             GenericADO.SQLStr(org) & ", 9103, 9103, 1, 1, 'HospitalIDTransferedFrom', '=', 'any')")
+        FormEditTests.Exec("INSERT INTO TaskReminderRules (OrgID, TaskReminderRuleID, RuleDescription, DisplayDescription, TaskCodeID, TaskCodeQualifierID, TriggerEventCodeID1, ReminderTargetQualifier, ReminderTargetDays, Active) VALUES (" &
+             "@p0, 9103, 'Hearing screen after a transfer', 'Hearing screen', 'General task', 'TSTHEAR', 'admit', 'days from event', 28, 1)", org)
+        FormEditTests.Exec("INSERT INTO TaskReminderRuleParameters (OrgID, TaskReminderRuleParameterID, TaskReminderRuleID, EventNumber, SortOrder, MyField, MyOperator, Value1) VALUES (" &
+             "@p0, 9103, 9103, 1, 1, 'HospitalIDTransferedFrom', '=', 'any')", org)
         ReminderGenerationRulesCache.ClearCodes()
 
         Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture

@@ -475,16 +475,16 @@ Public Class ClinicalTests
         Assert.Contains(fmt.GetContent(), Function(l) l.LineType = LineTypeEnum.OutlineTopic)
     End Sub
 
-    ''' <summary>Issue 50: a new department stay must start after the open stay, not only after an earlier stay that has ended.</summary>
+    ''' <summary>A new department stay must start after the open stay, not only after an earlier stay that has ended.</summary>
     <Fact>
     Public Sub NewDepartmentStayStartingBeforeTheOpenStayIsRefused()
         Dim orgID As String = Connect()
         Dim adm As AdmissionData = Admit(NewInfant(orgID))
         Dim yesterday As Date = Date.Today.AddDays(-1)
         ' The admission's stay (from 09:00) ended at 11:00, and a second stay is open from 11:00.
-        Exec("UPDATE InfantDepartmentStays SET DateEnded = " & GenericADO.SQLDate(yesterday, True) & ", TimeEnded = '11:00:00' WHERE PatientID = " & PatientID)
-        Exec("INSERT INTO InfantDepartmentStays (AdmitID, OrgID, PatientID, DateStarted, TimeStarted, DepartmentID) VALUES (" & adm.AdmitID & ", " &
-             GenericADO.SQLStr(orgID) & ", " & PatientID & ", " & GenericADO.SQLDate(yesterday, True) & ", '11:00:00', 'T9001')")
+        FormEditTests.Exec("UPDATE InfantDepartmentStays SET DateEnded = @p0, TimeEnded = '11:00:00' WHERE PatientID = @p1", yesterday, PatientID)
+        FormEditTests.Exec("INSERT INTO InfantDepartmentStays (AdmitID, OrgID, PatientID, DateStarted, TimeStarted, DepartmentID) VALUES (@p0, @p1, @p2, @p3, '11:00:00', 'T9001')",
+                           adm.AdmitID, orgID, PatientID, yesterday)
         adm.DepartmentStays.Requery()
         Dim stay As mdlInfantDepartmentStay = CType(adm.DepartmentStays.NewEntry, mdlInfantDepartmentStay)
         stay.WorkingAdmission = adm
@@ -496,7 +496,7 @@ Public Class ClinicalTests
     End Sub
 
     ''' <summary>
-    ''' Issue 50: a medication level whose detail row (one of its drugs) is deleted is saved, and the row is gone.
+    ''' A medication level whose detail row (one of its drugs) is deleted is saved, and the row is gone.
     ''' </summary>
     <Fact>
     Public Sub MedicationLevelIsSavedAfterADrugRowIsDeleted()
@@ -504,8 +504,8 @@ Public Class ClinicalTests
         Exec("DELETE FROM MedLevelDetails WHERE MedLevelID = 9001")
         Exec("DELETE FROM MedLevel WHERE PatientID = " & PatientID)
         FormEditTests.Exec("INSERT INTO MedLevel (MedLevelID, AdmitID, OrgID, PatientID, DataDate, DataTime, ValueSummary) VALUES (9001, @p0, @p1, @p2, @p3, '12:00', '')", infant.ActiveAdmission.AdmitID, infant.OrgID, PatientID, Date.Today.AddDays(-1))
-        Exec("INSERT INTO MedLevelDetails (MedLevelDetailsID, OrgID, MedicationCodeID, MedLevelID, Result, Timing) VALUES (9001, " & GenericADO.SQLStr(infant.OrgID) & ", 'GENT', 9001, '1.5', 'pre')")
-        Exec("INSERT INTO MedLevelDetails (MedLevelDetailsID, OrgID, MedicationCodeID, MedLevelID, Result, Timing) VALUES (9002, " & GenericADO.SQLStr(infant.OrgID) & ", 'VANC', 9001, '12', 'post')")
+        FormEditTests.Exec("INSERT INTO MedLevelDetails (MedLevelDetailsID, OrgID, MedicationCodeID, MedLevelID, Result, Timing) VALUES (9001, @p0, 'GENT', 9001, '1.5', 'pre')", infant.OrgID)
+        FormEditTests.Exec("INSERT INTO MedLevelDetails (MedLevelDetailsID, OrgID, MedicationCodeID, MedLevelID, Result, Timing) VALUES (9002, @p0, 'VANC', 9001, '12', 'post')", infant.OrgID)
         Dim levels As New mstMedLevel(infant)
         levels.Fill()
         levels.MoveLast()

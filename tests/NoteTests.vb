@@ -137,7 +137,7 @@ Public Class NoteTests
         Assert.Equal("Breathing comfortably in room air", CStr(ICLADO.ExecScalar("SELECT LineText FROM InterfaceOutboundDocumentLines WHERE DocumentID = " & NoteID & " AND LineText LIKE 'Breathing%'")))
     End Sub
 
-    ''' <summary>Issue 50: a new personal text comment template may not take the name of one of the user's own templates (mdlTextCommentTemplates.ValidateEntryForCommit).</summary>
+    ''' <summary>A new personal text comment template may not take the name of one of the user's own templates (mdlTextCommentTemplates.ValidateEntryForCommit).</summary>
     <Fact>
     Public Sub NewPersonalTemplateNamedLikeTheUsersOwnIsRefused()
         LoginTests.Connect()

@@ -70,7 +70,7 @@ Public Class SetupTests
     End Sub
 
     ''' <summary>
-    ''' Issue 50: with the lab interface on, a blood gas type that has an interface translation is still edited like any
+    ''' With the lab interface on, a blood gas type that has an interface translation is still edited like any
     ''' other code (here its sort order): the save is not refused as if the code were being deleted.
     ''' </summary>
     <Fact>
