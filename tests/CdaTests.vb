@@ -5,14 +5,7 @@ Imports Garvefen.cdaModule.CDASections
 Public Class CdaTests
     <Fact>
     Public Sub InfantDocumentHoldsItsProblemSection()
-        Dim doc As New CDADocument
-        doc.SetDocumentID("NNM-1", "2.16.840.1.113883.19.5")
-        doc.SetDocumentType("34133-9", "Summarization of Episode Note")
-        doc.DocumentCreationTime = New Date(2026, 12, 14, 9, 30, 0)
-        doc.DocumentConfidentialityCode = "N"
-        doc.AddPatientAsRecordTarget("MRN-0042", "2.16.840.1.113883.19.5", "Baby Girl", "Smith", New Date(2026, 12, 1), "08:15", CDAEnumerations.AdministrativeGenderCode.female)
-        doc.AddDocumentAuthor("77", "2.16.840.1.113883.19.5", "Ann", "Careful", "MD", "1 Main St", "", "Provo", "UT", "84601", "555-0100")
-        doc.SetDocumentCustodian("1", "2.16.840.1.113883.19.5", "County NICU", "1 Main St", "", "Provo", "UT", "84601", "555-0100")
+        Dim doc = InfantDocument()
 
         Dim problems As New Problems
         Dim rds As New CDAProblemObs With {.ProblemID = "P1", .ProblemCode = "46775006", .ProblemCodeSystem = "2.16.840.1.113883.6.96", .ProblemDescription = "Respiratory distress syndrome"}
@@ -45,24 +38,12 @@ Public Class CdaTests
     End Function
 
     <Fact>
-    Public Sub GeneratingACompleteDocumentReportsSuccess()
-        Dim doc = InfantDocument()
-        Dim problems As New Problems
-        Dim rds As New CDAProblemObs With {.ProblemID = "P1", .ProblemCode = "46775006", .ProblemCodeSystem = "2.16.840.1.113883.6.96", .ProblemDescription = "Respiratory distress syndrome"}
-        rds.StartTime.DateValue = New Date(2026, 12, 1)
-        problems.ProblemCollection.Add(rds)
-        problems.BuildSectionAndAddToDocument(doc)
-
-        Assert.True(doc.GenerateDocument())
-    End Sub
-
-    <Fact>
     Public Sub ResultsSectionKeepsABatteryWithoutObservations()
         Dim doc = InfantDocument()
         Dim results As New Results
         results.BatteryCollection.Add(New CDABattery)
         results.BuildSectionAndAddToDocument(doc)
-        doc.GenerateDocument()
+        Assert.True(doc.GenerateDocument()) ' a complete document reports success
 
         Dim xml As New XmlDocument
         xml.LoadXml(doc.xmlDoc.OuterXml)
