@@ -439,4 +439,81 @@ Public Class ClinicalTests
         Assert.Equal({60.0, 40.0, 1.0, 0.0}, {"MaxPercentEver", "MaxPercentGT2Hrs", "MaxRateGT2Hrs", "MaxPeepGT2Hrs"}.Select(Function(c) GenericADO.DbDbl(dt.Rows(0)(c))))
     End Sub
 
+    ''' <summary>An unsigned note of yesterday 11:00 written for STAFFID, its one outline topic CODE, formatted.</summary>
+    Private Shared Function FormatNoteWithTopic(ByVal infant As NNMInfant, ByVal code As String, ByVal staffID As String) As clsFormatNotes
+        Dim yesterday As Date = Date.Today.AddDays(-1)
+        FormEditTests.Exec("INSERT INTO PatientNotes (PatientNoteID, OrgID, PatientID, AdmitID, NoteTypeID, NoteDate, NoteTime, DailyID, Revision, CreatedByUserID, CreatedForUserID, DataRetrieveStartDate, DataRetrieveStartTime, DataRetrievalEndDate, DataRetrievalEndTime) VALUES (9003, @p0, @p1, @p2, 'A', @p3, '11:00:00', 1, 0, 'admin', @p4, @p3, '09:30:00', @p3, '11:00:00')",
+                           infant.OrgID, PatientID, infant.ActiveAdmission.AdmitID, yesterday, staffID)
+        FormEditTests.Exec("INSERT INTO PatientNoteLines (PatientNoteLineID, OrgID, PatientID, AdmitID, PatientNoteID, ProblemNumber, NoteLineCodeID, PrintOnNote, PrintDescriptionFrom) VALUES (9003, @p0, @p1, @p2, 9003, 1, @p3, 'Yes', 'Note Line Text')",
+                           infant.OrgID, PatientID, infant.ActiveAdmission.AdmitID, code)
+        Dim fmt As New clsFormatNotes(infant, 9003)
+        fmt.Format_Note()
+        Return fmt
+    End Function
+
+    ''' <summary>The New Ballard topic prints each exam with its own items: an older exam's item left empty prints empty, not the newer exam's value.</summary>
+    <Fact>
+    Public Sub BallardTopicPrintsEachExamsOwnItems()
+        Dim infant As NNMInfant = AdmittedInfant()
+        Exec("DELETE FROM NewBallard WHERE PatientID = " & PatientID)
+        Dim yesterday As Date = Date.Today.AddDays(-1)
+        FormEditTests.Exec("INSERT INTO NewBallard (OrgID, PatientID, AdmitID, DataDate, DataTime, Posture, SquareWindow, Score) VALUES (@p0, @p1, @p2, @p3, '10:30', 3, 2, 5)",
+                           infant.OrgID, PatientID, infant.ActiveAdmission.AdmitID, yesterday)
+        FormEditTests.Exec("INSERT INTO NewBallard (OrgID, PatientID, AdmitID, DataDate, DataTime, Posture, Score) VALUES (@p0, @p1, @p2, @p3, '10:00', 3, 3)",
+                           infant.OrgID, PatientID, infant.ActiveAdmission.AdmitID, yesterday)
+        Dim fmt As clsFormatNotes = FormatNoteWithTopic(infant, "NEWBLRD", UserID)
+        Assert.Equal({"Square Window: 2", "Square Window: "}, fmt.GetContent().Where(Function(l) l.LineText.StartsWith("Square Window")).Select(Function(l) l.LineText))
+    End Sub
+
+    ''' <summary>The General Comments topic of a note written for a nurse, with the seeded GeneralCommentsPrint setting (none of its three options): the note is formatted.</summary>
+    <Fact>
+    Public Sub GeneralCommentsTopicOfANursesNoteWithTheSeededSetting()
+        Dim infant As NNMInfant = AdmittedInfant()
+        Exec("DELETE FROM MedicalStaff WHERE MedicalStaffID = 'T9001N'")
+        Exec("INSERT INTO MedicalStaff (MedicalStaffID, StaffCategory, LastName, FirstName, Active) VALUES ('T9001N', 'N', 'Nurse', 'Test', 1)")
+        Dim fmt As clsFormatNotes = FormatNoteWithTopic(infant, "GENERAL", "T9001N")
+        Assert.Contains(fmt.GetContent(), Function(l) l.LineType = LineTypeEnum.OutlineTopic)
+    End Sub
+
+    ''' <summary>A new department stay must start after the open stay, not only after an earlier stay that has ended.</summary>
+    <Fact>
+    Public Sub NewDepartmentStayStartingBeforeTheOpenStayIsRefused()
+        Dim orgID As String = Connect()
+        Dim adm As AdmissionData = Admit(NewInfant(orgID))
+        Dim yesterday As Date = Date.Today.AddDays(-1)
+        ' The admission's stay (from 09:00) ended at 11:00, and a second stay is open from 11:00.
+        FormEditTests.Exec("UPDATE InfantDepartmentStays SET DateEnded = @p0, TimeEnded = '11:00:00' WHERE PatientID = @p1", yesterday, PatientID)
+        FormEditTests.Exec("INSERT INTO InfantDepartmentStays (AdmitID, OrgID, PatientID, DateStarted, TimeStarted, DepartmentID) VALUES (@p0, @p1, @p2, @p3, '11:00:00', 'T9001')",
+                           adm.AdmitID, orgID, PatientID, yesterday)
+        adm.DepartmentStays.Requery()
+        Dim stay As mdlInfantDepartmentStay = CType(adm.DepartmentStays.NewEntry, mdlInfantDepartmentStay)
+        stay.WorkingAdmission = adm
+        stay("DateStarted") = yesterday
+        stay("TimeStarted") = "10:00:00"
+        stay("DepartmentID") = "T9001"
+        Assert.False(stay.ValidateEntryForCommit())
+        Assert.Equal("DateStarted", stay.Err.FieldName)
+    End Sub
+
+    ''' <summary>
+    ''' A medication level whose detail row (one of its drugs) is deleted is saved, and the row is gone.
+    ''' </summary>
+    <Fact>
+    Public Sub MedicationLevelIsSavedAfterADrugRowIsDeleted()
+        Dim infant As NNMInfant = AdmittedInfant()
+        Exec("DELETE FROM MedLevelDetails WHERE MedLevelID = 9001")
+        Exec("DELETE FROM MedLevel WHERE PatientID = " & PatientID)
+        FormEditTests.Exec("INSERT INTO MedLevel (MedLevelID, AdmitID, OrgID, PatientID, DataDate, DataTime, ValueSummary) VALUES (9001, @p0, @p1, @p2, @p3, '12:00', '')", infant.ActiveAdmission.AdmitID, infant.OrgID, PatientID, Date.Today.AddDays(-1))
+        FormEditTests.Exec("INSERT INTO MedLevelDetails (MedLevelDetailsID, OrgID, MedicationCodeID, MedLevelID, Result, Timing) VALUES (9001, @p0, 'GENT', 9001, '1.5', 'pre')", infant.OrgID)
+        FormEditTests.Exec("INSERT INTO MedLevelDetails (MedLevelDetailsID, OrgID, MedicationCodeID, MedLevelID, Result, Timing) VALUES (9002, @p0, 'VANC', 9001, '12', 'post')", infant.OrgID)
+        Dim levels As New mstMedLevel(infant)
+        levels.Fill()
+        levels.MoveLast()
+        Dim level = CType(levels.CurrentEntry, mdlMedLevel)
+        level.MedLevelDetails.Select("MedLevelDetailsID = 9002")(0).Delete()
+        Assert.True(level.ValidateEntryForCommit(), If(level.HasError, level.Err.Description, ""))
+        Assert.True(level.Commit(), If(level.HasError, level.Err.Description, ""))
+        Assert.Equal(1, CInt(ICLADO.ExecScalar("SELECT COUNT(*) FROM MedLevelDetails WHERE MedLevelID = 9001", Nothing, False)))
+    End Sub
+
 End Class

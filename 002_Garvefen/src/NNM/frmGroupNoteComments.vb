@@ -134,6 +134,7 @@ Public Class frmGroupNoteComments
 		If newGroup.ShowDialog = Windows.Forms.DialogResult.OK Then
 			_currentNoteCommentGroupID = newGroup.NoteCommentGroupID
 		End If
+		newGroup.Dispose()
 
 		LoadCommentGroups()
 	End Sub
@@ -172,7 +173,7 @@ Public Class frmGroupNoteComments
 		End If
 		If cmbOutline.ValueIsDbNull OrElse Trim(DbStr(cmbOutline.Value)) = "" Then
 			Call MsgBox("An outline topic must be selected.", vbOKOnly, "Error Message")
-			cmbSelect.Select()
+			cmbOutline.Select()
 			Exit Sub
 		End If
 
@@ -183,6 +184,7 @@ Public Class frmGroupNoteComments
 		If newGroup.ShowDialog = Windows.Forms.DialogResult.OK Then
 			_currentNoteCommentGroupID = newGroup.NoteCommentGroupID
 		End If
+		newGroup.Dispose()
 
 		LoadCommentGroups()
 	End Sub
@@ -268,13 +270,16 @@ Public Class frmGroupNoteComments
 
 			Select Case _dragFrom
 				Case "grdPossibleComments"
-					If Me.cmbSelect.ValueIsDbNull Then
+					If Me.cmbSelect.ValueIsDbNull OrElse Trim(DbStr(cmbSelect.Value)) = "" Then
 						MsgBox("You must select or create a group before you drag up comments.", , "Error")
 						Exit Sub
 					End If
 					AddDroppedComment(sourceRow("MyKey"))
 
 				Case "grdPatientNoteComments"
+					If SecurityLevel < 2 Then
+						Exit Select
+					End If
 					' A drop below the last row gives Rows.Count, which is moved back to the last
 					' row index.
 					If DirectCast(grdPatientNoteComments.DataSource, DataTable).Rows.Count = droppedOnRow Then
@@ -287,6 +292,9 @@ Public Class frmGroupNoteComments
 					LoadGroupComments()
 					' Converts the 1-based sort order to a 0-based grid row.
 					newRow -= 1
+					If newRow >= DirectCast(grdPatientNoteComments.DataSource, DataTable).Rows.Count Then
+						newRow = droppedOnRow
+					End If
 					grdPatientNoteComments.Row = newRow
 			End Select
 		End If
@@ -298,7 +306,7 @@ Public Class frmGroupNoteComments
 	''' moved or new comment should take. With no source row, SrcRow is Rows.Count, so the call
 	''' opens a gap for an insert. For example, with 3 rows and a drop on row 1, the rows become 1,
 	''' 3 and 4, and 2 is returned. A drop below the last row makes SrcRow equal droppedOnRow, so
-	''' nothing is renumbered and Count + 1 is returned.
+	''' nothing is renumbered and one past the highest sort order (at least Count + 1) is returned.
 	''' </summary>
 	Private Function DropReorderComments(ByVal trans As IDbTransaction, Optional ByVal drSrcRow As DataRow = Nothing) As Integer
 		Dim retRow As Integer
@@ -309,10 +317,18 @@ Public Class frmGroupNoteComments
 		Dim adp As DataTable = DirectCast(grdPatientNoteComments.DataSource, DataTable)
 		Dim SrcRow As Integer = adp.Rows.Count
 		If drSrcRow IsNot Nothing Then
-			SrcRow = adp.Rows.IndexOf(drSrcRow)
+			For i As Integer = 0 To adp.DefaultView.Count - 1
+				If adp.DefaultView.Item(i).Row Is drSrcRow Then
+					SrcRow = i
+				End If
+			Next
 		End If
 		If SrcRow = droppedOnRow Then
-			retRow = adp.Rows.Count + 1
+			retRow = adp.Rows.Count
+			For Each dr As DataRow In adp.Rows
+				retRow = Math.Max(retRow, DbInt(dr(sortField)))
+			Next
+			retRow += 1
 		Else
 			If adp.Rows.Count = 0 Then
 				retRow = 1
@@ -383,8 +399,8 @@ Public Class frmGroupNoteComments
 		Trans.Commit()
 
 		LoadGroupComments()
-		' Sort orders start at 1 and grid rows start at 0.
-		grdPatientNoteComments.Row = newSortVal - 1
+		' The new comment sits at the row it was dropped on.
+		grdPatientNoteComments.Row = droppedOnRow
 
 	End Sub
 

@@ -23,6 +23,7 @@ Namespace NNM
             Dim TmpForm As New frmTextCommentTemplateFind With {.ShowInsertButton = True}
             TmpForm.ShowDialog()
             Result = TmpForm.TemplateText
+            TmpForm.Dispose()
             If Result = "" Then
             ElseIf Len(txtPregnancyComments.Text & Result) > 500 Then
                 MsgBox("Text cannot exceed 500 characters", MsgBoxStyle.OkOnly, "Error Message")
@@ -63,6 +64,7 @@ Namespace NNM
             End Select
             Dim tmpForm As New frmGrowthChart(Infant, GrowthChartType)
             tmpForm.ShowDialog()
+            tmpForm.Dispose()
         End Sub
 
         Private Sub mnuGrowthChartImage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

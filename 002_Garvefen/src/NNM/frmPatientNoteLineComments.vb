@@ -331,9 +331,13 @@ Public Class frmPatientNoteLineComments
         If Not drSrcRow Is Nothing Then Pos = dt.Rows.IndexOf(drSrcRow)
 
         ' Dropping below the last row, or onto itself, renumbers nothing. A new comment then gets
-        ' Count + 1 and is appended.
+        ' one past the highest number (at least Count + 1) and is appended.
         If Pos = droppedOnRow Then
-            Return dt.Rows.Count + 1
+            sortPos = dt.Rows.Count
+            For Each dr As DataRow In dt.Rows
+                sortPos = Math.Max(sortPos, DbInt(dr(CommentNumField)))
+            Next
+            Return sortPos + 1
         ElseIf dt.Rows.Count = 0 Then
             Return 1 'there is nothing to drop on yet
         Else
@@ -485,6 +489,7 @@ Public Class frmPatientNoteLineComments
         End If
         Dim f2 As New frmCopyComments("NoteLineComments", CurrentNoteLineType, False)
         f2.ShowDialog()
+        f2.Dispose()
         RefreshPossibleComments()
     End Sub
 
@@ -578,6 +583,7 @@ Public Class frmPatientNoteLineComments
     Private Sub cmdInfantProblems_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdInfantProblems.Click
         Dim f As New frmNNMInfantDiagnoses(Infant, WorkingDateTime)
         f.ShowDialog()
+        f.Dispose()
         RefreshInfantProblems()
     End Sub
 
@@ -603,13 +609,14 @@ Public Class frmPatientNoteLineComments
                 MsgBox("Only user-specific comments groups can be maintained from this screen.  Use the Setup menu from the Main screen to maintain global comment groups.", MsgBoxStyle.OkOnly, "Warning Message")
                 Return
             End If
-            groupID = DbInt(_dtCommentGroups(grdNoteGroups.Row).Item("NoteCommentGroupID"))
+            groupID = DbInt(_dtCommentGroups.Rows(grdNoteGroups.Row).Item("NoteCommentGroupID"))
         Else
             MsgBox("Comment groups maintained using this button will be for you only. Use the Setup menu from the Main screen to maintain global comment groups.", MsgBoxStyle.OkOnly, "Warning Message")
         End If
 
         Dim f2 As New frmGroupNoteComments(False, CurrentNoteLineType, groupID)
         f2.ShowDialog()
+        f2.Dispose()
         RefreshCommentGroups()
     End Sub
 

@@ -362,14 +362,14 @@ Public Class mdlInfantLiveBirth
         End If
 
         If Not IsDBNull(Me.Field("BirthOrder")) Then
-            If dbInt(Me.Field("BirthOrder")) < 0 Or dbInt(Me.Field("BirthOrder")) > 100 Then
+            If dbInt(Me.Field("BirthOrder")) < 1 Or dbInt(Me.Field("BirthOrder")) > 100 Then
                 Me.SetError("Birth order must be between 1 and 100.")
                 Err.FieldName = "BirthOrder"
                 Return False
             End If
         End If
         If Not IsDBNull(Me.Field("OutOfTotalBirths")) Then
-            If dbInt(Me.Field("OutOfTotalBirths")) < 0 Or dbInt(Me.Field("OutOfTotalBirths")) > 100 Then
+            If dbInt(Me.Field("OutOfTotalBirths")) < 1 Or dbInt(Me.Field("OutOfTotalBirths")) > 100 Then
                 Me.SetError("Birth order out of must be between 1 and 100.")
                 Err.FieldName = "OutOfTotalBirths"
                 Return False
@@ -423,7 +423,7 @@ Public Class mdlInfantLiveBirth
                     "Not Yet Specified"
             Case Else
                 SetError("Size vs. Gestational age is invalid.")
-                Err.FieldName = "GestationalAgeWeeks"
+                Err.FieldName = "SizeVSGestationalAge"
                 Return False
         End Select
 
