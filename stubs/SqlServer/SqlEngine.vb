@@ -157,12 +157,18 @@ Public Class SqlEngine
     Public Sub Execute(sql As String, params As Dictionary(Of String, Object), emit As Action(Of StmtResult))
         If params Is Nothing Then params = New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
         RefreshSchema()
+        ' A failed batch leaves FMTONLY as it found it (a schema probe's closing SET FMTONLY OFF is not reached).
+        Dim fmtOnlyBefore = fmtOnly
         Try
             For Each s In TSql.ParseBatch(TSql.Tokenize(sql))
                 Run(s, params, emit)
             Next
         Catch ex As SqliteException
+            fmtOnly = fmtOnlyBefore
             Throw Translate(ex)
+        Catch
+            fmtOnly = fmtOnlyBefore
+            Throw
         End Try
     End Sub
 
