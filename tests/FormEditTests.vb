@@ -188,6 +188,18 @@ Public Class FormEditTests
         Assert.Equal("MRN", CStr(ICLADO.ExecScalar("SELECT DataPointCodeID FROM DataExtractDataPoints WHERE DataExtractID = 9035 AND AltAbbreviation = 'MRN'")))
     End Sub
 
+    ''' <summary>
+    ''' The weights an extract writes (each flowsheet day's working weight, the current weight, the weight on the day birth
+    ''' weight is regained) take their decimal places from the column descriptions of Vitals: grams, whole.
+    ''' </summary>
+    <Fact>
+    Public Sub ExtractWritesWeightsInWholeGrams()
+        ConnectAndLogIn()
+        ColumnDescriptions.descriptionsModelset = Nothing
+        Assert.Equal("2,900", 2900D.ToStrISODecimalPlaces(-1, "Vitals", "WorkingWeight"))
+        Assert.Equal("2,951", 2950.6D.ToStrISODecimalPlaces(-1, "Vitals", "Weight"))
+    End Sub
+
     ''' <summary>Issue 48: a combo box of plain items whose value is cleared shows no item, not the first one.</summary>
     <Fact>
     Public Sub ComboBoxOfPlainItemsClearedSelectsNoItem()
