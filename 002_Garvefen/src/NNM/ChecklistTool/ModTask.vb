@@ -374,15 +374,14 @@ Public Module ModTask
 
             'check
             If Not node.IsDeleted Then
-                ' IIf evaluates both branches. GenerateCheckListInsertString and
-                ' GeneratePositionString therefore run for every reported node, whatever the task
-                ' type, and an exception from them ends this node's report.
+                ' If evaluates only the chosen branch: GenerateCheckListInsertString and
+                ' GeneratePositionString read the tree node, which a single task's items don't have.
                 If node.IsActionNode OrElse node.CheckState <> CheckState.Unchecked OrElse
                     ((Not node.Checkable AndAlso GenericADO.DbInt(node.CurrentScore) > 0) OrElse
                      (node.TreeNode.Parent IsNot Nothing AndAlso node.OriginalPosition <> node.GetNodeIndex())) Then
                     'changed checked status of an item or item has a score
                     Report &= ParentStr & GenericADO.DbStr(node.Caption) & NNMAuditSep &
-                        CStr(IIf(tasktype = TaskSettings.TypeEnum.ChecklistTree, GenerateCheckListInsertString(node) & " " & node.GeneratePositionString(tasktype), "Score " & GenericADO.DbStr(node.CurrentScore))) & NNMAuditSep
+                        If(tasktype = TaskSettings.TypeEnum.ChecklistTree, GenerateCheckListInsertString(node) & " " & node.GeneratePositionString(tasktype), "Score " & GenericADO.DbStr(node.CurrentScore)) & NNMAuditSep
                 End If
             End If
 
