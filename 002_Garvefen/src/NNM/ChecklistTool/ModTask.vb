@@ -378,7 +378,7 @@ Public Module ModTask
                 ' GeneratePositionString read the tree node, which a single task's items don't have.
                 If node.IsActionNode OrElse node.CheckState <> CheckState.Unchecked OrElse
                     ((Not node.Checkable AndAlso GenericADO.DbInt(node.CurrentScore) > 0) OrElse
-                     (node.TreeNode.Parent IsNot Nothing AndAlso node.OriginalPosition <> node.GetNodeIndex())) Then
+                     (tasktype <> TaskSettings.TypeEnum.SingleTask AndAlso node.TreeNode.Parent IsNot Nothing AndAlso node.OriginalPosition <> node.GetNodeIndex())) Then
                     'changed checked status of an item or item has a score
                     Report &= ParentStr & GenericADO.DbStr(node.Caption) & NNMAuditSep &
                         If(tasktype = TaskSettings.TypeEnum.ChecklistTree, GenerateCheckListInsertString(node) & " " & node.GeneratePositionString(tasktype), "Score " & GenericADO.DbStr(node.CurrentScore)) & NNMAuditSep
