@@ -90,6 +90,41 @@ Public Class ChecklistReminderQuickAdmitTests
         End Try
     End Sub
 
+    ''' <summary>A Single Task with one of its two items ticked, saved with the audit on as Patient Central's General Tasks saves it.</summary>
+    <Fact>
+    Public Sub ASingleTaskIsSavedWithItsTickedItemWhenAudited()
+        ConnectAndLogIn()
+        Dim org As String = NNMGlobals.CurrentUser.OrgID
+        Const PatientID As Integer = 9104
+        Exec("DELETE FROM TaskResults WHERE TaskID IN (SELECT TaskID FROM Tasks WHERE PatientID = " & PatientID & ")")
+        For Each table As String In {"Tasks", "InfantAdmits", "Infants"}
+            Exec("DELETE FROM " & table & " WHERE PatientID = " & PatientID)
+        Next
+        Exec("DELETE FROM TaskResultCodes WHERE TaskCodeID = 'TSTEAR'")
+        Exec("DELETE FROM TaskCodes WHERE TaskCodeID = 'TSTEAR'")
+        FormEditTests.Exec("INSERT INTO Infants (OrgID, PatientID, FirstName, LastName) VALUES (@p0, @p1, 'Baby', 'Tasks')", org, PatientID)
+        FormEditTests.Exec("INSERT INTO InfantAdmits (AdmitID, OrgID, PatientID, AdmitDate, AdmitTime) VALUES (9104, @p0, @p1, @p2, '08:30')", org, PatientID, Date.Today.AddDays(-1))
+        Exec("INSERT INTO TaskCodes (TaskCodeID, TaskDescription, TaskType) VALUES ('TSTEAR', 'Hearing screen', 'Single Task')")
+        Exec("INSERT INTO TaskResultCodes (TaskResultCodeID, TaskCodeID, TaskResultDescription, SortOrder, ParentResultCode, Checkable, IsMultiAction) VALUES (9011, 'TSTEAR', 'Left ear passed', 0, NULL, 1, 0)")
+        Exec("INSERT INTO TaskResultCodes (TaskResultCodeID, TaskCodeID, TaskResultDescription, SortOrder, ParentResultCode, Checkable, IsMultiAction) VALUES (9012, 'TSTEAR', 'Right ear passed', 1, NULL, 1, 0)")
+        ModTask.LoadTaskCodesUseExistingResultDataView()
+
+        Dim infant As New NNMInfant(org, PatientID, "dataextract")
+        infant.ActiveAdmission = infant.AdmissionAsOf(Date.Now)
+        Dim task As New TaskData(infant)
+        task.SetFromTaskSettings(ModTask.FindTask("TSTEAR"))
+        task.Nodes(0).Checked = True
+        Dim ds As New DataSet, daTasks As Common.DbDataAdapter = Nothing, daResults As Common.DbDataAdapter = Nothing
+        ICLADO.CreateDaAndFillDs(daTasks, "SELECT * FROM Tasks WHERE TaskID = -1", GenericADO.DaCommands.dacAll, True, ds, "Tasks")
+        ICLADO.CreateDaAndFillDs(daResults, "SELECT * FROM TaskResults WHERE TaskID = -1", GenericADO.DaCommands.dacAll, True, ds, "TaskResults")
+        Dim rowIndex As Integer = -1
+        Assert.Equal(ModTask.DbErrorEnum.OK, task.WriteToDatabase(UserID, daTasks, New DataView(ds.Tables("Tasks")), daResults, New DataView(ds.Tables("TaskResults")), True, Nothing, rowIndex))
+
+        Dim saved As DataTable = Nothing
+        ICLADO.CreateAndFillDt("SELECT r.CheckState FROM TaskResults r JOIN Tasks t ON t.TaskID = r.TaskID WHERE t.PatientID = " & PatientID & " AND t.TaskCodeID = 'TSTEAR' ORDER BY r.TaskResultDescription", saved)
+        Assert.Equal({"Ch", "Un"}, saved.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("CheckState"))).ToArray())
+    End Sub
+
     <Fact>
     Public Sub AdmitRunsTheReminderRulesAndOnlyTheMatchingRuleMakesAReminder()
         ConnectAndLogIn()
