@@ -184,12 +184,12 @@ Friend Module modNNMInfant
 
         Catch e As DBConcurrencyException
 
-            ' Concurrency conflicts are rolled back and shown to the user, and are not passed on to
-            ' the caller.
+            ' Concurrency conflicts are rolled back and shown to the user without closing NNM, and
+            ' are not passed on to the caller.
             If TransStartedHere Then
                 CnRollbackTransaction()
             End If
-            GenericErrorPrompt(e)
+            GenericErrorPrompt(e, "", False)
             'Note: Do not refresh form here, leave it up to the main app to do so
             '      Doing so here leaves the form in a mess that cannot be repaired
 
