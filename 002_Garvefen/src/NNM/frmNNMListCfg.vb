@@ -12,7 +12,6 @@ Public Class frmNNMListCfg
     Private _TableModifier As String
 
     Private Const DateWidth As Integer = 58
-    Private Const TimeWidth As Integer = 28
     Private Const TimeSecondsWidth As Integer = 16
     Private Const TimeAMPMWidth As Integer = 16
     Private Const ExtraWidth As Integer = 2
