@@ -375,25 +375,34 @@ Public Class ClinicalTests
     End Sub
 
     ''' <summary>
-    ''' O2 Run Analysis (frmO2RunAnalysis calls NNMInterop.Update_O2_Max_Values for each run) on a finished run with the
-    ''' nursing flowsheet on: 40% held 08:00-10:30, 60% for half an hour, then 30% to the run's end at 12:00, at 1 LPM; a note's
-    ''' O2 therapy summary (modFNMisc) then prints both maxima.
+    ''' A finished NC run of today, 08:00-12:00 at 1 LPM, for an admitted infant, with its details (time, O2 percent, ...) stored
+    ''' in the order given, analysed by O2 Run Analysis: its maxima are 60% ever and 40% held over two hours.
     ''' </summary>
-    <Fact>
-    Public Sub O2RunAnalysisWritesTheMaximaHeldOverTwoHours()
+    Private Shared Function AnalysedO2Run(ParamArray details As Object()) As NNMInfant
         Dim orgID As String = Connect()
         Dim infant As NNMInfant = NewInfant(orgID)
         infant.ActiveAdmission = Admit(infant)
         Exec("DELETE FROM InfantO2TherapyRunDetails WHERE InfantO2TherapyRunID = 9001")
         Exec("DELETE FROM InfantO2TherapyRuns WHERE InfantO2TherapyRunID = 9001")
         FormEditTests.Exec("INSERT INTO InfantO2TherapyRuns (InfantO2TherapyRunID, OrgID, PatientID, AdmitID, DeliveryMode, StartDate, StartTime, EndDate, EndTime, RunComplete) VALUES (9001, @p0, @p1, @p3, 'NC', @p2, '08:00:00', @p2, '12:00:00', 1)", orgID, PatientID, Date.Today, infant.ActiveAdmission.AdmitID)
-        For Each d In {New With {.ID = 9001, .Time = "08:00:00", .Pct = 40}, New With {.ID = 9002, .Time = "10:30:00", .Pct = 60}, New With {.ID = 9003, .Time = "11:00:00", .Pct = 30}}
-            FormEditTests.Exec("INSERT INTO InfantO2TherapyRunDetails (InfantO2TherapyRunDetailsID, OrgID, PatientID, InfantO2TherapyRunID, DataDate, DataTime, DeliveryMode, O2Percent, FlowRate) VALUES (@p0, @p1, @p2, 9001, @p3, @p4, 'NC', @p5, 1)", d.ID, orgID, PatientID, Date.Today, d.Time, d.Pct)
+        For i As Integer = 0 To details.Length - 1 Step 2
+            FormEditTests.Exec("INSERT INTO InfantO2TherapyRunDetails (InfantO2TherapyRunDetailsID, OrgID, PatientID, InfantO2TherapyRunID, DataDate, DataTime, DeliveryMode, O2Percent, FlowRate) VALUES (@p0, @p1, @p2, 9001, @p3, @p4, 'NC', @p5, 1)", 9001 + i \ 2, orgID, PatientID, Date.Today, details(i), details(i + 1))
         Next
         Call New NNMInterop().Update_O2_Max_Values(9001)
         Dim dt As DataTable = Nothing
         ICLADO.CreateAndFillDt("SELECT * FROM InfantO2TherapyRuns WHERE InfantO2TherapyRunID = 9001", dt)
         Assert.Equal({60.0, 40.0, 1.0, 0.0}, {"MaxPercentEver", "MaxPercentGT2Hrs", "MaxRateGT2Hrs", "MaxPeepGT2Hrs"}.Select(Function(c) GenericADO.DbDbl(dt.Rows(0)(c))))
+        Return infant
+    End Function
+
+    ''' <summary>
+    ''' O2 Run Analysis (frmO2RunAnalysis calls NNMInterop.Update_O2_Max_Values for each run) on a finished run with the
+    ''' nursing flowsheet on: 40% held 08:00-10:30, 60% for half an hour, then 30% to the run's end at 12:00, at 1 LPM; a note's
+    ''' O2 therapy summary (modFNMisc) then prints both maxima.
+    ''' </summary>
+    <Fact>
+    Public Sub O2RunAnalysisWritesTheMaximaHeldOverTwoHours()
+        Dim infant As NNMInfant = AnalysedO2Run("08:00:00", 40, "10:30:00", 60, "11:00:00", 30)
         Assert.Contains("(Max O2: 60%)  (Max O2 > 2 hours: 40%)", modFNMisc.O2TherapySummary(infant, False, False))
     End Sub
 
@@ -424,19 +433,7 @@ Public Class ClinicalTests
     ''' </summary>
     <Fact>
     Public Sub O2RunAnalysisTakesDetailsInTimeOrder()
-        Dim orgID As String = Connect()
-        Dim infant As NNMInfant = NewInfant(orgID)
-        infant.ActiveAdmission = Admit(infant)
-        Exec("DELETE FROM InfantO2TherapyRunDetails WHERE InfantO2TherapyRunID = 9001")
-        Exec("DELETE FROM InfantO2TherapyRuns WHERE InfantO2TherapyRunID = 9001")
-        FormEditTests.Exec("INSERT INTO InfantO2TherapyRuns (InfantO2TherapyRunID, OrgID, PatientID, AdmitID, DeliveryMode, StartDate, StartTime, EndDate, EndTime, RunComplete) VALUES (9001, @p0, @p1, @p3, 'NC', @p2, '08:00:00', @p2, '12:00:00', 1)", orgID, PatientID, Date.Today, infant.ActiveAdmission.AdmitID)
-        For Each d In {New With {.ID = 9001, .Time = "11:00:00", .Pct = 30}, New With {.ID = 9002, .Time = "10:30:00", .Pct = 60}, New With {.ID = 9003, .Time = "08:00:00", .Pct = 40}}
-            FormEditTests.Exec("INSERT INTO InfantO2TherapyRunDetails (InfantO2TherapyRunDetailsID, OrgID, PatientID, InfantO2TherapyRunID, DataDate, DataTime, DeliveryMode, O2Percent, FlowRate) VALUES (@p0, @p1, @p2, 9001, @p3, @p4, 'NC', @p5, 1)", d.ID, orgID, PatientID, Date.Today, d.Time, d.Pct)
-        Next
-        Call New NNMInterop().Update_O2_Max_Values(9001)
-        Dim dt As DataTable = Nothing
-        ICLADO.CreateAndFillDt("SELECT * FROM InfantO2TherapyRuns WHERE InfantO2TherapyRunID = 9001", dt)
-        Assert.Equal({60.0, 40.0, 1.0, 0.0}, {"MaxPercentEver", "MaxPercentGT2Hrs", "MaxRateGT2Hrs", "MaxPeepGT2Hrs"}.Select(Function(c) GenericADO.DbDbl(dt.Rows(0)(c))))
+        AnalysedO2Run("11:00:00", 30, "10:30:00", 60, "08:00:00", 40)
     End Sub
 
     ''' <summary>An unsigned note of yesterday 11:00 written for STAFFID, its one outline topic CODE, formatted.</summary>
