@@ -407,7 +407,7 @@ Public Class ClinicalTests
     End Sub
 
     ''' <summary>
-    ''' Issue 48: an admitted infant with its mother, pregnancy and fetus, read from the database (their models not yet
+    ''' An admitted infant with its mother, pregnancy and fetus, read from the database (their models not yet
     ''' loaded), validates without a null reference.
     ''' </summary>
     <Fact>
@@ -428,7 +428,7 @@ Public Class ClinicalTests
     End Sub
 
     ''' <summary>
-    ''' Issue 48: the run details of O2RunAnalysisWritesTheMaximaHeldOverTwoHours, stored latest first, give the same
+    ''' The run details of O2RunAnalysisWritesTheMaximaHeldOverTwoHours, stored latest first, give the same
     ''' maxima held over two hours.
     ''' </summary>
     <Fact>

@@ -22,7 +22,7 @@ Public Class CryptoTests
         Assert.NotEqual("secret text", wrongResult)
     End Sub
 
-    ' Issue 48: the stream EncryptStream or EncryptStreamDES3 returns is read as it is returned, here by the decrypting call.
+    ' The stream EncryptStream or EncryptStreamDES3 returns is read as it is returned, here by the decrypting call.
     <Fact>
     Public Sub EncryptedStreamIsReadableAsReturned()
         Dim c As New Crypto("a pass phrase")

@@ -119,7 +119,7 @@ Public Class DashboardTests
     End Sub
 
     ''' <summary>
-    ''' Issue 48: a patient whose sex is not recorded yet (Sex NULL) still builds its FHIR Patient, with gender unknown.
+    ''' A patient whose sex is not recorded yet (Sex NULL) still builds its FHIR Patient, with gender unknown.
     ''' </summary>
     <Fact>
     Public Sub PatientWithNoSexRecordedBuildsWithGenderUnknown()

@@ -4,7 +4,7 @@ Imports Garvefen.NNM
 Imports Garvefen.Flowsheet
 
 ''' <summary>
-''' The nursing flowsheet (issue 16) on the database that build.sh makes from the shipped schema on
+''' The nursing flowsheet on the database that build.sh makes from the shipped schema on
 ''' the SQL Server stand-in, whose set-up tables hold what FlowsheetBuilder writes for a new install: one day's
 ''' Vitals 1 flowsheet of an infant, a heart rate recorded and read back, and a heart rate beyond the
 ''' column's absolute range refused by the range check the flowsheet grid applies.
@@ -228,7 +228,7 @@ Public Class FlowsheetTests
     End Sub
 
     ''' <summary>
-    ''' Issue 27, the event flowsheet: a type made in Event Flowsheet Setup (New, Save, Move to Production) records an event
+    ''' The event flowsheet: a type made in Event Flowsheet Setup (New, Save, Move to Production) records an event
     ''' whose heart rate, kept in the Vitals 1 flowsheet, is the line the event log's entry prints in the events report.
     ''' </summary>
     <Fact>
@@ -276,7 +276,7 @@ Public Class FlowsheetTests
     End Sub
 
     ''' <summary>
-    ''' Job 19 on a new database: Setup > Flowsheet Codes offers the A&amp;B Activity list before it has a code (not the
+    ''' On a new database, Setup > Flowsheet Codes offers the A&amp;B Activity list before it has a code (not the
     ''' Formulas list, which has its own screen); with a formula, a feeding method and an activity made, an Intake entry
     ''' (refused without its Diet) and an A&amp;B event (its entry type from the shipped list) are saved and read back.
     ''' </summary>
@@ -341,7 +341,7 @@ Public Class FlowsheetTests
     End Function
 
     ''' <summary>
-    ''' Issue 37: the print preview of a day with an IV, an intake and an output, through the flowsheet's own print
+    ''' The print preview of a day with an IV, an intake and an output, through the flowsheet's own print
     ''' (FlowsheetDocEngine on the shipped Flowsheet.rpt), lists the IV, intake and fluid total lines its subreports
     ''' print, beside the output line.
     ''' </summary>
@@ -470,7 +470,7 @@ Public Class FlowsheetTests
         Assert.Contains("(10)", entry.Err.Description)
     End Sub
 
-    ''' <summary>Issue 37: Event Flowsheet Setup refuses an event type that is empty or longer than its column (20), and an over-long description.</summary>
+    ''' <summary>Event Flowsheet Setup refuses an event type that is empty or longer than its column (20), and an over-long description.</summary>
     <Fact>
     Public Sub EventTypeSetupRefusesAnEmptyOrOverLongType()
         Connect()
@@ -489,7 +489,7 @@ Public Class FlowsheetTests
     End Sub
 
     ''' <summary>
-    ''' Issue 48: a monitor value whose grid caption holds the micro sign, as in a unit label, is read back from the
+    ''' A monitor value whose grid caption holds the micro sign, as in a unit label, is read back from the
     ''' audit text with its caption, table, field and revision in their places.
     ''' </summary>
     <Fact>
@@ -505,7 +505,7 @@ Public Class FlowsheetTests
     End Sub
 
     ''' <summary>
-    ''' Issue 48: the grid designer opens on the Vitals 1 grid when its heart rate column keeps a sample value that is not
+    ''' The grid designer opens on the Vitals 1 grid when its heart rate column keeps a sample value that is not
     ''' a number; that cell stays empty.
     ''' </summary>
     <Fact>

@@ -24,7 +24,7 @@ Public Class FormEditTests
         cmd.ExecuteNonQuery()
     End Sub
 
-    ''' <summary>Issue 3: the note outline topic form (C1TrueDBGrid of job categories, C1TextBox fields).</summary>
+    ''' <summary>The note outline topic form (C1TrueDBGrid of job categories, C1TextBox fields).</summary>
     <Fact>
     Public Sub NewOutlineTopicKeepsTheJobCategoryUncheckedInItsGrid()
         ConnectAndLogIn()
@@ -52,7 +52,7 @@ Public Class FormEditTests
         Assert.True(CBool(ICLADO.ExecScalar("SELECT TopicAuthorized FROM OutlineTopicJobCategories WHERE NoteLineCodeID = 'TSTTOPIC' AND StaffTypeID = 'TSTB'")))
     End Sub
 
-    ''' <summary>Issues 13, 22: Apply to Current Note, reached from the note editor, applies the chosen template to that note.</summary>
+    ''' <summary>Apply to Current Note, reached from the note editor, applies the chosen template to that note.</summary>
     <Fact>
     Public Sub ChosenTemplateIsAppliedToTheNote()
         ConnectAndLogIn()
@@ -89,7 +89,7 @@ Public Class FormEditTests
         Assert.Equal("Continue phototherapy", CStr(ICLADO.ExecScalar("SELECT PatientNoteComment FROM PatientNoteLineComments WHERE PatientNoteID = 9201")))
     End Sub
 
-    ''' <summary>Issue 13: menu items of the main window whose handlers were joined open their screens, and Exit closes it.</summary>
+    ''' <summary>Menu items of the main window whose handlers were joined open their screens, and Exit closes it.</summary>
     <Fact>
     Public Sub MainMenuItemsOpenTheirScreens()
         ConnectAndLogIn()
@@ -112,7 +112,7 @@ Public Class FormEditTests
                       "frmNoteTemplatesFind", "frmGroupNoteComments", "frmNNMListCfg"}, opened.ToArray())
     End Sub
 
-    ''' <summary>Issue 22: a code-list editor whose record has a screen opens it for the chosen row, as frmNNMDiagnosisEnterID does.</summary>
+    ''' <summary>A code-list editor whose record has a screen opens it for the chosen row, as frmNNMDiagnosisEnterID does.</summary>
     <Fact>
     Public Sub HospitalListOpensTheHospitalScreen()
         ConnectAndLogIn()
@@ -130,7 +130,7 @@ Public Class FormEditTests
         Assert.Equal({"frmHospital GARV"}, opened.ToArray())
     End Sub
 
-    ''' <summary>Issue 22: a code list exported to CSV imports again (the file ends its last row as the reader splits rows).</summary>
+    ''' <summary>A code list exported to CSV imports again (the file ends its last row as the reader splits rows).</summary>
     <Fact>
     Public Sub ExportedListImportsAgain()
         ConnectAndLogIn()
@@ -142,7 +142,7 @@ Public Class FormEditTests
         Assert.True(importer.MergeList(file, New Dictionary(Of DataRow, ErrBase)), If(importer.Err Is Nothing, "", importer.Err.Description))
     End Sub
 
-    ''' <summary>Issue 48: a new code merged into a list keyed by its own ID column (BloodScreenCodeID) is stored and its key given back.</summary>
+    ''' <summary>A new code merged into a list keyed by its own ID column (BloodScreenCodeID) is stored and its key given back.</summary>
     <Fact>
     Public Sub MergedListEntryGetsItsNewKey()
         ConnectAndLogIn()
@@ -200,7 +200,7 @@ Public Class FormEditTests
         Assert.Equal("2,951", 2950.6D.ToStrISODecimalPlaces(-1, "Vitals", "Weight"))
     End Sub
 
-    ''' <summary>Issue 48: a combo box of plain items whose value is cleared shows no item, not the first one.</summary>
+    ''' <summary>A combo box of plain items whose value is cleared shows no item, not the first one.</summary>
     <Fact>
     Public Sub ComboBoxOfPlainItemsClearedSelectsNoItem()
         Using box As New ISOComboBox

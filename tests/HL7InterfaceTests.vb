@@ -90,7 +90,7 @@ Public Class HL7InterfaceTests
         Assert.Null(hospital.Receiver)
     End Sub
 
-    ' Issue 11: the configuration's hospital stops at its licence check; behind it, the receiver its own constructor
+    ' The configuration's hospital stops at its licence check; behind it, the receiver its own constructor
     ' makes from the hospital's ReceiverConfig listens on a free local port, acknowledges an ADT^A01 sent over MLLP and
     ' writes the admitted infant into ADTData. The log is an Access database (Jet), which Mono lacks, and every entry
     ' written makes an OleDbCommand, whose half-made object kills the process at the next GC: so the hospital's
@@ -131,7 +131,7 @@ Public Class HL7InterfaceTests
         Assert.Contains("Report Release Date/Time: " & New Date(2026, 12, 14, 11, 30, 0).ToString("MM/dd/yy HH:mm"), report)
     End Sub
 
-    ' Issue 48: a map line on a subcomponent (PID-3.1.1) of a field sent with subcomponents maps that subcomponent.
+    ' A map line on a subcomponent (PID-3.1.1) of a field sent with subcomponents maps that subcomponent.
     <Fact>
     Public Sub MapLineOnASubcomponentIsMapped()
         Dim hospital As Hospital = NewHospital()
@@ -150,7 +150,7 @@ Public Class HL7InterfaceTests
         End Try
     End Sub
 
-    ' Issue 48: a map line's flag attribute (a name without a value) survives saving, and a copied line has its own attributes.
+    ' A map line's flag attribute (a name without a value) survives saving, and a copied line has its own attributes.
     <Fact>
     Public Sub MapLineKeepsFlagAttributesAndCopiesOwnAttributes()
         Dim line As New HL7MapLine()
@@ -166,7 +166,7 @@ Public Class HL7InterfaceTests
         Assert.True(line.HasAttribute("Translate"))
     End Sub
 
-    ' Issue 48: an ADT^A01 whose second half arrives a second after its first over MLLP is taken as one message:
+    ' An ADT^A01 whose second half arrives a second after its first over MLLP is taken as one message:
     ' acknowledged with AA and the infant written, as when it comes in one piece.
     <Fact>
     Public Sub ReceiverJoinsAnAdtThatArrivesInTwoParts()

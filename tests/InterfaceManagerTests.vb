@@ -34,7 +34,7 @@ Public Class InterfaceManagerTests
         Return Config.configFile.SelectSingleNode("/Config/Hospital[Name='" & name & "']")
     End Function
 
-    ' Issue 10: the hospital form's Save stops at the licence check, which refuses the key; the saving code behind it
+    ' The hospital form's Save stops at the licence check, which refuses the key; the saving code behind it
     ' writes the hospital into ndinterface.cfg; the receiver and transmitter forms open for that hospital of the file
     ' and save their settings into it.
     <Fact>
@@ -79,7 +79,7 @@ Public Class InterfaceManagerTests
         End Try
     End Sub
 
-    ' Issue 25: Build Connection String shows a hospital's Server=/Database= string, and the string it builds (TCP/IP asked
+    ' Build Connection String shows a hospital's Server=/Database= string, and the string it builds (TCP/IP asked
     ' for with tcp:, not Network Library) connects to the stand-in; a transmitter's edit writes through a new HL7ADO.
     <Fact>
     Public Sub BuildConnectionStringReadsTheHospitalsStringAndConnects()
@@ -104,7 +104,7 @@ Public Class InterfaceManagerTests
         Assert.Equal(1, CInt(New HL7ADO(cs).ExecScalar("SELECT COUNT(*) FROM InterfaceOutboundRecipients WHERE HospitalID = 'Issue25'")))
     End Sub
 
-    ' Issue 25: the service's wait dialog closes by itself (Mono raises no Activated for it).
+    ' The service's wait dialog closes by itself (Mono raises no Activated for it).
     <Fact>
     Public Sub ServiceWaitDialogClosesByItself()
         Dim watch = Stopwatch.StartNew()
@@ -139,7 +139,7 @@ Public Class InterfaceManagerTests
         Next
     End Sub
 
-    ' Issue 36: the map form on the inbound ADT map of ndinterface.cfg's hospital (under an ID of its own), on the
+    ' The map form on the inbound ADT map of ndinterface.cfg's hospital (under an ID of its own), on the
     ' stand-in. Its licence key is refused, so the test makes the map and the receiver as Hospital's constructor does
     ' past the check (the receiver's Jet log kept closed as in HL7InterfaceTests), and makes it the current hospital.
     Private Function OpenAdtMap() As InterfaceManager.frmConfigureMap
@@ -167,7 +167,7 @@ Public Class InterfaceManagerTests
         Return form
     End Function
 
-    ' Issue 36: Test HL7 File converts a file of two ADT messages against the hospital's ADT map and shows the XML.
+    ' Test HL7 File converts a file of two ADT messages against the hospital's ADT map and shows the XML.
     <Fact>
     Public Sub TestHL7FileShowsTheXmlOfBothAdtMessages()
         fileToOpen = Path.GetTempFileName()
@@ -193,7 +193,7 @@ Public Class InterfaceManagerTests
         Assert.Equal({"Garden", "Brook"}, xml.SelectNodes("//LastName").Cast(Of Xml.XmlNode).Select(Function(n) n.InnerText))
     End Sub
 
-    ' Issue 36: a map line edited and saved writes a CHANGE MAP audit entry with its old and new values.
+    ' A map line edited and saved writes a CHANGE MAP audit entry with its old and new values.
     <Fact>
     Public Sub MapLineEditIsAudited()
         newAttributes = "Default=" & Guid.NewGuid().ToString("N")
@@ -219,7 +219,7 @@ Public Class InterfaceManagerTests
         Assert.Contains("CHANGE MAP    ___LastName Attributes:|" & oldAttributes & "|" & newAttributes & " |", log)
     End Sub
 
-    ' Issue 48: Edit and Clear with no row of the map selected leave the map form as it was, with no message.
+    ' Edit and Clear with no row of the map selected leave the map form as it was, with no message.
     <Fact>
     Public Sub EditAndClearWithNoRowSelectedDoNothing()
         Dim closer As New Timer With {.Interval = 200}
@@ -238,7 +238,7 @@ Public Class InterfaceManagerTests
         Assert.Empty(messages)
     End Sub
 
-    ' Issue 48: a receiver port typed with a decimal point is refused with the ports message, and nothing is saved.
+    ' A receiver port typed with a decimal point is refused with the ports message, and nothing is saved.
     <Fact>
     Public Sub ReceiverPortWithADecimalPointIsRefused()
         HL7ADO.TargetApplication = Garvefen.GarvefenAppsEnum.appNeodata

@@ -8,7 +8,7 @@ Public Class NoteTests
 
     Private Const NoteID As Integer = 9311
 
-    ''' <summary>Issue 31: the note editor signs its note only with the user's password (NNMInterop.ValidatePasswordForNoteSigning).</summary>
+    ''' <summary>The note editor signs its note only with the user's password (NNMInterop.ValidatePasswordForNoteSigning).</summary>
     <Fact>
     Public Sub EditorSignsTheNoteWithTheUsersPasswordOnly()
         LoginTests.Connect()
@@ -39,7 +39,7 @@ Public Class NoteTests
         Assert.True(IsDBNull(dt.Rows(0)("EditNowByID")))
     End Sub
 
-    ''' <summary>Issue 44: signing freezes the header (NoteHeaderTemplateSigned) and the signer's NoteMiscLines as the comment rows clsFormatNotes prints (line IDs 0 and 999999999); a signer without a line gets none.</summary>
+    ''' <summary>Signing freezes the header (NoteHeaderTemplateSigned) and the signer's NoteMiscLines as the comment rows clsFormatNotes prints (line IDs 0 and 999999999); a signer without a line gets none.</summary>
     <Fact>
     Public Sub SigningWritesTheHeaderAndTheSignersSignatureRows()
         LoginTests.Connect()
@@ -106,7 +106,7 @@ Public Class NoteTests
         Next
     End Sub
 
-    ''' <summary>Issue 31: Send to Hospital of a signed note writes its outbound document (the seeded, empty MDMTranscriptionistID too) and lines.</summary>
+    ''' <summary>Send to Hospital of a signed note writes its outbound document (the seeded, empty MDMTranscriptionistID too) and lines.</summary>
     <Fact>
     Public Sub SignedNoteIsSentToTheHospital()
         LoginTests.Connect()

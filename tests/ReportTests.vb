@@ -4,7 +4,7 @@ Imports Garvefen
 Imports Garvefen.NNM
 
 ''' <summary>
-''' Issue 33: the reports of the Reports menus, through the program's own report code and the Crystal Reports stand-in,
+''' The reports of the Reports menus, through the program's own report code and the Crystal Reports stand-in,
 ''' on the database that build.sh makes from the shipped schema on the SQL Server stand-in.
 ''' </summary>
 Public Class ReportTests

@@ -13,7 +13,7 @@ Public Class ResourceTests
     End Sub
 
     ''' <summary>
-    ''' Issue 14: each form with a .resx beside it is made (its designer reads its resources) and disposed.
+    ''' Each form with a .resx beside it is made (its designer reads its resources) and disposed.
     ''' Forms that take an infant or a model get Nothing: their designers run before it is used.
     ''' Left out, needing an infant or data in their constructors: frmBloodDraws, frmConsultComments,
     ''' frmInfoControlEvents, frmPhysicalExam, frmDischargeTasksView, frmInfantClassifications, frmPatientNoteLineComments,

@@ -3,7 +3,7 @@ Imports Garvefen
 Imports Garvefen.NNM
 
 ''' <summary>
-''' The shipped schema against what the code reads and writes (issue 21): the columns the screens and
+''' The shipped schema against what the code reads and writes: the columns the screens and
 ''' reports name, with the types they give them, and a column description for every number a screen
 ''' binds through CtlStrategyNumericTextBox.
 ''' </summary>

@@ -4,7 +4,7 @@ Imports Garvefen
 Imports Garvefen.NNM
 
 ''' <summary>
-''' Issue 26 on the database that build.sh makes from the shipped schema: the forced password change, the idle
+''' Security on the database that build.sh makes from the shipped schema: the forced password change, the idle
 ''' time the lock screen is timed by, break-glass privileges and the audit-trail integrity check.
 ''' </summary>
 Public Class SecurityTests

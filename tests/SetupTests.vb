@@ -3,7 +3,7 @@ Imports Garvefen
 Imports Garvefen.NNM
 
 ''' <summary>
-''' Set-up screens of the main window's menus (issue 38) on the database that build.sh makes from the shipped
+''' Set-up screens of the main window's menus on the database that build.sh makes from the shipped
 ''' schema on the SQL Server stand-in: an IV lipid saved as its editor saves it, a note template copied and deleted
 ''' through the template list's buttons.
 ''' </summary>

@@ -31,14 +31,14 @@ Public Class SqlServerStandInTests
         Assert.True(CBool(result.Rows(0)("IsLocked")))
     End Sub
 
-    ' Issue 25: New Note's weight look-up (frmNewNote, clsCreateNoteHelper) writes < = and > = with a space, which SQL Server takes.
+    ' New Note's weight look-up (frmNewNote, clsCreateNoteHelper) writes < = and > = with a space, which SQL Server takes.
     <Fact>
     Public Sub SpacedComparisonOperatorsAreTaken()
         Dim cn = Open()
         Assert.Equal(1, CInt(GenericADO.ExecScalar(cn, "SELECT CASE WHEN 2 < = 2 AND 2 > =  2 THEN 1 ELSE 0 END", Nothing, True)))
     End Sub
 
-    ' Issue 22: VON's eligible list, emptied by the last extraction, is filled again into its table whose first-admission column is a DateTime.
+    ' VON's eligible list, emptied by the last extraction, is filled again into its table whose first-admission column is a DateTime.
     <Fact>
     Public Sub EmptyResultTypesADateExpressionAsDateTime()
         Dim result As DataTable = Nothing
@@ -46,7 +46,7 @@ Public Class SqlServerStandInTests
         Assert.Equal(GetType(Date), result.Columns(0).DataType)
     End Sub
 
-    ' Issue 33: the general tasks report's task list; Tasks.StartTime is text, though a datetime in other tables.
+    ' The general tasks report's task list; Tasks.StartTime is text, though a datetime in other tables.
     <Fact>
     Public Sub AColumnIsTypedByItsOwnTable()
         Dim cn = Open()
