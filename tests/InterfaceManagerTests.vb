@@ -100,8 +100,8 @@ Public Class InterfaceManagerTests
         closer.Stop()
         Assert.Equal({"Connection Successful!"}, messages)
 
-        Assert.True(New HL7ADO(cs).ExecNonQuery("INSERT INTO InterfaceOutboundRecipients (HospitalID) VALUES ('Issue25')", Nothing, 30))
-        Assert.Equal(1, CInt(New HL7ADO(cs).ExecScalar("SELECT COUNT(*) FROM InterfaceOutboundRecipients WHERE HospitalID = 'Issue25'")))
+        Assert.True(New HL7ADO(cs).ExecNonQuery("INSERT INTO InterfaceOutboundRecipients (HospitalID) VALUES ('ConnectionStringTest')", Nothing, 30))
+        Assert.Equal(1, CInt(New HL7ADO(cs).ExecScalar("SELECT COUNT(*) FROM InterfaceOutboundRecipients WHERE HospitalID = 'ConnectionStringTest'")))
     End Sub
 
     ' The service's wait dialog closes by itself (Mono raises no Activated for it).
