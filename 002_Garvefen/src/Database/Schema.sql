@@ -815,7 +815,7 @@ INSERT INTO ClinicalDataMenu (FormName, DisplayName, IsSpecial, AffectsReminders
 INSERT INTO ClinicalDataMenu (FormName, DisplayName, IsSpecial, AffectsReminders, AllClinicalDataSortOrder, LabsSortOrder, ExamsSortOrder, FlowsheetQuickLinksSortOrder, PatientCentralScreenButtonsSortOrder, AllowedOnAllClinicalData, AllowedOnLabs, AllowedOnExams, AllowedOnPatientCentralButtons, AllowedOnFlowsheetQuicklinks, RefreshPatientInfo) VALUES ('frmScoringSummaryFlowsheet', 'General Tasks', 1, 0, NULL, NULL, NULL, 5, NULL, 0, 0, 0, 0, 1, 0)
 GO
 
--- Main window, logs and set-up (issue 17): the references menu, the System menu's logs, comments, user preferences.
+-- Main window, logs and set-up: the references menu, the System menu's logs, comments, user preferences.
 CREATE TABLE ReferenceSources (
     ReferenceSourceID nvarchar(20) NOT NULL PRIMARY KEY,
     OrgID nvarchar(20) NULL,
@@ -870,7 +870,7 @@ CREATE TABLE UserPreferences (
 )
 GO
 
--- Checklist tool (general tasks), reminders and their rules, event flowsheet types (issue 18).
+-- Checklist tool (general tasks), reminders and their rules, event flowsheet types.
 
 CREATE TABLE TaskCodes (
     TaskCodeID nvarchar(50) NOT NULL PRIMARY KEY,
@@ -1102,7 +1102,7 @@ INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('QuickAdmitFiel
 INSERT INTO Settings (Setting, CurrentValue, Attributes) VALUES ('QuickAdmitFieldsDraft', 'InfantGender;InfantFirstName;InfantLastName;DOB;BirthHospital;InfantBirthWeight;GA;InfantMRN;UltimateDeliveryMethod;MotherFirstName;MotherLastName;AmDT;DeptID;AdmitDocID;AdmitWeight;AdmitWorkingWeight;Pedia;InfantReferredByAdmit', 0)
 GO
 
--- Nursing flowsheet (issue 16): the set-up tables FlowsheetBuilder.PopulateNewSetupTables fills (tabs, grids, splits,
+-- Nursing flowsheet: the set-up tables FlowsheetBuilder.PopulateNewSetupTables fills (tabs, grids, splits,
 -- columns, column orders, column descriptions, value ranges, O2 delivery modes and their O2/RT fields, draft and
 -- production) and the Vitals 1 data table, with the columns FlowsheetBuilder gives them.
 ALTER TABLE GridDefinitions ADD IDColumnName nvarchar(50) NULL
@@ -1426,7 +1426,7 @@ CREATE TABLE NrsVitals1 (
 GO
 
 -- ======================================================================================================
--- Clinical tables (issues 5, 7, 16, 18), derived from the model classes, the code-list definitions
+-- Clinical tables, derived from the model classes, the code-list definitions
 -- (clsListBase) and the SQL the code sends. Key columns: identity where the code leaves the ID to the
 -- database, a plain int key where it sets the ID itself (CommitEntryWithManualID, SetManualIDCol).
 -- ======================================================================================================
@@ -5371,7 +5371,7 @@ CREATE VIEW ListBloodGasesActive AS
 SELECT g.* FROM NrsBloodGases g WHERE g.Revised = 0
 GO
 
--- Seed the clinical jobs need on a first start (issue 7): the note types and diagnosis statuses the code names
+-- Seed the clinical jobs need on a first start: the note types and diagnosis statuses the code names
 INSERT INTO NoteTypes (NoteTypeID, Active, NoteTypeDescription, SortOrder) VALUES ('A', 1, 'Admission Note', 1)
 INSERT INTO NoteTypes (NoteTypeID, Active, NoteTypeDescription, SortOrder) VALUES ('D', 1, 'Discharge Summary', 2)
 INSERT INTO NoteTypes (NoteTypeID, Active, NoteTypeDescription, SortOrder) VALUES ('FS', 1, 'Flowsheet', 3)
@@ -5495,7 +5495,7 @@ GO
 ALTER TABLE GridColumnDefinitionsDRAFT ADD BackColor int NULL
 GO
 
--- Quick Admit (issue 18): the column descriptions of the patient fields its first set of fields (the QuickAdmitFields
+-- Quick Admit: the column descriptions of the patient fields its first set of fields (the QuickAdmitFields
 -- setting) enters as text: the longest length, the column's (the numbers' are with the admission screens' above)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, MaxTextLength) VALUES ('GARV', 'Infants', 'FirstName', 'Infant First Name', 0, 255)
 INSERT INTO NNMColumnDescriptions (OrgID, NNMTableName, NNMColumnName, ShortDescription, Type, MaxTextLength) VALUES ('GARV', 'Infants', 'LastName', 'Infant Last Name', 0, 255)
