@@ -44,7 +44,7 @@ Public Class InterfaceProcessorService
         Dim errorMessage As String = ""
         If Not Config.LoadConfigFile(errorMessage) Then Throw New Exception(errorMessage)
         Dim target = Config.configFile.FirstChild.SelectSingleNode("TargetApplication")
-        HL7ADO.TargetApplication = If(target IsNot Nothing AndAlso Val(target.InnerText) = 2, GarvefenAppsEnum.appNNM, GarvefenAppsEnum.appNeodata)
+        HL7ADO.TargetApplication = If(target IsNot Nothing AndAlso Val(target.InnerText) = GarvefenAppsEnum.appNNM, GarvefenAppsEnum.appNNM, GarvefenAppsEnum.appNeodata)
 
         _hospitalManager = DirectCast(RemoteSingletonObjectsList.Instance.GetRemoteSingletonObject(GetType(HospitalManager)), HospitalManager)
         _hospitalManager.SetupHospitals()
