@@ -306,7 +306,7 @@ Public Class frmNNMInfantProcedures
     End Sub
 
     Private Sub ShowProcedureEntry(ByVal ProcedureCodeID As String, ByVal InfantProcedureID As Object)
-        Using frm As New frmNNMProcedureEntry(ProcedureCodeID, InfantProcedureID, CType(Infant, NNMInfant), WorkingDateTime)
+        Using frm As New frmNNMProcedureEntry(ProcedureCodeID, InfantProcedureID, Infant, WorkingDateTime)
             frm.ShowDialog(Me)
         End Using
         Exams.Fill()
