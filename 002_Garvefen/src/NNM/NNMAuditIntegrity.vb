@@ -50,11 +50,11 @@ Public Class NNMAuditIntegrity
         Try
             If EnsureCnOpen() Then
 
-                Dim RecothekCount As Integer = DbInt(ExecScalar("SELECT COUNT(1) FROM AuditTrail WHERE MyKey >= (Select TOP 1 MyKey FROM AuditTrail Where TableName = 'AuditTrail_Hash')", Nothing, False))
+                Dim RecordCount As Integer = DbInt(ExecScalar("SELECT COUNT(1) FROM AuditTrail WHERE MyKey >= (Select TOP 1 MyKey FROM AuditTrail Where TableName = 'AuditTrail_Hash')", Nothing, False))
                 Dim HashCount As Integer = DbInt(ExecScalar("SELECT COUNT(1) FROM AuditTrail_Hash", Nothing, False))
 
                 ' An empty hash table never passes, even though zero would equal zero.
-                If (HashCount > 0) And (RecothekCount = HashCount) Then
+                If (HashCount > 0) And (RecordCount = HashCount) Then
                     Return True
                 Else
                     Return False
@@ -208,10 +208,10 @@ Public Class NNMAuditIntegrity
         Try
             If EnsureCnOpen() Then
 
-                Dim RecothekCount As Integer = DbInt(ExecScalar("SELECT COUNT(1) FROM AuditPatientDataEvents WHERE AuditID >= (Select TOP 1 AuditID FROM AuditPatientDataEvents Where AuditType = 'H')", Nothing, False))
+                Dim RecordCount As Integer = DbInt(ExecScalar("SELECT COUNT(1) FROM AuditPatientDataEvents WHERE AuditID >= (Select TOP 1 AuditID FROM AuditPatientDataEvents Where AuditType = 'H')", Nothing, False))
                 Dim HashCount As Integer = DbInt(ExecScalar("SELECT COUNT(1) FROM AuditPatientDataEvents_Hash", Nothing, False))
 
-                If (HashCount > 0) And (RecothekCount = HashCount) Then
+                If (HashCount > 0) And (RecordCount = HashCount) Then
                     Return True
                 Else
                     Return False
