@@ -207,15 +207,15 @@ Public Class NNMDataRangeChecking
         Dim sAbsoluteLowerLimit As String
         Dim sAbsoluteUpperLimit As String
 
-        Dim antpAbsoluteRange As mdlDataRange
+        Dim theDataRange As mdlDataRange
 
-        antpAbsoluteRange = GetmdlDataRange(RangeTableName, RangeColumnName)
-        If antpAbsoluteRange IsNot Nothing Then
+        theDataRange = GetmdlDataRange(RangeTableName, RangeColumnName)
+        If theDataRange IsNot Nothing Then
             ' Stays empty when neither absolute limit is set.
             BuildRangeLimitMessage = ""
 
-            sAbsoluteLowerLimit = GenericADO.DbStr(antpAbsoluteRange.Field("AbsoluteLowerLimit"))
-            sAbsoluteUpperLimit = GenericADO.DbStr(antpAbsoluteRange.Field("AbsoluteUpperLimit"))
+            sAbsoluteLowerLimit = GenericADO.DbStr(theDataRange.Field("AbsoluteLowerLimit"))
+            sAbsoluteUpperLimit = GenericADO.DbStr(theDataRange.Field("AbsoluteUpperLimit"))
             If sAbsoluteLowerLimit.Trim() = "" And sAbsoluteUpperLimit.Trim() <> "" Then
                 BuildRangeLimitMessage = "The maximum value allowed value is " & sAbsoluteUpperLimit
             End If
