@@ -8,7 +8,7 @@ Module modNNMUpdater
     ''' Check Versions of two files to see if the install files have a greater version than the installed files
     ''' </summary>
     ''' <returns>True if install files have higher versions, False if they are the same, or if the install file couldn't be read</returns>
-    ''' <remarks>DHRT-1337 - Older version update database prevent new update from recording
+    ''' <remarks>Older version update database prevent new update from recording
     ''' This will check to see if the new files have a great version than what's installed. </remarks>
     Public Function CheckForApplicationUpgrade(UpdateFolderPath As String) As Boolean
 

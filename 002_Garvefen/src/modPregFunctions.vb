@@ -43,7 +43,7 @@ Module modPregFunctions
     ''' information about other infants with different PregnancyIDs.
     ''' </param>
     ''' <returns>Returns a string containing text for the infant history</returns>
-    ''' <remarks>DHRT-847
+    ''' <remarks>
     ''' Changing the history produced for an infant so it is closer to the information provided on the NNM (Silver) NewBorn
     ''' report. The Newborn FI was adjusted to provide information so multiple MRs for an infant can be combined into one 
     ''' easy to read narrative. A history was developed that was similar.

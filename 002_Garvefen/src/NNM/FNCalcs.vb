@@ -1277,7 +1277,7 @@ Public Class FNCalcs
             dvFormulaByFormula.Sort = "FormulaName"
             Dim FormulaAmount As Double = 0
             ' Cleared so a recalculation rebuilds the detail text from nothing.
-            Me._EnteralAmtPerKgByTypeWithDetails = "" 'TFS36679
+            Me._EnteralAmtPerKgByTypeWithDetails = ""
             Me._EnteralAmtByType = ""
             Me._EnteralAmtPerKgByType = ""
             For Each drv As DataRowView In dvFormulaByFormula
@@ -1295,7 +1295,7 @@ Public Class FNCalcs
                     strAmt = strAmt & ",  " & (FormulaAmount / (WorkingWeight / 1000)).ToStrISODecimalPlaces(1, Nothing, Nothing) & " ml/kg"
                     strAmt = strAmt & ",  " & (CaloriesConsysmed / (WorkingWeight / 1000)).ToStrISODecimalPlaces(1, Nothing, Nothing) & " calories/kg"
                     strAmt = strAmt & ",  " & (ProteinConsumed / (WorkingWeight / 1000)).ToStrISODecimalPlaces(3, Nothing, Nothing) & " grams protein/kg"
-                    _EnteralAmtPerKgByTypeWithDetails = _EnteralAmtPerKgByTypeWithDetails.CCM(strAmt, vbNewLine) 'TFS36679
+                    _EnteralAmtPerKgByTypeWithDetails = _EnteralAmtPerKgByTypeWithDetails.CCM(strAmt, vbNewLine)
                 End If
             Next drv
 
@@ -1514,7 +1514,6 @@ Public Class FNCalcs
             _LipidTypesInTimeframe = Nothing
             If dtAllNrsIVEntries.Columns.Contains("LipidsID") Then
 
-                'TFS39796
                 _LipidCC = Math.Round(DbDbl(dtAllNrsIVEntries.Compute("sum(AmtInfusedLastHr)", "LipidsID is not Null ")), 3)
                 _LipidCCPerKg = Math.Round(_LipidCC / (WorkingWeight / 1000), 3)
 

@@ -47,7 +47,7 @@ Public Class O2Calcs
         ' The first row starts the first segment. The loop then sees it again as an unchanged row.
         sngCurO2Percent = GenericADO.DbDbl(dvInfantO2TherapyRunDetails.Item(0)("O2Percent"))
         dtCurDateTime = GenericADO.DbDateTimeCombine(dvInfantO2TherapyRunDetails.Item(0)("DataDate"), dvInfantO2TherapyRunDetails.Item(0)("DataTime"))
-        'FB4466--look at time since last 02 reading in difference for calc of most. if O2 change and no data rec, dont use this as the end of prior denomenator (rev 6.0.2)
+        'look at time since last 02 reading in difference for calc of most. if O2 change and no data rec, dont use this as the end of prior denomenator (rev 6.0.2)
         Dim i As Integer = -1
         ' i follows drvO2's position in the sorted view, so Item(i) is the current row and Item(i
         ' + 1) the next one.
@@ -75,17 +75,17 @@ Public Class O2Calcs
                 End If
 
                 'on change of percent, see if end of last max run. If so, update to new of there, else just go with it
-                If sngCurO2Percent > sngCurMaxO2OverXMinutes Then     'CHG291
+                If sngCurO2Percent > sngCurMaxO2OverXMinutes Then
 
                     ' Only a percent above the best so far can replace it, and only if it lasted
                     ' strictly longer than the limit. With a limit of 120, 40% at 08:00 then 30%
                     ' at 10:30 is 150 minutes, so 40 becomes the max with start 08:00 and end
                     ' 10:30. A change at 10:00, exactly 120 minutes, would not count.
                     dtNextDateTime = GenericADO.DbDateTimeCombine(drvO2("DataDate"), drvO2("DataTime"))
-                    'FBXXX--revert back to this simpler version rather than looking ahead, since no data can skew results
+                    'revert back to this simpler version rather than looking ahead, since no data can skew results
                     If DateDiff(DateInterval.Minute, dtCurDateTime, dtNextDateTime) > MaxTimeMinutesLimit Then
 
-                        sngCurMaxO2OverXMinutes = sngCurO2Percent     'CHG291
+                        sngCurMaxO2OverXMinutes = sngCurO2Percent
                         dtStartDt = dtCurDateTime
                         dtEndDt = dtNextDateTime
                         bRunFound = True
@@ -103,12 +103,12 @@ Public Class O2Calcs
         ' The final segment has no later change to close it, so it is measured up to the last
         ' reading. If the last row itself changed the percent, start and end are that same row and
         ' the difference is 0.
-        If sngCurO2Percent > sngCurMaxO2OverXMinutes Then     'CHG291
+        If sngCurO2Percent > sngCurMaxO2OverXMinutes Then
 
             dtNextDateTime = GenericADO.DbDateTimeCombine(dvInfantO2TherapyRunDetails.Item(nLastRecordIndex)("DataDate"), dvInfantO2TherapyRunDetails.Item(nLastRecordIndex)("DataTime")) 'look at time since last 02 reading in difference for calc of most
             If DateDiff(DateInterval.Minute, dtCurDateTime, dtNextDateTime) > MaxTimeMinutesLimit Then
 
-                sngCurMaxO2OverXMinutes = sngCurO2Percent     'CHG291
+                sngCurMaxO2OverXMinutes = sngCurO2Percent
                 dtStartDt = dtCurDateTime
                 dtEndDt = dtNextDateTime
                 bRunFound = True
@@ -214,7 +214,6 @@ Public Class O2Calcs
                             dtEndDt = dtNextDateTime
                             bOKToGetNewStartTime = True
                         Else
-                            'FB10956
                             bOKToGetNewStartTime = True
                         End If
                     End If
@@ -240,7 +239,6 @@ Public Class O2Calcs
                     dtEndDt = dtNextDateTime
                     bOKToGetNewStartTime = True
                 Else
-                    'FB10956
                     bOKToGetNewStartTime = True
                 End If
 
@@ -272,7 +270,7 @@ Public Class O2Calcs
 
 
     ''' <summary>
-    ''' JUL453 - Consolidate code to update O2 MaxValues here
+    ''' Consolidate code to update O2 MaxValues here
     ''' </summary>
     Public Shared Sub Update_O2_Max_Values(drRun As DataRow, dtDetails As DataTable)
 
@@ -403,7 +401,7 @@ Public Class O2Calcs
             Dim dtDetails As DataTable = Nothing
             ICLADO.CreateAndFillDt(strSQLInfantO2TherapyRunDetails, dtDetails, ICLADO.CnGetTransaction)
 
-            Update_O2_Max_Values(drRun, dtDetails) 'FB10961
+            Update_O2_Max_Values(drRun, dtDetails)
 
         End If
 
@@ -440,7 +438,6 @@ Public Class O2Calcs
 
     End Sub
 
-    'FB8468
     Public Class O2MaxParams
 
         ''' <summary>

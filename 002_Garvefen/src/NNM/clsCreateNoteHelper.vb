@@ -430,7 +430,7 @@ Public Class clsCreateNoteHelper
             NoteLineComments = CnBeginTransaction()
 
             For Each SingleLine As mdlPatientNoteLines In notelines
-                SingleLine.Fields("ProblemNumber") = DbInt(SingleLine.Fields("ProblemNumber")) + 10000 'DMM14168 need to get them out of the way of the incoming template if in the same number...odd events occur, most specifically assigns to Labs go horribly wrong (or the record is deleted). (*Old code was 100) IR124602, old sequence blew away the diagnosis transinfo record.
+                SingleLine.Fields("ProblemNumber") = DbInt(SingleLine.Fields("ProblemNumber")) + 10000 'need to get them out of the way of the incoming template if in the same number...odd events occur, most specifically assigns to Labs go horribly wrong (or the record is deleted). (*Old code was 100) old sequence blew away the diagnosis transinfo record.
                 SingleLine.Fields("PrintOnNote") = "No"
                 SingleLine.Commit()
             Next

@@ -557,7 +557,7 @@ Public Class frmQuickView
         End If
 
         If myWW.fo.WeightFound Then
-            myFNCalc = New FNCalcs(Infant, FlowsheetStartDateTime, FlowsheetEndDateTime, True, myWW.fo.Value) 'NNM-590, NNM-591
+            myFNCalc = New FNCalcs(Infant, FlowsheetStartDateTime, FlowsheetEndDateTime, True, myWW.fo.Value)
 
             TxtIV.Text = myFNCalc.IVccWithLipidsAndBlood.ToStrISODecimalPlaces(5)
             TxtEnteral.Text = myFNCalc.OralNGCC.ToStrISODecimalPlaces(5)
