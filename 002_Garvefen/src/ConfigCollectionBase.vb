@@ -58,8 +58,7 @@ Imports System.Runtime.InteropServices
 	End Property
 
 	Protected Friend Overridable Function Serialize(Index As Integer) As String
-		Dim tstr As String = ""
-		Return tstr
+		Return ""
 	End Function
 
 	Protected Friend Overridable Sub Deserialize(CfgStr As String)

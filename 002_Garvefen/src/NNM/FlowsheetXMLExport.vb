@@ -99,8 +99,7 @@ Public Class FlowsheetXMLExport
 
         ' Close flushes the XML writer and closes the StringWriter. ToString still returns the
         ' buffered text afterwards, so the result is read here, after EndOutput.
-        Dim formatted As String = xOut.ToString()
-        Return formatted
+        Return xOut.ToString()
     End Function
 
     ''' <summary>

@@ -189,8 +189,7 @@ Public Module NNMMisc
 
 
     Public Function OuncesFromGrams(ByVal MyGrams As Double) As Double
-        Dim dOunces As Double = MyGrams * 0.0352739619
-        Return dOunces
+        Return MyGrams * 0.0352739619
     End Function
 
     Public Function LbsOz(ByVal MyOunces As Double) As String

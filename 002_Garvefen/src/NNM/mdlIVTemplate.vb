@@ -50,9 +50,7 @@ Namespace NNM
         Public Overrides ReadOnly Property AuditRenamedColumns As System.Collections.Specialized.StringDictionary
             Get
                 ' Empty, so no audit columns are renamed for this table.
-                Dim Result As New System.Collections.Specialized.StringDictionary()
-
-                Return Result
+                Return New System.Collections.Specialized.StringDictionary()
             End Get
         End Property
 

@@ -23,9 +23,7 @@ Public Class mdlMedicationRoute
         ' No matching route gives Nothing, so callers must check before use.
         If IsNothing(m_DataSeed) Then Return Nothing
 
-        Dim m_OBJ As New mdlMedicationRoute(m_DataSeed)
-
-        Return m_OBJ
+        Return New mdlMedicationRoute(m_DataSeed)
     End Function
 
     ''' <summary>

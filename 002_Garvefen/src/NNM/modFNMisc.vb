@@ -156,11 +156,11 @@ Public Module modFNMisc
         ' pregnancies, 2 full-term, 0 premature, 1 abortion and 1 living give "G 3 P 2011". A
         ' count of 10 or more merges into its neighbours.
         If Not DbBool(NNMConfigItem("IncludePregnancyHistoryOnAHT")) Then
-            Dim Pregs As Integer = If(Infant.Pregnancy.Pregnancies Is Nothing, CType(0, Integer), CType(Infant.Pregnancy.Pregnancies, Integer))
-            Dim Fterms As Integer = If(Infant.Pregnancy.FullTerms Is Nothing, CType(0, Integer), CType(Infant.Pregnancy.FullTerms, Integer))
-            Dim Premats As Integer = If(Infant.Pregnancy.Prematures Is Nothing, CType(0, Integer), CType(Infant.Pregnancy.Prematures, Integer))
-            Dim AbortPreg As Integer = If(Infant.Pregnancy.Abortions Is Nothing, CType(0, Integer), CType(Infant.Pregnancy.Abortions, Integer))
-            Dim LivingChildren As Integer = If(Infant.Pregnancy.LivingChildren Is Nothing, CType(0, Integer), CType(Infant.Pregnancy.LivingChildren, Integer))
+            Dim Pregs As Integer = If(Infant.Pregnancy.Pregnancies Is Nothing, 0, CType(Infant.Pregnancy.Pregnancies, Integer))
+            Dim Fterms As Integer = If(Infant.Pregnancy.FullTerms Is Nothing, 0, CType(Infant.Pregnancy.FullTerms, Integer))
+            Dim Premats As Integer = If(Infant.Pregnancy.Prematures Is Nothing, 0, CType(Infant.Pregnancy.Prematures, Integer))
+            Dim AbortPreg As Integer = If(Infant.Pregnancy.Abortions Is Nothing, 0, CType(Infant.Pregnancy.Abortions, Integer))
+            Dim LivingChildren As Integer = If(Infant.Pregnancy.LivingChildren Is Nothing, 0, CType(Infant.Pregnancy.LivingChildren, Integer))
 
 
             MainHx = MainHx & "G " & ToStrISO(Pregs) &
@@ -500,8 +500,7 @@ Public Module modFNMisc
     Public Function PMAstring(ByVal GAtotalDays As Integer, ByVal BirthDate As Date,
                               ByVal AsOfDate As Date) As String
         If BirthDate > AsOfDate Then 'just for safety
-            Dim str As String = "could not calculate"
-            Return str
+            Return "could not calculate"
         End If
         Dim pmaYrs As Integer
         Dim Total As Integer
