@@ -705,7 +705,7 @@ Public MustInherit Class mdlBase : Implements IIsoDataObject
         Catch Exception As Exception
             If DidOpenTn Then CnRollbackTransaction(Connection)
             'For New Entries, Locking Prevention Action
-            If IsNew AndAlso GetSQLErrorCode(Exception) = 2627 Then
+            If IsNew AndAlso GetSQLErrorCode(Exception) = GenericADO.ErrorCodeUniqueKeyViolation Then
                 SetError("Concurrency Error", "You and another user attempted to create the same entry, simultaneously. Your data cannot be saved, since this would cause the other user's changes to be lost.", "", True)
                 Return False
             End If
@@ -781,7 +781,7 @@ Public MustInherit Class mdlBase : Implements IIsoDataObject
                                 Dim ErrNum As Integer = ex.ErrorCode
                                 ' Handled like SQL Server error 2627 below: take the next ID and
                                 ' retry. Any other OleDb error is rethrown.
-                                If ErrNum = -2147217873 Then
+                                If ErrNum = GenericADO.ErrorCodeColumnConstraintViolation Then
                                     Attempt += 1 '<- Should only do this a select few times...Otherwise there is a different issue and we would lock up the program until we would run out of ints
                                     FieldInt(IDColumnName) += 1
                                     KeyError = True
@@ -790,7 +790,7 @@ Public MustInherit Class mdlBase : Implements IIsoDataObject
                                 End If
                             Catch ex As SqlClient.SqlException
                                 Dim ErrNum As Integer = ex.Number
-                                If ErrNum = 2627 Then
+                                If ErrNum = GenericADO.ErrorCodeUniqueKeyViolation Then
                                     Attempt += 1 '<- Should only do this a select few times...Otherwise there is a different issue and we would lock up the program until we would run out of ints
                                     FieldInt(IDColumnName) += 1
                                     KeyError = True

@@ -444,7 +444,7 @@ exit_function:
                 ' returning False lets the user save again and get a fresh ID. Any other SQL error
                 ' is rethrown after the rollback.
                 Select Case ex.Number
-                    Case 2627
+                    Case GenericADO.ErrorCodeUniqueKeyViolation
                         '   '2627: Violation of UNIQUE KEY constraint '%.*ls'. Cannot insert duplicate key in object '%.*ls'.
                         SetError("Database Commit Error", "A database collision occurred while another user admitted an infant.  Please try saving your changes again.", Nothing, True)
                         Return False

@@ -125,7 +125,7 @@ Public Class mdlPatientNoteLineComments
                                 ' This is the OLE DB HRESULT for a duplicate primary key. Any
                                 ' other code is rethrown to the outer handler, which rolls back a
                                 ' transaction begun here.
-                                Case -2147217873
+                                Case GenericADO.ErrorCodeColumnConstraintViolation
                                     '* Increment the ID, then try updating again. Stop trying after 1500 tries.
                                     i += 1
                                     ' Moves on to the next ID. For example, a seed of 40 that
@@ -140,7 +140,7 @@ Public Class mdlPatientNoteLineComments
                             Select Case ex.Number
                                 ' This is the SQL Server duplicate primary key error. It is
                                 ' handled the same way as the OLE DB code above.
-                                Case 2627
+                                Case GenericADO.ErrorCodeUniqueKeyViolation
                                     '* Increment the ID, then try updating again. Stop trying after 1500 tries.
                                     i += 1
                                     FieldInt(IDColumnName) += 1
