@@ -38,7 +38,7 @@ Public Class clsCreateNoteHelper
     Public Sub CreateNewNote(Optional noteType As String = "", Optional ProcedureID As Integer = 0)
 
         ' Creating a note needs privilege level 4. On refusal no dialog opens.
-        If GetNNMPrivilegeLevel("PatientNotes") < 4 Then
+        If GetNNMPrivilegeLevel("PatientNotes") < UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel Then
             DisplayPermissionDenied("PatientNotes")
             Exit Sub
         End If
@@ -184,7 +184,7 @@ Public Class clsCreateNoteHelper
     ''' <remarks>Returns -1 if the user cancelled.</remarks>
     Function CopyNote(ByVal CopyFromID As Integer, ByVal ProcedureID As Integer, ByVal NoteType As String, Optional ByRef returnDateTime As Date = Nothing) As Integer
 
-        If GetNNMPrivilegeLevel("PatientNotes") < 4 Then
+        If GetNNMPrivilegeLevel("PatientNotes") < UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel Then
             DisplayPermissionDenied("PatientNotes")
             Return -1
         End If
@@ -745,7 +745,7 @@ Public Class clsCreateNoteHelper
     ''' <param name="ViewOnly">Whether the note should be in readonly mode (unable to edit).</param>
     Public Sub EditNote(ByVal PatientNoteID As Integer, Optional ByVal ViewOnly As Boolean = False)
 
-        If GetNNMPrivilegeLevel("PatientNotes", Infant) < 1 Then
+        If GetNNMPrivilegeLevel("PatientNotes", Infant) < UserRoles.NNMPrivilegeSecuirtyLevel.ReadOnlyLevel Then
             DisplayPermissionDenied("PatientNotes")
             Exit Sub
         End If
@@ -945,7 +945,7 @@ Public Class clsCreateNoteHelper
 
     Public Sub ReviseNote(ByVal ReviseNoteID As Integer)
 
-        If GetNNMPrivilegeLevel("PatientNotes") < 4 Then
+        If GetNNMPrivilegeLevel("PatientNotes") < UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel Then
             DisplayPermissionDenied("PatientNotes")
             Exit Sub
         End If
@@ -980,7 +980,7 @@ Public Class clsCreateNoteHelper
     ''' <remarks></remarks>
     Public Sub DeleteNote(ByVal PatientNoteID As Integer, ByVal DailyID As Integer, ByVal Revision As Integer)
 
-        If GetNNMPrivilegeLevel("PatientNotes") < 4 Then
+        If GetNNMPrivilegeLevel("PatientNotes") < UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel Then
             DisplayPermissionDenied("PatientNotes")
             Exit Sub
         End If
@@ -1065,7 +1065,7 @@ Public Class clsCreateNoteHelper
     ''' <remarks></remarks>
     Public Sub ResetEditStatus(ByVal PatientNoteID As Integer)
 
-        If GetNNMPrivilegeLevel("PatientNotes") < 4 Then
+        If GetNNMPrivilegeLevel("PatientNotes") < UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel Then
             DisplayPermissionDenied("PatientNotes")
             Exit Sub
         End If

@@ -76,7 +76,7 @@ Public Class frmNNMMedStaffFindID
         Me.StaffCategory = StaffCategory
         SetPermissionID()
         SetLabels()
-        If SecurityLevel < 4 Then
+        If SecurityLevel < UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel Then
             cmdNew.Enabled = False
         Else
             cmdNew.Enabled = False

@@ -97,7 +97,7 @@ Public Class rptGeneralTasks
         If Not Me.DesignMode Then
             ' The view audit is written at most once per form instance, and before the denial
             ' check, so a denied user with a nonzero level is still audited.
-            If SecurityLevel <> 0 AndAlso Not _viewAuditDone Then
+            If SecurityLevel <> UserRoles.NNMPrivilegeSecuirtyLevel.NoAccessLevel AndAlso Not _viewAuditDone Then
                 Dim permName As String = NNMPrivilegeCollection.FindPermissionName(PermissionID)
 
                 If Not Infant Is Nothing Then
@@ -111,7 +111,7 @@ Public Class rptGeneralTasks
 
             ' On denial the base call is skipped, so the form never becomes visible; hiding still
             ' goes through.
-            If SecurityLevel = 0 Then
+            If SecurityLevel = UserRoles.NNMPrivilegeSecuirtyLevel.NoAccessLevel Then
                 If value Then
                     NNMPrivileges.DisplayPermissionDenied(Me.PermissionID)
                     Me.DialogResult = System.Windows.Forms.DialogResult.Abort
