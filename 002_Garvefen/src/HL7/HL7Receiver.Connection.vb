@@ -32,7 +32,7 @@ Partial Public Class HL7Receiver
         ' Enter the listening loop.
         Try
             currentStream = DirectCast(passNS, MyNetworkStream)
-            WriteLogEntry(Thread.CurrentThread.Name & ": Connection Established, Started new dedicated Listener for connection", 3)
+            WriteLogEntry(Thread.CurrentThread.Name & ": Connection Established, Started new dedicated Listener for connection", HL7Enumerations.Logging.Serial)
             bytesRead = 0  'to hold the number of returned characters in the stream
             hl7Str = New StringBuilder 'to hold the HL7 Message for processing
             prevControlQueue = New Queue(Of String)
@@ -55,10 +55,10 @@ Partial Public Class HL7Receiver
                     Try
                         ' Read incoming stream into byte arrary.   Exits when all data is read
                         bytesRead = currentStream.Read(my_byte, 0, my_byte.Length)
-                        WriteLogEntry(Thread.CurrentThread.Name & ": receiving data (" & bytesRead & ") bytes read", 4)
+                        WriteLogEntry(Thread.CurrentThread.Name & ": receiving data (" & bytesRead & ") bytes read", HL7Enumerations.Logging.Full)
                     Catch ex As IOException
 
-                        WriteLogEntry(Thread.CurrentThread.Name & ": Connection to server lost", 3)
+                        WriteLogEntry(Thread.CurrentThread.Name & ": Connection to server lost", HL7Enumerations.Logging.Serial)
                         helpers.WriteToConsole(Thread.CurrentThread.Name & ": Connection to server lost")
                         RemoveStreamFromActiveStreams(currentStream)
                         Exit Sub
@@ -80,7 +80,7 @@ Partial Public Class HL7Receiver
                     ' again. The loop keeps reading until the end block arrives.
                     If Not currentStream.DataAvailable Then
                         If hl7Str.ToString.StartsWith(StartBlockChar) And Not hl7Str.ToString.EndsWith(EndBlockChar) Then
-                            WriteLogEntry(Thread.CurrentThread.Name & ": message missing start or end block, waiting for more data", 4)
+                            WriteLogEntry(Thread.CurrentThread.Name & ": message missing start or end block, waiting for more data", HL7Enumerations.Logging.Full)
                             Thread.Sleep(500)
                         End If
                     End If
@@ -120,7 +120,7 @@ Partial Public Class HL7Receiver
                             newMsg.MessageTypeFromReceiverPort = HL7Enumerations.TransmissionTypeEnum.DailyData
                     End Select
                     If newMsg.ValidateAndParseHL7 Then 'process the recieved message
-                        WriteLogEntry(Thread.CurrentThread.Name & ": Message validated and parsed", 4)
+                        WriteLogEntry(Thread.CurrentThread.Name & ": Message validated and parsed", HL7Enumerations.Logging.Full)
 
                         ' Counts every message that validates and parses, including duplicates and
                         ' filtered ones, so it can be higher than successful plus filtered.
@@ -242,7 +242,7 @@ Partial Public Class HL7Receiver
 
             ClearListeners()
             WriteCriticalLogEntry(Thread.CurrentThread.Name & ": Stopped Listening")
-            WriteLogEntry("Receiver at " & listenIP & " stopped listening.", 4)
+            WriteLogEntry("Receiver at " & listenIP & " stopped listening.", HL7Enumerations.Logging.Full)
 
             helpers.WriteToConsole(Thread.CurrentThread.Name & " Stopped Listening")
         Catch ex As Threading.ThreadAbortException
@@ -393,7 +393,7 @@ Partial Public Class HL7Receiver
                 Return False
             End If
             ''generate the XML
-            WriteLogEntry(Thread.CurrentThread.Name & ": Message Control ID: " & message.MessageControlID & ": Creating XML Document", 4)
+            WriteLogEntry(Thread.CurrentThread.Name & ": Message Control ID: " & message.MessageControlID & ": Creating XML Document", HL7Enumerations.Logging.Full)
             ' The outcome is judged by message.HasError below, not by this call's return value.
             ConvertHL7ToXML(message) 'to process and convert the message to XML
             If message.HasError Then
@@ -495,7 +495,7 @@ Partial Public Class HL7Receiver
         Try
             ' Returns True so the caller logs no ACK failure, even though nothing is sent.
             If Not message.IsFullHL7Message Then
-                WriteLogEntry(Thread.CurrentThread.Name & ": Cound not send ACK/NAK because the message is not a valid HL7 Message", 4)
+                WriteLogEntry(Thread.CurrentThread.Name & ": Cound not send ACK/NAK because the message is not a valid HL7 Message", HL7Enumerations.Logging.Full)
                 Return True
             End If
 
@@ -503,14 +503,14 @@ Partial Public Class HL7Receiver
             If message.MessageControlID Is Nothing Then
                 _errorMessage = "No Message Control ID exists for the message.  ACK cannot be sent"
                 WriteCriticalLogEntry(_errorMessage)
-                WriteLogEntry(Thread.CurrentThread.Name & ": No Message Control ID exists for the message.  ACK cannot be sent", 4)
+                WriteLogEntry(Thread.CurrentThread.Name & ": No Message Control ID exists for the message.  ACK cannot be sent", HL7Enumerations.Logging.Full)
                 Return False
             End If
 
             If Not responseStream.CanWrite Then
                 _errorMessage = Thread.CurrentThread.Name & ": Could not write ACK to response stream.  Stream not writable"
                 WriteCriticalLogEntry(_errorMessage)
-                WriteLogEntry(_errorMessage, 4)
+                WriteLogEntry(_errorMessage, HL7Enumerations.Logging.Full)
                 Return False
             End If
             'otherwise allows for 2 options, an accept or reject.  Note- a reject will execute a NAK without a delay
@@ -546,9 +546,9 @@ Partial Public Class HL7Receiver
             ' is still sent after it.
             If ResponseMode = HL7Enumerations.ResponseMode.HL7 Then
                 Dim msgDataack() As Byte = Encoding.ASCII.GetBytes(responseChar)
-                WriteLogEntry(Thread.CurrentThread.Name & ": Message Control ID: " & message.MessageControlID & ": Response: " & Asc(responseChar), 4)
+                WriteLogEntry(Thread.CurrentThread.Name & ": Message Control ID: " & message.MessageControlID & ": Response: " & Asc(responseChar), HL7Enumerations.Logging.Full)
                 responseStream.Write(msgDataack, 0, msgDataack.Length)
-                WriteLogEntry(Thread.CurrentThread.Name & ": Message Control ID: " & message.MessageControlID & ": Response Successfully Sent", 4)
+                WriteLogEntry(Thread.CurrentThread.Name & ": Message Control ID: " & message.MessageControlID & ": Response Successfully Sent", HL7Enumerations.Logging.Full)
             End If
 
             Dim MSH As New StringBuilder
@@ -621,7 +621,7 @@ Partial Public Class HL7Receiver
                 WriteCriticalLogEntry(_errorMessage)
                 Return False
             End Try
-            WriteLogEntry(Thread.CurrentThread.Name & ": Message Control ID: " & message.MessageControlID & ": Response Successfully Sent", 4)
+            WriteLogEntry(Thread.CurrentThread.Name & ": Message Control ID: " & message.MessageControlID & ": Response Successfully Sent", HL7Enumerations.Logging.Full)
             Return True
 
         Catch ex As Exception

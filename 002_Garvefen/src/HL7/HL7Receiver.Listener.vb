@@ -71,7 +71,7 @@ Partial Public Class HL7Receiver
                     End Try
                     ' Now is read again here, so the cutoff shown in the log can be slightly later
                     ' than the one used in the delete.
-                    WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Purged " & recordsAffected & " stale Daily data records prior to " & Now.AddHours(0 - DailyDataPurgeHours).ToString, 4)
+                    WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Purged " & recordsAffected & " stale Daily data records prior to " & Now.AddHours(0 - DailyDataPurgeHours).ToString, HL7Enumerations.Logging.Full)
 
 
                     ' Purges repeat every 2 minutes. When Daily data is disabled, the thread
@@ -92,7 +92,7 @@ Partial Public Class HL7Receiver
     End Function
 
     Private Function StartVersionCheckingThread() As Boolean
-        WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Starting Version Checking.  Version will be checked every 5 minutes.", 4)
+        WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Starting Version Checking.  Version will be checked every 5 minutes.", HL7Enumerations.Logging.Full)
         Dim VersionCheckThread As Thread
         VersionCheckThread = New Thread(Sub() CheckVersion())
         VersionCheckThread.Name = System.Threading.Thread.CurrentThread.Name & " Version Checker"
@@ -105,7 +105,7 @@ Partial Public Class HL7Receiver
             _logPurgingThreadStarted = True
             _allThreads.Add(VersionCheckThread)
         Catch ex As ThreadAbortException
-            WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Ending Version Checker", 4)
+            WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Ending Version Checker", HL7Enumerations.Logging.Full)
 
         End Try
     End Function
@@ -116,7 +116,7 @@ Partial Public Class HL7Receiver
                 ' The sleep comes first, so the first check here happens 5 minutes after start.
                 ' StartListening has already checked the version before listening.
                 Threading.Thread.Sleep(300000)
-                WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Checking Version Now", 4)
+                WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Checking Version Now", HL7Enumerations.Logging.Full)
 
                 Dim ado As New HL7ADO(ConnectionString)
                 Dim helper As New InteropHelpers
@@ -141,7 +141,7 @@ Partial Public Class HL7Receiver
                     End If
                 End If
 
-                WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Version Check OK", 4)
+                WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Version Check OK", HL7Enumerations.Logging.Full)
                 ado.CloseConnection()
             Loop
         Catch ex As ThreadAbortException
@@ -157,7 +157,7 @@ Partial Public Class HL7Receiver
 
 
     Private Function StartConfigReadThread() As Boolean
-        WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Starting Configuration Checker.  Configuration will be re-read every 1 minute.", 4)
+        WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Starting Configuration Checker.  Configuration will be re-read every 1 minute.", HL7Enumerations.Logging.Full)
         Dim ConfigReadThread As Thread
         ConfigReadThread = New Thread(Sub() ProcessConfigFiles())
         ConfigReadThread.Name = System.Threading.Thread.CurrentThread.Name & " Config Checker"
@@ -168,7 +168,7 @@ Partial Public Class HL7Receiver
             _configCheckThreadStarted = True
             _allThreads.Add(ConfigReadThread)
         Catch ex As ThreadAbortException
-            WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Ending Config Checker", 4)
+            WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Ending Config Checker", HL7Enumerations.Logging.Full)
 
         End Try
     End Function
@@ -190,7 +190,7 @@ Partial Public Class HL7Receiver
             existingStream = activeStreams(count)
             If existingStream Is Nothing Then
                 activeStreams.RemoveAt(count)
-                WriteLogEntry(System.Threading.Thread.CurrentThread.Name & " Empty connection was removed.", 3)
+                WriteLogEntry(System.Threading.Thread.CurrentThread.Name & " Empty connection was removed.", HL7Enumerations.Logging.Serial)
                 ' The index is not advanced after RemoveAt, because the next item has shifted into
                 ' this slot.
                 Continue Do
@@ -211,7 +211,7 @@ Partial Public Class HL7Receiver
                 End Try
                 existingStream = Nothing
                 activeStreams.RemoveAt(count)
-                WriteLogEntry(System.Threading.Thread.CurrentThread.Name & " Connection in an invalid state was removed.", 3)
+                WriteLogEntry(System.Threading.Thread.CurrentThread.Name & " Connection in an invalid state was removed.", HL7Enumerations.Logging.Serial)
                 Continue Do
             End Try
 
@@ -227,7 +227,7 @@ Partial Public Class HL7Receiver
                     End Try
                     existingStream = Nothing
                     activeStreams.RemoveAt(count)
-                    WriteLogEntry(System.Threading.Thread.CurrentThread.Name & " Connection was shut down due to a newer connection that exceeded the maximum number of simultaneous connections from a single server.", 3)
+                    WriteLogEntry(System.Threading.Thread.CurrentThread.Name & " Connection was shut down due to a newer connection that exceeded the maximum number of simultaneous connections from a single server.", HL7Enumerations.Logging.Serial)
                     Continue Do
                 End If
             End If
@@ -370,10 +370,10 @@ Partial Public Class HL7Receiver
 
     Private Function Listen() As Boolean
         Try
-            WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Attempting to start receiver " & listenIP, 2)
+            WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Attempting to start receiver " & listenIP, HL7Enumerations.Logging.Error)
             helpers.WriteToConsole("Starting receiver at " & listenIP & ":" & listenPort)
             If Listening = True Then
-                WriteLogEntry(System.Threading.Thread.CurrentThread.Name & "Already Listening", 2)
+                WriteLogEntry(System.Threading.Thread.CurrentThread.Name & "Already Listening", HL7Enumerations.Logging.Error)
                 _errorMessage = "Could not start listening.  Already listening."
                 WriteCriticalLogEntry(_errorMessage)
                 Return False
@@ -398,7 +398,7 @@ Partial Public Class HL7Receiver
                 For Each port In ports
                     Dim ipA = IPAddress.Parse(listenIP)
                     newListener = New IsoHL7TcpListener(ipA, Convert.ToInt32(port.Trim), HL7Enumerations.ReceiverTcpListnerType.ADTLabs)
-                    WriteLogEntry("Attempting to create tcp listener on IP/port: " & listenIP & ":" & port.Trim & " for ADT/Lab Data", 4)
+                    WriteLogEntry("Attempting to create tcp listener on IP/port: " & listenIP & ":" & port.Trim & " for ADT/Lab Data", HL7Enumerations.Logging.Full)
 
                     newListener.Start()
                     listeners.Add(newListener)
@@ -408,7 +408,7 @@ Partial Public Class HL7Receiver
                 For Each port In BTHPort.Split(",".ToCharArray, StringSplitOptions.RemoveEmptyEntries)
                     Dim ipA = IPAddress.Parse(listenIP)
                     newListener = New IsoHL7TcpListener(ipA, Convert.ToInt32(port.Trim), HL7Enumerations.ReceiverTcpListnerType.BirthData)
-                    WriteLogEntry("Attempting to create tcp listener on IP/port: " & listenIP & ":" & port.Trim & " for Birth Data", 4)
+                    WriteLogEntry("Attempting to create tcp listener on IP/port: " & listenIP & ":" & port.Trim & " for Birth Data", HL7Enumerations.Logging.Full)
                     newListener.Start()
                     listeners.Add(newListener)
                 Next port
@@ -417,7 +417,7 @@ Partial Public Class HL7Receiver
                 For Each port In DailyDataPort.Split(",".ToCharArray, StringSplitOptions.RemoveEmptyEntries)
                     Dim ipA = IPAddress.Parse(listenIP)
                     newListener = New IsoHL7TcpListener(ipA, Convert.ToInt32(port.Trim), HL7Enumerations.ReceiverTcpListnerType.Daily)
-                    WriteLogEntry("Attempting to create tcp listener on IP/port: " & listenIP & ":" & port.Trim & " for Daily Data", 4)
+                    WriteLogEntry("Attempting to create tcp listener on IP/port: " & listenIP & ":" & port.Trim & " for Daily Data", HL7Enumerations.Logging.Full)
                     newListener.Start()
                     listeners.Add(newListener)
                     LastDailyPurgeDateTime = Now
@@ -428,7 +428,7 @@ Partial Public Class HL7Receiver
                 For Each port In MonitorPort.Split(",".ToCharArray, StringSplitOptions.RemoveEmptyEntries)
                     Dim ipA = IPAddress.Parse(listenIP)
                     newListener = New IsoHL7TcpListener(ipA, Convert.ToInt32(port.Trim), HL7Enumerations.ReceiverTcpListnerType.Monitors)
-                    WriteLogEntry("Attempting to create tcp listener on IP/port: " & listenIP & ":" & port.Trim & " for Monitor Data", 4)
+                    WriteLogEntry("Attempting to create tcp listener on IP/port: " & listenIP & ":" & port.Trim & " for Monitor Data", HL7Enumerations.Logging.Full)
 
                     newListener.Start()
                     listeners.Add(newListener)
@@ -492,7 +492,7 @@ Partial Public Class HL7Receiver
                             Try
 
                                 Dim sk As Socket = lsnr.AcceptSocket()
-                                WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Receiving Connection...", 3)
+                                WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Receiving Connection...", HL7Enumerations.Logging.Serial)
                                 Dim newstream As New MyNetworkStream(sk, True, lsnr.ReceiverType)
 
                                 ' An unreadable or unwritable stream ends Listen with False.
@@ -512,7 +512,7 @@ Partial Public Class HL7Receiver
                                 ' new stream is queued.
                                 CheckEndPoint(newstream)
 
-                                WriteLogEntry(System.Threading.Thread.CurrentThread.Name & " Connection Established, Adding to Queue and spawning listener.", 3)
+                                WriteLogEntry(System.Threading.Thread.CurrentThread.Name & " Connection Established, Adding to Queue and spawning listener.", HL7Enumerations.Logging.Serial)
                                 activeStreams.Add(newstream)
                                 Dim SocketMonitor As Thread
                                 SocketMonitor = New Thread(AddressOf MonitorConnection)
@@ -523,9 +523,9 @@ Partial Public Class HL7Receiver
                                 SocketMonitor.Start(newstream)
 
                                 _allThreads.Add(SocketMonitor)
-                                WriteLogEntry(System.Threading.Thread.CurrentThread.Name & "Connection added to Queue (" & activeStreams.Count & " active connections)", 4)
+                                WriteLogEntry(System.Threading.Thread.CurrentThread.Name & "Connection added to Queue (" & activeStreams.Count & " active connections)", HL7Enumerations.Logging.Full)
                             Catch ex As Exception
-                                WriteLogEntry(System.Threading.Thread.CurrentThread.Name & "  Failed to establish new connection.  The error was: " & ex.ToString, 4)
+                                WriteLogEntry(System.Threading.Thread.CurrentThread.Name & "  Failed to establish new connection.  The error was: " & ex.ToString, HL7Enumerations.Logging.Full)
                             End Try
                         End If
                     Next
@@ -547,7 +547,7 @@ Partial Public Class HL7Receiver
 
                 'Stop any listeners that are still running
                 For Each lsnr As IsoHL7TcpListener In listeners
-                    WriteLogEntry(System.Threading.Thread.CurrentThread.Name & " has ended. ", 3)
+                    WriteLogEntry(System.Threading.Thread.CurrentThread.Name & " has ended. ", HL7Enumerations.Logging.Serial)
                     helpers.WriteToConsole(System.Threading.Thread.CurrentThread.Name & " has ended.")
                     lsnr.Stop()
                 Next

@@ -441,7 +441,7 @@ Partial Public Class HL7Receiver
             Dim dba As New HL7ADO(Me.ConnectionString)
             While Me.Active And (Me.Listening Or Me.isStarting) And Not Me.isStopping
                 WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": " &
-                                "Reading Config Now", 4)
+                                "Reading Config Now", HL7Enumerations.Logging.Full)
 
 
                 ' The connection is checked on every pass. A failure stops listening, which also
