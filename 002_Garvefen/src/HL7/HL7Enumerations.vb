@@ -138,7 +138,7 @@ Namespace HL7
             dirBoth
         End Enum
 
-        ''' <summary>Log levels of receiver entries: an entry is written when the logger's LoggingLevel is at least this.</summary>
+        ''' <summary>Log levels of receiver and transmitter entries: an entry is written when the logger's LoggingLevel is at least this.</summary>
         Public Enum Logging
             [Error] = 2
             Serial = 3

@@ -594,7 +594,7 @@ Namespace HL7
         ''' </summary>
         Private Function StartLogPurgingThread() As Boolean
 
-            WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Starting Log Purging.  Log will be purged every " & _numMinutesToPurge & " minutes.  Entries older than " & Me.NumDaysBeforePurge & " days will be purged.", 2)
+            WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Starting Log Purging.  Log will be purged every " & _numMinutesToPurge & " minutes.  Entries older than " & Me.NumDaysBeforePurge & " days will be purged.", HL7Enumerations.Logging.Error)
             _logPurgeThread = New System.Threading.Thread(AddressOf Me.PurgeLog)
             _logPurgeThread.Name = System.Threading.Thread.CurrentThread.Name & " Log Purging"
             _logPurgeThread.IsBackground = True
@@ -603,7 +603,7 @@ Namespace HL7
                 Me._logPurgingThreadStarted = True
                 _allThreads.Add(_logPurgeThread)
             Catch ex As System.Threading.ThreadAbortException
-                WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Ending Log Purging", 2)
+                WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Ending Log Purging", HL7Enumerations.Logging.Error)
             End Try
         End Function
         ''' <summary>
@@ -617,13 +617,13 @@ Namespace HL7
             Try
                 While True
                     If Not _active Then
-                        WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Stopping Log Purge Thread", 4)
+                        WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Stopping Log Purge Thread", HL7Enumerations.Logging.Full)
                         Return True
                     End If
 
                     Dim numPurged As Int32 = 0
                     numPurged = _logging.PurgeLog(HospitalID, "Transmitter", NumDaysBeforePurge)
-                    WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Purged " & numPurged & " records  prior to " & Now.AddDays(-NumDaysBeforePurge).ToString, 3)
+                    WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Purged " & numPurged & " records  prior to " & Now.AddDays(-NumDaysBeforePurge).ToString, HL7Enumerations.Logging.Serial)
                     Try
                         Dim cn As System.Data.IDbConnection = Nothing
                         ' A connection string that contains "jet" in any letter case is treated as
@@ -651,7 +651,7 @@ Namespace HL7
 
         Private Function StartVersionCheckingThread() As Boolean
 
-            WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Starting Version Checking.  Version will be checked every 1 minute.", 4)
+            WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Starting Version Checking.  Version will be checked every 1 minute.", HL7Enumerations.Logging.Full)
             _versionCheckThread = New System.Threading.Thread(AddressOf Me.CheckVersion)
             _versionCheckThread.Name = System.Threading.Thread.CurrentThread.Name & " Version Checker"
             _versionCheckThread.IsBackground = True
@@ -660,7 +660,7 @@ Namespace HL7
                 Me._logPurgingThreadStarted = True
                 _allThreads.Add(_versionCheckThread)
             Catch ex As System.Threading.ThreadAbortException
-                WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Ending Version Checker", 4)
+                WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Ending Version Checker", HL7Enumerations.Logging.Full)
             End Try
         End Function
         ''' <summary>
@@ -680,10 +680,10 @@ Namespace HL7
                         Return False
                     End If
                     If Not _active Then
-                        WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Stopping Version Checker", 4)
+                        WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Stopping Version Checker", HL7Enumerations.Logging.Full)
                         Return True
                     End If
-                    Me.WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Checking Version Now", 4)
+                    Me.WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Checking Version Now", HL7Enumerations.Logging.Full)
                     Dim interopHelper As New InteropHelpers
                     If ((Not HL7ADO.IsNNM AndAlso Not interopHelper.BidirectionalVersionCheck(GarvefenAppsEnum.appNeodata, GarvefenAppsEnum.appHL7Interface, ado.ConnectionString)) OrElse (HL7ADO.IsNNM AndAlso Not interopHelper.BidirectionalVersionCheck(GarvefenAppsEnum.appNNM, GarvefenAppsEnum.appHL7Interface, ado.ConnectionString))) Then
                         If interopHelper.HasError Then
@@ -693,7 +693,7 @@ Namespace HL7
                         Me.StopInterface()
                         Return False
                     Else
-                        Me.WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Version Check OK", 4)
+                        Me.WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Version Check OK", HL7Enumerations.Logging.Full)
                     End If
                 End While
             Catch ex As System.Threading.ThreadAbortException
@@ -829,7 +829,7 @@ Namespace HL7
 
         Private Function StartConfigReadThread() As Boolean
 
-            WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Starting Configuration Checker.  Configuration will be re-read every 1 minute.", 4)
+            WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Starting Configuration Checker.  Configuration will be re-read every 1 minute.", HL7Enumerations.Logging.Full)
             _configFileThread = New System.Threading.Thread(AddressOf Me.ProcessConfigFiles)
             _configFileThread.Name = System.Threading.Thread.CurrentThread.Name & " Config Checker"
             _configFileThread.IsBackground = True
@@ -838,7 +838,7 @@ Namespace HL7
                 Me._configCheckThreadStarted = True
                 _allThreads.Add(_configFileThread)
             Catch ex As System.Threading.ThreadAbortException
-                WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Ending Config Checker", 4)
+                WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Ending Config Checker", HL7Enumerations.Logging.Full)
             End Try
         End Function
         ''' <summary>
@@ -1080,11 +1080,11 @@ Namespace HL7
                 ClearError()
 
                 If String.IsNullOrEmpty(Me.DestinationIP) Then
-                    WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Destination IP not specified.  Assuming 127.0.0.1", 3)
+                    WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Destination IP not specified.  Assuming 127.0.0.1", HL7Enumerations.Logging.Serial)
                     Me.DestinationIP = "127.0.0.1"
                 End If
                 If String.IsNullOrEmpty(Me.DestinationPort) Then
-                    WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Destination Port not specified.  Assuming port 2200", 3)
+                    WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Destination Port not specified.  Assuming port 2200", HL7Enumerations.Logging.Serial)
                     Me.DestinationPort = "2200"
                 End If
                 If Not IsNumeric(Me.DestinationPort) Then
@@ -1105,14 +1105,14 @@ Namespace HL7
                 ' target is logged at most once every 5 minutes while Start keeps retrying every 5
                 ' seconds.
                 If Me._lastErrorDateTime.AddMinutes(Me._numMinutesBetweenErrors) <= Now Then
-                    WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Connecting to " & Me.DestinationIP & ":" & Me.DestinationPort & "...", 3)
+                    WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Connecting to " & Me.DestinationIP & ":" & Me.DestinationPort & "...", HL7Enumerations.Logging.Serial)
                 End If
 
                 'Make the connection to the server.
                 skt.Connect(endPoint)
                 'we now have a connection
                 If skt.Connected Then
-                    WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Connected to " & Me.DestinationIP & ":" & Me.DestinationPort & "...Getting Network Stream", 3)
+                    WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Connected to " & Me.DestinationIP & ":" & Me.DestinationPort & "...Getting Network Stream", HL7Enumerations.Logging.Serial)
                 Else
                     If Me._lastErrorDateTime.AddMinutes(Me._numMinutesBetweenErrors) <= Now Then
                         WriteCriticalLogEntry(System.Threading.Thread.CurrentThread.Name & "Connection to " & Me.DestinationIP & ":" & Me.DestinationPort & " failed.  Will retry connection every 10 seconds but logging will be suppressed until: " & Now.AddMinutes(Me._numMinutesBetweenErrors))
@@ -2053,7 +2053,7 @@ Namespace HL7
             Try
                 Dim ado As New HL7ADO(Me.ConnectionString)
                 While Me.Active OrElse calledFromInit
-                    Me.WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Reading Config Now", 4)
+                    Me.WriteLogEntry(System.Threading.Thread.CurrentThread.Name & ": Reading Config Now", HL7Enumerations.Logging.Full)
                     If Not ado.TestConnection Then
                         WriteCriticalLogEntry(System.Threading.Thread.CurrentThread.Name & ": Could not connect to database.  The Interface's settings will not be loaded for the transmitter.")
                         Return False
