@@ -586,8 +586,7 @@ Public Class HL7FieldDef
     ''' </summary>
     Public ReadOnly Property DisplaySegmentAndField() As String
         Get
-            Dim t As String = Me.Segment & " " & Me.DisplayField
-            Return t
+            Return Me.Segment & " " & Me.DisplayField
         End Get
     End Property
     Public Property Segment() As String
