@@ -82,8 +82,7 @@ Public Class Bundle
         ' Nothing.
         Dim searchString = "/Bundle/entry/resource/Observation/code/coding/code[@value='" & fieldName & _
             "']/../../.." ' xpath check for... /Bundle/entry/resource/<fhirResourceType>/<FieldName>/..
-        Dim xNode = doc.SelectSingleNode(searchString)
-        Return xNode
+        Return doc.SelectSingleNode(searchString)
     End Function
 
     Public Shared Function GetObservationValue(doc As XmlDocument, fieldName As String) As String
@@ -98,8 +97,7 @@ Public Class Bundle
         ' no resource has that id.
         Dim searchString = "/Bundle/entry/resource/" & fhirResourceType & "/id[@value='" & entryID & _
             "']/.."
-        Dim xNode = doc.SelectSingleNode(searchString)
-        Return xNode
+        Return doc.SelectSingleNode(searchString)
     End Function
 
 #End Region
