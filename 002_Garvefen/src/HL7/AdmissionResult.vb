@@ -272,8 +272,7 @@ Public Class AdmissionResult
     ''' Returns an empty string, so the report opens with one CRLF and nothing before it.
     ''' </summary>
     Private Function GenerateHeader() As String
-        Dim msg As String = ""
-        Return msg
+        Return ""
     End Function
 
     ''' <summary>
