@@ -118,7 +118,7 @@ Partial Public Class HL7Receiver
                             ' The second character of the control characters is taken as the
                             ' subcomponent separator. If the text is shorter than two characters,
                             ' Substring throws and the separator is left as Nothing.
-                            SubComponentSeparator = CChar(segmentNode.InnerText.Substring(1, 1))
+                            SubComponentSeparator = segmentNode.InnerText.Substring(1, 1)
                         Catch
                             SubComponentSeparator = Nothing
                         End Try
@@ -374,7 +374,7 @@ Partial Public Class HL7Receiver
                                 If value_BD.Contains(SubComponentSeparator) Then
                                     ' For example, with separator "&", the value "a&b&c" becomes
                                     ' three lines.
-                                    value_BD = value_BD.Replace(CStr(SubComponentSeparator), vbNewLine)
+                                    value_BD = value_BD.Replace(SubComponentSeparator, vbNewLine)
                                 End If
 
                             Case "bthreferencerange"
