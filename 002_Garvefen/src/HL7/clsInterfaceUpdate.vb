@@ -435,7 +435,7 @@ Namespace HL7
                                         ' Matches only nodes whose TransmissionType text is
                                         ' exactly "4". The Exit For below means only the first
                                         ' such transmitter is renamed and saved.
-                                        If xn.SelectSingleNode("TransmissionType") IsNot Nothing AndAlso xn.SelectSingleNode("TransmissionType").InnerText = CStr(4) Then
+                                        If xn.SelectSingleNode("TransmissionType") IsNot Nothing AndAlso xn.SelectSingleNode("TransmissionType").InnerText = CStr(CInt(HL7Enumerations.TransmissionTypeEnum.Note)) Then
                                             If xn.SelectSingleNode("DisplayName") IsNot Nothing Then
                                                 xn.SelectSingleNode("DisplayName").InnerText = Replace(xn.SelectSingleNode("DisplayName").InnerText, "Notes Outbound - ", "Documents Outbound - ")
                                             End If
