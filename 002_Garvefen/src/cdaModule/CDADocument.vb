@@ -325,7 +325,7 @@ Public Class CDADocument
             'CONF-48: The ClinicalDocument / legalAuthenticator element SHOULD be present. If present the legalAuthenticator element SHALL conform to section 2.1.8 of CDA Rel. 2.
             'RULE: General Header Constraint (DocumentNamespace.CCD_HEADER) ClinicalDocument / legalAuthenticator / time SHOULD be present.
 
-            If LegalAuthenticator Is Nothing OrElse Not DirectCast(LegalAuthenticator, AuthenticatorParticipant).HasData() OrElse Not LegalAuthenticator.AssignedEntityRole.HasData() OrElse Not LegalAuthenticator.AssignedEntityRole.AssignedEntityPerson.HasData() Then
+            If LegalAuthenticator Is Nothing OrElse Not LegalAuthenticator.HasData() OrElse Not LegalAuthenticator.AssignedEntityRole.HasData() OrElse Not LegalAuthenticator.AssignedEntityRole.AssignedEntityPerson.HasData() Then
                 ' A missing legal authenticator is only reported. The header then leaves the
                 ' element out.
                 AddErrorMsg("Attending of record name, address, and NPI number are required fields.", False)
@@ -580,10 +580,10 @@ Public Class CDADocument
 
 
             ' Add LegalAuthenticator
-            If LegalAuthenticator IsNot Nothing AndAlso DirectCast(LegalAuthenticator, AuthenticatorParticipant).HasData Then
+            If LegalAuthenticator IsNot Nothing AndAlso LegalAuthenticator.HasData Then
                 ' Written only when it has data, so the empty default created with the class is
                 ' left out.
-                clinicalDocRoot.AppendChild(DirectCast(LegalAuthenticator, AuthenticatorParticipant).ToXML(_xmlDoc))
+                clinicalDocRoot.AppendChild(LegalAuthenticator.ToXML(_xmlDoc))
             End If
 
             ' Add Authenticator(s)
