@@ -17,8 +17,8 @@ Public Class LabValuesCollection
     ''' LabValue constructor, with resultStatus before testingFacility.
     ''' </summary>
     Public Sub AddLabValue(ByVal labDescr As String, ByVal labValue As String, ByVal labUnits As String, ByVal flags As String, ByVal refRange As String, ByVal resultStatus As String, ByVal testingFacility As String, ByVal messageControlID As String, ByVal receivedDateTime As String, ByVal comments As String)
-        Dim foo As New LabValue(labDescr, labValue, labUnits, flags, refRange, resultStatus, testingFacility, messageControlID, receivedDateTime, comments)
-        Add(foo)
+        Dim lv As New LabValue(labDescr, labValue, labUnits, flags, refRange, resultStatus, testingFacility, messageControlID, receivedDateTime, comments)
+        Add(lv)
     End Sub
 
     Public Sub Add(ByVal lv As LabValue)
@@ -199,7 +199,7 @@ Public Class LabValuesCollection
 
     Public Function GenerateDetailSection() As String
 
-        Dim foo As New StringBuilder
+        Dim sb As New StringBuilder
         Dim EntryLine() As String
 
         Dim CurrentMCID As String = ""
@@ -218,7 +218,7 @@ Public Class LabValuesCollection
                     If messagecontrolIDStrings.Count > 1 OrElse alwaysShowMCID Then
                         For Each MCIDstring In messagecontrolIDStrings
                             If MCIDstring.MessageControlID = lv.MessageControlID Then
-                                foo.AppendLine(MCIDstring.ToString)
+                                sb.AppendLine(MCIDstring.ToString)
                             End If
                         Next
                         CurrentMCID = lv.MessageControlID
@@ -252,7 +252,7 @@ Public Class LabValuesCollection
                 End If
 
                 For Each line As String In EntryLine
-                    foo.AppendLine(line)
+                    sb.AppendLine(line)
                 Next
 
             End If
@@ -260,7 +260,7 @@ Public Class LabValuesCollection
         Next
 
         ' The header is built last but placed first; it needs only the widths already calculated.
-        Return BuildHeader() & foo.ToString
+        Return BuildHeader() & sb.ToString
 
     End Function
 
@@ -317,15 +317,15 @@ Public Class LabValuesCollection
             ' this happens up front in order to ensure width length is set for all lefthand indents
             ' needed for cases where more than one element is provided for tests or scheduled events
 
-            Dim foo As String = CommentStr
+            Dim indented As String = CommentStr
             ' Only one trailing CrLf is removed, so the result does not end in an indented blank
             ' line.
-            If foo.EndsWith(ControlChars.CrLf) Then
-                foo = foo.Remove(foo.LastIndexOf(ControlChars.CrLf))
+            If indented.EndsWith(ControlChars.CrLf) Then
+                indented = indented.Remove(indented.LastIndexOf(ControlChars.CrLf))
             End If
 
-            foo = foo.Replace(ControlChars.CrLf, ControlChars.CrLf & "".PadRight(NextLineIndentLength))
-            WrapText = foo
+            indented = indented.Replace(ControlChars.CrLf, ControlChars.CrLf & "".PadRight(NextLineIndentLength))
+            WrapText = indented
 
         ElseIf CommentStr.Length < BreakLength Then
             ' in this case the String is short enough for a single line - return original String
@@ -378,8 +378,8 @@ Public Class LabValuesCollection
 
         Dim result As Integer = 0
 
-        Dim foo As String = WrapText(CommentStr, BreakLength, NextLineIndentLength)
-        Dim lines() As String = foo.Split(ControlChars.CrLf.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
+        Dim wrapped As String = WrapText(CommentStr, BreakLength, NextLineIndentLength)
+        Dim lines() As String = wrapped.Split(ControlChars.CrLf.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
         For Each line As String In lines
             If line.Length > result Then result = line.Length
         Next
