@@ -469,12 +469,12 @@ Public Class NDDashboardPlugin
                 serializer = New Runtime.Serialization.DataContractSerializer(GetType(List(Of DataPublisherDataObjectSingleValue)))
             Case NDMeasurementDefinition.MeasureInternalType.Table, NDMeasurementDefinition.MeasureInternalType.CalculatedTable
                 'sample value is DataPublisherDataObjectTable'
-                Dim things As New List(Of Type)({GetType(DataPublisherDataObjectTable),
+                Dim knownTypes As New List(Of Type)({GetType(DataPublisherDataObjectTable),
                                             GetType(DataPublisherDataObjectColumnHeaderDefinition),
                                             GetType(IColumnHeaderDefinition),
                                             GetType(List(Of DataPublisherDataObjectColumnHeaderDefinition)),
                                             GetType(List(Of IColumnHeaderDefinition))})
-                serializer = New Runtime.Serialization.DataContractSerializer(GetType(DataPublisherDataObjectTable), things)
+                serializer = New Runtime.Serialization.DataContractSerializer(GetType(DataPublisherDataObjectTable), knownTypes)
             Case Else
                 serializer = Nothing
         End Select
