@@ -257,7 +257,7 @@ Public Class frmConfigureTransmitter
             End If
         Next
         Try
-            Dim stuff As Net.IPAddress = Net.IPAddress.Parse(DestinationIP.Text)
+            Net.IPAddress.Parse(DestinationIP.Text)
         Catch ex As Exception
             MsgBox("Invalid Destination IP Address")
             Return False
