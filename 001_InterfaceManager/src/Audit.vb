@@ -91,18 +91,18 @@ Public Class Audit
     End Function
 
     ''' <summary>
-    ''' Reverses GetFilenameForDay and ignores the weekday letter. YYYY takes the digits around the
-    ''' first "x" (the day of year) and DDD those around the second (the year). For "b00x010x001"
+    ''' Reverses GetFilenameForDay and ignores the weekday letter. DDD takes the digits around the
+    ''' first "x" (the day of year) and YYYY those around the second (the year). For "b00x010x001"
     ''' both are "0001", giving Date.MinValue.
     ''' </summary>
     Private Shared Function GetDayFromFilename(ByVal filename As String) As Date
-        Dim YYYY As String = filename.Substring(1, 2) & filename.Substring(4, 2)
-        Dim DDD As String = filename.Substring(6, 1) & filename.Substring(8, 3)
+        Dim DDD As String = filename.Substring(1, 2) & filename.Substring(4, 2)
+        Dim YYYY As String = filename.Substring(6, 1) & filename.Substring(8, 3)
 
         Try
-            Dim YYYYo As Integer = Integer.Parse(DDD)
+            Dim YYYYo As Integer = Integer.Parse(YYYY)
             Dim ComputeDate As New Date(YYYYo, 1, 1)
-            ComputeDate = ComputeDate.AddDays(Integer.Parse(YYYY) - 1)
+            ComputeDate = ComputeDate.AddDays(Integer.Parse(DDD) - 1)
 
             ' A day number past the end of the year, such as 366 in a non-leap year, rolls into
             ' the next year and is rejected here. Date.MinValue is returned for every unparsable
