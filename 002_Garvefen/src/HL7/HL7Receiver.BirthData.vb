@@ -54,7 +54,7 @@ Partial Public Class HL7Receiver
         Dim transactionDate As Date = NDDateTime.NullDate
         Dim logComment As String = ""
         Dim TranslateData As Boolean
-        Dim valuesWritten As Boolean
+        Dim CriticalError As Boolean
 
         Dim doc As New XmlDocument
         ' LoadXml on the InnerXml string builds a separate document, so the XPath queries below
@@ -608,15 +608,15 @@ Partial Public Class HL7Receiver
                 Return False
             End If
 
-            Dim WriteToDB As String = ""
+            Dim tempErrorMessage As String = ""
 
             ' The whole query array is handed over in one call. A False result marks the message
-            ' as failed, using whatever text WriteToDB holds.
-            If ORUWriteToDatabase(query, "BirthData", WriteToDB, valuesWritten) = False Then
-                ADO.WriteMessageToDB(message, HL7Enumerations.TransactionStatusEnum.traFail, WriteToDB)
+            ' as failed, using whatever text tempErrorMessage holds.
+            If ORUWriteToDatabase(query, "BirthData", tempErrorMessage, CriticalError) = False Then
+                ADO.WriteMessageToDB(message, HL7Enumerations.TransactionStatusEnum.traFail, tempErrorMessage)
                 Return False
             Else
-                If valuesWritten = False Then
+                If CriticalError = False Then
                     ADO.WriteMessageToDB(message, HL7Enumerations.TransactionStatusEnum.traSuccess, "")
                 Else
                     possibleError_BD = "ERROR MESSAGE: 7" & vbNewLine & DatabaseAccessError("Could not write to the BirthData table.")
@@ -624,7 +624,7 @@ Partial Public Class HL7Receiver
                 End If
             End If
 
-            ' True is returned on both valuesWritten branches.
+            ' True is returned on both CriticalError branches.
             Return True
 
         Catch tae As ThreadAbortException
