@@ -1151,11 +1151,11 @@ Partial Public Class HL7Receiver
                     End If
 
                     Dim sQueryError As String = ""
-                    Dim DupePrim As Boolean
+                    Dim CriticalError As Boolean
 
                     ' ******************************************************
                     ' Attempt to write the lab to the database
-                    If ORUWriteToDatabase(AllSQLStmts, "LabData", sQueryError, DupePrim) = False Then
+                    If ORUWriteToDatabase(AllSQLStmts, "LabData", sQueryError, CriticalError) = False Then
 
                         ' Write a fail entry
                         hl7DB.WriteMessageToDB(message, HL7Enumerations.TransactionStatusEnum.traFail, "Failed to write lab to the database. Review the Interface Manager for more details.")
@@ -1169,7 +1169,7 @@ Partial Public Class HL7Receiver
                         ' The message was processed successfully
 
                         ' Write a transaction success entryy.
-                        If DupePrim = False Then
+                        If CriticalError = False Then
                             hl7DB.WriteMessageToDB(message, HL7Enumerations.TransactionStatusEnum.traSuccess, "")
                         Else
                             ' add the error message 
