@@ -956,7 +956,7 @@ Namespace HL7
             _status = "Stopped"
             _autoStart = False
             _logIgnoredHL7 = False
-            LogLevel = 2
+            LogLevel = HL7Enumerations.Logging.Error
 
         End Sub
 
