@@ -508,7 +508,7 @@ Namespace HL7
             Me._expectAcknowledgment = True
             Me._useSingleOBX = False
             Me.ResponseMode = HL7Enumerations.ResponseMode.HL7
-            Me.LogLevel = 2
+            Me.LogLevel = HL7Enumerations.Logging.Error
         End Sub
 
         ''' <summary>
@@ -715,7 +715,7 @@ Namespace HL7
         Public Sub LoadSettings(ByVal transmitterNode As Xml.XmlNode)
             ' Logging runs at level 4 while the settings are read; the configured level is applied
             ' after the loop.
-            Me._logging.LoggingLevel = 4
+            Me._logging.LoggingLevel = HL7Enumerations.Logging.Full
             Me.ConnectionString = Me._parentHospital.ConnectionString
 
             For Each configNode As Xml.XmlNode In transmitterNode.ChildNodes
