@@ -354,7 +354,7 @@ Public Class frmConfigureMap
             cmdTestHL7File.Visible = False
         End If
         ' For transmission type 6 the version cannot be changed here.
-        If currentMap.TransmissionType = 6 Then
+        If currentMap.TransmissionType = HL7.HL7Enumerations.TransmissionTypeEnum.Problem Then
             cmbHL7Version.Enabled = False
         End If
 
