@@ -462,13 +462,13 @@ Namespace HL7
                                         ' the outer Catch records that as an upgrade failure for
                                         ' this step.
                                         If xn.SelectSingleNode("TransmissionType") IsNot Nothing AndAlso
-                                           CInt(xn.SelectSingleNode("TransmissionType").InnerText) = 4 AndAlso
+                                           CInt(xn.SelectSingleNode("TransmissionType").InnerText) = HL7Enumerations.TransmissionTypeEnum.Note AndAlso
                                            xn.SelectSingleNode("TransmitterID") IsNot Nothing Then
                                             Dim transmitterId As String = xn.SelectSingleNode("TransmitterID").InnerText
                                             Dim sb As New Text.StringBuilder
                                             sb.AppendLine(" SELECT 1 ")
                                             sb.AppendLine(" FROM   InterfaceMaps")
-                                            sb.AppendLine(" WHERE  TransmissionType = " & 4)
+                                            sb.AppendLine(" WHERE  TransmissionType = " & SQLInt(HL7Enumerations.TransmissionTypeEnum.Note))
                                             sb.AppendLine("        AND TransmitterID = " & SQLStr(transmitterId))
                                             sb.AppendLine("        AND HospitalID = " & SQLStr(CurrentHospital.HospitalID))
                                             s = sb.ToString
