@@ -2095,7 +2095,7 @@ Partial Public Class Hospital
             Dim hospital As System.Xml.XmlNode = Nothing
             Dim hospitals As System.Xml.XmlNodeList = Config.configFile.SelectNodes("/Config/Hospital")
             For Each h As System.Xml.XmlNode In hospitals
-                If h.SelectSingleNode("Name").InnerText.ToLower = Me.Name.ToString.ToLower AndAlso h.SelectSingleNode("HospitalID").InnerText <> Me.HospitalID Then
+                If h.SelectSingleNode("Name").InnerText.ToLower = Me.Name.ToLower AndAlso h.SelectSingleNode("HospitalID").InnerText <> Me.HospitalID Then
                     Throw New DuplicateNameException("This hospital already exists.  Each hospital must have a distinct name.")
                 End If
                 If h.SelectSingleNode("HospitalID").InnerText = Me.HospitalID Then
