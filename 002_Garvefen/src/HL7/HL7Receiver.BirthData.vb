@@ -193,13 +193,13 @@ Partial Public Class HL7Receiver
                 For Each childNode In hl7Node
                     Select Case childNode.Name.ToLower
                         Case "bthphysician"
-                            physicianNameBuild = childNode.InnerText.ToString.Trim()
+                            physicianNameBuild = childNode.InnerText.Trim()
                         Case "bthphysicianofrecordid"
-                            physicianID = childNode.InnerText.ToString.Trim()
+                            physicianID = childNode.InnerText.Trim()
                         Case "bthphysicianofrecordfirstname"
-                            physicianFirstName = childNode.InnerText.ToString.Trim()
+                            physicianFirstName = childNode.InnerText.Trim()
                         Case "bthphysicianofrecordlastname"
-                            physicianLastName = childNode.InnerText.ToString.Trim()
+                            physicianLastName = childNode.InnerText.Trim()
                         Case "bthreportreleasedatetime"
                             reportReleaseDate = childNode.InnerText
                         Case "bthmessagedate"

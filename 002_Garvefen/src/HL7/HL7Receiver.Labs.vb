@@ -274,11 +274,11 @@ Partial Public Class HL7Receiver
 
                                     End If
 
-                                Case "physicianofrecordid" : sPhysicianofRecordID = xmlOBRField.InnerText.ToString.Trim
+                                Case "physicianofrecordid" : sPhysicianofRecordID = xmlOBRField.InnerText.Trim
 
-                                Case "physicianofrecordfirstname" : sPhysicianofRecordFirstName = xmlOBRField.InnerText.ToString.Trim
+                                Case "physicianofrecordfirstname" : sPhysicianofRecordFirstName = xmlOBRField.InnerText.Trim
 
-                                Case "physicianofrecordlastname" : sPhysicianofRecordLastName = xmlOBRField.InnerText.ToString.Trim
+                                Case "physicianofrecordlastname" : sPhysicianofRecordLastName = xmlOBRField.InnerText.Trim
 
                                 Case "reportreleasedatetime" : sReportReleaseDateTime = xmlOBRField.InnerText
 

@@ -76,7 +76,7 @@ Partial Public Class HL7Receiver
                 Catch ex As Exception
                     runWriteCommit = False
                     errMsg = "ERROR MESSAGE: 16" & vbNewLine & DatabaseAccessError("Could not write to the " & DataTable & " table.  The error was " & ex.ToString)
-                    errMsg &= ex.Message.ToString & vbNewLine
+                    errMsg &= ex.Message & vbNewLine
                 Finally
                     ' Runs on every attempt, so no connection is carried into the next retry.
                     ado.CloseConnection()
