@@ -1718,7 +1718,7 @@ Public Module RulesProcessor
         MaxConsecutiveHoursParams = O2Calcs.MaxConsecutiveHoursOnO2GTxPercent(dtO2Percents, 21)
 
         If MaxConsecutiveHoursParams.NoO2Records Then
-            'by definition can not be consecutive, can not meet the logic test.  Case 31406
+            'by definition can not be consecutive, can not meet the logic test.
             Return False
         End If
 
@@ -1779,7 +1779,7 @@ Public Module RulesProcessor
         MaxConsecutiveHoursParams = O2Calcs.MaxConsecutiveHoursOnO2GTxPercent(dtO2Percents, PercentO2)
 
         If MaxConsecutiveHoursParams.NoO2Records Then
-            'by definition can not be consecutive, can not meet the logic test.  Case 31406
+            'by definition can not be consecutive, can not meet the logic test.
             Return False
         End If
 
@@ -1813,7 +1813,7 @@ Public Module RulesProcessor
         O2O2ParmsForOver2hours = O2Calcs.MaxO2PercentForGTxMinutes(dtO2Percents, 120)
 
         If O2O2ParmsForOver2hours.NoO2Records Or O2O2ParmsForOver2hours.RunFoundOverMaxTimeLimit = False Then
-            'by definition can not have a max percent O2 over a period of more than 2 hours.  Case 31406    
+            'by definition can not have a max percent O2 over a period of more than 2 hours.
             Return False
         End If
 
