@@ -232,7 +232,7 @@ Public Module ModTask
                 End Select
             Catch ex As SqlClient.SqlException
                 Select Case ex.Number
-                    Case 2627
+                    Case GenericADO.ErrorCodeUniqueKeyViolation
                         ' an error from duplicate key
                         ' retry with another ID number
                         Count += 1
