@@ -369,8 +369,8 @@ Partial Public Class FrmTask
 
     Private Sub tvChecklist_ValidateLabelEdit(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinTree.ValidateLabelEditEventArgs) Handles tvChecklist.ValidateLabelEdit
         ' Count is the number of characters. 200 is allowed, 201 cancels the edit.
-        If e.LabelEditText.Count > 200 Then
-            modMsgBox.MsgBox("Caption cannot be longer than " & (200).ToString & " characters.", MsgBoxStyle.OkOnly, "Error Message")
+        If e.LabelEditText.Count > TaskNodeSettings.MaxCaptionLength Then
+            modMsgBox.MsgBox("Caption cannot be longer than " & TaskNodeSettings.MaxCaptionLength.ToString & " characters.", MsgBoxStyle.OkOnly, "Error Message")
             e.Cancel = True
         End If
     End Sub
