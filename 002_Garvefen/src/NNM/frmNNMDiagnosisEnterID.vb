@@ -10,7 +10,7 @@ Public Class frmNNMDiagnosisEnterID
         MyBase.New("frmProblem")
         InitializeComponent()
         ' Only security level 4 or higher may use New.
-        If SecurityLevel < 4 Then
+        If SecurityLevel < UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel Then
             cmdNew.Enabled = False
         End If
     End Sub
