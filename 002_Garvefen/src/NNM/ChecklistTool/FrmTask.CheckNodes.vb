@@ -23,18 +23,18 @@ Partial Public Class FrmTask
             End If
 
             ' Make sure the state can be what we want it to be.
-            If state = 2 Then
+            If state = TaskNodeData.CheckStateEnum.NA Then
                 ' N/A falls back to Unchecked when the node does not allow N/A, or when its parent
                 ' holds radio children, which are only on or off.
                 If tag.AllowNA = False OrElse ParentIsRadio Then
-                    state = 0
+                    state = TaskNodeData.CheckStateEnum.Unchecked
                 End If
             End If
 
             ' A node that cannot be checked is always stored as Unchecked and shown with image 3,
             ' whatever state was asked for.
             If Not tag.Checkable Then
-                state = 0
+                state = TaskNodeData.CheckStateEnum.Unchecked
                 node.Override.NodeAppearance.Image = 3
             Else
                 ' Set the node to the desired state.
@@ -53,7 +53,7 @@ Partial Public Class FrmTask
             tag.CheckState = CType(state, TaskNodeData.CheckStateEnum)
 
             Select Case state
-                Case 0	' Turning node off.
+                Case TaskNodeData.CheckStateEnum.Unchecked	' Turning node off.
 
                     ' First set the parent to be unchecked if node IsNot an action node.
                     If node.Parent IsNot Nothing AndAlso CType(node.Tag, TaskNodeData).IsActionNode = False AndAlso _
@@ -62,7 +62,7 @@ Partial Public Class FrmTask
                         ' Unchecking a child unchecks a dependent parent, and that recursion
                         ' continues up the tree. It stops at the root, or at a parent that cannot
                         ' be checked or whose children are independent (IndOfChildren).
-                        SetCheckNodeState(node.Parent, 0)
+                        SetCheckNodeState(node.Parent, TaskNodeData.CheckStateEnum.Unchecked)
                         SetCheckNodeFieldDefaults(node.Parent)
                     End If
 
@@ -88,7 +88,7 @@ Partial Public Class FrmTask
 
                     End If
 
-                Case 1	' Turning node on.
+                Case TaskNodeData.CheckStateEnum.Checked	' Turning node on.
 
                     If node.Parent IsNot Nothing Then
                         ' First set the parent to be checked if node IsNot an action node and is checkable and we are checking
@@ -104,7 +104,7 @@ Partial Public Class FrmTask
                                 While RootNodeSiblings.MoveNext
                                     If RootNodeSiblings.Current IsNot node Then
                                         If CType(RootNodeSiblings.Current.Tag, TaskNodeData).CheckState <> TaskNodeData.CheckStateEnum.Unchecked Then
-                                            SetCheckNodeState(RootNodeSiblings.Current, 0)
+                                            SetCheckNodeState(RootNodeSiblings.Current, TaskNodeData.CheckStateEnum.Unchecked)
                                             SetCheckNodeFieldDefaults(RootNodeSiblings.Current)
 
                                         End If
@@ -185,7 +185,7 @@ Partial Public Class FrmTask
 
                     End If
 
-                Case 2	' Turning node to N/A.
+                Case TaskNodeData.CheckStateEnum.NA	' Turning node to N/A.
 
                     ' First see if all other checkable siblings are N/A, Checked or not checked.
                     If node.Parent IsNot Nothing AndAlso CType(node.Tag, TaskNodeData).IsActionNode = False AndAlso _
