@@ -45,7 +45,7 @@ Namespace NNM.Reminders
                     completionDate = Nothing
 
                     If Not existReminder.FieldIsNull("CompletionDate") Then
-                        completionDate = CType(existReminder.FieldDate("CompletionDate"), DateTime)
+                        completionDate = existReminder.FieldDate("CompletionDate")
                     End If
 
                     If Not completionDate = Nothing And Me._PTData.FieldDate(Me._targetDateFieldName) <> Nothing Then
@@ -58,7 +58,7 @@ Namespace NNM.Reminders
                             ' Argument order matters: {0} is the old target date, {1} the
                             ' completion date, {2} the new target date and {3} the name of the
                             ' user who completed it.
-                            msg = String.Format(msg, existReminder.FieldDate("TargetDate").ToString("MM/dd/yy"), completionDate.ToString("MM/dd/yy"), CType(Me._PTData.FieldDate(Me._targetDateFieldName), Date).ToString("MM/dd/yy"), NNMMisc.GetUserFullName(existReminder.FieldStr("CompletedByID")))
+                            msg = String.Format(msg, existReminder.FieldDate("TargetDate").ToString("MM/dd/yy"), completionDate.ToString("MM/dd/yy"), Me._PTData.FieldDate(Me._targetDateFieldName).ToString("MM/dd/yy"), NNMMisc.GetUserFullName(existReminder.FieldStr("CompletedByID")))
 
                             ' Answering No lets the entry commit with its new date while the
                             ' reminder keeps its old one. The Return skips the default below that
@@ -102,9 +102,7 @@ Namespace NNM.Reminders
                     msg = "This " & Me._taskDescription & " previously generated a reminder with a target date of {0}. That reminder was marked as complete by {2} and has a completion date of {1}." & vbCrLf & vbCrLf & _
                         "If you delete this " & Me._taskDescription & ", the reminder will also be deleted." & vbCrLf & vbCrLf & _
                         "Do you want to proceed?"
-                    ' The direct cast of CompletionDate is reached only after FieldIsNull has
-                    ' ruled out a null.
-                    msg = String.Format(msg, existReminder.FieldDate("TargetDate").ToString("MM/dd/yy"), CType(existReminder.FieldDate("CompletionDate"), Date).ToString("MM/dd/yy"), NNMMisc.GetUserFullName(existReminder.FieldStr("CompletedByID")))
+                    msg = String.Format(msg, existReminder.FieldDate("TargetDate").ToString("MM/dd/yy"), existReminder.FieldDate("CompletionDate").ToString("MM/dd/yy"), NNMMisc.GetUserFullName(existReminder.FieldStr("CompletedByID")))
 
                     If modMsgBox.MsgBox(msg, MsgBoxStyle.YesNo, "Delete Confirmation") = MsgBoxResult.No Then
                         e.Err = New ErrBase("User Cancelled", "User cancelled deleting the entry.")
@@ -118,7 +116,7 @@ Namespace NNM.Reminders
             If Not Me._PTData.IsInterfaceMode Then
                 ' A target date no later than NDDateTime.MinDate counts as cleared, so the linked
                 ' reminder is deleted instead of updated.
-                If CDate(Me._PTData.FieldDate(Me._targetDateFieldName)) > NDDateTime.MinDate Then
+                If Me._PTData.FieldDate(Me._targetDateFieldName) > NDDateTime.MinDate Then
 
                     If Me._createOrUpdateReminder Then
                         'Get the generic reminder data
@@ -168,7 +166,7 @@ Namespace NNM.Reminders
                                 ' The ReminderID is written back before the entry itself is saved.
                                 ' The entry then stores the link, and its next save updates this
                                 ' reminder instead of creating another.
-                                Me._PTData.FieldInt(Me._reminderIDGeneratedFieldName) = CInt(myReminder.FieldInt("ReminderID"))
+                                Me._PTData.FieldInt(Me._reminderIDGeneratedFieldName) = myReminder.FieldInt("ReminderID")
                             Else
                                 ' Cancelling here stops the entry's commit. The reminder's error
                                 ' text is prefixed and copied onto the entry so the user sees it.
