@@ -107,7 +107,7 @@ Public Class CtlStrategyGridViewMultiSelect
     End Sub
     Public Overrides Sub GetScreenValue()
         Dim CodesTab As DataTable = DirectCast(Entity.Field(FieldName), DataTable)
-        Dim ActualInfo As DataTable = DirectCast(CType(Ctl.DataSource, DataView).Table, DataTable)
+        Dim ActualInfo As DataTable = CType(Ctl.DataSource, DataView).Table
 
         ' Rows added below set only the code ID column. Constraint checks on CodesTab are
         ' suspended first through a non-public DataTable property.
