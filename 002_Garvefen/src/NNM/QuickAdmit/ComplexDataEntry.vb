@@ -235,8 +235,7 @@ Public Class ComplexIsRequired_FromConfig
   End Sub
   Public Function IsRequired() As Boolean Implements IComplexIsRequired.IsRequired
     ' Read on every call, so the current configuration value decides the outcome.
-    Dim ReturnValue As Boolean = NNMConfigItem(_configItem)
-    Return ReturnValue
+    Return NNMConfigItem(_configItem)
   End Function
 End Class
 
@@ -255,13 +254,11 @@ Public Class ComplexIsDisallowed_ConfigHasNoValue
   ''' The field is disallowed while the configuration item is empty or whitespace.
   ''' </summary>
   Public Function IsDisallowed() As Boolean Implements IComplexIsDisallowed.IsDisallowed
-    Dim ReturnValue As Boolean = String.IsNullOrWhiteSpace(NNMConfigItem(_configItem))
-    Return ReturnValue
+    Return String.IsNullOrWhiteSpace(NNMConfigItem(_configItem))
   End Function
 
   Public Function GetDisallowedReason() As String Implements IComplexIsDisallowed.GetDisallowedReason
-    Dim ReturnValue As String = "The configuration item '" & _configItemLabel & "' is not set or enabled."
-    Return ReturnValue
+    Return "The configuration item '" & _configItemLabel & "' is not set or enabled."
   End Function
 End Class
 
@@ -602,8 +599,7 @@ Public Class ComplexDataEntry_PhysicianPicker
 
   Public Function MeetsIsRequiredCondition(Entity As QuickAdmitData, ByRef ErrFieldName As String) As Boolean Implements IComplexDataEntry.MeetsIsRequiredCondition
     ErrFieldName = _fieldDef.NNMTableName & "." & _fieldName
-    Dim ReturnValue As Boolean = (Entity.FieldStr(_fieldDef.NNMTableName & "." & _fieldName).Length) > 0
-    Return ReturnValue
+    Return (Entity.FieldStr(_fieldDef.NNMTableName & "." & _fieldName).Length) > 0
   End Function
 
   Private Sub AfterEntityChange(sender As Object, e As EventArgs)
@@ -641,8 +637,7 @@ Public Class ComplexDataEntry_BloodPressure
   Public Function MeetsIsRequiredCondition(Entity As QuickAdmitData, ByRef ErrFieldName As String) As Boolean Implements IComplexDataEntry.MeetsIsRequiredCondition
     ' The checked field is fixed and does not depend on the FieldDef.
     ErrFieldName = "NrsVitals1.BPText"
-    Dim ReturnValue As Boolean = (Entity.FieldStr(ErrFieldName).Length) > 0
-    Return ReturnValue
+    Return (Entity.FieldStr(ErrFieldName).Length) > 0
   End Function
 
   Public Sub SetFieldDef(FieldDef As FieldDef) Implements IComplexDataEntry.SetFieldDef
