@@ -198,8 +198,8 @@ Public Class TaskNodeSettings
             m_IndOfChildren = o.m_IndOfChildren
             m_AllowChildrenToMove = o.m_AllowChildrenToMove
             m_PrintWithParent = o.m_PrintWithParent
-            For Each ig3 As TaskNodeSettings In o.m_Children
-                m_Children.Add(New TaskNodeSettings(ig3))
+            For Each child As TaskNodeSettings In o.m_Children
+                m_Children.Add(New TaskNodeSettings(child))
             Next
         Catch ex As Exception
             GenericErrorPrompt(ex, "", True, False)
@@ -335,8 +335,8 @@ Public Class TaskNodeSettings
             ' The Nodes element is always written, even when empty, and it is attached after the
             ' children are filled.
             Dim N As Xml.XmlNode = Doc.CreateElement("Nodes")
-            For Each ig3 As TaskNodeSettings In m_Children
-                ig3.ExportToXML(Doc, N)
+            For Each child As TaskNodeSettings In m_Children
+                child.ExportToXML(Doc, N)
             Next
             T.AppendChild(N)
         Catch ex As Exception
