@@ -686,7 +686,7 @@ Public Module ModTask
         Dim Da As DbDataAdapter = Nothing
         Dim NoteLineCodes As DataTable = Nothing
         CreateDaAndFillDs(Da, "select * from NoteLineCodes where NoteLineCodeID = " & SQLStr(NoteLineCodeID), DaCommands.dacAll, True, NoteLineCodes, CnGetTransaction, False)
-        Dim currentNldx As DataRow = NoteLineCodes.Rows(0)
+        Dim currentNoteLine As DataRow = NoteLineCodes.Rows(0)
         ' complicated query to deal with the null note line codes in the task codes --> ALL note line codes
         Dim dt As DataTable = Nothing
         Dim qry As New StringBuilder
@@ -699,7 +699,7 @@ Public Module ModTask
 
         CreateAndFillDt(qry.ToString, dt, CnGetTransaction)
 
-        Dim desc As String = DbStr(currentNldx("HelpDescription"))
+        Dim desc As String = DbStr(currentNoteLine("HelpDescription"))
         Dim NoteDescToReplaceLoc As Integer = desc.IndexOf(NoteDescIncludesTask)
 
         ' Everything from the marker to the end is dropped, so any text placed after the task list
@@ -708,8 +708,8 @@ Public Module ModTask
         desc = desc.Replace(Notedescincludestask_OLD, "").Trim()
 
         If dt.Rows.Count > 0 Then
-            currentNldx("ClinicalDataRetrieved") = True     'this indicates that there is clinical data
-            currentNldx("GeneralTaskDataRetrieved") = True  ' this indicates that general task data is retrieved for this note
+            currentNoteLine("ClinicalDataRetrieved") = True     'this indicates that there is clinical data
+            currentNoteLine("GeneralTaskDataRetrieved") = True  ' this indicates that general task data is retrieved for this note
             Dim tdes As String = ""
             For Each row As DataRow In dt.Rows
                 tdes = CCM(tdes, """" & DbStr(row("TaskDescription")) & """", ", ")
@@ -722,14 +722,14 @@ Public Module ModTask
         Else
             If desc.Length = 0 Then
                 desc = NoteDescNoData
-                currentNldx("ClinicalDataRetrieved") = False     'this indicates that there is no clinical data
+                currentNoteLine("ClinicalDataRetrieved") = False     'this indicates that there is no clinical data
             End If
-            currentNldx("GeneralTaskDataRetrieved") = False
+            currentNoteLine("GeneralTaskDataRetrieved") = False
         End If
 
-        currentNldx("HelpDescription") = desc
+        currentNoteLine("HelpDescription") = desc
 
-        clsNNMAudit.AuditNNMCreateChangeRecord(GetConnection, CurrentUserID, 0, "NoteLineCodes", currentNldx)
+        clsNNMAudit.AuditNNMCreateChangeRecord(GetConnection, CurrentUserID, 0, "NoteLineCodes", currentNoteLine)
 
         Da.Update(NoteLineCodes)
     End Sub
@@ -743,7 +743,7 @@ Public Module ModTask
         Dim Da As DbDataAdapter = Nothing
         Dim NoteLineCodes As DataTable = Nothing
         CreateDaAndFillDs(Da, "select * from NoteLineCodes where NoteLineCodeID = " & SQLStr(NoteLineCodeID), DaCommands.dacAll, True, NoteLineCodes, CnGetTransaction, False)
-        Dim currentNldx As DataRow = NoteLineCodes.Rows(0)
+        Dim currentNoteLine As DataRow = NoteLineCodes.Rows(0)
 
         ' complicated query to deal with the null note line codes in the task codes --> ALL note line codes
         Dim dt As DataTable = Nothing
@@ -758,7 +758,7 @@ Public Module ModTask
 
         CreateAndFillDt(qry.ToString, dt, CnGetTransaction)
 
-        Dim desc As String = DbStr(currentNldx("HelpDescription"))
+        Dim desc As String = DbStr(currentNoteLine("HelpDescription"))
         Dim NoteDescToReplaceLoc As Integer = desc.IndexOf(NoteDescIncludesTask)
 
         If NoteDescToReplaceLoc >= 0 Then desc = desc.Substring(0, NoteDescToReplaceLoc).Trim() ' trim off the part I want to replace
@@ -768,12 +768,12 @@ Public Module ModTask
         ' problem is the desc embedded in UniversalConfig stores NDR information... creating an automatic desc for NNM going forward
         ' does not work... we have to allow for overwrite of the content.... so an additional field in universalconfig is required to make this work
         ' we reset it to its original desc if current note desc does not have clinical data
-        If Not DbBool(currentNldx("ClinicalDataRetrieved")) Then
-            currentNldx("ClinicalDataRetrieved") = True
+        If Not DbBool(currentNoteLine("ClinicalDataRetrieved")) Then
+            currentNoteLine("ClinicalDataRetrieved") = True
             desc = "" ' we had "No clinical data" in the desc ... since clinical data is now added (when done in setup) --> we reset
         End If
 
-        currentNldx("GeneralTaskDataRetrieved") = True  ' this indicates that general task data is retrieved for this note
+        currentNoteLine("GeneralTaskDataRetrieved") = True  ' this indicates that general task data is retrieved for this note
         Dim tdes As String = ""
         For Each row As DataRow In dt.Rows
             tdes = CCM(tdes, """" & DbStr(row("TaskDescription")) & """", ", ")
@@ -782,9 +782,9 @@ Public Module ModTask
         ' build the new description
         Dim finalTaskDes As String = NoteDescIncludesTask & " " & tdes
 
-        currentNldx("HelpDescription") = CCM(desc, finalTaskDes, vbNewLine & vbNewLine)
+        currentNoteLine("HelpDescription") = CCM(desc, finalTaskDes, vbNewLine & vbNewLine)
 
-        clsNNMAudit.AuditNNMCreateChangeRecord(GetConnection, CurrentUserID, 0, "NoteLineCodes", currentNldx)
+        clsNNMAudit.AuditNNMCreateChangeRecord(GetConnection, CurrentUserID, 0, "NoteLineCodes", currentNoteLine)
 
         Da.Update(NoteLineCodes)
     End Sub
