@@ -158,7 +158,7 @@ Partial Public Class clsFormatNotes
         Call Format_RESP_Lines_Get_BloodGas()
 
     End Sub
-    'Issue 195: Use NURSING FLOWSHEET code entries to document resp. status in progress notes.
+    'Use NURSING FLOWSHEET code entries to document resp. status in progress notes.
     Private Sub Format_RESP_Lines_NursingFlowsheet()
         'Supplemental O2 
         Dim sRespInfo As String, sSql As String, dt As DataTable
