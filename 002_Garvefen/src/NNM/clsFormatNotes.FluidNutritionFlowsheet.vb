@@ -196,7 +196,7 @@ End Sub
 ''' </summary>
 Private Sub Format_FluidTarget_Lines(Optional ByVal MyLineLevel As Integer = 3)
     Dim myline As String = ""
-    'Bugzilla 130 clarify how we handle multiple units of measure and change in mild 4.18.2014
+    'clarify how we handle multiple units of measure and change in mild 4.18.2014
     If myFNCalcs Is Nothing Then
         myline = "A working weight was not found within 48 hours prior to " & DataRetrievalEndDateTime.ToStrISODateTimeFmt & ", which is the end of the retrieval timeframe for your note.  Cannot proceed without working weight. "
         Me.Print_Line(myline, MyLineLevel, LineTypeEnum.DataLine)

@@ -295,7 +295,7 @@ Partial Public Class clsFormatNotes
         If dtCT.Rows.Count > 0 Then
             Gen_CTScan_Detail(dtCT.Rows(0), True)
 
-            ' 18770: Provide most recent Head CT and most current MRI regardless of date.
+            ' Provide most recent Head CT and most current MRI regardless of date.
             If dtCT.Rows.Count > 1 Then
                 ' Rows are newest first, so the first row whose ExamType differs from row 0 is the
                 ' newest exam of another type. Exit For caps the output at two exams, and a third

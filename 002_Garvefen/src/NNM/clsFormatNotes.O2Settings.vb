@@ -136,7 +136,7 @@ Partial Public Class clsFormatNotes
                         End If
 
                         If Not IsDBNull(r("PressureSupport")) Then
-                            'TFS#19441: Pressure support should be shown/calculated in data lines and record with respect to NFS flag
+                            'Pressure support should be shown/calculated in data lines and record with respect to NFS flag
                             If Not NursingFlowsheetEnabled Then
                                 myO2String &= "Pressure Support " & modExtensions.ToStrISODecimalPlaces(GenericADO.DbDbl(r("PressureSupport")), -1, "InfantO2TherapyRunDetails", "PressureSupport") & "    "
                             Else
