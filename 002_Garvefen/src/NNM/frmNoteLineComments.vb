@@ -28,7 +28,7 @@ Partial Public Class frmNoteLineComments
 
     Private Sub frmNoteLineComments_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
-        If SecurityLevel < 4 Then 'Not Full Access 
+        If SecurityLevel < UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel Then 'Not Full Access 
             'Disable the editing controls
             cmdDelete.Enabled = False
             cmdCopyComments.Enabled = False

@@ -20,7 +20,7 @@ Public Class frmNoteLineFindID
 
 	Private Sub frmNoteLineFindID_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
 		' Users below security level 4 cannot add codes.
-		If CInt(Me.SecurityLevel) < 4 Then
+		If Me.SecurityLevel < UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel Then
 			Me.cmdAdd.Enabled = False
 		End If
 	End Sub
