@@ -40,15 +40,15 @@ Partial Public Class clsFormatNotes
                 drCL.SetField(Of Boolean)("ShouldPrint", False)
                 Select Case NodePrintStatus
                     'Print All
-                    Case 0
+                    Case ChecklistTool.NodePrintStatus.AllNodes
                         drCL("ShouldPrint") = True
                         'Print all checked
-                    Case 1
+                    Case ChecklistTool.NodePrintStatus.OnlyCompletedNodes
                         If Not IsDBNull(drCL("ChecklistDate")) Then
                             drCL("ShouldPrint") = True
                         End If
                         'Print Data Retrieval
-                    Case 2
+                    Case ChecklistTool.NodePrintStatus.OnlyCompletedWithinTimeframe
                         ' A row counts only with a ChecklistDate whose combined date and time
                         ' falls inside the retrieval window, with both ends included. Rows without
                         ' a date are skipped before the combine.
@@ -63,7 +63,7 @@ Partial Public Class clsFormatNotes
 
             ' Print All already includes every row, so the tree passes only run for the filtered
             ' modes. Their order matters: later passes build on rows marked by earlier ones.
-            If NodePrintStatus <> 0 Then
+            If NodePrintStatus <> ChecklistTool.NodePrintStatus.AllNodes Then
                 Dim r As Integer
                 Dim cc As Integer
 

@@ -179,9 +179,9 @@ Partial Public Class clsFormatNotes
                 nodePrintStatus = DbInt(dr.Item("NodePrintStatusIncomplete"))
                 ' For incomplete tasks, status 3 always drops the task. Status 2 keeps it only if
                 ' a TaskResults entry falls inside the retrieval window.
-                If nodePrintStatus = 3 Then
+                If nodePrintStatus = ChecklistTool.NodePrintStatus.NoNodes Then
                     Continue For
-                ElseIf nodePrintStatus = 2 Then
+                ElseIf nodePrintStatus = ChecklistTool.NodePrintStatus.OnlyCompletedWithinTimeframe Then
                     SQL = "Select top 1 'found' " & _
                           "FROM TaskResults " & _
                           " WHERE TaskID = " & DbInt(dr.Item("TaskID")) & _
@@ -226,7 +226,7 @@ Partial Public Class clsFormatNotes
                     Call Print_Line(" ", 3, LineTypeEnum.DataLine)
                     Call Print_Line(DefLineData, 3, LineTypeEnum.DataLine)
                 End If
-            ElseIf nodePrintStatus <> 3 Then
+            ElseIf nodePrintStatus <> ChecklistTool.NodePrintStatus.NoNodes Then
                 If DbStr(dr.Item("TaskType")) = "Score Tree" Then
                     DefLineData = DbStr(dr.Item("TaskDescription")) & " by " & FormatedName(dr.Item("FirstName"), dr.Item("MiddleName"), dr.Item("LastName")) & " on " & DbDateTimeCombineStr(dr.Item("DataDate"), dr.Item("DataTime"))
                 ElseIf IsDBNull(dr.Item("DataDate")) Then
