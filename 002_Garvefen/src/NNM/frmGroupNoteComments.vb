@@ -233,8 +233,8 @@ Public Class frmGroupNoteComments
 				Dim dr As DataRow = DirectCast(gridThatTriggered.DataSource, DataTable).DefaultView.Item(_dragRow).Row
 				' Drop handlers compare this against control names, so renaming either grid breaks
 				' dragging.
-				_dragFrom = CType(gridThatTriggered, Control).Name
-				CType(gridThatTriggered, Control).DoDragDrop(dr, DragDropEffects.Copy)
+				_dragFrom = gridThatTriggered.Name
+				gridThatTriggered.DoDragDrop(dr, DragDropEffects.Copy)
 			End If
 		End If
 	End Sub

@@ -198,7 +198,7 @@ Public Class frmPatientNoteLines
             grd.Row = _dragRow
             ' _dragRow is a DefaultView index, so the row is read through the view rather than
             ' through Rows.
-            Dim dr As DataRow = CType(CType(grd.DataSource, DataTable).DefaultView(_dragRow).Row, DataRow)
+            Dim dr As DataRow = CType(grd.DataSource, DataTable).DefaultView(_dragRow).Row
             ' _dragFrom is set before DoDragDrop because the drop handlers read it to tell where
             ' the DataRow came from. It holds the control's Name, so renaming a grid breaks the
             ' Select Case and the delete-button checks.
