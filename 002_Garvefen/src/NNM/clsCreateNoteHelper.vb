@@ -399,10 +399,10 @@ Public Class clsCreateNoteHelper
 
         'Add lines for each template item currently not on the note, else update it
         Dim notelines As New mstPatientNoteLines(Infant, NoteID)
-        Dim NoteLineComments As IDbTransaction
+        Dim SaveTrans As IDbTransaction
 
-        Dim Comments As DataTable = Nothing
-        CreateAndFillDt("SELECT * FROM NoteTemplateLines WHERE TemplateID = " & TemplateID & " ORDER BY ProblemNumber ASC", Comments)
+        Dim TemplateLines As DataTable = Nothing
+        CreateAndFillDt("SELECT * FROM NoteTemplateLines WHERE TemplateID = " & TemplateID & " ORDER BY ProblemNumber ASC", TemplateLines)
 
         ' Seeding this counter turns on explicit comment IDs and timestamps in the two helper
         ' methods. All comments added by one apply get consecutive IDs above the org's current
@@ -414,10 +414,10 @@ Public Class clsCreateNoteHelper
 
         ' This branch handles a note that has no lines yet.
         If notelines.Count = 0 Then
-            NoteLineComments = CnBeginTransaction()
-            For Each TemplateCode As DataRow In Comments.Rows
+            SaveTrans = CnBeginTransaction()
+            For Each TemplateCode As DataRow In TemplateLines.Rows
                 Dim NewNoteLine As mdlPatientNoteLines = AddNoteLineFromTemplate(notelines, TemplateCode, NoteID, 0)
-                AddNoteLineCommentsFromTemplate(NewNoteLine, TemplateCode, NoteLineComments)
+                AddNoteLineCommentsFromTemplate(NewNoteLine, TemplateCode, SaveTrans)
             Next
         Else
 
@@ -427,14 +427,14 @@ Public Class clsCreateNoteHelper
                 Exit Sub
             End If
 
-            NoteLineComments = CnBeginTransaction()
+            SaveTrans = CnBeginTransaction()
 
             For Each SingleLine As mdlPatientNoteLines In notelines
                 SingleLine.Fields("ProblemNumber") = DbInt(SingleLine.Fields("ProblemNumber")) + 10000 'need to get them out of the way of the incoming template if in the same number...odd events occur, most specifically assigns to Labs go horribly wrong (or the record is deleted). (*Old code was 100) old sequence blew away the diagnosis transinfo record.
                 SingleLine.Fields("PrintOnNote") = "No"
                 SingleLine.Commit()
             Next
-            For Each TemplateCode As DataRow In Comments.Rows
+            For Each TemplateCode As DataRow In TemplateLines.Rows
                 ' Lines are matched on NoteLineCodeID only. Each template row updates at most the
                 ' first matching line. Existing lines the template does not match stay hidden with
                 ' their raised ProblemNumber until the renumbering below.
@@ -457,7 +457,7 @@ Public Class clsCreateNoteHelper
                     ' In this branch the template's ProblemNumber is passed as CurrentProblemID.
                     ' Any nonzero value is therefore also stored as the new line's
                     ' InfantProblemID.
-                    AddNoteLineCommentsFromTemplate(NewNoteLine, TemplateCode, NoteLineComments)
+                    AddNoteLineCommentsFromTemplate(NewNoteLine, TemplateCode, SaveTrans)
 
                 End If
             Next
@@ -477,7 +477,7 @@ Public Class clsCreateNoteHelper
 
         ' The transaction is committed only after the renumbering, so every line and comment
         ' change above is part of it.
-        NoteLineComments.Commit()
+        SaveTrans.Commit()
 
     End Sub
 
