@@ -18,7 +18,7 @@ Partial Public Class clsFormatNotes
         ' or unrecognised result keeps -1, so two such sides rank as equal.
         Dim intLeftRank As Integer = -1
         Dim intRightRank As Integer = -1
-        Dim strLeftRight, strText As String
+        Dim strLeftSide, strText As String
         Dim blnSameBleed As Boolean
 
         ' determine same worst left/right finding
@@ -55,55 +55,55 @@ Partial Public Class clsFormatNotes
             blnSameBleed = False
         End If
 
-        strLeftRight = ""
+        strLeftSide = ""
         ' Len is used as a truth value here, so any non-blank result enters the branch.
         If Len(Trim(GenericADO.DbStr(drHeadUltrasound.Item("LeftResult")))) Then
             If Not blnSameBleed Then
-                strLeftRight = GenericADO.DbStr(drHeadUltrasound.Item("LeftResult")) & " Left" & "   "
+                strLeftSide = GenericADO.DbStr(drHeadUltrasound.Item("LeftResult")) & " Left" & "   "
                 If Len(Trim(GenericADO.DbStr(drHeadUltrasound.Item("LeftStatus")))) Then
-                    strLeftRight = strLeftRight & GenericADO.DbStr(drHeadUltrasound.Item("LeftStatus")) & "  "
+                    strLeftSide = strLeftSide & GenericADO.DbStr(drHeadUltrasound.Item("LeftStatus")) & "  "
                 End If
             Else
                 ' bilateral will handle this at the end.
                 If Len(Trim(GenericADO.DbStr(drHeadUltrasound.Item("LeftStatus")))) Then
                     ' In the bilateral case the grade itself is printed once from LeftResult, so
                     ' only the status is kept for each side.
-                    strLeftRight = "Left side " & GenericADO.DbStr(drHeadUltrasound.Item("LeftStatus")) & "  "
+                    strLeftSide = "Left side " & GenericADO.DbStr(drHeadUltrasound.Item("LeftStatus")) & "  "
                 End If
             End If
         End If
         ' Hydrocephalus is reported even when the result is blank. The wording depends on whether
         ' the side already has text, for example "Left hydrocephalus present " alone.
         If GenericADO.DbBool(drHeadUltrasound.Item("LeftHydrocephalus")) Then
-            If Trim(strLeftRight) = "" Then
-                strLeftRight = "Left hydrocephalus present "
+            If Trim(strLeftSide) = "" Then
+                strLeftSide = "Left hydrocephalus present "
             Else
-                strLeftRight = strLeftRight & " " & "Hydrocephalus present "
+                strLeftSide = strLeftSide & " " & "Hydrocephalus present "
             End If
         End If
 
-        Dim strResults, strStatus, strLeftRightHolder As String
-        strLeftRightHolder = ""
+        Dim strResults, strStatus, strRightSide As String
+        strRightSide = ""
         If Len(Trim(GenericADO.DbStr(drHeadUltrasound.Item("RightResult")))) Then
             strResults = GenericADO.DbStr(drHeadUltrasound.Item("RightResult"))
             strStatus = GenericADO.DbStr(drHeadUltrasound.Item("RightStatus"))
             If Not blnSameBleed Then
-                strLeftRightHolder = strResults & " Right" & "   "
+                strRightSide = strResults & " Right" & "   "
                 If Len(Trim(strStatus)) Then
-                    strLeftRightHolder = strLeftRightHolder & strStatus & " "
+                    strRightSide = strRightSide & strStatus & " "
                 End If
             Else
                 ' bilateral will handle this at the end.
                 If Len(Trim(strStatus)) Then
-                    strLeftRightHolder = "Right side " & strStatus & " "
+                    strRightSide = "Right side " & strStatus & " "
                 End If
             End If
         End If
         If GenericADO.DbBool(drHeadUltrasound.Item("RightHydrocephalus")) Then
-            If Trim(strLeftRightHolder) = "" Then
-                strLeftRightHolder = "Right hydrocephalus present "
+            If Trim(strRightSide) = "" Then
+                strRightSide = "Right hydrocephalus present "
             Else
-                strLeftRightHolder = strLeftRightHolder & " " & "Hydrocephalus present "
+                strRightSide = strRightSide & " " & "Hydrocephalus present "
             End If
         End If
 
@@ -112,7 +112,7 @@ Partial Public Class clsFormatNotes
             ' The bilateral grade is taken from LeftResult only, which holds because the ranks are
             ' equal.
             strText = strText & GenericADO.DbStr(drHeadUltrasound.Item("LeftResult")) & " bilaterally    "
-            strText = strText & strLeftRight & "   " & strLeftRightHolder
+            strText = strText & strLeftSide & "   " & strRightSide
             If DarFormat Then
                 strText = "D:  " & strText
             End If
@@ -121,34 +121,34 @@ Partial Public Class clsFormatNotes
             ' The side with the higher rank prints first. On a tie that is not merged, the right
             ' side prints first.
             If intLeftRank > intRightRank Then
-                If Trim(strLeftRight) <> "" Then
+                If Trim(strLeftSide) <> "" Then
                     strText = ""
-                    strText = strText & strLeftRight
+                    strText = strText & strLeftSide
                     If DarFormat Then
                         strText = "D:  " & strText
                     End If
                     Print_Line(strText, 4, LineTypeEnum.DataLine)
                 End If
-                If Trim(strLeftRightHolder) <> "" Then
+                If Trim(strRightSide) <> "" Then
                     strText = ""
-                    strText = strText & strLeftRightHolder
+                    strText = strText & strRightSide
                     If DarFormat Then
                         strText = "D:  " & strText
                     End If
                     Print_Line(strText, 4, LineTypeEnum.DataLine)
                 End If
             Else
-                If Trim(strLeftRightHolder) <> "" Then
+                If Trim(strRightSide) <> "" Then
                     strText = ""
-                    strText = strText & strLeftRightHolder
+                    strText = strText & strRightSide
                     If DarFormat Then
                         strText = "D:  " & strText
                     End If
                     Print_Line(strText, 4, LineTypeEnum.DataLine)
                 End If
-                If Trim(strLeftRight) <> "" Then
+                If Trim(strLeftSide) <> "" Then
                     strText = ""
-                    strText = strText & strLeftRight
+                    strText = strText & strLeftSide
                     If DarFormat Then
                         strText = "D:  " & strText
                     End If
@@ -182,18 +182,18 @@ Partial Public Class clsFormatNotes
         Else
             blnSameBleed = False
         End If
-        strLeftRight = ""
+        strLeftSide = ""
         Dim blnHasLocation As Boolean = False
         If Len(Trim(GenericADO.DbStr(drHeadUltrasound.Item("LeftSidePVLResult")))) Then
             If Not blnSameBleed Then
-                strLeftRight = "Left Side: " & GenericADO.DbStr(drHeadUltrasound.Item("LeftSidePVLResult"))
+                strLeftSide = "Left Side: " & GenericADO.DbStr(drHeadUltrasound.Item("LeftSidePVLResult"))
                 If Len(Trim(GenericADO.DbStr(drHeadUltrasound.Item("LeftSidePVLStatus")))) Then
-                    strLeftRight = strLeftRight & ",   " & GenericADO.DbStr(drHeadUltrasound.Item("LeftSidePVLStatus"))
+                    strLeftSide = strLeftSide & ",   " & GenericADO.DbStr(drHeadUltrasound.Item("LeftSidePVLStatus"))
                 End If
             Else
                 ' bilateral will handle this at the end.
                 If Len(Trim(GenericADO.DbStr(drHeadUltrasound.Item("LeftSidePVLStatus")))) Then
-                    strLeftRight = "Left side: " & GenericADO.DbStr(drHeadUltrasound.Item("LeftSidePVLStatus"))
+                    strLeftSide = "Left side: " & GenericADO.DbStr(drHeadUltrasound.Item("LeftSidePVLStatus"))
                 End If
 
             End If
@@ -203,93 +203,93 @@ Partial Public Class clsFormatNotes
             If GenericADO.DbBool(drHeadUltrasound.Item("LeftSidePVLFrontal")) Then
                 ' If no result or status text was built, the side label is added first so the
                 ' location list still names its side.
-                If strLeftRight = "" Then strLeftRight = "Left Side: "
+                If strLeftSide = "" Then strLeftSide = "Left Side: "
                 blnHasLocation = True
-                strLeftRight = strLeftRight & ", Location: Frontal"
+                strLeftSide = strLeftSide & ", Location: Frontal"
             End If
             If GenericADO.DbBool(drHeadUltrasound.Item("LeftSidePVLParietal")) Then
-                If strLeftRight = "" Then strLeftRight = "Left Side: "
+                If strLeftSide = "" Then strLeftSide = "Left Side: "
                 If blnHasLocation Then
-                    strLeftRight = strLeftRight & ", "
+                    strLeftSide = strLeftSide & ", "
                 Else
                     blnHasLocation = True
-                    strLeftRight = strLeftRight & ", " & "Location: "
+                    strLeftSide = strLeftSide & ", " & "Location: "
                 End If
-                strLeftRight = strLeftRight & "Parietal"
+                strLeftSide = strLeftSide & "Parietal"
             End If
             If GenericADO.DbBool(drHeadUltrasound.Item("LeftSidePVLOccipital")) Then
-                If strLeftRight = "" Then strLeftRight = "Left Side: "
+                If strLeftSide = "" Then strLeftSide = "Left Side: "
                 If blnHasLocation Then
-                    strLeftRight = strLeftRight & ", "
+                    strLeftSide = strLeftSide & ", "
                 Else
                     blnHasLocation = True
-                    strLeftRight = strLeftRight & ", " & "Location: "
+                    strLeftSide = strLeftSide & ", " & "Location: "
                 End If
-                strLeftRight = strLeftRight & "Occipital"
+                strLeftSide = strLeftSide & "Occipital"
             End If
             If GenericADO.DbBool(drHeadUltrasound.Item("LeftSidePVLCaudothalamic")) Then
-                If strLeftRight = "" Then strLeftRight = "Left Side: "
+                If strLeftSide = "" Then strLeftSide = "Left Side: "
                 If blnHasLocation Then
-                    strLeftRight = strLeftRight & ", "
+                    strLeftSide = strLeftSide & ", "
                 Else
                     blnHasLocation = True
-                    strLeftRight = strLeftRight & ", " & "Location: "
+                    strLeftSide = strLeftSide & ", " & "Location: "
                 End If
-                strLeftRight = strLeftRight & "Caudothalamic"
+                strLeftSide = strLeftSide & "Caudothalamic"
             End If
 
         End If
-        Dim strLeftRightHolder2 As String
-        strLeftRightHolder2 = ""
+        Dim strRightSidePVL As String
+        strRightSidePVL = ""
         ' The flag is reset so the right side's list starts with its own "Location: " label.
         blnHasLocation = False
         If Len(Trim(GenericADO.DbStr(drHeadUltrasound.Item("RightSidePVLResult")))) Then
             If Not blnSameBleed Then
-                strLeftRightHolder2 = "Right Side: " & GenericADO.DbStr(drHeadUltrasound.Item("RightSidePVLResult"))
+                strRightSidePVL = "Right Side: " & GenericADO.DbStr(drHeadUltrasound.Item("RightSidePVLResult"))
                 If Len(Trim(GenericADO.DbStr(drHeadUltrasound.Item("RightSidePVLStatus")))) Then
-                    strLeftRightHolder2 = strLeftRightHolder2 & ",   " & GenericADO.DbStr(drHeadUltrasound.Item("RightSidePVLStatus"))
+                    strRightSidePVL = strRightSidePVL & ",   " & GenericADO.DbStr(drHeadUltrasound.Item("RightSidePVLStatus"))
                 End If
             Else
                 ' bilateral will handle this at the end.
                 If Len(Trim(GenericADO.DbStr(drHeadUltrasound.Item("RightSidePVLStatus")))) Then
-                    strLeftRightHolder2 = "Right Side: " & GenericADO.DbStr(drHeadUltrasound.Item("RightSidePVLStatus"))
+                    strRightSidePVL = "Right Side: " & GenericADO.DbStr(drHeadUltrasound.Item("RightSidePVLStatus"))
                 End If
 
             End If
             If GenericADO.DbBool(drHeadUltrasound.Item("RightSidePVLFrontal")) Then
-                If strLeftRightHolder2 = "" Then strLeftRightHolder2 = "Right Side:"
+                If strRightSidePVL = "" Then strRightSidePVL = "Right Side:"
                 blnHasLocation = True
-                strLeftRightHolder2 = strLeftRightHolder2 & ", Location: Frontal"
+                strRightSidePVL = strRightSidePVL & ", Location: Frontal"
             End If
             If GenericADO.DbBool(drHeadUltrasound.Item("RightSidePVLParietal")) Then
-                If strLeftRightHolder2 = "" Then strLeftRightHolder2 = "Right Side: "
+                If strRightSidePVL = "" Then strRightSidePVL = "Right Side: "
                 If blnHasLocation Then
-                    strLeftRightHolder2 = strLeftRightHolder2 & ", "
+                    strRightSidePVL = strRightSidePVL & ", "
                 Else
                     blnHasLocation = True
-                    strLeftRightHolder2 = strLeftRightHolder2 & ", " & "Location: "
+                    strRightSidePVL = strRightSidePVL & ", " & "Location: "
                 End If
-                strLeftRightHolder2 = strLeftRightHolder2 & "Parietal"
+                strRightSidePVL = strRightSidePVL & "Parietal"
             End If
             If GenericADO.DbBool(drHeadUltrasound.Item("RightSidePVLOccipital")) Then
-                If strLeftRightHolder2 = "" Then strLeftRightHolder2 = "Right Side: "
+                If strRightSidePVL = "" Then strRightSidePVL = "Right Side: "
                 If blnHasLocation Then
-                    strLeftRightHolder2 = strLeftRightHolder2 & ", "
+                    strRightSidePVL = strRightSidePVL & ", "
                 Else
                     blnHasLocation = True
-                    strLeftRightHolder2 = strLeftRightHolder2 & ", " & "Location: "
+                    strRightSidePVL = strRightSidePVL & ", " & "Location: "
                 End If
-                strLeftRightHolder2 = strLeftRightHolder2 & "Occipital"
+                strRightSidePVL = strRightSidePVL & "Occipital"
             End If
             If GenericADO.DbBool(drHeadUltrasound.Item("RightSidePVLCaudothalamic")) Then
-                If strLeftRightHolder2 = "" Then strLeftRightHolder2 = "Right Side: "
+                If strRightSidePVL = "" Then strRightSidePVL = "Right Side: "
                 If blnHasLocation Then
-                    strLeftRightHolder2 = strLeftRightHolder2 & ", "
+                    strRightSidePVL = strRightSidePVL & ", "
                 Else
                     blnHasLocation = True
-                    strLeftRightHolder2 = strLeftRightHolder2 & ", " & "Location: "
+                    strRightSidePVL = strRightSidePVL & ", " & "Location: "
                 End If
-                strLeftRightHolder2 = strLeftRightHolder2 & "Caudothalamic"
+                strRightSidePVL = strRightSidePVL & "Caudothalamic"
             End If
 
         End If
@@ -297,11 +297,11 @@ Partial Public Class clsFormatNotes
             ' The bilateral PVL grade comes from LeftSidePVLResult. Each side's status and
             ' locations follow in parentheses, separated by ";  ".
             strText = "PVL: " & GenericADO.DbStr(drHeadUltrasound.Item("LeftSidePVLResult")) & " bilaterally"
-            If Trim(strLeftRight) <> "" Then
-                strText = strText & ";  " & "(" & strLeftRight & ")"
+            If Trim(strLeftSide) <> "" Then
+                strText = strText & ";  " & "(" & strLeftSide & ")"
             End If
-            If Trim(strLeftRightHolder2) <> "" Then
-                strText = strText & ";  " & "(" & strLeftRightHolder2 & ")"
+            If Trim(strRightSidePVL) <> "" Then
+                strText = strText & ";  " & "(" & strRightSidePVL & ")"
             End If
             If Trim(strText) <> "" Then
                 If DarFormat Then
@@ -314,25 +314,25 @@ Partial Public Class clsFormatNotes
             ' Same ordering rule as the bleed lines: the higher rank goes first and a tie puts the
             ' right side first. Only the first part carries the "PVL: " prefix.
             If intLeftRank > intRightRank Then
-                If Trim(strLeftRight) <> "" Then
-                    strText = "PVL: " & "(" & strLeftRight & ")"
+                If Trim(strLeftSide) <> "" Then
+                    strText = "PVL: " & "(" & strLeftSide & ")"
                 End If
-                If Trim(strLeftRightHolder2) <> "" Then
+                If Trim(strRightSidePVL) <> "" Then
                     If Trim(strText) <> "" Then
-                        strText = strText & "; " & "(" & strLeftRightHolder2 & ")"
+                        strText = strText & "; " & "(" & strRightSidePVL & ")"
                     Else
-                        strText = "PVL: " & "(" & strLeftRightHolder2 & ")"
+                        strText = "PVL: " & "(" & strRightSidePVL & ")"
                     End If
                 End If
             Else
-                If Trim(strLeftRightHolder2) <> "" Then
-                    strText = "PVL: " & "(" & strLeftRightHolder2 & ")"
+                If Trim(strRightSidePVL) <> "" Then
+                    strText = "PVL: " & "(" & strRightSidePVL & ")"
                 End If
-                If Trim(strLeftRight) <> "" Then
+                If Trim(strLeftSide) <> "" Then
                     If Trim(strText) <> "" Then
-                        strText = strText & "; " & "(" & strLeftRight & ")"
+                        strText = strText & "; " & "(" & strLeftSide & ")"
                     Else
-                        strText = "PVL: " & "(" & strLeftRight & ")"
+                        strText = "PVL: " & "(" & strLeftSide & ")"
                     End If
                 End If
             End If
