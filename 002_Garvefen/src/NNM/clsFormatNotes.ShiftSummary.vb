@@ -156,48 +156,48 @@ Partial Public Class clsFormatNotes
     '******* Vitals - (Temp, HR, RR, O2 Sats) ////////
     Print_Line(" ", 3) ' blank line
     Print_Line("Vitals - (Temp, HR, RR, O2 Sats) ", 3)
-    Dim OxyText = ""
+    Dim FieldText = ""
     ' Each field is padded to a fixed width, and an empty field is still padded, so the columns
     ' stay aligned. For example, "HR: 150" is 7 characters and becomes 9. SaO2Post is last and is
     ' left unpadded.
     For Each dr As DataRowView In MyView
       MyLine = " " & PadText(DbDateTime(dr("DataDateTime")).ToStrISODateTimeFmt, 16)
       If (Not IsDBNull(dr("TempPTAxillary"))) Then
-        OxyText = "Temp: " & DbDec(dr("TempPTAxillary")).ToStrISODecimalPlaces(-1, "NrsVitals1", "TempPTAxillary")
+        FieldText = "Temp: " & DbDec(dr("TempPTAxillary")).ToStrISODecimalPlaces(-1, "NrsVitals1", "TempPTAxillary")
       Else
-        OxyText = ""
+        FieldText = ""
       End If
-      MyLine = MyLine & PadText(OxyText, 12)
+      MyLine = MyLine & PadText(FieldText, 12)
 
       If (Not IsDBNull(dr("HeartRate"))) Then
-        OxyText = "HR: " & DbDec(dr("HeartRate")).ToStrISODecimalPlaces(-1, "NrsVitals1", "HeartRate")
+        FieldText = "HR: " & DbDec(dr("HeartRate")).ToStrISODecimalPlaces(-1, "NrsVitals1", "HeartRate")
       Else
-        OxyText = ""
+        FieldText = ""
       End If
-      MyLine = MyLine & PadText(OxyText, 9)
+      MyLine = MyLine & PadText(FieldText, 9)
 
       If (Not IsDBNull(dr("Respirations"))) Then
-        OxyText = "RR: " & DbDec(dr("Respirations")).ToStrISODecimalPlaces(-1, "NrsVitals1", "Respirations")
+        FieldText = "RR: " & DbDec(dr("Respirations")).ToStrISODecimalPlaces(-1, "NrsVitals1", "Respirations")
       Else
-        OxyText = ""
+        FieldText = ""
       End If
-      MyLine = MyLine & PadText(OxyText, 9)
+      MyLine = MyLine & PadText(FieldText, 9)
 
       If (Not IsDBNull(dr("O2SatPre"))) Then
-        OxyText = ("SaO2Pre: " & DbDec(dr("O2SatPre")).ToStrISODecimalPlaces(-1, "NrsVitals", "O2SatPre"))
+        FieldText = ("SaO2Pre: " & DbDec(dr("O2SatPre")).ToStrISODecimalPlaces(-1, "NrsVitals", "O2SatPre"))
       Else
-        OxyText = ""
+        FieldText = ""
       End If
 
-      MyLine = MyLine & PadText(OxyText, 13)
+      MyLine = MyLine & PadText(FieldText, 13)
 
       If (Not IsDBNull(dr("O2SatPost"))) Then
-        OxyText = "SaO2Post: " & DbDec(dr("O2SatPost")).ToStrISODecimalPlaces(-1, "NrsVitals", "O2SatPost")
+        FieldText = "SaO2Post: " & DbDec(dr("O2SatPost")).ToStrISODecimalPlaces(-1, "NrsVitals", "O2SatPost")
       Else
-        OxyText = ""
+        FieldText = ""
       End If
 
-      MyLine = MyLine & OxyText
+      MyLine = MyLine & FieldText
       Print_Line(MyLine, 3)
     Next
 
@@ -235,13 +235,13 @@ Partial Public Class clsFormatNotes
       Else
         MyLine = " First: " & MyLine
         Print_Line(MyLine, 3)
-        ' FirstInc holds the index of the latest environment row.
-        Dim FirstInc As Integer = selEnv.Count - 1
+        ' LastIndex holds the index of the latest environment row.
+        Dim LastIndex As Integer = selEnv.Count - 1
 
-        MyLine = " Last: " & DbDateTimeCombine(selEnv(FirstInc)("DataDate"), selEnv(FirstInc)("DataTime")).ToStrISODateTimeFmt
-        MyLine = MyLine & " " & DbStr(selEnv(FirstInc)("Env"))
-        If Not IsDBNull(selEnv(FirstInc)("TempOfENV")) Then
-          MyLine = MyLine & "  Env Temp: " & DbDec(selEnv(FirstInc)("TempOfENV")).ToStrISODecimalPlaces(-1, "NrsVitals1", "TempOfENV")
+        MyLine = " Last: " & DbDateTimeCombine(selEnv(LastIndex)("DataDate"), selEnv(LastIndex)("DataTime")).ToStrISODateTimeFmt
+        MyLine = MyLine & " " & DbStr(selEnv(LastIndex)("Env"))
+        If Not IsDBNull(selEnv(LastIndex)("TempOfENV")) Then
+          MyLine = MyLine & "  Env Temp: " & DbDec(selEnv(LastIndex)("TempOfENV")).ToStrISODecimalPlaces(-1, "NrsVitals1", "TempOfENV")
         End If
         Print_Line(MyLine, 3)
       End If
