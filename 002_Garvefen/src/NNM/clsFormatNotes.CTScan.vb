@@ -442,7 +442,7 @@ Partial Public Class clsFormatNotes
         ' With no panel in the timeframe, only the date of the latest panel up to the retrieval
         ' end is shown, with no start bound.
         If dtFirst.Rows.Count = 0 Then
-            Dim dtReadOnly As DataTable = Nothing
+            Dim dtLastPanel As DataTable = Nothing
             strSQL = "Select top 1 DataDate from LFTs" & _
             " where  orgid = " & GenericADO.SQLStr(Infant.OrgID) & _
             " and PatientID = " & GenericADO.SQLInt(Infant.PatientID) & _
@@ -450,14 +450,14 @@ Partial Public Class clsFormatNotes
             " and datadate + datatime <= " & GenericADO.SQLDateTime(DataRetrievalEndDateTime, True) & _
             " order by datadate desc, datatime desc"
 
-            ICLADO.CreateAndFillDt(strSQL, dtReadOnly, Nothing)
-            If dtReadOnly.Rows.Count > 0 Then
-                LineOut = "Last bone panel date: " & modExtensions.ToStrISODateFmt(GenericADO.DbDate(dtReadOnly.Rows(0)("DataDate")))
+            ICLADO.CreateAndFillDt(strSQL, dtLastPanel, Nothing)
+            If dtLastPanel.Rows.Count > 0 Then
+                LineOut = "Last bone panel date: " & modExtensions.ToStrISODateFmt(GenericADO.DbDate(dtLastPanel.Rows(0)("DataDate")))
                 If DarFormat Then
                     LineOut = "D:  " & LineOut
                 End If
                 Print_Line(LineOut, 3, LineTypeEnum.DataLine)
-            End If ' If dtReadOnly.Rows.Count > 0 Then
+            End If ' If dtLastPanel.Rows.Count > 0 Then
         Else
             drFirst = dtFirst.Rows(0)
             'Alk Phos +units, change in past, resultdata and time
@@ -502,7 +502,7 @@ Partial Public Class clsFormatNotes
                 LineOut = LineOut & "      "
             End If
 
-            Dim dtFourth As DataTable = Nothing
+            Dim dtNeoProfile As DataTable = Nothing
             Dim CurrentResultDateTime As DateTime = GenericADO.DbDateTimeCombine(drFirst("DataDate"), drFirst("DataTime"))
             ' Takes the latest NeoProfile row from the note's retrieval start up to the panel's
             ' time, so calcium is never later than the bone panel. drPatientNotes must be loaded
@@ -513,14 +513,14 @@ Partial Public Class clsFormatNotes
                           " and datadate + datatime >=  " & GenericADO.SQLDateTime(GenericADO.DbDateTimeCombine(drPatientNotes("DataRetrieveStartDate"), drPatientNotes("DataRetrieveStarttime")), True) & _
                           " and datadate + datatime <= " & GenericADO.SQLDateTime(CurrentResultDateTime, True) & _
                           " order by datadate desc, datatime desc"
-            ICLADO.CreateAndFillDt(strSQL, dtFourth, Nothing)
-            If dtFourth.Rows.Count > 0 Then
-                Dim drFourth As DataRow = dtFourth.Rows(0)
-                If Not IsDBNull(drFourth("Ca")) Then
-                    LineOut = LineOut & "Ca: " & modExtensions.ToStrISODecimalPlaces(GenericADO.DbDbl(drFourth("Ca")), -1, "NeoProfile", "Ca") & "      "
+            ICLADO.CreateAndFillDt(strSQL, dtNeoProfile, Nothing)
+            If dtNeoProfile.Rows.Count > 0 Then
+                Dim drNeoProfile As DataRow = dtNeoProfile.Rows(0)
+                If Not IsDBNull(drNeoProfile("Ca")) Then
+                    LineOut = LineOut & "Ca: " & modExtensions.ToStrISODecimalPlaces(GenericADO.DbDbl(drNeoProfile("Ca")), -1, "NeoProfile", "Ca") & "      "
                 End If
-                If Not IsDBNull(drFourth("IonizedCa")) Then
-                    LineOut = LineOut & "Ion Ca: " & modExtensions.ToStrISODecimalPlaces(GenericADO.DbDbl(drFourth("IonizedCa")), -1, "NeoProfile", "IonizedCa") & "      "
+                If Not IsDBNull(drNeoProfile("IonizedCa")) Then
+                    LineOut = LineOut & "Ion Ca: " & modExtensions.ToStrISODecimalPlaces(GenericADO.DbDbl(drNeoProfile("IonizedCa")), -1, "NeoProfile", "IonizedCa") & "      "
                 End If
             End If
             If Not IsDBNull(drFirst("Phosphorus")) Then
