@@ -64,7 +64,7 @@ Partial Public Class clsFormatNotes
         For Each pt As mdlPatientNoteLineComments In NoteLineComments
             ' Print out the comment.
 
-            Print_Line_Comment(CInt(pt.FieldInt("PatientNoteLineCommentID")), pt.FieldStr("PatientNoteComment"), CInt(pt.FieldInt("LineLevel")))
+            Print_Line_Comment(pt.FieldInt("PatientNoteLineCommentID"), pt.FieldStr("PatientNoteComment"), pt.FieldInt("LineLevel"))
 
         Next
 
