@@ -192,9 +192,9 @@ Public Class frmImportFromMonitor
             End If
         End If
 
-        Dim gdMSDANU As New mstGridDefinition(False, NNM.NNMGlobals.CurrentUser)
+        Dim gridDefinitionSet As New mstGridDefinition(False, NNM.NNMGlobals.CurrentUser)
 
-        Me.gdMonitorImport = gdMSDANU.CreateGrid(gdNRS.Caption, Me.tableName, gdNRS.FieldStr("IDColumnName"))
+        Me.gdMonitorImport = gridDefinitionSet.CreateGrid(gdNRS.Caption, Me.tableName, gdNRS.FieldStr("IDColumnName"))
         Me.gdMonitorImport.Splits = New mstGridSplitDefinition(FlowsheetDefaults.splitsDataAdapter, False)
         Me.gdMonitorImport.SupportsSummaryView = False
 
