@@ -14,18 +14,18 @@ Public Class ValueRangeUIEditor
     End Function
 
     Public Overrides Sub PaintValue(ByVal e As System.Drawing.Design.PaintValueEventArgs)
-        Dim valueOnCloudType As ValueRangeEnum = ValueRangeEnum.Normal
+        Dim valueRange As ValueRangeEnum = ValueRangeEnum.Normal
         ' The range kind is found by matching the property name against the ValueRangeEnum
         ' descriptions, so property names have to equal those descriptions.
-        valueOnCloudType = modFlowsheetEnums.EnumExtensions.GetValueFromDescriptionISO(Of ValueRangeEnum)(e.Context.PropertyDescriptor.Name)
+        valueRange = modFlowsheetEnums.EnumExtensions.GetValueFromDescriptionISO(Of ValueRangeEnum)(e.Context.PropertyDescriptor.Name)
 
-        If valueOnCloudType = ValueRangeEnum.AbsoluteLowerLimit OrElse valueOnCloudType = ValueRangeEnum.AbsoluteUpperLimit Then
+        If valueRange = ValueRangeEnum.AbsoluteLowerLimit OrElse valueRange = ValueRangeEnum.AbsoluteUpperLimit Then
             ' Absolute limits get no swatch: their bounds are excluded from the clip region, so
             ' nothing is painted there.
             e.Graphics.ExcludeClip(e.Bounds)
         Else
             Dim rangeColor As System.Drawing.Color
-            rangeColor = NNM.NNMDataRangeChecking.GetValueRangeColor(valueOnCloudType)
+            rangeColor = NNM.NNMDataRangeChecking.GetValueRangeColor(valueRange)
             Using rangeBrush As New System.Drawing.SolidBrush(rangeColor)
                 e.Graphics.FillRectangle(rangeBrush, e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
             End Using
