@@ -16,8 +16,8 @@ Partial Public Class FlowsheetGrid
     Private Sub FlowsheetGrid_BeforeColUpdate(sender As Object, ByVal e As BeforeColUpdateEventArgs) Handles Me.BeforeColUpdate
         Dim grid As FlowsheetGrid = CType(sender, FlowsheetGrid)
         Dim coldef As mdlGridColumnDefinition = e.Column.Definition
-        Dim _status As String
-        Dim _ID As String
+        Dim _activeCodeID As String
+        Dim _activeCode As String
 
         Select Case coldef.DBColDef.Type
             Case GridColumnType.SingleSelectList
@@ -35,8 +35,8 @@ Partial Public Class FlowsheetGrid
                         Case Else
                             'the code is obsolete, but it may be the latest code registering a change of obsolete status.  Thus
                             'we should change the codeid reference to the latest as well as changing the displayed value
-                            _status = ""
-                            _ID = ""
+                            _activeCodeID = ""
+                            _activeCode = ""
                             ' Codes match case-insensitively. Success requires the matched code's
                             ' NursingFlowsheetCodeID to equal the stored Internal ID. Otherwise an
                             ' Active row with the same code is remembered, and if several qualify
@@ -51,18 +51,18 @@ Partial Public Class FlowsheetGrid
                                     Else
                                         'there is a different code that we know about.  If this is the active status for it, record.
                                         If DbBool(DR("Active")) Then
-                                            _status = DbStr(DR("NursingFlowsheetCodeID"))
-                                            _ID = DbStr(DR("code"))
+                                            _activeCodeID = DbStr(DR("NursingFlowsheetCodeID"))
+                                            _activeCode = DbStr(DR("code"))
                                         End If
                                     End If
                                 End If
                             Next
                             'if we got here, that means tha the value we have is not one of the current codes.  If we can update it, do so,
                             'otherwise, invalidate
-                            If _status <> "" Then
+                            If _activeCodeID <> "" Then
                                 'we have a good new value
-                                grid.Data(grid.Row)("Internal" & grid.CurrentColumn.DataField) = _status
-                                grid.CurrentColumn.Value = _ID
+                                grid.Data(grid.Row)("Internal" & grid.CurrentColumn.DataField) = _activeCodeID
+                                grid.CurrentColumn.Value = _activeCode
                                 Exit Sub
                             End If
                     End Select
