@@ -347,10 +347,10 @@ Partial Public Class frmFlowsheet
 
         If FlowsheetUpdateInProgress(False) Then Return False
 
-        Dim currentRowAsFlowsheet As FlowsheetGrid = gridDef.Grid
+        Dim grid As FlowsheetGrid = gridDef.Grid
         ' Each call flips the setting, so the button text below must be set after the toggle to
         ' match the new state.
-        currentRowAsFlowsheet.ShowRevisions = Not currentRowAsFlowsheet.ShowRevisions
+        grid.ShowRevisions = Not grid.ShowRevisions
 
         'Refresh the data for this grid
         'Rebind the grids on this page 'if it's the current page'.  For efficiency reasons.
@@ -358,13 +358,13 @@ Partial Public Class frmFlowsheet
 
         'Toggle the buttons' text
         If gridDef.DBTableName = "NrsIVs" Then
-            If currentRowAsFlowsheet.ShowRevisions Then
+            If grid.ShowRevisions Then
                 buttonClicked.Text = "Show Active"
             Else
                 buttonClicked.Text = "Show All"
             End If
         Else
-            If currentRowAsFlowsheet.ShowRevisions Then
+            If grid.ShowRevisions Then
                 buttonClicked.Text = "Hide Revised"
             Else
                 buttonClicked.Text = "Show Revised"
