@@ -289,9 +289,9 @@ Partial Public Class frmFlowsheet
                 ' Any other commit failure cancels the entry by clicking the tab's button named
                 ' "cmdCancel" followed by the table name. This returns True because the form has
                 ' left edit mode.
-                Dim bActs() As Control = tabFSTabs.SelectedTab.Controls.Find("cmdCancel" & gridDef.DBTableName, True)
-                If bActs IsNot Nothing AndAlso bActs.Count > 0 Then
-                    DirectCast(bActs(0), ISOFSButton).PerformClick()
+                Dim cancelButtons() As Control = tabFSTabs.SelectedTab.Controls.Find("cmdCancel" & gridDef.DBTableName, True)
+                If cancelButtons IsNot Nothing AndAlso cancelButtons.Count > 0 Then
+                    DirectCast(cancelButtons(0), ISOFSButton).PerformClick()
                     Return True
                 Else
                     MsgBox("There was an unexpected problem with saving this data to the database.  Your save was cancelled and you must re-enter the data.  The screen will now close.", MsgBoxStyle.Exclamation, "Data Save Error")
