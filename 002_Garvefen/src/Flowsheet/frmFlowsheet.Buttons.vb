@@ -62,8 +62,8 @@ Namespace Flowsheet
 
         Private Sub cmdBloodGases_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdBloodGases.Click, cmdBloodGasesO2View.Click
             If Not FlowsheetUpdateInProgress(False) Then
-                Using amgas As New NNM.frmBloodGas(Infant, Me.CurrentWorkingDateTime)
-                    amgas.ShowDialog()
+                Using bloodGasForm As New NNM.frmBloodGas(Infant, Me.CurrentWorkingDateTime)
+                    bloodGasForm.ShowDialog()
                 End Using
 
                 ''Just because we add a value on the bloodgas form and it shows up on an output field,
