@@ -199,9 +199,9 @@ Partial Public Class FlowsheetGrid
                             ctx.MenuItems.Add(lmi)
                         End If
                         For i As Integer = 0 To labsGroup.Panels.Count - 1
-                            Dim tia As InfoButtonCollection.LabItem = labsGroup.Panels.Item(i)
-                            Dim lmi As New MenuItem(tia.Description, AddressOf InfoButton_MenuClick)
-                            lmi.Tag = tia
+                            Dim panel As InfoButtonCollection.LabItem = labsGroup.Panels.Item(i)
+                            Dim lmi As New MenuItem(panel.Description, AddressOf InfoButton_MenuClick)
+                            lmi.Tag = panel
                             If ctx.MenuItems.Count > 0 And i = 0 Then ctx.MenuItems.Add("-")
                             ctx.MenuItems.Add(lmi)
                         Next
