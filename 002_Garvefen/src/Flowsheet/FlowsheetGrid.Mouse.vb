@@ -447,9 +447,9 @@ Partial Public Class FlowsheetGrid
                                 ShowSingleOrMultiSelectTooltip(clickColH.Definition, rowIdx)
                             Case GridSpecialColumnType.BreastMilkBarcodeCheck
                                 If GenericADO.DbBool(Me.Data(rowIdx).Item("BarcodeVerified")) = True Then
-                                    Dim per1tip As String = "Barcode: " & GenericADO.DbStr(Me.Data(rowIdx).Item("Barcode"))
+                                    Dim barcodeTip As String = "Barcode: " & GenericADO.DbStr(Me.Data(rowIdx).Item("Barcode"))
                                     Me.toolTip.IsBalloon = True
-                                    Me.toolTip.SetToolTip(Me, per1tip)
+                                    Me.toolTip.SetToolTip(Me, barcodeTip)
                                 End If
                             Case GridSpecialColumnType.LotNumber
                                 ' The tooltip is shown only when LotNumber is set. The text itself
