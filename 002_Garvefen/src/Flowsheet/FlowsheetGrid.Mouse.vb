@@ -369,12 +369,12 @@ Partial Public Class FlowsheetGrid
             Me.CurrentTooltipInHeader = inHeaderRows
 
             ' Deal with showing column headers first
-            ' FB 15802 - Only show the column header if the mouse is over the column and not in the datarow.
+            ' Only show the column header if the mouse is over the column and not in the datarow.
             If e.Y > ht AndAlso e.Y < headerHt AndAlso visIdx <> -1 Then
                 Dim clickColH As C1.Win.C1TrueDBGrid.C1DataColumn = Me.Splits(splitIdx).DisplayColumns(visIdx).DataColumn
                 ShowColumnHeaderTooltip(clickColH.Definition)
             ElseIf Not Me.InDesignMode AndAlso Me.DEMode = modNNMForms.FormModeEnum.DisplayMode AndAlso rowIdx <> -1 AndAlso visIdx <> -1 Then
-                ' FB 15802 - don't show the data row tooltip if the mouse is over the header.
+                ' Don't show the data row tooltip if the mouse is over the header.
                 Dim clickColH As C1.Win.C1TrueDBGrid.C1DataColumn = Me.Splits(splitIdx).DisplayColumns(visIdx).DataColumn
                 Dim e2 As New FlowsheetGrid.TooltipEventArgs(rowIdx, visIdx, clickColH.Definition)
                 ' A handler of ShowDataRowTooltip can set Handled to skip every built-in tooltip
@@ -391,7 +391,7 @@ Partial Public Class FlowsheetGrid
                         End If
                         Select Case clickColH.Definition.DBColDef.Type
                             Case GridColumnType.Text
-                                ' FB 11030 - Don't show a hover hint for the Comments column of the FlowsheetComments table.
+                                ' Don't show a hover hint for the Comments column of the FlowsheetComments table.
                                 If clickColH.Definition.DBColumnname <> "Comments" OrElse clickColH.Definition.DBTableName <> "FlowsheetComments" Then
                                     ' Determine if we need to show a hint- which would be here if we are not showing the full string
                                     ' in the cell.

@@ -40,7 +40,7 @@ Partial Public Class FlowsheetGrid
                         ' day after the start date. For example, with a start of 07:00 on the 5th,
                         ' a row at 03:00 defaults to the 6th and a row at 09:00 defaults to the
                         ' 5th.
-                        fs.DefaultDate = flowsheetStartDateTime.Date.AddDays(1) 'sc 6169 
+                        fs.DefaultDate = flowsheetStartDateTime.Date.AddDays(1)
                     End If
                     fs.DefaultTime = Modelset.CurrentEntry("DataTime").ToString
                 Else
@@ -82,7 +82,7 @@ Partial Public Class FlowsheetGrid
                     Else
                         ' Uses the same next-day rule as the score tree. A row time earlier than
                         ' the flowsheet start time defaults to the day after the start date.
-                        fs.DefaultDate = flowsheetStartDateTime.Date.AddDays(1) 'sc 6169 
+                        fs.DefaultDate = flowsheetStartDateTime.Date.AddDays(1)
                     End If
                     fs.DefaultTime = Modelset.CurrentEntry("DataTime").ToString
                 Else
@@ -163,7 +163,6 @@ Partial Public Class FlowsheetGrid
                     End If
 
 
-                    '#### added 130541 for task #40533
                 Case GridColumnType.Special
                     If dCol.Definition().DBColDef.SpecialType = GridSpecialColumnType.Checklist Then
                         ctx.MenuItems.Add("Edit Flowsheet Codes", New EventHandler(AddressOf EditFlowsheetCodes))
@@ -306,7 +305,7 @@ Partial Public Class FlowsheetGrid
     End Sub
     Private Sub ShowUpdatedByTooltip(ByVal gridColDef As mdlGridColumnDefinition, ByVal currentRow As Integer)
         Dim tooltiptext As String = ""
-        'sc 48251 Add fullname of user to tooltip
+        'Add fullname of user to tooltip
         If Modelset IsNot Nothing Then
             If NNMConfigItem("ShowUpdatedOnInUpdatedByTooltip") Then
 

@@ -81,7 +81,6 @@ Namespace Flowsheet
 
         Private Sub cmdPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdPrint.Click
             If Not FlowsheetUpdateInProgress(False) Then
-                'ISO-1971
                 If (Infant.ActiveAdmission Is Nothing) Then
                     MsgBox("The infant was not on service during this timeframe.", MsgBoxStyle.OkOnly, "Not on Service")
                     Return
@@ -155,7 +154,6 @@ Namespace Flowsheet
 
         Private Sub fsDatePicker_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles fsDatePicker.ValueChanged
             If FormLoadComplete AndAlso Not skipDatePickerValueChange Then
-                'ISO-2403
                 If (fsDatePicker.Value + FlowsheetStartTime.TimeOfDay) > SQLServerDateTime() Then
                     ' The flag stops the reset of fsDatePicker.Value below from running these
                     ' checks again. The flag is cleared at the end of the handler on every path
@@ -166,7 +164,6 @@ Namespace Flowsheet
                     Exit Sub
                 End If
 
-                'ISO-2566
                 If (fsDatePicker.Value.Date.Add(FlowsheetStartTime.timeofday).AddDays(1).AddMinutes(-1) < Infant.BirthDateTime) Then
                     skipDatePickerValueChange = True
                     fsDatePicker.Value = datePickerDate
