@@ -50,7 +50,7 @@ Partial Public Class FlowsheetGrid
                 End If
             End If
             fs.Show(1)
-            If fs.DoCopyScore = True AndAlso Not DEMode = 0 Then
+            If fs.DoCopyScore = True AndAlso Not DEMode = modNNMForms.FormModeEnum.DisplayMode Then
                 ' The score is written back only when the task reports DoCopyScore. EditActive is
                 ' then cleared.
                 Modelset.CurrentEntry(e.DBColumnname) = fs.CopyScore
@@ -91,9 +91,9 @@ Partial Public Class FlowsheetGrid
                 End If
             End If
             fs.Show(1)
-            ' The multi-select dialog opens after the task window in every mode except DEMode 0,
+            ' The multi-select dialog opens after the task window in every mode except display mode,
             ' whatever the task did.
-            If Not DEMode = 0 Then
+            If Not DEMode = modNNMForms.FormModeEnum.DisplayMode Then
                 Me.toolTip.Hide()
                 Using f As New FrmFlowsheetMultiSelect
                     SetupMultiselectScreen(f, e)

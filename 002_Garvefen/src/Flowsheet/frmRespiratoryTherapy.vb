@@ -242,8 +242,8 @@ Public Class frmRespiratoryTherapy
     End Sub
 
     Private Function FlowsheetUpdateInProgress(Optional ByVal suppressMessage As Boolean = False) As Boolean
-        ' Any mode other than zero counts as an unfinished new entry or revision.
-        If DEMode <> 0 Then
+        ' Any mode other than display mode counts as an unfinished new entry or revision.
+        If DEMode <> DisplayMode Then
             If Not suppressMessage Then
                 MsgBox("An update is in progress.  You must first press Save or Cancel.", vbOKOnly,
                        "Update in Progress")
