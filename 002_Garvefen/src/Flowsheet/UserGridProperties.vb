@@ -74,11 +74,11 @@ Namespace Flowsheet
                 Return CType(myModel.FieldInt("CopyForwardStrategy"), modFlowsheetEnums.FlowsheetCopyForwardStrategy)
             End Get
             Set(ByVal value As modFlowsheetEnums.FlowsheetCopyForwardStrategy)
-                ' Whatever strategy was chosen for the "NrsIVs" table, strategy 0 is stored after
+                ' Whatever strategy was chosen for the "NrsIVs" table, strategy None is stored after
                 ' the message. Every other table stores the chosen value.
                 If myModel.FieldStr("TableName") = "NrsIVs" Then
                     MsgBox("IVs cannot be set to Copy Forward", MsgBoxStyle.OkOnly, "Error")
-                    myModel.FieldInt("CopyForwardStrategy") = 0
+                    myModel.FieldInt("CopyForwardStrategy") = modFlowsheetEnums.FlowsheetCopyForwardStrategy.None
                 Else
                     myModel.FieldInt("CopyForwardStrategy") = value
                 End If
