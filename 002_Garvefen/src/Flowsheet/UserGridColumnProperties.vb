@@ -396,7 +396,7 @@ Namespace Flowsheet
                 If myModel.FieldIsNull("BackColor") Then
                     Return Nothing
                 Else
-                    Return CType(myModel.FieldStr("BackColor"), String)
+                    Return myModel.FieldStr("BackColor")
                 End If
             End Get
             Set(ByVal value As String)
@@ -405,7 +405,7 @@ Namespace Flowsheet
                 If value Is Nothing OrElse value = "" OrElse CInt(value) = -1 Then
                     myModel.Field("BackColor") = DBNull.Value
                 Else
-                    myModel.Field("BackColor") = CType(value, String)
+                    myModel.Field("BackColor") = value
                 End If
             End Set
         End Property
