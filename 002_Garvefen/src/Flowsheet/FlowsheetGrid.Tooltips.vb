@@ -117,18 +117,16 @@ Partial Public Class FlowsheetGrid
     ''' </summary>
     Public Overloads Function FindDisplayColumn(ByVal columnName As String) As C1DisplayColumn
 
-        Dim foundColumn As C1DisplayColumn
         For splitindex As Integer = 0 To Splits.Count - 1
             For colIndex = 0 To Splits(splitindex).DisplayColumns.Count - 1
                 If Splits(splitindex).DisplayColumns(colIndex).DataColumn.DataField.ToLower = columnName.ToLower Then
-                    foundColumn = Splits(splitindex).DisplayColumns(colIndex)
-                    Return foundColumn
+                    Return Splits(splitindex).DisplayColumns(colIndex)
                 End If
             Next
         Next
 
 
-        Return foundColumn
+        Return Nothing
 
     End Function
 #Region "Tooltips"
