@@ -76,8 +76,7 @@ Namespace Flowsheet
         ''' </summary>
         Public Overrides ReadOnly Property AuditExcludedColumns As System.Collections.Generic.List(Of String)
             Get
-                Dim exList = New List(Of String) From {"ActiveDateHistory"}
-                Return exList
+                Return New List(Of String) From {"ActiveDateHistory"}
             End Get
         End Property
 
@@ -379,8 +378,7 @@ Namespace Flowsheet
 
         Public Overrides ReadOnly Property AuditExcludedColumns As System.Collections.Generic.List(Of String)
             Get
-                Dim exList = New List(Of String) From {"ActiveDateHistory"}
-                Return exList
+                Return New List(Of String) From {"ActiveDateHistory"}
             End Get
         End Property
 
@@ -468,8 +466,7 @@ Namespace Flowsheet
 
         Public Overrides ReadOnly Property AuditExcludedColumns As System.Collections.Generic.List(Of String)
             Get
-                Dim exList = New List(Of String) From {"ActiveDateHistory"}
-                Return exList
+                Return New List(Of String) From {"ActiveDateHistory"}
             End Get
         End Property
 
