@@ -380,8 +380,7 @@ Partial Public Class FlowsheetGrid
                 ' A handler of ShowDataRowTooltip can set Handled to skip every built-in tooltip
                 ' below.
                 RaiseEvent ShowDataRowTooltip(Me, e2)
-                Dim h As Boolean = e2.Handled
-                If Not h AndAlso clickColH.Definition IsNot Nothing Then
+                If Not e2.Handled AndAlso clickColH.Definition IsNot Nothing Then
                     If clickColH.Definition.DBColumnname = "UpdatedBy" Then
                         Me.ShowUpdatedByTooltip(clickColH.Definition, rowIdx)
                     End If
