@@ -204,9 +204,7 @@ Public Class FlowsheetDocEngine
                     Return 1
 
                 Case Is = DocumentBatchTypeEnum.OnePatientMultiDays
-                    Dim days As Integer
-                    days = DateDiff(DateInterval.Day, _startBatchDate, _endBatchDate) + 1
-                    Return days
+                    Return DateDiff(DateInterval.Day, _startBatchDate, _endBatchDate) + 1
 
                 Case Is = DocumentBatchTypeEnum.AllPatientsOneDay
                     Return _infantList.Count()
