@@ -597,15 +597,15 @@ Namespace Flowsheet
                         Case GridColumnType.MultiSelectList
 
                         Case GridColumnType.SingleSelectList
-                            Dim myAL As DataView = NursingFlowsheetCodes.GetEntriesFromFlowsheetCodeIDList(Me.FieldStr(expectedIntCol))
-                            If myAL.Count <> 1 Then
+                            Dim codeEntries As DataView = NursingFlowsheetCodes.GetEntriesFromFlowsheetCodeIDList(Me.FieldStr(expectedIntCol))
+                            If codeEntries.Count <> 1 Then
                                 Dim msg As String = "The Internal code of '{0}' on the single select column '{1}' matched {2} Flowsheet Code(s).  This should not have happened.  Please contact Garvefen and report error 318-B."
-                                msg = String.Format(msg, Me.FieldStr(expectedIntCol), ColName, myAL.Count.ToStrISO)
+                                msg = String.Format(msg, Me.FieldStr(expectedIntCol), ColName, codeEntries.Count.ToStrISO)
                                 SetError(msg)
                                 Return False
-                            ElseIf GenericADO.DbStr(myAL(0)("Code")).ToLower <> Me.FieldStr(ColName).ToLower Then
+                            ElseIf GenericADO.DbStr(codeEntries(0)("Code")).ToLower <> Me.FieldStr(ColName).ToLower Then
                                 Dim msg As String = "Internal and External codes do not match on column '{3}'.  The Internal Code of '{0}' has an External Code of '{1}', but the External Code of '{2}' was provided instead.  This should not have happened.  Please contact Garvefen and report error 318-C."
-                                msg = String.Format(msg, Me.FieldStr(expectedIntCol), GenericADO.DbStr(myAL(0)("Code")), Me.FieldStr(ColName), ColName)
+                                msg = String.Format(msg, Me.FieldStr(expectedIntCol), GenericADO.DbStr(codeEntries(0)("Code")), Me.FieldStr(ColName), ColName)
                                 SetError(msg)
                                 Return False
                             End If
