@@ -73,7 +73,7 @@ Partial Public Class FrmPatientCentral
 #End Region
 #Region "Variables"
 
-    '9174B. Need to prevent access of the screen until the initial menu is "removed" in preparation for readmit.
+    'Need to prevent access of the screen until the initial menu is "removed" in preparation for readmit.
 #End Region
 End Class
 End Namespace

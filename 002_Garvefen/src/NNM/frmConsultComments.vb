@@ -175,7 +175,7 @@ Public Class frmConsultComments
                         ' Staff category "d", in either case, gets the "Dr." prefix.
                         If DbStr(.Item("StaffCategory")).ToLower = "d" Then
                             Me.lblConsultPerformedBy.Text = "Dr. " & CC(DbStr(.Item("FirstName")), CC(DbStr(.Item("MiddleName")), DbStr(.Item("LastName"))))
-                        Else 'ISO-1314
+                        Else
                             Me.lblConsultPerformedBy.Text = CC(DbStr(.Item("FirstName")), CC(DbStr(.Item("MiddleName")), DbStr(.Item("LastName"))))
                         End If
                     End With

@@ -307,7 +307,7 @@ Partial Public Class frmDischargeTasksView
 
         crReport.SetTitle("Discharge Planning Report")
         crReport.SetCommonFormulaFields(Me.Infant)
-        crReport.SetOptionalFormulaField("RaceList", CrystalReport.CRFormulaStr(Me.Infant.RaceNameList)) 'Added per CR 507.
+        crReport.SetOptionalFormulaField("RaceList", CrystalReport.CRFormulaStr(Me.Infant.RaceNameList))
 
         crReport.SetAuditingParams(CrystalReportAuditTypeEnum.SingleInfant, Me.Infant, "Discharge Planning Report")
         crReport.ShowPrintPreview(Me.Infant, True, True)

@@ -409,7 +409,7 @@ Namespace NNM
         End Sub
 
 
-        Private Sub cmdHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHelp.Click ' Defect #182
+        Private Sub cmdHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHelp.Click
 
             NNMMisc.ShowNNMHelp(Me, "Patient_Data_Screen.htm")
 
