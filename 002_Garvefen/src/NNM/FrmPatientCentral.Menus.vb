@@ -190,7 +190,7 @@ Partial Public Class FrmPatientCentral
     Private Sub SetupUserButtons()
         Dim dv As DataView = ClinicalDataMenu.GetMenuBySortOrderName("PatientCentralScreenButtonsSortOrder")
         ' 8 - separating out a button to the left
-        Dim maxButton As Integer = 7
+        Dim maxButton As Integer = NUM_USER_DEFINED_BUTTONS_AVAILABLE_PATIENT_CENTRAL_SCREEN
         Dim itemCount As Integer = dv.Count
         For i As Integer = 1 To maxButton
             Dim btn As Control() = Me.Controls.Find("cmdUserButton" & CStr(i), True)

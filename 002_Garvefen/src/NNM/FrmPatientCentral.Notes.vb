@@ -81,7 +81,7 @@ Partial Public Class FrmPatientCentral
         End If
 
         If Infant.ActiveAdmission Is Nothing Then
-            For i = 1 To 7
+            For i = 1 To NUM_USER_DEFINED_BUTTONS_AVAILABLE_PATIENT_CENTRAL_SCREEN
                 ' The seven user buttons are found by name anywhere on the form; a missing one
                 ' stops the rest of this setup after the message.
                 Dim foundControls() As Control = Me.Controls.Find("cmdUserButton" & i, True)
@@ -100,7 +100,7 @@ Partial Public Class FrmPatientCentral
                 End If
             Next
         Else
-            For i = 1 To 7
+            For i = 1 To NUM_USER_DEFINED_BUTTONS_AVAILABLE_PATIENT_CENTRAL_SCREEN
                 Dim foundControls() As Control = Me.Controls.Find("cmdUserButton" & i, True)
                 If foundControls.Length = 0 Then
                     MsgBox("Could not set up user buttons because button #" & i & " could not be found.   This should not have happened.  Please contact Garvefen Technical Support and report this error.", MsgBoxStyle.OkOnly, "Error")
