@@ -288,7 +288,7 @@ Partial Public Class FrmPatientCentral
 
     Private Sub ServiceStaySummaryToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ServiceStaySummaryToolStripMenuItem.Click
         ' A privilege level below 1 denies access before the report is loaded.
-        If NNMPrivileges.GetNNMPrivilegeLevel("ServiceStaySummary") < 1 Then
+        If NNMPrivileges.GetNNMPrivilegeLevel("ServiceStaySummary") < UserRoles.NNMPrivilegeSecuirtyLevel.ReadOnlyLevel Then
             NNMPrivileges.DisplayPermissionDenied("ServiceStaySummary")
             Exit Sub
         End If

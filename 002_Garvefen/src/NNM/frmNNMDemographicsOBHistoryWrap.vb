@@ -31,17 +31,17 @@ Namespace NNM
 
 				' A privilege level below 4 on any of the three entries returns False before any
 				' dialog opens.
-				If NNMPrivileges.GetNNMPrivilegeLevel("EnterNewPatient") < 4 Then
+				If NNMPrivileges.GetNNMPrivilegeLevel("EnterNewPatient") < UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel Then
 					NNMPrivileges.DisplayPermissionDenied("EnterNewPatient")
 					Return False
 				End If
 
-				If NNMPrivileges.GetNNMPrivilegeLevel("frmQuickEntry") < 4 Then
+				If NNMPrivileges.GetNNMPrivilegeLevel("frmQuickEntry") < UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel Then
 					NNMPrivileges.DisplayPermissionDenied("frmQuickEntry")
 					Return False
 				End If
 
-				If NNMPrivileges.GetNNMPrivilegeLevel("frmInfantAdmitShort") < 4 Then
+				If NNMPrivileges.GetNNMPrivilegeLevel("frmInfantAdmitShort") < UserRoles.NNMPrivilegeSecuirtyLevel.FullAccessLevel Then
 					NNMPrivileges.DisplayPermissionDenied("frmInfantAdmitShort")
 					Return False
 				End If
