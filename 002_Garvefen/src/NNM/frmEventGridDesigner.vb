@@ -777,9 +777,9 @@ Public Class frmEventGridDesigner
             Dim da1 As Common.DbDataAdapter = Nothing
             Dim da4 As Common.DbDataAdapter = Nothing
             Dim da8 As Common.DbDataAdapter = Nothing
-            ICLADO.CreateDaAndFillDs(da1, "SELECT * FROM GridDefinitionsDRAFT WHERE GridID = -999", 1, True, New DataTable, tx, False)
-            ICLADO.CreateDaAndFillDs(da4, "SELECT * FROM GridSplitDefinitionsDRAFT WHERE GridID = -999", 1, True, New DataTable, tx, False)
-            ICLADO.CreateDaAndFillDs(da8, "SELECT * FROM GridColumnDefinitionsDRAFT WHERE GridID = -999", 1, True, New DataTable, tx, False)
+            ICLADO.CreateDaAndFillDs(da1, "SELECT * FROM GridDefinitionsDRAFT WHERE GridID = -999", GenericADO.DaCommands.dacAll, True, New DataTable, tx, False)
+            ICLADO.CreateDaAndFillDs(da4, "SELECT * FROM GridSplitDefinitionsDRAFT WHERE GridID = -999", GenericADO.DaCommands.dacAll, True, New DataTable, tx, False)
+            ICLADO.CreateDaAndFillDs(da8, "SELECT * FROM GridColumnDefinitionsDRAFT WHERE GridID = -999", GenericADO.DaCommands.dacAll, True, New DataTable, tx, False)
 
             Dim gridDef As mdlGridDefinition = MstDraft.NewEntry()  'make the new one
 
