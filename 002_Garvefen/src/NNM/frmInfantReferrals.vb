@@ -47,8 +47,7 @@ Public Class frmInfantReferrals
                 Dim rows() As DataRow
                 rows = dtInfantReferrals.Select("InfantReferralID = " & Value)
                 If Not rows Is Nothing And rows.Count > 0 Then
-                    Dim d As DataRow = CType(rows(0), DataRow)
-                    grdInfantReferrals.Bookmark = dtInfantReferrals.Rows.IndexOf(d)
+                    grdInfantReferrals.Bookmark = dtInfantReferrals.Rows.IndexOf(rows(0))
                     grdInfantReferrals.SelectedRows.Add(grdInfantReferrals.Bookmark)
                 Else
                     grdInfantReferrals.Bookmark = -1
