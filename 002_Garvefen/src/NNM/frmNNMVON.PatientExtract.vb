@@ -66,8 +66,8 @@ Namespace NNM
             Dim VONHospNoNo As Integer
             Dim VonHospitalCheckNum As Integer
             Dim field As DataColumn() = New DataColumn(0) {}
-            Dim bnticu As Date = NDDateTime.NullDate
-            Dim bntrcu As Date = NDDateTime.NullDate
+            Dim DiagnosisIdentified As Date = NDDateTime.NullDate
+            Dim DiagnosisResolved As Date = NDDateTime.NullDate
             Dim RunStartTime As Date = NDDateTime.NullDate
             Dim RunEndTime As Date = NDDateTime.NullDate
             Dim val2 As String = ""
@@ -954,24 +954,24 @@ Namespace NNM
                 ICLADO.CreateAndFillDt(sql, dt, True, Nothing)
                 If dt.Rows.Count > 0 Then
                     For Each dr In dt.Rows
-                        bnticu = GenericADO.DbDateTimeCombine(dr.Item("DateIdentified"), dr.Item("TimeIdentified"))
-                        bntrcu = GenericADO.DbDateTimeCombine(dr.Item("DateResolved"), dr.Item("TimeResolved"))
+                        DiagnosisIdentified = GenericADO.DbDateTimeCombine(dr.Item("DateIdentified"), dr.Item("TimeIdentified"))
+                        DiagnosisResolved = GenericADO.DbDateTimeCombine(dr.Item("DateResolved"), dr.Item("TimeResolved"))
                         ' An unresolved diagnosis is treated as lasting until AbsoluteMaxDate.
-                        If bntrcu = NDDateTime.NullDate Then bntrcu = NDDateTime.AbsoluteMaxDate
+                        If DiagnosisResolved = NDDateTime.NullDate Then DiagnosisResolved = NDDateTime.AbsoluteMaxDate
 
                         If GenericADO.DbStr(dr.Item("CodeClassifierID")).ToLower = "vonpntx" Then
                             VONPNTX = 1
                             ' The current location value is passed in along with the first stay's
                             ' disposition and the inborn flag; the returned value replaces it.
-                            VONPNTXWhere = WhereHappened("pntxwo", bnticu, bntrcu, VONPNTXWhere, DischargeDispositionCodeID(1), EverOnTrakCare)
+                            VONPNTXWhere = WhereHappened("pntxwo", DiagnosisIdentified, DiagnosisResolved, VONPNTXWhere, DischargeDispositionCodeID(1), EverOnTrakCare)
                         End If
 
                         If GenericADO.DbStr(dr.Item("CodeClassifierID")).ToLower = "vonebseps" OrElse
                             GenericADO.DbStr(dr.Item("CodeClassifierID")).ToLower = "vonmeningitis" Then
                             ' Sepsis or meningitis counts only if identified at or after the birth
                             ' date and time. Before day three it is early; after that it is late.
-                            If bnticu >= GenericADO.DbDateTimeCombine(VonBirthDate, VonBirthDateTime) Then
-                                If GenericADO.DbDate(bnticu) < DayThreeOfLife Then
+                            If DiagnosisIdentified >= GenericADO.DbDateTimeCombine(VonBirthDate, VonBirthDateTime) Then
+                                If GenericADO.DbDate(DiagnosisIdentified) < DayThreeOfLife Then
                                     EarlySepsisFound = True
                                 Else
                                     LateSepsisFound = True
@@ -981,7 +981,7 @@ Namespace NNM
 
                         ' RDS counts only when identified before midnight starting the second day
                         ' after the birth date. For a Jan 1 birth, that means by Jan 2, 23:59.
-                        If GenericADO.DbStr(dr.Item("CodeClassifierID")).ToLower = "vonrds" AndAlso bnticu < VonBirthDate.AddDays(2) Then VONRDS = 1
+                        If GenericADO.DbStr(dr.Item("CodeClassifierID")).ToLower = "vonrds" AndAlso DiagnosisIdentified < VonBirthDate.AddDays(2) Then VONRDS = 1
 
                         If GenericADO.DbStr(dr.Item("CodeClassifierID")).ToLower = "vonpda" Then VONPDA = 1
 
@@ -990,7 +990,7 @@ Namespace NNM
                         ' after birth.
                         If GABirth < 34 Then
                             VONNAS = 7
-                        ElseIf GenericADO.DbStr(dr.Item("CodeClassifierID")).ToLower = "vonnas" And bnticu <= VonBirthDate.AddDays(7) Then
+                        ElseIf GenericADO.DbStr(dr.Item("CodeClassifierID")).ToLower = "vonnas" And DiagnosisIdentified <= VonBirthDate.AddDays(7) Then
                             VONNAS = 1
                         End If
 
@@ -1000,7 +1000,7 @@ Namespace NNM
                         If GenericADO.DbStr(dr.Item("CodeClassifierID")).ToLower = "vonnec" Then
                             If VONGIPERF <> 1 Then
                                 VONNEC = 1
-                                VONNECWhere = WhereHappened("necwo", bnticu, bntrcu, VONNECWhere, DischargeDispositionCodeID(1), EverOnTrakCare)
+                                VONNECWhere = WhereHappened("necwo", DiagnosisIdentified, DiagnosisResolved, VONNECWhere, DischargeDispositionCodeID(1), EverOnTrakCare)
                             Else
                                 VONNEC = 0
                                 VONNECWhere = 7
@@ -1009,7 +1009,7 @@ Namespace NNM
 
                         If GenericADO.DbStr(dr.Item("CodeClassifierID")).ToLower = "vongiperf" Then
                             VONGIPERF = 1
-                            VONGIPERFWhere = WhereHappened("giperfwo", bnticu, bntrcu, VONGIPERFWhere, DischargeDispositionCodeID(1), EverOnTrakCare)
+                            VONGIPERFWhere = WhereHappened("giperfwo", DiagnosisIdentified, DiagnosisResolved, VONGIPERFWhere, DischargeDispositionCodeID(1), EverOnTrakCare)
                             ' Finding a perforation sets SIP to 9.
                             VONSIP = 9
                             If VONNEC = 1 Then
@@ -1063,14 +1063,14 @@ Namespace NNM
                             VONMecasp = 1
                         End If
                         ' A seizure counts only when identified before day three of life.
-                        If GenericADO.DbStr(dr.Item("CodeClassifierID")).ToLower = "vonseizure" AndAlso GenericADO.DbDate(bnticu) < GenericADO.DbDate(DayThreeOfLife) Then VONSeizure = 1
+                        If GenericADO.DbStr(dr.Item("CodeClassifierID")).ToLower = "vonseizure" AndAlso GenericADO.DbDate(DiagnosisIdentified) < GenericADO.DbDate(DayThreeOfLife) Then VONSeizure = 1
 
                         'Hypoxic-ischemic encephalopathy
                         If GenericADO.DbStr(dr.Item("CodeClassifierID")).ToLower = "vonhypoiesmild" OrElse GenericADO.DbStr(dr.Item("CodeClassifierID")).ToLower = "vonhypoiesmoderate" OrElse GenericADO.DbStr(dr.Item("CodeClassifierID")).ToLower = "vonhypoiessevere" Then
                             ' Encephalopathy counts only at 36 weeks or more, and only when
                             ' identified before the birth date plus 8 days. For a Jan 1 birth,
                             ' that means by Jan 8.
-                            If GABirth >= 36 AndAlso GenericADO.DbDate(bnticu) < VonBirthDate.AddDays(8) Then
+                            If GABirth >= 36 AndAlso GenericADO.DbDate(DiagnosisIdentified) < VonBirthDate.AddDays(8) Then
                                 VONHypoIEP = 1
                                 Select Case GenericADO.DbStr(dr.Item("CodeClassifierID")).ToLower
                                     Case "vonhypoiesmild" : VONHypoIEGrade = Math.Max(VONHypoIEGrade, 1)
@@ -1994,7 +1994,7 @@ Namespace NNM
                     ICLADO.CreateAndFillDt(sql, dt, True, Nothing)
                     If dt.Rows.Count > 0 Then
                         For Each dr In dt.Rows
-                            bnticu = GenericADO.DbDateTimeCombine(dr.Item("DateIdentified"), dr.Item("TimeIdentified"))
+                            DiagnosisIdentified = GenericADO.DbDateTimeCombine(dr.Item("DateIdentified"), dr.Item("TimeIdentified"))
 
                             If GenericADO.DbDate(dr.Item("DateIdentified")) <= AdmittedAfterTwentyEightDays Then
                                 Select Case GenericADO.DbStr(dr("CodeClassifierID")).ToLower
@@ -2007,7 +2007,7 @@ Namespace NNM
                                 VONUGrade1 = Math.Max(VONUGrade1, UltrasoundGrade)
 
                                 If UltrasoundGrade <> 0 Then
-                                    EarliestGradeDate = EarliestFoundDate(bnticu, EarliestGradeDate)
+                                    EarliestGradeDate = EarliestFoundDate(DiagnosisIdentified, EarliestGradeDate)
                                 End If
                             End If
                         Next
