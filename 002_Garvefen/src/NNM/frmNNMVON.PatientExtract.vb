@@ -80,7 +80,7 @@ Namespace NNM
             Dim OxyDur As Double
             Dim DischCode As Integer
             Dim EvtOfDisp As Integer
-            Dim nunoth As Integer
+            Dim F3DispCode As Integer
             Dim VoNAf As Integer
             Dim EvtOfDispWeight As Single
             Dim EvtOf3 As Date
@@ -2105,7 +2105,7 @@ Namespace NNM
 
                 EvtOf3 = NDDateTime.NullDate
                 EvtOfDispWeight = 0
-                nunoth = 0
+                F3DispCode = 0
 
                 'Disposition after the transfer, when the patient came back to this facility
                 If DischCode = 2 AndAlso TotalNumberOfAdmissions > 1 AndAlso AdmissionDates(2) <= DischargeWithinOneYear Then
@@ -2113,11 +2113,11 @@ Namespace NNM
                     ' third-disposition date, weight and code.
                     EvtOf3 = DischargeDates(2)
                     EvtOfDispWeight = DischargeWeight(2)
-                    nunoth = GetDischargeIndexForDisposition(DischargeDispositionCodeID(2), DischargeDates(2))
+                    F3DispCode = GetDischargeIndexForDisposition(DischargeDispositionCodeID(2), DischargeDates(2))
                     ' Coded 5 once the one-year mark has passed and the second stay has no
                     ' disposition.
-                    If nunoth = 0 AndAlso curServerDateTime >= DischargeWithinOneYear Then
-                        nunoth = 5
+                    If F3DispCode = 0 AndAlso curServerDateTime >= DischargeWithinOneYear Then
+                        F3DispCode = 5
                     End If ' still in hospital
                 End If
 
@@ -2647,8 +2647,8 @@ Namespace NNM
                             If EvtOfDisp > 0 Then
                                 InsertField("F2Disp", GenericADO.SQLInt(EvtOfDisp), val1)
 
-                                If nunoth > 0 Then
-                                    InsertField("F3Disp", GenericADO.SQLInt(nunoth), val1)
+                                If F3DispCode > 0 Then
+                                    InsertField("F3Disp", GenericADO.SQLInt(F3DispCode), val1)
 
                                     If EvtOfDispWeight > 0 Then
                                         InsertField("F3Wgt", GenericADO.SQLInt(CInt(EvtOfDispWeight)), val1)
@@ -2659,13 +2659,13 @@ Namespace NNM
                                     ' UDisp and DFD come from the second stay when it ended in 1,
                                     ' 3 or 5. A further transfer (2) takes them from the last stay
                                     ' instead.
-                                    If nunoth = 1 OrElse nunoth = 3 OrElse nunoth = 5 OrElse EvtOfDisp = 7 Then
+                                    If F3DispCode = 1 OrElse F3DispCode = 3 OrElse F3DispCode = 5 OrElse EvtOfDisp = 7 Then
                                         InsertField("UDisp", GenericADO.SQLInt(7), val1)
                                         InsertField("DFD", GenericADO.SQLDate(EvtOf3, True), val2)
                                     Else
-                                        If nunoth = 9 Then
+                                        If F3DispCode = 9 Then
                                             InsertField("UDisp", GenericADO.SQLInt(9), val1)
-                                        ElseIf nunoth = 2 AndAlso VoNAf > 0 Then
+                                        ElseIf F3DispCode = 2 AndAlso VoNAf > 0 Then
                                             InsertField("UDisp", GenericADO.SQLInt(VoNAf), val1)
                                             InsertField("DFD", GenericADO.SQLDate(VoNAfterDischarge, True), val2)
                                         End If
