@@ -148,10 +148,10 @@ Namespace NNM
 
                 End With
 
-                Dim sspt As String = patientLastName & ", " & patientFirstName
+                Dim patientName As String = patientLastName & ", " & patientFirstName
 
                 Dim result As Windows.Forms.DialogResult = MessageBox.Show("You are about to enroll and extract the following patient in the eNICQ database:" & vbCrLf & vbCrLf &
-                                         sspt & vbCrLf & vbCrLf &
+                                         patientName & vbCrLf & vbCrLf &
                                          "Do you wish to proceed?", "Enroll Patient?", MessageBoxButtons.YesNo)
 
                 If result <> DialogResult.Yes Then
