@@ -160,8 +160,8 @@ Partial Public Class frmNNMDemographicsOBHistory
                     Dim BirthDate As Date = CDate(dtBirthDate.Value)
                     ' Mother's age is recalculated only here and only when both dates are valid.
                     ' Otherwise the existing age stays.
-                    Dim Term As Long = AgeInYears(motherDOB, BirthDate)
-                    txtMotherAgeAtDelivery.Value = Term
+                    Dim motherAge As Long = AgeInYears(motherDOB, BirthDate)
+                    txtMotherAgeAtDelivery.Value = motherAge
                 End If
             End If
 
