@@ -232,14 +232,14 @@ Partial Public Class frmNNMDemographicsOBHistory
             Select Case WhatChanged
                 Case "LMP"
                     If IsDate(dtLMP.Value) Then
-                        Dim FG As Date = DateAdd(DateInterval.Day, 280, CDate(dtLMP.Value))
+                        Dim NewEDC As Date = DateAdd(DateInterval.Day, 280, CDate(dtLMP.Value))
                         ' A programmatic value change does not raise Validated, so this does not
                         ' loop back into the EDC handler.
-                        dtAssignedEDC.Value = FG
+                        dtAssignedEDC.Value = NewEDC
                         ' This flag makes AttemptCommit show the GA/LMP/EDC confirmation before
                         ' saving.
                         GAorEDCorLMPcalculated = True
-                        lblCalcEDC.Text = ToStrISODateFmt(FG)
+                        lblCalcEDC.Text = ToStrISODateFmt(NewEDC)
                         Return
                     Else
                         lblCalcEDC.Text = ""
@@ -247,8 +247,8 @@ Partial Public Class frmNNMDemographicsOBHistory
                     End If
                 Case "EDC"
                     If IsDate(dtAssignedEDC.Value) Then
-                        Dim FG As Date = DateAdd(DateInterval.Day, -280, CDate(dtAssignedEDC.Value))
-                        dtLMP.Value = FG
+                        Dim NewLMP As Date = DateAdd(DateInterval.Day, -280, CDate(dtAssignedEDC.Value))
+                        dtLMP.Value = NewLMP
                     Else
                         ' A cleared EDC also clears the LMP. lblCalcEDC is not touched on this
                         ' path.
@@ -260,14 +260,14 @@ Partial Public Class frmNNMDemographicsOBHistory
                 ' from the assigned EDC.
                 Case "EDCbasedOn"
                     If IsDate(dtLMP.Value) Then
-                        Dim FG As Date = DateAdd(DateInterval.Day, 280, CDate(dtLMP.Value))
-                        dtAssignedEDC.Value = FG
+                        Dim NewEDC As Date = DateAdd(DateInterval.Day, 280, CDate(dtLMP.Value))
+                        dtAssignedEDC.Value = NewEDC
                         GAorEDCorLMPcalculated = True
-                        lblCalcEDC.Text = ToStrISODateFmt(FG)
+                        lblCalcEDC.Text = ToStrISODateFmt(NewEDC)
                         Return
                     ElseIf IsDate(dtAssignedEDC.Value) Then
-                        Dim FG As Date = DateAdd(DateInterval.Day, -280, CDate(dtAssignedEDC.Value))
-                        dtLMP.Value = FG
+                        Dim NewLMP As Date = DateAdd(DateInterval.Day, -280, CDate(dtAssignedEDC.Value))
+                        dtLMP.Value = NewLMP
                         GAorEDCorLMPcalculated = True
                         Return
                     Else
