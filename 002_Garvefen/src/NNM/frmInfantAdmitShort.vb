@@ -281,12 +281,12 @@ Public Class frmInfantAdmitShort
         ' The old top of pnlLoc2 is kept before it moves. Hiding pnlLoc1 slides pnlLoc2 into its
         ' place and moves pnlBelowLocations up to the old pnlLoc2 line. With designer values, loc2
         ' goes from 179 to 140, the lower panel goes to 174 and the form shrinks by 38.
-        Dim LeftCornerLine5 As Integer = pnlLoc2.Top
+        Dim oldPnlLoc2Top As Integer = pnlLoc2.Top
         '  We hide extra location if they are not in use
         If Trim(NNMConfig.NNMConfigItem("location1label")) = "" Then
             pnlLoc1.Visible = False
             pnlLoc2.Top = pnlLoc1.Top
-            pnlBelowLocations.Top = LeftCornerLine5 - 5
+            pnlBelowLocations.Top = oldPnlLoc2Top - 5
             '  We adjust the size of the screen to the correct one.
 
             Me.Height = Me.Height - pnlLoc1.Height - 5
