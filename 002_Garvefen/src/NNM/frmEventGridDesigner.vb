@@ -774,27 +774,27 @@ Public Class frmEventGridDesigner
             ICLADO.ExecNonQuery("DELETE FROM GridSplitDefinitionsDRAFT WHERE GridTable = " & SQLStr(strGridTable), tx, "")
             ICLADO.ExecNonQuery("DELETE FROM GridColumnDefinitionsDRAFT WHERE GridTable = " & SQLStr(strGridTable), tx, "")
 
-            Dim da1 As Common.DbDataAdapter = Nothing
-            Dim da4 As Common.DbDataAdapter = Nothing
-            Dim da8 As Common.DbDataAdapter = Nothing
-            ICLADO.CreateDaAndFillDs(da1, "SELECT * FROM GridDefinitionsDRAFT WHERE GridID = -999", GenericADO.DaCommands.dacAll, True, New DataTable, tx, False)
-            ICLADO.CreateDaAndFillDs(da4, "SELECT * FROM GridSplitDefinitionsDRAFT WHERE GridID = -999", GenericADO.DaCommands.dacAll, True, New DataTable, tx, False)
-            ICLADO.CreateDaAndFillDs(da8, "SELECT * FROM GridColumnDefinitionsDRAFT WHERE GridID = -999", GenericADO.DaCommands.dacAll, True, New DataTable, tx, False)
+            Dim daGridDefs As Common.DbDataAdapter = Nothing
+            Dim daSplitDefs As Common.DbDataAdapter = Nothing
+            Dim daColumnDefs As Common.DbDataAdapter = Nothing
+            ICLADO.CreateDaAndFillDs(daGridDefs, "SELECT * FROM GridDefinitionsDRAFT WHERE GridID = -999", GenericADO.DaCommands.dacAll, True, New DataTable, tx, False)
+            ICLADO.CreateDaAndFillDs(daSplitDefs, "SELECT * FROM GridSplitDefinitionsDRAFT WHERE GridID = -999", GenericADO.DaCommands.dacAll, True, New DataTable, tx, False)
+            ICLADO.CreateDaAndFillDs(daColumnDefs, "SELECT * FROM GridColumnDefinitionsDRAFT WHERE GridID = -999", GenericADO.DaCommands.dacAll, True, New DataTable, tx, False)
 
             Dim gridDef As mdlGridDefinition = MstDraft.NewEntry()  'make the new one
 
             'And WE're off! Time to create all new defs under the Draft Tables
             'GridDef
-            gridDef.Splits = New mstGridSplitDefinition(da4, True)
+            gridDef.Splits = New mstGridSplitDefinition(daSplitDefs, True)
             ' The production grid's fields are copied onto the new draft entry after its split
-            ' collection is attached to da4. This way the splits created below are added through
+            ' collection is attached to daSplitDefs. This way the splits created below are added through
             ' that adapter.
             ProductionGridDef.CopyTo(gridDef)
 
             For Each ProductionSplitDef As mdlGridSplitDefinition In ProductionGridDef.Splits
                 'SplitDef
                 Dim splitDef As mdlGridSplitDefinition = gridDef.CreateSplit
-                splitDef.Columns = New mstGridColumnDefinition(da8, True)
+                splitDef.Columns = New mstGridColumnDefinition(daColumnDefs, True)
                 ' GridID and SplitID are excluded from the copy so that the draft split and its
                 ' columns keep the keys given to them by CreateSplit and CreateColumn, not the
                 ' production keys.
