@@ -349,7 +349,7 @@ Partial Public Class AdmissionData
             Dim NewAdmitDateTime As DateTime = Me.FieldDateTime("AdmitDate", "AdmitTime")
             Me.InfantAsNNMInfant.AdmissionAsOf(NewAdmitDateTime)
 
-            '2024/07/16 MR9365 - if config setting RequirePrimaryId = false then don't treat as required
+            '2024/07/16 - if config setting RequirePrimaryId = false then don't treat as required
             If CBool(NNMConfig.NNMConfigItem("RequirePrimaryID")) Then
                 If Not Validate_FieldIsRequired("DoctorIDPrimary", "Primary Attending") Then Return False
             End If

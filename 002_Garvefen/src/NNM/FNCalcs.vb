@@ -1557,7 +1557,7 @@ Public Class FNCalcs
             _BloodProductCCPerKg = Math.Round(_BloodProductCC / (WorkingWeight / 1000), 3)
 
             _RingersSolutionCC = Math.Round(DbDbl(dtAllNrsIVEntries.Compute("sum(AmtInfusedLastHr)", "RingersSolution <> 0 ")), 3)
-            _RingersSolutionCCPerKg = Math.Round(_RingersSolutionCC / (WorkingWeight / 1000), 3)   'for TFS 28995, we need the IV calculations
+            _RingersSolutionCCPerKg = Math.Round(_RingersSolutionCC / (WorkingWeight / 1000), 3)   'we need the IV calculations
 
             ' Must run after the HyperalProteinGramsInfused and LipidGrams columns are added,
             ' because MostRecentIVofType sums them. Without the LipidsID column the lipid

@@ -30,13 +30,13 @@ Friend Module modNNMInfant
             Else
                 'medrecnum is null or blank
 
-                'We have removed this matching as per LM Case 43428
+                'We have removed this matching
                 pat = 0
             End If
         Else
             'medrecnum does not exist in NNM
 
-            'We have removed this matching as per LM Case 43428
+            'We have removed this matching
             pat = 0
         End If
 
