@@ -214,8 +214,7 @@ Partial Public Class AdmissionData
         If ExecScalar("Select DischargeDate from InfantDischarges where OrgID = " & SQLStr(Infant.OrgID) & " and PatientID = " & SQLInt(Infant.PatientID) & " and AdmitID = " & sqlint(AdmitID), Nothing, False) IsNot Nothing Then
             ' Any saved discharge row for this admission fails validation. This check runs after
             ' the O2 prompt, so the user may answer that prompt before seeing this error.
-            Dim Temp As New ErrBase("Patient has already been discharged from this admission.")
-            Err = New ErrNNMInfant(Temp, "DischargeDate")
+            Err = New ErrNNMInfant(New ErrBase("Patient has already been discharged from this admission."), "DischargeDate")
             Return False
         End If
 
@@ -301,10 +300,9 @@ Partial Public Class AdmissionData
             End If
 
             TransCommitChk(blnTransOpen, NewTrans)
-            Dim datetime1 As Date = DbDateTimeCombine(InfantDischargeModel("DischargeDate"), InfantDischargeModel("DischargeTime"))
             ' The discharge event is raised only after the transaction commits, so a rolled-back
             ' discharge raises no event.
-            Process_Event(Infant, "discharge", datetime1, Nothing)
+            Process_Event(Infant, "discharge", DbDateTimeCombine(InfantDischargeModel("DischargeDate"), InfantDischargeModel("DischargeTime")), Nothing)
 
         Catch ex As Exception
             TransRollbackChk(blnTransOpen, NewTrans)
