@@ -166,7 +166,7 @@ Partial Public Class frmDataExtract
                     NewRow("FlowsheetDate") = ThisFlowsheetDay
                     ' Example: a flowsheet date two days after BaseDate is FlowsheetDay 3.
                     NewRow("FlowsheetDay") = DateDiff(DateInterval.Day, BaseDate, ThisFlowsheetDay) + 1
-                    Dim StructWorkingWeight As Decimal = DbDec(WorkingWeightForFlowsheetDate(Infant.PatientID, DayFraction, ThisFlowsheetDay))
+                    Dim StructWorkingWeight As Decimal = WorkingWeightForFlowsheetDate(Infant.PatientID, DayFraction, ThisFlowsheetDay)
                     ' With no positive working weight, the column stays DBNull.
                     If StructWorkingWeight > 0 Then
                         NewRow("WorkingWeightFlowsheetDay") = CDec(StructWorkingWeight.ToStrISODecimalPlaces(-1, "Vitals", "WorkingWeight"))

@@ -253,7 +253,7 @@ Partial Public Class frmDataExtract
                 Case "MomRisk"
                     MomRisk(DbStr(r("RuleSQL")))
                 Case "MRN"
-                    CreateSimpleDataPoint(_AltAbbreviation, DbStr(Infant.MedicalRecordNumber), "string", Nothing)
+                    CreateSimpleDataPoint(_AltAbbreviation, Infant.MedicalRecordNumber, "string", Nothing)
                 Case "NasalCanulaO2Days"
                     NasalCanulaO2Days()
                 Case "NICUdays"
@@ -289,7 +289,7 @@ Partial Public Class frmDataExtract
                     LoadIVsRound2()
                     BuildFluidNutritionWriteColumns(DbStr(r("DataPointCodeID")))
                 Case "Race"
-                    CreateSimpleDataPoint(_AltAbbreviation, DbStr(Infant.RaceNameList), "string", Nothing)
+                    CreateSimpleDataPoint(_AltAbbreviation, Infant.RaceNameList, "string", Nothing)
                 Case "RegainBirthWtDay"
                     LoadWeightsAndAges(Infant.PatientID, DayFraction)
                     ' Zero or below means birth weight was not regained in the loaded weights, so
