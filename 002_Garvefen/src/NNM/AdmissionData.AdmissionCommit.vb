@@ -688,14 +688,14 @@ Partial Public Class AdmissionData
         Err = Nothing
 
         Dim IsNewAdmission As Boolean = Me.InfantAdmitModel.IsNewAndUncommited
-        Dim SuccessFul As Boolean = False
+        Dim blnTransOpen As Boolean = False
         Dim transaction As IDbTransaction = Nothing
         Try
-            ICLADO.TransOpenChk(SuccessFul, transaction)
+            ICLADO.TransOpenChk(blnTransOpen, transaction)
 
             If Not Me.InfantAdmitModel.Commit Then
                 If Me.InfantAdmitModel.HasError Then
-                    ICLADO.TransRollbackChk(SuccessFul, transaction)
+                    ICLADO.TransRollbackChk(blnTransOpen, transaction)
                     Err = New ErrNNMInfant(Me.InfantAdmitModel.Err, "InfantAdmitModel")
                     Return False
                 Else
@@ -708,7 +708,7 @@ Partial Public Class AdmissionData
             For Each DptStay As mdlInfantDepartmentStay In Me._DeptStaysToDelete
                 If Not (DptStay.Delete) Then
                     If DptStay.HasError Then
-                        ICLADO.TransRollbackChk(SuccessFul, transaction)
+                        ICLADO.TransRollbackChk(blnTransOpen, transaction)
                         Err = New ErrNNMInfant(DptStay.Err, "DepartmentStayModel")
                         Return False
                     Else
@@ -721,7 +721,7 @@ Partial Public Class AdmissionData
 
             If Not Me._DeptStay.Commit Then
                 If Me._DeptStay.HasError Then
-                    ICLADO.TransRollbackChk(SuccessFul, transaction)
+                    ICLADO.TransRollbackChk(blnTransOpen, transaction)
                     Err = New ErrNNMInfant(Me._DeptStay.Err, "InfantDepartmentStay")
                     Return False
                 Else
@@ -734,7 +734,7 @@ Partial Public Class AdmissionData
             For Each LocHist As mdlLocationsHistory In Me._LocHistsToDelete
                 If Not LocHist.Delete Then
                     If LocHist.HasError Then
-                        ICLADO.TransRollbackChk(SuccessFul, transaction)
+                        ICLADO.TransRollbackChk(blnTransOpen, transaction)
                         Err = New ErrNNMInfant(LocHist.Err, "LocationsHistoryModel")
                         Return False
                     Else
@@ -748,7 +748,7 @@ Partial Public Class AdmissionData
             If Me._LocHist IsNot Nothing Then
                 If Not Me._LocHist.Commit Then
                     If Me._LocHist.HasError Then
-                        ICLADO.TransRollbackChk(SuccessFul, transaction)
+                        ICLADO.TransRollbackChk(blnTransOpen, transaction)
                         Err = New ErrNNMInfant(Me._LocHist.Err, "LocationsHistory")
                         Return False
                     Else
@@ -761,7 +761,7 @@ Partial Public Class AdmissionData
             ''''''''''''''''''''''''''
             ' Save the birth vitals
             If Not Me.Infant.BirthAdmitVitals.CommitForAdmission Then
-                ICLADO.TransRollbackChk(SuccessFul, transaction)
+                ICLADO.TransRollbackChk(blnTransOpen, transaction)
                 Err = Me.Infant.BirthAdmitVitals.Err
                 Return False
             End If
@@ -771,7 +771,7 @@ Partial Public Class AdmissionData
             For Each ADFD As mdlAdmissionDataForDate In Me._ADFDsToDelete
                 If Not ADFD.Delete Then
                     If ADFD.HasError Then
-                        ICLADO.TransRollbackChk(SuccessFul, transaction)
+                        ICLADO.TransRollbackChk(blnTransOpen, transaction)
                         Err = New ErrNNMInfant(ADFD.Err, "AdmissionDataForDateModel")
                         Return False
                     Else
@@ -786,7 +786,7 @@ Partial Public Class AdmissionData
                 If (ADFD.IsNewAndUncommited Or ADFD.HasChanges) Then
                     If Not ADFD.Commit Then
                         If ADFD.HasError Then
-                            ICLADO.TransRollbackChk(SuccessFul, transaction)
+                            ICLADO.TransRollbackChk(blnTransOpen, transaction)
                             Err = New ErrNNMInfant(ADFD.Err, "AdmissionDataForDate")
                             Return False
                         Else
@@ -796,10 +796,10 @@ Partial Public Class AdmissionData
                 End If
             Next
 
-            ICLADO.TransCommitChk(SuccessFul, transaction)
+            ICLADO.TransCommitChk(blnTransOpen, transaction)
         Catch ex As Exception
             ' Any exception rolls back every step above, including the committed birth vitals.
-            ICLADO.TransRollbackChk(SuccessFul, transaction)
+            ICLADO.TransRollbackChk(blnTransOpen, transaction)
             Me.Infant.ActiveAdmission = Me
             Throw
         End Try
