@@ -115,7 +115,7 @@ Friend Module modNNMInfant
         Dim dr As DataRow = Nothing
         ' VB array bounds are inclusive, so this holds two columns, indexes 0 and 1.
         Dim pkCols(1) As DataColumn
-        Dim i As IDbTransaction = Nothing
+        Dim Trans As IDbTransaction = Nothing
         Dim TransStartedHere As Boolean = False
         Dim sViewOriginalState As String = ""
 
@@ -160,14 +160,14 @@ Friend Module modNNMInfant
                 ' unavailable-database error goes to the general handler.
                 If EnsureCnOpen() Then
                     'transaction?
-                    i = CnGetTransaction()
+                    Trans = CnGetTransaction()
                     ' Joins a caller's open transaction if there is one, and commits or rolls back
                     ' only a transaction begun here.
-                    If i Is Nothing Then
+                    If Trans Is Nothing Then
                         TransStartedHere = True
-                        i = CnBeginTransaction()
+                        Trans = CnBeginTransaction()
                     End If
-                    GenericADO.SetDataAdapterTransaction(Da, i)
+                    GenericADO.SetDataAdapterTransaction(Da, Trans)
                     ' The change record is made from dr before Da.Update, which by default accepts
                     ' the row's changes once it succeeds.
                     clsNNMAudit.AuditNNMCreateChangeRecord(GetConnection, UpdatedBy, Infant.PatientID, "Infants", dr)
@@ -175,7 +175,7 @@ Friend Module modNNMInfant
                     Da.Update(New DataRow() {dr})
                     'Commit if we began a transaction here
                     If TransStartedHere Then
-                        i.Commit()
+                        Trans.Commit()
                     End If
                 Else
                     Throw New ExceptionDBUnavailable(GetConnection)
