@@ -541,7 +541,7 @@ Public Module modFNMisc
 
         Dim SectionSubText As String
 
-        Dim String_otf As String = ""
+        Dim OngoingDeliveryMode As String = ""
 
         Dim SQL_O2 As String = "select *, Description as ModeDescription from InfantO2TherapyRuns " &
                                 " left outer join O2DeliveryModes as ModeDescriptions " &
@@ -582,9 +582,9 @@ Public Module modFNMisc
 
 
             ' The last row by start order decides whether CPAP or ventilation is still running. An
-            ' open row sets String_otf, which later suppresses that mode's Max O2 text.
+            ' open row sets OngoingDeliveryMode, which later suppresses that mode's Max O2 text.
             If IsDBNull(dT(dT.Rows.Count - 1)("EndDate")) Then
-                String_otf = DbStr(dT(dT.Rows.Count - 1)("DeliveryMode")) 'fix the issue of both vent and cpap being given at the same time in historic documentation.
+                OngoingDeliveryMode = DbStr(dT(dT.Rows.Count - 1)("DeliveryMode")) 'fix the issue of both vent and cpap being given at the same time in historic documentation.
                 InitialText &= " As of " & ToStrISODateTimeFmt(SQLServerDateTime()) & " infant is on " & DbStr(dT(dT.Rows.Count - 1)("ModeDescription")) & ".  "
             Else
                 InitialText &= "The last day the infant received ventilator or CPAP support was " & ToStrISODateFmt(DbDate(dT(dT.Rows.Count - 1)("EndDate"))) & ".  "
@@ -593,7 +593,7 @@ Public Module modFNMisc
 
         ' When no CPAP or ventilator run is open, an open run of any other mode is reported
         ' instead. If several are open, only the first row returned is used.
-        If String_otf = "" Then
+        If OngoingDeliveryMode = "" Then
             Dim OngoingDR As DataTable = Nothing
             CreateAndFillDt("select DeliveryMode from InfantO2TherapyRuns " &
                             " where orgid = " & SQLStr(Infant.OrgID) &
@@ -601,7 +601,7 @@ Public Module modFNMisc
                             " and AdmitID = " & SQLInt(Infant.ActiveAdmission.AdmitID) &
                             " and EndDate is null", OngoingDR)
             If OngoingDR.Rows.Count > 0 Then
-                String_otf = DbStr(OngoingDR(0)("DeliveryMode"))
+                OngoingDeliveryMode = DbStr(OngoingDR(0)("DeliveryMode"))
                 InitialText &= " As of " & ToStrISODateTimeFmt(SQLServerDateTime()) & " infant is on " & O2DeliveryModes.GetDeliveryModeDescriptionWithCode(DbStr(OngoingDR(0)("DeliveryMode"))) & ".  "
             End If
         End If
@@ -679,8 +679,8 @@ Public Module modFNMisc
                 ' minutes is raised to 60 and gives 1. PreviousModeDays holds that hour count.
                 If PreviousModeHours < 60 Then PreviousModeHours = 60
                 PreviousModeDays = CInt(PreviousModeHours / 60)
-                ' The mode recorded as ongoing in String_otf is listed without Max O2 figures.
-                If String_otf = PreviousDM Then
+                ' The mode recorded as ongoing in OngoingDeliveryMode is listed without Max O2 figures.
+                If OngoingDeliveryMode = PreviousDM Then
                     O2PercentText = ""
                 Else
                     O2PercentText = "  (Max O2: " &
@@ -718,7 +718,7 @@ Public Module modFNMisc
             Loop
 
             ' The overall maximum is shown only when no run is ongoing.
-            If String_otf = "" Then
+            If OngoingDeliveryMode = "" Then
                 O2PercentText = "  (Max O2: " & ToStrISODecimalPlaces(TotalMaxPercent, -1, "NrsVitals", "O2Percent") & "%)"
                 If TotalMaxPercentGT2Hrs <> 0 Then
                     O2PercentText = O2PercentText & "  (Max O2 > 2 hours: " &
