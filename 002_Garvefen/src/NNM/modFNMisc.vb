@@ -502,16 +502,16 @@ Public Module modFNMisc
         If BirthDate > AsOfDate Then 'just for safety
             Return "could not calculate"
         End If
-        Dim pmaYrs As Integer
+        Dim pmaWeeks As Integer
         Dim Total As Integer
         Total = GAtotalDays + CInt(DateDiff(DateInterval.Day, BirthDate, AsOfDate))
-        pmaYrs = Int(Total / 7)
+        pmaWeeks = Int(Total / 7)
         Dim Remainder As Integer
-        Remainder = Total - (pmaYrs * 7)
+        Remainder = Total - (pmaWeeks * 7)
         If Remainder <> 0 Then
-            Return ToStrISO(pmaYrs) & " " & ToStrISO(Remainder) & "/7"
+            Return ToStrISO(pmaWeeks) & " " & ToStrISO(Remainder) & "/7"
         Else
-            Return ToStrISO(pmaYrs)
+            Return ToStrISO(pmaWeeks)
         End If
 
     End Function
