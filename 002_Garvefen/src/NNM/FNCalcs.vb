@@ -1908,25 +1908,25 @@ nextone:
             For Each dr As DataRow In dtNrsOutputs.Rows()
                 arrSourceCodes = DbStr(dr("InternalStoolSource")).Split(",")
                 Dim alreadycounted As Boolean = False
-                For Each foo In arrSourceCodes
-                    If dataPointCodes.Split(",").Contains(foo) And Not alreadycounted Then
+                For Each sourceCode In arrSourceCodes
+                    If dataPointCodes.Split(",").Contains(sourceCode) And Not alreadycounted Then
                         alreadycounted = True
                         _DiapersStoolCount += 1
                     End If
-                Next foo
+                Next sourceCode
             Next dr
             dataPointCodes = Me.BuildNutritionCalculatorFlowsheetCodeList("DiapersUrine", "UrineCollected")
             _DiapersUrineCount = 0
             For Each dr As DataRow In dtNrsOutputs.Rows()
                 arrSourceCodes = DbStr(dr("InternalUrineSource")).Split(",")
                 Dim alreadycounted As Boolean = False
-                For Each foo In arrSourceCodes
+                For Each sourceCode In arrSourceCodes
 
-                    If dataPointCodes.Split(",").Contains(foo) And Not alreadycounted Then
+                    If dataPointCodes.Split(",").Contains(sourceCode) And Not alreadycounted Then
                         alreadycounted = True
                         _DiapersUrineCount += 1
                     End If
-                Next foo
+                Next sourceCode
             Next dr
             ' Total diapers use their own code lists for stool and urine, separate from the
             ' per-type counts above.
@@ -1937,20 +1937,20 @@ nextone:
 
                 Dim alreadycounted As Boolean = False
                 arrSourceCodes = DbStr(dr("InternalStoolSource")).Split(",")
-                For Each foo In arrSourceCodes
-                    If dataPointCodesStool.Split(",").Contains(foo) And Not alreadycounted Then
+                For Each sourceCode In arrSourceCodes
+                    If dataPointCodesStool.Split(",").Contains(sourceCode) And Not alreadycounted Then
                         alreadycounted = True
                         _DiapersTotalCount += 1
                     End If
-                Next foo
+                Next sourceCode
                 'in case of a doubly selected source (both u and c flowsheet codes),  never doubly count it.
                 arrSourceCodes = DbStr(dr("InternalUrineSource")).Split(",")
-                For Each foo In arrSourceCodes
-                    If dataPointCodesUrine.Split(",").Contains(foo) And Not alreadycounted Then
+                For Each sourceCode In arrSourceCodes
+                    If dataPointCodesUrine.Split(",").Contains(sourceCode) And Not alreadycounted Then
                         alreadycounted = True
                         _DiapersTotalCount += 1
                     End If
-                Next foo
+                Next sourceCode
             Next dr
 
             ' Counts every row with any stool source, whatever the code list says.
@@ -1967,11 +1967,11 @@ nextone:
             _StoolLastDiaper = Nothing
             For Each dr As DataRow In dtNrsOutputs.Rows()
                 arrSourceCodes = DbStr(dr("InternalStoolSource")).Split(",")
-                For Each foo In arrSourceCodes
-                    If dataPointCodes.Split(",").Contains(foo) And _StoolLastDiaper < DbDateTimeCombine(dr("DataDate"), dr("DataTime")) Then
+                For Each sourceCode In arrSourceCodes
+                    If dataPointCodes.Split(",").Contains(sourceCode) And _StoolLastDiaper < DbDateTimeCombine(dr("DataDate"), dr("DataTime")) Then
                         _StoolLastDiaper = DbDateTimeCombine(dr("DataDate"), dr("DataTime"))
                     End If
-                Next foo
+                Next sourceCode
             Next dr
 
             If dtNrsOutputs.Rows.Count = 0 Then
@@ -2006,11 +2006,11 @@ nextone:
             _StoolOstomyOutputCC = 0
             For Each dr As DataRow In dtNrsOutputs.Rows()
                 arrSourceCodes = DbStr(dr("InternalStoolSource")).Split(",")
-                For Each foo In arrSourceCodes
-                    If dataPointCodes.Split(",").Contains(foo) And Not IsDBNull(dr("StoolCC")) Then
+                For Each sourceCode In arrSourceCodes
+                    If dataPointCodes.Split(",").Contains(sourceCode) And Not IsDBNull(dr("StoolCC")) Then
                         _StoolOstomyOutputCC += DbDbl(dr("StoolCC"))
                     End If
-                Next foo
+                Next sourceCode
             Next dr
             _StoolOstomyOutputCCPerKg = Math.Round(_StoolOstomyOutputCC / (WorkingWeight / 1000), 3)
 
