@@ -460,8 +460,8 @@ Partial Public Class frmDataExtract
         ' and vent need no percentage.
         Dim ResSelect As String = "HoodMaxO2percent > 21 or " &
          "NasalCanulaMaxO2percent > 21  or CPAPUsed = True or VentUsed = true"
-        Dim HoodTtDays() As DataRow = _dtServiceStayFlowsheetDays.Select(ResSelect)
-        Dim rslt As Integer = HoodTtDays.Length
+        Dim OxygenDays() As DataRow = _dtServiceStayFlowsheetDays.Select(ResSelect)
+        Dim rslt As Integer = OxygenDays.Length
 
         CreateSimpleDataPoint(_AltAbbreviation, rslt.ToString(), "string")
 
