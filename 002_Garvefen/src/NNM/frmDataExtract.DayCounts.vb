@@ -96,7 +96,7 @@ Partial Public Class frmDataExtract
 
 
         ' Start value that no real stay is expected to match, so the first stay is never reduced.
-        Dim PrevAdmitDate As Date = #1/1/1955#
+        Dim PrevDischargeDate As Date = #1/1/1955#
 
         For Each dRow As DataRow In dtStays.Rows
 
@@ -109,16 +109,16 @@ Partial Public Class frmDataExtract
                 NICUDays = NICUDays + DateDiff(DateInterval.Day, DbDate(dRow("AdmitDate")), SQLServerDateTime().Date) + 1
             End If
 
-            ' PrevAdmitDate holds the previous stay's discharge date. A stay admitted that same
-            ' day has the shared day counted once. Example: 1st–4th is 4, 4th–6th is 3, total 6.
-            If DbDate(dRow("AdmitDate")) = PrevAdmitDate Then
+            ' A stay admitted on the previous stay's discharge date has the shared day counted
+            ' once. Example: 1st–4th is 4, 4th–6th is 3, total 6.
+            If DbDate(dRow("AdmitDate")) = PrevDischargeDate Then
                 ' same day admit and re-admit
                 NICUDays = NICUDays - 1
             End If
 
             ' A stay without a discharge leaves the previous discharge date in place.
             If Not IsDBNull(dRow("DischargeDate")) Then
-                PrevAdmitDate = DbDate(dRow("DischargeDate"))
+                PrevDischargeDate = DbDate(dRow("DischargeDate"))
             End If
 
         Next
