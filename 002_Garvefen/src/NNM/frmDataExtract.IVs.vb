@@ -82,7 +82,7 @@ Partial Public Class frmDataExtract
     ''' therefore running sums.
     ''' </summary>
     Public Sub LoadIVs()
-        Dim dtOrderedResultsDayPair As DataTable
+        Dim dtIVEntries As DataTable
         Dim FlowsheetEntryDate As String
         Dim drFlowsheetDay As DataRow
         Dim drServiceStayFlowsheetDays() As DataRow
@@ -93,7 +93,7 @@ Partial Public Class frmDataExtract
 
         If Infant.PatientID <> _InfantIDforIVs Then
 
-            dtOrderedResultsDayPair = Nothing
+            dtIVEntries = Nothing
             ' Subtracting DayFraction moves early-hour entries onto the previous flowsheet day.
             ' Convert style 1 drops the time, leaving only the date. Because of the where filter
             ' on NrsIVEntries.Revised, IVs with no entries return no rows.
@@ -102,11 +102,11 @@ Partial Public Class frmDataExtract
                             " from NrsIVs " & _
                             " Left join NrsIVEntries on NrsIvs.NrsIVsID = NrsIVEntries.NrsIVsID " & _
                             " where NrsIvs.OrgID = " & SQLStr(CurrentUser.OrgID) & " and NrsIvs.PatientID =" & Infant.PatientID & " and NrsIvs.Revised = 0 and  NrsIVEntries.Revised = 0 " & _
-                            "Order by DataDate + DataTime", dtOrderedResultsDayPair, Nothing)
+                            "Order by DataDate + DataTime", dtIVEntries, Nothing)
 
             drFlowsheetDay = Nothing
 
-            For Each drIVDetail As DataRow In dtOrderedResultsDayPair.Rows
+            For Each drIVDetail As DataRow In dtIVEntries.Rows
                 FlowsheetEntryDate = "FlowsheetDate = " & SQLDate(DbDate(drIVDetail("FlowsheetEntryDate")), True)
                 drServiceStayFlowsheetDays = _dtServiceStayFlowsheetDays.Select(FlowsheetEntryDate)
 
@@ -156,7 +156,7 @@ Partial Public Class frmDataExtract
             ' Set after the loop because the Process routines add to the day rows. Running the
             ' loop twice for one infant would double every IV total.
             _InfantIDforIVs = Infant.PatientID
-            dtOrderedResultsDayPair = Nothing
+            dtIVEntries = Nothing
         End If
     End Sub
     Private Sub LoadIVsRound2()
