@@ -166,10 +166,10 @@ Partial Public Class frmDataExtract
                     NewRow("FlowsheetDate") = ThisFlowsheetDay
                     ' Example: a flowsheet date two days after BaseDate is FlowsheetDay 3.
                     NewRow("FlowsheetDay") = DateDiff(DateInterval.Day, BaseDate, ThisFlowsheetDay) + 1
-                    Dim StructWorkingWeight As Decimal = WorkingWeightForFlowsheetDate(Infant.PatientID, DayFraction, ThisFlowsheetDay)
+                    Dim WorkingWeight As Decimal = WorkingWeightForFlowsheetDate(Infant.PatientID, DayFraction, ThisFlowsheetDay)
                     ' With no positive working weight, the column stays DBNull.
-                    If StructWorkingWeight > 0 Then
-                        NewRow("WorkingWeightFlowsheetDay") = CDec(StructWorkingWeight.ToStrISODecimalPlaces(-1, "Vitals", "WorkingWeight"))
+                    If WorkingWeight > 0 Then
+                        NewRow("WorkingWeightFlowsheetDay") = CDec(WorkingWeight.ToStrISODecimalPlaces(-1, "Vitals", "WorkingWeight"))
                     End If
                     ' This call sets _ActualWeight and _ActualWeightDate rather than returning
                     ' them. -1 means no actual weight was found for the day.
