@@ -132,11 +132,11 @@ Public Class frmDataExtractTranslateSetup
         'Fill the new information into the change string
         For Each DR As DataRow In _dtGrid.Rows
             Dim DRs() As DataRow = _dtDataPointTranslations.Select("NursingFlowSheetCodeID = " & DbInt(DR("NursingFlowSheetCodeID")) & " and CategoryID = " & SQLStr(DR("CategoryID")))
-            Dim dt As DataRow = Nothing
-            If DRs.Count > 0 Then dt = DRs.First
+            Dim drExisting As DataRow = Nothing
+            If DRs.Count > 0 Then drExisting = DRs.First
             If DbBool(DR("Active")) Then
                 'Inserting new translation cross reference into the database
-                If dt Is Nothing Then
+                If drExisting Is Nothing Then
                     Dim drNew As DataRow = _dtDataPointTranslations.NewRow
                     drNew("DataPointCodeID") = _definition.DataPointCodeID
                     drNew("CategoryID") = DR("CategoryID")
@@ -146,13 +146,13 @@ Public Class frmDataExtractTranslateSetup
                     _dtDataPointTranslations.Rows.Add(drNew)
                 Else
                     'Updating existing translation cross reference
-                    dt("updatedby") = NNMGlobals.CurrentUser.MedicalStaffID
-                    dt("UpdatedOn") = UpdateTime
+                    drExisting("updatedby") = NNMGlobals.CurrentUser.MedicalStaffID
+                    drExisting("UpdatedOn") = UpdateTime
                 End If
             Else
-                If dt IsNot Nothing Then
+                If drExisting IsNot Nothing Then
                     'Deleting translation cross reference
-                    dt.Delete()
+                    drExisting.Delete()
                 End If
             End If
             'Creating information for 'Functions Carried Out' entry in audit/history detail screen
