@@ -161,12 +161,12 @@ Partial Public Class AdmissionData
         ' run, and they are the same two values this block writes.
         If StringObj <> "Discontinued" AndAlso StringObj <> "DCO2" AndAlso StringObj <> "" Then
             Dim strO2Status As String = ""
-            Dim strO2EndDateTime As Date = Date.MinValue
+            Dim O2EndDateTime As Date = Date.MinValue
             ' Yes records the run as continuing past discharge and ending at the discharge time.
             ' No requires an actual end time from the user.
             If modMsgBox.MsgBox("The infant is currently on O2 Therapy.  Is this infant being discharged on " & StringObj & "?", MsgBoxStyle.YesNo, "DCO2") = MsgBoxResult.Yes Then
                 strO2Status = "DCO2"
-                strO2EndDateTime = DbDateTimeCombine(DischargeDate, InfantDischargeModel("DischargeTime"))
+                O2EndDateTime = DbDateTimeCombine(DischargeDate, InfantDischargeModel("DischargeTime"))
             Else
                 strO2Status = "Discontinued"
                 ' Rows(0) exists here because a non-empty mode could only come from a returned
@@ -182,10 +182,10 @@ Partial Public Class AdmissionData
                         Err = New ErrNNMInfant("O2 End Required", "Since you did not discontinue O2 the discharge cannot continue.", "DischargeTime", "InfantDischarge")
                         Return False
                     End If
-                    strO2EndDateTime = f.SelectedDateTime
+                    O2EndDateTime = f.SelectedDateTime
                     ' The end must be strictly before discharge. An end equal to the discharge
                     ' time is rejected, because that timestamp is what marks a DCO2 record.
-                    If strO2EndDateTime >= DbDateTimeCombine(DischargeDate, InfantDischargeModel("DischargeTime")) Then
+                    If O2EndDateTime >= DbDateTimeCombine(DischargeDate, InfantDischargeModel("DischargeTime")) Then
                         Err = New ErrNNMInfant("Error", "O2 End Date/Time must be prior to the discharge date/time.", "DischargeTime", "InfantDischarge")
                         Return False
                     End If
@@ -195,8 +195,8 @@ Partial Public Class AdmissionData
             _NrsVitals2ForDCO2 = New mdlFlowsheetVitals2(ModelDataSeed.CreateEntrySeed(Infant, "NrsVitals"), FlowsheetGridDefinitions.gridDefinitions("NrsVitals"), FlowsheetGridDefinitions.gridDefinitions("InfantO2TherapyRunDetails"))
             _NrsVitals2ForDCO2.NewO2(FlowsheetGridDefinitions.gridDefinitions("InfantO2TherapyRunDetails"))
             _NrsVitals2ForDCO2.FieldStr("O2Mode") = strO2Status
-            _NrsVitals2ForDCO2("DataDate") = strO2EndDateTime.Date
-            _NrsVitals2ForDCO2("DataTime") = strO2EndDateTime.ToStrISOTimeFmt
+            _NrsVitals2ForDCO2("DataDate") = O2EndDateTime.Date
+            _NrsVitals2ForDCO2("DataTime") = O2EndDateTime.ToStrISOTimeFmt
             _NrsVitals2ForDCO2.o2Record.FieldStr("DeliveryMode") = _NrsVitals2ForDCO2.FieldStr("O2Mode")
             ' The O2 detail takes the same date and time as the vitals row, so reversing the
             ' discharge can find both by the discharge timestamp.
