@@ -112,7 +112,7 @@ Public Class Add_Z_Segment
                 passPosition = passPosition & "." & ElementPosition
 
             Else
-                'Bug 2230 Outbound Mapping - MSH-11
+                'Outbound Mapping - MSH-11
                 passPosition = ElementPosition
             End If
 

@@ -303,7 +303,7 @@ Public Class mdlInfantLiveBirth
                 Return False
             End If
         End If
-        'TFS 19129 need to allow up to one hour in the future when saving interface messages
+        'need to allow up to one hour in the future when saving interface messages
         Dim dSQLDateTime As DateTime
         dSQLDateTime = Nothing
         ' In interface mode the birth time may be up to one hour after the database server time.
@@ -329,7 +329,7 @@ Public Class mdlInfantLiveBirth
             End If
         End If
 
-        'TFS 13511 - make sure birth date/time is later than labor onset date/time if they are specified.
+        'make sure birth date/time is later than labor onset date/time if they are specified.
         If ((Not IsDBNull(MyParentInfant.PregnancyDeliveryStatisticsModel("LaborOnsetDate"))) And (Trim(dbStr(MyParentInfant.PregnancyDeliveryStatisticsModel("LaborOnsetTime"))) <> "")) Then
             If dbDateTimeCombine(MyParentInfant.PregnancyDeliveryStatisticsModel("LaborOnsetDate"), MyParentInfant.PregnancyDeliveryStatisticsModel("LaborOnsetTime")) > dBirthTime Then
                 SetError("Birth Date/Time cannot be earlier than Labor Onset Date/Time.")
@@ -396,7 +396,7 @@ Public Class mdlInfantLiveBirth
         ' Weeks must be from 18 to 50 and extra days at most 6. For example, 40 weeks plus 7 days
         ' is rejected.
         If dbDbl(Me.Field("GestationalAgeWeeks")) < 18 Or dbDbl(Me.Field("GestationalAgeWeeks")) > 50 Or dbDbl(Me.Field("GestationalAgeDaysAdd")) > 6 Then
-            'TFS 14207. The GAweeks should be either responsible for the default or throw an alerting error if it is not set.
+            'The GAweeks should be either responsible for the default or throw an alerting error if it is not set.
             If Trim(dbStr(NNMConfigItem("GAWeeksDefault"))) <> "" Then
                 ' An out of range value still passes when it equals the configured GAWeeksDefault.
                 ' This lets a placeholder received from the interface be saved.

@@ -112,7 +112,6 @@ Public Class mdlPhysicalExam
             Err.FieldName = "DataDate"
             Return False
 
-            'Bug 37523
         ElseIf (Me.IsNewAndUncommited OrElse Me.IsInterfaceMode) AndAlso GenericADO.DbDateTimeCombine(Me("DataDate"), Me("DataTime")) < Infant.ActiveAdmission.AdmitDateTime.Value Then
             ' The admit check applies only to new uncommitted entries or to interface mode. Edits
             ' to saved entries skip it.
