@@ -466,7 +466,7 @@ Namespace Flowsheet
                 Catch ex As SqlClient.SqlException
                     Select Case ex.Number
                         ' SQL Server error 2627 is a unique or primary key violation.
-                        Case 2627 'Violation of index constraint (specifically the PK - BUT it is a duplicate key error.
+                        Case GenericADO.ErrorCodeUniqueKeyViolation 'Violation of index constraint (specifically the PK - BUT it is a duplicate key error.
                             lStartIDNmber += 1
                             ' EntityID is kept in step with the new ID so that an original row
                             ' keeps EntityID equal to its own ID.

@@ -208,7 +208,7 @@ Public Class frmMaintainComments
                                 ' SQL Server error 2627 is a unique constraint violation. Moving
                                 ' to the next key number also moves every later new row up,
                                 ' because keyNumber is shared across the loop.
-                                Case 2627
+                                Case GenericADO.ErrorCodeUniqueKeyViolation
                                     'Cannot insert dupicate key row in case there is row that has changed and now violates a unique constraint
                                     retries += 1
                                     keyNumber += 1
