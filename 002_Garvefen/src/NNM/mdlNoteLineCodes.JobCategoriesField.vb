@@ -73,8 +73,8 @@ Partial Public Class mdlNoteLineCodes
                 strKey = "NoteLineCodeID: " & RecordID
                 UserID = Entity.UserID
 
-                ' Field name, old list and new list, each followed by a ListChangesDeliminator.
-                Dim prevAndnew As String = "AuthorizedJobCategories" & clsNNMAudit.ListChangesDeliminator & prevvalue & clsNNMAudit.ListChangesDeliminator & newvalue & clsNNMAudit.ListChangesDeliminator
+                ' Field name, old list and new list, each followed by a Chr(181) separator.
+                Dim prevAndnew As String = "AuthorizedJobCategories" & Chr(181) & prevvalue & Chr(181) & newvalue & Chr(181)
                 clsNNMAudit.AuditNNMCreateRecord(cn, tx, "NoteLineCodes", RecordID, strKey, UserID, clsNNMAudit.UpdateTypeTextChange, prevAndnew, 0, Nothing, Nothing)
             End If
 
