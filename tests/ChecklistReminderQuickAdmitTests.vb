@@ -200,6 +200,23 @@ Public Class ChecklistReminderQuickAdmitTests
         Assert.Equal(9103, CInt(made.Rows(0)("GeneratingRuleID")))
     End Sub
 
+    ''' <summary>In the reminders list's As of time, the up arrow with the caret in the hours steps the hours at each press.</summary>
+    <Fact>
+    Public Sub RemindersAsOfTimeStepsTheHoursAtEachUpArrow()
+        ConnectAndLogIn()
+        Using frm As New frmReminders(Nothing, "", Date.Today)
+            frm.Show()
+            Dim box = CType(frm.Controls.Find("tmTime", True)(0), ISOTimeEdit)
+            box.Focus()
+            box.Value = Date.Today.AddHours(11).AddMinutes(4)
+            box.Select(0, 0)
+            Dim keyDown = GetType(ISOTimeEdit).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            keyDown.Invoke(box, {New KeyEventArgs(Keys.Up)})
+            keyDown.Invoke(box, {New KeyEventArgs(Keys.Up)})
+            Assert.Equal("13:04", box.Text)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub QuickAdmitRefusesAnInfantWithARequiredFieldLeftEmpty()
         ConnectAndLogIn()

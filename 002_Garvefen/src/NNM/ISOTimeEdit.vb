@@ -120,11 +120,11 @@ Public Class ISOTimeEdit
             Select Case _mPos
 
                 Case 0  'hh
-                    Me.Select(5, 0)
-                Case 1  'mm
                     Me.Select(0, 0)
-                Case 2  'ss
+                Case 1  'mm
                     Me.Select(3, 0)
+                Case 2  'ss
+                    Me.Select(6, 0)
             End Select
 
         End If
