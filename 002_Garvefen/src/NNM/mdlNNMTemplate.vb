@@ -66,8 +66,8 @@ Partial Public Class mdlNNMTemplate
       Err.FieldName = "NextExamIn"
       Return False
     End If
-    ' Only one exam may exist per DataDate plus DataTime pair.
-    If Not Validate_FieldsAreUnique("An exam already exists for this date and time.", {"DataDate", "DataTime"}) Then Return False
+    ' Only one exam may exist per date and time within the same org, patient and admission.
+    If Not Validate_FieldsAreUnique("An exam already exists for this date and time.", {"OrgID", "PatientID", "AdmitID", "DataDate", "DataTime"}) Then Return False
     Return True
   End Function
 
