@@ -472,6 +472,47 @@ Public Class ClinicalTests
         Assert.Contains(fmt.GetContent(), Function(l) l.LineType = LineTypeEnum.OutlineTopic)
     End Sub
 
+    ''' <summary>With FHHUseNeoDataDb the Family Health History topic prints the history that the NeoData database holds for the infant's medical record number.</summary>
+    <Fact>
+    Public Sub FamilyHistoryTopicPrintsTheNeoDataHistory()
+        Dim infant As NNMInfant = AdmittedInfant()
+        Dim nd As IDbConnection = Nothing
+        Dim server As String = "127.0.0.1," & Environment.GetEnvironmentVariable("SQLSTANDIN_PORT")
+        Assert.True(GenericADO.CnCreateAndOpen(nd, GenericADO.BuildConnectionStringSQL(server, "neodata", "sa", "x"), True, ""))
+        For Each t As String In {"FamilyHealthHistory (PatientID int, FHHRelativeListID int, FHHStatusListID int, FHHProblemListID int, FHHProblemStatusListID int, ProblemOnset datetime, ProblemResolved datetime, Comments nvarchar(max))",
+                                 "FHHRelativeList (ListID int, FHHRelative nvarchar(55), RelationDegree float)", "FHHStatusList (ListID int, FHHStatus nvarchar(55))",
+                                 "FHHProblemList (ListID int, FHHProblem nvarchar(255))", "FHHProblemStatusList (ListID int, FHHProblemStatus nvarchar(55))"}
+            If GenericADO.DbInt(GenericADO.ExecScalar(nd, "SELECT COUNT(*) FROM INFORMATION_SCHEMA.TABLES WHERE TABLE_NAME = '" & t.Split(" "c)(0) & "'")) = 0 Then
+                Assert.True(GenericADO.ExecNonQuery(nd, "CREATE TABLE " & t, False))
+            End If
+            Assert.True(GenericADO.ExecNonQuery(nd, "DELETE FROM " & t.Split(" "c)(0), False))
+        Next
+        GenericADO.ExecNonQuery(nd, "DELETE FROM Patients WHERE MedRecNum = 'MR9001'", False)
+        GenericADO.ExecNonQuery(nd, "INSERT INTO Patients (MedRecNum, LastName, FirstName) VALUES ('MR9001', 'Test', 'Baby')", False)
+        Dim ndPatientID As Integer = GenericADO.DbInt(GenericADO.ExecScalar(nd, "SELECT PatientID FROM Patients WHERE MedRecNum = 'MR9001'"))
+        GenericADO.ExecNonQuery(nd, "INSERT INTO FHHRelativeList (ListID, FHHRelative, RelationDegree) VALUES (1, 'Grandmother', 2)", False)
+        GenericADO.ExecNonQuery(nd, "INSERT INTO FHHProblemList (ListID, FHHProblem) VALUES (1, 'Asthma')", False)
+        GenericADO.ExecNonQuery(nd, "INSERT INTO FamilyHealthHistory (PatientID, FHHRelativeListID, FHHProblemListID) VALUES (" & ndPatientID & ", 1, 1)", False)
+        nd.Close()
+        Dim settings As String() = {"FHHUseNeoDataDb", "NeoDataEnabled", "NeoDataSQLServerName", "NeoDataDatabaseName", "NeoDataDatabaseLogin", "NeoDataDatabasePassword"}
+        Dim values As String() = {"1", "1", server, "neodata", "sa", "x"}
+        For i As Integer = 0 To settings.Length - 1
+            FormEditTests.Exec("UPDATE Settings SET CurrentValue = @p0 WHERE Setting = @p1", values(i), settings(i))
+        Next
+        NNMConfig.ClearCachedConfiguration()
+        Dim fmt As clsFormatNotes = Nothing
+        Try
+            Assert.Empty(LoginTests.ClosingMessageBoxes(Sub() fmt = FormatNoteWithTopic(infant, "FHH", UserID)))
+        Finally
+            For i As Integer = 0 To settings.Length - 1
+                FormEditTests.Exec("UPDATE Settings SET CurrentValue = @p0 WHERE Setting = @p1", If(i < 2, "0", ""), settings(i))
+            Next
+            NNMConfig.ClearCachedConfiguration()
+        End Try
+        Assert.Contains(fmt.GetContent(), Function(l) l.LineText = "Grandmother")
+        Assert.Contains(fmt.GetContent(), Function(l) l.LineText = "Asthma")
+    End Sub
+
     ''' <summary>A new department stay must start after the open stay, not only after an earlier stay that has ended.</summary>
     <Fact>
     Public Sub NewDepartmentStayStartingBeforeTheOpenStayIsRefused()

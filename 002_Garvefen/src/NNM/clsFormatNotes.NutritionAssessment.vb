@@ -444,9 +444,10 @@ Partial Public Class clsFormatNotes
             If NeoDataIntegration.EnsureNdCnOpen(NNMGlobals.CurrentUser.MedicalStaffID, ICLADO.GetConnection(), NDInterop.NdCn, errorString) = True Then
                 ' If the medical record number has no matching patient in the external database,
                 ' the whole family history section is left out with no message.
-                If GetNDPatientID(NDInterop.NdCn, Infant.MedicalRecordNumber) > 0 Then
-                    StrSQL &= "WHERE PatientID = " & SQLInt(Infant.PatientID) & " ORDER BY FHHRelativeList.RelationDegree ASC, FHHRelativeList.FHHRelative ASC, FamilyHealthHistory.FHHRelativeListID"
-                    ICLADO.CreateAndFillDt(StrSQL, tempTable, Nothing)
+                Dim NDPatientID As Integer = GetNDPatientID(NDInterop.NdCn, Infant.MedicalRecordNumber)
+                If NDPatientID > 0 Then
+                    StrSQL &= "WHERE PatientID = " & SQLInt(NDPatientID) & " ORDER BY FHHRelativeList.RelationDegree ASC, FHHRelativeList.FHHRelative ASC, FamilyHealthHistory.FHHRelativeListID"
+                    GenericADO.CreateAndFillDt(NDInterop.NdCn, StrSQL, tempTable, Nothing)
                     If OpenedNDcn Then CnClose(NDInterop.NdCn)
                 Else
                     If OpenedNDcn Then CnClose(NDInterop.NdCn)
