@@ -34,6 +34,22 @@ Public Class SetupTests
         Assert.Equal(20, read.FieldDouble("ConcentrationPercentage"))
     End Sub
 
+    ''' <summary>A stored signing authority passes its checks and is saved again; a second entry for the same pair is refused.</summary>
+    <Fact>
+    Public Sub AStoredSigningAuthorityIsSavedAgain()
+        ConnectAndLogIn()
+        Assert.True(ICLADO.ExecNonQuery("DELETE FROM StaffTypeSigningAuthorities WHERE StaffTypeID = 'TSTSA'", True, ""))
+        Dim entry As mdlStaffTypeSigningAuthority = mdlStaffTypeSigningAuthority.CreateStaffTypeSigningAuthority("TSTSA", "Attend")
+        Assert.True(entry.ValidateEntryForCommit())
+        Assert.True(entry.Commit(), If(entry.HasError, entry.Err.Description, ""))
+        Dim stored As mdlStaffTypeSigningAuthority = mdlStaffTypeSigningAuthority.GetStaffTypeSigningAuthority("TSTSA", "Attend")
+        stored("Active") = False
+        Assert.True(stored.ValidateEntryForCommit(), If(stored.HasError, stored.Err.Description, ""))
+        Assert.True(stored.Commit(), If(stored.HasError, stored.Err.Description, ""))
+        Assert.Equal(0, Count("SELECT COUNT(*) FROM StaffTypeSigningAuthorities WHERE StaffTypeID = 'TSTSA' AND Active = 1"))
+        Assert.False(mdlStaffTypeSigningAuthority.CreateStaffTypeSigningAuthority("TSTSA", "Attend").ValidateEntryForCommit())
+    End Sub
+
     <Fact>
     Public Sub ANoteTemplateIsCopiedWithItsLinesAndCommentsAndTheCopyDeleted()
         ConnectAndLogIn()

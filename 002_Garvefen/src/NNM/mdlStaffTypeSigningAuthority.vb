@@ -56,12 +56,13 @@ Namespace NNM
             If Not MyBase.ValidateEntryForCommit Then Return False
             If Not Validate_FieldIsRequired("StaffTypeID", "Can Sign Staff Type") Then Return False
             If Not Validate_FieldIsRequired("CanSignForStaffTypeID", "Can Sign For Staff Type") Then Return False
-            ' Rejects the entry when any stored row in this org already has the same StaffTypeID
-            ' and CanSignForStaffTypeID pair.
+            ' Rejects the entry when any other stored row in this org already has the same
+            ' StaffTypeID and CanSignForStaffTypeID pair; a stored entry excludes its own row.
             If DbStr(ICLADO.ExecScalar("Select Top 1 CanSignForStaffTypeID from StaffTypeSigningAuthorities " &
                                       " where StaffTypeID = " & SQLStr(Me.Item("StaffTypeID")) &
                                       " and CanSignForStaffTypeID = " & SQLStr(Me.Item("CanSignForStaffTypeID")) &
-                                      " and OrgID = " & SQLStr(NNMGlobals.CurrentUser.OrgID))) <> "" Then
+                                      " and OrgID = " & SQLStr(NNMGlobals.CurrentUser.OrgID) &
+                                      If(Me.IsNewAndUncommited, "", " and StaffTypeSigningAuthorityID <> " & SQLInt(Me.Item("StaffTypeSigningAuthorityID"))))) <> "" Then
                 Me.SetError("Staff type can already sign for the selected staff type.")
                 ' Ties the error to the second field, the one the user picks as the duplicate.
                 Err.FieldName = "CanSignForStaffTypeID"
