@@ -217,6 +217,38 @@ Public Class ChecklistReminderQuickAdmitTests
         End Using
     End Sub
 
+    ''' <summary>Patient Central flashes its Reminders button (FlashReminderButton) for a due reminder addressed to the user's staff type.</summary>
+    <Fact>
+    Public Sub PatientCentralFlashesForADueReminderToTheUsersStaffType()
+        ConnectAndLogIn()
+        Dim org As String = NNMGlobals.CurrentUser.OrgID
+        Const PatientID As Integer = 9104
+        For Each table As String In {"Reminders", "InfantLiveBirths", "Infants"}
+            Exec("DELETE FROM " & table & " WHERE PatientID = " & PatientID)
+        Next
+        FormEditTests.Exec("INSERT INTO Infants (OrgID, PatientID, FirstName, LastName) VALUES (@p0, @p1, 'Baby', 'Flash')", org, PatientID)
+        FormEditTests.Exec("INSERT INTO InfantLiveBirths (OrgID, PatientID, BirthDate, BirthTime, GestationalAgeWeeks, GestationalAgeDaysAdd, BirthWeight) VALUES (@p0, @p1, @p2, '08:00:00', 36, 2, 2900)", org, PatientID, Date.Today.AddDays(-2))
+        FormEditTests.Exec("INSERT INTO Reminders (OrgID, ReminderID, PatientID, ReminderText, TargetDate, ReminderTime, RemindStaffTypeID) VALUES (@p0, @p1, @p1, 'Eye exam', @p2, '08:00', @p3)",
+                           org, PatientID, Date.Today.AddDays(-1), NNMGlobals.CurrentUser.StaffTypeID)
+        Exec("UPDATE Settings SET CurrentValue = '1' WHERE Setting = 'FlashReminderButton'")
+        NNMConfig.ClearCachedConfiguration()
+        Try
+            Using frm As New FrmPatientCentral(New NNMInfant(org, PatientID, "frminitialentry.load_patient_info"), Date.Now, False)
+                Dim button As Control = frm.Controls.Find("cmdReminders", True)(0)
+                Dim standard As Drawing.Color = button.BackColor
+                frm.Show()
+                Dim until As Date = Date.Now.AddSeconds(3)
+                While Date.Now < until AndAlso button.BackColor = standard
+                    Application.DoEvents()
+                End While
+                Assert.NotEqual(standard, button.BackColor)
+            End Using
+        Finally
+            Exec("UPDATE Settings SET CurrentValue = '0' WHERE Setting = 'FlashReminderButton'")
+            NNMConfig.ClearCachedConfiguration()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub QuickAdmitRefusesAnInfantWithARequiredFieldLeftEmpty()
         ConnectAndLogIn()

@@ -68,11 +68,11 @@ Private Sub RefreshRemindersButton() Implements ISupportsClinicalDataMenu.Refres
         Dim objResult As Object
 
         ' Counts open reminders for this infant that are addressed to everyone or to the current
-        ' user's staff ID, and that are already due or fall inside their warning window. The
+        ' user's staff type or staff ID, and that are already due or fall inside their warning window. The
         ' cutoff is the database server's clock, not the working date. The cast to real keeps the
         ' hours-to-days division from truncating: RemindHoursBefore 6 gives 6/24 = 0.25 day, so a
         ' reminder due at 18:00 counts from 12:00.
-        objResult = ICLADO.ExecScalar("Select Count(ReminderID) as ReminderCount from Reminders where  OrgID = " & GenericADO.SQLStr(Infant.OrgID) & " and PatientID = " & GenericADO.SQLInt(Infant.PatientID) & " and TriggerWarning <> 0  and (RemindStaffTypeID is null or RemindStaffTypeId = '' or RemindStaffTypeID = " & GenericADO.SQLStr(NNMGlobals.CurrentUser.MedicalStaffID) & ") and (RemindUserID is null or RemindUserID = '' or RemindUserID = " & GenericADO.SQLStr(NNMGlobals.CurrentUser.MedicalStaffID) & ") and (CompletionDate is null and NotNeeded = 0)  and (((Targetdate + ReminderTime) < " & strWorkingDateTimeForSQL & ") or (RemindHoursBefore is not null and ((Targetdate + ReminderTime) - (cast(RemindHoursBefore as real) / 24))   < " & strWorkingDateTimeForSQL & ")) ")
+        objResult = ICLADO.ExecScalar("Select Count(ReminderID) as ReminderCount from Reminders where  OrgID = " & GenericADO.SQLStr(Infant.OrgID) & " and PatientID = " & GenericADO.SQLInt(Infant.PatientID) & " and TriggerWarning <> 0  and (RemindStaffTypeID is null or RemindStaffTypeId = '' or RemindStaffTypeID = " & GenericADO.SQLStr(NNMGlobals.CurrentUser.StaffTypeID) & ") and (RemindUserID is null or RemindUserID = '' or RemindUserID = " & GenericADO.SQLStr(NNMGlobals.CurrentUser.MedicalStaffID) & ") and (CompletionDate is null and NotNeeded = 0)  and (((Targetdate + ReminderTime) < " & strWorkingDateTimeForSQL & ") or (RemindHoursBefore is not null and ((Targetdate + ReminderTime) - (cast(RemindHoursBefore as real) / 24))   < " & strWorkingDateTimeForSQL & ")) ")
         Dim intReminderCount As Integer = GenericADO.DbInt(objResult)
 
         If intReminderCount > 0 Then
