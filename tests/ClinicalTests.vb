@@ -513,6 +513,15 @@ Public Class ClinicalTests
         Assert.Contains(fmt.GetContent(), Function(l) l.LineText = "Asthma")
     End Sub
 
+    ''' <summary>The Family Health History topic prints the unit's own history of the infant, by org and patient.</summary>
+    <Fact>
+    Public Sub FamilyHistoryTopicPrintsTheUnitsHistory()
+        Dim infant As NNMInfant = AdmittedInfant()
+        Exec("DELETE FROM FamilyHealthHistory WHERE PatientID = " & PatientID)
+        FormEditTests.Exec("INSERT INTO FamilyHealthHistory (OrgID, PatientID, FHHRelativeListID, FHHProblemListID) VALUES (@p0, @p1, 0, 0)", infant.OrgID, PatientID)
+        Assert.Contains(FormatNoteWithTopic(infant, "FHH", UserID).GetContent(), Function(l) l.LineText = "RELATIVE DESCRIPTION NOT FOUND")
+    End Sub
+
     ''' <summary>A new department stay must start after the open stay, not only after an earlier stay that has ended.</summary>
     <Fact>
     Public Sub NewDepartmentStayStartingBeforeTheOpenStayIsRefused()

@@ -4099,6 +4099,7 @@ CREATE TABLE EyeExam (
 
 CREATE TABLE FamilyHealthHistory (
     FamilyHealthHistoryID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrgID nvarchar(50) NULL,
     PatientID int NULL,
     Comments nvarchar(max) NULL,
     FHHProblemListID int NULL,
