@@ -526,4 +526,28 @@ Public Class FlowsheetTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' An O2 detail whose therapy run the server refuses on every try (a trigger on the runs that fails): the save
+    ''' ends in the server's error, not in a detail linked to a run that was never written.
+    ''' </summary>
+    <Fact>
+    Public Sub O2RunRefusedOnEveryTryIsNotTakenAsOpened()
+        Dim infant As NNMInfant = AdmittedInfant(Connect())
+        Dim start As DateTime = Date.Today.AddDays(-1) + CDate(NNMConfig.NNMConfigItem("FlowsheetStartTime")).TimeOfDay
+        For Each sql As String In {"DELETE FROM InfantO2TherapyRuns WHERE PatientID = 9101", "DELETE FROM InfantO2TherapyRunDetails WHERE PatientID = 9101",
+                                   "CREATE TRIGGER trgRunRefused ON InfantO2TherapyRuns AFTER INSERT AS INSERT INTO NoSuchTable (x) VALUES (1)"}
+            Assert.True(ICLADO.ExecNonQuery(sql, True, ""), sql)
+        Next
+        Try
+            Dim o2 As New mdlO2Detail(ModelDataSeed.CreateEntrySeed(infant, "InfantO2TherapyRunDetails"), FlowsheetGridDefinitions.gridDefinitions("InfantO2TherapyRunDetails"))
+            o2("DataDate") = start.Date
+            o2("DataTime") = "10:00"
+            o2("DeliveryMode") = "NC"
+            Assert.Throws(Of SqlClient.SqlException)(Function() o2.Commit())
+        Finally
+            ICLADO.CnRollbackTransaction()
+            ICLADO.ExecNonQuery("DROP TRIGGER trgRunRefused", True, "")
+        End Try
+    End Sub
+
 End Class

@@ -459,13 +459,13 @@ Public Class mdlO2Detail
         dtRuns.Rows.Add(NewRow)
 
 		' A computed ID can already exist when it is inserted. Each SqlException moves to the next
-		' ID and tries again, for up to 1000 attempts.
+		' ID and tries again, for up to 1000 attempts; the last attempt's exception is thrown.
 		While retry AndAlso attemptCount < 1000
 			Try
 				daRuns.Update(New DataRow() {NewRow})
 				retry = False
             Catch ex As Data.SqlClient.SqlException
-                If attemptCount < 1000 Then
+                If attemptCount < 999 Then
                     nextRunID += 1
                     NewRow("InfantO2TherapyRunID") = nextRunID
                     attemptCount += 1
