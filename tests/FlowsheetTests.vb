@@ -550,4 +550,24 @@ Public Class FlowsheetTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The first O2 detail of an infant saved without a delivery mode: it belongs to no therapy run, and no run is opened
+    ''' for it.
+    ''' </summary>
+    <Fact>
+    Public Sub O2DetailWithoutADeliveryModeOpensNoRun()
+        Dim infant As NNMInfant = AdmittedInfant(Connect())
+        Dim start As DateTime = Date.Today.AddDays(-1) + CDate(NNMConfig.NNMConfigItem("FlowsheetStartTime")).TimeOfDay
+        For Each sql As String In {"DELETE FROM InfantO2TherapyRuns WHERE PatientID = 9101", "DELETE FROM InfantO2TherapyRunDetails WHERE PatientID = 9101"}
+            Assert.True(ICLADO.ExecNonQuery(sql, True, ""), sql)
+        Next
+        Dim o2 As New mdlO2Detail(ModelDataSeed.CreateEntrySeed(infant, "InfantO2TherapyRunDetails"), FlowsheetGridDefinitions.gridDefinitions("InfantO2TherapyRunDetails"))
+        o2("DataDate") = start.Date
+        o2("DataTime") = "10:00"
+        o2("O2Percent") = 30
+        Assert.True(o2.Commit(), If(o2.Err Is Nothing, "", o2.Err.Description))
+        Assert.Equal(0, GenericADO.DbInt(ICLADO.ExecScalar("SELECT COUNT(*) FROM InfantO2TherapyRuns WHERE PatientID = 9101")))
+        Assert.True(IsDBNull(ICLADO.ExecScalar("SELECT InfantO2TherapyRunID FROM InfantO2TherapyRunDetails WHERE PatientID = 9101")))
+    End Sub
+
 End Class

@@ -168,6 +168,8 @@ Public Class mdlO2Detail
 
 		Dim dr As DataRow
 
+		' An entry with no delivery mode belongs to no run, so it opens none.
+		If FieldStr("DeliveryMode") = "" Then Return True
 
 		' This is the patient's first run, so there is nothing to search or rebuild.
 		If dtRuns.Rows.Count() = 0 Then
