@@ -570,4 +570,13 @@ Public Class FlowsheetTests
         Assert.True(IsDBNull(ICLADO.ExecScalar("SELECT InfantO2TherapyRunID FROM InfantO2TherapyRunDetails WHERE PatientID = 9101")))
     End Sub
 
+    ''' <summary>An O2 detail whose delivery mode is not among the delivery modes (one taken out of the set-up) has no RT data.</summary>
+    <Fact>
+    Public Sub O2DetailOfAModeNotFoundHasNoRTData()
+        Dim infant As NNMInfant = AdmittedInfant(Connect())
+        Dim o2 As New mdlO2Detail(ModelDataSeed.CreateEntrySeed(infant, "InfantO2TherapyRunDetails"), FlowsheetGridDefinitions.gridDefinitions("InfantO2TherapyRunDetails"))
+        o2("DeliveryMode") = "Retired"
+        Assert.False(o2.HasRTData(Date.Today.AddDays(-1)))
+    End Sub
+
 End Class

@@ -51,10 +51,11 @@ Public Class mdlO2Detail
     ''' counts only when True, so an unticked box is not data.
     ''' </summary>
     Public Function HasRTData(ByVal flowsheetStartDateTime As Date) As Boolean
-        ' An entry with no delivery mode has no RT fields.
+        ' An entry with no delivery mode, or with a mode that is not found, has no RT fields.
         If FieldStr("DeliveryMode") = "" Then Return False
 
         Dim dm As mdlO2DeliveryMode = mdlO2DeliveryMode.GetDeliveryMode(FieldStr("DeliveryMode"), False)
+        If dm Is Nothing Then Return False
 
         For Each rtf As mdlRTRelationship In dm.RTFields
 
