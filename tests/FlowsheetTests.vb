@@ -579,4 +579,33 @@ Public Class FlowsheetTests
         Assert.False(o2.HasRTData(Date.Today.AddDays(-1)))
     End Sub
 
+    ''' <summary>
+    ''' The IVs tab of yesterday's flowsheet shows the admission's weight of 2500; a working weight of 2600 is then recorded
+    ''' without a weight, and the tab is shown again: the working weight box shows 2600, the current weight box none.
+    ''' </summary>
+    <Fact>
+    Public Sub WorkingWeightWithoutAWeightReplacesTheWeightsShownBefore()
+        Dim orgID As String = Connect()
+        Assert.True(ICLADO.ExecNonQuery("DELETE FROM Vitals WHERE PatientID = 9101", True, ""))
+        Dim infant As NNMInfant = AdmittedInfant(orgID)
+        Dim start As DateTime = Date.Today.AddDays(-1) + CDate(NNMConfig.NNMConfigItem("FlowsheetStartTime")).TimeOfDay
+        Using frm As New frmFlowsheet(infant, start.AddHours(5))
+            frm.Show()
+            Dim tabs As TabControl = CType(frm.Controls.Find("tabFSTabs", True)(0), TabControl)
+            Dim showIVs = Sub()
+                              tabs.SelectedTab = CType(frm.Controls.Find("tabNrsVitals1", True)(0), TabPage)
+                              Application.DoEvents()
+                              tabs.SelectedTab = CType(frm.Controls.Find("tabNrsIVEntries", True)(0), TabPage)
+                              Application.DoEvents()
+                          End Sub
+            showIVs()
+            Assert.Equal("2500", frm.Controls.Find("txtWeightCurrent", True)(0).Text)
+            Assert.True(ICLADO.ExecNonQuery("INSERT INTO Vitals (AdmitID, OrgID, PatientID, DataDate, DataTime, WorkingWeight, UpdatedBy, UpdatedOn) VALUES (" &
+                infant.ActiveAdmission.AdmitID & ", " & GenericADO.SQLStr(orgID) & ", 9101, " & GenericADO.SQLDate(start.Date, True) & ", '12:00', 2600, 'admin', GETDATE())", True, ""))
+            showIVs()
+            Assert.Equal("2600", frm.Controls.Find("txtWeightWorking", True)(0).Text)
+            Assert.Equal("0", frm.Controls.Find("txtWeightCurrent", True)(0).Text)
+        End Using
+    End Sub
+
 End Class

@@ -274,13 +274,17 @@ Namespace Flowsheet.NrsIVs
                     ' hidden too.
                     If wt.CurrentWeight.WeightFound = True Then
                         .txtWeightCurrent.Text = wt.CurrentWeight.Value.ToString
-                        ' The working weight is only written when a current weight is found.
                         .txtWeightWorking.Text = wt.fo.Value.ToString
                         .lblCurrentWeightDate.Text = wt.CurrentWeight.WeightDateTime.ToStrISODateTimeFmt
                         'GIR needs a current weight to be calculated
                         If DbBool(NNMConfig.NNMConfigItem("ShowGIRCalculation")) = True Then
                             girValue = fcObj.GIR
                         End If
+                    Else
+                        ' Without a current weight its box shows zero, as when no weight is found.
+                        .txtWeightCurrent.Text = "0"
+                        .txtWeightWorking.Text = wt.fo.Value.ToString
+                        .lblCurrentWeightDate.Text = ""
                     End If
 
                     If wt.PreviousWeight.WeightFound = True Then
