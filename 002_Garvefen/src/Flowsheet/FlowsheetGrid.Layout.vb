@@ -273,22 +273,25 @@ Partial Public Class FlowsheetGrid
     End Sub
 
     Private Sub GetColumnOrder()
+        Dim orderFound As Boolean = False
         With Me.Definition.ColumnOrders.DataView
-            ' Every filter that finds a row replaces CurrentColumnOrder, so the last filter to
-            ' find a row decides. Only the first matching row is used.
+            ' The first filter to find a row decides: the user's own order, then the staff type's,
+            ' then the default. Only the first matching row is used.
             .RowFilter = "OrderType = " & GenericADO.SQLInt(modFlowsheetEnums.ColumnOrderType.Personal) & " AND Modifier = " & GenericADO.SQLStr(NNMGlobals.CurrentUser.MedicalStaffID)
             If .Count > 0 Then
                 Me.CurrentColumnOrder = Me.Definition.ColumnOrders.FindByKeys(GenericADO.DbInt(.Item(0).Item("ColumnOrderID")))
+                orderFound = True
             End If
             .RowFilter = ""
 
             .RowFilter = "OrderType = " & GenericADO.SQLInt(modFlowsheetEnums.ColumnOrderType.StaffType) & " AND Modifier = " & GenericADO.SQLStr(NNMGlobals.CurrentUser.StaffTypeID)
-            If .Count > 0 Then
+            If .Count > 0 AndAlso Not orderFound Then
                 Me.CurrentColumnOrder = Me.Definition.ColumnOrders.FindByKeys(GenericADO.DbInt(.Item(0).Item("ColumnOrderID")))
+                orderFound = True
             End If
 
             .RowFilter = "OrderType = " & GenericADO.SQLInt(modFlowsheetEnums.ColumnOrderType.Default)
-            If .Count > 0 Then
+            If .Count > 0 AndAlso Not orderFound Then
                 Me.CurrentColumnOrder = Me.Definition.ColumnOrders.FindByKeys(GenericADO.DbInt(.Item(0).Item("ColumnOrderID")))
             End If
             ' Clear the filter so other users of this DataView see every row.
