@@ -608,4 +608,26 @@ Public Class FlowsheetTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Two IVs charted one after the other, A at 10:00 (5 ml) and 11:00 (5 ml), then B at 10:00 (3 ml): the running totals
+    ''' of the IV entries (the quick view's IV sums) hold one row for each time, 8 ml at 10:00.
+    ''' </summary>
+    <Fact>
+    Public Sub IVRunningTotalsHoldOneRowForEachTime()
+        Dim orgID As String = Connect()
+        Dim infant As NNMInfant = AdmittedInfant(orgID)
+        Dim start As DateTime = Date.Today.AddDays(-1) + CDate(NNMConfig.NNMConfigItem("FlowsheetStartTime")).TimeOfDay
+        For Each sql As String In {"DELETE FROM NrsIVs WHERE PatientID = 9101", "DELETE FROM NrsIVEntries WHERE PatientID = 9101",
+                                   "INSERT INTO NrsIVs (NrsIVsID, OrgID, PatientID, IVIDUserAssigned, StartDate, StartTime, Revision, Revised, SolutionDextrosePct) VALUES (9111, 'ORG', 9101, 'A1', DAY, '08:00:00', 0, 0, 10)",
+                                   "INSERT INTO NrsIVs (NrsIVsID, OrgID, PatientID, IVIDUserAssigned, StartDate, StartTime, Revision, Revised, SolutionDextrosePct) VALUES (9112, 'ORG', 9101, 'B1', DAY, '08:00:00', 0, 0, 5)",
+                                   "INSERT INTO NrsIVEntries (NrsIVEntriesID, OrgID, PatientID, NrsIVsID, IVIDUserAssigned, DataDate, DataTime, Revision, Revised, AmtInfusedLastHr) VALUES (9111, 'ORG', 9101, 9111, 'A1', DAY, '10:00', 0, 0, 5)",
+                                   "INSERT INTO NrsIVEntries (NrsIVEntriesID, OrgID, PatientID, NrsIVsID, IVIDUserAssigned, DataDate, DataTime, Revision, Revised, AmtInfusedLastHr) VALUES (9112, 'ORG', 9101, 9111, 'A1', DAY, '11:00', 0, 0, 5)",
+                                   "INSERT INTO NrsIVEntries (NrsIVEntriesID, OrgID, PatientID, NrsIVsID, IVIDUserAssigned, DataDate, DataTime, Revision, Revised, AmtInfusedLastHr) VALUES (9113, 'ORG', 9101, 9112, 'B1', DAY, '10:00', 0, 0, 3)"}
+            Assert.True(ICLADO.ExecNonQuery(sql.Replace("'ORG'", GenericADO.SQLStr(orgID)).Replace("DAY", GenericADO.SQLDate(start.Date, True)), True, ""), sql)
+        Next
+        Dim totals As DataTable = CType(GetType(frmFlowsheet).Assembly.GetType("Garvefen.Flowsheet.NrsIVs.modIVsFunctions").GetMethod("IVRunningTotals").Invoke(Nothing, {infant, start, start.AddDays(1).AddMinutes(-1)}), DataTable)
+        Assert.Equal(2, totals.Rows.Count)
+        Assert.Equal(8.0, GenericADO.DbDbl(totals.Select("IVEntryDateTime = #" & start.Date.AddHours(10).ToString("MM/dd/yyyy HH:mm", Globalization.CultureInfo.InvariantCulture) & "#")(0)("TotalmlForTime")))
+    End Sub
+
 End Class

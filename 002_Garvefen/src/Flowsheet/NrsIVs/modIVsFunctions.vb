@@ -377,7 +377,8 @@ Namespace Flowsheet.NrsIVs
             " where NrsIVEntries.OrgID = " & SQLStr(Infant.OrgID) & " and NRsIVEntries.PatientID = " & SQLInt(Infant.PatientID) & " " & _
                 NDDateTime.SQLTimeframe("DataDate", "DataTime", StartDateTime, EndDateTime) & _
             " and NrsIVEntries.Revised = 0 " &
-            " AND NrsIVs.Revised = 0 "
+            " AND NrsIVs.Revised = 0 " &
+            " ORDER BY DataDate, DataTime"
 
             Dim ivEntries As DataTable = Nothing
             CreateAndFillDt(sql, ivEntries, Nothing)
@@ -385,8 +386,8 @@ Namespace Flowsheet.NrsIVs
 
             Dim dr As DataRow = Nothing
 
-            ' Entries for the same date and time must arrive next to each other. A bucket is
-            ' closed whenever the time changes, so a time seen again later starts a second row.
+            ' Entries for the same date and time arrive next to each other, in date and time
+            ' order. A bucket is closed whenever the time changes.
             For i As Integer = 0 To ivEntries.Rows.Count - 1
                 Dim iveDataRow As DataRow = ivEntries.Rows(i)
                 Dim dataDateTime As DateTime = DbDateTimeCombine(iveDataRow("DataDate"), _
