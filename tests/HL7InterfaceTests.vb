@@ -173,6 +173,35 @@ Public Class HL7InterfaceTests
         ReceiveAdtOverMllp("MSG04802", "480200", "A4802", True)
     End Sub
 
+    ' A transmitter in Simple Byte mode sends a message and takes the peer's lone ACK byte (06), sent before it hangs up,
+    ' as its acknowledgment.
+    <Fact>
+    Public Sub SimpleByteTransmitterAcceptsTheAckByte()
+        Dim transmitter = DirectCast(FormatterServices.GetUninitializedObject(GetType(HL7Transmitter)), HL7Transmitter)
+        transmitter.Protocol = "mllp"
+        transmitter.ResponseMode = HL7Enumerations.ResponseMode.SimpleByte
+        transmitter.ExpectAcknowledgment = True
+        transmitter.AckTimeout = 1
+        GetType(HL7Transmitter).GetField("_logging", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(transmitter, FormatterServices.GetUninitializedObject(GetType(clsLogging)))
+        Dim listener As New TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        Using client As New TcpClient("127.0.0.1", CType(listener.LocalEndpoint, IPEndPoint).Port),
+              peer As Socket = listener.AcceptSocket()
+            listener.Stop()
+            Dim answering As New Threading.Thread(Sub()
+                                                      Dim buffer(4095) As Byte
+                                                      peer.Receive(buffer)
+                                                      peer.Send(New Byte() {6})
+                                                      peer.Shutdown(SocketShutdown.Send)
+                                                  End Sub)
+            answering.Start()
+            Dim reply = CStr(GetType(HL7Transmitter).GetMethod("NSSend", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(transmitter, New Object() {New MyNetworkStream(client.Client, False), ADT}))
+            answering.Join()
+            Assert.Equal(Chr(6), reply)
+            Assert.True(CBool(GetType(HL7Transmitter).GetMethod("ValidAck", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(transmitter, New Object() {reply, True})))
+        End Using
+    End Sub
+
     ' Sends an ADT^A01 over MLLP to the receiver the configuration's hospital makes (in one piece, or split before PID
     ' with a pause between the parts), then checks its AA acknowledgement and the infant written into ADTData.
     Private Sub ReceiveAdtOverMllp(controlID As String, mrn As String, account As String, inTwoParts As Boolean)

@@ -132,26 +132,26 @@ Namespace HL7
           StartBlockChar = "11"
           EndBlockChar = "28,13"
           SegmentSeparator = Chr(13)
-          ackChar = Chr(28)
+          ackChar = Chr(6)
           nakChar = Chr(21)
         Case "mllp2"
           StartBlockChar = "11"
           EndBlockChar = "28,13"
           SegmentSeparator = Chr(13)
-          ackChar = Chr(28)
+          ackChar = Chr(6)
           nakChar = Chr(21)
         Case "custom"
           ' This option allows for other formats.
           StartBlockChar = "11"
           EndBlockChar = "28,13"
           SegmentSeparator = Chr(13)
-          ackChar = Chr(28)
+          ackChar = Chr(6)
           nakChar = Chr(21)
         Case Else
           StartBlockChar = "11"
           EndBlockChar = "28,13"
           SegmentSeparator = Chr(13)
-          ackChar = Chr(28)
+          ackChar = Chr(6)
           nakChar = Chr(21)
 
       End Select

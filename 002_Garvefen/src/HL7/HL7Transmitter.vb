@@ -532,7 +532,7 @@ Namespace HL7
 
         ''' <summary>
         ''' Every protocol name gets the same framing: start Chr(11), end Chr(28) &amp; Chr(13), CR
-        ''' between segments, ACK byte Chr(28), NAK byte Chr(21). The name is compared in lower
+        ''' between segments, ACK byte Chr(6), NAK byte Chr(21). The name is compared in lower
         ''' case, and unknown names fall into Case Else with the same values.
         ''' </summary>
         Private Sub SetProtocol()
@@ -541,25 +541,25 @@ Namespace HL7
                     Me.StartBlockChar = "11"
                     Me.EndBlockChar = "28,13"
                     Me.SegmentSeparator = vbCr
-                    Me.ackChar = Chr(28)
+                    Me.ackChar = Chr(6)
                     Me.nakChar = Chr(21)
                 Case "mllp2"
                     Me.StartBlockChar = "11"
                     Me.EndBlockChar = "28,13"
                     Me.SegmentSeparator = vbCr
-                    Me.ackChar = Chr(28)
+                    Me.ackChar = Chr(6)
                     Me.nakChar = Chr(21)
                 Case "custom"
                     Me.StartBlockChar = "11"
                     Me.EndBlockChar = "28,13"
                     Me.SegmentSeparator = vbCr
-                    Me.ackChar = Chr(28)
+                    Me.ackChar = Chr(6)
                     Me.nakChar = Chr(21)
                 Case Else
                     Me.StartBlockChar = "11"
                     Me.EndBlockChar = "28,13"
                     Me.SegmentSeparator = vbCr
-                    Me.ackChar = Chr(28)
+                    Me.ackChar = Chr(6)
                     Me.nakChar = Chr(21)
             End Select
         End Sub
