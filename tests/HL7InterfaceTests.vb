@@ -177,12 +177,7 @@ Public Class HL7InterfaceTests
     ' as its acknowledgment.
     <Fact>
     Public Sub SimpleByteTransmitterAcceptsTheAckByte()
-        Dim transmitter = DirectCast(FormatterServices.GetUninitializedObject(GetType(HL7Transmitter)), HL7Transmitter)
-        transmitter.Protocol = "mllp"
-        transmitter.ResponseMode = HL7Enumerations.ResponseMode.SimpleByte
-        transmitter.ExpectAcknowledgment = True
-        transmitter.AckTimeout = 1
-        GetType(HL7Transmitter).GetField("_logging", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(transmitter, FormatterServices.GetUninitializedObject(GetType(clsLogging)))
+        Dim transmitter As HL7Transmitter = NewSimpleByteTransmitter()
         Dim listener As New TcpListener(IPAddress.Loopback, 0)
         listener.Start()
         Using client As New TcpClient("127.0.0.1", CType(listener.LocalEndpoint, IPEndPoint).Port),
@@ -201,6 +196,40 @@ Public Class HL7InterfaceTests
             Assert.True(CBool(GetType(HL7Transmitter).GetMethod("ValidAck", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(transmitter, New Object() {reply, True})))
         End Using
     End Sub
+
+    ' A Simple Byte peer that keeps the connection open after its ACK byte: the send returns with that byte.
+    <Fact>
+    Public Sub SimpleByteTransmitterReturnsOnTheAckByteOfAnOpenConnection()
+        Dim transmitter As HL7Transmitter = NewSimpleByteTransmitter()
+        transmitter.AckTimeout = 5
+        Dim listener As New TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        Using client As New TcpClient("127.0.0.1", CType(listener.LocalEndpoint, IPEndPoint).Port),
+              peer As Socket = listener.AcceptSocket()
+            listener.Stop()
+            Dim reply As Object = Nothing
+            Dim sending As New Threading.Thread(Sub() reply = GetType(HL7Transmitter).GetMethod("NSSend", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(transmitter, New Object() {New MyNetworkStream(client.Client, False), ADT}))
+            sending.Start()
+            Dim buffer(4095) As Byte
+            peer.Receive(buffer)
+            peer.Send(New Byte() {6})
+            Dim returned As Boolean = sending.Join(10000)
+            peer.Close()
+            sending.Join()
+            Assert.True(returned)
+            Assert.Equal(Chr(6), reply)
+        End Using
+    End Sub
+
+    Private Shared Function NewSimpleByteTransmitter() As HL7Transmitter
+        Dim transmitter = DirectCast(FormatterServices.GetUninitializedObject(GetType(HL7Transmitter)), HL7Transmitter)
+        transmitter.Protocol = "mllp"
+        transmitter.ResponseMode = HL7Enumerations.ResponseMode.SimpleByte
+        transmitter.ExpectAcknowledgment = True
+        transmitter.AckTimeout = 1
+        GetType(HL7Transmitter).GetField("_logging", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(transmitter, FormatterServices.GetUninitializedObject(GetType(clsLogging)))
+        Return transmitter
+    End Function
 
     ' Sends an ADT^A01 over MLLP to the receiver the configuration's hospital makes (in one piece, or split before PID
     ' with a pause between the parts), then checks its AA acknowledgement and the infant written into ADTData.

@@ -1763,7 +1763,8 @@ Namespace HL7
                 Dim start As Int64 = Now.Ticks
                 Dim elapsed As Int64
                 ' Reads pile up in sb until the text both starts with StartBlockChar and ends with
-                ' EndBlockChar, or until AckTimeout seconds pass. A reply split across several TCP
+                ' EndBlockChar (in Simple Byte mode, until the reply's byte arrives), or until
+                ' AckTimeout seconds pass. A reply split across several TCP
                 ' reads is joined here. A reply whose framing never completes is returned as it
                 ' stands once the time runs out.
                 Do
@@ -1798,7 +1799,7 @@ Namespace HL7
                     Loop While reading = True And networkStream.DataAvailable
 
                     'Once the read loop is closed, determine if we have got all data yet
-                    If bytesRead > 0 AndAlso sb.ToString().StartsWith(Me.StartBlockChar) And sb.ToString().EndsWith(Me.EndBlockChar) Then
+                    If bytesRead > 0 AndAlso (Me.ResponseMode = HL7Enumerations.ResponseMode.SimpleByte OrElse sb.ToString().StartsWith(Me.StartBlockChar) And sb.ToString().EndsWith(Me.EndBlockChar)) Then
                         WriteMessageLogEntry(System.Threading.Thread.CurrentThread.Name & ":...Has Valid start and stop", 4)
                         Exit Do
                     Else
