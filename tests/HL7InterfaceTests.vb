@@ -221,6 +221,24 @@ Public Class HL7InterfaceTests
         End Using
     End Sub
 
+    ' A sent note whose status update the database refuses (its 55-character control ID is longer than the column)
+    ' is reported as an error, not as a plain False.
+    <Fact>
+    Public Sub RefusedNoteStatusUpdateIsReportedAsAnError()
+        Using db As New SqlClient.SqlConnection(ConnectionString()),
+              cmd As New SqlClient.SqlCommand("DELETE FROM PatientNotes WHERE PatientNoteID = 5401; INSERT INTO PatientNotes (PatientNoteID, NoteStatus) VALUES (5401, 0)", db)
+            db.Open()
+            cmd.ExecuteNonQuery()
+        End Using
+        Dim message As New HL7Message(SB & ADT.Replace("MSG00001", New String("M"c, 55)) & EB, New MessageSettings(NewReceiver()), Nothing, New Hospital())
+        Assert.True(message.ValidateAndParseHL7(), message.ErrorMessage)
+        GetType(HL7Message).GetField("_outboundID", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(message, 5401)
+        Dim ado As New HL7ADO(ConnectionString())
+        Dim updated = GetType(HL7ADO).GetMethod("UpdateNotesLogStatusFromTransmitter", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ado, New Object() {message, HL7Enumerations.OutboundStatusEnum.osTransmitterCompleted, ""})
+        Assert.False(CBool(updated))
+        Assert.Contains("String or binary data would be truncated", ado.ErrorMessage)
+    End Sub
+
     Private Shared Function NewSimpleByteTransmitter() As HL7Transmitter
         Dim transmitter = DirectCast(FormatterServices.GetUninitializedObject(GetType(HL7Transmitter)), HL7Transmitter)
         transmitter.Protocol = "mllp"

@@ -2431,13 +2431,13 @@ Partial Public Class HL7ADO
             Dim localErrMessage As String = Nothing
             Dim commandWasSuccessful As Boolean = False
             ' Up to three attempts, and Finally closes the connection after each one. The loop
-            ' stops at the first attempt where the connection opens, and commandWasSuccessful
-            ' holds that attempt's ExecNonQuery result.
+            ' stops at the first attempt whose update succeeds.
             For loopcounter As Integer = 1 To 3
                 Try
                     If EnsureCnOpen() Then
                         commandWasSuccessful = ExecNonQuery(sql)
-                        Exit For
+                        If commandWasSuccessful Then Exit For
+                        localErrMessage = "An error occurred trying to update the note status.  The error was: " & Me.ErrorMessage
                     Else
                         localErrMessage = "An error occurred trying to open the connection to update the note status.  The error was: " & ErrorMessage
                     End If
@@ -2490,8 +2490,8 @@ Partial Public Class HL7ADO
             ' tabs
             Dim localErrMessage As String = Nothing
             Dim commandWasSuccessful As Boolean = False
-            ' Unlike the notes updater, a failed ExecNonQuery here moves on to the next attempt.
-            ' The loop exits early only on success.
+            ' A failed ExecNonQuery here moves on to the next attempt. The loop exits early only on
+            ' success.
             For loopcounter As Integer = 1 To 3
                 Try
                     If EnsureCnOpen() Then
