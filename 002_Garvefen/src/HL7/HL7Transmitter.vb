@@ -1266,7 +1266,7 @@ Namespace HL7
                                         ' code 14, each written in its provider's SQL dialect.
                                         sql = "SELECT *, PatientNoteLineID As OutboundDocumentLineID FROM PatientNoteLines WHERE PatientNoteID = " & GenericADO.DbInt(noteRow("PatientNoteID")) & " AND CONVERT(CHAR, LineText) <> CHAR(14) ORDER BY SortOrder"
                                     Else
-                                        sql = "SELECT *, PatientNoteLineID As OutboundDocumentLineID FROM PatientNoteLines WHERE PatientNoteID = " & GenericADO.DbInt(noteRow("PatientNoteID")) & " AND  LineText <> asc(14) ORDER BY SortOrder"
+                                        sql = "SELECT *, PatientNoteLineID As OutboundDocumentLineID FROM PatientNoteLines WHERE PatientNoteID = " & GenericADO.DbInt(noteRow("PatientNoteID")) & " AND  LineText <> chr(14) ORDER BY SortOrder"
                                     End If
                                     previousTableLastName = "PatientNoteLines"
                                 End If
