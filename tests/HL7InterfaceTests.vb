@@ -131,6 +131,20 @@ Public Class HL7InterfaceTests
         Assert.Contains("Report Release Date/Time: " & New Date(2026, 12, 14, 11, 30, 0).ToString("MM/dd/yy HH:mm"), report)
     End Sub
 
+    ' A birth data report whose rows came without a message control ID shows them under the column header and physician.
+    <Fact>
+    Public Sub BirthReportShowsRowsWithoutAMessageControlId()
+        Dim result As New BirthResult()
+        result.AddPhysicianInfo("Dr. Stone", "", "202612141130", "", "")
+        result.ValuesCollection.AddBirthDatum("Apgar 1 minute", "8", "", "", "", 1, "", "F", "", "")
+        result.ValuesCollection.AddBirthDatum("Apgar 5 minutes", "9", "", "", "", 2, "", "F", "", "")
+        Dim report As String = result.GenerateReport()
+        Assert.Contains("Physician of Record: Dr. Stone", report)
+        Assert.Contains("Description", report)
+        Assert.Contains("Apgar 1 minute", report)
+        Assert.Contains("Apgar 5 minutes", report)
+    End Sub
+
     ' A map line on a subcomponent (PID-3.1.1) of a field sent with subcomponents maps that subcomponent.
     <Fact>
     Public Sub MapLineOnASubcomponentIsMapped()

@@ -100,8 +100,9 @@ Public Class BirthDataCollection
 
     ''' <summary>
     ''' Appends the row and, when DoTestWraps is true, widens the column maxima to fit it; with
-    ''' False the row affects no column width. A non-empty MessageControlID registers its pair of ID
-    ''' and received time once, in first-seen order, which is the order the report prints groups.
+    ''' False the row affects no column width. A MessageControlID, an empty one too, registers its
+    ''' pair of ID and received time once, in first-seen order, which is the order the report prints
+    ''' groups.
     ''' </summary>
     Public Sub Add(ByVal bd As BirthDatum, ByVal DoTestWraps As Boolean)
         List.Add(bd)
@@ -118,7 +119,7 @@ Public Class BirthDataCollection
             End If
         End If
 
-        If bd.MessageControlID <> "" Then
+        If bd.MessageControlID IsNot Nothing Then
             Dim MCIDFound As Boolean = False
             For Each mcid As MessageControlIDString In messagecontrolIDStrings
                 If mcid.MessageControlID = bd.MessageControlID AndAlso mcid.ReceivedDateTime = bd.ReceivedDateTime Then
@@ -290,9 +291,9 @@ Public Class BirthDataCollection
                 End If
 
                 ' Prints physician lines and the column header whenever the row's ID differs from
-                ' the last one. With a single group and alwaysShowMCID off, this is the only place
-                ' they are written.
-                If birthdatum.MessageControlID <> CurrentMessageControlID Then
+                ' the last one, or no header is written yet. With a single group and alwaysShowMCID
+                ' off, this is the only place they are written.
+                If birthdatum.MessageControlID <> CurrentMessageControlID OrElse localHeaderString = "" Then
                     For Each physician As BirthResult.PhysicianData In Physicians
                         If physician.MessageControlID.ToLower = mcid.MessageControlID.ToLower Then
                             If Not String.IsNullOrEmpty(physician.PhysicianName) Then
