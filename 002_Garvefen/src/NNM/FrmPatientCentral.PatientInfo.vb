@@ -67,8 +67,8 @@ Private Sub RefreshRemindersButton() Implements ISupportsClinicalDataMenu.Refres
         Dim strWorkingDateTimeForSQL As String = GenericADO.SQLDateTime(ICLADO.SQLServerDateTime(), True)
         Dim objResult As Object
 
-        ' Counts open reminders for this infant that are addressed to everyone or to the current
-        ' user's staff type or staff ID, and that are already due or fall inside their warning window. The
+        ' Counts open reminders for this infant whose staff type and user are each empty or the current
+        ' user's, and that are already due or fall inside their warning window. The
         ' cutoff is the database server's clock, not the working date. The cast to real keeps the
         ' hours-to-days division from truncating: RemindHoursBefore 6 gives 6/24 = 0.25 day, so a
         ' reminder due at 18:00 counts from 12:00.
