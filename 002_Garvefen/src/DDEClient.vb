@@ -1,6 +1,9 @@
 Public Class DDEClient
     Private pidInst As Integer = 0
     Private hConv As IntPtr = IntPtr.Zero
+    ' DDEML calls this delegate back for as long as the instance lives, so a field keeps it from
+    ' being collected.
+    Private callback As DDE.DdeCallback = AddressOf DDE.EmptyCallback
 
     ''' <summary>
     ''' Connected only when both the DDE instance and the conversation handle exist.
@@ -18,7 +21,7 @@ Public Class DDEClient
     ''' DdeInitialize.
     ''' </summary>
     Public Function Connect(ByVal App As String, ByVal Topic As String) As Boolean
-        If DDE.DdeInitialize(pidInst, AddressOf DDE.EmptyCallback, &H10, 0) <> 0 Then
+        If DDE.DdeInitialize(pidInst, callback, &H10, 0) <> 0 Then
             Return False
         End If
 
