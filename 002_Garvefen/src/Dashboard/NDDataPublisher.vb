@@ -151,8 +151,9 @@ Namespace Dashboard
             PatientIDList = ptList
 
             Dim dtPatients As DataTable = Nothing
-            ' The LEFT JOIN keeps patients with no pregnancy row.
-            CreateAndFillDt("SELECT * FROM Patients LEFT JOIN Pregnancies ON Patients.PregnancyID = Pregnancies.PregnancyID WHERE Patients.PatientID IN (" & PatientIDList & ")", dtPatients)
+            ' The LEFT JOIN keeps patients with no pregnancy row. With no current patients the IN
+            ' clause gets -1, so it stays valid SQL.
+            CreateAndFillDt("SELECT * FROM Patients LEFT JOIN Pregnancies ON Patients.PregnancyID = Pregnancies.PregnancyID WHERE Patients.PatientID IN (" & If(PatientIDList = "", "-1", PatientIDList) & ")", dtPatients)
             Dim patCollection = patientDataFHIRCache.patients
             ' The patient cache is rebuilt only here, that is, on Start.
             patCollection.Clear()
