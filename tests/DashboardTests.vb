@@ -119,6 +119,43 @@ Public Class DashboardTests
     End Sub
 
     ''' <summary>
+    ''' The Patient panel of a current infant with no weight today opens with no weight while another infant has one.
+    ''' </summary>
+    <Fact>
+    Public Sub PatientWithNoWeightTodayGetsNoWeightWhileAnotherHasOne()
+        Assert.True(ICLADO.CnCreateAndOpen(GenericADO.BuildConnectionStringSQL("127.0.0.1," & Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"), "neodata", "sa", "x"), True, ""))
+        Dashboard.NDDashboardPlugin.PerformInitialDataLoad()
+        ICLADO.ExecNonQuery("INSERT INTO Patients (MedRecNum, LastName, FirstName, Sex, BirthDate) VALUES ('NW-7007', 'Garden', 'Baby', 'Female', '2026-12-12')", "")
+        ICLADO.ExecNonQuery("INSERT INTO Patients (MedRecNum, LastName, FirstName, Sex, BirthDate) VALUES ('NW-7008', 'Stone', 'Baby', 'Male', '2026-12-12')", "")
+        Dim noWeight As Integer = GenericADO.DbInt(ICLADO.ExecScalar("SELECT PatientID FROM Patients WHERE MedRecNum = 'NW-7007'"))
+        Dim weighed As Integer = GenericADO.DbInt(ICLADO.ExecScalar("SELECT PatientID FROM Patients WHERE MedRecNum = 'NW-7008'"))
+        ICLADO.ExecNonQuery("INSERT INTO CurrentPatients (PatientID) VALUES (" & noWeight & ")", "")
+        ICLADO.ExecNonQuery("INSERT INTO CurrentPatients (PatientID) VALUES (" & weighed & ")", "")
+        ICLADO.ExecNonQuery("INSERT INTO DailyInfo (PatientID, [Date], DailyWeight) VALUES (" & weighed & ", '" & Now.ToString("yyyy-MM-dd") & "', 1.45)", "")
+
+        Dim pub As New Dashboard.NDDataPublisher
+        Dim panel = pub.PanelClasses.Cast(Of Dashboard.NDPanelClass).First(Function(p) p.Name = "Patient")
+        Dim weight = panel.Measurements.Cast(Of Dashboard.NDMeasurementDefinition).First(Function(m) m.Label = "Current Weight")
+        pub.SetSubscribedMeasurements(New List(Of Dashboard.Interfaces.IMeasurementDefinition) From {weight})
+        pub.Start()
+        Dim other = pub.GetSubscription(New Dashboard.NDDataObjectToken(panel, weighed, weight))
+        Dim waited As Integer = 0
+        While other.Data Is Nothing AndAlso waited < 10000
+            Threading.Thread.Sleep(200) : waited += 200
+        End While
+        Dim subscription As Dashboard.Interfaces.IDataPublisherSubscription = Nothing
+        Try
+            subscription = pub.GetSubscription(New Dashboard.NDDataObjectToken(panel, noWeight, weight))
+        Finally
+            Dim timer = CType(GetType(Dashboard.NDDataPublisher).GetField("pollingTimer", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(pub), Timers.Timer)
+            timer.Stop() : Threading.Thread.Sleep(500) : timer.Stop()
+            ICLADO.CnClose()
+        End Try
+        Assert.NotNull(other.Data)
+        Assert.Null(subscription.Data)
+    End Sub
+
+    ''' <summary>
     ''' A patient whose sex is not recorded yet (Sex NULL) still builds its FHIR Patient, with gender unknown.
     ''' </summary>
     <Fact>

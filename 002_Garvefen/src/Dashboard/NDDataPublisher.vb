@@ -581,6 +581,8 @@ Namespace Dashboard
                         Next
                     End If
                 End If
+                ' A patient with no bundle in the table (no row of it yet) has no observation.
+                If ptBundleDoc Is Nothing Then Return Nothing
                 fieldNode = FHIR.Bundle.GetObservationNodeByFieldName(ptBundleDoc, fieldName)
                 If fieldNode Is Nothing Then
                     Return Nothing
