@@ -156,6 +156,60 @@ Public Class DashboardTests
     End Sub
 
     ''' <summary>
+    ''' Panels that open while the publisher polls (the patient list, and a patient's weight, while a second connection keeps
+    ''' changing that patient and adding its weights, so that every poll fills the caches and flags the subscribers) all
+    ''' subscribe and are all kept.
+    ''' </summary>
+    <Fact>
+    Public Sub PanelsSubscribingWhileThePublisherPollsAreAllKept()
+        Assert.True(ICLADO.CnCreateAndOpen(GenericADO.BuildConnectionStringSQL("127.0.0.1," & Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"), "neodata", "sa", "x"), True, ""))
+        Dashboard.NDDashboardPlugin.PerformInitialDataLoad()
+        ICLADO.ExecNonQuery("INSERT INTO Patients (MedRecNum, LastName, FirstName, Sex, BirthDate) VALUES ('SB-5005', 'Garden', 'Baby', 'Female', '2026-12-12')", "")
+        Dim id As Integer = GenericADO.DbInt(ICLADO.ExecScalar("SELECT PatientID FROM Patients WHERE MedRecNum = 'SB-5005'"))
+        ICLADO.ExecNonQuery("INSERT INTO CurrentPatients (PatientID) VALUES (" & id & ")", "")
+
+        Dim pub As New Dashboard.NDDataPublisher
+        Dim home = pub.PanelClasses.Cast(Of Dashboard.NDPanelClass).First(Function(p) p.Name = "NICU Overview")
+        Dim list = home.Measurements.Cast(Of Dashboard.NDMeasurementDefinition).First(Function(m) m.Label = "Patient List")
+        Dim panel = pub.PanelClasses.Cast(Of Dashboard.NDPanelClass).First(Function(p) p.Name = "Patient")
+        Dim weight = panel.Measurements.Cast(Of Dashboard.NDMeasurementDefinition).First(Function(m) m.Label = "Current Weight")
+        pub.SetSubscribedMeasurements(New List(Of Dashboard.Interfaces.IMeasurementDefinition) From {list, weight})
+        pub.Start()
+        Dim stopWriting As Boolean = False
+        Dim writer As New Threading.Thread(Sub()
+                                               Dim cn As IDbConnection = Nothing
+                                               GenericADO.CnCreateAndOpen(cn, GenericADO.BuildConnectionStringSQL("127.0.0.1," & Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"), "neodata", "sa", "x"), True, "")
+                                               Dim i As Integer = 0
+                                               While Not stopWriting
+                                                   i += 1
+                                                   GenericADO.ExecNonQuery(cn, Nothing, "UPDATE Patients SET BirthDate = '2026-12-12 00:" & (i Mod 60).ToString("00") & "' WHERE PatientID = " & id, True, "")
+                                                   GenericADO.ExecNonQuery(cn, Nothing, "INSERT INTO DailyInfo (PatientID, [Date], DailyWeight) VALUES (" & id & ", '" & Now.ToString("yyyy-MM-dd") & "', 1.5)", True, "")
+                                                   Threading.Thread.Sleep(50)
+                                               End While
+                                               GenericADO.CnClose(cn)
+                                           End Sub)
+        writer.Start()
+        Dim subscribed As Integer = 0
+        Try
+            Dim watch = Diagnostics.Stopwatch.StartNew()
+            While watch.ElapsedMilliseconds < 3000
+                pub.GetSubscription(New Dashboard.NDDataObjectToken(home, 0, list))
+                pub.GetSubscription(New Dashboard.NDDataObjectToken(panel, id, weight))
+                subscribed += 2
+                Threading.Thread.Sleep(5)
+            End While
+        Finally
+            stopWriting = True
+            writer.Join()
+            Dim timer = CType(GetType(Dashboard.NDDataPublisher).GetField("pollingTimer", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(pub), Timers.Timer)
+            timer.Stop() : Threading.Thread.Sleep(500) : timer.Stop()
+            ICLADO.CnClose()
+        End Try
+        pub.CurrentSubscriptions.RemoveFilter()
+        Assert.Equal(subscribed, pub.CurrentSubscriptions.Count)
+    End Sub
+
+    ''' <summary>
     ''' A patient whose sex is not recorded yet (Sex NULL) still builds its FHIR Patient, with gender unknown.
     ''' </summary>
     <Fact>

@@ -286,6 +286,9 @@ Namespace Dashboard
         End Class
 
         Public Property CurrentSubscriptions As New isoCollection(Of NDDataPublisherSubscription)
+        ' Panels subscribe on their own thread while the timer's poll fills the caches and filters
+        ' and goes over the subscriptions, so both change or read them only inside this lock.
+        Private ReadOnly subscriptionsLock As New Object
 
         Private Property MeasurementDefinitionsInCurrentLayout As New isoCollection(Of IMeasurementDefinition)
 
@@ -324,41 +327,45 @@ Namespace Dashboard
                     End If
                     Dim dt As DataTable = Nothing
                     CreateAndFillDt(currentTableInfoForSubscriptions.BuildSQLQueryForTable(currentDBChangeVersion, PatientIDList), dt)
-                    For Each dr As DataRow In dt.Rows
-                        For Each dc As DataColumn In dt.Columns
-                            ' Plain column observations are keyed by column name and use the row's
-                            ' Date when the table has one, otherwise the current time.
-                            If currentTableInfoForSubscriptions.ObservationFields.Contains(dc.ColumnName) Then
-                                Dim valueDateTime As Date = Now
-                                If dr.Table.Columns.Contains("Date") Then valueDateTime = DbDate(dr("Date"))
-                                UpdateOrCreateFHIRObservationNode(currentTableInfoForSubscriptions.tableName, DbStr(dr(currentTableInfoForSubscriptions.PrimaryKeyColumnName)), dc.ColumnName, dc.ColumnName, DbStr(dr(dc.ColumnName)), valueDateTime, DbInt(dr("PatientID")))
+                    ' The rows reach the caches and flag the subscriptions under the lock that
+                    ' GetSubscription takes.
+                    SyncLock subscriptionsLock
+                        For Each dr As DataRow In dt.Rows
+                            For Each dc As DataColumn In dt.Columns
+                                ' Plain column observations are keyed by column name and use the row's
+                                ' Date when the table has one, otherwise the current time.
+                                If currentTableInfoForSubscriptions.ObservationFields.Contains(dc.ColumnName) Then
+                                    Dim valueDateTime As Date = Now
+                                    If dr.Table.Columns.Contains("Date") Then valueDateTime = DbDate(dr("Date"))
+                                    UpdateOrCreateFHIRObservationNode(currentTableInfoForSubscriptions.tableName, DbStr(dr(currentTableInfoForSubscriptions.PrimaryKeyColumnName)), dc.ColumnName, dc.ColumnName, DbStr(dr(dc.ColumnName)), valueDateTime, DbInt(dr("PatientID")))
 
-                            End If
-                            ' The filter and sort are reset for every column, so one column's
-                            ' filter is not left on the collection when the next column is
-                            ' handled.
-                            currentTableInfoForSubscriptions.DefinitionsSubscribed.RemoveFilter()
-                            currentTableInfoForSubscriptions.DefinitionsSubscribed.RemoveSort()
-                            currentTableInfoForSubscriptions.DefinitionsSubscribed.Filter = "field =" & dc.ColumnName
-                            ' Subscriptions run in QueryPriority order: Field, then Table, then
-                            ' CalculatedField, then CalculatedTable. This runs once per row and
-                            ' column, so a calculated table is rebuilt once for every row that
-                            ' carries its field.
-                            currentTableInfoForSubscriptions.DefinitionsSubscribed.Sort = "QueryPriority"
-                            For Each fieldSubscription In currentTableInfoForSubscriptions.DefinitionsSubscribed
-                                Select Case fieldSubscription.definition.InternalDataType
-                                    Case MeasureInternalType.CalculatedField
-                                        UpdateCacheCalculatedFieldFromDatabase(fieldSubscription.definition, dr)
-                                    Case MeasureInternalType.Field
-                                        UpdateCachePatientFieldFromDatabase(fieldSubscription, dr, currentTableInfoForSubscriptions.PrimaryKeyColumnName)
-                                    Case MeasureInternalType.CalculatedTable
-                                        UpdateCacheCalculatedTableFromDatabase(fieldSubscription)
-                                    Case MeasureInternalType.Table
-                                        UpdateCachePatientTableFromDatabase(fieldSubscription, dr, currentTableInfoForSubscriptions.PrimaryKeyColumnName)
-                                End Select
+                                End If
+                                ' The filter and sort are reset for every column, so one column's
+                                ' filter is not left on the collection when the next column is
+                                ' handled.
+                                currentTableInfoForSubscriptions.DefinitionsSubscribed.RemoveFilter()
+                                currentTableInfoForSubscriptions.DefinitionsSubscribed.RemoveSort()
+                                currentTableInfoForSubscriptions.DefinitionsSubscribed.Filter = "field =" & dc.ColumnName
+                                ' Subscriptions run in QueryPriority order: Field, then Table, then
+                                ' CalculatedField, then CalculatedTable. This runs once per row and
+                                ' column, so a calculated table is rebuilt once for every row that
+                                ' carries its field.
+                                currentTableInfoForSubscriptions.DefinitionsSubscribed.Sort = "QueryPriority"
+                                For Each fieldSubscription In currentTableInfoForSubscriptions.DefinitionsSubscribed
+                                    Select Case fieldSubscription.definition.InternalDataType
+                                        Case MeasureInternalType.CalculatedField
+                                            UpdateCacheCalculatedFieldFromDatabase(fieldSubscription.definition, dr)
+                                        Case MeasureInternalType.Field
+                                            UpdateCachePatientFieldFromDatabase(fieldSubscription, dr, currentTableInfoForSubscriptions.PrimaryKeyColumnName)
+                                        Case MeasureInternalType.CalculatedTable
+                                            UpdateCacheCalculatedTableFromDatabase(fieldSubscription)
+                                        Case MeasureInternalType.Table
+                                            UpdateCachePatientTableFromDatabase(fieldSubscription, dr, currentTableInfoForSubscriptions.PrimaryKeyColumnName)
+                                    End Select
+                                Next
                             Next
                         Next
-                    Next
+                    End SyncLock
 
                 Next
 
@@ -369,27 +376,35 @@ Namespace Dashboard
                 ' subscriptions any that flag themselves as disposed.
                 ' A filter left by SetClientSubscriptionsChangeFlag is removed so the clean-up
                 ' sees every subscription (Count is that of the filtered view).
-                If CurrentSubscriptions IsNot Nothing AndAlso CurrentSubscriptions.Filter <> "" Then CurrentSubscriptions.RemoveFilter()
-                If CurrentSubscriptions IsNot Nothing AndAlso CurrentSubscriptions.Count > 0 Then
-                    ' The loop runs backwards so RemoveAt does not shift entries that have not yet
-                    ' been checked.
-                    For i As Integer = CurrentSubscriptions.Count - 1 To 0 Step -1
-                        If CurrentSubscriptions(i).IsDisposed Then
-                            CurrentSubscriptions.RemoveAt(i)
-                        End If
-                    Next
-                End If
+                Dim subscriptionsToNotify As List(Of NDDataPublisherSubscription)
+                SyncLock subscriptionsLock
+                    If CurrentSubscriptions IsNot Nothing AndAlso CurrentSubscriptions.Filter <> "" Then CurrentSubscriptions.RemoveFilter()
+                    If CurrentSubscriptions IsNot Nothing AndAlso CurrentSubscriptions.Count > 0 Then
+                        ' The loop runs backwards so RemoveAt does not shift entries that have not yet
+                        ' been checked.
+                        For i As Integer = CurrentSubscriptions.Count - 1 To 0 Step -1
+                            If CurrentSubscriptions(i).IsDisposed Then
+                                CurrentSubscriptions.RemoveAt(i)
+                            End If
+                        Next
+                    End If
+                    ' DataChanged is raised on a copy outside the lock, so a handler that waits for the
+                    ' panel's thread does not wait on a panel subscribing there.
+                    subscriptionsToNotify = CurrentSubscriptions.ToList
+                End SyncLock
 
                 'Next we go through our list of clients and have them update their DataObjectToken. Sometimes a client can request data 
                 'from the data source - this is basically data that isn't tied to a patient or any measure - think of a complete list of
                 'patients being loaded into a grid.. Anyway if that is the case we need to update them when the data changes so that they
                 'if they get data from this datasource again they'll be working with the latest version.
-                For Each clientSubscription As NDDataPublisherSubscription In CurrentSubscriptions
+                For Each clientSubscription As NDDataPublisherSubscription In subscriptionsToNotify
                     If clientSubscription.IsDisposed Then Continue For
                     ' Only subscriptions flagged during this poll get a rebuilt data object and a
                     ' DataChanged event.
                     If clientSubscription.RaiseDataChangeNeeded Then
-                        UpdateDataObjectForSubscription(clientSubscription)
+                        SyncLock subscriptionsLock
+                            UpdateDataObjectForSubscription(clientSubscription)
+                        End SyncLock
                         clientSubscription.RaiseDataChanged()
                     End If
                 Next
@@ -968,9 +983,11 @@ Namespace Dashboard
             Dim newSubscription As New NDDataPublisherSubscription(DataObjectToken)
             ' A filter left from flagging subscriptions is cleared before the new subscription is
             ' added.
-            If CurrentSubscriptions.Filter <> "" Then CurrentSubscriptions.RemoveFilter()
-            CurrentSubscriptions.Add(newSubscription)
-            UpdateDataObjectForSubscription(newSubscription)
+            SyncLock subscriptionsLock
+                If CurrentSubscriptions.Filter <> "" Then CurrentSubscriptions.RemoveFilter()
+                CurrentSubscriptions.Add(newSubscription)
+                UpdateDataObjectForSubscription(newSubscription)
+            End SyncLock
             Return newSubscription
         End Function
 
