@@ -156,6 +156,37 @@ Public Class DashboardTests
     End Sub
 
     ''' <summary>
+    ''' The NICU Overview's Weight Breakdown, placed alone in the layout, counts today's weights of the current infants.
+    ''' </summary>
+    <Fact>
+    Public Sub WeightBreakdownAloneCountsTodaysWeights()
+        Assert.True(ICLADO.CnCreateAndOpen(GenericADO.BuildConnectionStringSQL("127.0.0.1," & Environment.GetEnvironmentVariable("SQLSTANDIN_PORT"), "neodata", "sa", "x"), True, ""))
+        Dashboard.NDDashboardPlugin.PerformInitialDataLoad()
+        ICLADO.ExecNonQuery("INSERT INTO Patients (MedRecNum, LastName, FirstName, Sex, BirthDate) VALUES ('WB-6006', 'Garden', 'Baby', 'Female', '2026-12-12')", "")
+        Dim id As Integer = GenericADO.DbInt(ICLADO.ExecScalar("SELECT PatientID FROM Patients WHERE MedRecNum = 'WB-6006'"))
+        ICLADO.ExecNonQuery("INSERT INTO CurrentPatients (PatientID) VALUES (" & id & ")", "")
+        Dim today = "'" & Now.ToString("yyyy-MM-dd") & "'"
+        ICLADO.ExecNonQuery("INSERT INTO DailyInfo (PatientID, [Date], DailyWeight) VALUES (" & id & ", " & today & ", 2.4)", "")
+        Dim heavy As Integer = GenericADO.DbInt(ICLADO.ExecScalar("SELECT COUNT(*) FROM DailyInfo WHERE [Date] = " & today & " AND DailyWeight >= 2 AND PatientID IN (SELECT PatientID FROM CurrentPatients)"))
+
+        Dim pub As New Dashboard.NDDataPublisher
+        Dim home = pub.PanelClasses.Cast(Of Dashboard.NDPanelClass).First(Function(p) p.Name = "NICU Overview")
+        Dim breakdown = home.Measurements.Cast(Of Dashboard.NDMeasurementDefinition).First(Function(m) m.Label = "Weight Breakdown")
+        pub.SetSubscribedMeasurements(New List(Of Dashboard.Interfaces.IMeasurementDefinition) From {breakdown})
+        pub.Start()
+        Dim subscription = pub.GetSubscription(New Dashboard.NDDataObjectToken(home, 0, breakdown))
+        Dim waited As Integer = 0
+        While subscription.Data Is Nothing AndAlso waited < 10000
+            Threading.Thread.Sleep(200) : waited += 200
+        End While
+        Dim timer = CType(GetType(Dashboard.NDDataPublisher).GetField("pollingTimer", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(pub), Timers.Timer)
+        timer.Stop() : Threading.Thread.Sleep(500) : timer.Stop()
+        ICLADO.CnClose()
+        Assert.NotNull(subscription.Data)
+        Assert.Equal(heavy, GenericADO.DbInt(CType(subscription.Data, Dashboard.DataPublisherDataObjectTable).ListData.Rows(0)("More than 2")))
+    End Sub
+
+    ''' <summary>
     ''' Panels that open while the publisher polls (the patient list, and a patient's weight, while a second connection keeps
     ''' changing that patient and adding its weights, so that every poll fills the caches and flags the subscribers) all
     ''' subscribe and are all kept.

@@ -270,13 +270,13 @@ Namespace Dashboard
                 Return "select count(*) from changetable(changes " & tableName & ", " & changeTrackingVersion & ") ct"
             End Function
             ''' <summary>
-            ''' Removes any field that a measure subscription already covers, so it is not also
-            ''' written as a plain column observation.
+            ''' Removes any field that a field measure's subscription already writes as an
+            ''' observation, so it is not also written as a plain column observation.
             ''' </summary>
             Public Sub CleanupObservationFields()
                 If ObservationFields.Count = 0 Then Return
                 For Each definitionSubscription In DefinitionsSubscribed
-                    If ObservationFields.Contains(definitionSubscription.field) Then
+                    If definitionSubscription.definition.InternalDataType = MeasureInternalType.Field AndAlso ObservationFields.Contains(definitionSubscription.field) Then
                         ObservationFields.Remove(definitionSubscription.field)
                     End If
                 Next
